@@ -1,0 +1,50 @@
+Partial Class frmRcMod
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents colAmount As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnDedDelete As System.Windows.Forms.Button
+    Friend WithEvents btnDedModify As System.Windows.Forms.Button
+    Friend WithEvents btnDedAdd As System.Windows.Forms.Button
+    Friend WithEvents lsvDed As System.Windows.Forms.ListView
+    Friend WithEvents colDeduction As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colDedRate As System.Windows.Forms.ColumnHeader
+    Friend WithEvents rptDDDown As RenbeTix.Controls.RepeatButton
+    Friend WithEvents rptDDUp As RenbeTix.Controls.RepeatButton
+    Friend WithEvents btnDDDelete As System.Windows.Forms.Button
+    Friend WithEvents btnDDModify As System.Windows.Forms.Button
+    Friend WithEvents btnDDAdd As System.Windows.Forms.Button
+    Friend WithEvents lsvDD As System.Windows.Forms.ListView
+    Friend WithEvents colACH As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colAccount As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents grpJobJX As System.Windows.Forms.GroupBox
+    Friend WithEvents cboJobJ3 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblJobJ3 As System.Windows.Forms.Label
+    Friend WithEvents cboJobJ2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblJobJ2 As System.Windows.Forms.Label
+    Friend WithEvents chkJob As System.Windows.Forms.CheckBox
+    Friend WithEvents cboJobJ1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblJobJ1 As System.Windows.Forms.Label
+    Friend WithEvents grpJobDp As System.Windows.Forms.GroupBox
+    Friend WithEvents cboJobDp As System.Windows.Forms.ComboBox
+    Friend WithEvents lblJobDp As System.Windows.Forms.Label
+    Friend WithEvents tabJobs As System.Windows.Forms.TabPage
+    Friend WithEvents tabCustom As System.Windows.Forms.TabPage
+    Friend WithEvents inp7 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp6 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp5 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp4 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp3 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp2 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp0 As RenbeTix.Controls.CustomInput
+    Friend WithEvents inp1 As RenbeTix.Controls.CustomInput
+    Friend WithEvents lblCustom7 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom6 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom5 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom4 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom3 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom2 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom1 As System.Windows.Forms.Label
+    Friend WithEvents lblCustom0 As System.Windows.Forms.Label
+    Friend WithEvents tabAccount As System.Windows.Forms.TabPage
+End Class

@@ -1,0 +1,964 @@
+Partial Class frmRpDP_Department_Setup_1099
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents drp210 As Controls.DropBox
+    Friend WithEvents drp29 As Controls.DropBox
+    Friend WithEvents drp28 As Controls.DropBox
+    Friend WithEvents drp27 As Controls.DropBox
+    Friend WithEvents drp26 As Controls.DropBox
+    Friend WithEvents drp25 As Controls.DropBox
+    Friend WithEvents drp24 As Controls.DropBox
+    Friend WithEvents drp23 As Controls.DropBox
+    Friend WithEvents drp22 As Controls.DropBox
+    Friend WithEvents drp21 As Controls.DropBox
+    Friend WithEvents drp20 As Controls.DropBox
+    Friend WithEvents drp110 As Controls.DropBox
+    Friend WithEvents drp19 As Controls.DropBox
+    Friend WithEvents drp18 As Controls.DropBox
+    Friend WithEvents drp17 As Controls.DropBox
+    Friend WithEvents drp16 As Controls.DropBox
+    Friend WithEvents drp15 As Controls.DropBox
+    Friend WithEvents drp14 As Controls.DropBox
+    Friend WithEvents drp13 As Controls.DropBox
+    Friend WithEvents drp12 As Controls.DropBox
+    Friend WithEvents drp11 As Controls.DropBox
+    Friend WithEvents drp10 As Controls.DropBox
+    Friend WithEvents drp010 As Controls.DropBox
+    Friend WithEvents drp09 As Controls.DropBox
+    Friend WithEvents drp08 As Controls.DropBox
+    Friend WithEvents drp07 As Controls.DropBox
+    Friend WithEvents drp06 As Controls.DropBox
+    Friend WithEvents drp05 As Controls.DropBox
+    Friend WithEvents drp04 As Controls.DropBox
+    Friend WithEvents drp03 As Controls.DropBox
+    Friend WithEvents drp02 As Controls.DropBox
+    Friend WithEvents drp01 As Controls.DropBox
+    Friend WithEvents drp00 As Controls.DropBox
+    Friend WithEvents nudColumns As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudLines As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblColumns As System.Windows.Forms.Label
+    Friend WithEvents lblLines As System.Windows.Forms.Label
+    Friend WithEvents lblHeading As System.Windows.Forms.Label
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents txtButton As System.Windows.Forms.TextBox
+    Friend WithEvents lblButton As System.Windows.Forms.Label
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents lblOther As System.Windows.Forms.Label
+    Friend WithEvents lblTax As System.Windows.Forms.Label
+    Friend WithEvents lblCmp As System.Windows.Forms.Label
+    Friend WithEvents lstOther As System.Windows.Forms.ListBox
+    Friend WithEvents lstTax As System.Windows.Forms.ListBox
+    Friend WithEvents lstCmp As System.Windows.Forms.ListBox
+    Friend WithEvents txtTitle As System.Windows.Forms.TextBox
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents lstBreakout As System.Windows.Forms.ListBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkPage As System.Windows.Forms.CheckBox
+    Friend WithEvents lstBox As System.Windows.Forms.ListBox
+    Friend WithEvents lblBox As System.Windows.Forms.Label
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.btnClear = New System.Windows.Forms.Button
+        Me.drp210 = New Controls.DropBox
+        Me.drp29 = New Controls.DropBox
+        Me.drp28 = New Controls.DropBox
+        Me.drp27 = New Controls.DropBox
+        Me.drp26 = New Controls.DropBox
+        Me.drp25 = New Controls.DropBox
+        Me.drp24 = New Controls.DropBox
+        Me.drp23 = New Controls.DropBox
+        Me.drp22 = New Controls.DropBox
+        Me.drp21 = New Controls.DropBox
+        Me.drp20 = New Controls.DropBox
+        Me.drp110 = New Controls.DropBox
+        Me.drp19 = New Controls.DropBox
+        Me.drp18 = New Controls.DropBox
+        Me.drp17 = New Controls.DropBox
+        Me.drp16 = New Controls.DropBox
+        Me.drp15 = New Controls.DropBox
+        Me.drp14 = New Controls.DropBox
+        Me.drp13 = New Controls.DropBox
+        Me.drp12 = New Controls.DropBox
+        Me.drp11 = New Controls.DropBox
+        Me.drp10 = New Controls.DropBox
+        Me.drp010 = New Controls.DropBox
+        Me.drp09 = New Controls.DropBox
+        Me.drp08 = New Controls.DropBox
+        Me.drp07 = New Controls.DropBox
+        Me.drp06 = New Controls.DropBox
+        Me.drp05 = New Controls.DropBox
+        Me.drp04 = New Controls.DropBox
+        Me.drp03 = New Controls.DropBox
+        Me.drp02 = New Controls.DropBox
+        Me.drp01 = New Controls.DropBox
+        Me.drp00 = New Controls.DropBox
+        Me.nudColumns = New System.Windows.Forms.NumericUpDown
+        Me.nudLines = New System.Windows.Forms.NumericUpDown
+        Me.lblColumns = New System.Windows.Forms.Label
+        Me.lblLines = New System.Windows.Forms.Label
+        Me.lblHeading = New System.Windows.Forms.Label
+        Me.btnHelp = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.txtButton = New System.Windows.Forms.TextBox
+        Me.lblButton = New System.Windows.Forms.Label
+        Me.btnOK = New System.Windows.Forms.Button
+        Me.lblOther = New System.Windows.Forms.Label
+        Me.lblTax = New System.Windows.Forms.Label
+        Me.lblCmp = New System.Windows.Forms.Label
+        Me.lstOther = New System.Windows.Forms.ListBox
+        Me.lstTax = New System.Windows.Forms.ListBox
+        Me.lstCmp = New System.Windows.Forms.ListBox
+        Me.txtTitle = New System.Windows.Forms.TextBox
+        Me.lblTitle = New System.Windows.Forms.Label
+        Me.lstBreakout = New System.Windows.Forms.ListBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
+        Me.chkPage = New System.Windows.Forms.CheckBox
+        Me.lstBox = New System.Windows.Forms.ListBox
+        Me.lblBox = New System.Windows.Forms.Label
+        CType(Me.nudColumns, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudLines, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'btnClear
+        '
+        Me.btnClear.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnClear.Location = New System.Drawing.Point(420, 480)
+        Me.btnClear.Name = "btnClear"
+        Me.btnClear.Size = New System.Drawing.Size(96, 24)
+        Me.btnClear.TabIndex = 55
+        Me.btnClear.Text = "Clear"
+        '
+        'drp210
+        '
+        Me.drp210.AllowDrop = True
+        Me.drp210.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp210.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp210.ColNumber = 10
+        Me.drp210.LinNumber = 2
+        Me.drp210.Location = New System.Drawing.Point(660, 160)
+        Me.drp210.Name = "drp210"
+        Me.drp210.ReadOnly = True
+        Me.drp210.Size = New System.Drawing.Size(62, 20)
+        Me.drp210.TabIndex = 45
+        Me.drp210.TabStop = False
+        Me.drp210.Text = ""
+        Me.drp210.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp29
+        '
+        Me.drp29.AllowDrop = True
+        Me.drp29.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp29.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp29.ColNumber = 9
+        Me.drp29.LinNumber = 2
+        Me.drp29.Location = New System.Drawing.Point(596, 160)
+        Me.drp29.Name = "drp29"
+        Me.drp29.ReadOnly = True
+        Me.drp29.Size = New System.Drawing.Size(62, 20)
+        Me.drp29.TabIndex = 44
+        Me.drp29.TabStop = False
+        Me.drp29.Text = ""
+        Me.drp29.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp28
+        '
+        Me.drp28.AllowDrop = True
+        Me.drp28.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp28.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp28.ColNumber = 8
+        Me.drp28.LinNumber = 2
+        Me.drp28.Location = New System.Drawing.Point(532, 160)
+        Me.drp28.Name = "drp28"
+        Me.drp28.ReadOnly = True
+        Me.drp28.Size = New System.Drawing.Size(62, 20)
+        Me.drp28.TabIndex = 43
+        Me.drp28.TabStop = False
+        Me.drp28.Text = ""
+        Me.drp28.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp27
+        '
+        Me.drp27.AllowDrop = True
+        Me.drp27.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp27.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp27.ColNumber = 7
+        Me.drp27.LinNumber = 2
+        Me.drp27.Location = New System.Drawing.Point(468, 160)
+        Me.drp27.Name = "drp27"
+        Me.drp27.ReadOnly = True
+        Me.drp27.Size = New System.Drawing.Size(62, 20)
+        Me.drp27.TabIndex = 42
+        Me.drp27.TabStop = False
+        Me.drp27.Text = ""
+        Me.drp27.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp26
+        '
+        Me.drp26.AllowDrop = True
+        Me.drp26.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp26.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp26.ColNumber = 6
+        Me.drp26.LinNumber = 2
+        Me.drp26.Location = New System.Drawing.Point(404, 160)
+        Me.drp26.Name = "drp26"
+        Me.drp26.ReadOnly = True
+        Me.drp26.Size = New System.Drawing.Size(62, 20)
+        Me.drp26.TabIndex = 41
+        Me.drp26.TabStop = False
+        Me.drp26.Text = ""
+        Me.drp26.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp25
+        '
+        Me.drp25.AllowDrop = True
+        Me.drp25.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp25.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp25.ColNumber = 5
+        Me.drp25.LinNumber = 2
+        Me.drp25.Location = New System.Drawing.Point(340, 160)
+        Me.drp25.Name = "drp25"
+        Me.drp25.ReadOnly = True
+        Me.drp25.Size = New System.Drawing.Size(62, 20)
+        Me.drp25.TabIndex = 40
+        Me.drp25.TabStop = False
+        Me.drp25.Text = ""
+        Me.drp25.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp24
+        '
+        Me.drp24.AllowDrop = True
+        Me.drp24.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp24.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp24.ColNumber = 4
+        Me.drp24.LinNumber = 2
+        Me.drp24.Location = New System.Drawing.Point(276, 160)
+        Me.drp24.Name = "drp24"
+        Me.drp24.ReadOnly = True
+        Me.drp24.Size = New System.Drawing.Size(62, 20)
+        Me.drp24.TabIndex = 39
+        Me.drp24.TabStop = False
+        Me.drp24.Text = ""
+        Me.drp24.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp23
+        '
+        Me.drp23.AllowDrop = True
+        Me.drp23.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp23.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp23.ColNumber = 3
+        Me.drp23.LinNumber = 2
+        Me.drp23.Location = New System.Drawing.Point(212, 160)
+        Me.drp23.Name = "drp23"
+        Me.drp23.ReadOnly = True
+        Me.drp23.Size = New System.Drawing.Size(62, 20)
+        Me.drp23.TabIndex = 38
+        Me.drp23.TabStop = False
+        Me.drp23.Text = ""
+        Me.drp23.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp22
+        '
+        Me.drp22.AllowDrop = True
+        Me.drp22.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp22.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp22.ColNumber = 2
+        Me.drp22.LinNumber = 2
+        Me.drp22.Location = New System.Drawing.Point(148, 160)
+        Me.drp22.Name = "drp22"
+        Me.drp22.ReadOnly = True
+        Me.drp22.Size = New System.Drawing.Size(62, 20)
+        Me.drp22.TabIndex = 37
+        Me.drp22.TabStop = False
+        Me.drp22.Text = ""
+        Me.drp22.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp21
+        '
+        Me.drp21.AllowDrop = True
+        Me.drp21.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp21.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp21.ColNumber = 1
+        Me.drp21.LinNumber = 2
+        Me.drp21.Location = New System.Drawing.Point(84, 160)
+        Me.drp21.Name = "drp21"
+        Me.drp21.ReadOnly = True
+        Me.drp21.Size = New System.Drawing.Size(62, 20)
+        Me.drp21.TabIndex = 36
+        Me.drp21.TabStop = False
+        Me.drp21.Text = ""
+        Me.drp21.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp20
+        '
+        Me.drp20.AllowDrop = True
+        Me.drp20.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp20.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp20.ColNumber = 0
+        Me.drp20.LinNumber = 2
+        Me.drp20.Location = New System.Drawing.Point(20, 160)
+        Me.drp20.Name = "drp20"
+        Me.drp20.ReadOnly = True
+        Me.drp20.Size = New System.Drawing.Size(62, 20)
+        Me.drp20.TabIndex = 35
+        Me.drp20.TabStop = False
+        Me.drp20.Text = ""
+        '
+        'drp110
+        '
+        Me.drp110.AllowDrop = True
+        Me.drp110.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp110.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp110.ColNumber = 10
+        Me.drp110.LinNumber = 1
+        Me.drp110.Location = New System.Drawing.Point(660, 138)
+        Me.drp110.Name = "drp110"
+        Me.drp110.ReadOnly = True
+        Me.drp110.Size = New System.Drawing.Size(62, 20)
+        Me.drp110.TabIndex = 34
+        Me.drp110.TabStop = False
+        Me.drp110.Text = ""
+        Me.drp110.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp19
+        '
+        Me.drp19.AllowDrop = True
+        Me.drp19.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp19.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp19.ColNumber = 9
+        Me.drp19.LinNumber = 1
+        Me.drp19.Location = New System.Drawing.Point(596, 138)
+        Me.drp19.Name = "drp19"
+        Me.drp19.ReadOnly = True
+        Me.drp19.Size = New System.Drawing.Size(62, 20)
+        Me.drp19.TabIndex = 33
+        Me.drp19.TabStop = False
+        Me.drp19.Text = ""
+        Me.drp19.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp18
+        '
+        Me.drp18.AllowDrop = True
+        Me.drp18.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp18.ColNumber = 8
+        Me.drp18.LinNumber = 1
+        Me.drp18.Location = New System.Drawing.Point(532, 138)
+        Me.drp18.Name = "drp18"
+        Me.drp18.ReadOnly = True
+        Me.drp18.Size = New System.Drawing.Size(62, 20)
+        Me.drp18.TabIndex = 32
+        Me.drp18.TabStop = False
+        Me.drp18.Text = ""
+        Me.drp18.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp17
+        '
+        Me.drp17.AllowDrop = True
+        Me.drp17.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp17.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp17.ColNumber = 7
+        Me.drp17.LinNumber = 1
+        Me.drp17.Location = New System.Drawing.Point(468, 138)
+        Me.drp17.Name = "drp17"
+        Me.drp17.ReadOnly = True
+        Me.drp17.Size = New System.Drawing.Size(62, 20)
+        Me.drp17.TabIndex = 31
+        Me.drp17.TabStop = False
+        Me.drp17.Text = ""
+        Me.drp17.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp16
+        '
+        Me.drp16.AllowDrop = True
+        Me.drp16.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp16.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp16.ColNumber = 6
+        Me.drp16.LinNumber = 1
+        Me.drp16.Location = New System.Drawing.Point(404, 138)
+        Me.drp16.Name = "drp16"
+        Me.drp16.ReadOnly = True
+        Me.drp16.Size = New System.Drawing.Size(62, 20)
+        Me.drp16.TabIndex = 30
+        Me.drp16.TabStop = False
+        Me.drp16.Text = ""
+        Me.drp16.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp15
+        '
+        Me.drp15.AllowDrop = True
+        Me.drp15.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp15.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp15.ColNumber = 5
+        Me.drp15.LinNumber = 1
+        Me.drp15.Location = New System.Drawing.Point(340, 138)
+        Me.drp15.Name = "drp15"
+        Me.drp15.ReadOnly = True
+        Me.drp15.Size = New System.Drawing.Size(62, 20)
+        Me.drp15.TabIndex = 29
+        Me.drp15.TabStop = False
+        Me.drp15.Text = ""
+        Me.drp15.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp14
+        '
+        Me.drp14.AllowDrop = True
+        Me.drp14.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp14.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp14.ColNumber = 4
+        Me.drp14.LinNumber = 1
+        Me.drp14.Location = New System.Drawing.Point(276, 138)
+        Me.drp14.Name = "drp14"
+        Me.drp14.ReadOnly = True
+        Me.drp14.Size = New System.Drawing.Size(62, 20)
+        Me.drp14.TabIndex = 28
+        Me.drp14.TabStop = False
+        Me.drp14.Text = ""
+        Me.drp14.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp13
+        '
+        Me.drp13.AllowDrop = True
+        Me.drp13.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp13.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp13.ColNumber = 3
+        Me.drp13.LinNumber = 1
+        Me.drp13.Location = New System.Drawing.Point(212, 138)
+        Me.drp13.Name = "drp13"
+        Me.drp13.ReadOnly = True
+        Me.drp13.Size = New System.Drawing.Size(62, 20)
+        Me.drp13.TabIndex = 27
+        Me.drp13.TabStop = False
+        Me.drp13.Text = ""
+        Me.drp13.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp12
+        '
+        Me.drp12.AllowDrop = True
+        Me.drp12.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp12.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp12.ColNumber = 2
+        Me.drp12.LinNumber = 1
+        Me.drp12.Location = New System.Drawing.Point(148, 138)
+        Me.drp12.Name = "drp12"
+        Me.drp12.ReadOnly = True
+        Me.drp12.Size = New System.Drawing.Size(62, 20)
+        Me.drp12.TabIndex = 26
+        Me.drp12.TabStop = False
+        Me.drp12.Text = ""
+        Me.drp12.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp11
+        '
+        Me.drp11.AllowDrop = True
+        Me.drp11.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp11.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp11.ColNumber = 1
+        Me.drp11.LinNumber = 1
+        Me.drp11.Location = New System.Drawing.Point(84, 138)
+        Me.drp11.Name = "drp11"
+        Me.drp11.ReadOnly = True
+        Me.drp11.Size = New System.Drawing.Size(62, 20)
+        Me.drp11.TabIndex = 25
+        Me.drp11.TabStop = False
+        Me.drp11.Text = ""
+        Me.drp11.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp10
+        '
+        Me.drp10.AllowDrop = True
+        Me.drp10.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp10.ColNumber = 0
+        Me.drp10.LinNumber = 1
+        Me.drp10.Location = New System.Drawing.Point(20, 138)
+        Me.drp10.Name = "drp10"
+        Me.drp10.ReadOnly = True
+        Me.drp10.Size = New System.Drawing.Size(62, 20)
+        Me.drp10.TabIndex = 24
+        Me.drp10.TabStop = False
+        Me.drp10.Text = ""
+        '
+        'drp010
+        '
+        Me.drp010.AllowDrop = True
+        Me.drp010.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp010.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp010.ColNumber = 10
+        Me.drp010.LinNumber = 0
+        Me.drp010.Location = New System.Drawing.Point(660, 116)
+        Me.drp010.Name = "drp010"
+        Me.drp010.ReadOnly = True
+        Me.drp010.Size = New System.Drawing.Size(62, 20)
+        Me.drp010.TabIndex = 23
+        Me.drp010.TabStop = False
+        Me.drp010.Text = ""
+        Me.drp010.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp09
+        '
+        Me.drp09.AllowDrop = True
+        Me.drp09.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp09.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp09.ColNumber = 9
+        Me.drp09.LinNumber = 0
+        Me.drp09.Location = New System.Drawing.Point(596, 116)
+        Me.drp09.Name = "drp09"
+        Me.drp09.ReadOnly = True
+        Me.drp09.Size = New System.Drawing.Size(62, 20)
+        Me.drp09.TabIndex = 22
+        Me.drp09.TabStop = False
+        Me.drp09.Text = ""
+        Me.drp09.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp08
+        '
+        Me.drp08.AllowDrop = True
+        Me.drp08.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp08.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp08.ColNumber = 8
+        Me.drp08.LinNumber = 0
+        Me.drp08.Location = New System.Drawing.Point(532, 116)
+        Me.drp08.Name = "drp08"
+        Me.drp08.ReadOnly = True
+        Me.drp08.Size = New System.Drawing.Size(62, 20)
+        Me.drp08.TabIndex = 21
+        Me.drp08.TabStop = False
+        Me.drp08.Text = ""
+        Me.drp08.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp07
+        '
+        Me.drp07.AllowDrop = True
+        Me.drp07.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp07.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp07.ColNumber = 7
+        Me.drp07.LinNumber = 0
+        Me.drp07.Location = New System.Drawing.Point(468, 116)
+        Me.drp07.Name = "drp07"
+        Me.drp07.ReadOnly = True
+        Me.drp07.Size = New System.Drawing.Size(62, 20)
+        Me.drp07.TabIndex = 20
+        Me.drp07.TabStop = False
+        Me.drp07.Text = ""
+        Me.drp07.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp06
+        '
+        Me.drp06.AllowDrop = True
+        Me.drp06.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp06.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp06.ColNumber = 6
+        Me.drp06.LinNumber = 0
+        Me.drp06.Location = New System.Drawing.Point(404, 116)
+        Me.drp06.Name = "drp06"
+        Me.drp06.ReadOnly = True
+        Me.drp06.Size = New System.Drawing.Size(62, 20)
+        Me.drp06.TabIndex = 19
+        Me.drp06.TabStop = False
+        Me.drp06.Text = ""
+        Me.drp06.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp05
+        '
+        Me.drp05.AllowDrop = True
+        Me.drp05.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp05.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp05.ColNumber = 5
+        Me.drp05.LinNumber = 0
+        Me.drp05.Location = New System.Drawing.Point(340, 116)
+        Me.drp05.Name = "drp05"
+        Me.drp05.ReadOnly = True
+        Me.drp05.Size = New System.Drawing.Size(62, 20)
+        Me.drp05.TabIndex = 18
+        Me.drp05.TabStop = False
+        Me.drp05.Text = ""
+        Me.drp05.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp04
+        '
+        Me.drp04.AllowDrop = True
+        Me.drp04.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp04.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp04.ColNumber = 4
+        Me.drp04.LinNumber = 0
+        Me.drp04.Location = New System.Drawing.Point(276, 116)
+        Me.drp04.Name = "drp04"
+        Me.drp04.ReadOnly = True
+        Me.drp04.Size = New System.Drawing.Size(62, 20)
+        Me.drp04.TabIndex = 17
+        Me.drp04.TabStop = False
+        Me.drp04.Text = ""
+        Me.drp04.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp03
+        '
+        Me.drp03.AllowDrop = True
+        Me.drp03.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp03.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp03.ColNumber = 3
+        Me.drp03.LinNumber = 0
+        Me.drp03.Location = New System.Drawing.Point(212, 116)
+        Me.drp03.Name = "drp03"
+        Me.drp03.ReadOnly = True
+        Me.drp03.Size = New System.Drawing.Size(62, 20)
+        Me.drp03.TabIndex = 16
+        Me.drp03.TabStop = False
+        Me.drp03.Text = ""
+        Me.drp03.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp02
+        '
+        Me.drp02.AllowDrop = True
+        Me.drp02.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp02.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp02.ColNumber = 2
+        Me.drp02.LinNumber = 0
+        Me.drp02.Location = New System.Drawing.Point(148, 116)
+        Me.drp02.Name = "drp02"
+        Me.drp02.ReadOnly = True
+        Me.drp02.Size = New System.Drawing.Size(62, 20)
+        Me.drp02.TabIndex = 15
+        Me.drp02.TabStop = False
+        Me.drp02.Text = ""
+        Me.drp02.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp01
+        '
+        Me.drp01.AllowDrop = True
+        Me.drp01.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp01.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp01.ColNumber = 1
+        Me.drp01.LinNumber = 0
+        Me.drp01.Location = New System.Drawing.Point(84, 116)
+        Me.drp01.Name = "drp01"
+        Me.drp01.ReadOnly = True
+        Me.drp01.Size = New System.Drawing.Size(62, 20)
+        Me.drp01.TabIndex = 14
+        Me.drp01.TabStop = False
+        Me.drp01.Text = ""
+        Me.drp01.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'drp00
+        '
+        Me.drp00.AllowDrop = True
+        Me.drp00.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Me.drp00.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.drp00.ColNumber = 0
+        Me.drp00.LinNumber = 0
+        Me.drp00.Location = New System.Drawing.Point(20, 116)
+        Me.drp00.Name = "drp00"
+        Me.drp00.ReadOnly = True
+        Me.drp00.Size = New System.Drawing.Size(62, 20)
+        Me.drp00.TabIndex = 13
+        Me.drp00.TabStop = False
+        Me.drp00.Text = ""
+        '
+        'nudColumns
+        '
+        Me.nudColumns.Location = New System.Drawing.Point(677, 44)
+        Me.nudColumns.Maximum = New Decimal(New Integer() {11, 0, 0, 0})
+        Me.nudColumns.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudColumns.Name = "nudColumns"
+        Me.nudColumns.Size = New System.Drawing.Size(48, 20)
+        Me.nudColumns.TabIndex = 10
+        Me.nudColumns.Value = New Decimal(New Integer() {2, 0, 0, 0})
+        '
+        'nudLines
+        '
+        Me.nudLines.Location = New System.Drawing.Point(677, 16)
+        Me.nudLines.Maximum = New Decimal(New Integer() {3, 0, 0, 0})
+        Me.nudLines.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudLines.Name = "nudLines"
+        Me.nudLines.Size = New System.Drawing.Size(48, 20)
+        Me.nudLines.TabIndex = 8
+        Me.nudLines.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'lblColumns
+        '
+        Me.lblColumns.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblColumns.Location = New System.Drawing.Point(573, 48)
+        Me.lblColumns.Name = "lblColumns"
+        Me.lblColumns.Size = New System.Drawing.Size(100, 16)
+        Me.lblColumns.TabIndex = 9
+        Me.lblColumns.Text = "Columns Per Page:"
+        '
+        'lblLines
+        '
+        Me.lblLines.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblLines.Location = New System.Drawing.Point(573, 20)
+        Me.lblLines.Name = "lblLines"
+        Me.lblLines.Size = New System.Drawing.Size(100, 16)
+        Me.lblLines.TabIndex = 7
+        Me.lblLines.Text = "Lines Per Row:"
+        '
+        'lblHeading
+        '
+        Me.lblHeading.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblHeading.Location = New System.Drawing.Point(20, 100)
+        Me.lblHeading.Name = "lblHeading"
+        Me.lblHeading.Size = New System.Drawing.Size(108, 14)
+        Me.lblHeading.TabIndex = 12
+        Me.lblHeading.Text = "Column Headings:"
+        '
+        'btnHelp
+        '
+        Me.btnHelp.CausesValidation = False
+        Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnHelp.Location = New System.Drawing.Point(628, 480)
+        Me.btnHelp.Name = "btnHelp"
+        Me.btnHelp.Size = New System.Drawing.Size(96, 24)
+        Me.btnHelp.TabIndex = 57
+        Me.btnHelp.Text = "Help"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCancel.Location = New System.Drawing.Point(524, 480)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(96, 24)
+        Me.btnCancel.TabIndex = 56
+        Me.btnCancel.Text = "Cancel"
+        '
+        'txtButton
+        '
+        Me.txtButton.Location = New System.Drawing.Point(104, 44)
+        Me.txtButton.MaxLength = 12
+        Me.txtButton.Name = "txtButton"
+        Me.txtButton.Size = New System.Drawing.Size(92, 20)
+        Me.txtButton.TabIndex = 3
+        Me.txtButton.Text = ""
+        '
+        'lblButton
+        '
+        Me.lblButton.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblButton.Location = New System.Drawing.Point(16, 48)
+        Me.lblButton.Name = "lblButton"
+        Me.lblButton.Size = New System.Drawing.Size(84, 16)
+        Me.lblButton.TabIndex = 2
+        Me.lblButton.Text = "Button Caption:"
+        '
+        'btnOK
+        '
+        Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnOK.Location = New System.Drawing.Point(316, 480)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(96, 24)
+        Me.btnOK.TabIndex = 54
+        Me.btnOK.Text = "OK"
+        '
+        'lblOther
+        '
+        Me.lblOther.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblOther.Location = New System.Drawing.Point(500, 328)
+        Me.lblOther.Name = "lblOther"
+        Me.lblOther.Size = New System.Drawing.Size(204, 16)
+        Me.lblOther.TabIndex = 52
+        Me.lblOther.Text = "Other:"
+        '
+        'lblTax
+        '
+        Me.lblTax.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblTax.Location = New System.Drawing.Point(500, 184)
+        Me.lblTax.Name = "lblTax"
+        Me.lblTax.Size = New System.Drawing.Size(200, 16)
+        Me.lblTax.TabIndex = 50
+        Me.lblTax.Text = "Taxes and Deductions:"
+        '
+        'lblCmp
+        '
+        Me.lblCmp.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblCmp.Location = New System.Drawing.Point(20, 184)
+        Me.lblCmp.Name = "lblCmp"
+        Me.lblCmp.Size = New System.Drawing.Size(204, 16)
+        Me.lblCmp.TabIndex = 46
+        Me.lblCmp.Text = "Compensations:"
+        '
+        'lstOther
+        '
+        Me.lstOther.Location = New System.Drawing.Point(496, 344)
+        Me.lstOther.Name = "lstOther"
+        Me.lstOther.Size = New System.Drawing.Size(228, 121)
+        Me.lstOther.TabIndex = 53
+        '
+        'lstTax
+        '
+        Me.lstTax.Location = New System.Drawing.Point(496, 200)
+        Me.lstTax.Name = "lstTax"
+        Me.lstTax.Size = New System.Drawing.Size(228, 121)
+        Me.lstTax.TabIndex = 51
+        '
+        'lstCmp
+        '
+        Me.lstCmp.Location = New System.Drawing.Point(16, 200)
+        Me.lstCmp.Name = "lstCmp"
+        Me.lstCmp.Size = New System.Drawing.Size(228, 264)
+        Me.lstCmp.TabIndex = 47
+        '
+        'txtTitle
+        '
+        Me.txtTitle.Location = New System.Drawing.Point(104, 16)
+        Me.txtTitle.MaxLength = 30
+        Me.txtTitle.Name = "txtTitle"
+        Me.txtTitle.Size = New System.Drawing.Size(188, 20)
+        Me.txtTitle.TabIndex = 1
+        Me.txtTitle.Text = ""
+        '
+        'lblTitle
+        '
+        Me.lblTitle.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblTitle.Location = New System.Drawing.Point(16, 20)
+        Me.lblTitle.Name = "lblTitle"
+        Me.lblTitle.Size = New System.Drawing.Size(83, 16)
+        Me.lblTitle.TabIndex = 0
+        Me.lblTitle.Text = "Report Title:"
+        '
+        'lstBreakout
+        '
+        Me.lstBreakout.Location = New System.Drawing.Point(396, 16)
+        Me.lstBreakout.Name = "lstBreakout"
+        Me.lstBreakout.SelectionMode = System.Windows.Forms.SelectionMode.None
+        Me.lstBreakout.Size = New System.Drawing.Size(120, 69)
+        Me.lstBreakout.TabIndex = 5
+        Me.lstBreakout.TabStop = False
+        '
+        'Label1
+        '
+        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Label1.Location = New System.Drawing.Point(324, 20)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(68, 16)
+        Me.Label1.TabIndex = 4
+        Me.Label1.Text = "Breakout by:"
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.LinkLabel1.Location = New System.Drawing.Point(400, 88)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(112, 16)
+        Me.LinkLabel1.TabIndex = 6
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "Modify Breakout"
+        Me.LinkLabel1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'chkPage
+        '
+        Me.chkPage.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.chkPage.Location = New System.Drawing.Point(573, 68)
+        Me.chkPage.Name = "chkPage"
+        Me.chkPage.Size = New System.Drawing.Size(152, 36)
+        Me.chkPage.TabIndex = 11
+        Me.chkPage.Text = "Print each department on a separate page."
+        '
+        'lstBox
+        '
+        Me.lstBox.Location = New System.Drawing.Point(256, 200)
+        Me.lstBox.Name = "lstBox"
+        Me.lstBox.Size = New System.Drawing.Size(228, 264)
+        Me.lstBox.TabIndex = 49
+        '
+        'lblBox
+        '
+        Me.lblBox.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblBox.Location = New System.Drawing.Point(260, 184)
+        Me.lblBox.Name = "lblBox"
+        Me.lblBox.Size = New System.Drawing.Size(200, 16)
+        Me.lblBox.TabIndex = 48
+        Me.lblBox.Text = "Form 1099 Box:"
+        '
+        'frmRpDP_Department_Setup_1099
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(746, 516)
+        Me.Controls.Add(Me.chkPage)
+        Me.Controls.Add(Me.LinkLabel1)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lstBreakout)
+        Me.Controls.Add(Me.btnClear)
+        Me.Controls.Add(Me.drp210)
+        Me.Controls.Add(Me.drp29)
+        Me.Controls.Add(Me.drp28)
+        Me.Controls.Add(Me.drp27)
+        Me.Controls.Add(Me.drp26)
+        Me.Controls.Add(Me.drp25)
+        Me.Controls.Add(Me.drp24)
+        Me.Controls.Add(Me.drp23)
+        Me.Controls.Add(Me.drp22)
+        Me.Controls.Add(Me.drp21)
+        Me.Controls.Add(Me.drp20)
+        Me.Controls.Add(Me.drp110)
+        Me.Controls.Add(Me.drp19)
+        Me.Controls.Add(Me.drp18)
+        Me.Controls.Add(Me.drp17)
+        Me.Controls.Add(Me.drp16)
+        Me.Controls.Add(Me.drp15)
+        Me.Controls.Add(Me.drp14)
+        Me.Controls.Add(Me.drp13)
+        Me.Controls.Add(Me.drp12)
+        Me.Controls.Add(Me.drp11)
+        Me.Controls.Add(Me.drp10)
+        Me.Controls.Add(Me.drp010)
+        Me.Controls.Add(Me.drp09)
+        Me.Controls.Add(Me.drp08)
+        Me.Controls.Add(Me.drp07)
+        Me.Controls.Add(Me.drp06)
+        Me.Controls.Add(Me.drp05)
+        Me.Controls.Add(Me.drp04)
+        Me.Controls.Add(Me.drp03)
+        Me.Controls.Add(Me.drp02)
+        Me.Controls.Add(Me.drp01)
+        Me.Controls.Add(Me.drp00)
+        Me.Controls.Add(Me.txtButton)
+        Me.Controls.Add(Me.txtTitle)
+        Me.Controls.Add(Me.nudColumns)
+        Me.Controls.Add(Me.nudLines)
+        Me.Controls.Add(Me.lblColumns)
+        Me.Controls.Add(Me.lblLines)
+        Me.Controls.Add(Me.lblHeading)
+        Me.Controls.Add(Me.btnHelp)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.lblButton)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.lblOther)
+        Me.Controls.Add(Me.lblBox)
+        Me.Controls.Add(Me.lblTax)
+        Me.Controls.Add(Me.lblCmp)
+        Me.Controls.Add(Me.lstOther)
+        Me.Controls.Add(Me.lstBox)
+        Me.Controls.Add(Me.lstTax)
+        Me.Controls.Add(Me.lstCmp)
+        Me.Controls.Add(Me.lblTitle)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "frmRpDP_Department_Setup_1099"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = " Form 1099 Department / Job Costing Report Setup"
+        CType(Me.nudColumns, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudLines, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

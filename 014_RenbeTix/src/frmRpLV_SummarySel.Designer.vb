@@ -1,0 +1,113 @@
+Partial Public Class frmRpLV_SummarySel
+  Inherits System.Windows.Forms.Form
+
+  Friend WithEvents btnHelp As System.Windows.Forms.Button
+  Friend WithEvents btnSetup As System.Windows.Forms.Button
+  Friend WithEvents btnLayout As System.Windows.Forms.Button
+  Friend WithEvents btnClose As System.Windows.Forms.Button
+  Friend WithEvents btnOK As System.Windows.Forms.Button
+  Friend WithEvents lst As System.Windows.Forms.ListBox
+#Region " Windows Form Designer generated code "
+
+  'Form overrides dispose to clean up the component list.
+  Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+    If disposing Then
+      If Not (components Is Nothing) Then
+        components.Dispose()
+      End If
+    End If
+    MyBase.Dispose(disposing)
+  End Sub
+
+  'Required by the Windows Form Designer
+  Private components As System.ComponentModel.IContainer
+
+  'NOTE: The following procedure is required by the Windows Form Designer
+  'It can be modified using the Windows Form Designer.  
+  'Do not modify it using the code editor.
+  <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+    Me.btnHelp = New System.Windows.Forms.Button
+    Me.btnSetup = New System.Windows.Forms.Button
+    Me.btnLayout = New System.Windows.Forms.Button
+    Me.btnClose = New System.Windows.Forms.Button
+    Me.btnOK = New System.Windows.Forms.Button
+    Me.lst = New System.Windows.Forms.ListBox
+    Me.SuspendLayout()
+    '
+    'btnHelp
+    '
+    Me.btnHelp.CausesValidation = False
+    Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
+    Me.btnHelp.Location = New System.Drawing.Point(444, 172)
+    Me.btnHelp.Name = "btnHelp"
+    Me.btnHelp.Size = New System.Drawing.Size(96, 24)
+    Me.btnHelp.TabIndex = 11
+    Me.btnHelp.Text = "Help"
+    '
+    'btnSetup
+    '
+    Me.btnSetup.FlatStyle = System.Windows.Forms.FlatStyle.System
+    Me.btnSetup.Location = New System.Drawing.Point(444, 128)
+    Me.btnSetup.Name = "btnSetup"
+    Me.btnSetup.Size = New System.Drawing.Size(96, 24)
+    Me.btnSetup.TabIndex = 10
+    Me.btnSetup.Text = "Setup..."
+    '
+    'btnLayout
+    '
+    Me.btnLayout.FlatStyle = System.Windows.Forms.FlatStyle.System
+    Me.btnLayout.Location = New System.Drawing.Point(444, 96)
+    Me.btnLayout.Name = "btnLayout"
+    Me.btnLayout.Size = New System.Drawing.Size(96, 24)
+    Me.btnLayout.TabIndex = 9
+    Me.btnLayout.Text = "Layout..."
+    '
+    'btnClose
+    '
+    Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+    Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.System
+    Me.btnClose.Location = New System.Drawing.Point(444, 52)
+    Me.btnClose.Name = "btnClose"
+    Me.btnClose.Size = New System.Drawing.Size(96, 24)
+    Me.btnClose.TabIndex = 8
+    Me.btnClose.Text = "Close"
+    '
+    'btnOK
+    '
+    Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
+    Me.btnOK.Location = New System.Drawing.Point(444, 20)
+    Me.btnOK.Name = "btnOK"
+    Me.btnOK.Size = New System.Drawing.Size(96, 24)
+    Me.btnOK.TabIndex = 7
+    Me.btnOK.Text = "OK"
+    '
+    'lst
+    '
+    Me.lst.Location = New System.Drawing.Point(20, 20)
+    Me.lst.Name = "lst"
+    Me.lst.Size = New System.Drawing.Size(400, 264)
+    Me.lst.TabIndex = 6
+    '
+    'frmRpLV_SummarySel
+    '
+    Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+    Me.CancelButton = Me.btnClose
+    Me.ClientSize = New System.Drawing.Size(562, 312)
+    Me.Controls.Add(Me.btnHelp)
+    Me.Controls.Add(Me.btnSetup)
+    Me.Controls.Add(Me.btnLayout)
+    Me.Controls.Add(Me.btnClose)
+    Me.Controls.Add(Me.btnOK)
+    Me.Controls.Add(Me.lst)
+    Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+    Me.Name = "frmRpLV_SummarySel"
+    Me.ShowInTaskbar = False
+    Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+    Me.Text = " Leave Summary Reports"
+    Me.ResumeLayout(False)
+
+  End Sub
+
+#End Region
+
+End Class

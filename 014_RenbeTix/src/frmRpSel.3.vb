@@ -1,0 +1,4 @@
+Partial Public Class frmRpSel
+    Inherits System.Windows.Forms.Form
+
+End Class

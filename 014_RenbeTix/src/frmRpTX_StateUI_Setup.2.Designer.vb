@@ -1,0 +1,53 @@
+Partial Class frmRpTX_StateUI_Setup
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chk_CA_DE6_Religious As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_CA_DE6_ExemptionStatus As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_CA_DE6_Stockholder As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_CA_DE6_Sickpay As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_CA_DE6_VoluntaryDI As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_CA_DE6_Final As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_CA_DE6_NoPayroll As System.Windows.Forms.CheckBox
+    Friend WithEvents dtp_CA_DE6_FinalDate As RenbeTix.Controls.DatePicker
+    Friend WithEvents lbl_CA_DE6_FinalDate As System.Windows.Forms.Label
+    Friend WithEvents pnl_CA_DE6 As System.Windows.Forms.Panel
+    Friend WithEvents grp_CA_DE7 As System.Windows.Forms.GroupBox
+    Friend WithEvents dtp_CA_DE7_FinalDate As RenbeTix.Controls.DatePicker
+    Friend WithEvents lbl_CA_DE7_FinalDate As System.Windows.Forms.Label
+    Friend WithEvents chk_CA_DE7_NoPayroll As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_CA_DE7_Final As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_NY_NYS45 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_NY_NYS45_Seasonal As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_NY_NYS45_Underpaid As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_NY_NYS45_Underpaid As System.Windows.Forms.Label
+    Friend WithEvents chk_NY_NYS45_UIRefund As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_NY_NYS45_WTRefund As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_NY_NYS45_Amended As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_IL_UI340 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_IL_UI340_Doc As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_IL_UI340_Doc As System.Windows.Forms.Label
+    Friend WithEvents grpNJ927_Test As System.Windows.Forms.GroupBox
+    Friend WithEvents lblNJ_Workers As System.Windows.Forms.Label
+    Friend WithEvents rdoNJ_State As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoNJ_Private As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoNJ_Combination As System.Windows.Forms.RadioButton
+    Friend WithEvents txtNJ_Workers As System.Windows.Forms.TextBox
+    Friend WithEvents pnlNJ_Overpayment As System.Windows.Forms.Panel
+    Friend WithEvents grpNJ_Overpayment As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlNJ_Disability As System.Windows.Forms.Panel
+    Friend WithEvents grpNJ_Disabilty As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoNJ_Credit As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoNJ_Refund As System.Windows.Forms.RadioButton
+    Friend WithEvents txt_WA_5208_Remit As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_5208_Remit As System.Windows.Forms.Label
+    Friend WithEvents grp_WA_5208_B As System.Windows.Forms.GroupBox
+    Friend WithEvents grp_WA_5208_A As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_WA_5208_ExemptAmount As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_5208_ExemptAmount As System.Windows.Forms.Label
+    Friend WithEvents txt_WA_5208_ExemptCount As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_5208_ExemptCount As System.Windows.Forms.Label
+    Friend WithEvents grp_WA_IIF As System.Windows.Forms.GroupBox
+    Friend WithEvents cbo_WA_IIF_Base As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_WA_IIF_Base As System.Windows.Forms.Label
+    Friend WithEvents grp_WA_IIF_ As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmRpTX_StateUI_Setup
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_WA_IIF_Class As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_IIF_Class As System.Windows.Forms.Label
+    Friend WithEvents txt_WA_IIF_SubClass As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_IIF_SubClass As System.Windows.Forms.Label
+    Friend WithEvents txt_WA_IIF_Work As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_IIF_Work As System.Windows.Forms.Label
+    Friend WithEvents txt_WA_IIF_Account As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_WA_IIF_Account As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_WA_Org As System.Windows.Forms.Label
+    Friend WithEvents rdo_WA_Corp As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_WA_LLC As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_WA_Individual As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_WA_Other As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_WA_Partnership As System.Windows.Forms.RadioButton
+    Friend WithEvents chk_WA_Zero As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_MA_Form1 As System.Windows.Forms.GroupBox
+    Friend WithEvents rdo_MA_Form1_Individual As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_Form1_Corporation As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_Form1_Trust As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_Form1_Estate As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_Form1_Partnership As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_Form1_Other As System.Windows.Forms.RadioButton
+    Friend WithEvents txt_MA_Form1 As System.Windows.Forms.TextBox
+    Friend WithEvents tbs As System.Windows.Forms.TabControl
+    Friend WithEvents tabMA_Form1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabWA_IIF As System.Windows.Forms.TabPage
+    Friend WithEvents tabNY_NYS45 As System.Windows.Forms.TabPage
+    Friend WithEvents tabWA_5208 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCA_DE6 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCA_DE7 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCA_DE88 As System.Windows.Forms.TabPage
+    Friend WithEvents tabNJ_927 As System.Windows.Forms.TabPage
+    Friend WithEvents tabIL_UI340 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPA_UC2A As System.Windows.Forms.TabPage
+    Friend WithEvents tabOR_OQ As System.Windows.Forms.TabPage
+    Friend WithEvents tabEmCount As System.Windows.Forms.TabPage
+    Friend WithEvents tabAdjustments As System.Windows.Forms.TabPage
+    Friend WithEvents tabOptions As System.Windows.Forms.TabPage
+    Friend WithEvents tabAdditional As System.Windows.Forms.TabPage
+    Friend WithEvents tabMA_1700HI As System.Windows.Forms.TabPage
+    Friend WithEvents grp_MA_1700HI As System.Windows.Forms.GroupBox
+    Friend WithEvents rdo_MA_1700HI_No As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo_MA_1700HI_Yes As System.Windows.Forms.RadioButton
+    Friend WithEvents tabOK_OES3 As System.Windows.Forms.TabPage
+    Friend WithEvents grp_OK_OES3 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_OK_Disk As System.Windows.Forms.CheckBox
+    Friend WithEvents tabMO_MODES47 As System.Windows.Forms.TabPage
+    Friend WithEvents grp_MO_MODES47 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_MO_Sold As System.Windows.Forms.CheckBox
+    Friend WithEvents tabIA_655300 As System.Windows.Forms.TabPage
+End Class

@@ -1,0 +1,8 @@
+Partial Public Class frmTechSupport
+    Inherits Form
+
+#Region "Fields"
+
+#End Region
+
+End Class

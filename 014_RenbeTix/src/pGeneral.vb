@@ -1,0 +1,102 @@
+Imports System.Management
+Imports RenbeTix.Support
+
+Public Class PGeneral
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
+
+#Region " PlayWav "
+
+    Public Shared Sub PlayWav()
+
+        If go_User.Setting_UseSound() Then
+            If PlaySound("complete.wav", 0, &H2011) = 0 Then
+                Beep()
+            End If
+
+        End If
+
+    End Sub
+
+#End Region
+
+#Region " IsDemoDateOK "
+
+    ''' <summary>
+    ''' Checks days from the first recorded pay date to the test date. With no pay dates yet, it
+    ''' passes and ad_OriginalDate is left unchanged.
+    ''' </summary>
+    Friend Shared Function IsDemoDateOK(ByVal ae_Mode As cEnum.ProgramMode, ByVal ad_TestDate As Date, ByRef ad_OriginalDate As Date) As Boolean
+
+        Dim loSql As New OleDb.OleDbCommand
+        Dim llOK As Boolean
+
+        loSql.Connection = go_Company.Connection
+        If ae_Mode = cEnum.ProgramMode.Payroll Then
+            loSql.CommandText = "SELECT DISTINCT PayDate FROM aPy ORDER BY PayDate"
+        Else
+            loSql.CommandText = "SELECT DISTINCT PayDate FROM aPa ORDER BY PayDate"
+        End If
+
+        ' The ascending order makes the scalar the earliest pay date.
+        If loSql.ExecuteScalar() Is Nothing Then
+            llOK = True
+        Else
+            ad_OriginalDate = CType(loSql.ExecuteScalar(), Date)
+            Dim llDayDiff As Long = DateDiff(DateInterval.Day, ad_OriginalDate, ad_TestDate)
+            ' Allows 0 to 30 days inclusive. A gap of 30 days passes and 31 fails, and a test date
+            ' before the first pay date also fails.
+            If llDayDiff > 30 Or llDayDiff < 0 Then
+                llOK = False
+            Else
+                llOK = True
+            End If
+        End If
+
+        Return llOK
+
+    End Function
+
+#End Region
+
+#Region " GetDiskSpace "
+
+    Public Shared Function GetDiskSpace(ByVal as_Drive As String) As Long
+
+        Dim lnFreeSpace As ULong
+
+        Dim lo_ManagementClass As New ManagementClass("Win32_LogicalDisk")
+        Dim lo_ManagementObjectCollection As ManagementObjectCollection
+        Dim lo_ManagementObject As ManagementObject
+
+        lo_ManagementObjectCollection = lo_ManagementClass.GetInstances()
+
+        For Each lo_ManagementObject In lo_ManagementObjectCollection
+
+            ' Must match the disk's Name exactly, such as "C:". Returns 0 when no drive matches.
+            If CStr(lo_ManagementObject("Name")) = as_Drive Then
+                lnFreeSpace = DirectCast(lo_ManagementObject("FreeSpace"), ULong)
+                Exit For
+            End If
+
+        Next
+
+        Return CLng(lnFreeSpace.ToString())
+
+    End Function
+
+#End Region
+
+#Region " DoBackup "
+
+    Public Shared Sub DoBackup()
+
+        If go_Program.Persisted.Provider <> cEnumB.Provider.Text Then
+            Dim newForm As New frmUtBackup
+            newForm.ShowDialog()
+        End If
+
+    End Sub
+
+#End Region
+
+End Class
