@@ -1,9 +1,8 @@
-Namespace RenbeTix.Support
 ''' <summary>
-''' The enums are Public but nested in a Friend class, so they can only be used inside this
-''' assembly, as cEnum_Solvino.ppIncAnchor and so on.
+''' The enums are Public, nested in a Public class, and used from every part as
+''' cEnum_Solvino.ppIncAnchor and so on.
 ''' </summary>
-Friend Class cEnum_Solvino
+Public Class cEnum_Solvino
 
     ''' <summary>
     ''' ppIA_None is 0, the default of an unassigned variable. Value 6 is not used in this list.
@@ -727,4 +726,3 @@ Friend Class cEnum_Solvino
 
     End Enum
 End Class
-End Namespace

@@ -4,8 +4,7 @@ Imports System
 Imports Microsoft.VisualBasic
 Imports System.Windows.Forms
 
-Namespace RenbeTix.Support
-    Friend Class cGen
+    Public Class cGen
 
         Public Shared Function BitReset(ByVal as_data As String, ByVal ai_bit As Integer) As String
             Dim li_byte As Integer
@@ -635,4 +634,3 @@ Namespace RenbeTix.Support
         End Function
 
     End Class
-End Namespace

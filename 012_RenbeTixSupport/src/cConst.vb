@@ -1,5 +1,4 @@
-Namespace RenbeTix.Support
-Friend Class cConst
+Public Class cConst
     Public Const PROGRAM_NAME As String = "RenbeTix Payroll Plus"
 
     Public Const YEAR4 As String = "2006"
@@ -27,4 +26,3 @@ Friend Class cConst
     Public Const RATE_MN_ADDASSESS As Decimal = 0.14D
     Public Const RATE_MN_FEDLOAN As Decimal = 0D
 End Class
-End Namespace

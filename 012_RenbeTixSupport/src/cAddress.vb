@@ -1,9 +1,8 @@
-Namespace RenbeTix.Support
 ''' <summary>
 ''' Holds address parts as strings that start empty; the read-only properties build printable lines
 ''' from them, skipping parts that are blank after Trim.
 ''' </summary>
-Friend Class cAddress
+Public Class cAddress
 
 #Region " Constructors "
     Public Sub New()
@@ -231,4 +230,3 @@ Friend Class cAddress
 #End Region
 
 End Class
-End Namespace

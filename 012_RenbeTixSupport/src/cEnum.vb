@@ -1,5 +1,4 @@
-Namespace RenbeTix.Support
-Friend Class cEnum
+Public Class cEnum
     ''' <summary>
     ''' Both members are negative, so neither can clash with a positive check number.
     ''' </summary>
@@ -787,4 +786,3 @@ Friend Class cEnum
         MICRAccountNumber
 	End Enum
 End Class
-End Namespace
