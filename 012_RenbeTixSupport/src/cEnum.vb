@@ -19,6 +19,8 @@ Public Class cEnum
         PrintSignature
         PrintBankNameAndAddress
         PrintCompanyAddressOnStub
+        PrtOnUsNumber = 9
+        PrtTransitNumber = 10
     End Enum
 
 	''' <summary>
@@ -62,6 +64,42 @@ Public Class cEnum
         ''' </summary>
         UnrealizedAppreciation = 52
         UserDefined = 1000
+        AttorneyPayments = 1001
+        Company = 1002
+        Dividends = 1003
+        DoubletimeComp = 1004
+        FederalTaxWithheld = 1005
+        FishingBoatProceeds = 1006
+        GrossRetirement = 1007
+        HouseMortgageInterest = 1008
+        IncomeDiv_CashLiquidity = 1009
+        IncomeDiv_NonCashLiquidity = 1010
+        IncomeDiv_NondivDistrib = 1011
+        IncomeDiv_Ordinary = 1012
+        IncomeDiv_Section1202 = 1013
+        IncomeDiv_Section1250 = 1014
+        IncomeDiv_Section28Gain = 1015
+        Interest_Interest = 1016
+        Interest_USGovernment = 1017
+        InvestmentExpense = 1018
+        LiquidationDistribution = 1019
+        MedicalPayments = 1020
+        NoncashLiquidation = 1021
+        NondividendCap = 1022
+        NonemployeeComp = 1023
+        NoPay = 1024
+        Overtime = 1025
+        OvertimeComp = 1026
+        ParachutePayments = 1027
+        Pay = 1028
+        QualifiedInvestment = 1029
+        Regular = 1030
+        RegularComp = 1031
+        Royalty_Distribution = 1032
+        RoyaltyIncome = 1033
+        Tax = 1034
+        Taxable = 1035
+        TotalForeignTax = 1036
 	End Enum
 
 	Public Enum CmpCalculation
@@ -71,13 +109,117 @@ Public Class cEnum
         Variable
         Fixed
         PercentOfSales
+        ALEPer1000Hours = 6
+        ALEPer1000Units = 7
+        ALEPercent = 8
+        Amount = 9
+        AmountPerPeriod = 10
+        AsEntered = 11
+        ByAllHrsByAllRate = 12
+        ByAllHrsOneRate = 13
+        ByAllRateOneHrs = 14
+        ByAmount = 15
+        Commissions = 16
+        Contractor = 17
+        ctFixed = 18
+        ctLastPay = 19
+        ctPerHour = 20
+        Daily = 21
+        Duration = 22
+        eAMT = 23
+        eIncomDiv = 24
+        FixedAmount = 25
+        FixedRate = 26
+        Flat = 27
+        Flat_Amount = 28
+        FlatAmount = 29
+        FlatRate = 30
+        FutaTax1 = 31
+        FutaTax2 = 32
+        GC = 33
+        GP = 34
+        Hour = 35
+        HourlyPlusSalary = 36
+        HourlyRate = 37
+        Hours = 38
+        Hours_Times_Rate = 39
+        IncreaseByPercent = 40
+        MarginalYield = 41
+        MedCompSelfEmp = 42
+        Mileage = 43
+        Miles = 44
+        MinimumAdditional = 45
+        Monthly = 46
+        NonemployeeComp = 47
+        NonHourlySalary = 48
+        Once = 49
+        OptionalSecondFreeAmount1 = 50
+        OptionalSecondFreeAmount2 = 51
+        OT = 52
+        Percent_Current_Amount = 53
+        Percent_Year_To_Date = 54
+        PercentageOfSales = 55
+        PerPay = 56
+        PerUnit = 57
+        PieceRate = 58
+        Pieces = 59
+        PieceWork = 60
+        Quantity = 61
+        Rate = 62
+        RatexHours = 63
+        ReductionMultiplication = 64
+        Salaried = 65
+        Sales = 66
+        Simple = 67
+        Time = 68
+        TimeCard = 69
+        Tips = 70
+        Units = 71
+        Units_Times_Rate = 72
+        UseOfCarAllWorkingMiles = 73
+        vb_N06_AmtRate = 74
+        vb_N06_HrsRate = 75
+        vb_N06_HrsRatePctBasis = 76
+        vb_N06_HrsRatePctBasisCut = 77
+        vb_N06_PctBasis = 78
+        WhatsEntered = 79
 	End Enum
 
 	Public Enum DDCalculation
 		' DDCalculation
 		Amount
 		Percent
+		Balance = 2
+		Constant = 3
+		Dollar = 4
+		Fixed = 5
+		None = 6
+		vb_N06_AmountRate = 7
+		vb_N06_PercentBasis = 8
 	End Enum
+
+    Public Enum DDFileBalanceOption As Byte
+        Balanced = 1
+        CompanyZero = 2
+        OmitCompany = 3
+        ACH = 4
+        AssignedGL = 5
+        Balance = 6
+        BalancedByCheckAct = 7
+        BalancedByCheckActOffset = 8
+        BalanceFile = 9
+        CreditColumnOnly = 10
+        CrOnly = 11
+        DrAndCr = 12
+        FileBalances = 13
+        Manual = 14
+        Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit = 15
+        TriControlColumns = 16
+        Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement = 17
+        BankOfAmerica = 18
+        ChaseManhattanBankNYC = 19
+        NationsBank = 20
+    End Enum
 
 	Public Enum DDTransactionCode
 		' DDTransactionCode
@@ -97,6 +239,114 @@ Public Class cEnum
 		SavingsPaymentPrenote = 38	' prenote for savings account withdrawal
 		GeneralLedgerPayment = 47	' general ledger withdrawal
 		GeneralLedgerPaymentPrenote = 48	' prenote for general ledger withdrawal
+		ACHCheckingCredit = 49
+		ACHCheckingZeroCredit = 50
+		ACHGLCredit = 51
+		ACHGLZeroCredit = 52
+		ACHSavingCredit = 53
+		ACHSavingZeroCredit = 54
+		Bonds = 55
+		Check = 56
+		CheckDebit = 57
+		CheckDebitPrenotification = 58
+		Checking = 59
+		Checking_Account_Credit = 60
+		Checking_Account_Credit_Prenote = 61
+		Checking_Account_Debit = 62
+		Checking_Account_Debit_Prenote = 63
+		Checking_Credit = 64
+		Checking_CreditPreNote = 65
+		Checking_CreditRegular = 66
+		Checking_Debit = 67
+		Checking_DebitPreNote = 68
+		Checking_DebitRegular = 69
+		Checking_Deposit = 70
+		Checking_NoPrenoteCreditCheck = 71
+		Checking_Pre_Notification = 72
+		Checking_Prenote_Credit = 73
+		Checking_Test = 74
+		CheckingCredit = 75
+		CheckingDebit = 76
+		CheckPrenotification = 77
+		ChkAcctCredit = 78
+		ChkAcctCreditPreNote = 79
+		ChkAcctDebit = 80
+		ChkAcctDebitPreNote = 81
+		ChkACH = 82
+		ChkDebit = 83
+		ChkDebitPrenote = 84
+		ChkPrenote = 85
+		CKSaving_PC22 = 86
+		CKSaving_PC23 = 87
+		CorporateCheckingDebit = 88
+		Create = 89
+		Demand_Credit = 90
+		DemandCredit = 91
+		DemandCreditPrenoteActVerify = 92
+		DemandDebit = 93
+		DemandDebitPrenoteAccVerify = 94
+		Earned = 95
+		Expense = 96
+		General_Ledger_Credit = 97
+		General_Ledger_Credit_Prenote = 98
+		General_Ledger_Debit = 99
+		General_Ledger_Debit_Prenote = 100
+		General_Ledger_Deposit = 101
+		General_Ledger_Pre_Notification = 102
+		GL = 103
+		GL_CreditPreNote = 104
+		GL_CreditRegular = 105
+		GL_DebitPreNote = 106
+		GL_DebitRegular = 107
+		GLDebit = 108
+		GLDebitPrenotification = 109
+		GLPrenotification = 110
+		IRA = 111
+		LoanAcctCredit = 112
+		LoanAcctCreditPreNote = 113
+		LoanAcctDebit = 114
+		LoanAcctDebitPreNote = 115
+		LoanCredit = 116
+		LoanCreditPrenoteAccVerify = 117
+		LoanDebit = 118
+		LoanDebitPrenoteAccVerify = 119
+		MMktACH = 120
+		MMktDebit = 121
+		MMktDebitPrenote = 122
+		MMktPrenote = 123
+		SavACH = 124
+		SavDebit = 125
+		SavDebitPrenote = 126
+		Saving_Credit = 127
+		Saving_Debit = 128
+		Savings = 129
+		Savings_Account_Credit = 130
+		Savings_Account_Credit_Prenote = 131
+		Savings_Account_Debit = 132
+		Savings_Account_Debit_Prenote = 133
+		Savings_Credit = 134
+		Savings_CreditPreNote = 135
+		Savings_CreditRegular = 136
+		Savings_Debit = 137
+		Savings_DebitPreNote = 138
+		Savings_DebitRegular = 139
+		Savings_Deposit = 140
+		Savings_Pre_Notification = 141
+		Savings_Prenote_Credit = 142
+		Savings_Test = 143
+		SavingsAcctCredit = 144
+		SavingsAcctCreditPreNote = 145
+		SavingsAcctDebit = 146
+		SavingsAcctDebitPreNote = 147
+		SavingsCredit = 148
+		SavingsCreditPrenoteAccVerify = 149
+		SavingsDebit = 150
+		SavingsDebitPrenoteAccVerify = 151
+		SavingsDebitPrenotification = 152
+		SavingsDeposit_PC32 = 153
+		SavingsDeposit_PC33 = 154
+		SavingsPrenotification = 155
+		SavPrenote = 156
 	End Enum
 
 	Public Enum DedAnchor
@@ -207,6 +457,522 @@ Public Class cEnum
         'New Deduction END
 
         UserDefined = 1000
+        Aa = 1001
+        AccidentalDeathBenefit = 1002
+        Add_Med_Ee = 1003
+        ADDITIONAL_FED_SWT_N = 1004
+        ADDITIONAL_MEDICARE_EE_N = 1005
+        ADDITIONAL_MEDICARE_ER_N = 1006
+        ADDITIONAL_PENSION_EE_N = 1007
+        AdditionalTax = 1008
+        ADV_TIPS = 1009
+        ADV_WAGES = 1010
+        AK = 1011
+        AKLaborJob = 1012
+        AlEsa = 1013
+        Anchor90_WithholdingTax = 1014
+        Anchor91_WithholdingTaxAdd = 1015
+        Anchor92_WithholdingTaxFix = 1016
+        Anchor93_UnempInsemp = 1017
+        Ann_MWP = 1018
+        Annual_Fed_Unemp_Max = 1019
+        BonusToApply = 1020
+        Cafe125 = 1021
+        Cafe401 = 1022
+        Cafe457 = 1023
+        CAFE_PLAN = 1024
+        CAFE_PLAN_ALT = 1025
+        Child_Care_Resource_Plan = 1026
+        CHILD_SUP_N = 1027
+        CO = 1028
+        ColoradoW4 = 1029
+        ContributionToCreditScheme = 1030
+        CoStateAlt2Expense = 1031
+        CoStateAltExpense = 1032
+        CoStateSuiExpense = 1033
+        Credit_Union_Payments = 1034
+        CumulativeIncomeTaxSick = 1035
+        DA_ASSET_ADVANCE_LEASING_DEDUCTION = 1036
+        DA_ASSET_ADVANCE_LEASING_PAYMENT = 1037
+        DA_ATVAIM_LEAVE_ADVANCES = 1038
+        DA_ATVAIM_LEAVE_ASSETS = 1039
+        DA_ATVAIM_LEAVE_EXPENSES = 1040
+        DA_COMPANY_RETIREMENT_ASSETS_LIABILITIES_EXPENSES = 1041
+        DA_COMPANY_RETIREMENT_FOUNDS_ASSET_LIABILITY_EXPENSES = 1042
+        DA_COMPANY_RETIREMENT_RECOVERY_ASSET_LIABILITY_EXPENSES = 1043
+        DA_COMPANY_SOCIAL_SECURITY_ASSETS_BANK = 1044
+        DA_COMPANY_SOCIAL_SECURITY_ASSETS_CASH = 1045
+        DA_COMPANY_SOCIAL_SECURITY_EXPENSES = 1046
+        DA_COMPANY_SOCIAL_SECURITY_LIABILITIES = 1047
+        DA_EMPLOYEE_LOANS_ASSETS = 1048
+        DA_EMPLOYEE_LOANS_EXPENSES = 1049
+        DA_EMPLOYEE_LOANS_LIABILITIES = 1050
+        DA_INCOME_TAX = 1051
+        DA_MEDICAL_INSURANCE_DEDUCTION = 1052
+        DA_MEDICAL_SECURITY_DEDUCTION = 1053
+        DA_MEDICAL_SECURITY_PAYMENT = 1054
+        DA_PENSION_DEDUCTION = 1055
+        DA_PENSION_PAYMENT = 1056
+        DA_WORK_INCENTIVE_ADVANCES_DEDUCTION = 1057
+        DA_WORK_INCENTIVE_ADVANCES_PAYMENT = 1058
+        DA_WORK_INCENTIVE_SOTAF_DEDUCTION = 1059
+        DED__STATEWH__AK_OTHER = 1060
+        DED__STATEWH__AL_UI_OTHER = 1061
+        DED__STATEWH__AZ_OTHER = 1062
+        DED__STATEWH__CA_ETT_VOL = 1063
+        DED__STATEWH__CA_SDI_VOL = 1064
+        DED__STATEWH__DC_OTHER = 1065
+        DED__STATEWH__GA_OTHER = 1066
+        DED__STATEWH__HI_HHF = 1067
+        DED__STATEWH__HI_SUI = 1068
+        DED__STATEWH__HI_TDI = 1069
+        DED__STATEWH__IA_ADMIN = 1070
+        DED__STATEWH__IA_RESERVE = 1071
+        DED__STATEWH__IN_LOCAL = 1072
+        DED__STATEWH__MA_PFL_OTHER = 1073
+        DED__STATEWH__MA_UI_OTHER = 1074
+        DED__STATEWH__MN_OTHER = 1075
+        DED__STATEWH__MT_UI_EXTRA_AMT = 1076
+        DED__STATEWH__NH_OTHER = 1077
+        DED__STATEWH__NJ_SDI_FLI = 1078
+        DED__STATEWH__NJ_SDI_FLI_TDI = 1079
+        DED__STATEWH__NJ_SDI_TDI = 1080
+        DED__STATEWH__NJ_SDI_WF = 1081
+        DED__STATEWH__NJ_UI_SWF = 1082
+        DED__STATEWH__NJ_UI_TCF = 1083
+        DED__STATEWH__NJ_UI_WF = 1084
+        DED__STATEWH__NV_OTHER = 1085
+        DED__STATEWH__NY_MTA = 1086
+        DED__STATEWH__NY_OTHER = 1087
+        DED__STATEWH__NY_PFL = 1088
+        DED__STATEWH__NY_PFL_ER = 1089
+        DED__STATEWH__NY_RSF = 1090
+        DED__STATEWH__NY_SDI = 1091
+        DED__STATEWH__NY_SDI_ER = 1092
+        DED__STATEWH__OR_PFMLI = 1093
+        DED__STATEWH__OR_PFMLI_PAM = 1094
+        DED__STATEWH__OR_PFMLI_WBF = 1095
+        DED__STATEWH__OR_STSUI = 1096
+        DED__STATEWH__OR_WBF = 1097
+        DED__STATEWH__OR_WBF_ER = 1098
+        DED__STATEWH__PA_UI_EE = 1099
+        DED__STATEWH__PR_DISABILITY = 1100
+        DED__STATEWH__PR_DISABILITY_ER = 1101
+        DED__STATEWH__PR_UI_OTHER = 1102
+        DED__STATEWH__RI_DI = 1103
+        DED__STATEWH__RI_JDF = 1104
+        DED__STATEWH__SC_OTHER = 1105
+        DED__STATEWH__SD_OTHER = 1106
+        DED__STATEWH__STATE = 1107
+        DED__STATEWH__STATE_EXTRA = 1108
+        DED__STATEWH__STATE_LOCAL = 1109
+        DED__STATEWH__TN_OTHER = 1110
+        DED__STATEWH__TX_OTHER = 1111
+        DED__STATEWH__TX_WV_WF = 1112
+        DED__STATEWH__UI = 1113
+        DED__STATEWH__WA_EB = 1114
+        DED__STATEWH__WA_EB_WF = 1115
+        DED__STATEWH__WA_WBF = 1116
+        DelinquentTax = 1117
+        DISABILITY_EE_N = 1118
+        DISABILITY_ER_N = 1119
+        DisabilityEE = 1120
+        Disabled_Lodgings = 1121
+        Disqualified_401K = 1122
+        Disqualified_SIMPLE_IRA = 1123
+        DoctorExpense1 = 1124
+        DoctorExpense3 = 1125
+        Early_UI = 1126
+        EDU_ASSISTANCE_EE_N = 1127
+        EDU_ASSISTANCE_ER_N = 1128
+        Education_Savings_Account = 1129
+        EE_MED = 1130
+        EE_SST = 1131
+        EESpouse = 1132
+        EIC = 1133
+        EICAdvance = 1134
+        EICExtra = 1135
+        EicTx = 1136
+        EITC = 1137
+        Employee_Medicare = 1138
+        Employee_Social_Security = 1139
+        EmployeeAdditionalW4 = 1140
+        EmployeeExpenseDeduction = 1141
+        Employer_Medicare = 1142
+        Employer_Social_Security = 1143
+        Employer_Sponsored_Educational_Asst = 1144
+        EmployerExpenseDeduction = 1145
+        EmployerMatch401K = 1146
+        EmployerMatch401KRoth = 1147
+        EmplTax = 1148
+        ER_SUI = 1149
+        ETTEmployeePeru = 1150
+        ETTEmployeePhilippines = 1151
+        ETTEmployerPeru = 1152
+        ETTEmployerPhilippines = 1153
+        Fed_Income_Tax = 1154
+        Fed_IncTax = 1155
+        Fed_Med_EE = 1156
+        Fed_Med_ER = 1157
+        Fed_SS_EE = 1158
+        Fed_SS_ER = 1159
+        Fed_Unemp_Tax = 1160
+        Fed_WH = 1161
+        FedBase = 1162
+        FedEIC = 1163
+        Federal = 1164
+        Federal_And_State_Filing_Status = 1165
+        FEDERAL_TAX_LEVY_N = 1166
+        FEDERALUnitedStatesFederal = 1167
+        FederalWH = 1168
+        FederalWH2 = 1169
+        FederalWH3 = 1170
+        FedERTC = 1171
+        FedI = 1172
+        FedSup = 1173
+        FedTax = 1174
+        FedWh = 1175
+        FedWhSupp = 1176
+        FICA = 1177
+        Fica_Company = 1178
+        FICA_EE = 1179
+        Fica_Employee = 1180
+        FICACompany = 1181
+        FirmIntegration = 1182
+        Fit = 1183
+        FIT_Advance_Earned_Income_Credit_Passed_To_Employee = 1184
+        FIT_Credit_Adjustment = 1185
+        FIT_withHolding_backup = 1186
+        FitState = 1187
+        FLI_EE_N = 1188
+        FSA_DCAP = 1189
+        Fui = 1190
+        FUTA_ER = 1191
+        FUTA_M = 1192
+        FUTA_N = 1193
+        FUTA_Wages = 1194
+        GARN = 1195
+        Gross = 1196
+        HEALTH_EE_ADDITIONAL = 1197
+        High_Yield_SIMPLE_401K = 1198
+        High_Yield_SIMPLE_IRA = 1199
+        High_Yld_Sim_IRA_Regular_1 = 1200
+        High_Yld_Sim_IRA_Regular_2 = 1201
+        High_Yld_Sim_IRA_Regular_3 = 1202
+        HSA_COMP = 1203
+        HSA_EMP = 1204
+        HSARetirementRoth = 1205
+        HSARetirementTrad = 1206
+        IaReserve = 1207
+        IARetirement = 1208
+        IARetirementEmployer = 1209
+        IaSurcharge = 1210
+        IncomeDeduction = 1211
+        IncomeTax = 1212
+        IncomeTaxOwed = 1213
+        IncomeTaxRefundableCredit = 1214
+        IncomeTaxRefundableCreditOther = 1215
+        IncomeTaxRefundableCreditOver65 = 1216
+        IncomeTaxWithheld = 1217
+        IncomeTaxWithheldExempt = 1218
+        IncomeTaxWk = 1219
+        Insurance = 1220
+        InsuranceCompany = 1221
+        InsurancePBTEmployer = 1222
+        InsurancePBTStructure = 1223
+        INT_INC_EE_N = 1224
+        INT_INC_EE_WV = 1225
+        InvestmentFee = 1226
+        JsRf = 1227
+        K401_CoMatch = 1228
+        K401_EmplyDfrd = 1229
+        LcTx = 1230
+        LocalTax = 1231
+        LOTAX = 1232
+        MaritalDeduction = 1233
+        Med = 1234
+        MED_EE = 1235
+        Med_Tax = 1236
+        Med_Wages = 1237
+        Med_WT = 1238
+        Medi_tax_e = 1239
+        Medicare = 1240
+        Medicare_Company = 1241
+        MEDICARE_EE = 1242
+        MEDICARE_EE_ADDITIONAL = 1243
+        Medicare_Employee = 1244
+        MedicareEmployee = 1245
+        MedicareEmployer = 1246
+        MediCompany = 1247
+        MedWk = 1248
+        MnWorkforceEnhancementFee = 1249
+        Mswtf = 1250
+        NHCostEmployee = 1251
+        NHCostEmployer = 1252
+        NJ = 1253
+        NjDi = 1254
+        NjEmployeeTr = 1255
+        NjEmployerTr = 1256
+        NjFli = 1257
+        NjOtherReserve = 1258
+        NjRecessionReserve = 1259
+        NJUCSplit = 1260
+        NjWf = 1261
+        NJWorkforce = 1262
+        Non_SIMPLE_401K = 1263
+        None = 1264
+        NV = 1265
+        NY_CT = 1266
+        NY_SWF = 1267
+        NY_UI = 1268
+        NY_WH = 1269
+        NY_YO = 1270
+        NY_YonkersNR = 1271
+        NY_YonkersWH = 1272
+        NYC_Tax = 1273
+        NYCityBusEmployees = 1274
+        NYCityResidentW4 = 1275
+        NYCityTx = 1276
+        NYS_CFL = 1277
+        NYStateEIFSplitEMP = 1278
+        NYStateEIFSplitER = 1279
+        NYUDTax = 1280
+        NYYonkersTx = 1281
+        OASDI = 1282
+        OASDI_EE = 1283
+        OddSetupDeds_30 = 1284
+        OddSetupDeds_31 = 1285
+        Org = 1286
+        OrgFUI = 1287
+        OTH7 = 1288
+        OTH8 = 1289
+        Other = 1290
+        Other1 = 1291
+        Other2 = 1292
+        Other3 = 1293
+        Other4 = 1294
+        Other5 = 1295
+        OtherCharges = 1296
+        OtherContributions = 1297
+        OtherDirectDed = 1298
+        PA_OTHER_DEDUCTION_2 = 1299
+        PA_OTHER_DEDUCTION_Dato = 1300
+        PAID_FAMILY_LEAVE_ER_VT = 1301
+        ParentalLeaveDed = 1302
+        PenComp = 1303
+        PENSION_EE_ADDITIONAL = 1304
+        Plan_401a = 1305
+        Plan_403b = 1306
+        Plan_457b = 1307
+        PlanMatch = 1308
+        PlanRetire = 1309
+        PR_SUTA_Taxable = 1310
+        Quarterly_SS = 1311
+        Sarsep_CoMatch = 1312
+        Sarsep_EmplyDfrd = 1313
+        SCDependents = 1314
+        ScEr = 1315
+        SCRIC1 = 1316
+        SDI = 1317
+        SDI_EE_N = 1318
+        SDI_EE_NV = 1319
+        SDI_EE_PR = 1320
+        SDI_ER_N = 1321
+        SDIPostTaxEmployeeRate = 1322
+        SDIPostTaxEmployerRate = 1323
+        SDIPreTaxEmployeeRate = 1324
+        SDIPreTaxEmployerRate = 1325
+        SEP = 1326
+        SIMPLE_401K = 1327
+        Simple_CoMatch = 1328
+        Simple_EmplyDfrd = 1329
+        SIMPLE_IRA = 1330
+        SocialS_tax_e = 1331
+        SocialSecAdj = 1332
+        SocialSecurity = 1333
+        SocialSecurityEmployee = 1334
+        SocialSecurityEmployer = 1335
+        SOCSEC_EE = 1336
+        SS_Wages = 1337
+        SSWk = 1338
+        SSWW_Tax = 1339
+        State_AlabamaESA = 1340
+        State_AlaskaUIEmployee = 1341
+        State_ArizonaTraining = 1342
+        State_CaliforniaETT = 1343
+        State_CaliforniaSDI = 1344
+        STATE_DISABILITY_EE_NJ = 1345
+        STATE_DISABILITY_ER = 1346
+        State_DistOfColumbiaAdmin = 1347
+        STATE_GARN_EXTRA_N = 1348
+        STATE_GARN_N = 1349
+        State_GeorgiaAdmin = 1350
+        State_HawaiiETA = 1351
+        State_HawaiiHealth = 1352
+        State_HawaiiSDI = 1353
+        State_IncTax = 1354
+        State_IndianaCounty = 1355
+        State_IowaReserve = 1356
+        State_IowaSurcharge = 1357
+        State_MassHealth = 1358
+        State_MassWorkforce = 1359
+        State_MinnesotaWEF = 1360
+        State_MontanaAdmin = 1361
+        State_NevadaCareer = 1362
+        State_NewHampshireAdmin = 1363
+        State_NewJerseyHealthcareSubsidyCompany = 1364
+        State_NewJerseyHealthcareSubsidyEmployee = 1365
+        State_NewJerseySDICompany = 1366
+        State_NewJerseySDIEmployee = 1367
+        State_NewJerseyUIEmployee = 1368
+        State_NewJerseyWorkforceDevelopCompany = 1369
+        State_NewJerseyWorkforceDevelopEmployee = 1370
+        State_NewYorkCityResident = 1371
+        State_NewYorkReemploy = 1372
+        State_NewYorkSDIEmployee = 1373
+        State_NewYorkSDIFemale = 1374
+        State_NewYorkSDIMale = 1375
+        State_NewYorkYonkersNonResident = 1376
+        State_NewYorkYonkersResident = 1377
+        State_OregonLaneTransit = 1378
+        State_OregonMultnomahCounty = 1379
+        State_OregonSpecialTaxOffset = 1380
+        State_OregonTriMet = 1381
+        State_OregonWorkerBenefitCompany = 1382
+        State_OregonWorkerBenefitEmployee = 1383
+        State_PennUIEmployee = 1384
+        State_PuertoRicoSDICompany = 1385
+        State_PuertoRicoSDIEmployee = 1386
+        State_PuertoRicoSpecialAssessment = 1387
+        State_RhodeIslandJobDevelFund = 1388
+        State_RhodeIslandSDI = 1389
+        State_SouthCarolinaCA = 1390
+        State_SouthDakotaInvestFee = 1391
+        State_SUI = 1392
+        State_TennesseeJSF = 1393
+        State_TexasETA = 1394
+        State_TexasUIObligation = 1395
+        State_UnempIns_Er = 1396
+        STATE_UNEMPLOYMENT_EE_VT = 1397
+        STATE_UNEMPLOYMENT_ER_VT = 1398
+        State_WashingtonEAF = 1399
+        State_WashingtonIIFCompany = 1400
+        State_WashingtonIIFEmployee = 1401
+        StateDisability = 1402
+        StateIT = 1403
+        StateIT_OA = 1404
+        StateIT_OB = 1405
+        StateNH = 1406
+        STATEState = 1407
+        StateSuiEmlrTx = 1408
+        StateSuiEmlrTxOther = 1409
+        StateSuiEmlrTxOther2 = 1410
+        StateTax = 1411
+        StateTax_DC_Accrued = 1412
+        StateTaxWhBS = 1413
+        StateTaxWhEE = 1414
+        StateTaxWhER = 1415
+        StateTN = 1416
+        StateUIEE = 1417
+        StateUIER = 1418
+        StateWH = 1419
+        StateWH2 = 1420
+        StateWH3 = 1421
+        StdDedIN = 1422
+        STTAX = 1423
+        SUI = 1424
+        Sui2 = 1425
+        SUI_ER = 1426
+        SUI_ER_M = 1427
+        SUI_ER_N = 1428
+        Super_HC = 1429
+        SupplementaryFund = 1430
+        SUTA_EE = 1431
+        SUTA_ER_NJ = 1432
+        SUTA_ER_VI = 1433
+        SUTA_ER_VT = 1434
+        SutaEe = 1435
+        SutaEr = 1436
+        SutaOffset = 1437
+        SWT = 1438
+        SWT_VA = 1439
+        SWT_VI = 1440
+        Tax_Additional = 1441
+        Tax_FixedRate = 1442
+        Tax_Withholding = 1443
+        Taxable_wks_fed_wh = 1444
+        Taxable_wks_local_wh = 1445
+        Taxable_wks_medi_e = 1446
+        Taxable_wks_SS_e = 1447
+        Taxable_wks_state_wh = 1448
+        TaxES = 1449
+        TaxFed = 1450
+        TaxJDF = 1451
+        TaxRE = 1452
+        TaxState = 1453
+        TaxStateBase = 1454
+        TaxTDI = 1455
+        TaxWithholding1_2 = 1456
+        TaxWithholding1_3 = 1457
+        TaxWithholdingConstruc = 1458
+        TNXT = 1459
+        TSP = 1460
+        TSPMatch = 1461
+        TX_AdminSUTA = 1462
+        TX_AltSUTA = 1463
+        TX_Hawaii = 1464
+        TX_SUTA = 1465
+        TX_SUTA_Taxable = 1466
+        TX_UI = 1467
+        TxSt = 1468
+        TxStSupp = 1469
+        TXTGC = 1470
+        TXXT = 1471
+        UC_EE = 1472
+        UCT = 1473
+        UI_AdminTax = 1474
+        UIFHI = 1475
+        UITax = 1476
+        UITGA = 1477
+        UnemployInsurance = 1478
+        UNEMPLOYMENT_EE_MA = 1479
+        UNEMPLOYMENT_EE_N = 1480
+        UNEMPLOYMENT_EE_NJ = 1481
+        Unemployment_Employee = 1482
+        Unemployment_Employer = 1483
+        UnemploymentIns = 1484
+        UnemploymentInsurance = 1485
+        UnemploymentTax = 1486
+        W2 = 1487
+        W4 = 1488
+        W4Total = 1489
+        WA_171 = 1490
+        WA_172 = 1491
+        WaEaf = 1492
+        WageFund = 1493
+        WAStIIF = 1494
+        WAWRF = 1495
+        WHold_CA = 1496
+        WI = 1497
+        Withheld = 1498
+        Worked_In_NC = 1499
+        WORKFORCE_NJ_N = 1500
+        WorkInjuryInsurance = 1501
+        Workmen_Compensation = 1502
+        WorkStoppageContrAmount = 1503
+        WVT_N = 1504
+        WVT_NH = 1505
+        WVT_NJ = 1506
+        WVT_NY_NJ = 1507
+        WVT_VA = 1508
+        WVT_VT = 1509
+        WVT_WI = 1510
+        WVT_WV = 1511
+        WVT_WY = 1512
+        NonQual457 = 1513
+        UIER_CA2006 = 1514
+        UIHC_PA2006 = 1515
+        VA = 1516
 
     End Enum
 
@@ -256,6 +1022,184 @@ Public Class cEnum
         Percent_J1 = 211
         Percent_J2 = 212
         Percent_J3 = 213
+        _SelectPeriod = 214
+        AdditionalTax = 215
+        AdjustBase = 216
+        AdjustGross = 217
+        AfterTax = 218
+        AggregatePercentage = 219
+        AllowPercent = 220
+        Amount = 221
+        Amount_Manual = 222
+        AmountByEmployee = 223
+        AmountPerHour = 224
+        AmountPerHourWorked = 225
+        AnnualAmount = 226
+        AvgWeight = 227
+        BasisRate = 228
+        BasisWage = 229
+        CARES = 230
+        CompanyRate = 231
+        Cumulative = 232
+        Custom = 233
+        [Decimal] = 234
+        DeptProjRate = 235
+        DeptRate = 236
+        EIC = 237
+        EICDualFormula = 238
+        EICMarriedFormula = 239
+        EICSingleFormula = 240
+        EmployerMatch = 241
+        Factor = 242
+        FederalFormula = 243
+        FITW = 244
+        FixedAmount = 245
+        FixedByPay = 246
+        FixedRate = 247
+        Flat = 248
+        Flex = 249
+        Fraction = 250
+        FromLinkedAmount = 251
+        GarnishRule = 252
+        HourlyAssessment = 253
+        HourlyDept = 254
+        HourlyJobCategory = 255
+        HourlyJobClass = 256
+        HourlyJobCode = 257
+        HourlyRate = 258
+        HourlyWithCompanyRate = 259
+        HrsRateUnit = 260
+        Imported = 261
+        IndianaCounty = 262
+        JobAppliedAmount1_Pot = 263
+        JobAppliedAmount2_Pot = 264
+        JobAppliedAmount3_Pot = 265
+        JobAppliedHours1_Pot = 266
+        JobAppliedHours2_Pot = 267
+        JobAppliedHours3_Pot = 268
+        JobDeptProjRate = 269
+        JobDeptRate = 270
+        JobOtherProjRate = 271
+        JobOtherRate = 272
+        JobProjRate = 273
+        JobRate = 274
+        LegacyCredit = 275
+        LocalCivilTaxes = 276
+        LocalResearch = 277
+        Match = 278
+        MU_AggregatePercentage = 279
+        MU_AnnualAmount = 280
+        MU_CompanyHourlyRate = 281
+        MU_CompanyRate = 282
+        MU_EICDualFormula = 283
+        MU_EICMarriedFormula = 284
+        MU_EICSingleFormula = 285
+        MU_FederalFormula = 286
+        MU_FixedAmount = 287
+        MU_HourlyDept = 288
+        MU_HourlyJobCategory = 289
+        MU_HourlyJobClass = 290
+        MU_HourlyJobCode = 291
+        MU_HourlyRate = 292
+        MU_IndianaCounty = 293
+        MU_MatchTips = 294
+        MU_NewYorkCity = 295
+        MU_OhioSchool = 296
+        MU_PercentDept = 297
+        MU_PercentJobCategory = 298
+        MU_PercentJobClass = 299
+        MU_PercentJobCode = 300
+        MU_PercentOfIncome = 301
+        MU_PercentOfNet = 302
+        MU_PercentOfOtherDeduction = 303
+        MU_PieceRate = 304
+        MU_StateFormula = 305
+        MU_VariableAmount = 306
+        MU_Yonkers = 307
+        MU_YonkersNonResident = 308
+        NewYorkCity = 309
+        NHD = 310
+        NHW = 311
+        None = 312
+        NY_LocalCityResident = 313
+        NY_LocalYonkersNonResident = 314
+        NY_LocalYonkersResident = 315
+        ODCounty = 316
+        OhioSchool = 317
+        OR_LocalMultnomahCounty = 318
+        PctOfOther = 319
+        PctOfQTD = 320
+        PctOfTax = 321
+        PctOfYTD = 322
+        Percentage = 323
+        PercentageGross = 324
+        PercentageTax = 325
+        PercentDept = 326
+        PercentJobCategory = 327
+        PercentJobClass = 328
+        PercentJobCode = 329
+        PercentNet = 330
+        PercentNetByEmployee = 331
+        PercentOfEF = 332
+        PercentofEmployerPays = 333
+        PercentOfEPIF = 334
+        PercentOfGross = 335
+        PercentOfIncome = 336
+        PercentOfNet = 337
+        PercentOfOtherDeduction = 338
+        PercentTotal = 339
+        PercentTotal260 = 340
+        PercentTotal2_1 = 341
+        PercentTotal2_95 = 342
+        PercentTotal3_95 = 343
+        PerStepBase = 344
+        PerStepOT = 345
+        PieceRate = 346
+        PositiveGross = 347
+        PurchaseRate = 348
+        PurchaseRateAdd = 349
+        PurchaseRateAddDivide = 350
+        PurchaseRateDivide = 351
+        PurchaseRateMultiply = 352
+        PurchaseRateSubtract = 353
+        PurchaseRateSubtractDivide = 354
+        RateOfGross = 355
+        RateTimesGrossSubtractPurchaseRate = 356
+        Reported = 357
+        ScheduleD = 358
+        SickHours = 359
+        SimpleTax = 360
+        StandardTax = 361
+        StateDefined = 362
+        StateFormula = 363
+        StateTax2003 = 364
+        StateTax2005_2010_Custom = 365
+        StateTax2011_2012_Revised = 366
+        StateTax_Flat = 367
+        SUTA = 368
+        SUTADC = 369
+        SUTAIL = 370
+        Tax_AdvEicDual = 371
+        Tax_AdvEicMarried = 372
+        Tax_AdvEicSingle = 373
+        Tax_FromTable = 374
+        TaxScheduleList = 375
+        TaxTable = 376
+        TaxWage = 377
+        Vacation = 378
+        VacationHours = 379
+        VariableAmount = 380
+        WaDaStateIndiana = 381
+        WaDaStateNewYork = 382
+        WaDaStateNewYorkRelief = 383
+        WaDaStateNewYorkSupplemental = 384
+        WaDaStateOhio = 385
+        WaDaStateOregon = 386
+        William = 387
+        XRate = 388
+        Yonkers = 389
+        YonkersNonResident = 390
+        YtdAmounts = 391
 
     End Enum
 
@@ -263,6 +1207,18 @@ Public Class cEnum
         None
         Employee
         Company
+        cCompany = 3
+        Combination = 4
+        ctIsEmployee = 5
+        eCompanyEmployee = 6
+        eCompanyOnly = 7
+        Ee = 8
+        EMPLOYER = 9
+        EmployerExpense = 10
+        EmployerPaid = 11
+        Individual = 12
+        kTaxDeptDED2 = 13
+        ThisCompany = 14
     End Enum
 
 	Public Enum DedPriority
@@ -270,6 +1226,14 @@ Public Class cEnum
 		Always = 1
         ByState
         Never
+        AdditionalTax = 4
+        Deduction = 5
+        General = 6
+        Normal = 7
+        p2 = 8
+        p3 = 9
+        Preferred_Withhold = 10
+        TaxAdd = 11
 	End Enum
 
 	Public Enum DedSwitches
@@ -300,6 +1264,47 @@ Public Class cEnum
         OR_Multnomah                '104
 
         UserDefined = 1000
+        Amt = 1001
+        CountyTax = 1002
+        Disability = 1003
+        DPO__STANDARD__IN_CITYTAX = 1004
+        DPO__STANDARD__INCOMETAX = 1005
+        DPO__STANDARD__MA_PFL = 1006
+        DPO__STANDARD__OR_STSUI = 1007
+        DPO__STANDARD__PR_DISABILITY = 1008
+        DPO__STANDARD__UI = 1009
+        DPO__STANDARD__WA_WTHSTATE_WA_EB = 1010
+        DPO__STANDARD__WTHSTATE = 1011
+        DPO__STANDARD__WTHSTATE_UI = 1012
+        F945 = 1013
+        Federal = 1014
+        ForeignTax = 1015
+        ForeStRep = 1016
+        LocalTax = 1017
+        MultCoLIT = 1018
+        NoAnchor = 1019
+        OtherFederal = 1020
+        OtherState = 1021
+        PAYROLL = 1022
+        SDIO = 1023
+        States = 1024
+        StateTax = 1025
+        StateTaxes = 1026
+        StateTaxPayable = 1027
+        StChild = 1028
+        StCo = 1029
+        StDbt = 1030
+        StEmp = 1031
+        Sth = 1032
+        StRep = 1033
+        StTax = 1034
+        SuiTx = 1035
+        TaxDeposits2 = 1036
+        Taxes = 1037
+        TotalDeposits = 1038
+        UiTax = 1039
+        UnemploymentInsurance = 1040
+        WA_WorkBenefit = 1041
 	End Enum
 
     Public Enum DpoLineAnchor
@@ -373,6 +1378,157 @@ Public Class cEnum
         WA_IIF = 590        '590
         WA_EAF = 591        '591
         UserDefined = 1000  '1000
+        Anchor50_StateTxAdd = 1001
+        Anchor60_StateUi = 1002
+        aSTtV_StateTax = 1003
+        AuG_FederalTax = 1004
+        Company_UI = 1005
+        DEDUCTION_OR_LIABILITY = 1006
+        Deductions = 1007
+        DPO__AL_UI_ER_OTHER = 1008
+        DPO__AZ_UI_ER_OTHER = 1009
+        DPO__CA_ETT_ER_PCT = 1010
+        DPO__CA_SDI_EE_PCT = 1011
+        DPO__DC_UI_ER_OTHER = 1012
+        DPO__GA_UI_ER_OTHER = 1013
+        DPO__HI_UI_ER_OTHER = 1014
+        DPO__IA_UI_ER_ADMIN = 1015
+        DPO__IA_UI_ER_RESERVE = 1016
+        DPO__IN_CITYTAX_YOUR_PCT = 1017
+        DPO__INCOMETAX_YOUR_PCT = 1018
+        DPO__MA_PFL_EE_PCT = 1019
+        DPO__MA_UI_ER_OTHER = 1020
+        DPO__MN_UI_ER_OTHER = 1021
+        DPO__MT_STATEWH_EXTRA_AMOUNT = 1022
+        DPO__NH_UI_ER_OTHER = 1023
+        DPO__NJ_SDI_EE_PCT = 1024
+        DPO__NV_UI_ER_OTHER = 1025
+        DPO__NY_SDI_EE_PCT = 1026
+        DPO__OR_STATEWH_PFMLI_AMOUNT = 1027
+        DPO__OR_STATEWH_PFMLI_PCT = 1028
+        DPO__OR_STATEWH_PFMLI_WBF = 1029
+        DPO__OR_STSUI_EE_PCT = 1030
+        DPO__PR_DISABILITY_EE_PCT = 1031
+        DPO__PR_UI_ER_OTHER = 1032
+        DPO__RI_JDF_ER_PCT = 1033
+        DPO__RI_TDI_EE_PCT = 1034
+        DPO__SC_UI_ER_OTHER = 1035
+        DPO__SD_UI_ER_OTHER = 1036
+        DPO__STATEWH_EE_PCT = 1037
+        DPO__STATEWH_ER_ADD_PCT = 1038
+        DPO__STATEWH_ER_PCT = 1039
+        DPO__STATEWH_LB_AMOUNT = 1040
+        DPO__STATEWH_LB_PCT = 1041
+        DPO__TN_UI_ER_OTHER = 1042
+        DPO__TX_STATEWH_ER_WV_PCT = 1043
+        DPO__TX_UI_ER_OTHER = 1044
+        DPO__UI_EE_PCT = 1045
+        DPO__UI_ER_ADD_PCT = 1046
+        DPO__UI_ER_PCT = 1047
+        DPO__UI_LB_AMOUNT = 1048
+        DPO__UI_LB_PCT = 1049
+        DPO__WA_STATEWH_LB_WBF_PCT = 1050
+        DPO__WA_WTHSTATE_WA_EB_LB_PCT = 1051
+        eNone = 1052
+        F940L7 = 1053
+        F940L9 = 1054
+        F941L12 = 1055
+        F941L14 = 1056
+        F941L20 = 1057
+        F941L8 = 1058
+        F945 = 1059
+        FedCreditForOverpayment = 1060
+        FEDERAL_LIABILITY = 1061
+        FedFederalIncomeTax = 1062
+        FedMedicareTax = 1063
+        FedSocialSecurityTax = 1064
+        FFore1099Misc = 1065
+        Fica_Employee = 1066
+        FilingCabinet = 1067
+        ForeignTax = 1068
+        FullyBlank = 1069
+        FutaCreditForOverpayment = 1070
+        FutaFUTA = 1071
+        HI_ET = 1072
+        IA_RS = 1073
+        IA_SS = 1074
+        IN_CT = 1075
+        INCOMEWAGE_TAX = 1076
+        LocalTax = 1077
+        MA_MH = 1078
+        MA_WT = 1079
+        Medicare_Employee = 1080
+        MEDICARE_MATCH = 1081
+        MN_WA = 1082
+        MR_RT = 1083
+        NJ_SD = 1084
+        NoAnchor = 1085
+        NV_CE = 1086
+        NY_RS = 1087
+        OR_BF = 1088
+        OR_LC = 1089
+        OR_TM = 1090
+        Other3 = 1091
+        Other4 = 1092
+        OtherFederalIncomeTax = 1093
+        OtherStateIncomeTax = 1094
+        PR_DT = 1095
+        RI_DT = 1096
+        RI_JD = 1097
+        Sdi = 1098
+        Self = 1099
+        State_AlabamaESA = 1100
+        State_ArizonaTraining = 1101
+        State_CaliforniaETT = 1102
+        State_CaliforniaSDI = 1103
+        State_DistOfColumbiaAdmin = 1104
+        State_GeorgiaAdmin = 1105
+        State_HawaiiETA = 1106
+        State_IndianaCounty = 1107
+        State_IowaReserve = 1108
+        State_IowaSurcharge = 1109
+        State_MassHealth = 1110
+        State_MassWorkforce = 1111
+        State_MinnesotaWEF = 1112
+        State_MontanaAdmin = 1113
+        State_NevadaCareer = 1114
+        State_NewHampshireAdmin = 1115
+        State_NewJerseySDI = 1116
+        State_NewYorkReemploy = 1117
+        State_OregonLaneTransit = 1118
+        State_OregonMultnomahCounty = 1119
+        State_OregonTriMet = 1120
+        State_OregonWorkerBenefit = 1121
+        State_PuertoRicoSDI = 1122
+        State_RhodeIslandJobDevelFund = 1123
+        State_RhodeIslandSDI = 1124
+        State_SouthCarolinaCA = 1125
+        State_SouthDakotaInvestFee = 1126
+        State_TennesseeJSF = 1127
+        State_TexasETA = 1128
+        State_TexasUIObligation = 1129
+        State_WashingtonEAF = 1130
+        State_WashingtonIIF = 1131
+        StateTax_DC_Accrued = 1132
+        StateTaxCredits = 1133
+        StateTaxDueFromPreviousPeriod = 1134
+        StateTaxIncomeTax = 1135
+        StateTaxInterest = 1136
+        StateTaxPenalty = 1137
+        SuiTxEmployerLiability = 1138
+        SuiTxOther2EmployerLiability = 1139
+        SuiTxOtherEmployerLiability = 1140
+        Sutaxfer = 1141
+        TN_JS = 1142
+        TX_ET = 1143
+        TX_UO = 1144
+        UICredits = 1145
+        UIDueFromPreviousPeriod = 1146
+        UIInterest = 1147
+        UIPenalty = 1148
+        UITax = 1149
+        WA_FT = 1150
+        WA_IF = 1151
     End Enum
 
     Public Enum EmSwitches
@@ -421,6 +1577,215 @@ Public Class cEnum
         ' obsolete
         RoundingDebit = 500 ' debit to a rounding account
         RoundingCredit      ' credit to a rounding account 
+        Accounts_Payable = 502
+        Accounts_Payable_Adjustment = 503
+        AccountTip = 504
+        AccountTipRefund = 505
+        AdjustmentCredit = 506
+        AdjustmentDebit = 507
+        Adjustments = 508
+        Advance = 509
+        AGENCY_LIABILITY = 510
+        Amount = 511
+        Amounts_Paid_Non_Employees = 512
+        APPROP = 513
+        Auto = 514
+        Balance = 515
+        Bank = 516
+        BankAccount = 517
+        Bonus = 518
+        Cash = 519
+        CategoryTip = 520
+        CBA = 521
+        cExFamCoCmpBasic = 522
+        cExFamCoDpo = 523
+        cExFamCoDpoBasic = 524
+        cExFamCoDpoNonMon = 525
+        cExFamEmAlloc = 526
+        cExFamEmBasic = 527
+        cExFamEmDed = 528
+        cExFamEmInc = 529
+        cExFamEmNonMon = 530
+        cExFamRcCmp = 531
+        CharterNoDepartment = 532
+        CharterNoJobCategory = 533
+        CharterNoJobClass = 534
+        CharterNoJobCode = 535
+        ChecksCoDed = 536
+        ChecksEeDed = 537
+        ChecksIncome = 538
+        ChecksNet = 539
+        ChecksNonMon = 540
+        Cmp = 541
+        CoDed = 542
+        CoDposCheckingDefault = 543
+        Company = 544
+        CompanyDeduction = 545
+        CompanyIncomeAmount = 546
+        CompanyTax = 547
+        CoTaxEr = 548
+        Credit = 549
+        Ded = 550
+        DedPayment = 551
+        Deduction_EE = 552
+        Deduction_ER = 553
+        Deposit_Account = 554
+        DEPOSIT_PAYMENT_ITEM = 555
+        DepositAmount = 556
+        DepositLine = 557
+        DepositRefund = 558
+        DepositsTaxDeposit = 559
+        DepositsTaxRefund = 560
+        DepositsTaxTax = 561
+        DirectSimple = 562
+        Dp_Tp_Deposit = 563
+        Dp_Tp_Line = 564
+        Dp_Tp_Refunds = 565
+        DpoCredit = 566
+        DpoDebit = 567
+        DpoTaxDed = 568
+        DtBa = 569
+        Due = 570
+        EARN = 571
+        Earnings = 572
+        EeLiability = 573
+        EMCObligations = 574
+        Employee_Paid_Incomes = 575
+        Employee_Payroll_Additions = 576
+        Employee_Payroll_Deductions = 577
+        EmployeeDeduction = 578
+        EmployeeDefault = 579
+        EMPLOYER_DED = 580
+        EMPLOYER_DEDUCTION = 581
+        Employer_Payroll_Deductions = 582
+        EmployerTaxDeduction = 583
+        enuCheckBox = 584
+        enuChecks = 585
+        enuChecksManual = 586
+        enuDeductions = 587
+        enuDirDepBanks = 588
+        enuDirectDeposits = 589
+        enuEarnings = 590
+        enuFcticaTips = 591
+        enuFlatTax = 592
+        enuSickLeave = 593
+        enuTaxesRegular = 594
+        enuTaxesSupplemental = 595
+        EX_DEDU_CODE = 596
+        EX_INCIDENCE = 597
+        Expense = 598
+        Expense_Rounding = 599
+        Family_01 = 600
+        Family_02 = 601
+        Family_03 = 602
+        Family_04 = 603
+        Family_05 = 604
+        Family_100 = 605
+        Family_101 = 606
+        Family_200 = 607
+        Family_201 = 608
+        Family_202 = 609
+        Form1099 = 610
+        Form1099_Legacy_Components_NonQualified = 611
+        Form1099_Legacy_Taxes_ProviderRemitted = 612
+        FormBoxCmp = 613
+        FormBoxTax = 614
+        GarnDed = 615
+        GarnYear = 616
+        Gross = 617
+        Heading = 618
+        Hours = 619
+        Human = 620
+        Inc = 621
+        Income_EE = 622
+        Income_ER = 623
+        Income_RE = 624
+        Income_Rounding = 625
+        IncomeBucket = 626
+        INSIDE = 627
+        InvoiceIncome = 628
+        JOB1 = 629
+        JOB2 = 630
+        JOB3 = 631
+        Liabilities = 632
+        LIABILITY = 633
+        Liability_Refund = 634
+        LINE = 635
+        MONETARY = 636
+        Net = 637
+        NET_PAY = 638
+        NetOnly = 639
+        NetPay_EE = 640
+        NetPayAdjust = 641
+        NetPayAdjustOffset = 642
+        NoFamily = 643
+        NoGross = 644
+        OrMatch = 645
+        OtherLiabilities = 646
+        OverrideTax = 647
+        Pa_Ctp_Taxes = 648
+        Pa_Pay_Comp = 649
+        PaCmp = 650
+        PaTax = 651
+        Payroll = 652
+        Payroll_Deductions_EmployerWithheld = 653
+        Payroll_Deductions_ProviderRemitted = 654
+        Payroll_Expenses_EmployerPaid = 655
+        Payroll_Income_Money = 656
+        Payroll_OtherLiabilities = 657
+        PayrollData = 658
+        PayrollDed = 659
+        PayrollExpense = 660
+        PayrollIncome = 661
+        PayrollOffset = 662
+        PayrollOffsetCredit = 663
+        Pi_Py_Incomes = 664
+        PmtDeposit = 665
+        PmtExp = 666
+        PmtExpR = 667
+        Py_Ctp_CoExpenses = 668
+        Py_CTP_NonMonetary = 669
+        Py_Ex_Expense_Employer = 670
+        PyDed = 671
+        PyDedEe = 672
+        PyDedEr = 673
+        PyDedNonMon = 674
+        PyInc = 675
+        PyIncome = 676
+        PyNetFamily = 677
+        R1099 = 678
+        R1099Tax = 679
+        ReceiptsIncome = 680
+        ReceiptsTaxes = 681
+        REFUND = 682
+        Refunds = 683
+        ReportableCompensations = 684
+        ReportableTaxes = 685
+        ReverseAdjustments = 686
+        Rounding = 687
+        RoundingOffset = 688
+        Spacer = 689
+        StateUnemp = 690
+        Tax1099 = 691
+        Tax_RE = 692
+        Tax_Withheld = 693
+        TaxDeposit = 694
+        Taxes = 695
+        Taxes_Payments = 696
+        Taxes_PeriodLines = 697
+        Taxes_PeriodLinesRefunds = 698
+        TaxLineDefault = 699
+        TaxLineRefund = 700
+        Total = 701
+        TotalCompTax = 702
+        WagesDedEmployee = 703
+        WagesDedEmployer = 704
+        WagesNonMonetary = 705
+        WagesPayrollClear = 706
+        WagesWages = 707
+        Withholding = 708
+        Resource = 709
+        Self_balancing = 710
     End Enum
 
     Public Enum Form1099Box
@@ -459,6 +1824,237 @@ Public Class cEnum
         DED_EarlyWithdrawal = 70
         DED_InvestmentExpenses
         NONE = 100
+        AttorneyPayments = 101
+        B1099_INT_Fed_Tax_Withheld = 102
+        B1099_INT_Interest = 103
+        B1099_MISC_Crop_Insurance = 104
+        B1099_MISC_Fed_Tax_Withheld = 105
+        B1099_MISC_Fishing_Boat = 106
+        B1099_MISC_Medical = 107
+        B1099_MISC_NonEmployee_Comp = 108
+        B1099_MISC_Other_Income = 109
+        B1099_MISC_Rents = 110
+        B1099_MISC_Royalties = 111
+        B1099_MISC_State_Tax_Withheld = 112
+        B1099_MISC_Substitute_Payments = 113
+        B1099_R_Capital_Gain = 114
+        B1099_R_Employee_Contributions = 115
+        B1099_R_Fed_Tax_Withheld = 116
+        B1099_R_Gross_Distribution = 117
+        B1099_R_Net_Unrealized = 118
+        B1099_R_Other = 119
+        B1099_R_State_Tax_Withheld = 120
+        B1099_R_Taxable_Amount = 121
+        Box1 = 122
+        Box10 = 123
+        Box11 = 124
+        Box16MISCState = 125
+        Box1GrossProceeds = 126
+        Box2 = 127
+        Box20 = 128
+        Box21 = 129
+        Box22 = 130
+        Box23 = 131
+        Box24 = 132
+        Box25 = 133
+        Box26 = 134
+        Box27 = 135
+        Box28 = 136
+        Box3 = 137
+        Box4 = 138
+        Box40 = 139
+        Box41 = 140
+        Box4Withholding = 141
+        Box5 = 142
+        Box50 = 143
+        Box6 = 144
+        Box60 = 145
+        Box61 = 146
+        Box62 = 147
+        Box63 = 148
+        Box7 = 149
+        Box70 = 150
+        Box71 = 151
+        Box9 = 152
+        BoxA4Withholding = 153
+        BoxB7ForeignTax = 154
+        BoxE9InvestmentExpenses = 155
+        BoxG2EarlyWithdrawal = 156
+        BxDIV1a = 157
+        BxDIV1b = 158
+        BxDIV2 = 159
+        BxDIV3 = 160
+        BxDIV4 = 161
+        BxDIV5 = 162
+        BxDIV6 = 163
+        BxDIV7 = 164
+        BxFedTax = 165
+        BxINT1 = 166
+        BxINT3 = 167
+        BxMISC1 = 168
+        BxMISC10 = 169
+        BxMISC11 = 170
+        BxMISC13 = 171
+        BxMISC2 = 172
+        BxMISC3 = 173
+        BxMISC4 = 174
+        BxMISC5 = 175
+        BxMISC6 = 176
+        BxMISC7 = 177
+        BxMISC9 = 178
+        BxR1 = 179
+        C60 = 180
+        C61 = 181
+        C62 = 182
+        C63 = 183
+        C70 = 184
+        C71 = 185
+        CapitalGainDistrib = 186
+        Cint40 = 187
+        Cint41 = 188
+        CollectedTaxes = 189
+        CollectiblesGains = 190
+        Crop = 191
+        CropDisasters_Insurance = 192
+        D01 = 193
+        D02 = 194
+        D03 = 195
+        D04 = 196
+        D05 = 197
+        D06 = 198
+        D07 = 199
+        D08 = 200
+        D09 = 201
+        DIV1250GainRes = 202
+        DIV28RateGain = 203
+        DIV_OrdinaryTotal = 204
+        DIVAmtNotReqFATCA = 205
+        DIVFederalTaxWithheld = 206
+        DIVForeignTaxPaid = 207
+        DIVInvestmentExpense = 208
+        DiviOrdinary = 209
+        DiviQualified = 210
+        DiviTotlCapital = 211
+        DIVNonPermissible = 212
+        DIVOrdinary = 213
+        DIVPriorYrAmtNotReq = 214
+        DIVSec897OrdDiv = 215
+        efp_Tax = 216
+        EICPayments = 217
+        Fed1099_Withheld = 218
+        Federal1099_Reportable = 219
+        FedIncomeTaxWithheld = 220
+        FedIncomeWH = 221
+        FicaMedTaxWithheld = 222
+        FicaMedWagesTips = 223
+        FicaSSTaxesWithheld = 224
+        FicaWagesTips = 225
+        FishingBoatProceeds = 226
+        FishPurchases = 227
+        FIT = 228
+        General1099_Reportable = 229
+        General1099_Withheld = 230
+        GoldenParachute = 231
+        GrpCrop = 232
+        GrpProductServicesBnfPlan = 233
+        GrpTermInsurance = 234
+        Income10CropInsurance = 235
+        Income11ExcessGoldenParachute = 236
+        Income14Attorney = 237
+        Income15Section409ADeferrals = 238
+        Income16Section409AIncome = 239
+        Income1aTotalOrdinary = 240
+        Income1Interest = 241
+        Income1Rents = 242
+        Income2aTotalCapitalGain = 243
+        Income2bSection1250Gain = 244
+        Income2cSection1202Gain = 245
+        Income2dCollectiblesGain28 = 246
+        Income2Royalties = 247
+        Income3Nontaxable = 248
+        Income3OtherIncome = 249
+        Income3US = 250
+        Income5FishingBoat = 251
+        Income5Withholding = 252
+        Income6Cash = 253
+        Income6Local = 254
+        Income6MedicalPayments = 255
+        Income6NonCash = 256
+        Income7NonEmployeeCompensation = 257
+        Income8Substitute = 258
+        INTEarlyWithdrawal = 259
+        InterestIncome = 260
+        INTFederalTaxWithheld = 261
+        INTForeignTaxPaid = 262
+        INTInterest = 263
+        INTInvestmentExpense = 264
+        IntOnNotes = 265
+        IntPunitive = 266
+        INTSavingBonds = 267
+        IRA_Plans = 268
+        Local1099_Withheld = 269
+        MedHealthcarePayments = 270
+        MedicalHealth = 271
+        MedicalPayments = 272
+        MedSavings = 273
+        MISC_Other = 274
+        MISCAttorney = 275
+        MISCCrop = 276
+        MISCFederalTaxWithheld = 277
+        MISCFishingBoat = 278
+        MISCGoldenParachute = 279
+        MISCMedicalPayments = 280
+        MISCNonEmployeeComp = 281
+        MISCOtherIncome = 282
+        MISCRents = 283
+        MISCRoyalties = 284
+        MISCSubPayments = 285
+        Nec_NonemployeeComp = 286
+        No_Affiliation = 287
+        NoBox = 288
+        NonDividendDistributions = 289
+        NonEmployeeComp = 290
+        NonQualifiedDeferred = 291
+        NonTaxableDistributions = 292
+        NoValue = 293
+        NSF = 294
+        OrdinaryDividends = 295
+        Other = 296
+        OtherIncome = 297
+        P50 = 298
+        R_Distributions = 299
+        Rents = 300
+        RGrossDist = 301
+        Royalties = 302
+        RTaxableAmt = 303
+        S01 = 304
+        S02 = 305
+        S03 = 306
+        S04 = 307
+        S05 = 308
+        S06 = 309
+        S07 = 310
+        S09 = 311
+        S10 = 312
+        S11 = 313
+        Sect1202 = 314
+        Sect121Unrecaptured = 315
+        Sect1250Gain = 316
+        Section1202GainAmount = 317
+        Section897CapitalGainAmount = 318
+        Section897OrdinaryDividends = 319
+        SitWH = 320
+        State1099_Withheld = 321
+        StIncomeTax = 322
+        Stt_State = 323
+        SubstitutePayments = 324
+        TotalDistribution = 325
+        UnrecapturedSec1250Gain = 326
+        W2G_Fed_Tax_Withheld = 327
+        W2G_Local_Tax_Withheld = 328
+        W2G_Other_Winnings = 329
+        W2G_State_Tax_Withheld = 330
+        W2G_Winnings = 331
     End Enum
 
 	''' <summary>
@@ -470,6 +2066,63 @@ Public Class cEnum
         DIV = 2
         INT = 4
         R = 8
+        _DIV = 9
+        _Form1099_Div = 10
+        _Form1099_Int = 11
+        _Form1099_Misc = 12
+        _Form1099_R = 13
+        _INT = 14
+        _MISC = 15
+        _R = 16
+        C = 17
+        DEFERRED = 18
+        DIVIDENDS = 19
+        eCO = 20
+        eINT = 21
+        eM = 22
+        eROY = 23
+        eSTT = 24
+        F1099 = 25
+        F1099INT = 26
+        F1099MISC = 27
+        F1099NEC = 28
+        F1099R = 29
+        F_1099_DIV = 30
+        F_1099_INT = 31
+        F_1099_MISC = 32
+        F_1099_R = 33
+        Form1099_DIV = 34
+        Form1099_INT = 35
+        Form1099_MISC = 36
+        Form1099_R = 37
+        Form1099DIV = 38
+        Form1099DivINT = 39
+        Form1099INT = 40
+        Form1099M = 41
+        Form1099MISC = 42
+        Form1099NEC = 43
+        Form1099R = 44
+        INTEREST = 45
+        K71 = 46
+        K72 = 47
+        Miscellaneous = 48
+        NEC = 49
+        NORMAL = 50
+        NoValue = 51
+        Pension = 52
+        RB_BasicRent = 53
+        RETIREMENT = 54
+        Type1099Misc = 55
+        TypeMISC = 56
+        TypeR = 57
+        v1099A = 58
+        v1099B = 59
+        v1099MISC = 60
+        vR = 61
+        WITHHOLDING = 62
+        A_Federal = 63
+        B_State_Local = 64
+        C_City = 65
 	End Enum
 
 	Public Enum FormatName
@@ -502,6 +2155,143 @@ Public Class cEnum
         LastFirstM_NoPunc = 101
         LastFM_NoPunc = 102
         LastFirst_NoPunc = 103
+        _Default = 104
+        _Standard = 105
+        Abbreviation = 106
+        All_First_Space_All_Last = 107
+        Business = 108
+        BusinessDBA = 109
+        ByFirstItialMiddleInitialLast = 110
+        C1 = 111
+        C2 = 112
+        C3 = 113
+        C4 = 114
+        cListAs = 115
+        Current_Setting = 116
+        CustomerContractor = 117
+        CustomerContractorForm1099 = 118
+        Display = 119
+        eFirstLastM = 120
+        EmployeeOfficial = 121
+        eName = 122
+        F = 123
+        f1LN1FI1MI_DOT_NO_INIT = 124
+        f1LN1FI1MI_DOT_W_INIT = 125
+        f1LN1FI1MI_NO_INIT = 126
+        f1LN1FI1MI_W_INIT = 127
+        f1LN1FI_DOT_NO_INIT = 128
+        f1LN1FI_DOT_W_INIT = 129
+        f1LN_NO_INIT = 130
+        f2L_NO_INIT = 131
+        f2L_W_INIT = 132
+        f3L_NO_INIT = 133
+        f3L_W_INIT = 134
+        F_L = 135
+        First = 136
+        First10LastFirstMiddleInit = 137
+        First4Chars4Last8Chars = 138
+        First8Chars4Last8Chars = 139
+        First_L = 140
+        First_Last = 141
+        First_Last_Jr_Sr = 142
+        First_M_Last = 143
+        First_M_LastJrSr = 144
+        First_MI_L = 145
+        First_MI_Last = 146
+        First_MI_Last_Jr_Sr = 147
+        First_Middle_Last = 148
+        First_Middle_Last_Jr_Sr = 149
+        First_ML_JrSr = 150
+        First_Space_L = 151
+        First_Space_Last = 152
+        First_Space_Middle_Initial_Space_Last = 153
+        First_Space_Middle_Space_Last = 154
+        FirstInitial = 155
+        FirstInitialLast = 156
+        FirstMi = 157
+        FirstMiLast = 158
+        FirstNameMiddleNameLastName = 159
+        FirstSuffix = 160
+        FL_M_LS = 161
+        FlastName = 162
+        fLN1FI_NO_INIT = 163
+        fLN1FI_W_INIT = 164
+        fLNDMI = 165
+        fLNMI = 166
+        Fmi_Lastname = 167
+        FML = 168
+        FMLL = 169
+        FMLSNS = 170
+        FmtFiMiLaSu = 171
+        fn_FLMI = 172
+        Full = 173
+        HourHrs = 174
+        IdEmployee = 175
+        L_Comma_Frst = 176
+        L_First = 177
+        lAddress = 178
+        Last = 179
+        Last1aCharFirst10FirstMiddle = 180
+        Last4Chars_First3amiddle = 181
+        Last4CharsFirstAMibbleFirstName = 182
+        Last_Comma_First = 183
+        Last_Comma_First_MI = 184
+        Last_Comma_First_Space_Middle = 185
+        Last_Comma_First_Space_Middle_Initial = 186
+        Last_First = 187
+        Last_First_MI = 188
+        Last_First_MI_Suffix_Comma = 189
+        Last_First_Middle = 190
+        Last_First_Middle_Jr_Sr = 191
+        Last_First_Minimal_Comma = 192
+        Last_Space_First = 193
+        LastCFirst = 194
+        LastCommaAndFML = 195
+        LastCommaFirstMiddle = 196
+        LastCommaFirstMiddleMix = 197
+        LastFirstInitial = 198
+        LastFirstMI = 199
+        LastFirstMid = 200
+        LastFirstMiddle2 = 201
+        LastFirstMiddleInit = 202
+        LastFirstMiddleName = 203
+        LastFirstMName_COMMA = 204
+        LastFirstNoCommaComplete = 205
+        LastFirstNoCommaCompleteWithTitle = 206
+        LastFmlnName = 207
+        LastName = 208
+        LastNameCommaFirstNameMiddleInitial = 209
+        LastNameFirstName = 210
+        LastNameFirstNameMiddleInitial = 211
+        LastNameFirstNameMiddleName = 212
+        LastSpaceFirstMI = 213
+        LastSuffix = 214
+        LastSuffixFirst = 215
+        LastSuffixFirstComma = 216
+        LastSuffixFirstMi = 217
+        LastSuffixFirstMiComma = 218
+        LF20 = 219
+        LFM = 220
+        LFMP = 221
+        LongName = 222
+        MICL = 223
+        MN = 224
+        Name = 225
+        NameExtra = 226
+        NameMidLast = 227
+        NameOtherCompanyExtra = 228
+        NameOtherExtra = 229
+        OwnerEmployee = 230
+        OwnerEmployeeAlpha = 231
+        ProperCase = 232
+        ReverseWithPrefix = 233
+        SickHrs = 234
+        Simple01 = 235
+        SNL = 236
+        SSN = 237
+        Status = 238
+        SubContractorForm1099 = 239
+        Title = 240
     End Enum
 
     ''' <summary>
@@ -518,6 +2308,26 @@ Public Class cEnum
         Quarterly = 4
         Semiannually = 2
         Annually = 1
+        _12Mnths = 366
+        _1Annuals = 367
+        _24SemiMnths = 368
+        _26BiWks = 369
+        _2Annuals = 370
+        _365Day = 371
+        _4Qtrs = 372
+        _52Wks = 373
+        Annual = 374
+        Bi_SemiMonthly = 375
+        Biannual = 376
+        Biannually = 377
+        DailyM_F = 378
+        FiftyTwoWeeks = 379
+        FourQuarterly = 380
+        OneAnnually = 381
+        TwelveMonthly = 382
+        TwentyFourBiMonthly = 383
+        TwentySixBiWeeks = 384
+        TwoSemiAnnually = 385
     End Enum
 
     ''' <summary>Flags for including items when displaying or printing Item Detail Activity Report and
@@ -565,6 +2375,54 @@ Public Class cEnum
         'New Deduction BEGIN
         'New Deduction END
         UserDefined = 1000
+        AdHoc = 1001
+        ComboMod = 1002
+        ComboModTips = 1003
+        Data_Entry_Hours = 1004
+        DoubleTime = 1005
+        DoubleTimeHourlyWages = 1006
+        Ee_Bonus = 1007
+        Ee_LifeInsurance = 1008
+        Er_Bonus = 1009
+        Er_LifeInsurance = 1010
+        Fringe = 1011
+        GuaranteeFund = 1012
+        Holiday = 1013
+        Holidays = 1014
+        Hourly = 1015
+        Hours = 1016
+        Intern = 1017
+        LifeInsOver50000 = 1018
+        MealsFurnished = 1019
+        MealsSubjectTo50 = 1020
+        NonTaxauto40 = 1021
+        NonTaxDentalInsurance = 1022
+        NonTaxGroupLifeInsurance = 1023
+        NonTaxHealthAccount40 = 1024
+        NonTaxMedicare = 1025
+        NonTaxSwiss = 1026
+        NonTaxTravLodgingMeals = 1027
+        NonTaxTravLodgingOnly = 1028
+        NonTaxTravMealsOnly = 1029
+        NoPay = 1030
+        OverTime = 1031
+        OvertimeHourlyWages = 1032
+        OwnerPenBonus = 1033
+        OwnerRegularIncome = 1034
+        Pay = 1035
+        PenBonus = 1036
+        PersonalPay = 1037
+        Regular = 1038
+        RegularHourlyWages = 1039
+        Reimbursements = 1040
+        Sick_Leave = 1041
+        SickCNC = 1042
+        SickLeave = 1043
+        SickPay = 1044
+        STMod = 1045
+        ThirdPartySickPay = 1046
+        ThirdPartySickPayNoTax = 1047
+        VacationPay = 1048
     End Enum
 
     ''' <summary>
@@ -581,6 +2439,134 @@ Public Class cEnum
         PercentOfSales
         HourlyNoCount
         HoursAndAmount
+        _F3HoursPieces = 9
+        _FAGI = 10
+        _FedTaxabledOT = 11
+        _Hours = 12
+        _NonHourly = 13
+        _SelectPeriod = 14
+        _StdHourlyF1 = 15
+        _StdHourlyF2 = 16
+        ActualHours = 17
+        ALEPer1000Hours = 18
+        AllNoRateNoHrs = 19
+        AlwaysManual = 20
+        Amount = 21
+        AmountByAcct = 22
+        Annual = 23
+        Annual_ProgrammedAmount = 24
+        Annual_Salary = 25
+        AnnualSalary = 26
+        AnnualSalary365 = 27
+        BW = 28
+        BWAR = 29
+        ByAllHrsByRate = 30
+        ByAmount = 31
+        ByHours = 32
+        ByMultiRateMultiHrs = 33
+        ByOneRateAllHrs = 34
+        ByPercent = 35
+        ByPieces = 36
+        BySales = 37
+        Calculation_Hourly = 38
+        Calculation_Piece = 39
+        Calculation_PieceDay = 40
+        Calculation_PieceWeek = 41
+        Commission = 42
+        CommissionHours = 43
+        Cost = 44
+        ctFixed = 45
+        ctFromGrossPerHour = 46
+        ctLastPay = 47
+        ctPerHour = 48
+        Custom = 49
+        CustomByHour = 50
+        Days = 51
+        [Decimal] = 52
+        DeptProjects = 53
+        Difference = 54
+        Duration = 55
+        eAmount = 56
+        Earning = 57
+        FaceAmount = 58
+        FederalWages = 59
+        Fixed_Amount = 60
+        FixedHr = 61
+        Flat = 62
+        FlatRate = 63
+        FutaWages1 = 64
+        FutaWages2 = 65
+        GP = 66
+        GrossMultiple = 67
+        GrossUp = 68
+        Hour = 69
+        Hourly_NoHours = 70
+        Hourly_Rate = 71
+        HourlyAmount = 72
+        Hours = 73
+        Hours_Amount = 74
+        HoursAmount = 75
+        HoursRate1 = 76
+        HoursRate2 = 77
+        HoursXAmount = 78
+        HoursXCoIncRate = 79
+        HoursXPyIncRate = 80
+        HoursXRate = 81
+        HoursXUserDefined = 82
+        JobProjects = 83
+        Jobs = 84
+        kAmountPerPayPeriod = 85
+        kAsSetupToPayFrequency = 86
+        kPercentageOfAmount = 87
+        kPercentageOfPayBasis = 88
+        Lv = 89
+        Lv_Earn_PayAtCurrentLvRate = 90
+        LvMgmt = 91
+        MilesProrated = 92
+        None = 93
+        OneRateByMultiHrs = 94
+        OvertimeHours = 95
+        PartialMonth = 96
+        PartialSLProgAmt = 97
+        Pennies = 98
+        PEO = 99
+        Percent = 100
+        Percent_Sales = 101
+        PercentBasis = 102
+        PercentByAcct = 103
+        PercentFedOVT = 104
+        PercProrated = 105
+        Piece_Rate = 106
+        PieceRate = 107
+        PiecesAmount = 108
+        PiecesHours = 109
+        Piecework = 110
+        PYINC_FIXEDNOE = 111
+        PYINC_HOURS = 112
+        PYINC_NOEINHOURS = 113
+        PYINC_RATE = 114
+        PYINC_STOCK = 115
+        Rate = 116
+        Rate_FHr = 117
+        Reported = 118
+        Responsibility = 119
+        SalaryHours = 120
+        SalaryPerLastRateInPayrollPeriod = 121
+        SDIWages = 122
+        SickHours = 123
+        StandardHours = 124
+        TotalWagesCapped = 125
+        TotalWagesNotCapped = 126
+        TTDWages = 127
+        Unit = 128
+        Units = 129
+        UnpdLv = 130
+        UserDefinedProgramming = 131
+        VacationHours = 132
+        Variable_Amount = 133
+        WageHourRate = 134
+        WageHourSalary = 135
+        Weeks = 136
     End Enum
 
     Public Enum JobType As Byte
@@ -590,6 +2576,41 @@ Public Class cEnum
         JobCode
         JobClass
         JobCategory
+        _Level1 = 5
+        _Level2 = 6
+        _Level3 = 7
+        _Level4 = 8
+        Category = 9
+        [Class] = 10
+        custom1 = 11
+        custom2 = 12
+        custom3 = 13
+        Deposit = 14
+        Division = 15
+        Dp = 16
+        eDepartment = 17
+        J1 = 18
+        J2 = 19
+        J3 = 20
+        Job = 21
+        Job1 = 22
+        Job2 = 23
+        Job3 = 24
+        JobCHJ1 = 25
+        JobCHJ2 = 26
+        JobCHJ3 = 27
+        JobCtg = 28
+        JODepartment = 29
+        JOJobCategory = 30
+        JOJobClass = 31
+        JOJobCode = 32
+        JtCategory = 33
+        JtClass = 34
+        JtCode = 35
+        JtDepartment = 36
+        Position = 37
+        Union1 = 38
+        Union2 = 39
     End Enum
 
     Public Enum LvAnchor As Short
@@ -599,6 +2620,9 @@ Public Class cEnum
         Sick
         Personal
         UserDefined = 1000
+        Date_2 = 1001
+        Date_3 = 1002
+        Holidays = 1003
     End Enum
 
     Public Enum LvEarnCalculation As Short
@@ -608,6 +2632,24 @@ Public Class cEnum
         ByHour
         ByPercentageOfIncome
         OnAnniversary
+        Accrued = 5
+        AnniversaryDate = 6
+        eAnnual = 7
+        Elapsed = 8
+        Flat_Rate_Per_Period = 9
+        Hour_for_Hour = 10
+        Hours = 11
+        Hours_to_Dollars = 12
+        HoursAtRate = 13
+        HoursWorked = 14
+        HoursWorkedPerPayPeriod = 15
+        OnDate = 16
+        PayPeriod = 17
+        Percentage = 18
+        PerHour = 19
+        PerPeriod = 20
+        Shifts = 21
+        Tasks = 22
     End Enum
 
     Public Enum LvUseCalculation As Short
@@ -616,6 +2658,13 @@ Public Class cEnum
         ByHour
         ByAmount
         Added
+        Classic = 4
+        Hours = 5
+        Hours_to_Dollars = 6
+        HoursAvailable = 7
+        [Long] = 8
+        MU_ByHour = 9
+        [Short] = 10
     End Enum
 
     ''' <summary>
@@ -626,6 +2675,23 @@ Public Class cEnum
         ' LvUseEarn
         Earn = 1
         Use
+        _Earned = 3
+        _Used = 4
+        Accrual = 5
+        Accrue = 6
+        Accum = 7
+        Advance = 8
+        Amount = 9
+        Earned = 10
+        EarnedAccrued = 11
+        EarnHours = 12
+        Earnings = 13
+        eEarn = 14
+        Paid = 15
+        Taken = 16
+        Used = 17
+        UseLeave = 18
+        YearAmount = 19
     End Enum
 
     Public Enum ProgramEdition
@@ -641,6 +2707,17 @@ Public Class cEnum
         ''' Set to 9, so 6 to 8 name no edition.
         ''' </summary>
         Lite = 9
+        Body = 10
+        Demo_SinglePayroll = 11
+        Enterprise_SQL = 12
+        Invalid = 13
+        None = 14
+        Personal = 15
+        Personal_Plus = 16
+        Service = 17
+        SinglePayroll_MultipleCompany = 18
+        SinglePayroll_SingleCompany = 19
+        SingleUser = 20
     End Enum
 
     Public Enum ProgramMode
@@ -653,12 +2730,72 @@ Public Class cEnum
         ''' Payroll in All.
         ''' </summary>
         All = 10
+        AccountsPayable = 11
+        AddNew = 12
+        Any = 13
+        Bookkeeper = 14
+        CalendarYear = 15
+        CH = 16
+        Checking = 17
+        CkAdd = 18
+        CkSel = 19
+        Common = 20
+        Company = 21
+        Computer = 22
+        Contacts = 23
+        CoTax = 24
+        COW1099 = 25
+        cProgramModeEm = 26
+        current = 27
+        Development = 28
+        EM = 29
+        Employee = 30
+        Employees = 31
+        EmployeeW2 = 32
+        Employer = 33
+        ePayRoll = 34
+        eRecruit = 35
+        F1099 = 36
+        Gems = 37
+        Gems_N06 = 38
+        Manual = 39
+        Merge = 40
+        Modify = 41
+        NoCompany = 42
+        Normal = 43
+        Payables = 44
+        Payroll1099 = 45
+        Penpoint = 46
+        PR = 47
+        prForm1099 = 48
+        prPayroll = 49
+        Rc = 50
+        Recipient = 51
+        RecipientMISC = 52
+        Remote = 53
+        RpSelect = 54
+        Selection = 55
+        Standard = 56
+        Start = 57
+        Ten99 = 58
+        TimeSheets = 59
+        View = 60
+        Accounting = 61
+        Convert = 62
     End Enum
 
     Public Enum PySwitches
         CheckPrinted
         DDProcessed
         Exported
+        cExported = 3
+        CkPrt = 4
+        ExportedSwitch = 5
+        ExportOK = 6
+        HasExported = 7
+        IsDeleted = 8
+        IsVoid = 9
+        NoExport = 10
     End Enum
 
     Public Enum RecordType
@@ -666,6 +2803,39 @@ Public Class cEnum
         PermanentHidden = 1
         Permanent
         Normal
+        Actual = 4
+        Add = 5
+        BuiltIn = 6
+        cLIst = 7
+        Constant = 8
+        Construct = 9
+        Control = 10
+        [Default] = 11
+        Detail = 12
+        eUserGroup = 13
+        Free_Form = 14
+        Income = 15
+        Information = 16
+        Intermediate = 17
+        Invoice = 18
+        Leave = 19
+        Locked = 20
+        Lv_Earned_Sick_or_Vac = 21
+        Modify = 22
+        NoValue = 23
+        OddSetup = 24
+        Other = 25
+        Payroll = 26
+        Payroll_Check_Acct = 27
+        PreDefined = 28
+        [ReadOnly] = 29
+        RecordParent = 30
+        Setup = 31
+        Standard = 32
+        User = 33
+        UserGenerated = 34
+        System = 35
+        Block = 36
     End Enum
 
     ''' <summary>Flags to report miscellaneous code types on W-2s and 1099s.</summary>
@@ -696,6 +2866,43 @@ Public Class cEnum
         F1099QualifiedDividend = &H1000
         F1099PostMay5 = &H2000
         F1099IRASEPSIMPLE = &H4000
+        AllocatedTips = 16385
+        AskOverOvertime = 16386
+        c401k = 16387
+        Code_04 = 16388
+        Contributions_LaserWageCheckRegister = 16389
+        DedPurch = 16390
+        Deduction_LaserWageCheckRegister = 16391
+        eNA = 16392
+        FringeBenefitsIncludedInBox1 = 16393
+        Gross = 16394
+        IncludeUnpaid = 16395
+        Min_Wage = 16396
+        NewHireReporting = 16397
+        NoHistory = 16398
+        Non_Monetary = 16399
+        NonqualifiedPlans_SectionD = 16400
+        NonqualifiedPlans_SectionH = 16401
+        Normal = 16402
+        NotDeductedFromNet = 16403
+        NotInOvertime = 16404
+        NotOnW2 = 16405
+        Other_W2D_Setup = 16406
+        OtherEarningsNontaxable = 16407
+        OVouts = 16408
+        PensionByEmp = 16409
+        PensionLiability = 16410
+        RpBase = 16411
+        RpMatch = 16412
+        SpouseWages = 16413
+        Statutory_ThirdPartySickPay = 16414
+        SUIBase = 16415
+        TipsReportedOnPaystub = 16416
+        Vacation = 16417
+        W2 = 16418
+        W2D = 16419
+        GL_Liability = 16420
+        RgEarning = 16421
     End Enum
 
     Public Enum Round As Byte
@@ -705,11 +2912,41 @@ Public Class cEnum
         TruncateToCents
         TruncateToDollars
         Tenth
+        Cent = 6
+        Cents = 7
+        Currency = 8
+        Current = 9
+        Display = 10
+        DollarCents = 11
+        eDollar = 12
+        HalfUp = 13
+        Hour = 14
+        Hundredths = 15
+        Legal = 16
+        Math = 17
+        Nearest = 18
+        Nearest_Cent = 19
+        Nickel = 20
+        Normal = 21
+        Occur = 22
+        OnePlace = 23
+        Pennies = 24
+        Penny = 25
+        points = 26
+        RUp2 = 27
+        ToDollar = 28
+        ToFull = 29
+        Truncate = 30
+        TwoPlaces = 31
+        Up = 32
+        Whole = 33
+        zHalfEven = 34
     End Enum
 
     Public Enum ShiftMethod
         Multiply = 1
         Add
+        Unknown = 3
     End Enum
 
     Public Enum Status
@@ -734,6 +2971,105 @@ Public Class cEnum
         ' upcoming
         Unconverted_Active = 15
         Unconverted_Archive = 16
+        Actv = 17
+        Add = 18
+        Arch = 19
+        Archived = 20
+        Blank = 21
+        cActive = 22
+        Changed = 23
+        Clear = 24
+        Closed = 25
+        cnsOK = 26
+        cnsSystemError = 27
+        Companion = 28
+        Complete = 29
+        Delete = 30
+        DELETE_A_MODE = 31
+        DelLock = 32
+        Display = 33
+        DV_BAD_HOURS = 34
+        Dv_NONE = 35
+        e_001_Active = 36
+        eActive = 37
+        eDeleted = 38
+        Edit = 39
+        eIsBlue = 40
+        eMarkedForDeletion = 41
+        eMov = 42
+        Enabled = 43
+        ePrime = 44
+        [Error] = 45
+        Error_1 = 46
+        Existing = 47
+        Extension = 48
+        ExtensionVoid = 49
+        Final = 50
+        HasChanged = 51
+        Hidden = 52
+        Historical = 53
+        Holidays = 54
+        Inac = 55
+        InActiveDeleted = 56
+        InactiveLocked = 57
+        Incomplete = 58
+        InProcess = 59
+        Invalid = 60
+        IsActive = 61
+        lActiveStatus = 62
+        Layaway = 63
+        lDeletedStatus = 64
+        Maintained = 65
+        Mod_Lock = 66
+        Modify = 67
+        Never = 68
+        New_ = 69
+        NEW_BLANK = 70
+        New_or_Edit = 71
+        NEW_RECORD = 72
+        NewRec = 73
+        NO_CHANGE = 74
+        NoData = 75
+        NonDeleted = 76
+        NonSelCheck = 77
+        Normal = 78
+        NotEntered = 79
+        [Nothing] = 80
+        NoValue = 81
+        Null = 82
+        Pending = 83
+        Punching = 84
+        Removed = 85
+        Reviewed = 86
+        Saved = 87
+        SetActvAcctNo = 88
+        STATUS_NORMAL = 89
+        StillEqual = 90
+        System = 91
+        Terminated = 92
+        TimeDistributed = 93
+        ToDelete = 94
+        Toggled = 95
+        ToInsert = 96
+        Unchanged = 97
+        Update = 98
+        Used = 99
+        VALID = 100
+        vb_N06_APPROVED = 101
+        vb_N06_Authorize = 102
+        vb_N06_Authorized = 103
+        vb_N06_Backups = 104
+        vb_N06_Checks = 105
+        vb_N06_OPEN = 106
+        vb_N06_Printing = 107
+        Void = 108
+        VoidAndEdit = 109
+        VoidAndReEdit = 110
+        VoidAndUpdate = 111
+        Working = 112
+        Zero = 113
+        _Historical = 114
+        Completed = 115
     End Enum
 
     ''' <summary>
@@ -751,6 +3087,34 @@ Public Class cEnum
         EarlyWithdrawal = 300
         InvestmentExpenses
         UserDefined = 1000
+        APayment = 1001
+        BFT_BackupFederalIncomeTax = 1002
+        CompensationTotal = 1003
+        Deductions = 1004
+        Employee = 1005
+        Employer = 1006
+        EMPTAX__INCOMETAX = 1007
+        EMPTAX__INCOMETAX_LOCAL = 1008
+        Federal = 1009
+        FederalIT = 1010
+        FederalTaxes = 1011
+        FEDERALUnitedStatesFederal = 1012
+        FiscalOptMonth = 1013
+        FIT_FederalIncomeTax = 1014
+        FTA_FederalTaxAdjustmets = 1015
+        GamblingWinnings = 1016
+        IEX_InvestmentExpanse = 1017
+        NoAnchor = 1018
+        NYC = 1019
+        PaPeriodResults = 1020
+        PEA_PayrollEarlyWythdrawalPenalty = 1021
+        ReturnCurrentState = 1022
+        StateIT = 1023
+        STATEState = 1024
+        TIB_TaxIncomeBeforeProfitSahring = 1025
+        TIT_TaxStateAdditional = 1026
+        tx_HI_StateUI = 1027
+        UcPaymentResults = 1028
     End Enum
 
     ''' <summary>
@@ -765,6 +3129,52 @@ Public Class cEnum
         Variable
         Fixed
         Hourly
+        Amount = 7
+        Auto1 = 8
+        Auto2 = 9
+        CheckNumber = 10
+        DeductionOnlyAmount = 11
+        Enterable = 12
+        eSAI = 13
+        eTID = 14
+        eTIF = 15
+        ExtendedMatrix = 16
+        FederalFormula = 17
+        FicaEmployee = 18
+        FicaEmployer = 19
+        FixedAmount = 20
+        Flat_Dollars = 21
+        FlatAmount = 22
+        FlatRate = 23
+        HourlyRate = 24
+        hoursPerDollarGross = 25
+        Imported = 26
+        InverseAmount = 27
+        InversePercent = 28
+        NoValue = 29
+        NumberOfHour = 30
+        OPA = 31
+        OverFixed = 32
+        OverPercent = 33
+        Pct = 34
+        Percent_of_Net = 35
+        Percent_of_Wages = 36
+        Percentage = 37
+        PercentGross = 38
+        PercentNet = 39
+        PercentOfAmount = 40
+        PercentOfCalc = 41
+        PercentOfCompensation = 42
+        PercentOfGross = 43
+        PercentOfNet = 44
+        PercentOfWeek = 45
+        Premium = 46
+        StateFormula = 47
+        StateWthTotal = 48
+        ToBox10 = 49
+        ToBox9 = 50
+        Units_Times_Rate = 51
+        VariableAmount = 52
     End Enum
 
     Public Enum TaxDed
@@ -772,6 +3182,41 @@ Public Class cEnum
         [Tax]
         [Deduction]
         Other
+        AlwaysTax = 4
+        Benefit = 5
+        ByEmployee = 6
+        ByEmployer = 7
+        Company = 8
+        ctAbsorption = 9
+        ctDeduction = 10
+        CutoffTax = 11
+        Ded = 12
+        Deduct = 13
+        DeductionPayment = 14
+        Deductions = 15
+        eDeduction = 16
+        EmployerPaidBenefitsOptionOnly = 17
+        ER = 18
+        eTax = 19
+        FEDERAL = 20
+        GarnishmentBasic = 21
+        GROSSUP = 22
+        INACTIVE = 23
+        kDed = 24
+        LocalTax = 25
+        NotTaxed = 26
+        PayTax = 27
+        PreTaxDeduction = 28
+        sm_Tax = 29
+        TAXABLE = 30
+        TaxDeposit = 31
+        Taxes = 32
+        Taxes_Withheld_Exempt = 33
+        TaxPaid = 34
+        TaxWithheld = 35
+        WageTax = 36
+        Deposit = 37
+        NonTaxPay = 38
     End Enum
 
 	Public Enum ValidateDataType
@@ -784,5 +3229,586 @@ Public Class cEnum
         NumericOnly
         AccountNumber
         MICRAccountNumber
+        _SocialSecurity = 10
+        Account = 11
+        AddressPostalCode = 12
+        BankAccount = 13
+        CoRouteNo = 14
+        DataFederalEIN = 15
+        DataInteger = 16
+        DataPostalCode = 17
+        DataSsan = 18
+        DataTelephone = 19
+        e_EIN = 20
+        e_RoutingTransitNo = 21
+        edEIN_FEIN = 22
+        edPostalCode = 23
+        edUSTelephone = 24
+        FederalTaxID = 25
+        FEIN = 26
+        IsDecimal = 27
+        IsNumeric = 28
+        IsRoutingNumber = 29
+        Numeric = 30
+        NumericNullZeroOK = 31
+        Phone = 32
+        PhoneNumber = 33
+        SocSecNum = 34
+        SSN = 35
+        [String] = 36
+        String_EIN = 37
+        String_Phone = 38
+        String_PostalCode = 39
+        String_SSAN = 40
+        TIN = 41
+        Zip = 42
+        ZipCode = 43
+        ZipCodeBoth = 44
 	End Enum
+
+    Public Enum AccessControl
+        Level1 = 1
+        Level2 = 2
+        Level3 = 3
+    End Enum
+
+    Public Enum Anchor
+        HourlyRate = 1
+        WhpRate = 2
+        TaxState = 3
+    End Enum
+
+    Public Enum AtBoxKey
+        LiabilityInsurance = 1
+    End Enum
+
+    Public Enum Authorization
+        FreeClient = 1
+        FullClient = 2
+        Exempt = 3
+    End Enum
+
+    Public Enum Bool
+        [True] = 1
+    End Enum
+
+    Public Enum [Boolean]
+        [True] = 1
+    End Enum
+
+    Public Enum CalculationMethod
+        HoursWorked = 1
+        PiecesCompleted = 2
+        SalesAmount = 3
+    End Enum
+
+    Public Enum CalculationType
+        RegularHours = 1
+        SalaryDeduction = 2
+    End Enum
+
+    Public Enum CheckStatus
+        Complete = 1
+    End Enum
+
+    Public Enum CkMemo
+        EIN = 1
+        Grand = 2
+        None = 0
+        PerEm = 3
+        User = 4
+    End Enum
+
+    Public Enum CmpReport
+        Tips = 1
+    End Enum
+
+    Public Enum CoCmpAnchor
+        Federal1042 = 1
+        FederalNEC = 2
+        FederalOIC = 3
+        FederalOID = 4
+        StateNEC = 5
+    End Enum
+
+    Public Enum CoDedAnchor
+        FUI = 1
+        SUI_TX = 2
+    End Enum
+
+    Public Enum CoDpoAnchor
+        DEPOSITS = 1
+        EXPENSE = 2
+        taxWH = 3
+    End Enum
+
+    Public Enum CoDpoLineAnchor
+        taxWHCredit = 1
+        taxWHPayment = 2
+    End Enum
+
+    Public Enum CoDpoType
+        Deduction = 1
+        Tax = 2
+    End Enum
+
+    Public Enum CompanyIdOption
+        Assigned = 1
+        DUNS = 2
+        EIN = 3
+        FederalTaxId = 4
+        Other = 5
+    End Enum
+
+    Public Enum CompanyStatus
+        Active = 1
+    End Enum
+
+    Public Enum cStatus
+        Freezed = 1
+    End Enum
+
+    Public Enum DataSourceFamily
+        ctCustom = 1
+        ctCustom1099 = 2
+        ctNone = 3
+        ctPayrollData = 4
+        ctSpecial = 5
+    End Enum
+
+    Public Enum DateFormat
+        MM_DD_YY = 1
+        MM_DD_YYYY = 2
+        YMD = 3
+        YYYY_MM_DD = 4
+    End Enum
+
+    Public Enum DedAnchorLine
+        InterestDue = 1
+    End Enum
+
+    Public Enum DedCalc
+        cWhenCalled = 1
+        StdDedIN = 2
+    End Enum
+
+    Public Enum DedOrder
+        Fiet = 1
+        Fitwt = 2
+    End Enum
+
+    Public Enum DedStatus
+        kActive = 1
+    End Enum
+
+    Public Enum DedType
+        PAYCHECK = 1
+    End Enum
+
+    Public Enum Deduction
+        DeduCompany = 1
+        Employee_Contribution_Deferred = 2
+        Employee_Contribution_Percent = 3
+        Employee_ContributionGross_Percent = 4
+        Employee_ContributionNet_Percent = 5
+        Employer_Contribution_Deferred = 6
+        Employer_Contribution_Percent = 7
+        Employer_ContributionGross_Percent = 8
+        Employer_ContributionMatch_Percent = 9
+        Employer_ContributionNet_Percent = 10
+        Employer_ContributionSeverance_Percent = 11
+    End Enum
+
+    Public Enum DepositAnchor
+        Fed_TaxDep = 1
+        Tax = 2
+    End Enum
+
+    Public Enum DepositType
+        cDpTax = 1
+        cDpWithheld = 2
+    End Enum
+
+    Public Enum DpoType
+        Ded = 1
+        Tax = 2
+    End Enum
+
+    Public Enum EmployeeStatus
+        Active = 1
+    End Enum
+
+    Public Enum EmStatus
+        Active = 1
+    End Enum
+
+    Public Enum EmSwitch
+        Calculator = 1
+        CkHasInc = 2
+        CkOnly = 3
+        FamilyMember = 4
+        Officer = 5
+        PayDedsInCk = 6
+        Seasonal = 7
+        Statutory = 8
+        UseDDPrenote = 9
+    End Enum
+
+    Public Enum enumPyStatus
+        psModified = 1
+        psPaid = 2
+    End Enum
+
+    Public Enum enumRpTotalItem
+        Compensation = 1
+        Deductions = 2
+        Hours = 3
+        Net_Pay = 4
+        Pieces = 5
+        Sales = 6
+        Taxes = 7
+        Taxes_Deductions = 8
+    End Enum
+
+    Public Enum enumStatus
+        tActive = 1
+    End Enum
+
+    Public Enum enumTax
+        Deduction = 1
+        Tax = 2
+    End Enum
+
+    Public Enum eStatus
+        Active = 1
+    End Enum
+
+    Public Enum ExAccountCategory
+        Deduction = 1
+    End Enum
+
+    Public Enum ExAccountFamily
+        Acr = 1
+        Agc = 2
+    End Enum
+
+    Public Enum ExFamilyTax
+        CoDpoBank = 1
+        CoDpoLineBank = 2
+        RefundPayrollBank = 3
+    End Enum
+
+    Public Enum ExKeyEmBasic
+        cNetPay = 1
+    End Enum
+
+    Public Enum Flags
+        AddCompany = 1
+        AddUser = 2
+        Administrator = 3
+        AntiAlias = 4
+        AutoCapital = 5
+        AutoTelephone = 6
+        DirectExport = 7
+        ModifyDDOriginator = 8
+        RestoreData = 9
+        ShowPrinterDialogue = 10
+        TabOnEnter = 11
+        UseSound = 12
+    End Enum
+
+    Public Enum Form1099Code
+        DIVQualified = 1
+        DIVReportOnPa = 2
+        RIRA = 3
+    End Enum
+
+    Public Enum Forms
+        Div = 1
+        Int = 2
+        Misc = 3
+        Remunerations = 4
+    End Enum
+
+    Public Enum IncCalc
+        Amount = 1
+        Amount_Base_Hourly = 2
+        Hours = 3
+        HoursTimesCompanyRate = 4
+        HoursTimesRate = 5
+        Pieces = 6
+        Sales = 7
+    End Enum
+
+    Public Enum ListType
+        eRC = 1
+    End Enum
+
+    Public Enum LvCalculation
+        _ManualAdjustment = 1
+        CustomAnnually = 2
+        CustomByPay = 3
+        Dollar = 4
+        Hours = 5
+        Hours60 = 6
+        None = 0
+    End Enum
+
+    Public Enum MethodOfCalc
+        Amount = 1
+        HIU = 2
+        Hours = 3
+        Percent = 4
+    End Enum
+
+    Public Enum OfficeStatus
+        Active = 1
+    End Enum
+
+    Public Enum OTPayroll
+        CutPayroll = 1
+        Manual = 2
+    End Enum
+
+    Public Enum OverrideTaxId
+        GoodId = 1
+    End Enum
+
+    Public Enum PaFormType
+        Check1099Misc = 1
+    End Enum
+
+    Public Enum PaStatus
+        Active = 1
+        Complete = 2
+        Loggged = 3
+    End Enum
+
+    Public Enum PaTaxCalculation
+        Dollar = 1
+        Federal = 2
+        Percent = 3
+        PercentHours = 4
+        State = 5
+        TipsGross = 6
+    End Enum
+
+    Public Enum PayablesAnchor
+        StateTax = 1
+    End Enum
+
+    Public Enum PaycheckStatus
+        Printed = 1
+    End Enum
+
+    Public Enum PayComp
+        Reimbursement = 1
+    End Enum
+
+    Public Enum Payer
+        Employee = 1
+        Employer = 2
+    End Enum
+
+    Public Enum PaymentStatus
+        Active = 1
+        ChkActPmt = 2
+    End Enum
+
+    Public Enum PayrollFormType
+        F1099INT = 1
+    End Enum
+
+    Public Enum PayrollStatus
+        PA = 1
+        Printed = 2
+        Closed = 3
+    End Enum
+
+    Public Enum PayrollType
+        DedPmt = 1
+    End Enum
+
+    Public Enum PayStatus
+        _Active = 1
+        Closed = 2
+        Computed = 3
+        OK = 4
+        Paid = 5
+    End Enum
+
+    Public Enum PmtLineAnchor
+        StateADM = 1
+        StateTaxLiab = 2
+        StateWH = 3
+    End Enum
+
+    Public Enum PmtRecType
+        Location = 1
+    End Enum
+
+    Public Enum PmtStatus
+        COMPUTED = 1
+        OK = 2
+        PmtComplete = 3
+        Printed = 4
+        Verified = 5
+        Entity_Pmt = 6
+    End Enum
+
+    Public Enum PostStatus
+        Posted = 1
+    End Enum
+
+    Public Enum ProgramAuthorization
+        Restricted = 1
+        Unencumbered = 2
+        OneCo = 3
+        Permissions = 4
+    End Enum
+
+    Public Enum ProgramStatus
+        Active = 1
+    End Enum
+
+    Public Enum PyDedCalculation
+        Federal = 1
+        State = 2
+    End Enum
+
+    Public Enum PyIncCodes
+        Base = 1
+        Min = 2
+        NonGross = 3
+        OT = 4
+    End Enum
+
+    Public Enum PymtAnchor
+        StateTax = 1
+    End Enum
+
+    Public Enum PyStatus
+        Calculated = 1
+        Closed = 2
+        COMPUTED = 3
+        Final = 4
+        Paid = 5
+        Payroll = 6
+        Posted = 7
+        Verified = 8
+    End Enum
+
+    Public Enum PySw
+        CheckPrinted = 1
+        DDProcessed = 2
+        Exported = 3
+    End Enum
+
+    Public Enum RateSts
+        Current = 1
+    End Enum
+
+    Public Enum RecordStatus
+        Active = 1
+        Future = 2
+        Update = 3
+        Void = 4
+    End Enum
+
+    Public Enum RecStatus
+        Active = 1
+    End Enum
+
+    Public Enum Report
+        PayRetroLevel5 = 1
+    End Enum
+
+    Public Enum ReportCodes
+        ctEmployerOnly = 1
+        ctNeitherReportee = 2
+    End Enum
+
+    Public Enum RptSortOrder
+        FirstName = 1
+        LastName = 2
+        ListPosition = 3
+        SSAN = 4
+    End Enum
+
+    Public Enum RT
+        NewBank = 1
+    End Enum
+
+    Public Enum Sort
+        Amount_Asc = 1
+        Amount_Desc = 2
+        DateInvNum_Asc = 3
+        DateInvNum_Desc = 4
+        DateInvNumz_Asc = 5
+        DateInvNumz_Desc = 6
+        Grid_InOrd_Asc = 7
+        Grid_InOrd_Desc = 8
+        InvNum_Asc = 9
+        InvNum_Desc = 10
+        InvNumz_Asc = 11
+        InvNumz_Desc = 12
+    End Enum
+
+    Public Enum StatusType
+        cActive = 1
+    End Enum
+
+    Public Enum TaxDedPayType
+        Ded = 1
+        Tax = 2
+    End Enum
+
+    Public Enum TaxDedType
+        Deduction = 1
+        Ded = 2
+        Tax = 3
+    End Enum
+
+    Public Enum TaxDeductionType
+        Ded = 1
+        Tax = 2
+    End Enum
+
+    Public Enum TaxLiabAnchor
+        F_941 = 1
+    End Enum
+
+    Public Enum TaxOrDeduction
+        Deduction = 1
+        Tax = 2
+    End Enum
+
+    Public Enum TaxSchedule
+        Ded = 1
+        Tax = 2
+    End Enum
+
+    Public Enum TimesheetStatus
+        Processed = 1
+    End Enum
+
+    Public Enum TmStatus
+        Reg = 1
+        Posted = 2
+        Posting = 3
+    End Enum
+
+    Public Enum UseEarn
+        Benefits = 1
+        Vacation = 2
+    End Enum
+
+    Public Enum UseOrEarn
+        Earned = 1
+        Used = 2
+    End Enum
+
+    Public Enum YesNo
+        Yes = 1
+    End Enum
 End Class

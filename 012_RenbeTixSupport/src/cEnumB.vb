@@ -4,6 +4,7 @@
 ''' are added or moved.
 ''' </summary>
 Public Class cEnumB
+  Inherits cEnum
 
   '--- TERMS, shared.  REMEMBER to "=1" to make where clauses valid...
 
@@ -17,6 +18,17 @@ Public Class cEnumB
     one = 5
     two = 6
     three = 7
+    eAccountPayable = 8
+    eAccountReceivable = 9
+    eInterFund = 10
+    eInventory = 11
+    eLoan = 12
+    ePayableProcess = 13
+    ePayRoll = 14
+    Filler = 15
+    Grim = 16
+    None = 17
+    Pen = 18
   End Enum
 
   Public Enum Breakout As Integer
@@ -26,11 +38,41 @@ Public Class cEnumB
     JobCode = 4
     JobClass = 5
     JobCategory = 6
+    Classes = 7
+    CoDepartment = 8
+    CoJobCategory = 9
+    CoJobClass = 10
+    D = 11
+    Departments = 12
+    Detail3 = 13
+    DeviceBank = 14
+    DeviceLot = 15
+    Dp = 16
+    EmployeesOrRecipients = 17
+    Entity = 18
+    J1 = 19
+    J2 = 20
+    J3 = 21
+    Job1 = 22
+    Job2 = 23
+    Job3 = 24
+    JobCategories = 25
+    JobNumber = 26
+    PayID = 27
+    ppbCHJ2 = 28
+    ppbCHJ3 = 29
+    ppbDepartment = 30
+    Project_1 = 31
+    Project_2 = 32
+    Project_3 = 33
   End Enum
 
   Public Enum BreakoutFamily As Integer
     Report = 1
     Export = 2
+    Group = 3
+    Independant = 4
+    Payable = 5
   End Enum
 
   ''' <summary>
@@ -46,6 +88,50 @@ Public Class cEnumB
     Data = 9
     CheckHandwritten = 10
     StubHandwritten = 11
+    AddrToMemoPrimary = 12
+    AddrToMemoUser = 13
+    AmountUS = 14
+    Backup_Standard = 15
+    CentralDecBody = 16
+    CentralDecHand = 17
+    CentralDecHead = 18
+    CheckAddressZFold = 19
+    CheckBuisZFold = 20
+    Desc = 21
+    EchoRight = 22
+    EchoTop = 23
+    FederalW_22 = 24
+    Journal_Standard = 25
+    LeftBlock = 26
+    Monet = 27
+    MultiSBSe = 28
+    Payroll_Standard = 29
+    Personal_Bank_Standard = 30
+    Personal_Voucher = 31
+    Print_Standard = 32
+    Pro = 33
+    Report_Standard = 34
+    Req = 35
+    SalesOrder_Standard = 36
+    SSTLeftBlock = 37
+    SSTMiddleBlock = 38
+    SSTRightBlock = 39
+    Staff = 40
+    StandardStubX = 41
+    Statement_365 = 42
+    StatementW_22 = 43
+    StatementW_24 = 44
+    StubSection = 45
+    StubZFold = 46
+    TopBlock01 = 47
+    TopZFoldBlock06 = 48
+    Voucher = 49
+    Voucher_Compact = 50
+    Voucher_Standard = 51
+    WageTaxLeftBlock = 52
+    WageTaxRightblock = 53
+    ZFoldStandard07 = 54
+    ZFoldStandard08 = 55
   End Enum
 
   ''' <summary>
@@ -163,6 +249,396 @@ Public Class cEnumB
     SETUP_StateStatus = 1072
     SETUP_StateExemptionsA = 1073
     SETUP_StateExemptionsB = 1074
+    Account = 1075
+    AdditionalInfo = 1076
+    Addr1 = 1077
+    Addr2 = 1078
+    AddressIDX = 1079
+    AddressIDX1001 = 1080
+    AddressIDX301 = 1081
+    AddrName = 1082
+    AdviceToLeft = 1083
+    Amount = 1084
+    Amount2 = 1085
+    AmountAsNumber = 1086
+    AmountCurrency = 1087
+    AmountInWords = 1088
+    AmountInWordsLine = 1089
+    AmountLabel = 1090
+    AmountLeft = 1091
+    AmountLine = 1092
+    AmountLineMicr = 1093
+    AmountMicr = 1094
+    AmountNoCent = 1095
+    AmountNoCurrency = 1096
+    AmountNoCurrency60 = 1097
+    AmountNonNum = 1098
+    AmountRt = 1099
+    AmountTypeCurrency = 1100
+    AmountUs = 1101
+    AmountWords = 1102
+    AmountWrd = 1103
+    BankName = 1104
+    BankNameAddress = 1105
+    BkNmAd = 1106
+    BkNmAd300 = 1107
+    BoxSecUS = 1108
+    Chase = 1109
+    ChDateCkNoDt204 = 1110
+    ChDateText = 1111
+    CheckNo = 1112
+    CheckNumber = 1113
+    CheckNumberLabeled = 1114
+    CheckSerialNumber = 1115
+    CkNoLbl = 1116
+    CkNoLblChNo107 = 1117
+    CkNoText = 1118
+    CkNumChNo200 = 1119
+    Class_ = 1120
+    CmRcFederalEIN222 = 1121
+    CODACCOUNTNO = 1122
+    CODACCOUNTNOLABEL = 1123
+    CODAMOUNT = 1124
+    CODAMOUNTLABEL = 1125
+    CODBANKTRANSIT = 1126
+    CODCENTSCODE = 1127
+    CODCHECKDATE = 1128
+    CODCHECKDATELABEL = 1129
+    CODCHECKNO = 1130
+    CODCLIENT = 1131
+    CODCLIENTLABEL = 1132
+    CODDISCOUNT = 1133
+    CODDOLLARSCODE = 1134
+    CODGROSSAMOUNT = 1135
+    CODINVOICENO = 1136
+    CODNETAMOUNT = 1137
+    CODPAYTO = 1138
+    CODVOID = 1139
+    CoFEIN = 1140
+    CoName = 1141
+    CoNameAddress = 1142
+    CoNm220 = 1143
+    CoNmAd = 1144
+    CoNmAd221 = 1145
+    CustomLabelText1020 = 1146
+    CustomLabelText1021 = 1147
+    CustomLabelText1022 = 1148
+    CustomLabelText1023 = 1149
+    CustomLabelText1024 = 1150
+    CustomLabelText1025 = 1151
+    CustomLabelText1026 = 1152
+    CustomLabelText1027 = 1153
+    [Date] = 1154
+    Date2 = 1155
+    Date250 = 1156
+    Date_ = 1157
+    Dated = 1158
+    DateLabel = 1159
+    DateLblChNo105 = 1160
+    DateLine = 1161
+    DedSectionBox = 1162
+    DeductionCode = 1163
+    Department = 1164
+    DepartmentID = 1165
+    DeptJobCodeCat1030 = 1166
+    DeptJobCodeCat1031 = 1167
+    DeptJobCodeCat1032 = 1168
+    DeptJobCodeCat1033 = 1169
+    Dollars = 1170
+    DollarSign = 1171
+    DollarSignLbl = 1172
+    DollarsLblChNo101 = 1173
+    EarningCode = 1174
+    EchAddr1 = 1175
+    EchAddr2 = 1176
+    EchBoxCur = 1177
+    EchBoxNum = 1178
+    EchCur = 1179
+    EchLogo = 1180
+    EchNum = 1181
+    EchTtl = 1182
+    ElementLabelBD = 1183
+    ElementLabelContact = 1184
+    ElementLabelDEV = 1185
+    ElementLabelDH = 1186
+    ElementLabelDLR = 1187
+    ElementLabelDRH = 1188
+    ElementLabelEMail = 1189
+    ElementLabelEmpNo = 1190
+    ElementLabelEPhone = 1191
+    ElementLabelFrequency = 1192
+    ElementLabelHomePhone = 1193
+    ElementLabelMemo = 1194
+    ElementLabelMobilePh = 1195
+    ElementLabelRace = 1196
+    ElementLabelSex = 1197
+    ElementLabelSpouse = 1198
+    ElementLabelSSAN = 1199
+    EmIdCmTxNm203 = 1200
+    EmployeeAddress = 1201
+    EmployeeName = 1202
+    EmployeeNameW60 = 1203
+    EmployeeNumber = 1204
+    EmployerAcctNo = 1205
+    EmployerCityStateZp = 1206
+    EmployerDate = 1207
+    EmployerName = 1208
+    FederalBegDate = 1209
+    FederalBegNumeric = 1210
+    FederalBegString = 1211
+    FederalBiPfinBox = 1212
+    FederalDayNumeric = 1213
+    FederalDayString = 1214
+    FederalEndDate = 1215
+    FederalEndNumeric = 1216
+    FederalEndString = 1217
+    FederalExemptions = 1218
+    FederalMonthNumeric = 1219
+    FederalMonthString = 1220
+    FederalOptional = 1221
+    FederalStatus = 1222
+    FederalYearNumeric = 1223
+    FederalYearString = 1224
+    FinAcctNum = 1225
+    Form = 1226
+    IfString = 1227
+    IncomeLeaveCompensationList = 1228
+    InfoPayee = 1229
+    InfoPayeeNameAddress = 1230
+    JournalAccount = 1231
+    JournalAmount = 1232
+    JournalChangeName = 1233
+    JournalDate = 1234
+    JournalMemo = 1235
+    JournalName = 1236
+    JournalTransType = 1237
+    LabelAmount252 = 1238
+    LabeledBadgeNumber = 1239
+    LabeledContactName = 1240
+    LabeledCustomField1 = 1241
+    LabeledCustomField2 = 1242
+    LabeledCustomField3 = 1243
+    LabeledCustomField4 = 1244
+    LabeledCustomField5 = 1245
+    LabeledCustomField6 = 1246
+    LabeledCustomField7 = 1247
+    LabeledCustomField8 = 1248
+    LabeledDateEvaluation = 1249
+    LabeledDateHired = 1250
+    LabeledDateLastRaise = 1251
+    LabeledDateRehired = 1252
+    LabeledDepartment = 1253
+    LabeledDOB = 1254
+    LabeledEmailAddress = 1255
+    LabeledEmergencyPhone = 1256
+    LabeledEmployeeNumber = 1257
+    LabeledFedExemptions = 1258
+    LabeledFedStatus = 1259
+    LabeledFrequency = 1260
+    LabeledHomePhone = 1261
+    LabeledJobTitle = 1262
+    LabeledMemo = 1263
+    LabeledMobilePhone = 1264
+    LabeledPrimaryJobCategory = 1265
+    LabeledPrimaryJobClass = 1266
+    LabeledPrimaryJobCode = 1267
+    LabeledRace = 1268
+    LabeledRAEligibilityDate = 1269
+    LabeledRAEnrollmentDate = 1270
+    LabeledRANumber = 1271
+    LabeledSex = 1272
+    LabeledSpouse = 1273
+    LabeledSSAN = 1274
+    LabeledStateAllowances = 1275
+    LabeledStateExemptions = 1276
+    LabeledStateStatus = 1277
+    LabelMemo253 = 1278
+    LabelTo251 = 1279
+    LegalName = 1280
+    LINEBOTTOMLEFT = 1281
+    LINEBOTTOMRIGHT = 1282
+    LINEMICR = 1283
+    LINERIGHT = 1284
+    LINEVERTLEFT = 1285
+    LINEVERTPERF = 1286
+    LINEVERTRIGHT = 1287
+    LINEVERTTEAR = 1288
+    Logo = 1289
+    MailerCoNameAddress = 1290
+    MailerPayeeNameAddress = 1291
+    Memo = 1292
+    Memo5 = 1293
+    MemoLabel = 1294
+    MemoLblChNo104 = 1295
+    MemoLine = 1296
+    MemoText = 1297
+    MESSAGE = 1298
+    MessageBox = 1299
+    MessageSection = 1300
+    MICRLarge = 1301
+    MICRMed = 1302
+    MICRSigLines = 1303
+    MICRSmall = 1304
+    MICRXLarge = 1305
+    MICRXXLarge = 1306
+    MisBadge1041 = 1307
+    MiscFedExem207 = 1308
+    MiscJobTitle212 = 1309
+    MiscSSANCmRc202 = 1310
+    MiscStateExem210 = 1311
+    MiscStateExem211 = 1312
+    MiscStateStatus209 = 1313
+    MisEligible1061 = 1314
+    MisEnrolled1062 = 1315
+    MisFedEx1071 = 1316
+    MisFedStatus1070 = 1317
+    MiskFedExem208 = 1318
+    MisRetAcct1060 = 1319
+    MisStateEx1073 = 1320
+    MisStateEx1074 = 1321
+    MisStateStatus1072 = 1322
+    MultCur = 1323
+    MULTISSLOT1 = 1324
+    MULTISSLOT10 = 1325
+    MULTISSLOT11 = 1326
+    MULTISSLOT11ZFOLD = 1327
+    MULTISSLOT12 = 1328
+    MULTISSLOT13 = 1329
+    MULTISSLOT14 = 1330
+    MULTISSLOT15 = 1331
+    MULTISSLOT16 = 1332
+    MULTISSLOT17 = 1333
+    MULTISSLOT18 = 1334
+    MULTISSLOT2 = 1335
+    MULTISSLOT21 = 1336
+    MULTISSLOT22 = 1337
+    MULTISSLOT23 = 1338
+    MULTISSLOT24 = 1339
+    MULTISSLOT3 = 1340
+    MULTISSLOT4 = 1341
+    MULTISSLOT5 = 1342
+    MULTISSLOT6 = 1343
+    MULTISSLOT7 = 1344
+    MULTISSLOT8 = 1345
+    MULTISSLOT9 = 1346
+    Name = 1347
+    NameSSANCmRc201 = 1348
+    Offer = 1349
+    PaidTo = 1350
+    Payee = 1351
+    Payee2 = 1352
+    PayeeNameAddress = 1353
+    Payer = 1354
+    PayToLine = 1355
+    PaytoText = 1356
+    PaytoText1000 = 1357
+    PayToTheOrderOf2Lines = 1358
+    PayToTheOrderOf4Lines = 1359
+    PayToTheOrdLblChNo102 = 1360
+    PayToTheOrdLblChNo103 = 1361
+    PrintAcct = 1362
+    PrintAmount = 1363
+    PrintAnyDate = 1364
+    PrintAsterisk1 = 1365
+    PrintAsterisk4 = 1366
+    PrintBiPfinBoxFromMargin = 1367
+    PrintBiPfinOfficeBoxFromMargin = 1368
+    PrintBoxFromLeft = 1369
+    PrintBoxFromMargin = 1370
+    PrintCheckNo = 1371
+    PrintLine = 1372
+    PrintMemo = 1373
+    PrintNumericDate = 1374
+    PrintRT1 = 1375
+    PrintStringDate = 1376
+    PrintText = 1377
+    PrintX = 1378
+    PyCtJobTitle1040 = 1379
+    REAmount = 1380
+    REDate = 1381
+    REMemo = 1382
+    REPayee = 1383
+    SalesCustomerID = 1384
+    SalesDate = 1385
+    SalesDescription = 1386
+    SalesDueDate = 1387
+    SalesItem = 1388
+    SalesNumber = 1389
+    SalesPrice = 1390
+    SalesQty = 1391
+    SalesTotal = 1392
+    Serial = 1393
+    Signature = 1394
+    SignatureLine = 1395
+    SpelledAmount = 1396
+    SSAN = 1397
+    StateAllowances = 1398
+    StateExemptions = 1399
+    StatementAsterisk1 = 1400
+    StatementAsterisk4 = 1401
+    StatementBegDate = 1402
+    StatementBegNumeric = 1403
+    StatementBegString = 1404
+    StatementBiPfinBox = 1405
+    StatementDayNumeric = 1406
+    StatementDayString = 1407
+    StatementEndDate = 1408
+    StatementEndNumeric = 1409
+    StatementEndString = 1410
+    StatementLine = 1411
+    StatementMonthNumeric = 1412
+    StatementMonthString = 1413
+    StatementOptional = 1414
+    StatementOther = 1415
+    StatementPTax = 1416
+    StatementQTaxCalendar = 1417
+    StatementQTaxFiscal = 1418
+    StatementWC = 1419
+    StatementYearNumeric = 1420
+    StatementYearString = 1421
+    StatementYTaxCalendar = 1422
+    StatementYTaxFiscal = 1423
+    StateStatus = 1424
+    StubCheckNo = 1425
+    StubCoNameAddress = 1426
+    StubDate = 1427
+    StubPayee = 1428
+    TaxDeductionSummaryList = 1429
+    TaxSectionBox = 1430
+    TopPrfEch = 1431
+    TopStubLine = 1432
+    Transaction = 1433
+    Transit = 1434
+    TransitLong = 1435
+    VoucherAccount = 1436
+    VoucherAmountNumeric = 1437
+    VoucherBankName = 1438
+    VoucherBatchNoMICR = 1439
+    VoucherBegDate = 1440
+    VoucherBegNumeric = 1441
+    VoucherBegString = 1442
+    VoucherCheckNoMICR = 1443
+    VoucherCompactCheckNoNumeric = 1444
+    VoucherCompactCheckNoString = 1445
+    VoucherEndDate = 1446
+    VoucherEndNumeric = 1447
+    VoucherEndString = 1448
+    VoucherMemo = 1449
+    VoucherPayee = 1450
+    VoucherPayor = 1451
+    VoucherRT1MICR = 1452
+    VoucherRT2MICR = 1453
+    VoucherRT3MICR = 1454
+    VoucherRT4MICR = 1455
+    VoucherSetNoMICR = 1456
+    ZBtmCenterBr = 1457
+    ZBtmCentertr = 1458
+    ZBtmDark = 1459
+    ZBtmLeft = 1460
+    ZLoRightHidden = 1461
+    ZTopCenter = 1462
+    ZTopRight = 1463
+    ZUpLeftHidden = 1464
 
   End Enum
 
@@ -174,6 +650,35 @@ Public Class cEnumB
     MICRAlignment = 5
     Test = 6
     Blank = 7
+    _1099 = 8
+    AccountsPayable = 9
+    AccountsPayableManual = 10
+    Bill = 11
+    CkPA = 12
+    CkPM1 = 13
+    CkPM2 = 14
+    CkPY = 15
+    CoDpoDed = 16
+    CoDpoTax = 17
+    Contractor = 18
+    Deposits = 19
+    Disbursement = 20
+    Invoice = 21
+    LaserBlank = 22
+    P1099 = 23
+    PA = 24
+    Pay = 25
+    Payable = 26
+    Payables = 27
+    Payments = 28
+    Pmt = 29
+    PMT_38 = 30
+    PMT_Refund = 31
+    PY = 32
+    PyDeductDeposit = 33
+    PyRoll = 34
+    PyTaxDeposit = 35
+    RC = 36
   End Enum
 
   Public Enum CkStyleAnchor As Integer
@@ -190,6 +695,15 @@ Public Class cEnumB
     PDS_MICR = 8
     PDS_Standard = 9
     StubOnly = 10
+    PDS = 11
+    PDSMicr = 12
+    Stub = 13
+    W = 14
+    WS = 15
+    X = 16
+    Y = 17
+    Z = 18
+    ZS = 19
   End Enum
 
   Public Enum CoOpt As Integer
@@ -201,6 +715,10 @@ Public Class cEnumB
     UseGlobal = 100
     UseCompany = 101
     NoInvNum = 102
+    GlobalSelect = 103
+    Niche = 104
+    Number = 105
+    Yes = 106
   End Enum
 
   ''' <summary>
@@ -211,28 +729,35 @@ Public Class cEnumB
     Agricultural = 1
     Household = 2
     Annual = 3
+    Agent = 4
+    Company = 5
+    Farm = 6
+    ScheduleH = 7
+    Type941 = 8
+    Type943 = 9
+    Type944 = 10
   End Enum
 
   Public Enum DDCoOption As Integer
     One = 1
     Many = 2
+    Current = 3
+    CurrentCompany = 4
+    Multiple = 5
   End Enum
 
   Public Enum DDCompanyIdOption As Byte
     EIN = 1
     DUNS = 2
     Assigned = 3
+    UseAssigned = 4
+    UseDUNS = 5
+    UseEIN_TIN = 6
   End Enum
 
   Public Enum DDDiscretionaryField As Byte
     Intercept = 1
     ExtendedName = 2
-  End Enum
-
-  Public Enum DDFileBalanceOption As Byte
-    Balanced = 1
-    CompanyZero = 2
-    OmitCompany = 3
   End Enum
 
   Public Enum DDOriginatorOption As Byte
@@ -241,6 +766,17 @@ Public Class cEnumB
     FEIN_Right1 = 3
     FEIN_RightSpace = 4
     FEIN_Right9 = 5
+    e_ACH = 6
+    e_FEIN_LeftSpace = 7
+    e_FEIN_Right1 = 8
+    e_FEIN_RightSpace = 9
+    e_Right9 = 10
+    NoValue = 11
+    OriginatorACH = 12
+    OriginatorACHWithPrefix = 13
+    OriginatorFEINWithLeadingNine = 14
+    OriginatorFEINWithLeadingOne = 15
+    OriginatorFEINWithLeadingSpace = 16
   End Enum
 
   ''' <summary>
@@ -250,6 +786,10 @@ Public Class cEnumB
     Unknown = 0
     Solvino = 1
     Nemesis = 2
+    Database = 3
+    NoSource = 4
+    SrcNemesis = 5
+    SrcSolvino = 6
   End Enum
 
   ''' <summary>
@@ -261,6 +801,7 @@ Public Class cEnumB
     Credit = 1
     Debit = 2
     Both = 3
+    Total = 4
   End Enum
 
   ''' <summary>
@@ -274,6 +815,19 @@ Public Class cEnumB
     ModifyW2Other = 8
     ModifyCalculation = 16
     ModifyCoRate = 64
+    AddAsIfTaxYes = 65
+    Allowed = 66
+    Allowed2 = 67
+    Both = 68
+    Equal = 69
+    FlagIfNoWageOrVacation = 70
+    FlagTaxable = 71
+    Local_OR_County = 72
+    LocalTax = 73
+    States = 74
+    States_Special = 75
+    UseNoCalcSetupAmnt = 76
+    WA_IndustrialIns = 77
 
   End Enum
 
@@ -285,6 +839,15 @@ Public Class cEnumB
     NoModification = 2
     ModifyRate = 4
     ModifyCoRate = 8
+    Allowed = 9
+    Always = 10
+    Field_Only = 11
+    NotTaxable = 12
+    [Protected] = 13
+    ReduceEtpPreview = 14
+    SkipCk = 15
+    Taxable = 16
+    Workbook_Only = 17
   End Enum
 
   '--- common dedPatternType levels, not necessarily equal to pyfactor.
@@ -308,17 +871,85 @@ Public Class cEnumB
     StateNoRetire = 32768
     StateNJ = 65536
     StateNJAux = 131072
+    Alternative_005 = 131073
+    Alternative_006 = 131074
+    Anchor = 131075
+    Base = 131076
+    C_004 = 131077
+    COMPANY_PAID_PREMIUM = 131078
+    E_005 = 131079
+    Fica_Company = 131080
+    Fica_Employee = 131081
+    G_007 = 131082
+    Gross = 131083
+    K_009 = 131084
+    MONADIC = 131085
+    NoType = 131086
+    PAY_FIRST_0 = 131087
+    RetirementMatch = 131088
+    Standard = 131089
+    StateDefined = 131090
+    Tax_Federal = 131091
+    Tax_FixedRate = 131092
+    tpx_Local = 131093
+    tpx_State = 131094
   End Enum
 
   Public Enum EditStatus As Byte
     Never = 0
     Possible = 1
     Always = 2
+    Active = 3
+    Add_New = 4
+    Calculated = 5
+    DisallowCell = 6
+    Edit = 7
+    Editable = 8
+    EditAlways = 9
+    Editing = 10
+    Enterable = 11
+    ForceCell = 12
+    Immutable = 13
+    Inactive = 14
+    NoEdit = 15
+    None = 16
+    NonEditable = 17
+    Normal = 18
+    NotAllowed = 19
+    NotEditable = 20
+    NotEmpty = 21
+    NumericNegativeAllowed = 22
+    Off = 23
+    [Optional] = 24
+    [ReadOnly] = 25
+    Text = 26
+    TimeEditable = 27
+    UnEnterable = 28
+    Update = 29
+    ViewOnly = 30
   End Enum
 
   Public Enum EmRc As Integer
     Employee = 1
     Recipient = 2
+    Accounts = 3
+    cCustom = 4
+    cmMan = 5
+    Custom_Tab_Item = 6
+    CustomComment = 7
+    CustomField = 8
+    E = 9
+    EM = 10
+    EmLabor = 11
+    eRc = 12
+    lCustomCust = 13
+    lCustomIrs = 14
+    Master = 15
+    Payroll = 16
+    Pe = 17
+    RC = 18
+    Reconciliation = 19
+    TaxForms = 20
   End Enum
 
   Public Enum EmailAuthentication As Integer
@@ -337,6 +968,11 @@ Public Class cEnumB
     Max250 = 3
     Max500 = 4
     Unlimited = 5
+    Fifty = 6
+    One = 7
+    One_Hundred = 8
+    Ten = 9
+    Twentyfive = 10
   End Enum
 
   ''' <summary>
@@ -357,6 +993,74 @@ Public Class cEnumB
     TaxDeposit = 2
     DeductionPayment = 3
     Form1099 = 4
+    _Pay = 5
+    Accounts = 6
+    AP_UserDef = 7
+    cebExDeductions = 8
+    cebExForms = 9
+    cebExPayroll = 10
+    cebExTaxes = 11
+    cExCatCoDpo = 12
+    cExCatDedPay = 13
+    cExCatEm = 14
+    cExCatRc = 15
+    CHK = 16
+    CmpRecord = 17
+    Company = 18
+    Customer = 19
+    DED_DPO = 20
+    DedPayments = 21
+    Deduction = 22
+    Deductions = 23
+    Deposits = 24
+    DpoDed = 25
+    DpoTax = 26
+    Employee = 27
+    Employee_Payroll_Deductions = 28
+    Employees = 29
+    EX_EMPLOYEE = 30
+    Expand = 31
+    Expand_Payroll = 32
+    Expand_Personnel = 33
+    Expense = 34
+    Expense_Form1099 = 35
+    Expense_Payroll = 36
+    ExpenseAccount = 37
+    ExpImportAccount = 38
+    FileFormatD = 39
+    FormBox = 40
+    Income = 41
+    Invoice = 42
+    kCategory1 = 43
+    kCategory2 = 44
+    kCategory3 = 45
+    kCategory4 = 46
+    LiabilityAccount = 47
+    Misc_Adjustments = 48
+    OtherAccount = 49
+    Pa = 50
+    PA_CMP = 51
+    PaComp = 52
+    PAY1099 = 53
+    PAY_DED_PMT = 54
+    PAY_TAX_DEP = 55
+    Payables = 56
+    Payment = 57
+    Payments = 58
+    PMT_DPO = 59
+    PmtDed = 60
+    PmtTax = 61
+    Py = 62
+    PY_EMS = 63
+    PyDeductions = 64
+    PyRecord = 65
+    PyTaxDed = 66
+    Receivable = 67
+    Recipients = 68
+    Reportable = 69
+    Tax = 70
+    Taxes = 71
+    Wages = 72
   End Enum
 
   ''' <summary>
@@ -393,6 +1097,95 @@ Public Class cEnumB
     LegacyRecipientComp = 103
     LegacyEmployeeLtd = 104
     LegacyRecipientLtd = 105
+    Accrualink = 106
+    Acct_Generic = 107
+    Acct_IIF = 108
+    Acct_List = 109
+    Acct_QB_Desktop = 110
+    Acct_QB_Online = 111
+    Acct_Rusty = 112
+    Acct_Sage50 = 113
+    Acct_Zero = 114
+    ADP = 115
+    AutoProfitCenter = 116
+    AX_Basic = 117
+    C_StoreBooks_GL = 118
+    Charter2000 = 119
+    CharterGL = 120
+    CheckPeachtree = 121
+    CMi = 122
+    CMi_MultiJob = 123
+    CMI_Solutions = 124
+    Company = 125
+    CompUFloor_Batches = 126
+    CompUFloor_Payroll_Accounting = 127
+    CompUFloor_Store = 128
+    CompUFloorOrders = 129
+    CompUFloorPayroll = 130
+    CUF = 131
+    Cust_Cartito = 132
+    Cust_PenLobb = 133
+    Cust_PenPage = 134
+    Cust_TaxoStor = 135
+    CustomFormat = 136
+    Department = 137
+    Et_Employee = 138
+    Et_Recipient = 139
+    EX_DEDUCTION = 140
+    Expand_User = 141
+    Family = 142
+    GA = 143
+    General = 144
+    GeneralLedgerDepartmental = 145
+    GenericGLSDetail = 146
+    GL_Department = 147
+    GL_Peachtree = 148
+    GL_Report_Dept = 149
+    GL_Report_FilePath = 150
+    GL_Report_JobCode = 151
+    Greenshades_EasyAudit = 152
+    hEmployee = 153
+    hRecipient = 154
+    iQuickBooks = 155
+    JobBalanceFile = 156
+    Milestone = 157
+    Money = 158
+    MS_IIF = 159
+    OpenPayroll = 160
+    OpenProduction = 161
+    Pay_Bank_ACH = 162
+    PayrollDeduction = 163
+    Pd = 164
+    PD_GeneralLedger1099 = 165
+    PD_GeneralLedgerByDept1099 = 166
+    Penpay = 167
+    ProfitPro = 168
+    ProfitStar = 169
+    Prophet21 = 170
+    Prophet21Acclaim = 171
+    Pyroll = 172
+    QB_Desktop_Direct = 173
+    QBXML = 174
+    Quickbooks_Direct = 175
+    QuickBooksDirect = 176
+    QuickBooksV1 = 177
+    QuickenWindows = 178
+    ReceiptLog = 179
+    RenbeTix = 180
+    Rep_Excel_Columns = 181
+    Rep_Excel_Flat = 182
+    RptGLDeptRound = 183
+    SelfJobBalance = 184
+    SelfJobBalanceFile = 185
+    SelfJobPaBalanceFile = 186
+    STIDetail = 187
+    STISummary = 188
+    TotalClient_Charter = 189
+    Universal_Export = 190
+    Vend_CSV = 191
+    Vend_IBank = 192
+    XP = 193
+    YesICanDetail = 194
   End Enum
 
   Public Enum ExModifier As Integer
@@ -404,6 +1197,54 @@ Public Class cEnumB
     UseJ1Title = 6
     UseJ2Title = 7
     UseJ3Title = 8
+    Account = 9
+    AllData = 10
+    BankAccount = 11
+    ByAccount = 12
+    ByCategory = 13
+    ByDepartment = 14
+    Byemployee = 15
+    ByJob = 16
+    ByJobCategory = 17
+    ByJobClass = 18
+    ByJobCode = 19
+    ByJobCodeDepartmentsA = 20
+    ByJobCodeJob1CodesA = 21
+    ByJobCodeJob2CodesA = 22
+    ByJobCodeJob3CodesA = 23
+    CMi_Category = 24
+    CMi_Class = 25
+    CMi_Department = 26
+    CMi_Job = 27
+    Department = 28
+    DEPOSIT = 29
+    DeptSum = 30
+    dp = 31
+    EMPLOYEE = 32
+    ExportCompleteData = 33
+    ExportData_Both = 34
+    ExportDataAssignJobOne = 35
+    ExportNetPayBreakout = 36
+    FullAccountStructure = 37
+    j1 = 38
+    j2 = 39
+    j3 = 40
+    JOB1 = 41
+    JOB2 = 42
+    JOB3 = 43
+    Job_Category = 44
+    Job_Class = 45
+    Job_Code = 46
+    JobCategory = 47
+    JobCatgSum = 48
+    JobClass = 49
+    JobClassSum = 50
+    JobCode = 51
+    JobCodeSum = 52
+    Line = 53
+    None = 54
+    ppmCheckJob = 55
+    QBOL = 56
   End Enum
 
   Public Enum ExResult As Integer
@@ -411,6 +1252,50 @@ Public Class cEnumB
     Failed = 2
     Qualified = 3
     FailedHard = 4
+    ACCOUNT_MISSING = 5
+    CANT_WRITE_DATA = 6
+    cMissingAccount = 7
+    cNothing = 8
+    Complete = 9
+    Completed = 10
+    cOSError = 11
+    CriticalError = 12
+    cSuccess = 13
+    [Error] = 14
+    Exception = 15
+    ExportError = 16
+    Failure = 17
+    Failure1 = 18
+    Failure3 = 19
+    FileError = 20
+    Halted = 21
+    Incomplete = 22
+    InstallationError = 23
+    IOerror = 24
+    kAccountInfoMissing = 25
+    kError = 26
+    kNothingFound = 27
+    kSuccess = 28
+    LoggedNoAction = 29
+    Missing = 30
+    MissingAccounts = 31
+    NoAccount = 32
+    NoAction = 33
+    NoData = 34
+    NotApplicable = 35
+    NotComplete = 36
+    [Nothing] = 37
+    NOTHING_IN_RANGE = 38
+    NothingFound = 39
+    OK = 40
+    Problem = 41
+    SomeMissingAccounts = 42
+    Success = 43
+    SuccessAndFailure = 44
+    SystemError = 45
+    UnknownError = 46
+    Warning = 47
+    Zero = 48
   End Enum
 
   ''' <summary>
@@ -433,6 +1318,20 @@ Public Class cEnumB
     CopyD_Reverse = 16
     Copy1 = 17
     Copy2 = 18
+    _BlackCarbonD_CopyD = 19
+    _BlackColor_CopyD = 20
+    _BW_Copy1 = 21
+    _BW_Copy2 = 22
+    _MaroonCarbonB_CopyB = 23
+    _MaroonColor_CopyB = 24
+    _Plain_Original = 25
+    _Printer_CopyA = 26
+    _Printer_CopyD = 27
+    _Printer_Original = 28
+    _RedCarbonC_CopyC = 29
+    _RedColor_CopyC = 30
+    _Standard_Original = 31
+    _Standard_Void = 32
   End Enum
 
   Public Enum FormW2Option As Integer
@@ -452,11 +1351,20 @@ Public Class cEnumB
     '------------------------Reverse values modification for 03
     CopyD_2Up_Reverse = 12
     Copy2_2Up_Reverse = 13
+    Copy2_2Up_N = 14
+    CopyB_2Up_N = 15
+    CopyC_2Up_N = 16
+    CopyD_2Up_N = 17
+    Info_2Up = 18
+    Sick_2Up = 19
+    Sick_4Up = 20
   End Enum
 
   Public Enum ImExistingRecordOption As Integer
     Skip = 1
     DoubleUp = 2
+    _Add = 3
+    Replace = 4
   End Enum
 
   Public Enum ImIdentifier As Integer
@@ -474,22 +1382,43 @@ Public Class cEnumB
     Timesheet_XML_File = 30
     Employee_XML_File = 40
     Recipient_XML_File = 50
+    Employees = 51
+    Form1099 = 52
+    Pa = 53
+    Payroll = 54
+    PayrollAdvanced = 55
+    PayrollLegacy = 56
+    PayrollStandard = 57
+    Py = 58
+    Py_LegacyAdvanced = 59
+    Py_LegacyStandard = 60
+    Recipients = 61
+    Timesheet = 62
+    Tm = 63
   End Enum
 
   Public Enum InputMode As Byte
     AlphaNumeric = 0
     DatePicker = 1
+    _Text = 2
+    Alpha = 3
+    Both = 4
+    BWUDate = 5
+    standard = 6
   End Enum
 
   Public Enum InvActivity As Integer
     Active = 1
     NonActive = 2
+    NotActive = 3
   End Enum
 
   Public Enum InvActivitySort As Integer
     CoByDateByNum = 1
     InvNum = 2
     InvDate = 3
+    CoDateInvNum = 4
+    NumericOrder = 5
   End Enum
 
   Public Enum InvCalc As Integer
@@ -521,6 +1450,161 @@ Public Class cEnumB
     EmployeeHoursZeroAmount = 101 'zero amounts
     EmployeeTitleOnly = 102 'title with no em number
     Individual = 99999
+    Add_Crdt = 100000
+    Addendum = 100001
+    AdjustedBbf = 100002
+    Amount = 100003
+    AmtFIFOParlimitSplit = 100004
+    AmtPlusParlimitSplit = 100005
+    AutoPD = 100006
+    AutoPU = 100007
+    AutoPY = 100008
+    BalFwd = 100009
+    BasicService = 100010
+    BBF = 100011
+    BegBalPercRecRate = 100012
+    BeginBalGrowthRatePercent = 100013
+    BeginBalRatePercent = 100014
+    BeginDate = 100015
+    Blank = 100016
+    BlankLine = 100017
+    Burial = 100018
+    CalcHeader = 100019
+    ClProp = 100020
+    ClSqFt = 100021
+    ClTerr = 100022
+    Conference = 100023
+    ConstHrRate = 100024
+    Contingency = 100025
+    CreditBbf = 100026
+    CreditMinus = 100027
+    Cremation = 100028
+    CrVanishing = 100029
+    CtyTAX = 100030
+    Custom = 100031
+    DateFrom = 100032
+    DateTo = 100033
+    DebitBbf = 100034
+    Description = 100035
+    Discount = 100036
+    EmpRcpAuto = 100037
+    EmpRcpFixTm = 100038
+    EmRcAmt = 100039
+    EmRcFixTm = 100040
+    EmRcHrs = 100041
+    EndBalRatePercent = 100042
+    EndingDate = 100043
+    Eqp = 100044
+    Expert = 100045
+    ExpReimbursement = 100046
+    FeeAmount = 100047
+    Fix = 100048
+    FixAmt = 100049
+    Fixed_Amount = 100050
+    FixedAmount = 100051
+    FixedAmt = 100052
+    Form1099Check = 100053
+    Form1099DirectDeposit = 100054
+    Form1099Record = 100055
+    Forms1099ChecksPrinted = 100056
+    Forms1099DDProcessed = 100057
+    Forms1099Processed = 100058
+    Formula = 100059
+    FormulaMinRateAmt = 100060
+    FriendService = 100061
+    GenDep = 100062
+    GeneralCredit = 100063
+    GovtTax = 100064
+    Grave = 100065
+    HeaderText = 100066
+    HeaderYR = 100067
+    HourlyRate = 100068
+    IncludeList = 100069
+    InputAmount = 100070
+    InputRate = 100071
+    InvoicePeriod = 100072
+    LessAmtLess = 100073
+    login = 100074
+    Manual = 100075
+    Material = 100076
+    Memo = 100077
+    MemoOnly = 100078
+    Memorial = 100079
+    MergedBalance = 100080
+    MergedPvsBalance = 100081
+    MergedPvsLateFee = 100082
+    MergedPvsPayments = 100083
+    MergedWith = 100084
+    Misc = 100085
+    MortFee = 100086
+    MortFor = 100087
+    MOTAX = 100088
+    NetInvLine = 100089
+    NoCalc = 100090
+    NoCharge = 100091
+    None = 100092
+    NotTaxableAmount = 100093
+    NotUsed = 100094
+    Only1item = 100095
+    Pa1099DDCount = 100096
+    PaCkCount = 100097
+    PaCount = 100098
+    PayrollCheck = 100099
+    PayrollChecksPrinted = 100100
+    PayrollDDProcessed = 100101
+    PayrollDirectDeposit = 100102
+    PayrollRecord = 100103
+    PayrollRecordsProcessed = 100104
+    PctDisc = 100105
+    PctINC = 100106
+    PctSub = 100107
+    PerForm1099CheckPrinted = 100108
+    PerForm1099DirectDeposit = 100109
+    PerForm1099Record = 100110
+    PeriodBegin = 100111
+    PeriodEnd = 100112
+    PerPayrollCheckPrinted = 100113
+    PerPayrollDirectDeposit = 100114
+    PerPayrollRecord = 100115
+    Personnel = 100116
+    PhotoCopyBW = 100117
+    PhotoCopyColor = 100118
+    PhotoCopyRemarks = 100119
+    PlusAmtPlus = 100120
+    PreAdjCredit = 100121
+    PreAdjDebit = 100122
+    PreAdjTotal = 100123
+    PreBalCr = 100124
+    PreInvoice = 100125
+    PreTaxInvLine = 100126
+    PrevBalAdjC = 100127
+    PrevBalAdjD = 100128
+    PrevBalAdjTot = 100129
+    PrevBalMs = 100130
+    PrevBalSelInv = 100131
+    PyCkCount = 100132
+    PyCount = 100133
+    PyDdCount = 100134
+    Rate = 100135
+    Rate_Per100Qt = 100136
+    RateRanges = 100137
+    Remarks = 100138
+    Selection = 100139
+    Service = 100140
+    ShadeCondition = 100141
+    StaffList = 100142
+    StdRateLessBegBal = 100143
+    StoneFee = 100144
+    Sum = 100145
+    TaxableAmount = 100146
+    TaxBase = 100147
+    Taxes = 100148
+    Title = 100149
+    TravelAmount = 100150
+    TxPreBal = 100151
+    UnitLog = 100152
+    Units = 100153
+    UnitsFixed = 100154
   End Enum
 
   Public Enum InvFrmRtn As Integer
@@ -528,6 +1612,15 @@ Public Class cEnumB
     CoOptFrm = 2
     CoSetFrm = 3
     InvLstFrm = 4
+    CoInvSetup = 5
+    Def = 6
+    FrmPrev = 7
+    GlublInv = 8
+    InvList = 9
+    InvoiceForm = 10
+    ItmMnt = 11
+    ListForm = 12
+    SetupForm = 13
   End Enum
 
   '--- Ranges start at 35000 to avoid conflicts with user labels
@@ -544,11 +1637,25 @@ Public Class cEnumB
     Inv_GlbPrintInvNum = 35005 '"Inv_GlbPrintInvNum"
     Inv_CoPrintInvNum = 35006 '"Inv_CoPrintInvNum"
     Inv_PrintNote = 35007 '"Inv_PrintNote"
+    BR = 35008
+    CoInvActivity = 35009
+    Display = 35010
+    DisplayOnScrn = 35011
+    Email = 35012
+    Form1096 = 35013
+    Form1096Print = 35014
+    Form1099 = 35015
+    Form1099Print = 35016
+    GlbInvActivity = 35017
+    LabelAvery4170CheckPrint = 35018
+    LabelAvery8160LetterPrint = 35019
+    Print = 35020
   End Enum
 
   Public Enum InvLevel As Integer
     CompanyLevel = 1
     GlobalLevel = 2
+    GlobalInv = 3
   End Enum
 
   Public Enum InvMemoTerms As Integer
@@ -558,6 +1665,10 @@ Public Class cEnumB
     EditMemo = 4
     EditTerms = 5
     Modified = 6
+    [Default] = 7
+    Original = 8
+    Standard = 9
+    Terms = 10
   End Enum
 
   ''' <summary>
@@ -581,6 +1692,32 @@ Public Class cEnumB
     AmtDec = 29
     ActualOrderAsc = 30
     ActualOrderDec = 31
+    ActOrderAsc = 32
+    ActOrderDesc = 33
+    AmountAsc = 34
+    AmountDesc = 35
+    CoRevSeq = 36
+    CoSeq = 37
+    Current = 38
+    DateInvIdAlphaAsc = 39
+    DateInvIdAlphaDesc = 40
+    DateInvIdNumericAsc = 41
+    DateInvIdNumericDesc = 42
+    InvDateNew = 43
+    InvDateNewP = 44
+    InvDateOld = 45
+    InvDateOldP = 46
+    InvIdAlphaAsc = 47
+    InvIdAlphaDesc = 48
+    InvIdNumericAsc = 49
+    InvIdNumericDesc = 50
+    InvNumberHiLo = 51
+    InvNumberLoHi = 52
+    InvNumberRevP = 53
+    NumericOrder = 54
+    Staff = 55
+    TotAmtHiLo = 56
+    TotAmtLoHi = 57
   End Enum
 
   '--- Defines the default titles for the various fee, being the repetative text
@@ -604,6 +1741,11 @@ Public Class cEnumB
     Credit = 13
     PaymentRecd = 14
     BlankLine = 15
+    BasicSvc = 16
+    BBF = 17
+    Blank = 18
+    PeriodCovered = 19
+    PrRecProc = 20
   End Enum
 
   ''' <summary>
@@ -615,11 +1757,32 @@ Public Class cEnumB
     TimeCalc = 1
     NumberCalc = 2
     TimeOrNumber = 3
+    ArrowHorizontal = 4
+    CalcEndAmount = 5
+    CalcEndHours = 6
+    Calculator = 7
+    CalculatorTime = 8
+    CalculatorUnits = 9
+    ColumnDown = 10
+    Enter = 11
+    KeySkip = 12
+    [Stop] = 13
+    T10Key = 14
+    Tab = 15
   End Enum
 
   Public Enum MMCoOption As Integer
     One = 1
     Many = 2
+    All = 3
+    Combine = 4
+    Current = 5
+    Include_Multiple_Companies = 6
+    Include_Only_Current_Company = 7
+    MultiCo = 8
+    Separate = 9
+    SingleCo = 10
+    TaxCaddieName = 11
   End Enum
 
   Public Enum MMNotification As Integer
@@ -653,6 +1816,27 @@ Public Class cEnumB
     UnanticipatedError
     InvalidDBName
     DBExists
+    BadCompanyName = 13
+    BadCoName = 14
+    BadDatabaseFileSpec = 15
+    BadDataBaseName = 16
+    BadDataFileSpec = 17
+    BadJetFileSpec = 18
+    BadName = 19
+    BadSqlDatabase = 20
+    Blank = 21
+    DatabaseAlreadyExists = 22
+    DatabaseError = 23
+    DataBaseExists = 24
+    DbDirectorySetupFailure = 25
+    ErrorInvalidDBName = 26
+    IllegalCharInName = 27
+    JetFileCreateFailure = 28
+    JetFileExists = 29
+    MissingDataBase = 30
+    MissingName = 31
+    NoError = 32
+    Success = 33
   End Enum
 
   Public Enum OpenCoCaller As Integer
@@ -670,6 +1854,41 @@ Public Class cEnumB
 
     PreviouslyOpen = 11
     InternalProcess = 12
+    ArcList = 13
+    ChngPassword = 14
+    Closing = 15
+    CoNew = 16
+    CoSel = 17
+    coSelJET = 18
+    coSelSQL = 19
+    DataRestore = 20
+    DirectDepositFile = 21
+    eCoFind = 22
+    FileOpen = 23
+    flagormain = 24
+    FrmUserPermissions = 25
+    Generic = 26
+    LogOnOff = 27
+    MagMedia = 28
+    MagMediaReturn = 29
+    Menu_Company_NewCo = 30
+    MMProcess = 31
+    MMProcessDone = 32
+    None = 33
+    OpenCoConvert = 34
+    OpenCoCreate = 35
+    OpenCoInstall = 36
+    OpenCoOpenFile = 37
+    OpenCoOpenFileNT = 38
+    OpenCoRestore = 39
+    OpenCoSelect = 40
+    OpenCoUtils = 41
+    otherfromuserpermissions = 42
+    Report = 43
+    StackSet = 44
+    StackSetReturn = 45
+    UserSettings = 46
+    Whatever = 47
   End Enum
 
   Public Enum OpenCoResults As Integer
@@ -679,6 +1898,33 @@ Public Class cEnumB
     OpenFailed = 4
     NoPermission = 5
     VersionConflict = 6
+    Canceled = 7
+    CompanyPasswordRefused = 8
+    Empty = 9
+    Fail = 10
+    FileNotFound = 11
+    Found = 12
+    IllegalVersion = 13
+    IsOK = 14
+    MissingSQLProgFiles = 15
+    NewMasterFileOK = 16
+    NoBackup = 17
+    NoPeriod = 18
+    NoPrivileges = 19
+    Normal = 20
+    NormalOK = 21
+    NormalOpen = 22
+    OkInsufficientAccess = 23
+    Open = 24
+    Opened = 25
+    OpenedOK = 26
+    Opening = 27
+    PermissionLevel = 28
+    ReOpened = 29
+    ReusingCurrent = 30
+    SetupIncomplete = 31
+    Success = 32
+    SuccessCreated = 33
   End Enum
 
   Public Enum Orientation As Integer
@@ -687,6 +1933,22 @@ Public Class cEnumB
     Down = 2
     Left = 3
     Right = 4
+    Down_Right = 5
+    East = 6
+    Horizontal = 7
+    lDown = 8
+    lUp = 9
+    North = 10
+    South = 11
+    Undefined = 12
+    Up_Left = 13
+    Vertical = 14
+    vertical2 = 15
+    vertical_down = 16
+    vertical_up = 17
+    VerticalDown = 18
+    VerticalUP = 19
+    West = 20
   End Enum
 
   ''' <summary>
@@ -697,6 +1959,8 @@ Public Class cEnumB
     None = 1
     Required = 2
     Logon = 3
+    Password = 4
+    UserPassword = 5
   End Enum
 
   Public Enum PasswordType As Integer
@@ -704,6 +1968,15 @@ Public Class cEnumB
     Company = 2
     Administrator = 3
     User = 4
+    AdministratorPassword = 5
+    AppAccess = 6
+    CompanyPassword = 7
+    Logon = 8
+    MainPassword = 9
+    Modify = 10
+    Program = 11
+    Temporary = 12
+    UserPassword = 13
   End Enum
 
   Public Enum PayrollFactor As Integer
@@ -719,6 +1992,37 @@ Public Class cEnumB
     CheckingAccount = 12
     DepositType = 13
     LeaveType = 14
+    AddCompanyCompensation1099DIV = 15
+    AddCompanyCompensation1099INT = 16
+    AddCompanyCompensation1099MISC = 17
+    AddCompanyCompensation1099R = 18
+    AddCompanyDeduction = 19
+    AddCompanyTax = 20
+    AddEmployeeDeduction = 21
+    AddEmployeeTax = 22
+    Co1099DIV = 23
+    Co1099INT = 24
+    Co1099MISC = 25
+    Co1099R = 26
+    CoCkAct = 27
+    CoDed = 28
+    CoInc = 29
+    CoLv = 30
+    Compensation = 31
+    CompensationAmount = 32
+    CoReportRDed = 33
+    CoRp = 34
+    CoTax = 35
+    Deductions = 36
+    Hour = 37
+    Leave = 38
+    RcCompensationDiv = 39
+    RcCompensationInt = 40
+    RcCompensationMisc = 41
+    RcCompensationR = 42
+    RcTax = 43
+    TaxDed = 44
+    Wage = 45
   End Enum
 
   Public Enum PayrollSequence As Integer
@@ -732,6 +2036,27 @@ Public Class cEnumB
     [Continue] = 3
     Void = 4
     Delete = 5
+    ActualDelete = 6
+    Back = 7
+    BackRc = 8
+    Cancelled = 9
+    Close = 10
+    DeleteAll = 11
+    Duplicate = 12
+    Exit_ = 13
+    Forward = 14
+    GoBack = 15
+    GoNext = 16
+    [Next] = 17
+    NextRc = 18
+    NoChoice = 19
+    Proceed = 20
+    Replacement = 21
+    Same = 22
+    Success = 23
+    Unknown = 24
+    Voided = 25
+    VoidReDo = 26
   End Enum
 
   Public Enum ProgramFeature As Integer
@@ -763,6 +2088,101 @@ Public Class cEnumB
     CombinedReports = 33
     ReportStacks = 34
     WorkSheets = 35
+    AccountsPayable = 36
+    Activity = 37
+    AF_1099 = 38
+    AllowStacks = 39
+    ApplicantTracking = 40
+    Archive = 41
+    Attendance = 42
+    Audit = 43
+    Backup = 44
+    Benefits = 45
+    BiPfinBox = 46
+    Bookkeeping = 47
+    Buinessman = 48
+    CertPayroll = 49
+    cfCommonDesignee = 50
+    ChequeNbManual = 51
+    ClockingInOut = 52
+    CoCustomRc = 53
+    Codes = 54
+    Commercial = 55
+    Company_Add = 56
+    CompanyStatus = 57
+    Contracts = 58
+    CrossReferenceDownloading = 59
+    CurrentIntegration = 60
+    Custom = 61
+    Custom2 = 62
+    Custom_Fields = 63
+    CustomEmployeeLabels = 64
+    CustomReports = 65
+    DataExport = 66
+    DataImport = 67
+    Department = 68
+    DepartmentPayroll = 69
+    Ed_Archives = 70
+    Ed_Labels = 71
+    EditableCustomFields = 72
+    Education = 73
+    ElecPayroll = 74
+    ExpenseManagement = 75
+    FeatureCompanyStatus = 76
+    FeatureJobCost = 77
+    FeaturePayroll = 78
+    FederalComplete941943W2 = 79
+    filer = 80
+    Form1099 = 81
+    Form1099Pa = 82
+    FormW2 = 83
+    HPCp6xx = 84
+    Include1099 = 85
+    Invoices = 86
+    JobCosting = 87
+    Jobs = 88
+    lCustomData = 89
+    MagMedia = 90
+    MagneticMediaReporting = 91
+    Misc = 92
+    Multi_Users = 93
+    MultiCompany = 94
+    MultipleCheck = 95
+    Paid_Preparer = 96
+    PayRoll = 97
+    PayrollSheets = 98
+    PerformanceReviews = 99
+    PowerLoader = 100
+    Prepare_Pgm_Files = 101
+    PrevailingWage = 102
+    Project = 103
+    PY04All = 104
+    rc_5ManagementItems = 105
+    Reciprocity = 106
+    Recruiting = 107
+    Register_Transaction = 108
+    ResourceManagement = 109
+    Restore = 110
+    Retail = 111
+    S112_Period = 112
+    Scheduling = 113
+    ShowsCustom = 114
+    ShowsTrackHours = 115
+    stl = 116
+    TaxesCcDa = 117
+    Third_Party_Designee = 118
+    TimeAndAttendance = 119
+    TimesheetMgmt = 120
+    Tips = 121
+    ToolAcro36 = 122
+    Training = 123
+    UseDefTx = 124
+    UseMICR = 125
+    UserLogon = 126
+    X_Com_NET = 127
+    X_Com_POP_Mail = 128
+    X_Com_Web = 129
+    X_Prepare_EFT_Files = 130
   End Enum
 
   ''' <summary>
@@ -772,6 +2192,17 @@ Public Class cEnumB
     Unknown = 0
     JET = 1
     SQL = 2
+    IBM_DB2_ODBC = 3
+    JetOLEDB_4_0 = 4
+    JETProvider = 5
+    Microsoft_Jet_OLEDB_4_0 = 6
+    MSSQL = 7
+    None = 8
+    SQLOLEDB = 9
+    SQLOLEDB_1 = 10
+    SQLProvider = 11
+    SQLServer = 12
+    Text = 13
   End Enum
 
   Public Enum RegisterSort As Integer
@@ -779,6 +2210,14 @@ Public Class cEnumB
     ByDate = 2
     ByPayee = 3
     ByType = 4
+    AcctDateTypePayee = 5
+    AcctNumDateTypePayee = 6
+    AcctPayeeTypeDate = 7
+    AcctTypeDatePayee = 8
+    CheckNumber = 9
+    [Date] = 10
+    Payee = 11
+    Type = 12
   End Enum
 
   ''' <summary>
@@ -798,6 +2237,22 @@ Public Class cEnumB
     '--- debits
     Account = 100  '--- debit or credit
     Total = 101
+    CheckAdjustment = 102
+    CheckDepositPayment = 103
+    DepositCheck = 104
+    DepositEFTPS = 105
+    DirectDeposit = 106
+    EFTPS = 107
+    Form1099_Check = 108
+    Form1099_DrctDep = 109
+    Header = 110
+    Pay1099 = 111
+    Pay1099DD = 112
+    PayEmployee = 113
+    PayEmployeeDD = 114
+    PaymentCheck = 115
+    PaymentDrctDep = 116
+    PayrollDrctDep = 117
   End Enum
 
   Public Enum RpAllowableDates As Integer
@@ -808,6 +2263,27 @@ Public Class cEnumB
     UpToQuarter = 5
     QuarterAndAnnual = 6
     TimeDate = 7
+    AllowAllDates = 8
+    AllowCheckMonth = 9
+    AllowFiscYearEnd = 10
+    AllowNoDates = 11
+    AllowPayDateOnly = 12
+    AllowQuarterDate = 13
+    AllowQuarterOnly = 14
+    AnyDate = 15
+    AsOfDate = 16
+    CheckDate = 17
+    Day_Incremental = 18
+    Month_Incremental = 19
+    Monthly12 = 20
+    Period = 21
+    Quarter2 = 22
+    QUARTERLY_ONLY = 23
+    StartEndAll = 24
+    StartEndAnyDay = 25
+    StartEndAnyEOM = 26
+    StartEndBegEOY = 27
+    StartEndOnlyEOM = 28
   End Enum
 
   Public Enum RpContributionItem As Short
@@ -821,6 +2297,22 @@ Public Class cEnumB
     MatchYTD = 8
     CombinedContribution = 9
     CombinedContributionYTD = 10
+    BeginBal = 11
+    CNC_Accident = 12
+    CNC_Recovered = 13
+    CNC_To_Recover = 14
+    Earnings = 15
+    EmerContrib = 16
+    EmerInterest = 17
+    EmerWithdraw = 18
+    EndBal = 19
+    ItdContrib = 20
+    ItdEarnings = 21
+    ItdInterest = 22
+    ItdWithdraw = 23
+    ULO_Accident = 24
+    ULO_Recovered = 25
+    ULO_To_Recover = 26
   End Enum
 
   Public Enum RpDefaultDates As Integer
@@ -830,6 +2322,20 @@ Public Class cEnumB
     Range = 4
     Annual = 5
     TimeDate = 6
+    AllPayDate = 7
+    CurrentMonth = 8
+    CurrentObject = 9
+    CurrentQuarter = 10
+    JanBeg2PrevEnd = 11
+    LastMonth = 12
+    MonthBeg2PrevEnd = 13
+    MonthBegCurrYear = 14
+    MonthEndCurrYear = 15
+    NewestPayDate = 16
+    NoDates = 17
+    SAME_AS_LAST_REPORT = 18
+    ThisMonth = 19
+    Today = 20
   End Enum
 
   ''' <summary>
@@ -841,6 +2347,11 @@ Public Class cEnumB
     Comma = 1
     Semicolon = 2
     Space = 3
+    S_comma = 4
+    S_semicolon = 5
+    S_space = 6
+    S_tab = 7
+    Semi_Colon = 8
   End Enum
 
   Public Enum RpFormOption As Integer
@@ -851,6 +2362,103 @@ Public Class cEnumB
     FillInPreaddressed = 4
     WorkSheet = 5
     GenerateFacsimile = 6
+    AllSelected = 7
+    Archive = 8
+    [AS] = 9
+    AsInput = 10
+    Backs = 11
+    Blank = 12
+    Blank_Form_Only = 13
+    Blank_NoData = 14
+    Blank_PrintData = 15
+    BlankForm = 16
+    BlankNoForm = 17
+    BlankPaperWithForm = 18
+    Blue = 19
+    Both = 20
+    CANCEL = 21
+    CONTINUOUS = 22
+    CoSummaryShort = 23
+    Data = 24
+    DataOnly = 25
+    Digital = 26
+    eBoth = 27
+    eDataAndTotals = 28
+    eDataOnly = 29
+    eFormOnly = 30
+    eManual = 31
+    ePlain = 32
+    ePrinter = 33
+    eSemiAuto = 34
+    Facsimile = 35
+    FaxOnForm = 36
+    Fillin = 37
+    FillinFORMS = 38
+    FillPreAddressed = 39
+    Form = 40
+    Form_n = 41
+    Form_nc = 42
+    Form_slash = 43
+    FormAndData = 44
+    FormOnly = 45
+    FormOV = 46
+    Forms = 47
+    FreessizeForm = 48
+    FS = 49
+    Full = 50
+    FullForm = 51
+    FullPageLaser = 52
+    MS = 53
+    Multi_Form_Blank = 54
+    NoOption = 55
+    OneTimeFull = 56
+    OneTimeQuick = 57
+    Other = 58
+    Out = 59
+    OutputBlank = 60
+    OutputDataOnly = 61
+    OutputFormAndData = 62
+    OutputFormOnly = 63
+    OVERLAY = 64
+    PageEject = 65
+    [Partial] = 66
+    Plain = 67
+    PlainPaper = 68
+    Pre = 69
+    PreAddressed = 70
+    PreaddressedFORMS = 71
+    Preprint = 72
+    Preprinted = 73
+    Preprinted_NoData = 74
+    Preprinted_PrintData = 75
+    PreprintedForm = 76
+    PreprintedForm_Inverted = 77
+    PreprintedPaper = 78
+    PreprintNoForm = 79
+    PreprintWithForm = 80
+    PrimaryAndStub = 81
+    Print = 82
+    PrintBlankForm = 83
+    PrintBoth = 84
+    PrintEmployeeOverLimits = 85
+    ProcessOnly = 86
+    Reconciliation = 87
+    rp_fo_Both = 88
+    rp_fo_Data_on_Plain = 89
+    rp_fo_Data_Only = 90
+    rp_fo_Form_Only = 91
+    Selected = 92
+    SELECTIVE = 93
+    Show = 94
+    ShowData = 95
+    Single_Form_Printed = 96
+    Summary = 97
+    TWEAK = 98
+    TwoBot = 99
+    Void = 100
+    Voids = 101
+    WithoutPageEject = 102
+    Work = 103
   End Enum
 
   Public Enum RpItemFamily As Integer
@@ -924,11 +2532,225 @@ Public Class cEnumB
     CertBlank = 300
     CertDeduction = 301
     CertCombined = 302
+    _1099 = 303
+    _Blank = 304
+    _Ded = 305
+    _Tax = 306
+    Address = 307
+    Amount = 308
+    Amounts = 309
+    bat_Ded_Calculation = 310
+    bat_Ded_Condition = 311
+    bat_Va_Condition = 312
+    bat_VaryVacation = 313
+    Benefit = 314
+    [Boolean] = 315
+    Boxes = 316
+    CanDed = 317
+    Check = 318
+    Check_Totals = 319
+    CheckDate = 320
+    CheckNumber = 321
+    Closing_Accounts = 322
+    CmpHr = 323
+    Co = 324
+    CoDedicated = 325
+    CoDeduction = 326
+    CoHours = 327
+    CoInc = 328
+    Com = 329
+    Company = 330
+    Company_Hours = 331
+    CompanyCopy = 332
+    CompanyDed = 333
+    CompanyHoursCoCmp = 334
+    CompanyInclude = 335
+    CompanyLv = 336
+    CompanyPaidCoCmp = 337
+    CompensationHoursPieces = 338
+    CompensationRate = 339
+    Compensations = 340
+    Constants = 341
+    Contact = 342
+    ContributionPlan = 343
+    CoSim = 344
+    CoTax = 345
+    Cumulative = 346
+    Custom = 347
+    Custom1099 = 348
+    Custom_Exp_Warning = 349
+    CustomComp = 350
+    CustomDir = 351
+    CustomField = 352
+    CustomPy = 353
+    CustomQuestionnaire = 354
+    Cux = 355
+    DateRange = 356
+    Ded = 357
+    DedAfterTax = 358
+    DedAfterTaxRate = 359
+    DedBeforeTax = 360
+    DedBeforeTaxRate = 361
+    DedConCan = 362
+    DedRates = 363
+    Deductions = 364
+    DeductionsRate = 365
+    DHourly = 366
+    DPiece = 367
+    DSales = 368
+    DynamicAverage = 369
+    Earn = 370
+    EarnHours = 371
+    EarnRate = 372
+    Em = 373
+    EmCustom = 374
+    EmData = 375
+    EmField = 376
+    EmFieldRate = 377
+    Employee = 378
+    Employee_Custom = 379
+    EmployeeNonTaxableLv = 380
+    EmployeeTaxableLv = 381
+    EmployeeTaxDed = 382
+    EmployerCost = 383
+    EmployerCostLimit = 384
+    EmployerHoursCoInc = 385
+    EmployerPaidCoDed = 386
+    EmployerPaidCoInc = 387
+    EmReportChecksFrDN = 388
+    eRcCmp = 389
+    eRcCmpRate = 390
+    eRcCustom = 391
+    eRcCustomRate = 392
+    eRcDed = 393
+    eRcDedRate = 394
+    eRcHr = 395
+    eRcNgpRate = 396
+    FieldQuestionnaire = 397
+    FmTotals = 398
+    Form1099Box = 399
+    Form1099CoPaidTax = 400
+    Form1099CoTax = 401
+    Form1099Tax = 402
+    Form1099Withholding = 403
+    General = 404
+    Header = 405
+    Holiday = 406
+    Hours = 407
+    ID_Address = 408
+    ID_Company = 409
+    ID_Custom = 410
+    IdCodeOther = 411
+    IdNumber = 412
+    IncHours = 413
+    Incomes = 414
+    Incomes_Amount = 415
+    Incomes_Hourly = 416
+    Incomes_Piecework = 417
+    Incomes_Sales = 418
+    IncomesRate = 419
+    Increasing = 420
+    JournalCumulative = 421
+    JournalIncreasing = 422
+    JournalManagement = 423
+    JournalMediumCumulative = 424
+    JournalMediumIncreasing = 425
+    Leave = 426
+    Leave_Earn = 427
+    Leave_Used = 428
+    LeaveE = 429
+    LeaveRate = 430
+    LeaveU = 431
+    LP1099MISC = 432
+    lRpCoCustCust = 433
+    lRpCoCustIrs = 434
+    lRpLabelItem = 435
+    lRpManagementItem = 436
+    LvEarned = 437
+    LvReconcileAccrual = 438
+    LvReconcileAccrualRate = 439
+    LvUsed = 440
+    LvWithdrawAccrual = 441
+    LvWithdrawAccrualBalance = 442
+    LvWithdrawAdvance = 443
+    Management_Custom = 444
+    MediumCumulative = 445
+    MediumHoliday = 446
+    MediumIncreasing = 447
+    Misc = 448
+    MuDedicated = 449
+    MuSim = 450
+    NewStateTaxes = 451
+    NonQual457 = 452
+    [Nothing] = 453
+    Number = 454
+    Other = 455
+    OtherDP = 456
+    OtherRate = 457
+    Others = 458
+    PaBox = 459
+    PaCmp = 460
+    PaCmpH = 461
+    PaTaxEe = 462
+    PaTaxEr = 463
+    PayrollSummaryCmp = 464
+    PayrollSummaryDed = 465
+    PayrollSummaryHrs = 466
+    PayrollSummaryOther = 467
+    PayrollSummaryTax = 468
+    Pension = 469
+    PyDedEe = 470
+    PyDedEr = 471
+    PyInc = 472
+    PyIncH = 473
+    PyLvEarn = 474
+    PyLvOffset = 475
+    QTD = 476
+    Quantity = 477
+    RateD = 478
+    RateI = 479
+    Rates = 480
+    RateT = 481
+    Rc = 482
+    RecipientCustom = 483
+    RepFamilyMonthlyPages = 484
+    RepFamilyPage = 485
+    RpCust = 486
+    RpManagementItem = 487
+    RpMngr = 488
+    RpOther = 489
+    sections = 490
+    StateTaxes = 491
+    Summary = 492
+    Taxes = 493
+    TaxesAndDeductions = 494
+    TaxRates = 495
+    Tm_Hourly = 496
+    Tm_Piece = 497
+    Tm_Sales = 498
+    Total = 499
+    UI = 500
+    Undefined = 501
+    Vacation = 502
+    Wage = 503
+    wks_Condition = 504
+    wks_Ded_Calculation = 505
+    wks_Ded_Condition = 506
+    wks_IRSTaxes = 507
+    wks_Leave = 508
+    wks_Sale_Calculation = 509
+    wks_Sale_Limit = 510
+    wks_TaxWage = 511
+    wks_Total = 512
+    wks_Va_Calculation = 513
+    wks_Va_Condition = 514
+    Ytd = 515
   End Enum
 
   Public Enum RpLabelItem As Short
     Blank = 0
     AddressFull = 1
+    Code_Name = 2
   End Enum
 
   Public Enum RpManagementItem As Short
@@ -1001,6 +2823,247 @@ Public Class cEnumB
 
     '--- common blank line
     Blank = 103
+    AcaCoverage = 104
+    AcaPlanType = 105
+    AcaStatus = 106
+    AcaYear = 107
+    AccountNumber = 108
+    ActiveInactive = 109
+    Acturary = 110
+    Address_Line_1 = 111
+    Address_Line_2 = 112
+    addressadress1 = 113
+    AddressAll = 114
+    AddressCi = 115
+    AddressCity = 116
+    AddressCityState = 117
+    AddressCityStateZip = 118
+    AddressCombined = 119
+    AddressCountry = 120
+    AddressLine = 121
+    AddressLine1 = 122
+    AddressLine2 = 123
+    AddressOne = 124
+    AddressSt = 125
+    AddressState = 126
+    AddressTwo = 127
+    AddressZip = 128
+    BaseDays = 129
+    BatchId = 130
+    CoCode = 131
+    Company = 132
+    CompanyName = 133
+    ContactEmail = 134
+    ContactFax = 135
+    ContactFirstName = 136
+    ContactLastName = 137
+    ContactPerson = 138
+    ContactPhone = 139
+    CountyCodeFour = 140
+    CountyCodeOne = 141
+    CountyCodeThree = 142
+    CountyCodeTwo = 143
+    CurrentDate = 144
+    CurrentPositionItem = 145
+    CurrentSalary = 146
+    CurrentTime = 147
+    CurrentUnionRate = 148
+    CurrentWage = 149
+    CustomBit = 150
+    CustomField = 151
+    DateBirth = 152
+    DateHire = 153
+    DateOfHire = 154
+    DateOfTerm = 155
+    DateTermination = 156
+    DegreeMeticulousness = 157
+    Department = 158
+    Disability = 159
+    EeDepartment = 160
+    EeDeptReportsTo = 161
+    EeDeptTitle = 162
+    EeDivision = 163
+    EeJob = 164
+    EeLocation = 165
+    EePosition = 166
+    EePositions = 167
+    EePosReportsTo = 168
+    EePosTitle = 169
+    EePosUnion = 170
+    EeReportsTo = 171
+    EeSupervisor = 172
+    EeTitle = 173
+    EeUnion = 174
+    EeUserDefinedA = 175
+    EeUserDefinedB = 176
+    EeUserDefinedC = 177
+    EicCertification = 178
+    Ein = 179
+    EmpFirstOne2 = 180
+    EmpFirstTwo = 181
+    EmpLast2 = 182
+    Employee_Address = 183
+    Employee_Address_City = 184
+    Employee_Address_Country = 185
+    Employee_Address_PostalCode = 186
+    Employee_Address_State = 187
+    Employee_Address_Street1 = 188
+    Employee_Address_Street2 = 189
+    Employee_Age = 190
+    Employee_Badge = 191
+    Employee_Custom1 = 192
+    Employee_Custom30 = 193
+    Employee_DateHired = 194
+    Employee_DateLastEval = 195
+    Employee_DateLastRaise = 196
+    Employee_DateOfBirth = 197
+    Employee_DateOfBirth_Month = 198
+    Employee_DateOfBirth_MonthDay = 199
+    Employee_DateRehired = 200
+    Employee_DateTerminated = 201
+    Employee_Dept = 202
+    Employee_Div = 203
+    Employee_Dp = 204
+    Employee_Dummy = 205
+    Employee_Email = 206
+    Employee_FEIN = 207
+    Employee_ID = 208
+    Employee_J1 = 209
+    Employee_J2 = 210
+    Employee_J3 = 211
+    Employee_JobTitle = 212
+    Employee_Loc = 213
+    Employee_Name = 214
+    Employee_Name_First = 215
+    Employee_Name_Last = 216
+    Employee_Name_Middle = 217
+    Employee_Name_Prefix = 218
+    Employee_Name_Suffix = 219
+    Employee_NameContact = 220
+    Employee_NameSpouse = 221
+    Employee_Number = 222
+    Employee_PayFrequency = 223
+    Employee_PeriodEval = 224
+    Employee_PeriodHired = 225
+    Employee_PeriodRaise = 226
+    Employee_PhoneEmergency = 227
+    Employee_PhoneHome = 228
+    Employee_PhoneMobile = 229
+    Employee_POS = 230
+    Employee_Race = 231
+    Employee_Retirement_Account = 232
+    Employee_Retirement_DateEligible = 233
+    Employee_Retirement_DateEnrollment = 234
+    Employee_Sex = 235
+    Employee_SSAN = 236
+    Employee_StatusCurrent = 237
+    Employee_TerminationReason = 238
+    EmployeeCode = 239
+    EmployeeDepartment = 240
+    EmployeeName = 241
+    EmployeeNumber = 242
+    EmpName = 243
+    EmpNumber = 244
+    EndWorkReason = 245
+    Ethnicity = 246
+    Exempt = 247
+    ExemptFica = 248
+    ExemptFwt = 249
+    ExemptIndexA = 250
+    ExemptIndexB = 251
+    ExemptIndexC = 252
+    ExemptIndexD = 253
+    ExemptIndexE = 254
+    ExemptIndexF = 255
+    ExemptLifeInsurance = 256
+    ExemptMedical = 257
+    ExemptState = 258
+    ExemptWC = 259
+    FfiName = 260
+    FfiNumber = 261
+    FfiTotalNumber = 262
+    FfiType = 263
+    FileEquipment = 264
+    FirmCode_2 = 265
+    FirmName = 266
+    First_Name = 267
+    FolderDirection = 268
+    FolderLevel = 269
+    FolderUnit = 270
+    Form1099_Account = 271
+    Form1099_Codes = 272
+    Form1099_Contract = 273
+    Form1099_DateStart = 274
+    Form1099_FormType = 275
+    FullTime = 276
+    Gender = 277
+    GrossRate = 278
+    HireDate = 279
+    JDQ = 280
+    JobCode = 281
+    Last_Name = 282
+    Location = 283
+    MaritalStatus = 284
+    MiddleInitial = 285
+    Month = 286
+    NameFirst = 287
+    NameFullCo = 288
+    NameLast = 289
+    NameLastFirst = 290
+    NameMiddle = 291
+    NameSuffix = 292
+    OtherEmployeeChequeAmount = 293
+    OtherEmployeeChequeNumber = 294
+    OtherEmployeeDueAmount = 295
+    OtherEmployeeGrossAmount = 296
+    OtherEmployeeHourlyRate = 297
+    OtherEmployeeUnionChequeNumber = 298
+    OtherEmployerChequeNumber = 299
+    OtherEmployerCurrentDueAmount = 300
+    OtherEmployerDueChequeNumber = 301
+    PayDate = 302
+    PayerId = 303
+    Payfrequency = 304
+    PayPeriods = 305
+    PayrollCategory = 306
+    PayType = 307
+    PeriodBeginDate = 308
+    PeriodEndDate = 309
+    PeriodId = 310
+    Phone = 311
+    PhoneNumber = 312
+    Position = 313
+    PS = 314
+    Qualification = 315
+    Quarter = 316
+    RatingGroup1 = 317
+    ReceiverDescriptor = 318
+    ReceiverFax = 319
+    ReceiverName = 320
+    ReceiverPhone = 321
+    ReleaseDate = 322
+    RemainingHours = 323
+    ReportGroup = 324
+    Soc = 325
+    SS = 326
+    SSeq = 327
+    SSoc = 328
+    TerminationType = 329
+    ThreeInc = 330
+    Tid = 331
+    TrackNumOne = 332
+    TrackNumTwo = 333
+    TrackProjectOne = 334
+    TrackProjectTwo = 335
+    TwoDed = 336
+    TwoDedNonTax = 337
+    TwoDedTax = 338
+    Unit = 339
+    VeteranStatus = 340
+    WorkCompCode = 341
+    Year = 342
+    Zip = 343
+    ZipExt = 344
   End Enum
 
   Public Enum RpPredefinedItem As Short
@@ -1032,6 +3095,29 @@ Public Class cEnumB
     PayDate = 101
     BeginDate = 102
     EndDate = 103
+    Code_Name = 104
+    CoEmTaxes = 105
+    Description = 106
+    DividendCompensation = 107
+    EmployeeTaxes = 108
+    FirmCode = 109
+    Fiscal_Monthly = 110
+    InterestCompensation = 111
+    LeaveEarned = 112
+    LeaveUsed = 113
+    MISCCompensation = 114
+    Param_Deductions_ContributionPlan = 115
+    Param_Deductions_Offset_IRPEF_Employee = 116
+    Param_Deductions_Offset_IRPEF_Employer = 117
+    Param_Deductions_Reimbursing_Release = 118
+    Param_Deductions_VariationFund_Contribution = 119
+    RCompensation = 120
+    Remarks = 121
+    TaxDeductions = 122
+    ThirteenthMonth_Frequency = 123
+    TotalIncomeUc = 124
+    TotalIncomeWdf = 125
+    TotalTax = 126
   End Enum
 
   Public Enum SelectFrom As Byte
@@ -1044,6 +3130,11 @@ Public Class cEnumB
     Payments = 6
     EmW2Item = 7  '--- used to verify items for fill-in forms
     Checks = 8
+    Agency = 9
+    DepositsOrPayments = 10
+    Employee = 11
+    Other = 12
+    Vendor = 13
   End Enum
 
   Public Enum Selection As Byte
@@ -1053,6 +3144,14 @@ Public Class cEnumB
     ByJobCode = 4
     ByJobClass = 5
     ByJobCategory = 6
+    Department = 7
+    EmpGroup = 8
+    EmployeeGroup = 9
+    JobCategory = 10
+    JobClass = 11
+    JobCode = 12
+    RcGroups = 13
+    RecipientGroup = 14
   End Enum
 
   Public Enum StackCoverOptions As Short
@@ -1061,6 +3160,11 @@ Public Class cEnumB
     IncludePeriod = 3
     IncludeListOfReorts = 4
     IncludeCompanyAddress = 5
+    ADDRESS = 6
+    COMPANY = 7
+    PERIOD = 8
+    STACKLIST = 9
+    STACKNAME = 10
   End Enum
 
   ''' <summary>
@@ -1071,6 +3175,19 @@ Public Class cEnumB
     IncludeCanada = 2
     IncludeUSPlusMU = 3 '--- US plus additional territories 
     IncludeAll = 100
+    Abbreviation = 101
+    Both = 102
+    Company_Level = 103
+    Defined = 104
+    eUnassigned1 = 105
+    Low48 = 106
+    OwnerState = 107
+    Payroll = 108
+    standard = 109
+    States = 110
+    UnitedStates = 111
+    USA = 112
+    USAInclOther = 113
   End Enum
 
   ''' <summary>
@@ -1108,6 +3225,172 @@ Public Class cEnumB
     PaRecipientReports = 168
     PaAgReports = 176
     PaListReports = 177
+    _UseReports = 178
+    AccessPD = 179
+    AccessPM = 180
+    AccountsPayable = 181
+    ACH_Process = 182
+    All_Groups = 183
+    Allow_Reports_1099 = 184
+    AP_Invoice = 185
+    Backup_Access = 186
+    CanDelete = 187
+    CanModify = 188
+    CanModifyCompany = 189
+    CanReport = 190
+    CanUseReports = 191
+    CanViewSetup = 192
+    Certified = 193
+    CertifiedPayroll = 194
+    ChangeSecureTaxTables = 195
+    chCanModify = 196
+    Checks = 197
+    CliCompanies = 198
+    ClientPayrollTaxReports = 199
+    CO_RpTX_Form1096 = 200
+    Coa1099Reports = 201
+    CoaReports = 202
+    CoNotes = 203
+    CoReportTaxFederal941C1 = 204
+    COSetup = 205
+    DD_Orig = 206
+    Delete = 207
+    Deletion = 208
+    Deposit = 209
+    DirectDep = 210
+    EditEmDetail = 211
+    EFT = 212
+    EmEmployee = 213
+    EmEmployeeChange = 214
+    EmNotes = 215
+    Employee = 216
+    EmployeeBalances = 217
+    EmployeePersonalAccess = 218
+    EmployerResidents = 219
+    EmProfileRead = 220
+    ePrEMDelete = 221
+    ePrEMEdit = 222
+    ePrEMEntries = 223
+    ePrEMPostingFrom = 224
+    ePrEMPostingTo = 225
+    ePrEMReports = 226
+    ePrReDelete = 227
+    ePrReEdit = 228
+    ePrReExpenses = 229
+    ePrRePostingFrom = 230
+    ePrRePostingTo = 231
+    ePrReReports = 232
+    File_Modify = 233
+    Form1099 = 234
+    Form_1099_Data = 235
+    Form_1099_Processing = 236
+    FORMS = 237
+    FundsTransfer = 238
+    FUTA_Forms = 239
+    FUTA_Lists = 240
+    HRS_IsEditActive = 241
+    LeaveView = 242
+    ManagementEditEmployees = 243
+    ManPayrollCount = 244
+    Modify = 245
+    P_01_3_Employees = 246
+    PaAggregateReports = 247
+    PaDeposit1099Report = 248
+    PaEnterDataGroupA = 249
+    PaModifyRecipientGroupA = 250
+    PaPrintChecksGroupA = 251
+    PaProcessDDGroupA = 252
+    PaRecipientReportsGroupA = 253
+    PaViewRecipientGroupA = 254
+    Pay = 255
+    Pay_Pay = 256
+    PayBillsWizard = 257
+    Paychecks = 258
+    PayDates = 259
+    PayModification = 260
+    Payroll = 261
+    Payroll_Can_View_Reports = 262
+    Payroll_Data = 263
+    Payroll_Processing = 264
+    PayrollData = 265
+    PayrollDDAH = 266
+    PayrollDelete = 267
+    PayrollEditPayroll = 268
+    PayrollPaychecks = 269
+    PayrollRecord_Delete = 270
+    PayrollViewReports = 271
+    PermissionRecipientDelete = 272
+    PermissionRecipientModify0 = 273
+    PermissionRecipientView0 = 274
+    PrintChecks = 275
+    PrintDCEOCheck = 276
+    PrintForm1099Check = 277
+    PrintPayrollCheck = 278
+    ProgramOptions = 279
+    PY = 280
+    py_mod = 281
+    PyAggregateReports = 282
+    PyEmployeeReportsGroupA = 283
+    PyEnterDataGroupA = 284
+    PyModifyEmployeeGroupA = 285
+    PyPrintChecksGroupA = 286
+    PyProcessDDGroupA = 287
+    PyViewEmployeeGroupA = 288
+    RcDD = 289
+    RcNotes = 290
+    RcProfileRead = 291
+    ReadPayroll = 292
+    Recipients_Group_A_Modify_Disabled = 293
+    Recipients_Group_A_Report_Disabled = 294
+    RemotePayroll = 295
+    Report_Form_940 = 296
+    Report_Form_Descriptions = 297
+    Report_ViewAll = 298
+    ReportAll = 299
+    ReportDN_Retirement = 300
+    ReportFinishChange = 301
+    ReportPayroll = 302
+    ReportProcessView = 303
+    Reports_Check_AP = 304
+    Reports_Check_Payroll = 305
+    Reports_Management = 306
+    Reports_Management1099 = 307
+    Reports_Other_Payment = 308
+    ReportsEmployees = 309
+    ReportSetupChange = 310
+    ReportsTaxForms = 311
+    ReportsTaxState = 312
+    ReportTaxes = 313
+    RepSummariesIndividual = 314
+    RepSummariesIndividual1099 = 315
+    RepSummariesMulti = 316
+    RepSummariesMulti1099 = 317
+    RpLvSummary = 318
+    RpOT_Notes = 319
+    rprt_pay_tax_reports = 320
+    RpTX_Maintenance = 321
+    RpTX_W2_Display = 322
+    RpTxLoc = 323
+    Taxes = 324
+    Time = 325
+    TM_Summary_Report = 326
+    tmdailydetail = 327
+    tmemployeedetail = 328
+    Transactions = 329
+    TX_Form945 = 330
+    UP_SETUP_PRINTING = 331
+    UP_SETUP_REPORTS = 332
+    UpClientData = 333
+    UpdateAndDelete = 334
+    UseForms1099 = 335
+    UserPermissionCanEditCompany = 336
+    View = 337
+    View_Detail = 338
+    View_Form1099DIV = 339
+    View_Only = 340
+    W = 341
+    W1099_Process_Magnetic_Media = 342
+    W2 = 343
   End Enum
 
   Public Enum UserSetting As Integer
@@ -1247,8 +3530,531 @@ Public Class cEnumB
     DedOnlyDebit = 9016
     DedOnlyCredit = 9017
     NetPay = 9018
+    AdjustByLine = 9019
+    AdjustToCheck = 9020
+    AllBenefitAmount = 9021
+    AllBenefitContributory = 9022
+    AllCmpCalcs = 9023
+    AllComp = 9024
+    AllCompContributionExtended = 9025
+    AllCompDeductsExtended = 9026
+    AllCompDurAmount = 9027
+    AllCompEAmount = 9028
+    AllCosts = 9029
+    AllDeductAccrual = 9030
+    AllEmpContributionExtended = 9031
+    AllEmpDeductsExtended = 9032
+    AllIncAccrual = 9033
+    AllIncBenefit = 9034
+    AllIncCalcs = 9035
+    AllIncomes = 9036
+    amount = 9037
+    AnnualContReport = 9038
+    BankAccount = 9039
+    BankBranchNum = 9040
+    Begin_Date = 9041
+    Bonus_Week = 9042
+    CalculationAmounts = 9043
+    CalculationString = 9044
+    Check_Num = 9045
+    col = 9046
+    Contract_Number = 9047
+    Credit_With_Name = 9048
+    DC = 9049
+    Deductions = 9050
+    DeductionsEmployee = 9051
+    DeductionsEmployer = 9052
+    Detail = 9053
+    DontShow = 9054
+    EarningsAndFIT = 9055
+    EarningsAndFUI = 9056
+    EarningsAndSDI = 9057
+    EarningsAndSUI = 9058
+    EarningsAndWC = 9059
+    EEMultipleJobs = 9060
+    EEOneJob = 9061
+    Em_Num = 9062
+    EmBadge = 9063
+    EmMemo = 9064
+    EmMemoSpecial = 9065
+    EmployeeCommentsReport = 9066
+    EmployeeDedGarnSum = 9067
+    EmployeeDetailReport = 9068
+    End_Date = 9069
+    Fed_Employer_Num = 9070
+    Form_Type = 9071
+    GarnishmentArrears = 9072
+    GL_Acct = 9073
+    HoursString = 9074
+    IncomesHourly = 9075
+    IncomesNoAmount = 9076
+    items = 9077
+    J_Category = 9078
+    J_Category_Code = 9079
+    J_Class_Code = 9080
+    J_Dept_Code = 9081
+    J_Type_Code = 9082
+    Job_Class = 9083
+    Job_Depar = 9084
+    Job_Type = 9085
+    JobTypes = 9086
+    MAddress1 = 9087
+    MAddress2 = 9088
+    MAddress3 = 9089
+    MCity = 9090
+    MInitial = 9091
+    MPostal = 9092
+    MState = 9093
+    Name = 9094
+    None = 9095
+    NotUsed = 9096
+    Pay_Date = 9097
+    Pay_Item = 9098
+    PayCodes = 9099
+    Pcs = 9100
+    ppReEx1 = 9101
+    ppReEx2 = 9102
+    ppReEx3 = 9103
+    ppReEx4 = 9104
+    ppReEx5 = 9105
+    ppReEx6 = 9106
+    ppReEx7 = 9107
+    ppReEx8 = 9108
+    ppReExAmount = 9109
+    ppReExBadge = 9110
+    ppReExBeg = 9111
+    ppReExCheckNumber = 9112
+    ppReExChkJobAbbrev = 9113
+    ppReExChkJobTitle = 9114
+    ppReExCountry = 9115
+    ppReExDateRangeFrom = 9116
+    ppReExDateRangeTo = 9117
+    ppReExDedAmount = 9118
+    ppReExDedTaxCreditAmount = 9119
+    ppReExDedTaxDebitAmount = 9120
+    ppReExEmAddressCity = 9121
+    ppReExEmAddressCityStateZip = 9122
+    ppReExEmAddressLine1 = 9123
+    ppReExEmAddressLine1and2 = 9124
+    ppReExEmAddressLine2 = 9125
+    ppReExEmAddressPostalCode = 9126
+    ppReExEmAddressState = 9127
+    ppReExEmNameFull = 9128
+    ppReExEmployeeFirstName = 9129
+    ppReExEmployeeLastName = 9130
+    ppReExEmployeeMiddleInitial = 9131
+    ppReExEmployeeMiddleName = 9132
+    ppReExEmployeeNumber = 9133
+    ppReExEmployeeSuffix = 9134
+    ppReExEmployerEIN = 9135
+    ppReExEnd = 9136
+    ppReExHdJobAbbrev = 9137
+    ppReExHdJobCategoryAbbrev = 9138
+    ppReExHdJobCategoryTitle = 9139
+    ppReExHdJobClassAbbrev = 9140
+    ppReExHdJobClassTitle = 9141
+    ppReExHdJobTitle = 9142
+    ppReExHours = 9143
+    ppReExItemTitle = 9144
+    ppReExPayDate = 9145
+    ppReExPayFrequencies = 9146
+    ppReExPayWeeks = 9147
+    ppReExPrimaryAccount = 9148
+    ppReExRate = 9149
+    ppReExRec1099Type = 9150
+    ppReExRecAccount = 9151
+    ppReExRecordEndString = 9152
+    ppReExRecordNumber = 9153
+    ppReExRecordStartString = 9154
+    ppReExRegHrs = 9155
+    ppReExSsnOrTin = 9156
+    ppReExSystemDate = 9157
+    ppReExTitleAbbreviation = 9158
+    ppReExTitleCustomerReserved = 9159
+    ppReX1099to1220Ext2006ContractNo = 9160
+    Pyr_Custom_Desc_0 = 9161
+    Pyr_Custom_Desc_1 = 9162
+    Pyr_Custom_Desc_2 = 9163
+    Pyr_Custom_Desc_3 = 9164
+    Pyr_Custom_Desc_4 = 9165
+    Pyr_Custom_Desc_5 = 9166
+    Pyr_Custom_Desc_6 = 9167
+    Pyr_Custom_Desc_7 = 9168
+    RateString = 9169
+    Reconcile_Account = 9170
+    Record = 9171
+    Record_EOR = 9172
+    Record_SOR = 9173
+    Soc_Sec_Num = 9174
+    Summary = 9175
+    SummaryJob = 9176
+    Sys_Date = 9177
+    TimeAwaySummary = 9178
+    TotalTaxes = 9179
+    TotalTaxesByEmployee = 9180
+    TotalTaxesByEmployer = 9181
+    TrnCode = 9182
+    W_Begin_Date = 9183
+    W_End_Date = 9184
   End Enum
 
+  Public Enum ActiveStatus
+    Active = 1
+  End Enum
+
+  Public Enum Anchors
+    FUTA = 1
+  End Enum
+
+  Public Enum AuthorizationType
+    Department = 1
+  End Enum
+
+  Public Enum BaseStatus
+    Normal = 1
+  End Enum
+
+  Public Enum BitOption
+    CkActDirty = 1
+    CkActMICR = 2
+  End Enum
+
+  Public Enum Calculation
+    Regular = 1
+    Undefined = 2
+  End Enum
+
+  Public Enum CheckingAccountType
+    Trust = 1
+  End Enum
+
+  Public Enum CheckingType
+    Credit_Card = 1
+  End Enum
+
+  Public Enum CkAct
+    Deposit = 1
+  End Enum
+
+  Public Enum CkLayoutBlockType
+    HandCk = 1
+    HandStub = 2
+    StdCk = 3
+    StdMsg = 4
+    StdSetupData = 5
+    StdStub = 6
+    ZfoldAddr = 7
+    ZfoldCk = 8
+    ZfoldStub = 9
+  End Enum
+
+  Public Enum CoAnchor
+    CA_BREAKAGE = 1
+    CA_COMPENSATED_DAY_OFF = 2
+    CA_COMPENSATORY_DAY_OFF = 3
+    CA_INCOME_TAX_ADVANCES = 4
+    CA_INCONVENIENT_BONUS = 5
+    CA_INCONVENIENT_COUNTER = 6
+    CA_PAID_HOLIDAYS_DONT_WORKED = 7
+    CA_PAID_PAID_COMPENSATORY = 8
+    CA_PILOT_BONUS = 9
+    CA_POL_AVG_HRS_PER_24 = 10
+    CA_SICK_LEAVE = 11
+    CA_TIME_BOOKING = 12
+    CA_UNEXCUSED_ABSENCE = 13
+    CA_UNPAID_LEAVE = 14
+  End Enum
+
+  Public Enum CoCustomId
+    Custom_Field_0 = 1
+    Custom_Field_1 = 2
+    Custom_Field_2 = 3
+    Custom_Field_3 = 4
+    Custom_Field_4 = 5
+    Custom_Field_5 = 6
+    Custom_Field_6 = 7
+    Custom_Field_7 = 8
+  End Enum
+
+  Public Enum CoLaborCustom
+    Category = 1
+    Division = 2
+    Labor1 = 3
+    Labor2 = 4
+    Labor3 = 5
+    Labor4 = 6
+    Shift = 7
+    Union = 8
+  End Enum
+
+  Public Enum CompensationCalculation
+    HoursTimesRate = 1
+    PiecesTimesRate = 2
+    SalesTimesRate = 3
+  End Enum
+
+  Public Enum CoRecordType
+    TaxLevelIndex = 1
+  End Enum
+
+  Public Enum DeductionPmtStatus
+    Posted = 1
+  End Enum
+
+  Public Enum EarnDeductionCalc
+    HoursAmountOrRate = 1
+  End Enum
+
+  ''' <summary>
+  ''' The names and values of cEnum.ProgramEdition, so an edition value shows its edition name.
+  ''' </summary>
+  Public Enum Edition
+    Undetermined = 0
+    Standard = 1
+    Professional = 2
+    Enterprise = 3
+    Platinum = 4
+    Accounting = 5
+    Lite = 9
+    Body = 10
+    Demo_SinglePayroll = 11
+    Enterprise_SQL = 12
+    Invalid = 13
+    None = 14
+    Personal = 15
+    Personal_Plus = 16
+    Service = 17
+    SinglePayroll_MultipleCompany = 18
+    SinglePayroll_SingleCompany = 19
+    SingleUser = 20
+  End Enum
+
+  Public Enum EmpStatus
+    Active = 1
+  End Enum
+
+  Public Enum EntityStatus
+    Open = 1
+  End Enum
+
+  Public Enum enumCmpCalculation
+    Hours = 1
+    Pieces = 2
+    Sales = 3
+  End Enum
+
+  Public Enum ePayer
+    CoDed = 1
+    Ded = 2
+    TheCompany = 3
+  End Enum
+
+  Public Enum ExDelim
+    comma = 1
+    other = 2
+    semicolon = 3
+    space = 4
+    tab = 5
+  End Enum
+
+  Public Enum ExDistributeOne
+    EqualsOneJob = 1
+  End Enum
+
+  Public Enum ExNameFormat
+    naf_LastFirstMiddle = 1
+  End Enum
+
+  Public Enum ExPayerType
+    Employer = 1
+  End Enum
+
+  Public Enum FormBox1099Misc
+    Amount_Exempt = 1
+    Amount_Percent = 2
+    Amount_Rate = 3
+  End Enum
+
+  Public Enum FormBoxTax
+    Fixed_Federal = 1
+    Fixed_State = 2
+    Rate_Federal = 3
+    Rate_State = 4
+  End Enum
+
+  Public Enum IdItem
+    CheckNumber = 1
+    NetPay = 2
+    TotalDeductions = 3
+    TotalHours = 4
+    TotalIncome = 5
+    TotalIncomeLessFringe = 6
+    TotalIncomeLessReimb = 7
+    TotalLvEarn = 8
+    TotalLvUsed = 9
+    TotalPieces = 10
+    TotalSales = 11
+    TotalTaxes = 12
+    TotalTaxesAndDeductions = 13
+    TotalTaxesCo = 14
+    TotalTaxesEm = 15
+  End Enum
+
+  Public Enum IncCalculationMethod
+    Calculated = 1
+    IntegralHours = 2
+    Piecework = 3
+    SalesCommission = 4
+    WalshHealeyPublicContracts = 5
+  End Enum
+
+  Public Enum Income
+    Employer_Matched = 1
+    Rate_Hourly = 2
+    Rate_Overtime = 3
+    Rate_Percent = 4
+  End Enum
+
+  Public Enum IncomeCalculation
+    HoursTimesFactor = 1
+    HoursTimesRate = 2
+    HoursTimesTimes = 3
+    PiecesTimesRate = 4
+    SalesTimesRate = 5
+  End Enum
+
+  Public Enum IncomeReport
+    Wages = 1
+  End Enum
+
+  Public Enum KeyAscii
+    Enter = 1
+  End Enum
+
+  Public Enum MaintainableStatus
+    INUSE = 1
+  End Enum
+
+  Public Enum PayerType
+    Company = 1
+  End Enum
+
+  Public Enum PayProgramMode
+    Annual = 1
+    Quarterly = 2
+  End Enum
+
+  Public Enum PmtDpoStatus
+    Active = 1
+  End Enum
+
+  Public Enum PostingStatus
+    Posted = 1
+  End Enum
+
+  Public Enum ppAssignOneDb
+    ExportIdJobOneAllJobs = 1
+  End Enum
+
+  Public Enum ppIncomeTaxReportCodes
+    State = 1
+  End Enum
+
+  Public Enum PyIncRc
+    Fringe = 1
+    Gross = 2
+  End Enum
+
+  Public Enum RcPaStatus
+    Active = 1
+    Inactive = 2
+  End Enum
+
+  Public Enum RpCheckItem
+    Beg_Date = 1
+    Check_Num = 2
+    End_Date = 3
+    Pay_Date = 4
+  End Enum
+
+  Public Enum RpItemPayrollSummaryOther
+    Compensation = 1
+    CompensationDIV = 2
+    CompensationINT = 3
+    CompensationMISC = 4
+    CompensationR = 5
+    Deductions = 6
+    Hours = 7
+    NetPay = 8
+    Pieces = 9
+    Sales = 10
+    Taxes = 11
+    TaxesAndDeductions = 12
+  End Enum
+
+  Public Enum RpMode
+    DefaultEnabled = 1
+  End Enum
+
+  Public Enum RpPredefinedTextItem
+    Begin = 1
+    CheckNumber = 2
+    EndDate = 3
+    PayDate = 4
+  End Enum
+
+  Public Enum RpTaxDed
+    Deduction = 1
+    Tax = 2
+  End Enum
+
+  Public Enum Stat
+    Active = 1
+  End Enum
+
+  Public Enum StateWH
+    _OASDI = 1
+    _SDI = 2
+    _State = 3
+    _SUI = 4
+  End Enum
+
+  Public Enum Switches
+    TaxFederal = 1
+    TaxLocal = 2
+    TaxState = 3
+  End Enum
+
+  Public Enum YtdItem
+    Contractor_Comp = 1
+    DedAft_AlwaysTax = 2
+    DedEr_AlwaysTax = 3
+    Deductions = 4
+    Earnings = 5
+    Federal_Withheld = 6
+    Gross = 7
+    Hrs_Flat = 8
+    Hrs_Piece = 9
+    Hrs_WH = 10
+    LvPaid = 11
+    LvTaken = 12
+    MedCompSelfEmp = 13
+    MedTaxGross = 14
+    NetPay = 15
+    Nonemployee_Comp = 16
+    OtherIncome = 17
+    SSTaxGross = 18
+    TaxGross = 19
+  End Enum
+
+  ''' <summary>
+  ''' The names and values of RpLabelItem, under the name cGenB reads.
+  ''' </summary>
+  Public Enum LabelItem
+    Blank = 0
+    AddressFull = 1
+    Code_Name = 2
+  End Enum
 #End Region
 
 End Class
