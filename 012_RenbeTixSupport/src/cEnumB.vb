@@ -27,8 +27,8 @@ Public Class cEnumB
     ePayRoll = 14
     Filler = 15
     Grim = 16
-    None = 17
-    Pen = 18
+    None = 0
+    Pen = 17
   End Enum
 
   Public Enum Breakout As Integer
@@ -968,11 +968,11 @@ Public Class cEnumB
     Max250 = 3
     Max500 = 4
     Unlimited = 5
-    Fifty = 6
-    One = 7
-    One_Hundred = 8
-    Ten = 9
-    Twentyfive = 10
+    Fifty = 1
+    One = 6
+    One_Hundred = 2
+    Ten = 7
+    Twentyfive = 8
   End Enum
 
   ''' <summary>
@@ -1242,9 +1242,9 @@ Public Class cEnumB
     JobCode = 51
     JobCodeSum = 52
     Line = 53
-    None = 54
-    ppmCheckJob = 55
-    QBOL = 56
+    None = 0
+    ppmCheckJob = 54
+    QBOL = 55
   End Enum
 
   Public Enum ExResult As Integer
@@ -1542,69 +1542,69 @@ Public Class cEnumB
     NetInvLine = 100089
     NoCalc = 100090
     NoCharge = 100091
-    None = 100092
-    NotTaxableAmount = 100093
-    NotUsed = 100094
-    Only1item = 100095
-    Pa1099DDCount = 100096
-    PaCkCount = 100097
-    PaCount = 100098
-    PayrollCheck = 100099
-    PayrollChecksPrinted = 100100
-    PayrollDDProcessed = 100101
-    PayrollDirectDeposit = 100102
-    PayrollRecord = 100103
-    PayrollRecordsProcessed = 100104
-    PctDisc = 100105
-    PctINC = 100106
-    PctSub = 100107
-    PerForm1099CheckPrinted = 100108
-    PerForm1099DirectDeposit = 100109
-    PerForm1099Record = 100110
-    PeriodBegin = 100111
-    PeriodEnd = 100112
-    PerPayrollCheckPrinted = 100113
-    PerPayrollDirectDeposit = 100114
-    PerPayrollRecord = 100115
-    Personnel = 100116
-    PhotoCopyBW = 100117
-    PhotoCopyColor = 100118
-    PhotoCopyRemarks = 100119
-    PlusAmtPlus = 100120
-    PreAdjCredit = 100121
-    PreAdjDebit = 100122
-    PreAdjTotal = 100123
-    PreBalCr = 100124
-    PreInvoice = 100125
-    PreTaxInvLine = 100126
-    PrevBalAdjC = 100127
-    PrevBalAdjD = 100128
-    PrevBalAdjTot = 100129
-    PrevBalMs = 100130
-    PrevBalSelInv = 100131
-    PyCkCount = 100132
-    PyCount = 100133
-    PyDdCount = 100134
-    Rate = 100135
-    Rate_Per100Qt = 100136
-    RateRanges = 100137
-    Remarks = 100138
-    Selection = 100139
-    Service = 100140
-    ShadeCondition = 100141
-    StaffList = 100142
-    StdRateLessBegBal = 100143
-    StoneFee = 100144
-    Sum = 100145
-    TaxableAmount = 100146
-    TaxBase = 100147
-    Taxes = 100148
-    Title = 100149
-    TravelAmount = 100150
-    TxPreBal = 100151
-    UnitLog = 100152
-    Units = 100153
-    UnitsFixed = 100154
+    None = 0
+    NotTaxableAmount = 100092
+    NotUsed = 100093
+    Only1item = 100094
+    Pa1099DDCount = 100095
+    PaCkCount = 100096
+    PaCount = 100097
+    PayrollCheck = 100098
+    PayrollChecksPrinted = 100099
+    PayrollDDProcessed = 100100
+    PayrollDirectDeposit = 100101
+    PayrollRecord = 100102
+    PayrollRecordsProcessed = 100103
+    PctDisc = 100104
+    PctINC = 100105
+    PctSub = 100106
+    PerForm1099CheckPrinted = 100107
+    PerForm1099DirectDeposit = 100108
+    PerForm1099Record = 100109
+    PeriodBegin = 100110
+    PeriodEnd = 100111
+    PerPayrollCheckPrinted = 100112
+    PerPayrollDirectDeposit = 100113
+    PerPayrollRecord = 100114
+    Personnel = 100115
+    PhotoCopyBW = 100116
+    PhotoCopyColor = 100117
+    PhotoCopyRemarks = 100118
+    PlusAmtPlus = 100119
+    PreAdjCredit = 100120
+    PreAdjDebit = 100121
+    PreAdjTotal = 100122
+    PreBalCr = 100123
+    PreInvoice = 100124
+    PreTaxInvLine = 100125
+    PrevBalAdjC = 100126
+    PrevBalAdjD = 100127
+    PrevBalAdjTot = 100128
+    PrevBalMs = 100129
+    PrevBalSelInv = 100130
+    PyCkCount = 100131
+    PyCount = 100132
+    PyDdCount = 100133
+    Rate = 100134
+    Rate_Per100Qt = 100135
+    RateRanges = 100136
+    Remarks = 100137
+    Selection = 100138
+    Service = 100139
+    ShadeCondition = 100140
+    StaffList = 100141
+    StdRateLessBegBal = 100142
+    StoneFee = 100143
+    Sum = 100144
+    TaxableAmount = 100145
+    TaxBase = 100146
+    Taxes = 100147
+    Title = 100148
+    TravelAmount = 100149
+    TxPreBal = 100150
+    UnitLog = 100151
+    Units = 100152
+    UnitsFixed = 100153
   End Enum
 
   Public Enum InvFrmRtn As Integer
@@ -1874,21 +1874,21 @@ Public Class cEnumB
     Menu_Company_NewCo = 30
     MMProcess = 31
     MMProcessDone = 32
-    None = 33
-    OpenCoConvert = 34
-    OpenCoCreate = 35
-    OpenCoInstall = 36
-    OpenCoOpenFile = 37
-    OpenCoOpenFileNT = 38
-    OpenCoRestore = 39
-    OpenCoSelect = 40
-    OpenCoUtils = 41
-    otherfromuserpermissions = 42
-    Report = 43
-    StackSet = 44
-    StackSetReturn = 45
-    UserSettings = 46
-    Whatever = 47
+    None = 0
+    OpenCoConvert = 33
+    OpenCoCreate = 34
+    OpenCoInstall = 35
+    OpenCoOpenFile = 36
+    OpenCoOpenFileNT = 37
+    OpenCoRestore = 38
+    OpenCoSelect = 39
+    OpenCoUtils = 40
+    otherfromuserpermissions = 41
+    Report = 42
+    StackSet = 43
+    StackSetReturn = 44
+    UserSettings = 45
+    Whatever = 46
   End Enum
 
   Public Enum OpenCoResults As Integer
@@ -2093,96 +2093,96 @@ Public Class cEnumB
     AF_1099 = 38
     AllowStacks = 39
     ApplicantTracking = 40
-    Archive = 41
-    Attendance = 42
-    Audit = 43
-    Backup = 44
-    Benefits = 45
-    BiPfinBox = 46
-    Bookkeeping = 47
-    Buinessman = 48
-    CertPayroll = 49
-    cfCommonDesignee = 50
-    ChequeNbManual = 51
-    ClockingInOut = 52
-    CoCustomRc = 53
-    Codes = 54
-    Commercial = 55
-    Company_Add = 56
-    CompanyStatus = 57
-    Contracts = 58
-    CrossReferenceDownloading = 59
-    CurrentIntegration = 60
-    Custom = 61
-    Custom2 = 62
-    Custom_Fields = 63
-    CustomEmployeeLabels = 64
-    CustomReports = 65
-    DataExport = 66
-    DataImport = 67
-    Department = 68
-    DepartmentPayroll = 69
-    Ed_Archives = 70
-    Ed_Labels = 71
-    EditableCustomFields = 72
-    Education = 73
-    ElecPayroll = 74
-    ExpenseManagement = 75
-    FeatureCompanyStatus = 76
-    FeatureJobCost = 77
-    FeaturePayroll = 78
-    FederalComplete941943W2 = 79
-    filer = 80
-    Form1099 = 81
-    Form1099Pa = 82
-    FormW2 = 83
-    HPCp6xx = 84
-    Include1099 = 85
-    Invoices = 86
-    JobCosting = 87
-    Jobs = 88
-    lCustomData = 89
-    MagMedia = 90
-    MagneticMediaReporting = 91
-    Misc = 92
-    Multi_Users = 93
-    MultiCompany = 94
-    MultipleCheck = 95
-    Paid_Preparer = 96
-    PayRoll = 97
-    PayrollSheets = 98
-    PerformanceReviews = 99
-    PowerLoader = 100
-    Prepare_Pgm_Files = 101
-    PrevailingWage = 102
-    Project = 103
-    PY04All = 104
-    rc_5ManagementItems = 105
-    Reciprocity = 106
-    Recruiting = 107
-    Register_Transaction = 108
-    ResourceManagement = 109
-    Restore = 110
-    Retail = 111
-    S112_Period = 112
-    Scheduling = 113
-    ShowsCustom = 114
-    ShowsTrackHours = 115
-    stl = 116
-    TaxesCcDa = 117
-    Third_Party_Designee = 118
-    TimeAndAttendance = 119
-    TimesheetMgmt = 120
-    Tips = 121
-    ToolAcro36 = 122
-    Training = 123
-    UseDefTx = 124
-    UseMICR = 125
-    UserLogon = 126
-    X_Com_NET = 127
-    X_Com_POP_Mail = 128
-    X_Com_Web = 129
-    X_Prepare_EFT_Files = 130
+    Archive = 16
+    Attendance = 41
+    Audit = 42
+    Backup = 43
+    Benefits = 44
+    BiPfinBox = 45
+    Bookkeeping = 46
+    Buinessman = 47
+    CertPayroll = 11
+    cfCommonDesignee = 48
+    ChequeNbManual = 49
+    ClockingInOut = 50
+    CoCustomRc = 51
+    Codes = 52
+    Commercial = 53
+    Company_Add = 54
+    CompanyStatus = 55
+    Contracts = 56
+    CrossReferenceDownloading = 57
+    CurrentIntegration = 58
+    Custom = 59
+    Custom2 = 60
+    Custom_Fields = 14
+    CustomEmployeeLabels = 61
+    CustomReports = 62
+    DataExport = 31
+    DataImport = 32
+    Department = 3
+    DepartmentPayroll = 63
+    Ed_Archives = 64
+    Ed_Labels = 65
+    EditableCustomFields = 66
+    Education = 15
+    ElecPayroll = 67
+    ExpenseManagement = 68
+    FeatureCompanyStatus = 69
+    FeatureJobCost = 70
+    FeaturePayroll = 71
+    FederalComplete941943W2 = 72
+    filer = 73
+    Form1099 = 2
+    Form1099Pa = 74
+    FormW2 = 75
+    HPCp6xx = 76
+    Include1099 = 77
+    Invoices = 8
+    JobCosting = 78
+    Jobs = 79
+    lCustomData = 80
+    MagMedia = 81
+    MagneticMediaReporting = 82
+    Misc = 83
+    Multi_Users = 1
+    MultiCompany = 30
+    MultipleCheck = 84
+    Paid_Preparer = 85
+    PayRoll = 86
+    PayrollSheets = 87
+    PerformanceReviews = 88
+    PowerLoader = 89
+    Prepare_Pgm_Files = 90
+    PrevailingWage = 91
+    Project = 92
+    PY04All = 93
+    rc_5ManagementItems = 94
+    Reciprocity = 95
+    Recruiting = 96
+    Register_Transaction = 97
+    ResourceManagement = 98
+    Restore = 99
+    Retail = 100
+    S112_Period = 101
+    Scheduling = 102
+    ShowsCustom = 103
+    ShowsTrackHours = 104
+    stl = 105
+    TaxesCcDa = 106
+    Third_Party_Designee = 18
+    TimeAndAttendance = 107
+    TimesheetMgmt = 108
+    Tips = 109
+    ToolAcro36 = 110
+    Training = 111
+    UseDefTx = 112
+    UseMICR = 9
+    UserLogon = 113
+    X_Com_NET = 114
+    X_Com_POP_Mail = 115
+    X_Com_Web = 116
+    X_Prepare_EFT_Files = 117
   End Enum
 
   ''' <summary>
@@ -3096,28 +3096,28 @@ Public Class cEnumB
     BeginDate = 102
     EndDate = 103
     Code_Name = 104
-    CoEmTaxes = 105
-    Description = 106
-    DividendCompensation = 107
-    EmployeeTaxes = 108
-    FirmCode = 109
-    Fiscal_Monthly = 110
-    InterestCompensation = 111
-    LeaveEarned = 112
-    LeaveUsed = 113
-    MISCCompensation = 114
-    Param_Deductions_ContributionPlan = 115
-    Param_Deductions_Offset_IRPEF_Employee = 116
-    Param_Deductions_Offset_IRPEF_Employer = 117
-    Param_Deductions_Reimbursing_Release = 118
-    Param_Deductions_VariationFund_Contribution = 119
-    RCompensation = 120
-    Remarks = 121
-    TaxDeductions = 122
-    ThirteenthMonth_Frequency = 123
-    TotalIncomeUc = 124
-    TotalIncomeWdf = 125
-    TotalTax = 126
+    CoEmTaxes = 21
+    Description = 105
+    DividendCompensation = 17
+    EmployeeTaxes = 20
+    FirmCode = 106
+    Fiscal_Monthly = 107
+    InterestCompensation = 18
+    LeaveEarned = 11
+    LeaveUsed = 12
+    MISCCompensation = 16
+    Param_Deductions_ContributionPlan = 108
+    Param_Deductions_Offset_IRPEF_Employee = 109
+    Param_Deductions_Offset_IRPEF_Employer = 110
+    Param_Deductions_Reimbursing_Release = 111
+    Param_Deductions_VariationFund_Contribution = 112
+    RCompensation = 19
+    Remarks = 113
+    TaxDeductions = 10
+    ThirteenthMonth_Frequency = 114
+    TotalIncomeUc = 115
+    TotalIncomeWdf = 116
+    TotalTax = 8
   End Enum
 
   Public Enum SelectFrom As Byte
@@ -3606,96 +3606,96 @@ Public Class cEnumB
     MPostal = 9092
     MState = 9093
     Name = 9094
-    None = 9095
-    NotUsed = 9096
-    Pay_Date = 9097
-    Pay_Item = 9098
-    PayCodes = 9099
-    Pcs = 9100
-    ppReEx1 = 9101
-    ppReEx2 = 9102
-    ppReEx3 = 9103
-    ppReEx4 = 9104
-    ppReEx5 = 9105
-    ppReEx6 = 9106
-    ppReEx7 = 9107
-    ppReEx8 = 9108
-    ppReExAmount = 9109
-    ppReExBadge = 9110
-    ppReExBeg = 9111
-    ppReExCheckNumber = 9112
-    ppReExChkJobAbbrev = 9113
-    ppReExChkJobTitle = 9114
-    ppReExCountry = 9115
-    ppReExDateRangeFrom = 9116
-    ppReExDateRangeTo = 9117
-    ppReExDedAmount = 9118
-    ppReExDedTaxCreditAmount = 9119
-    ppReExDedTaxDebitAmount = 9120
-    ppReExEmAddressCity = 9121
-    ppReExEmAddressCityStateZip = 9122
-    ppReExEmAddressLine1 = 9123
-    ppReExEmAddressLine1and2 = 9124
-    ppReExEmAddressLine2 = 9125
-    ppReExEmAddressPostalCode = 9126
-    ppReExEmAddressState = 9127
-    ppReExEmNameFull = 9128
-    ppReExEmployeeFirstName = 9129
-    ppReExEmployeeLastName = 9130
-    ppReExEmployeeMiddleInitial = 9131
-    ppReExEmployeeMiddleName = 9132
-    ppReExEmployeeNumber = 9133
-    ppReExEmployeeSuffix = 9134
-    ppReExEmployerEIN = 9135
-    ppReExEnd = 9136
-    ppReExHdJobAbbrev = 9137
-    ppReExHdJobCategoryAbbrev = 9138
-    ppReExHdJobCategoryTitle = 9139
-    ppReExHdJobClassAbbrev = 9140
-    ppReExHdJobClassTitle = 9141
-    ppReExHdJobTitle = 9142
-    ppReExHours = 9143
-    ppReExItemTitle = 9144
-    ppReExPayDate = 9145
-    ppReExPayFrequencies = 9146
-    ppReExPayWeeks = 9147
-    ppReExPrimaryAccount = 9148
-    ppReExRate = 9149
-    ppReExRec1099Type = 9150
-    ppReExRecAccount = 9151
-    ppReExRecordEndString = 9152
-    ppReExRecordNumber = 9153
-    ppReExRecordStartString = 9154
-    ppReExRegHrs = 9155
-    ppReExSsnOrTin = 9156
-    ppReExSystemDate = 9157
-    ppReExTitleAbbreviation = 9158
-    ppReExTitleCustomerReserved = 9159
-    ppReX1099to1220Ext2006ContractNo = 9160
-    Pyr_Custom_Desc_0 = 9161
-    Pyr_Custom_Desc_1 = 9162
-    Pyr_Custom_Desc_2 = 9163
-    Pyr_Custom_Desc_3 = 9164
-    Pyr_Custom_Desc_4 = 9165
-    Pyr_Custom_Desc_5 = 9166
-    Pyr_Custom_Desc_6 = 9167
-    Pyr_Custom_Desc_7 = 9168
-    RateString = 9169
-    Reconcile_Account = 9170
-    Record = 9171
-    Record_EOR = 9172
-    Record_SOR = 9173
-    Soc_Sec_Num = 9174
-    Summary = 9175
-    SummaryJob = 9176
-    Sys_Date = 9177
-    TimeAwaySummary = 9178
-    TotalTaxes = 9179
-    TotalTaxesByEmployee = 9180
-    TotalTaxesByEmployer = 9181
-    TrnCode = 9182
-    W_Begin_Date = 9183
-    W_End_Date = 9184
+    None = 0
+    NotUsed = 9095
+    Pay_Date = 9096
+    Pay_Item = 9097
+    PayCodes = 9098
+    Pcs = 9099
+    ppReEx1 = 9100
+    ppReEx2 = 9101
+    ppReEx3 = 9102
+    ppReEx4 = 9103
+    ppReEx5 = 9104
+    ppReEx6 = 9105
+    ppReEx7 = 9106
+    ppReEx8 = 9107
+    ppReExAmount = 9108
+    ppReExBadge = 9109
+    ppReExBeg = 9110
+    ppReExCheckNumber = 9111
+    ppReExChkJobAbbrev = 9112
+    ppReExChkJobTitle = 9113
+    ppReExCountry = 9114
+    ppReExDateRangeFrom = 9115
+    ppReExDateRangeTo = 9116
+    ppReExDedAmount = 9117
+    ppReExDedTaxCreditAmount = 9118
+    ppReExDedTaxDebitAmount = 9119
+    ppReExEmAddressCity = 9120
+    ppReExEmAddressCityStateZip = 9121
+    ppReExEmAddressLine1 = 9122
+    ppReExEmAddressLine1and2 = 9123
+    ppReExEmAddressLine2 = 9124
+    ppReExEmAddressPostalCode = 9125
+    ppReExEmAddressState = 9126
+    ppReExEmNameFull = 9127
+    ppReExEmployeeFirstName = 9128
+    ppReExEmployeeLastName = 9129
+    ppReExEmployeeMiddleInitial = 9130
+    ppReExEmployeeMiddleName = 9131
+    ppReExEmployeeNumber = 9132
+    ppReExEmployeeSuffix = 9133
+    ppReExEmployerEIN = 9134
+    ppReExEnd = 9135
+    ppReExHdJobAbbrev = 9136
+    ppReExHdJobCategoryAbbrev = 9137
+    ppReExHdJobCategoryTitle = 9138
+    ppReExHdJobClassAbbrev = 9139
+    ppReExHdJobClassTitle = 9140
+    ppReExHdJobTitle = 9141
+    ppReExHours = 9142
+    ppReExItemTitle = 9143
+    ppReExPayDate = 9144
+    ppReExPayFrequencies = 9145
+    ppReExPayWeeks = 9146
+    ppReExPrimaryAccount = 9147
+    ppReExRate = 9148
+    ppReExRec1099Type = 9149
+    ppReExRecAccount = 9150
+    ppReExRecordEndString = 9151
+    ppReExRecordNumber = 9152
+    ppReExRecordStartString = 9153
+    ppReExRegHrs = 9154
+    ppReExSsnOrTin = 9155
+    ppReExSystemDate = 9156
+    ppReExTitleAbbreviation = 9157
+    ppReExTitleCustomerReserved = 9158
+    ppReX1099to1220Ext2006ContractNo = 9159
+    Pyr_Custom_Desc_0 = 9160
+    Pyr_Custom_Desc_1 = 9161
+    Pyr_Custom_Desc_2 = 9162
+    Pyr_Custom_Desc_3 = 9163
+    Pyr_Custom_Desc_4 = 9164
+    Pyr_Custom_Desc_5 = 9165
+    Pyr_Custom_Desc_6 = 9166
+    Pyr_Custom_Desc_7 = 9167
+    RateString = 9168
+    Reconcile_Account = 9169
+    Record = 9170
+    Record_EOR = 9171
+    Record_SOR = 9172
+    Soc_Sec_Num = 9173
+    Summary = 9174
+    SummaryJob = 9175
+    Sys_Date = 9176
+    TimeAwaySummary = 9177
+    TotalTaxes = 9178
+    TotalTaxesByEmployee = 9179
+    TotalTaxesByEmployer = 9180
+    TrnCode = 9181
+    W_Begin_Date = 9182
+    W_End_Date = 9183
   End Enum
 
   Public Enum ActiveStatus
@@ -3787,10 +3787,13 @@ Public Class cEnumB
     Union = 8
   End Enum
 
+  ''' <summary>
+  ''' Compared with aCoCmp.Calculation, so each value is that of cEnum.CmpCalculation.
+  ''' </summary>
   Public Enum CompensationCalculation
     HoursTimesRate = 1
     PiecesTimesRate = 2
-    SalesTimesRate = 3
+    SalesTimesRate = 5
   End Enum
 
   Public Enum CoRecordType
@@ -3810,6 +3813,7 @@ Public Class cEnumB
   ''' </summary>
   Public Enum Edition
     Undetermined = 0
+    None = 0
     Standard = 1
     Professional = 2
     Enterprise = 3
@@ -3820,13 +3824,12 @@ Public Class cEnumB
     Demo_SinglePayroll = 11
     Enterprise_SQL = 12
     Invalid = 13
-    None = 14
-    Personal = 15
-    Personal_Plus = 16
-    Service = 17
-    SinglePayroll_MultipleCompany = 18
-    SinglePayroll_SingleCompany = 19
-    SingleUser = 20
+    Personal = 14
+    Personal_Plus = 15
+    Service = 16
+    SinglePayroll_MultipleCompany = 17
+    SinglePayroll_SingleCompany = 18
+    SingleUser = 19
   End Enum
 
   Public Enum EmpStatus
@@ -3834,13 +3837,13 @@ Public Class cEnumB
   End Enum
 
   Public Enum EntityStatus
-    Open = 1
+    Open = 10
   End Enum
 
   Public Enum enumCmpCalculation
     Hours = 1
     Pieces = 2
-    Sales = 3
+    Sales = 5
   End Enum
 
   Public Enum ePayer
@@ -3915,12 +3918,15 @@ Public Class cEnumB
     Rate_Percent = 4
   End Enum
 
+  ''' <summary>
+  ''' Compared with aCoInc.Calculation, so each value is that of cEnum.IncCalculation.
+  ''' </summary>
   Public Enum IncomeCalculation
-    HoursTimesFactor = 1
-    HoursTimesRate = 2
-    HoursTimesTimes = 3
-    PiecesTimesRate = 4
-    SalesTimesRate = 5
+    HoursTimesRate = 1
+    PiecesTimesRate = 2
+    SalesTimesRate = 6
+    HoursTimesFactor = 7
+    HoursTimesTimes = 8
   End Enum
 
   Public Enum IncomeReport
@@ -3971,10 +3977,10 @@ Public Class cEnumB
   End Enum
 
   Public Enum RpCheckItem
-    Beg_Date = 1
-    Check_Num = 2
-    End_Date = 3
-    Pay_Date = 4
+    Check_Num = 100
+    Pay_Date = 101
+    Beg_Date = 102
+    End_Date = 103
   End Enum
 
   Public Enum RpItemPayrollSummaryOther
@@ -3996,16 +4002,19 @@ Public Class cEnumB
     DefaultEnabled = 1
   End Enum
 
+  ''' <summary>
+  ''' The values of the same items in RpPredefinedItem (CheckNumber 100 to EndDate 103).
+  ''' </summary>
   Public Enum RpPredefinedTextItem
-    Begin = 1
-    CheckNumber = 2
-    EndDate = 3
-    PayDate = 4
+    CheckNumber = 100
+    PayDate = 101
+    Begin = 102
+    EndDate = 103
   End Enum
 
   Public Enum RpTaxDed
-    Deduction = 1
-    Tax = 2
+    Tax = 1
+    Deduction = 2
   End Enum
 
   Public Enum Stat
