@@ -1825,18 +1825,18 @@ Public Class cEnumB
     BadName = 19
     BadSqlDatabase = 20
     Blank = 21
-    DatabaseAlreadyExists = 22
-    DatabaseError = 23
-    DataBaseExists = 24
-    DbDirectorySetupFailure = 25
-    ErrorInvalidDBName = 26
-    IllegalCharInName = 27
-    JetFileCreateFailure = 28
-    JetFileExists = 29
-    MissingDataBase = 30
-    MissingName = 31
-    NoError = 32
-    Success = 33
+    DatabaseAlreadyExists = 12
+    DatabaseError = 22
+    DataBaseExists = 23
+    DbDirectorySetupFailure = 6
+    ErrorInvalidDBName = 24
+    IllegalCharInName = 25
+    JetFileCreateFailure = 4
+    JetFileExists = 3
+    MissingDataBase = 26
+    MissingName = 27
+    NoError = 0
+    Success = 28
   End Enum
 
   Public Enum OpenCoCaller As Integer

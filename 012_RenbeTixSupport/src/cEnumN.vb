@@ -16,7 +16,7 @@ Public Class cEnumN
 
   '--- aPy.Status, as cEnum.PayStatus
   Public Enum PayStatus As Integer
-    Paid = 1
+    Paid = 5
   End Enum
 
 End Class

@@ -117,7 +117,7 @@ Imports System.Windows.Forms
         ''' branch. The rounding options pass through Double and back to Decimal, while the
         ''' truncating ones never leave Decimal.
         ''' </summary>
-        Public Shared Function Round(ByVal ac_Amount As Decimal, ByVal ae_RoundOption As cEnum.Round) As Decimal
+        Public Shared Function Round(ByVal ac_Amount As Decimal, Optional ByVal ae_RoundOption As cEnum.Round = cEnum.Round.OneCent) As Decimal
             If ac_Amount < 0@ Then
                 ' ... negative rounding
                 Select Case ae_RoundOption
