@@ -594,6 +594,21 @@ Public Class cProgram
 
     '   ***************************************************************
 
+    ''' <summary>
+    ''' Version of the common database as major.minor, from its stored "3.06.0103"-style version
+    ''' (3.06); without a stored version the program's own version is used.
+    ''' </summary>
+    Public ReadOnly Property DbVersion() As Double
+        Get
+            Dim ls_Parts() As String = GetSetting("Program", "Version", Me.Version).Split("."c)
+
+            If ls_Parts.Length < 2 Then Return Val(ls_Parts(0))
+            Return Val(ls_Parts(0) & "." & ls_Parts(1))
+        End Get
+    End Property
+
+    '   ***************************************************************
+
     Public ReadOnly Property CustomerNumber() As String
         Get
 

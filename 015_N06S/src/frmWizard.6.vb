@@ -347,7 +347,7 @@ Partial Public Class frmWizard
             If Me.lstCoList.Items.Count = 1 Then
                 s_Record = "One company from " & mo_Converter.OLD_Year & " was found." & vbCrLf & vbCrLf
 
-            ElseIf go_Program.get_Feature(ProgramFeature.MultiCompany) Then
+            ElseIf go_Program.Feature(ProgramFeature.MultiCompany) Then
                 s_Record = Me.lstCoList.Items.Count & " companies from " & mo_Converter.OLD_Year & " were found.  Select one or more of the companies to transfer." & vbCrLf & vbCrLf
             Else
                 s_Record = Me.lstCoList.Items.Count & " companies from " & mo_Converter.OLD_Year & " were found.  Select one and only one of the companies to transfer." & vbCrLf & vbCrLf
