@@ -161,7 +161,7 @@ Namespace Global.CDZPro
       For Each ls_Spec As String In lo_Specs
         ls_Spec = ls_Spec.Replace("\"c, "/"c)
         If ZipVolumes.NameMatches(ls_FullName, ls_Spec) Then Return True
-        If ls_Spec.IndexOf("/"c) < 0 AndAlso ZipVolumes.NameMatches(ao_Entry.Name, ls_Spec) Then Return True
+        If ls_Spec.IndexOf("/"c) < 0 AndAlso ZipVolumes.NameMatches(ZipVolumes.BareName(ls_FullName), ls_Spec) Then Return True
       Next
       Return False
     End Function
@@ -194,9 +194,9 @@ Namespace Global.CDZPro
         li_Matched += 1
         ls_Stored = lo_Entry.FullName
         If NoDirectoryItemsFlag Then
-          ls_Target = Path.Combine(ls_Folder, lo_Entry.Name)
+          ls_Target = Path.Combine(ls_Folder, ZipVolumes.BareName(ls_Stored))
         Else
-          ls_Target = Path.Combine(ls_Folder, ls_Stored.Replace("/"c, Path.DirectorySeparatorChar))
+          ls_Target = Path.Combine(ls_Folder, ls_Stored.Replace("\"c, "/"c).Replace("/"c, Path.DirectorySeparatorChar))
         End If
 
         If RenameCallbackFlag Then

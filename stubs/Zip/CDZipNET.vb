@@ -79,8 +79,9 @@ Namespace Global.CDZPro
         If String.IsNullOrEmpty(ZIPFile) Then Return ZIPRESPONSE.ZREInvalidFileSpec
         ls_ZipFile = Path.GetFullPath(ZIPFile)
         For Each ls_Item As String In ZipVolumes.SplitList(ItemList)
-          ls_Dir = Path.GetDirectoryName(Path.GetFullPath(ls_Item))
-          ls_Name = Path.GetFileName(ls_Item)
+          ls_Name = ZipVolumes.BareName(ls_Item)
+          ls_Dir = ls_Item.Substring(0, ls_Item.Length - ls_Name.Length)
+          If ls_Dir.Length = 0 Then ls_Dir = "."
           If ZipVolumes.HasWildcard(ls_Name) Then
             If Not Directory.Exists(ls_Dir) Then Return ZIPRESPONSE.ZREInvalidFileSpec
             lo_Files.AddRange(Directory.GetFiles(ls_Dir, ls_Name))
@@ -118,8 +119,8 @@ Namespace Global.CDZPro
     End Function
 
     Private Function EntryName(ByVal as_File As String) As String
-      If NoDirectoryNamesFlag Then Return Path.GetFileName(as_File)
-      Return as_File.Substring(Path.GetPathRoot(as_File).Length).Replace(Path.DirectorySeparatorChar, "/"c)
+      If NoDirectoryNamesFlag Then Return ZipVolumes.BareName(as_File)
+      Return as_File.Substring(Path.GetPathRoot(as_File).Length).Replace("\"c, "/"c)
     End Function
 
     Private Shared Sub AddFolders(ByVal ao_Archive As ZipArchive, ByVal as_Name As String, ByVal ao_Done As HashSet(Of String))

@@ -32,6 +32,11 @@ Namespace Global.CDZPro
       Return lo_Items
     End Function
 
+    ''' <summary>The name after the last / or \ (both separate folders in the callers' paths and in stored names).</summary>
+    Public Shared Function BareName(ByVal as_Path As String) As String
+      Return as_Path.Substring(as_Path.LastIndexOfAny(New Char() {"/"c, "\"c}) + 1)
+    End Function
+
     Public Shared Function HasWildcard(ByVal as_Name As String) As Boolean
       Return as_Name.IndexOfAny(New Char() {"*"c, "?"c}) >= 0
     End Function
