@@ -528,9 +528,29 @@ Partial Public Class Grid
     End Sub
 
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
-        Dim lo_Start As Point
         MyBase.OnEnter(e)
-        ' A click places the box itself, in the cell clicked.
+        EnterGrid()
+    End Sub
+
+    ''' <summary>
+    ''' The grid itself taking the focus hands it on to the edit box, or starts an edit when none
+    ''' is under way (the focus can reach the grid without an Enter, as Focus() does under Mono).
+    ''' </summary>
+    Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        MyBase.OnGotFocus(e)
+        If mb_Editing AndAlso txt.Visible Then
+            txt.Focus()
+        Else
+            EnterGrid()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Starts editing at the first cell, or at the last one when the grid was left at the bottom
+    ''' or is entered backwards with Shift+Tab. A click places the box itself, in the cell clicked.
+    ''' </summary>
+    Private Sub EnterGrid()
+        Dim lo_Start As Point
         If mb_Editing OrElse Control.MouseButtons <> MouseButtons.None Then Return
         If mb_EnterAtBottom OrElse (Control.ModifierKeys And Keys.Shift) = Keys.Shift Then
             lo_Start = FindNext(mo_Rows.Count, 0, False)
@@ -538,6 +558,22 @@ Partial Public Class Grid
             lo_Start = FindNext(-1, -1, True)
         End If
         If lo_Start.Y >= 0 Then BeginEdit(lo_Start.Y, lo_Start.X)
+    End Sub
+
+    ''' <summary>
+    ''' The edit ends when the focus goes to another control of the form. A dialog opened over the
+    ''' form (the calculator) leaves the edit open.
+    ''' </summary>
+    Private Sub txt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt.LostFocus
+        If Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf CheckLeft))
+    End Sub
+
+    Private Sub CheckLeft()
+        Dim lo_Form As Form = Me.FindForm()
+        If Me.ContainsFocus OrElse lo_Form Is Nothing OrElse Not lo_Form.ContainsFocus Then Return
+        CommitEdit()
+        txt.Visible = False
+        Me.Invalidate()
     End Sub
 
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
