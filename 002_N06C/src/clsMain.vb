@@ -46,8 +46,19 @@ Public Class clsMain
 				End
 			End Try
 		End If
+		CompactDatabases(go_Program)
+		StartPrimary()
+	End Sub
+
+	''' <summary>
+	''' Compacts every company flagged Compact in the common database and clears its flag; on Jet the
+	''' common database is compacted too. Main runs it once setup is complete.
+	''' </summary>
+	Public Shared Sub CompactDatabases(ByVal ao_Program As RenbeTix.Common.cProgram)
+		Dim s_ProviderA As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source="
+		go_Program = ao_Program
 		Select Case go_Program.Persisted.Provider
-			Case RenbeTix.Support.cEnumB.Provider.SqlServer
+			Case RenbeTix.Support.cEnumB.Provider.SQL
 				Try
 					If go_Program.SetCmnConnection Then
 						Dim o_Command As New OleDb.OleDbCommand
@@ -129,6 +140,14 @@ Public Class clsMain
 				End Try
 
 		End Select
+	End Sub
+
+	''' <summary>
+	''' Starts the main program beside this one and ends this process.
+	''' </summary>
+	Private Shared Sub StartPrimary()
+		Dim s_ExePath As String
+		Dim oneProcess As New Process
 
 		Try
 			s_ExePath = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
