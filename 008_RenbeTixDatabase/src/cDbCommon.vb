@@ -31,6 +31,14 @@ Public Class cDbCommon
         DeleteFailed
     End Enum
     ''' <summary>
+    ''' Status values searched for in the company tables: dbeTrue an active record, dbeStatus an
+    ''' inactive one.
+    ''' </summary>
+    Public Enum cSearchType
+        dbeTrue = cEnum.Status.Active
+        dbeStatus = cEnum.Status.Inactive
+    End Enum
+    ''' <summary>
     ''' Shared by InitializeCommonDatabase and FillCkStyles. That is why FillCkStyles is an instance
     ''' method while the other fill routines are Shared.
     ''' </summary>

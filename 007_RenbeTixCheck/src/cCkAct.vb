@@ -1,14 +1,14 @@
 Option Strict Off
-Imports PrivaDex.RenbeTix.Support
-Imports PrivaDex.RenbeTix.Support.cEnum
-Imports PrivaDex.RenbeTix.Support.cGen
+Imports RenbeTix.Support
+Imports RenbeTix.Support.cEnum
+Imports RenbeTix.Support.cGen
 
 ''' <summary>
 ''' One row of aCkAct. Load it with the Id constructor, change properties, then call Save. An Id
 ''' of 0 means the row has not been inserted yet, and Save relies on that to choose insert over
 ''' update.
 ''' </summary>
-Friend Class cCkAct
+Public Class cCkAct
 
     ''' <summary>
     ''' Defaults for a new account. mi_Id stays 0, so the first Save inserts a row.
