@@ -11,4 +11,10 @@ Public Module modEdit
     ''' </summary>
     Public fi_IdSelected As Integer
 
+    ''' <summary>
+    ''' Background of a check block with the MICR line in the block editor, the check colour the
+    ''' block layout uses for check blocks.
+    ''' </summary>
+    Public ReadOnly CkBackColorMICR As Color = Color.FromArgb(230, 255, 255)
+
 End Module

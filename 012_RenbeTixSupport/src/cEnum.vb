@@ -3390,6 +3390,8 @@ Public Class cEnum
     Public Enum DedCalc
         cWhenCalled = 1
         StdDedIN = 2
+        Accrual = 3
+        Arrears = 4
     End Enum
 
     Public Enum DedOrder

@@ -23,6 +23,22 @@ Public Class cEnum_Solvino
         ppIA_US_ThirdPartySickNoTax = 105
         ppIA_US_LifeIns50000 = 106
         ppIA_US_Commission = 107
+        ' Names the company database setup writes into SAnchor, with the value of the anchor they stand for
+        None = ppIA_None
+        RegularHourlyWages = ppIA_Regular
+        OvertimeHourlyWages = ppIA_Overtime
+        DoubleTimeHourlyWages = ppIA_Doubletime
+        PieceWork = ppIA_Piecework
+        Salary = ppIA_Salary
+        Reimbursements = ppIA_Reimbursements
+        Tips = ppIA_US_Tips
+        Bonus = ppIA_US_Bonus
+        FringeBenefits = ppIA_US_FringeBenefits
+        MealsFurnished = ppIA_US_Meals
+        ThirdPartySickPay = ppIA_US_ThirdPartySick
+        ThirdPartySickPayNoTax = ppIA_US_ThirdPartySickNoTax
+        LifeInsOver50000 = ppIA_US_LifeIns50000
+        Commission = ppIA_US_Commission
     End Enum
 
     ''' <summary>
@@ -56,6 +72,29 @@ Public Class cEnum_Solvino
         ppCA_Qualified5YearGain = 28
         ppCA_InterestIncome = 40
         ppCA_USSavingsBonds = 41
+        ' Names the company database setup writes into SAnchor, with the value of the anchor they stand for
+        RegularComp = ppCA_Regular
+        OvertimeComp = ppCA_Overtime
+        DoubletimeComp = ppCA_Doubletime
+        PieceWork = ppCA_PieceWork
+        Rent = ppCA_Rent
+        RoyaltyIncome = ppCA_Royalty
+        OtherIncome = ppCA_OtherIncome
+        MedicalPayments = ppCA_Medical
+        InLieuOfInterest = ppCA_InLieuOfInterest
+        CropInsurance = ppCA_CropInsurance
+        FishingBoatProceeds = ppCA_Fishing
+        NonemployeeComp = ppCA_NonEmployee
+        ParachutePayments = ppCA_Parachute
+        AttorneyPayments = ppCA_Attorney
+        IncomeDiv_Ordinary = ppCA_OrdinaryDividend
+        IncomeDiv_Section28Gain = ppCA_28PercentGain
+        IncomeDiv_Section1202 = ppCA_Section1202Gain
+        IncomeDiv_CashLiquidity = ppCA_CashLiquidation
+        IncomeDiv_NondivDistrib = ppCA_NonTaxedDistributions
+        IncomeDiv_NonCashLiquidity = ppCA_NonCashDistributions
+        Interest_Interest = ppCA_InterestIncome
+        Interest_USGovernment = ppCA_USSavingsBonds
     End Enum
 
     ''' <summary>
@@ -177,6 +216,73 @@ Public Class cEnum_Solvino
 
         ppDA_AdvancedWages = 400
         ppDA_AdvancedTips = 401
+        ' Names the company database setup writes into SAnchor, with the value of the anchor they stand for
+        FederalIncTax = ppDA_US_Fed
+        FederalAddInc = ppDA_US_FedAdd
+        FederalFixedRate = ppDA_US_FedFixed
+        FicaEmployer = ppDA_US_FICA_C
+        FicaEmployee = ppDA_US_FICA_E
+        MedicareEmployer = ppDA_US_Med_C
+        MedicareEmployee = ppDA_US_Med_E
+        Futa = ppDA_US_FUTA
+        EicSingle = ppDA_US_EIC_Single
+        EicDual = ppDA_US_EIC_Dual
+        EicMarried = ppDA_US_EIC_Married
+        STax_ = ppDA_US_State
+        STaxA = ppDA_US_StateAdd
+        STaxF = ppDA_US_StateFixed
+        SUiem = ppDA_US_StateUI_C
+        StateUIEmployee = ppDA_US_StateUI_E
+        StateSDICompany = ppDA_US_StateSDI_C
+        StateSDIEmployee = ppDA_US_StateSDI_E
+        AlabamaESA = ppDA_US_AL_ESA
+        ArizonaJobTraining = ppDA_US_AZ_JTT
+        CaliforniaETT = ppDA_US_CA_ETT
+        GeorgiaAdmin = ppDA_US_GA_AA
+        HawaiiETA = ppDA_US_HI_ETF
+        HawaiiHealth = ppDA_US_HI_HLTH
+        HawaiiSDI = ppDA_US_HI_SDI
+        MassachusettsHealth = ppDA_US_MA_HLTH
+        MassachusettsWorkforce = ppDA_US_MA_WTF
+        MinnesotaWEF = ppDA_US_MN_DWA
+        MontanaAdmin = ppDA_US_MT_AF
+        NewHampshireAdmin = ppDA_US_NH_AC
+        NewJerseyWorkforceDevelopCompany = ppDA_US_NJ_WFD_C
+        NewJerseyWorkforceDevelopEmployee = ppDA_US_NJ_WFD_E
+        NewJerseyHealthcareSubsidyComp = ppDA_US_NJ_HCS_C
+        NewJerseyHealthcareSubsidyEmpl = ppDA_US_NJ_HCS_e
+        NevadaCareer = ppDA_US_NV_CEP
+        NewYorkMale = ppDA_US_NY_SDI_M
+        NewYorkFemale = ppDA_US_NY_SDI_F
+        NewYorkSDIE = ppDA_US_NY_SDI_E
+        NewYorkRSF = ppDA_US_NY_RSF
+        OregonWorkerBenefitComp = ppDA_US_OR_WorkComp_C
+        OregonWorkerBenefitEmployee = ppDA_US_OR_WorkComp_E
+        OregonTriMet = ppDA_US_OR_TriMet
+        LaneTransit = ppDA_US_OR_Lane
+        OregonSpecialTaxOffset = ppDA_US_OR_Offset
+        RhodeIslandJobDevFund = ppDA_US_RI_JDF
+        SouthCarolinaCA = ppDA_US_SC_Cont
+        SouthDakotaInvestmentFee = ppDA_US_SD_Invest
+        TennesseeJobSkillsFee = ppDA_US_TN_JSF
+        TexasETA = ppDA_US_TX_SJA
+        TexasUIO = ppDA_US_TX_UIO
+        WashingtonEmployerIIF = ppDA_US_WA_IIF_C
+        WashingtonEmployeeIIF = ppDA_US_WA_IIF_E
+        WashingtonEmployeeAdminFund = ppDA_US_WA_EAF
+        IndianaCounty = ppDA_US_IN_County
+        NewYorkCityRes = ppDA_US_NY_NYC_Res
+        YonkersResident = ppDA_US_NY_Yonk_Res
+        YonkersNonResident = ppDA_US_NY_Yonk_NonRes
+        dban_401KC = ppDA_US_401K_C
+        dban_401KE = ppDA_US_401K_E
+        dban_403b = ppDA_US_403B
+        dban_401a = ppDA_US_401A
+        dban_457b = ppDA_US_457B
+        dban_SimpleC = ppDA_US_SIMPLE_C
+        dban_SimpleE = ppDA_US_SIMPLE_E
+        dban_SarsepE = ppDA_US_SARSEP_E
+        dban_SarsepC = ppDA_US_SARSEP_C
     End Enum
 
     ''' <summary>
@@ -224,6 +330,12 @@ Public Class cEnum_Solvino
         ppTA_Foreign = 4
         ppTA_EarlyWithdrawal = 10
         ppTA_InvestmentExpenses = 11
+        ' Names the company database setup writes into SAnchor, with the value of the anchor they stand for
+        FIT_FederalIncomeTax = ppTA_Federal
+        BFT_BackupFederalIncomeTax = ppTA_FederalBackup
+        TIB_TaxIncomeBeforeProfitSahring = ppTA_State
+        PEA_PayrollEarlyWythdrawalPenalty = ppTA_EarlyWithdrawal
+        IEX_InvestmentExpanse = ppTA_InvestmentExpenses
     End Enum
 
     Public Enum ppECOption
@@ -268,6 +380,18 @@ Public Class cEnum_Solvino
         ppTT_CN_QC = 101
         ppTT_CN_WCB = 102
         ppTT_MX = 200
+        ' Names the company database setup writes into SAnchor, with the value of the anchor they stand for
+        NoAnchor = ppTT_None
+        Form941 = ppTT_US_Form941
+        FUTA = ppTT_US_Form940
+        StDbt = ppTT_US_State
+        StTax = ppTT_US_StateWH
+        StEmp = ppTT_US_StateUI
+        F945 = ppTT_US_Form945
+        StRep = ppTT_US_StateTax
+        ForeStRep = ppTT_US_ForeignTax
+        StCo = ppTT_US_IN_County
+        Sth = ppTT_US_MA_HLTH
     End Enum
 
     ''' <summary>
