@@ -3289,11 +3289,11 @@ Public Class cEnum
     End Enum
 
     Public Enum Bool
-        [True] = -1
+        [True] = 1
     End Enum
 
     Public Enum [Boolean]
-        [True] = -1
+        [True] = 1
     End Enum
 
     Public Enum CalculationMethod
