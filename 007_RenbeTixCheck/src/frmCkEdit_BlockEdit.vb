@@ -434,12 +434,12 @@ Partial Public Class frmCkEdit_BlockEdit
         nudX.Maximum = CInt(pnl.Width * 1.2)
         nudY.Maximum = CInt(pnl.Height * 1.2)
 
-        ' Indices are reassigned from 1 on every load, in ElementAL order. Only Open elements get
-        ' a label; deleted ones stay in the list but are never shown.
+        ' Indices are reassigned from 1 on every load, in ElementAL order. Only Maintained elements
+        ' get a label; deleted ones stay in the list but are never shown.
         mi_MaxIndex = 0
         For Each lo_CkElement As cCkElement In mo_CkBlock.ElementAL
             ' Skipped elements keep whatever Index they had before.
-            If lo_CkElement.Status = Support.cEnum.Status.Open Then CreateElementLabel(lo_CkElement)
+            If lo_CkElement.Status = Support.cEnum.Status.Maintained Then CreateElementLabel(lo_CkElement)
         Next
 
     End Sub

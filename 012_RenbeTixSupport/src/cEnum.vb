@@ -2804,7 +2804,7 @@ Public Class cEnum
         Permanent
         Normal
         Actual = 4
-        Add = 5
+        Add = User
         BuiltIn = 6
         cLIst = 7
         Constant = 8
@@ -2817,15 +2817,15 @@ Public Class cEnum
         Income = 15
         Information = 16
         Intermediate = 17
-        Invoice = 18
+        Invoice = User
         Leave = 19
         Locked = 20
         Lv_Earned_Sick_or_Vac = 21
-        Modify = 22
+        Modify = User
         NoValue = 23
         OddSetup = 24
         Other = 25
-        Payroll = 26
+        Payroll = BuiltIn
         Payroll_Check_Acct = 27
         PreDefined = 28
         [ReadOnly] = 29
@@ -2998,7 +2998,7 @@ Public Class cEnum
         eMarkedForDeletion = 33
         eMov = 34
         Enabled = 35
-        ePrime = 36
+        ePrime = Active
         [Error] = 37
         Error_1 = 38
         Existing = 39
@@ -3019,7 +3019,7 @@ Public Class cEnum
         lActiveStatus = 1
         Layaway = 52
         lDeletedStatus = 5
-        Maintained = 53
+        Maintained = Active
         Mod_Lock = 54
         Modify = 55
         Never = 56
@@ -3032,7 +3032,7 @@ Public Class cEnum
         NoData = 61
         NonDeleted = 62
         NonSelCheck = 63
-        Normal = 64
+        Normal = Active
         NotEntered = 65
         [Nothing] = 66
         NoValue = 67

@@ -95,8 +95,8 @@ Public Class cEnumB
     CentralDecBody = 16
     CentralDecHand = 17
     CentralDecHead = 18
-    CheckAddressZFold = 19
-    CheckBuisZFold = 20
+    CheckAddressZFold = ZAddress
+    CheckBuisZFold = ZCheck
     Desc = 21
     EchoRight = 22
     EchoTop = 23
@@ -104,8 +104,8 @@ Public Class cEnumB
     Journal_Standard = 25
     LeftBlock = 26
     Monet = 27
-    MultiSBSe = 28
-    Payroll_Standard = 29
+    MultiSBSe = Data
+    Payroll_Standard = Check
     Personal_Bank_Standard = 30
     Personal_Voucher = 31
     Print_Standard = 32
@@ -117,21 +117,21 @@ Public Class cEnumB
     SSTMiddleBlock = 38
     SSTRightBlock = 39
     Staff = 40
-    StandardStubX = 41
+    StandardStubX = Stub
     Statement_365 = 42
     StatementW_22 = 43
     StatementW_24 = 44
     StubSection = 45
-    StubZFold = 46
-    TopBlock01 = 47
-    TopZFoldBlock06 = 48
+    StubZFold = ZStub
+    TopBlock01 = Check
+    TopZFoldBlock06 = ZStub
     Voucher = 49
     Voucher_Compact = 50
     Voucher_Standard = 51
     WageTaxLeftBlock = 52
     WageTaxRightblock = 53
-    ZFoldStandard07 = 54
-    ZFoldStandard08 = 55
+    ZFoldStandard07 = ZCheck
+    ZFoldStandard08 = ZAddress
   End Enum
 
   ''' <summary>
@@ -695,15 +695,15 @@ Public Class cEnumB
     PDS_MICR = 8
     PDS_Standard = 9
     StubOnly = 10
-    PDS = 11
-    PDSMicr = 12
-    Stub = 13
-    W = 14
-    WS = 15
-    X = 16
-    Y = 17
-    Z = 18
-    ZS = 19
+    PDS = PDS_Standard
+    PDSMicr = PDS_MICR
+    Stub = StubOnly
+    W = No877
+    WS = No878_MICR
+    X = No876
+    Y = No877_1Stub
+    Z = No879_MICR
+    ZS = No880_ZFold
   End Enum
 
   Public Enum CoOpt As Integer
@@ -3737,15 +3737,15 @@ Public Class cEnumB
   End Enum
 
   Public Enum CkLayoutBlockType
-    HandCk = 1
-    HandStub = 2
-    StdCk = 3
-    StdMsg = 4
-    StdSetupData = 5
-    StdStub = 6
-    ZfoldAddr = 7
-    ZfoldCk = 8
-    ZfoldStub = 9
+    HandCk = CkBlock.CheckHandwritten
+    HandStub = CkBlock.StubHandwritten
+    StdCk = CkBlock.Check
+    StdMsg = CkBlock.Message
+    StdSetupData = CkBlock.Data
+    StdStub = CkBlock.Stub
+    ZfoldAddr = CkBlock.ZAddress
+    ZfoldCk = CkBlock.ZCheck
+    ZfoldStub = CkBlock.ZStub
   End Enum
 
   Public Enum CoAnchor
