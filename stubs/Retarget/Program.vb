@@ -1,0 +1,114 @@
+' Build step of the database stand-in (stubs/OleDb): the programs are compiled against the normal System.Data, whose
+' System.Data.OleDb does not work under Mono. This tool rewrites, in every .dll/.exe of a folder, each type reference
+' to System.Data.OleDb.* that points at System.Data so that it points at the stand-in assembly, and saves the file.
+' Usage: RenbeTix.Stubs.Retarget.exe <folder> [stand-in assembly name]
+Imports System.Threading
+Imports Mono.Cecil
+
+Module Program
+
+    Private Const DefaultStandIn As String = "RenbeTix.Stubs.OleDb"
+    Private Const OleDbNamespace As String = "System.Data.OleDb"
+
+    Function Main(ByVal args() As String) As Integer
+        If args.Length < 1 OrElse Not Directory.Exists(args(0)) Then
+            Console.Error.WriteLine("usage: RenbeTix.Stubs.Retarget <folder> [stand-in assembly name]")
+            Return 2
+        End If
+        Dim ls_Folder As String = Path.GetFullPath(args(0))
+        Dim ls_StandIn As String = If(args.Length > 1, args(1), DefaultStandIn)
+        Dim ls_StandInFile As String = Path.Combine(ls_Folder, ls_StandIn & ".dll")
+        If Not File.Exists(ls_StandInFile) Then
+            Console.Error.WriteLine("Retarget: " & ls_StandInFile & " is missing")
+            Return 3
+        End If
+        Dim lo_StandInName As AssemblyNameReference
+        Using lo_Def As AssemblyDefinition = AssemblyDefinition.ReadAssembly(ls_StandInFile)
+            lo_StandInName = New AssemblyNameReference(lo_Def.Name.Name, lo_Def.Name.Version)
+        End Using
+
+        ' Programs built into one folder may run this at the same time.
+        Using lo_Lock As FileStream = TakeLock(Path.Combine(ls_Folder, ".retarget-oledb.lock"))
+            Dim li_Changed As Integer = 0
+            For Each ls_File As String In Directory.GetFiles(ls_Folder)
+                Dim ls_Ext As String = Path.GetExtension(ls_File).ToLowerInvariant()
+                If ls_Ext <> ".dll" AndAlso ls_Ext <> ".exe" Then Continue For
+                Dim ls_Name As String = Path.GetFileNameWithoutExtension(ls_File)
+                If String.Equals(ls_Name, ls_StandIn, StringComparison.OrdinalIgnoreCase) OrElse IsFramework(ls_Name) Then Continue For
+                Try
+                    If Retarget(ls_File, lo_StandInName) Then
+                        li_Changed += 1
+                        Console.WriteLine("Retarget: " & Path.GetFileName(ls_File) & " now uses " & ls_StandIn & " for System.Data.OleDb")
+                    End If
+                Catch ex As BadImageFormatException
+                    ' not a .NET assembly
+                End Try
+            Next
+        End Using
+        Return 0
+    End Function
+
+    Private Function IsFramework(ByVal as_Name As String) As Boolean
+        For Each ls_Prefix As String In {"System.", "Microsoft.", "Mono.", "mscorlib", "netstandard", "xunit", "testhost", "NuGet.", "Newtonsoft."}
+            If as_Name.StartsWith(ls_Prefix, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(as_Name, ls_Prefix.TrimEnd("."c), StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        Return False
+    End Function
+
+    Private Function TakeLock(ByVal as_File As String) As FileStream
+        For li As Integer = 1 To 600
+            Try
+                Return New FileStream(as_File, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+            Catch ex As IOException
+                Thread.Sleep(100)
+            End Try
+        Next
+        Return New FileStream(as_File, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+    End Function
+
+    ''' <summary>Points the file's System.Data.OleDb references at the stand-in. False: nothing to change.</summary>
+    Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference) As Boolean
+        Dim ls_Pdb As String = Path.ChangeExtension(as_File, ".pdb")
+        Dim lb_Symbols As Boolean = File.Exists(ls_Pdb)
+        Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate}
+        If lb_Symbols Then
+            lo_Params.ReadSymbols = True
+            lo_Params.SymbolStream = New MemoryStream(File.ReadAllBytes(ls_Pdb))
+        End If
+        Dim lo_Module As ModuleDefinition
+        Try
+            lo_Module = ModuleDefinition.ReadModule(as_File, lo_Params)
+        Catch ex As Exception When lb_Symbols AndAlso Not TypeOf ex Is BadImageFormatException
+            ' symbols that can't be read: go on without them
+            lb_Symbols = False
+            lo_Module = ModuleDefinition.ReadModule(as_File, New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate})
+        End Try
+        Using lo_Module
+            Dim lo_Refs As New List(Of TypeReference)
+            For Each lo_Ref As TypeReference In lo_Module.GetTypeReferences()
+                Dim lo_Outer As TypeReference = lo_Ref
+                While lo_Outer.DeclaringType IsNot Nothing
+                    lo_Outer = lo_Outer.DeclaringType
+                End While
+                If lo_Outer Is lo_Ref AndAlso lo_Ref.Namespace = OleDbNamespace Then
+                    Dim lo_Scope As AssemblyNameReference = TryCast(lo_Ref.Scope, AssemblyNameReference)
+                    If lo_Scope IsNot Nothing AndAlso lo_Scope.Name = "System.Data" Then lo_Refs.Add(lo_Ref)
+                End If
+            Next
+            If lo_Refs.Count = 0 Then Return False
+            Dim lo_Target As AssemblyNameReference = lo_Module.AssemblyReferences.FirstOrDefault(Function(a) a.Name = ao_StandIn.Name)
+            If lo_Target Is Nothing Then
+                lo_Target = New AssemblyNameReference(ao_StandIn.Name, ao_StandIn.Version)
+                lo_Module.AssemblyReferences.Add(lo_Target)
+            End If
+            For Each lo_Ref As TypeReference In lo_Refs
+                lo_Ref.Scope = lo_Target
+            Next
+            Dim lo_Write As New WriterParameters()
+            If lb_Symbols Then lo_Write.WriteSymbols = True
+            lo_Module.Write(as_File, lo_Write)
+            Return True
+        End Using
+    End Function
+
+End Module
