@@ -18,17 +18,17 @@ Public Class cEnumB
     one = 5
     two = 6
     three = 7
-    eAccountPayable = 8
-    eAccountReceivable = 9
-    eInterFund = 10
-    eInventory = 11
-    eLoan = 12
-    ePayableProcess = 13
-    ePayRoll = 14
-    Filler = 15
-    Grim = 16
-    None = 0
-    Pen = 17
+    eAccountPayable = c
+    eAccountReceivable = Void
+    eInterFund = two
+    eInventory = b
+    eLoan = one
+    ePayableProcess = three
+    ePayRoll = a
+    Filler = a
+    Grim = b
+    None = Void
+    Pen = c
   End Enum
 
   Public Enum Breakout As Integer
