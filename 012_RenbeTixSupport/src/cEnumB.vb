@@ -1403,7 +1403,7 @@ Public Class cEnumB
     _Text = 2
     Alpha = 3
     Both = 4
-    BWUDate = 5
+    BWUDate = DatePicker ' the date mode of CustomInput; custom field types store 1 for Date
     standard = 6
   End Enum
 
@@ -3175,19 +3175,20 @@ Public Class cEnumB
     IncludeCanada = 2
     IncludeUSPlusMU = 3 '--- US plus additional territories 
     IncludeAll = 100
-    Abbreviation = 101
-    Both = 102
-    Company_Level = 103
-    Defined = 104
-    eUnassigned1 = 105
-    Low48 = 106
-    OwnerState = 107
-    Payroll = 108
-    standard = 109
-    States = 110
-    UnitedStates = 111
-    USA = 112
-    USAInclOther = 113
+    ' The names the forms give their state lists take the set StateNames fills for them.
+    Abbreviation = IncludeAll
+    Both = IncludeAll
+    Company_Level = IncludeUS
+    Defined = IncludeAll
+    eUnassigned1 = IncludeUS
+    Low48 = IncludeUS
+    OwnerState = IncludeUS
+    Payroll = IncludeUS
+    standard = IncludeAll
+    States = IncludeUS
+    UnitedStates = IncludeUS
+    USA = IncludeUS
+    USAInclOther = IncludeUSPlusMU
   End Enum
 
   ''' <summary>

@@ -174,4 +174,78 @@ Public Class ControlsTests
     End Using
   End Sub
 
+  Private Class ClickGrid
+    Inherits Grid
+    Public Sub ClickAt(ByVal ai_X As Integer, ByVal ai_Y As Integer)
+      OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, ai_X, ai_Y, 0))
+    End Sub
+  End Class
+
+  ''' <summary>
+  ''' The payroll form's last row holds an Add button (ShowButton): a click on it raises
+  ''' ButtonClicked with the row; a click on an editable cell edits that cell.
+  ''' </summary>
+  <Fact>
+  Public Sub ButtonCellRaisesButtonClickedWithItsRow()
+    Dim li_Clicked As Integer = -1
+    Using lf As New Form()
+      Dim lo_Grid As New ClickGrid()
+      lo_Grid.Size = New Size(300, 22 + 4 * 16)
+      lo_Grid.Columns = 2
+      lo_Grid.Column(0).Width = 150
+      lo_Grid.Column(1).Width = 80
+      lo_Grid.ColumnCalc()
+      lo_Grid.Rows = 2
+      lo_Grid.Row(0).Cell(0).Text = "Regular"
+      lo_Grid.Row(0).Cell(1).EditStatus = EditStatus.Normal
+      lo_Grid.Row(0).Cell(1).Text = "40.00"
+      lo_Grid.ShowButton(1, 0, "Add")
+      AddHandler lo_Grid.ButtonClicked, Sub(Row As Integer) li_Clicked = Row
+      lf.Controls.Add(lo_Grid)
+      lf.Show()
+      Pump()
+
+      ' Row 1 starts 21 + 16 pixels down.
+      lo_Grid.ClickAt(20, 21 + 16 + 5)
+      Assert.Equal(1, li_Clicked)
+      lo_Grid.ClickAt(160, 21 + 5)
+      Assert.Equal("40.00", lo_Grid.CurrentText)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The state pickers of the company, employee, recipient, deposit and magnetic media forms
+  ''' fill their lists from the style each form sets.
+  ''' </summary>
+  <Fact>
+  Public Sub StatePickerFillsTheListOfEachStyleTheFormsSet()
+    For Each le_Style As StateSet In {StateSet.Abbreviation, StateSet.standard, StateSet.USA, StateSet.Payroll,
+                                      StateSet.Both, StateSet.Low48, StateSet.OwnerState, StateSet.Defined,
+                                      StateSet.eUnassigned1, StateSet.USAInclOther, StateSet.IncludeUS}
+      Using lo_Picker As New StatePicker()
+        lo_Picker.Style = le_Style
+        Dim lo_Items As ComboBox.ObjectCollection = lo_Picker.Controls.OfType(Of ComboBox)().First().Items
+        Assert.True(lo_Items.Count >= 55, le_Style.ToString())
+        Assert.Contains("TX Texas", lo_Items.Cast(Of String)())
+      End Using
+    Next
+  End Sub
+
+  ''' <summary>
+  ''' Custom fields are stored with type 0 (text) or 1 (date); the input shows a date picker for
+  ''' the date type.
+  ''' </summary>
+  <Fact>
+  Public Sub CustomInputOfADateFieldTakesDates()
+    Using lo_Input As New CustomInput()
+      lo_Input.Mode = CType(1, InputMode)
+      lo_Input.Text = "3/15/2006"
+      Assert.True(lo_Input.Controls.OfType(Of DatePicker)().First().Visible)
+      Assert.Equal(#3/15/2006#, CDate(lo_Input.Text))
+      lo_Input.Mode = CType(0, InputMode)
+      lo_Input.Text = "Blue"
+      Assert.Equal("Blue", lo_Input.Text)
+    End Using
+  End Sub
+
 End Class
