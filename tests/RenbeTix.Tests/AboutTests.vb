@@ -6,6 +6,7 @@ Imports RenbeTix.Common
 ''' 006 About: the splash the main program shows at its start, the About box of the Help menu and the
 ''' Tip of the Week, opened the way the programs open them.
 ''' </summary>
+<Collection("Windows")>
 Public Class AboutTests
 
   Private Shared Sub Pump(ByVal ai_Milliseconds As Integer)
@@ -37,7 +38,11 @@ Public Class AboutTests
     Pump(200)
     AssertShownWithPicture(lo_Splash)
 
-    Pump(3500)
+    ' Its timer closes it after 3 seconds.
+    Dim ld_End As Date = Now.AddSeconds(8)
+    Do While Not lo_Splash.IsDisposed AndAlso Now < ld_End
+      Pump(100)
+    Loop
     Assert.True(lo_Splash.IsDisposed)
   End Sub
 

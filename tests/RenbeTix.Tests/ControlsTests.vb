@@ -4,9 +4,18 @@ Imports RenbeTix.Controls
 Imports RenbeTix.Support.cEnumB
 
 ''' <summary>
+''' Tests that show windows run one at a time, after the others: the keyboard focus and the active
+''' window are shared by every window of the display.
+''' </summary>
+<CollectionDefinition("Windows", DisableParallelization:=True)>
+Public Class WindowsCollection
+End Class
+
+''' <summary>
 ''' The line-entry grid of the payroll and timesheet forms: values typed into it land in its cells
 ''' row by row, and each changed cell raises EditComplete.
 ''' </summary>
+<Collection("Windows")>
 Public Class ControlsTests
 
   ''' <summary>
