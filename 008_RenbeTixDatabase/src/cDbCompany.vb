@@ -66,10 +66,11 @@ Partial Public Class cDbCompany
       End If
 
       ' After the extension step the spec has at least four characters, so both Substring calls
-      ' are in range. A drive letter or UNC prefix counts as absolute; anything else goes under
-      ' the startup folder.
+      ' are in range. A drive letter, UNC prefix or (under Mono) a leading "/" counts as absolute;
+      ' anything else goes under the startup folder.
       If as_FileSpec.Substring(1, 1) = ":" OrElse _
-         as_FileSpec.Substring(0, 2) = "\\" Then
+         as_FileSpec.Substring(0, 2) = "\\" OrElse _
+         as_FileSpec.Substring(0, 1) = "/" Then
       Else
          as_FileSpec = Application.StartupPath & "\" & as_FileSpec
       End If
