@@ -127,9 +127,9 @@ Public Class cEnum
         Daily = 21
         Duration = 22
         eAMT = 23
-        eIncomDiv = 24
+        eIncomDiv = Variable
         FixedAmount = 4
-        FixedRate = 25
+        FixedRate = Hourly
         Flat = 26
         Flat_Amount = 27
         FlatAmount = 28
@@ -160,7 +160,7 @@ Public Class cEnum
         Percent_Year_To_Date = 52
         PercentageOfSales = 5
         PerPay = 53
-        PerUnit = 54
+        PerUnit = Piece
         PieceRate = 2
         Pieces = 55
         PieceWork = 56
@@ -182,7 +182,7 @@ Public Class cEnum
         vb_N06_HrsRatePctBasis = 72
         vb_N06_HrsRatePctBasisCut = 73
         vb_N06_PctBasis = 74
-        WhatsEntered = 75
+        WhatsEntered = Variable
 	End Enum
 
 	Public Enum DDCalculation
@@ -261,7 +261,7 @@ Public Class cEnum
 		Checking_DebitPreNote = 68
 		Checking_DebitRegular = 69
 		Checking_Deposit = 70
-		Checking_NoPrenoteCreditCheck = 71
+		Checking_NoPrenoteCreditCheck = CheckingPayment
 		Checking_Pre_Notification = 72
 		Checking_Prenote_Credit = 73
 		Checking_Test = 74
@@ -278,7 +278,7 @@ Public Class cEnum
 		ChkPrenote = 85
 		CKSaving_PC22 = 86
 		CKSaving_PC23 = 87
-		CorporateCheckingDebit = 88
+		CorporateCheckingDebit = CheckingPayment
 		Create = 89
 		Demand_Credit = 90
 		DemandCredit = 91
@@ -744,8 +744,8 @@ Public Class cEnum
         OddSetupDeds_31 = HealthSavings_C
         Org = 1272
         OrgFUI = 1273
-        OTH7 = 1274
-        OTH8 = 1275
+        OTH7 = Charity
+        OTH8 = UnionDues
         Other = 1276
         Other1 = 1277
         Other2 = 1278
@@ -1030,7 +1030,7 @@ Public Class cEnum
         AggregatePercentage = 15
         AllowPercent = 219
         Amount = 220
-        Amount_Manual = 221
+        Amount_Manual = Fixed
         AmountByEmployee = 222
         AmountPerHour = 223
         AmountPerHourWorked = 224
@@ -1059,9 +1059,9 @@ Public Class cEnum
         Flat = 240
         Flex = 241
         Fraction = 242
-        FromLinkedAmount = 243
+        FromLinkedAmount = CoPercent
         GarnishRule = 244
-        HourlyAssessment = 245
+        HourlyAssessment = Hourly
         HourlyDept = 200
         HourlyJobCategory = 203
         HourlyJobClass = 202
@@ -1084,7 +1084,7 @@ Public Class cEnum
         JobProjRate = 258
         JobRate = 259
         LegacyCredit = 260
-        LocalCivilTaxes = 261
+        LocalCivilTaxes = IN_County
         LocalResearch = 262
         Match = 263
         MU_AggregatePercentage = 264
@@ -1131,7 +1131,7 @@ Public Class cEnum
         PctOfQTD = 297
         PctOfTax = 298
         PctOfYTD = 299
-        Percentage = 300
+        Percentage = Percent
         PercentageGross = 301
         PercentageTax = 302
         PercentDept = 210
@@ -1169,8 +1169,8 @@ Public Class cEnum
         ScheduleD = 327
         SickHours = 328
         SimpleTax = 329
-        StandardTax = 330
-        StateDefined = 331
+        StandardTax = Percent
+        StateDefined = State
         StateFormula = 2
         StateTax2003 = 332
         StateTax2005_2010_Custom = 333
@@ -1179,13 +1179,13 @@ Public Class cEnum
         SUTA = 336
         SUTADC = 337
         SUTAIL = 338
-        Tax_AdvEicDual = 339
-        Tax_AdvEicMarried = 340
-        Tax_AdvEicSingle = 341
-        Tax_FromTable = 342
+        Tax_AdvEicDual = EIC_Dual
+        Tax_AdvEicMarried = EIC_Married
+        Tax_AdvEicSingle = EIC_Single
+        Tax_FromTable = Federal
         TaxScheduleList = 343
         TaxTable = 344
-        TaxWage = 345
+        TaxWage = PercentDeduction
         Vacation = 346
         VacationHours = 347
         VariableAmount = 5
@@ -1210,7 +1210,7 @@ Public Class cEnum
         cCompany = 3
         Combination = 4
         ctIsEmployee = 5
-        eCompanyEmployee = 6
+        eCompanyEmployee = Employee
         eCompanyOnly = 2
         Ee = 7
         EMPLOYER = 8
@@ -1824,7 +1824,7 @@ Public Class cEnum
         DED_EarlyWithdrawal = 70
         DED_InvestmentExpenses
         NONE = 100
-        AttorneyPayments = 101
+        AttorneyPayments = MISC_Attorney
         B1099_INT_Fed_Tax_Withheld = 102
         B1099_INT_Interest = 103
         B1099_MISC_Crop_Insurance = 104
@@ -1915,7 +1915,7 @@ Public Class cEnum
         CollectedTaxes = 189
         CollectiblesGains = 190
         Crop = 191
-        CropDisasters_Insurance = 192
+        CropDisasters_Insurance = MISC_CropInsurance
         D01 = 193
         D02 = 194
         D03 = 195
@@ -1939,7 +1939,7 @@ Public Class cEnum
         DIVOrdinary = 213
         DIVPriorYrAmtNotReq = 214
         DIVSec897OrdDiv = 215
-        efp_Tax = 216
+        efp_Tax = TAX_Federal
         EICPayments = 217
         Fed1099_Withheld = 218
         Federal1099_Reportable = 219
@@ -1949,12 +1949,12 @@ Public Class cEnum
         FicaMedWagesTips = 223
         FicaSSTaxesWithheld = 224
         FicaWagesTips = 225
-        FishingBoatProceeds = 226
+        FishingBoatProceeds = MISC_FishingBoat
         FishPurchases = 227
         FIT = 228
         General1099_Reportable = 229
         General1099_Withheld = 230
-        GoldenParachute = 231
+        GoldenParachute = MISC_GoldenParachute
         GrpCrop = 232
         GrpProductServicesBnfPlan = 233
         GrpTermInsurance = 234
@@ -1994,7 +1994,7 @@ Public Class cEnum
         IRA_Plans = 268
         Local1099_Withheld = 269
         MedHealthcarePayments = 270
-        MedicalHealth = 271
+        MedicalHealth = MISC_MedicalPayments
         MedicalPayments = 272
         MedSavings = 273
         MISC_Other = 274
@@ -2009,7 +2009,7 @@ Public Class cEnum
         MISCRents = 283
         MISCRoyalties = 284
         MISCSubPayments = 285
-        Nec_NonemployeeComp = 286
+        Nec_NonemployeeComp = MISC_NonEmployeeCompensation
         No_Affiliation = 287
         NoBox = 288
         NonDividendDistributions = 289
@@ -2020,12 +2020,12 @@ Public Class cEnum
         NSF = 294
         OrdinaryDividends = 295
         Other = 296
-        OtherIncome = 297
+        OtherIncome = MISC_OtherIncome
         P50 = 298
         R_Distributions = 299
-        Rents = 300
+        Rents = MISC_Rents
         RGrossDist = 301
-        Royalties = 302
+        Royalties = MISC_Royalties
         RTaxableAmt = 303
         S01 = 304
         S02 = 305
@@ -2046,8 +2046,8 @@ Public Class cEnum
         SitWH = 320
         State1099_Withheld = 321
         StIncomeTax = 322
-        Stt_State = 323
-        SubstitutePayments = 324
+        Stt_State = TAX_State
+        SubstitutePayments = MISC_InLieuOfDividend
         TotalDistribution = 325
         UnrecapturedSec1250Gain = 326
         W2G_Fed_Tax_Withheld = 327
@@ -2077,11 +2077,11 @@ Public Class cEnum
         C = 17
         DEFERRED = 18
         DIVIDENDS = 19
-        eCO = 20
-        eINT = 21
-        eM = 22
-        eROY = 23
-        eSTT = 24
+        eCO = MISC Or DIV Or INT Or R
+        eINT = INT
+        eM = DIV Or INT
+        eROY = R
+        eSTT = MISC Or DIV Or INT Or R
         F1099 = 25
         F1099INT = 26
         F1099MISC = 27
@@ -2099,7 +2099,7 @@ Public Class cEnum
         Form1099DivINT = 39
         Form1099INT = 40
         Form1099M = 41
-        Form1099MISC = 42
+        Form1099MISC = MISC
         Form1099NEC = 43
         Form1099R = 44
         INTEREST = 45
@@ -2450,7 +2450,7 @@ Public Class cEnum
         ActualHours = 17
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19
-        AlwaysManual = 20
+        AlwaysManual = Variable
         Amount = 21
         AmountByAcct = 22
         Annual = 23
@@ -2520,7 +2520,7 @@ Public Class cEnum
         kPercentageOfAmount = 79
         kPercentageOfPayBasis = 80
         Lv = 81
-        Lv_Earn_PayAtCurrentLvRate = 82
+        Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
         LvMgmt = 83
         MilesProrated = 84
         None = 0
@@ -2537,7 +2537,7 @@ Public Class cEnum
         PercentFedOVT = 94
         PercProrated = 95
         Piece_Rate = 2
-        PieceRate = 2
+        PieceRate = Piece
         PiecesAmount = 96
         PiecesHours = 97
         Piecework = 98
@@ -2546,12 +2546,12 @@ Public Class cEnum
         PYINC_NOEINHOURS = 101
         PYINC_RATE = 102
         PYINC_STOCK = 103
-        Rate = 104
+        Rate = Hourly
         Rate_FHr = 105
         Reported = 106
         Responsibility = 107
         SalaryHours = 108
-        SalaryPerLastRateInPayrollPeriod = 109
+        SalaryPerLastRateInPayrollPeriod = Salary
         SDIWages = 110
         SickHours = 111
         StandardHours = 112
@@ -2639,8 +2639,8 @@ Public Class cEnum
         Flat_Rate_Per_Period = 8
         Hour_for_Hour = 9
         Hours = 10
-        Hours_to_Dollars = 11
-        HoursAtRate = 12
+        Hours_to_Dollars = ByHour
+        HoursAtRate = None
         HoursWorked = 13
         HoursWorkedPerPayPeriod = 14
         OnDate = 15
@@ -2659,8 +2659,8 @@ Public Class cEnum
         ByAmount
         Added
         Classic = 4
-        Hours = 5
-        Hours_to_Dollars = 6
+        Hours = ByHour
+        Hours_to_Dollars = ByHour
         HoursAvailable = 7
         [Long] = 8
         MU_ByHour = 9
@@ -2732,7 +2732,7 @@ Public Class cEnum
         All = 10
         AccountsPayable = 11
         AddNew = 12
-        Any = 13
+        Any = None
         Bookkeeper = 14
         CalendarYear = 15
         CH = 16
@@ -2743,7 +2743,7 @@ Public Class cEnum
         Company = 21
         Computer = 22
         Contacts = 23
-        CoTax = 24
+        CoTax = Form1099
         COW1099 = 25
         cProgramModeEm = 26
         current = 27
@@ -2766,7 +2766,7 @@ Public Class cEnum
         Payables = 42
         Payroll1099 = 43
         Penpoint = 44
-        PR = 45
+        PR = Payroll
         prForm1099 = 2
         prPayroll = 1
         Rc = 46
@@ -3135,9 +3135,9 @@ Public Class cEnum
         CheckNumber = 10
         DeductionOnlyAmount = 11
         Enterable = 12
-        eSAI = 13
-        eTID = 14
-        eTIF = 15
+        eSAI = Fixed
+        eTID = Variable
+        eTIF = Percent
         ExtendedMatrix = 16
         FederalFormula = 1
         FicaEmployee = 17
@@ -3204,11 +3204,11 @@ Public Class cEnum
         INACTIVE = 17
         kDed = 2
         LocalTax = 18
-        NotTaxed = 19
-        PayTax = 20
-        PreTaxDeduction = 21
+        NotTaxed = None
+        PayTax = [Tax]
+        PreTaxDeduction = [Deduction]
         sm_Tax = 1
-        TAXABLE = 22
+        TAXABLE = [Deduction]
         TaxDeposit = 23
         Taxes = 1
         Taxes_Withheld_Exempt = 24
