@@ -19,8 +19,8 @@ Public Class cEnum
         PrintSignature
         PrintBankNameAndAddress
         PrintCompanyAddressOnStub
-        PrtOnUsNumber = 9
-        PrtTransitNumber = 10
+        PrtOnUsNumber = PrintCompanyAddressOnStub
+        PrtTransitNumber = PrintBankNameAndAddress
     End Enum
 
 	''' <summary>
