@@ -35,8 +35,9 @@ Public Class cCkElement
     Private mi_Y As Integer = 0
 
     ''' <summary>
-    ''' The display fields have no initializers. Only SetDisplayFactors sets them, and the class
-    ''' offers no setters for them.
+    ''' The display fields have no initializers except the alignment, which starts at TopLeft so an
+    ''' element without display values still gets a valid label alignment in the block editor.
+    ''' Only SetDisplayFactors sets them, and the class offers no setters for them.
     ''' </summary>
     Private mi_DisplayWidth As Integer
     Private mi_DisplayHeight As Integer
@@ -44,7 +45,7 @@ Public Class cCkElement
     Private ms_DisplayText As String
     Private mo_DisplayBackColor As System.Drawing.Color
     Private me_DisplayBorderStyle As BorderStyle
-    Private me_Alignment As System.Drawing.ContentAlignment
+    Private me_Alignment As System.Drawing.ContentAlignment = System.Drawing.ContentAlignment.TopLeft
 
     ''' <summary>
     ''' Selected is held in memory only and is not saved.
@@ -108,7 +109,7 @@ Public Class cCkElement
     ''' Fills the display fields from me_Identifier, so it must run after me_Identifier has its
     ''' final value. An identifier with no Case here leaves every display field as it was. On a
     ''' fresh instance that means width and height 0, title and text Nothing, Color.Empty,
-    ''' BorderStyle.None and a zero alignment value.
+    ''' BorderStyle.None and TopLeft alignment.
     ''' </summary>
     Private Sub SetDisplayFactors()
         ' The colours follow a pattern. Check-face data fields use FromArgb(210, 255, 255)

@@ -1,0 +1,244 @@
+Imports System.Data.OleDb
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RenbeTix.Check
+Imports RenbeTix.Common
+Imports RenbeTix.Database
+
+''' <summary>
+''' 007 Check: the check layout editor as the main window opens it (cCkEdit.ShowSelection), driven
+''' through its forms: a new style, copied from a built-in style or built block by block, is edited
+''' and saved to the common database, where the check styles live.
+''' </summary>
+Public Class CheckTests
+
+  ''' <summary>The program object with a new common database, as the program has it after the start.</summary>
+  Private Shared Function NewProgram() As cProgram
+    Dim ls_Folder As String = DatabaseTests.NewFolder()
+    Assert.Equal(cDbCommon.CommonDataReturnCode.OK, New cDbCommon().CreateJET(ls_Folder))
+    Dim lo_Program As New cProgram
+    lo_Program.Persisted.Provider = cEnumB.Provider.JET
+    lo_Program.Persisted.JETCommonFolder = ls_Folder
+    Assert.True(lo_Program.SetCmnConnection())
+    Return lo_Program
+  End Function
+
+  Private Shared Function Ctl(Of T As Control)(ByVal ao_Parent As Control, ByVal as_Name As String) As T
+    Return CType(ao_Parent.Controls.Find(as_Name, True).Single(), T)
+  End Function
+
+  ''' <summary>The labels a layout panel holds for its blocks or elements (private classes of the forms).</summary>
+  Private Shared Function Labels(ByVal ao_Panel As Control, ByVal as_ClassName As String) As List(Of Label)
+    Return ao_Panel.Controls.OfType(Of Label)().Where(Function(l) l.GetType().Name = as_ClassName).ToList()
+  End Function
+
+  ''' <summary>A click with the left mouse button on a label, as the user gives it.</summary>
+  Private Shared Sub ClickLabel(ByVal ao_Label As Label)
+    Dim lo_Args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+    GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Label, {lo_Args})
+    GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Label, {lo_Args})
+  End Sub
+
+  ''' <summary>
+  ''' Runs ao_Action on the dialog of type T once it is shown (a modal dialog holds the test's own
+  ''' call until it closes). A failure is kept for the test and closes the dialog.
+  ''' </summary>
+  Private Shared Sub WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T), ByVal ao_Failures As List(Of Exception))
+    Dim lo_Timer As New Timer With {.Interval = 50}
+    AddHandler lo_Timer.Tick,
+      Sub()
+        Dim lo_Form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+        If lo_Form Is Nothing Then Return
+        lo_Timer.Stop()
+        lo_Timer.Dispose()
+        Try
+          ao_Action(lo_Form)
+        Catch ex As Exception
+          ao_Failures.Add(ex)
+          lo_Form.Close()
+        End Try
+      End Sub
+    lo_Timer.Start()
+  End Sub
+
+  Private Shared Function OpenEditor(ByVal ao_Program As cProgram, ByVal ao_Primary As Form) As frmCkEdit_StyleSel
+    Dim lu_Core As New CoreType With {.Pg = ao_Program, .fPrimary = ao_Primary, .FormStack = New cFormStack}
+    Dim lo_Editor As New cCkEdit(lu_Core, ao_Program)
+    lo_Editor.ShowSelection()
+    Application.DoEvents()
+    Return Application.OpenForms.OfType(Of frmCkEdit_StyleSel)().Single()
+  End Function
+
+  Private Shared Function ItemNamed(ByVal ao_Items As IEnumerable, ByVal as_Title As String) As cListItem
+    Return ao_Items.Cast(Of cListItem)().Single(Function(i) i.Display = as_Title)
+  End Function
+
+  <Fact>
+  Public Sub SavesAStyleCopiedFromABuiltInStyle()
+    Dim lo_Program As cProgram = NewProgram()
+    Dim lo_Primary As New Form With {.IsMdiContainer = True}
+    Dim lo_Failures As New List(Of Exception)
+    lo_Primary.Show()
+    Try
+      Using lo_Watch As New DialogWatch
+        Dim lo_Sel As frmCkEdit_StyleSel = OpenEditor(lo_Program, lo_Primary)
+        Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Sel, "lst")
+        ' Without the UseDefTx feature (no edition set) the six built-in styles without MICR are listed.
+        Assert.Equal(6, lo_List.Items.Count)
+        Assert.All(lo_List.Items.Cast(Of cListItem), Sub(i) Assert.False(i.Flag))
+        Dim li_IdSource As Integer = ItemNamed(lo_List.Items, "No 876 Laser or Ink-Jet").Id
+
+        ' Add: a new style based on a built-in one.
+        WhenShown(Of frmCkEdit_StyleNew)(
+          Sub(f)
+            Ctl(Of RadioButton)(f, "rdoExisting").Checked = True
+            Dim lo_Cbo As ComboBox = Ctl(Of ComboBox)(f, "cbo")
+            lo_Cbo.SelectedItem = ItemNamed(lo_Cbo.Items, "No 876 Laser or Ink-Jet")
+            Ctl(Of Button)(f, "btnOK").PerformClick()
+          End Sub, lo_Failures)
+        Ctl(Of Button)(lo_Sel, "btnAdd").PerformClick()
+        Assert.Empty(lo_Failures)
+        Assert.False(lo_Sel.Visible)
+
+        ' The layout editor opens on the copy; the new style takes a name and is saved.
+        Dim lo_Layout As frmCkEdit_BlockLayout = Application.OpenForms.OfType(Of frmCkEdit_BlockLayout)().Single()
+        Assert.Equal(3, Labels(Ctl(Of Panel)(lo_Layout, "pnl"), "BlockLabel").Count)
+        Dim lo_Title As TextBox = Ctl(Of TextBox)(lo_Layout, "txtTitle")
+        Assert.False(lo_Title.ReadOnly)
+        lo_Title.Text = "Payroll 876 Copy"
+        Ctl(Of Button)(lo_Layout, "btnOK").PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+
+        ' Back in the style list, which now lists the new style.
+        Assert.True(lo_Sel.Visible)
+        Dim lo_Item As cListItem = ItemNamed(lo_List.Items, "Payroll 876 Copy")
+        Dim lo_Copy As New cCkStyle(lo_Program.Connection, lo_Item.Id)
+        Dim lo_Source As New cCkStyle(lo_Program.Connection, li_IdSource)
+        Assert.Equal(cEnum.RecordType.User, lo_Copy.RecordType)
+        Assert.Equal(lo_Source.BlockAL.Count, lo_Copy.BlockAL.Count)
+        For li_Block As Integer = 0 To lo_Source.BlockAL.Count - 1
+          Dim lo_From As cCkBlock = CType(lo_Source.BlockAL(li_Block), cCkBlock)
+          Dim lo_To As cCkBlock = CType(lo_Copy.BlockAL(li_Block), cCkBlock)
+          Assert.NotEqual(lo_From.Id, lo_To.Id)
+          Assert.Equal(lo_From.Identifier, lo_To.Identifier)
+          Assert.Equal(lo_From.ElementAL.Cast(Of cCkElement).Select(Function(e) Tuple.Create(e.Identifier, e.X, e.Y)),
+                       lo_To.ElementAL.Cast(Of cCkElement).Select(Function(e) Tuple.Create(e.Identifier, e.X, e.Y)))
+        Next
+
+        ' A user style opens in the editor again; a built-in one does not.
+        lo_List.SelectedItem = lo_Item
+        Ctl(Of Button)(lo_Sel, "btnModify").PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Payroll 876 Copy", Ctl(Of TextBox)(Application.OpenForms.OfType(Of frmCkEdit_BlockLayout)().Single(), "txtTitle").Text)
+        Assert.False(lo_Sel.Visible)
+      End Using
+    Finally
+      lo_Primary.Close()
+    End Try
+  End Sub
+
+  ''' <summary>Drops an element of the block editor's lists on its preview, as a drag from the list ends.</summary>
+  Private Shared Sub DropElement(ByVal ao_Form As frmCkEdit_BlockEdit, ByVal ae_Element As cEnumB.CkElement, ByVal ai_X As Integer, ByVal ai_Y As Integer)
+    Dim lo_Panel As Panel = Ctl(Of Panel)(ao_Form, "pnl")
+    Dim lo_Data As New DataObject("CkElementFormat", New cCkElement(ae_Element))
+    Dim lo_Args As New DragEventArgs(lo_Data, 0, ao_Form.Left + lo_Panel.Left + 10 + ai_X, ao_Form.Top + lo_Panel.Top + 25 + ai_Y, DragDropEffects.Copy, DragDropEffects.Copy)
+    GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Panel, {lo_Args})
+  End Sub
+
+  <Fact>
+  Public Sub BuildsAStyleBlockByBlockAndSavesTheEditedBlocks()
+    Dim lo_Program As cProgram = NewProgram()
+    Dim lo_Primary As New Form With {.IsMdiContainer = True}
+    Dim lo_Failures As New List(Of Exception)
+    lo_Primary.Show()
+    Try
+      Using lo_Watch As New DialogWatch
+        Dim lo_Sel As frmCkEdit_StyleSel = OpenEditor(lo_Program, lo_Primary)
+
+        ' Add: a style from scratch.
+        WhenShown(Of frmCkEdit_StyleNew)(
+          Sub(f)
+            Ctl(Of RadioButton)(f, "rdoScratch").Checked = True
+            Ctl(Of Button)(f, "btnOK").PerformClick()
+          End Sub, lo_Failures)
+        Ctl(Of Button)(lo_Sel, "btnAdd").PerformClick()
+        Dim lo_Layout As frmCkEdit_BlockLayout = Application.OpenForms.OfType(Of frmCkEdit_BlockLayout)().Single()
+        Dim lo_Panel As Panel = Ctl(Of Panel)(lo_Layout, "pnl")
+        Assert.Empty(Labels(lo_Panel, "BlockLabel"))
+
+        ' A check block in slot 0 and a stub block, which comes with its lines, in slot 1.
+        For Each ls_Block As String In {"Standard Check Block", "Standard Stub Block"}
+          WhenShown(Of frmCkEdit_BlockSel)(
+            Sub(f)
+              Dim lo_Lst As ListBox = Ctl(Of ListBox)(f, "lst")
+              lo_Lst.SelectedItem = ItemNamed(lo_Lst.Items, ls_Block)
+              Ctl(Of Button)(f, "btnOK").PerformClick()
+            End Sub, lo_Failures)
+          Ctl(Of Button)(lo_Layout, "btnAdd").PerformClick()
+        Next
+        Assert.Empty(lo_Failures)
+        Dim lo_BlockLabels As List(Of Label) = Labels(lo_Panel, "BlockLabel")
+        Assert.Equal({"Check Block", "Stub Block"}, lo_BlockLabels.Select(Function(l) l.Text))
+
+        ' Edit the check block: drop the payee and the amount on it, place the payee, take the
+        ' amount off again.
+        ClickLabel(lo_BlockLabels(0))
+        WhenShown(Of frmCkEdit_BlockEdit)(
+          Sub(f)
+            Assert.Contains(cCkElement.TitleAsString(cEnumB.CkElement.Payee), Ctl(Of ListBox)(f, "lstPrime").Items.Cast(Of cListItem).Select(Function(i) i.Display))
+            DropElement(f, cEnumB.CkElement.Payee, 100, 40)
+            DropElement(f, cEnumB.CkElement.Amount, 300, 40)
+            Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
+            Assert.Equal(2, lo_Elements.Count)
+            ClickLabel(lo_Elements(0))
+            Ctl(Of NumericUpDown)(f, "nudX").Value = 120
+            Ctl(Of NumericUpDown)(f, "nudY").Value = 60
+            ClickLabel(lo_Elements(1))
+            Ctl(Of Button)(f, "btnDelete").PerformClick()
+            Ctl(Of Button)(f, "btnOK").PerformClick()
+          End Sub, lo_Failures)
+        Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
+        Assert.Empty(lo_Failures)
+
+        ' Edit the stub block: move its first line down and delete its second.
+        ClickLabel(lo_BlockLabels(1))
+        Dim li_Lines As Integer
+        WhenShown(Of frmCkEdit_BlockEdit)(
+          Sub(f)
+            Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
+            li_Lines = lo_Elements.Count
+            ClickLabel(lo_Elements(0))
+            Ctl(Of NumericUpDown)(f, "nudY").Value = 12
+            ClickLabel(lo_Elements(1))
+            Ctl(Of Button)(f, "btnDelete").PerformClick()
+            Ctl(Of Button)(f, "btnOK").PerformClick()
+          End Sub, lo_Failures)
+        Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
+        Assert.Empty(lo_Failures)
+        Assert.True(li_Lines >= 3)
+
+        Ctl(Of TextBox)(lo_Layout, "txtTitle").Text = "Check And Stub"
+        Ctl(Of Button)(lo_Layout, "btnOK").PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+
+        Dim lo_Item As cListItem = ItemNamed(Ctl(Of ListBox)(lo_Sel, "lst").Items, "Check And Stub")
+        Dim lo_Style As New cCkStyle(lo_Program.Connection, lo_Item.Id)
+        Assert.Equal(cEnum.RecordType.User, lo_Style.RecordType)
+        Dim lo_Blocks As List(Of cCkBlock) = lo_Style.BlockAL.Cast(Of cCkBlock).ToList()
+        Assert.Equal({CInt(cEnumB.CkBlock.Check), CInt(cEnumB.CkBlock.Stub)}, lo_Blocks.Select(Function(b) CInt(b.Identifier)))
+        Assert.Equal({0, 1}, lo_Blocks.Select(Function(b) b.Slot))
+        Dim lo_Payee As cCkElement = lo_Blocks(0).ElementAL.Cast(Of cCkElement).Single()
+        Assert.Equal(cEnumB.CkElement.Payee, lo_Payee.Identifier)
+        Assert.InRange(lo_Payee.X, 119, 121)
+        Assert.InRange(lo_Payee.Y, 59, 61)
+        Assert.Equal(li_Lines - 1, lo_Blocks(1).ElementAL.Count)
+        Assert.InRange(CType(lo_Blocks(1).ElementAL(0), cCkElement).Y, 11, 13)
+      End Using
+    Finally
+      lo_Primary.Close()
+    End Try
+  End Sub
+
+End Class
