@@ -1,7 +1,7 @@
 ' Part of the stand-in for System.Data.OleDb: turns the SQL the programs write for Jet 4.0 (ANSI-92 through OLE DB)
 ' or SQL Server into SQLite's dialect. The program's SQL text stays as it is; only what SQLite reads differently is
 ' rewritten: IDENTITY/COUNTER keys, TOP n, @@IDENTITY, ? parameters, #date# and date-looking text literals, Jet's
-' True/False/Yes/No and "&", DELETE * / DELETE t.* FROM ..., and the Jet/SQL Server functions listed in Functions.
+' True/False/Yes/No and "&" (and "+" beside a text literal), DELETE * / DELETE t.* FROM ..., and the Jet/SQL Server functions in CallOf.
 Imports System.Text.RegularExpressions
 
 Namespace System.Data.OleDb
@@ -478,6 +478,10 @@ Namespace System.Data.OleDb
                             lo_Prev = lo_T
                             Continue While
                         ElseIf lo_T.IsOp("&") AndAlso me_Kind = ProviderKind.Jet Then
+                            lo_Out.Append("||")
+                        ElseIf lo_T.IsOp("+") AndAlso ((lo_Prev IsNot Nothing AndAlso lo_Prev.Kind = TokKind.Str) OrElse
+                                                       (NextSig(ao_Toks, li + 1) < ai_To AndAlso ao_Toks(NextSig(ao_Toks, li + 1)).Kind = TokKind.Str)) Then
+                            ' + next to a text literal joins text (SQL Server, and Jet too).
                             lo_Out.Append("||")
                         ElseIf lo_T.IsOp("==") Then
                             lo_Out.Append("=")

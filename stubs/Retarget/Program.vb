@@ -28,7 +28,7 @@ Module Program
         End Using
 
         ' Programs built into one folder may run this at the same time.
-        Using lo_Lock As FileStream = TakeLock(Path.Combine(ls_Folder, ".retarget-oledb.lock"))
+        Using lo_Lock As FileStream = TakeLock(Path.Combine(Path.GetTempPath(), "retarget-oledb-" & ls_Folder.ToLowerInvariant().GetHashCode().ToString("X8") & ".lock"))
             Dim li_Changed As Integer = 0
             For Each ls_File As String In Directory.GetFiles(ls_Folder)
                 Dim ls_Ext As String = Path.GetExtension(ls_File).ToLowerInvariant()
@@ -70,7 +70,9 @@ Module Program
     Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference) As Boolean
         Dim ls_Pdb As String = Path.ChangeExtension(as_File, ".pdb")
         Dim lb_Symbols As Boolean = File.Exists(ls_Pdb)
-        Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate}
+        Dim lo_Resolver As New DefaultAssemblyResolver()
+        lo_Resolver.AddSearchDirectory(Path.GetDirectoryName(as_File))
+        Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = lo_Resolver}
         If lb_Symbols Then
             lo_Params.ReadSymbols = True
             lo_Params.SymbolStream = New MemoryStream(File.ReadAllBytes(ls_Pdb))
@@ -81,7 +83,7 @@ Module Program
         Catch ex As Exception When lb_Symbols AndAlso Not TypeOf ex Is BadImageFormatException
             ' symbols that can't be read: go on without them
             lb_Symbols = False
-            lo_Module = ModuleDefinition.ReadModule(as_File, New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate})
+            lo_Module = ModuleDefinition.ReadModule(as_File, New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = lo_Resolver})
         End Try
         Using lo_Module
             Dim lo_Refs As New List(Of TypeReference)
@@ -95,7 +97,10 @@ Module Program
                     If lo_Scope IsNot Nothing AndAlso lo_Scope.Name = "System.Data" Then lo_Refs.Add(lo_Ref)
                 End If
             Next
-            If lo_Refs.Count = 0 Then Return False
+            If lo_Refs.Count = 0 Then
+                Verify(lo_Module, as_File, ao_StandIn.Name)
+                Return False
+            End If
             Dim lo_Target As AssemblyNameReference = lo_Module.AssemblyReferences.FirstOrDefault(Function(a) a.Name = ao_StandIn.Name)
             If lo_Target Is Nothing Then
                 lo_Target = New AssemblyNameReference(ao_StandIn.Name, ao_StandIn.Version)
@@ -107,8 +112,43 @@ Module Program
             Dim lo_Write As New WriterParameters()
             If lb_Symbols Then lo_Write.WriteSymbols = True
             lo_Module.Write(as_File, lo_Write)
+            Verify(lo_Module, as_File, ao_StandIn.Name)
             Return True
         End Using
+    End Function
+
+    ''' <summary>Warns (in MSBuild's format) of each OleDb type or member the file uses that the stand-in lacks.</summary>
+    Private Sub Verify(ByVal ao_Module As ModuleDefinition, ByVal as_File As String, ByVal as_StandIn As String)
+        Dim IsStandIn As Func(Of TypeReference, Boolean) =
+            Function(t)
+                While t.DeclaringType IsNot Nothing
+                    t = t.DeclaringType
+                End While
+                Dim lo_Scope As AssemblyNameReference = TryCast(t.Scope, AssemblyNameReference)
+                Return lo_Scope IsNot Nothing AndAlso lo_Scope.Name = as_StandIn
+            End Function
+        Dim lo_Missing As New SortedSet(Of String)
+        For Each lo_Ref As TypeReference In ao_Module.GetTypeReferences()
+            If IsStandIn(lo_Ref) AndAlso SafeResolve(Function() lo_Ref.Resolve()) Is Nothing Then lo_Missing.Add(lo_Ref.FullName)
+        Next
+        For Each lo_Ref As MemberReference In ao_Module.GetMemberReferences()
+            Dim lo_Owner As TypeReference = lo_Ref.DeclaringType
+            If lo_Owner Is Nothing Then Continue For
+            If TypeOf lo_Owner Is GenericInstanceType Then lo_Owner = DirectCast(lo_Owner, GenericInstanceType).ElementType
+            If Not IsStandIn(lo_Owner) Then Continue For
+            If SafeResolve(Function() lo_Ref.Resolve()) Is Nothing Then lo_Missing.Add(lo_Ref.FullName)
+        Next
+        For Each ls As String In lo_Missing
+            Console.WriteLine(as_File & " : warning RT0001: the OleDb stand-in lacks " & ls)
+        Next
+    End Sub
+
+    Private Function SafeResolve(ByVal ao_Resolve As Func(Of Object)) As Object
+        Try
+            Return ao_Resolve()
+        Catch ex As Exception
+            Return Nothing
+        End Try
     End Function
 
 End Module
