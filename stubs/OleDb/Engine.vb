@@ -40,7 +40,7 @@ Namespace System.Data.OleDb
                 For Each lo_St As SqlStatement In lo_Statements
                     If lb_SchemaOnly AndAlso lo_St.Verb <> "SELECT" Then Continue For
                     If lo_Conn.Kind = ProviderKind.SqlServer AndAlso ServerStatement(lo_Conn, lo_St, lo_Results) Then Continue For
-                    Dim lo_Values As Dictionary(Of Integer, Object) = ParameterValues(ao_Cmd, lo_St)
+                    Dim lo_Values As Dictionary(Of Integer, Object) = ParameterValues(ao_Cmd, lo_St, lb_SchemaOnly)
                     If lo_St.AlterTable IsNot Nothing Then AlterColumn(lo_Conn, lo_St.AlterTable, lo_St.AlterColumn, lo_St.AlterDefinition)
                     If lo_St.Sql <> "" Then
                         Dim li_Changed As Integer = RunSqlite(lo_Conn, lo_St.Sql, lo_Values, lb_SchemaOnly, lb_WantSchema, lo_Results)
@@ -59,9 +59,14 @@ Namespace System.Data.OleDb
             Return lo_Results
         End Function
 
-        Private Function ParameterValues(ByVal ao_Cmd As OleDbCommand, ByVal ao_St As SqlStatement) As Dictionary(Of Integer, Object)
+        Private Function ParameterValues(ByVal ao_Cmd As OleDbCommand, ByVal ao_St As SqlStatement, ByVal ab_SchemaOnly As Boolean) As Dictionary(Of Integer, Object)
             Dim lo_Values As New Dictionary(Of Integer, Object)
             For Each li As Integer In ao_St.ParamIndexes
+                If ab_SchemaOnly Then
+                    ' Only the shape of the result is wanted: the values don't matter.
+                    lo_Values(li) = DBNull.Value
+                    Continue For
+                End If
                 If li >= ao_Cmd.Parameters.Count Then
                     Throw New OleDbException("No value given for one or more required parameters.", OleDbException.DB_E_PARAMNOTOPTIONAL)
                 End If
