@@ -14,19 +14,17 @@ Public Class CompanyTests
   ''' listed in it as the main program lists a new company.
   ''' </summary>
   Friend Shared Function NewCompany(ByRef ao_Program As cProgram, ByVal as_Name As String) As String
-    Dim ls_FileSpec As String = "Co" & Guid.NewGuid.ToString("N")
+    Dim ls_FileSpec As String
 
     If ao_Program Is Nothing Then
       ao_Program = New cProgram
       ao_Program.Persisted.JETCommonFolder = CommonTests.NewCommonFolder()
       Assert.True(ao_Program.SetCmnConnection())
     End If
+    ls_FileSpec = Path.Combine(ao_Program.Persisted.JETCommonFolder, "Co" & Guid.NewGuid.ToString("N"))
     Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, "3.06.0103", ls_FileSpec))
-    ' CreateJet puts a file named without a drive beside the programs; it is kept in the data folder.
-    Dim ls_DataSpec As String = Path.Combine(ao_Program.Persisted.JETCommonFolder, Path.GetFileName(ls_FileSpec.Replace("\", "/")))
-    File.Move(ls_FileSpec, ls_DataSpec)
-    cCo.AddToCmn(as_Name, ls_DataSpec, 0, ao_Program.Connection)
-    Return ls_DataSpec
+    cCo.AddToCmn(as_Name, ls_FileSpec, 0, ao_Program.Connection)
+    Return ls_FileSpec
   End Function
 
   <Fact>
