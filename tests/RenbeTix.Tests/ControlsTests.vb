@@ -4,8 +4,9 @@ Imports RenbeTix.Controls
 Imports RenbeTix.Support.cEnumB
 
 ''' <summary>
-''' Tests that show windows run one at a time, after the others: the keyboard focus and the active
-''' window are shared by every window of the display.
+''' Tests that show windows or draw text run one at a time, after the others: the keyboard focus
+''' and the active window are shared by every window of the display, and Mono's text drawing
+''' (libgdiplus over pango) crashes when two threads draw text at once.
 ''' </summary>
 <CollectionDefinition("Windows", DisableParallelization:=True)>
 Public Class WindowsCollection

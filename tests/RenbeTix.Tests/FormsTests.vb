@@ -5,6 +5,7 @@ Imports RenbeTix.Forms
 ''' <summary>
 ''' 004 Forms: the federal forms the report code draws onto its print pages.
 ''' </summary>
+<Collection("Windows")>
 Public Class FormsTests
 
   Private Shared Function IsDark(ByVal ao_Color As Color) As Boolean

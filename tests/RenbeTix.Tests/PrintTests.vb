@@ -6,6 +6,7 @@ Imports RenbeTix.Print
 ''' 010 Print: the page printers the report base (014 cRxBase.PrintPage) hands a page's Graphics
 ''' and report XML to.
 ''' </summary>
+<Collection("Windows")>
 Public Class PrintTests
 
   ''' <summary>
