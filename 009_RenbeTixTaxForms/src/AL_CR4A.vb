@@ -78,7 +78,7 @@ Public Class AL_CR4A
       Case FormSupport.PrintOption.FormOnly, FormSupport.PrintOption.FormAndData
         '------------------------------------------------------------COMMON
 
-        lr_Font = New Font("Times New Roman", 6, 0)
+        lr_Font = New Font("Times New Roman", 6, FontStyle.Regular)
         ln_PosX = ln_TotalX + 140
         ln_PosY = ln_TotalY + 17
         lo_Surface.DrawString("FORM UC CR4A(Rev. 5-92)", lr_Font, lr_Brush, ln_PosX, ln_PosY)
@@ -98,7 +98,7 @@ Public Class AL_CR4A
         ln_PosY = ln_TotalY + 58
         lo_Surface.DrawString("UNEMPLOYMENT COMPENSATION AGENCY", lr_Font, lr_Brush, ln_PosX, ln_PosY)
 
-        lr_Font = New Font("Arial", 8, 0)
+        lr_Font = New Font("Arial", 8, FontStyle.Regular)
         ln_PosX = ln_TotalX + 340
         ln_PosY = ln_TotalY + 71
         lo_Surface.DrawString("MONTGOMERY, ALABAMA 36131", lr_Font, lr_Brush, ln_PosX, ln_PosY)
@@ -242,8 +242,8 @@ Public Class AL_CR4A
       Case FormSupport.PrintOption.DataOnly, FormSupport.PrintOption.DataWithLabel, FormSupport.PrintOption.FormAndData
 
         ' Data uses a fixed-width font, while labels use a small proportional one.
-        lr_Font = New Font("Courier New", 12, 0)
-        lr_LabelFont = New Font("Arial", 7, 0)
+        lr_Font = New Font("Courier New", 12, FontStyle.Regular)
+        lr_LabelFont = New Font("Arial", 7, FontStyle.Regular)
 
         '------------------------------------------------------------Data and Labels
 

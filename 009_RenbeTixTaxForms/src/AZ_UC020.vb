@@ -54,7 +54,7 @@ Public Class AZ_UC020
       Dim lf_Width, lf_XPos, lf_YPos As Single
       Dim lo_Size As SizeF
 
-      Dim lo_Surface As Graphics = ao_Control.Surface()
+      Dim lo_Surface As Graphics = ao_Control.Surface
 
       ' FormAndData matches both Select blocks, so the blank form is drawn first and the data
       ' lands on top of it.

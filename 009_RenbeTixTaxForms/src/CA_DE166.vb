@@ -89,8 +89,8 @@ Public Class CA_DE166
             'form
             '-----------------------------------------------------
             Select Case ao_Control.PrintOption
-                Case RenbeTix.FormSupport.PrintOption.FormOnly,
-                     RenbeTix.FormSupport.PrintOption.FormAndData
+                Case FormSupport.PrintOption.FormOnly,
+                     FormSupport.PrintOption.FormAndData
 
                     Dim loForm As New frmImages
                     ' Copying the picture into a new Bitmap means MakeTransparent changes only the
@@ -384,7 +384,7 @@ Public Class CA_DE166
 
             ' In FormAndData mode the data section prints the complete "Page 1 of N" at this same
             ' spot. The partial caption is limited to FormOnly so the two texts never overlap.
-            If ao_Control.PrintOption = RenbeTix.FormSupport.PrintOption.FormOnly Then
+            If ao_Control.PrintOption = FormSupport.PrintOption.FormOnly Then
 
                 lr_Left = lr_FormX + 428
                 lr_Top = lr_FormY + 1045 - lr_DriftY
@@ -396,8 +396,8 @@ Public Class CA_DE166
             'data
             '-----------------------------------------------------
             Select Case ao_Control.PrintOption
-                Case RenbeTix.FormSupport.PrintOption.DataOnly,
-                     RenbeTix.FormSupport.PrintOption.FormAndData
+                Case FormSupport.PrintOption.DataOnly,
+                     FormSupport.PrintOption.FormAndData
 
                     loFont = New Font("Arial", 10, FontStyle.Regular)
 
@@ -556,8 +556,8 @@ Public Class CA_DE166
             'form
             '-----------------------------------------------------
             Select Case ao_Control.PrintOption
-                Case RenbeTix.FormSupport.PrintOption.FormOnly,
-                     RenbeTix.FormSupport.PrintOption.FormAndData
+                Case FormSupport.PrintOption.FormOnly,
+                     FormSupport.PrintOption.FormAndData
 
                     loBoldFont = New Font("Arial", 12, FontStyle.Bold)
 
@@ -605,7 +605,7 @@ Public Class CA_DE166
 
             ' Blank gaps are left in the page caption for hand entry when only the form is
             ' printed. The data modes print the filled-in version at the same spot.
-            If ao_Control.PrintOption = RenbeTix.FormSupport.PrintOption.FormOnly Then
+            If ao_Control.PrintOption = FormSupport.PrintOption.FormOnly Then
 
                 loBoldFont = New Font("Arial", 8, FontStyle.Regular)
 
@@ -619,8 +619,8 @@ Public Class CA_DE166
             'data
             '-----------------------------------------------------
             Select Case ao_Control.PrintOption
-                Case RenbeTix.FormSupport.PrintOption.DataOnly,
-                     RenbeTix.FormSupport.PrintOption.FormAndData
+                Case FormSupport.PrintOption.DataOnly,
+                     FormSupport.PrintOption.FormAndData
 
                     loFont = New Font("Arial", 10, FontStyle.Regular)
 

@@ -80,11 +80,11 @@ Public Class CA_DE6
           ' draw the filled copy circles
           lsng_X = lf_FormOffsetX + 787
           lsng_Y = lf_FormOffsetY + 33.5
-          .FillEllipse(lo_Brush, lsng_X, lsng_Y, 12.5, 12.5)
+          .FillEllipse(lo_Brush, lsng_X, lsng_Y, 12.5F, 12.5F)
 
           lsng_X = lf_FormOffsetX + 95.25
           lsng_Y = lf_FormOffsetY + 1035.5
-          .FillEllipse(lo_Brush, lsng_X, lsng_Y, 12.5, 12.5)
+          .FillEllipse(lo_Brush, lsng_X, lsng_Y, 12.5F, 12.5F)
 
           '********************************************************************************
           ' Create and draw the form ID barcode

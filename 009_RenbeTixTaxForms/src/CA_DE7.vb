@@ -93,16 +93,16 @@ Public Class CA_DE7
 
         ' Registration marks sit at opposite corners, near the top right and the bottom left.
         .FillEllipse(loBrush, _
-              lnFormLeft + 757.0, _
-              lnFormTop + 67.75, _
-              12.5, _
-              12.5)
+              lnFormLeft + 757.0F, _
+              lnFormTop + 67.75F, _
+              12.5F, _
+              12.5F)
 
         .FillEllipse(loBrush, _
-              lnFormLeft + 94.25, _
-              lnFormTop + 1037.5, _
-              12.5, _
-              12.5)
+              lnFormLeft + 94.25F, _
+              lnFormTop + 1037.5F, _
+              12.5F, _
+              12.5F)
 
 #End Region
 

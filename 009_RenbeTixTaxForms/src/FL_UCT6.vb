@@ -80,9 +80,8 @@ Public Class FL_UCT6
         Dim lo_ParentNode As XmlNode
 
         Dim lo_Address As cAddress
-        Dim ldc_Wage As cDollarCent
 
-        g = ao_Control.Surface()
+        g = ao_Control.Surface
 
         ' Only the title is drawn, and only when the form itself is printed; the data-only options
         ' draw nothing here.

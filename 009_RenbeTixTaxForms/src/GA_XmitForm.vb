@@ -61,9 +61,8 @@ Public Class GA_XmitForm
         Dim lo_ParentNode As XmlNode
 
         Dim lo_Address As cAddress
-        Dim ldc_Wage As cDollarCent
 
-        g = ao_Control.Surface()
+        g = ao_Control.Surface
 
         ' FormAndData falls into both Select blocks, so it draws the static text here and then
         ' the values below. DataWithLabel draws only the values.
@@ -303,9 +302,8 @@ Public Class GA_XmitForm
         Dim lo_Node As XmlNode
         Dim lo_ParentNode As XmlNode
 
-        Dim ldc_Wage As cDollarCent
 
-        g = ao_Control.Surface()
+        g = ao_Control.Surface
 
         Select Case ao_Control.PrintOption
             Case PrintOption.FormOnly, _

@@ -4,9 +4,9 @@ Public Class KY_UI3
   ''' <summary>
   ''' Returns the identifying details of this form. Agency and Approval are left empty.
   ''' </summary>
-  Public Shared Function Description() As RenbeTix.FormSupport.FormInfoType
+  Public Shared Function Description() As FormSupport.FormInfoType
 
-    Dim lo_Info As New RenbeTix.FormSupport.FormInfoType
+    Dim lo_Info As New FormSupport.FormInfoType
     With lo_Info
       .Government = "Kentucky"
       .Abbreviation = "KY"
@@ -229,7 +229,7 @@ Public Class KY_UI3
 
         lds_X = ldc_Form + 108
         lds_Y = lds_Form + 1032
-        lo_Graphics.DrawLine(lo_PenInk, lds_X, lds_Y, lds_X + 51.5, lds_Y)
+        lo_Graphics.DrawLine(lo_PenInk, lds_X, lds_Y, lds_X + 51.5F, lds_Y)
 
         lds_X = ldc_Form + 158
         lds_Y = lds_Form + 1032
@@ -606,7 +606,7 @@ Public Class KY_UI3
 
         lds_X = ldc_Form + 102
         lds_Y = lds_Form + 1032
-        lo_Graphics.DrawLine(lo_PenInk, lds_X, lds_Y, lds_X + 51.5, lds_Y)
+        lo_Graphics.DrawLine(lo_PenInk, lds_X, lds_Y, lds_X + 51.5F, lds_Y)
 
         lds_X = ldc_Form + 152
         lds_Y = lds_Form + 1032

@@ -9,7 +9,7 @@ Public Class LA_ES4
    ''' <summary>
    ''' These are the identity fields the print utility reads for this form; Approval is left empty.
    ''' </summary>
-   Public Shared Function Description() As RenbeTix.FormSupport.FormInfoType
+   Public Shared Function Description() As FormSupport.FormInfoType
 
       ' Starting from Nothing leaves every field that is not set below at its default.
       Description = Nothing

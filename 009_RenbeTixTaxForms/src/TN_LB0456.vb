@@ -48,7 +48,7 @@ Public Class TN_LB0456
         Dim lo_Font As Font
         Dim ls_LineOne As String
 
-        With ao_Control.Surface()
+        With ao_Control.Surface
             ' Address lines are spaced at 80% of the body font's "X" height, tighter than the
             ' font's normal line height. A 15-unit height gives a 12-unit pitch.
             Dim l_PitchLine As Single = .MeasureString(cl_OneChr, ao_BodyFont).Height * 0.8F
