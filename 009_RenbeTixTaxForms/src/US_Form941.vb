@@ -133,7 +133,7 @@ Public Class US_Form941
 					.FillRectangle(larg_BlackText, lf_PX + 5, lf_PY + 5, 155, 18)
 					larg_NormalFont = New System.Drawing.Font("Arial", 9, FontStyle.Bold)
 					.DrawString("Report for this Quarter", larg_NormalFont, larg_WhiteText, lf_Form_OffsetX + 638, lf_Form_OffsetY + 96)
-					larg_NormalFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+					larg_NormalFont = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
 					.DrawString("(Check one.)", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 639, lf_Form_OffsetY + 121)
 					DrawQuarterBoxes(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, larg_NormalFont, lf_Form_OffsetX + 640, lf_Form_OffsetY + 140)
 
@@ -171,7 +171,7 @@ Public Class US_Form941
 					.DrawString("5", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 60, lf_Form_OffsetY + 426)
 					.DrawString("Taxable social security and Medicare wages and tips:", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 72, lf_Form_OffsetY + 426)
 					larg_TinyFont = New System.Drawing.Font("Arial", 8.5, FontStyle.Italic)
-					.DrawString("Column 1", larg_TinyFont, larg_BlackText, lf_Form_OffsetX + 314, lf_Form_OffsetY + 426)
+					.DrawString("Column 1", larg_TinyFont, larg_BlackText, lf_Form_OffsetX + 372, lf_Form_OffsetY + 426)
 					.DrawString("Column 2", larg_TinyFont, larg_BlackText, lf_Form_OffsetX + 515, lf_Form_OffsetY + 426)
 
 					DrawColumnLine(ao_Control, "5a", "Taxable social security wages", "x .124 =", 455, larg_BoldFont, larg_NormalFont)
@@ -213,8 +213,8 @@ Public Class US_Form941
 					DrawLine1(ao_Control, "12", "Balance due (If line 10 is more than line 11, write the difference here.)", 936, larg_BoldFont)
 					DrawAmountBox(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, lf_Form_OffsetX + 615, lf_Form_OffsetY + 936 - 15, 182, True)
 
-					.DrawString("13", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 60, lf_Form_OffsetY + 963)
-					.DrawString("Overpayment (If line 11 is more than line 10, write the difference here.)", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 72, lf_Form_OffsetY + 963)
+					.DrawString("13", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 56, lf_Form_OffsetY + 963)
+					.DrawString("Overpayment (If line 11 is more than line 10, write the difference here.)", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 76, lf_Form_OffsetY + 963)
 					DrawAmountBox(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, lf_Form_OffsetX + 470, lf_Form_OffsetY + 963 - 15, 143, True)
 					.FillRectangle(larg_WhiteText, lf_Form_OffsetX + 660, lf_Form_OffsetY + 958, 12, 12)
 					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 660, lf_Form_OffsetY + 958, 12, 12)
@@ -493,9 +493,9 @@ Public Class US_Form941
 					.DrawString("Address", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 55, lf_Form_OffsetY + 970)
 					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 175, lf_Form_OffsetY + 963, 330, 25)
 					.DrawString("City", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 55, lf_Form_OffsetY + 1003)
-					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 175, lf_Form_OffsetY + 996, 260, 25)
-					.DrawString("State", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 440, lf_Form_OffsetY + 1003)
-					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 450, lf_Form_OffsetY + 996, 55, 25)
+					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 175, lf_Form_OffsetY + 996, 225, 25)
+					.DrawString("State", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 405, lf_Form_OffsetY + 1003)
+					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 440, lf_Form_OffsetY + 996, 65, 25)
 					.DrawString("SSN/PTIN", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 530, lf_Form_OffsetY + 845)
 					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 630, lf_Form_OffsetY + 838, 170, 25)
 					.DrawString("Date", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 530, lf_Form_OffsetY + 878)
@@ -712,7 +712,7 @@ Public Class US_Form941
 					larg_TitleFont = New System.Drawing.Font("Arial", 9, FontStyle.Bold)
 					.DrawString("Report for this Quarter", larg_TitleFont, larg_WhiteText, lf_Form_OffsetX + 643, lf_Form_OffsetY + 96)
 					.DrawRectangle(larg_BlackLine, lf_Form_OffsetX + 630, lf_Form_OffsetY + 90, 170, 150)
-					DrawQuarterBoxes(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, New System.Drawing.Font("Arial", 8, FontStyle.Regular), lf_Form_OffsetX + 640, lf_Form_OffsetY + 130)
+					DrawQuarterBoxes(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, larg_TinyFont, lf_Form_OffsetX + 640, lf_Form_OffsetY + 130)
 
 					.DrawString("Use this schedule to show your TAX LIABILITY for the quarter; DO NOT use it to show your deposits. Write your daily tax", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 50, lf_Form_OffsetY + 250)
 					.DrawString("liability on the numbered space that corresponds to the date wages were paid.", larg_NormalFont, larg_BlackText, lf_Form_OffsetX + 50, lf_Form_OffsetY + 263)
@@ -720,7 +720,7 @@ Public Class US_Form941
 					For li_Month = 0 To 2
 						lf_Top = lf_Form_OffsetY + 290 + (li_Month * 235)
 						.FillRectangle(larg_BlackText, lf_Form_OffsetX + 50, lf_Top, 24, 216)
-						.DrawString("Month", larg_TinyFont, larg_WhiteText, lf_Form_OffsetX + 50, lf_Top + 90)
+						.DrawString("Month", New System.Drawing.Font("Arial", 5.5, FontStyle.Regular), larg_WhiteText, lf_Form_OffsetX + 50, lf_Top + 92)
 						.DrawString(CStr(li_Month + 1), larg_BoldFont, larg_WhiteText, lf_Form_OffsetX + 57, lf_Top + 103)
 						For li_Day = 1 To 32
 							lf_CellX = lf_Form_OffsetX + 80 + (((li_Day - 1) \ 8) * 155)
@@ -734,7 +734,8 @@ Public Class US_Form941
 								.FillRectangle(larg_BlackText, lf_CellX + 120, lf_CellY + 18, 4, 4)
 							End If
 						Next
-						.DrawString("Tax liability for Month " & CStr(li_Month + 1), larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 700, lf_Top + 70)
+						.DrawString("Tax liability for", larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 700, lf_Top + 58)
+						.DrawString("Month " & CStr(li_Month + 1), larg_BoldFont, larg_BlackText, lf_Form_OffsetX + 700, lf_Top + 71)
 						DrawAmountBox(ao_Control.Surface, larg_BlackLine, larg_WhiteText, larg_BlackText, lf_Form_OffsetX + 700, lf_Top + 90, 100, True)
 					Next
 
@@ -999,6 +1000,10 @@ Public Class US_Form941
 				.DrawString(as_Line, ao_Font, lo_Black, lf_X + 65, lf_Y)
 				.DrawString(as_Caption, ao_Font, lo_Black, lf_X + 85, lf_Y)
 				lf_End = lf_X + 85 + .MeasureString(as_Caption, ao_Font).Width
+			ElseIf as_Line.Length > 1 Then
+				.DrawString(as_Line, ao_Font, lo_Black, lf_X + 56, lf_Y)
+				.DrawString(as_Caption, ao_Font, lo_Black, lf_X + 76, lf_Y)
+				lf_End = lf_X + 76 + .MeasureString(as_Caption, ao_Font).Width
 			Else
 				.DrawString(as_Line, ao_Font, lo_Black, lf_X + 60, lf_Y)
 				.DrawString(as_Caption, ao_Font, lo_Black, lf_X + 72, lf_Y)
