@@ -11,7 +11,10 @@ Imports RenbeTix.TaxForms
 ''' </summary>
 Public Class TaxFormsTests
 
-  ''' <summary>Form class, print method, page number (0 where the method takes none).</summary>
+  ''' <summary>
+  ''' Form class, print method and page number (0 where the method takes none, or where the form
+  ''' counts its pages from 0): the first page of every form, and the next page of those that have one.
+  ''' </summary>
   Public Shared ReadOnly Property Pages As IEnumerable(Of Object())
     Get
       Return New List(Of Object()) From {
@@ -29,6 +32,7 @@ Public Class TaxFormsTests
         New Object() {"GA_XmitForm", "Print", 1},
         New Object() {"IA_655300", "Print", 1},
         New Object() {"IL_UI340", "Print", 1},
+        New Object() {"KY_UI3", "Print", 0},
         New Object() {"KY_UI3", "Print", 1},
         New Object() {"LA_ES4", "Print", 1},
         New Object() {"MA_1700HI", "Print", 0},
@@ -49,8 +53,36 @@ Public Class TaxFormsTests
         New Object() {"OK_OES3", "Print", 1},
         New Object() {"SC_UCE120", "Print", 1},
         New Object() {"TN_LB0456", "Print", 0},
-        New Object() {"TN_LB0851", "Print", 1},
-        New Object() {"TX_T1W", "Print", 1},
+        New Object() {"TN_LB0851", "Print", 0},
+        New Object() {"TX_T1W", "Print", 0},
+        New Object() {"AL_CR4A", "Print", 2},
+        New Object() {"AL_XmitForm", "Print", 2},
+        New Object() {"AZ_UC020", "Print", 2},
+        New Object() {"CA_DE166", "Print", 2},
+        New Object() {"CA_DE6", "Print", 2},
+        New Object() {"DC_UC30", "Print", 2},
+        New Object() {"GA_XmitForm", "Print", 2},
+        New Object() {"IA_655300", "Print", 2},
+        New Object() {"IL_UI340", "Print", 2},
+        New Object() {"KY_UI3", "Print", 2},
+        New Object() {"LA_ES4", "Print", 2},
+        New Object() {"MA_WR1", "Print", 2},
+        New Object() {"MD_OUI16", "Print", 2},
+        New Object() {"MD_XmitForm", "Print", 2},
+        New Object() {"MI_UIA1017", "Print", 2},
+        New Object() {"MO_MODES47", "Print", 2},
+        New Object() {"NC_NCUI101", "Print", 2},
+        New Object() {"NJ_NJ927", "Print", 2},
+        New Object() {"NJ_WR30", "Print", 2},
+        New Object() {"NY_NYS202", "Print", 2},
+        New Object() {"NY_NYS45", "Print", 2},
+        New Object() {"OK_OES3", "Print", 2},
+        New Object() {"SC_UCE120", "Print", 2},
+        New Object() {"TN_LB0851", "Print", 2},
+        New Object() {"TX_T1W", "Print", 2},
+        New Object() {"VA_FC21", "Print", 2},
+        New Object() {"VA_VECMM001", "Print", 2},
+        New Object() {"WA_EMS5208", "Print", 2},
         New Object() {"US_Form941", "Print_Page1", 0},
         New Object() {"US_Form941", "Print_Page2", 0},
         New Object() {"US_Form941", "Print_ScheduleB", 0},
@@ -355,6 +387,18 @@ Public Class TaxFormsTests
     lo_Doc.LoadXml(lx_Doc.ToString())
     Return lo_Doc
   End Function
+
+  ''' <summary>
+  ''' The blank 941 pages, as the technical-support window prints them, need no return data.
+  ''' </summary>
+  <Theory>
+  <InlineData("Print_Page1")>
+  <InlineData("Print_Page2")>
+  <InlineData("Print_ScheduleB")>
+  <InlineData("Print_Voucher")>
+  Public Sub Form941BlankPagesNeedNoData(ByVal as_Method As String)
+    Assert.True(DrawPage("US_Form941", as_Method, 0, FormSupport.PrintOption.FormOnly, New XmlDocument()) > 2000)
+  End Sub
 
   ''' <summary>
   ''' Schedule B puts each day's liability in the cell of that day of that month, and leaves the
