@@ -3229,40 +3229,40 @@ Public Class cEnum
         NumericOnly
         AccountNumber
         MICRAccountNumber
-        _SocialSecurity = 10
-        Account = 11
-        AddressPostalCode = 12
-        BankAccount = 13
-        CoRouteNo = 14
-        DataFederalEIN = 15
+        _SocialSecurity = SSAN
+        Account = AccountNumber
+        AddressPostalCode = PostalCode
+        BankAccount = AccountNumber
+        CoRouteNo = ACH
+        DataFederalEIN = EIN
         DataInteger = 16
-        DataPostalCode = 17
-        DataSsan = 18
-        DataTelephone = 19
-        e_EIN = 20
-        e_RoutingTransitNo = 21
-        edEIN_FEIN = 22
-        edPostalCode = 23
-        edUSTelephone = 24
-        FederalTaxID = 25
-        FEIN = 26
+        DataPostalCode = PostalCode
+        DataSsan = SSAN
+        DataTelephone = Telephone
+        e_EIN = EIN
+        e_RoutingTransitNo = ACH
+        edEIN_FEIN = EIN
+        edPostalCode = PostalCode
+        edUSTelephone = Telephone
+        FederalTaxID = EIN
+        FEIN = EIN
         IsDecimal = 27
         IsNumeric = 28
-        IsRoutingNumber = 29
+        IsRoutingNumber = ACH
         Numeric = 30
         NumericNullZeroOK = 31
-        Phone = 32
-        PhoneNumber = 33
-        SocSecNum = 34
-        SSN = 35
+        Phone = Telephone
+        PhoneNumber = Telephone
+        SocSecNum = SSAN
+        SSN = SSAN
         [String] = 36
-        String_EIN = 37
-        String_Phone = 38
-        String_PostalCode = 39
-        String_SSAN = 40
+        String_EIN = EIN
+        String_Phone = Telephone
+        String_PostalCode = PostalCode
+        String_SSAN = SSAN
         TIN = 41
-        Zip = 42
-        ZipCode = 43
+        Zip = PostalCode
+        ZipCode = PostalCode
         ZipCodeBoth = 44
 	End Enum
 
