@@ -18,17 +18,17 @@ Public Class cEnumB
     one = 5
     two = 6
     three = 7
-    eAccountPayable = 8
-    eAccountReceivable = 9
-    eInterFund = 10
-    eInventory = 11
-    eLoan = 12
-    ePayableProcess = 13
-    ePayRoll = 14
-    Filler = 15
-    Grim = 16
-    None = 0
-    Pen = 17
+    eAccountPayable = c
+    eAccountReceivable = Void
+    eInterFund = two
+    eInventory = b
+    eLoan = one
+    ePayableProcess = three
+    ePayRoll = a
+    Filler = a
+    Grim = b
+    None = Void
+    Pen = c
   End Enum
 
   Public Enum Breakout As Integer
@@ -92,46 +92,46 @@ Public Class cEnumB
     AddrToMemoUser = 13
     AmountUS = 14
     Backup_Standard = 15
-    CentralDecBody = 16
-    CentralDecHand = 17
-    CentralDecHead = 18
-    CheckAddressZFold = 19
-    CheckBuisZFold = 20
-    Desc = 21
+    CentralDecBody = Check
+    CentralDecHand = CheckHandwritten
+    CentralDecHead = Stub
+    CheckAddressZFold = ZAddress
+    CheckBuisZFold = ZCheck
+    Desc = Message
     EchoRight = 22
     EchoTop = 23
     FederalW_22 = 24
     Journal_Standard = 25
     LeftBlock = 26
-    Monet = 27
-    MultiSBSe = 28
-    Payroll_Standard = 29
+    Monet = ZStub
+    MultiSBSe = Data
+    Payroll_Standard = Check
     Personal_Bank_Standard = 30
     Personal_Voucher = 31
     Print_Standard = 32
-    Pro = 33
+    Pro = Data
     Report_Standard = 34
-    Req = 35
+    Req = StubHandwritten
     SalesOrder_Standard = 36
     SSTLeftBlock = 37
     SSTMiddleBlock = 38
     SSTRightBlock = 39
-    Staff = 40
-    StandardStubX = 41
+    Staff = ZCheck
+    StandardStubX = Stub
     Statement_365 = 42
     StatementW_22 = 43
     StatementW_24 = 44
     StubSection = 45
-    StubZFold = 46
-    TopBlock01 = 47
-    TopZFoldBlock06 = 48
-    Voucher = 49
+    StubZFold = ZStub
+    TopBlock01 = Check
+    TopZFoldBlock06 = ZStub
+    Voucher = ZAddress
     Voucher_Compact = 50
     Voucher_Standard = 51
     WageTaxLeftBlock = 52
     WageTaxRightblock = 53
-    ZFoldStandard07 = 54
-    ZFoldStandard08 = 55
+    ZFoldStandard07 = ZCheck
+    ZFoldStandard08 = ZAddress
   End Enum
 
   ''' <summary>
@@ -695,15 +695,15 @@ Public Class cEnumB
     PDS_MICR = 8
     PDS_Standard = 9
     StubOnly = 10
-    PDS = 11
-    PDSMicr = 12
-    Stub = 13
-    W = 14
-    WS = 15
-    X = 16
-    Y = 17
-    Z = 18
-    ZS = 19
+    PDS = PDS_Standard
+    PDSMicr = PDS_MICR
+    Stub = StubOnly
+    W = No877
+    WS = No878_MICR
+    X = No876
+    Y = No877_1Stub
+    Z = No879_MICR
+    ZS = No880_ZFold
   End Enum
 
   Public Enum CoOpt As Integer
@@ -1452,7 +1452,7 @@ Public Class cEnumB
     Individual = 99999
     Add_Crdt = 100000
     Addendum = 100001
-    AdjustedBbf = 100002
+    AdjustedBbf = PreBalRemainder
     Amount = 100003
     AmtFIFOParlimitSplit = 100004
     AmtPlusParlimitSplit = 100005
@@ -1460,31 +1460,31 @@ Public Class cEnumB
     AutoPU = 100007
     AutoPY = 100008
     BalFwd = 100009
-    BasicService = 100010
-    BBF = 100011
+    BasicService = Fixed
+    BBF = BalForward
     BegBalPercRecRate = 100012
     BeginBalGrowthRatePercent = 100013
     BeginBalRatePercent = 100014
     BeginDate = 100015
     Blank = 100016
-    BlankLine = 100017
+    BlankLine = BlkLine
     Burial = 100018
     CalcHeader = 100019
     ClProp = 100020
     ClSqFt = 100021
     ClTerr = 100022
     Conference = 100023
-    ConstHrRate = 100024
+    ConstHrRate = Hourly
     Contingency = 100025
-    CreditBbf = 100026
+    CreditBbf = PreBalCredit
     CreditMinus = 100027
     Cremation = 100028
     CrVanishing = 100029
     CtyTAX = 100030
     Custom = 100031
-    DateFrom = 100032
-    DateTo = 100033
-    DebitBbf = 100034
+    DateFrom = PeriodBegDate
+    DateTo = PeriodEndDate
+    DebitBbf = PreBalAdj
     Description = 100035
     Discount = 100036
     EmpRcpAuto = 100037
@@ -1506,14 +1506,14 @@ Public Class cEnumB
     Form1099Check = 100053
     Form1099DirectDeposit = 100054
     Form1099Record = 100055
-    Forms1099ChecksPrinted = 100056
-    Forms1099DDProcessed = 100057
-    Forms1099Processed = 100058
+    Forms1099ChecksPrinted = AmtPer1099ChkPnt
+    Forms1099DDProcessed = AmtPer1099DD
+    Forms1099Processed = AmtPer1099Rec
     Formula = 100059
     FormulaMinRateAmt = 100060
     FriendService = 100061
     GenDep = 100062
-    GeneralCredit = 100063
+    GeneralCredit = Variable
     GovtTax = 100064
     Grave = 100065
     HeaderText = 100066
@@ -1528,7 +1528,7 @@ Public Class cEnumB
     Manual = 100075
     Material = 100076
     Memo = 100077
-    MemoOnly = 100078
+    MemoOnly = InvPeriod
     Memorial = 100079
     MergedBalance = 100080
     MergedPvsBalance = 100081
@@ -1550,11 +1550,11 @@ Public Class cEnumB
     PaCkCount = 100096
     PaCount = 100097
     PayrollCheck = 100098
-    PayrollChecksPrinted = 100099
-    PayrollDDProcessed = 100100
+    PayrollChecksPrinted = AmtPerPayChkPnt
+    PayrollDDProcessed = AmtPerPayDD
     PayrollDirectDeposit = 100101
     PayrollRecord = 100102
-    PayrollRecordsProcessed = 100103
+    PayrollRecordsProcessed = AmtPerPayRec
     PctDisc = 100104
     PctINC = 100105
     PctSub = 100106
@@ -1741,11 +1741,11 @@ Public Class cEnumB
     Credit = 13
     PaymentRecd = 14
     BlankLine = 15
-    BasicSvc = 16
-    BBF = 17
-    Blank = 18
-    PeriodCovered = 19
-    PrRecProc = 20
+    BasicSvc = BasicService
+    BBF = BalForward
+    Blank = 14
+    PeriodCovered = PeriodCov
+    PrRecProc = PayRecProc
   End Enum
 
   ''' <summary>
@@ -2546,7 +2546,7 @@ Public Class cEnumB
     Benefit = 314
     [Boolean] = 315
     Boxes = 316
-    CanDed = 317
+    CanDed = Deduction
     Check = 318
     Check_Totals = 319
     CheckDate = 320
@@ -2572,10 +2572,10 @@ Public Class cEnumB
     Compensations = 340
     Constants = 341
     Contact = 342
-    ContributionPlan = 343
+    ContributionPlan = Predefined
     CoSim = 344
     CoTax = 345
-    Cumulative = 346
+    Cumulative = Compensation
     Custom = 347
     Custom1099 = 348
     Custom_Exp_Warning = 349
@@ -2585,20 +2585,20 @@ Public Class cEnumB
     CustomPy = 353
     CustomQuestionnaire = 354
     Cux = 355
-    DateRange = 356
+    DateRange = LeaveType
     Ded = 357
     DedAfterTax = 358
     DedAfterTaxRate = 359
     DedBeforeTax = 360
     DedBeforeTaxRate = 361
-    DedConCan = 362
+    DedConCan = Deduction
     DedRates = 363
     Deductions = 364
     DeductionsRate = 365
     DHourly = 366
     DPiece = 367
     DSales = 368
-    DynamicAverage = 369
+    DynamicAverage = Deduction
     Earn = 370
     EarnHours = 371
     EarnRate = 372
@@ -2635,7 +2635,7 @@ Public Class cEnumB
     Form1099Withholding = 403
     General = 404
     Header = 405
-    Holiday = 406
+    Holiday = LeaveType
     Hours = 407
     ID_Address = 408
     ID_Company = 409
@@ -2649,12 +2649,12 @@ Public Class cEnumB
     Incomes_Piecework = 417
     Incomes_Sales = 418
     IncomesRate = 419
-    Increasing = 420
-    JournalCumulative = 421
-    JournalIncreasing = 422
-    JournalManagement = 423
-    JournalMediumCumulative = 424
-    JournalMediumIncreasing = 425
+    Increasing = Income
+    JournalCumulative = Compensation
+    JournalIncreasing = Income
+    JournalManagement = Management
+    JournalMediumCumulative = Compensation
+    JournalMediumIncreasing = Income
     Leave = 426
     Leave_Earn = 427
     Leave_Used = 428
@@ -2674,9 +2674,9 @@ Public Class cEnumB
     LvWithdrawAccrualBalance = 442
     LvWithdrawAdvance = 443
     Management_Custom = 444
-    MediumCumulative = 445
-    MediumHoliday = 446
-    MediumIncreasing = 447
+    MediumCumulative = Compensation
+    MediumHoliday = LeaveType
+    MediumIncreasing = Income
     Misc = 448
     MuDedicated = 449
     MuSim = 450
@@ -3737,15 +3737,15 @@ Public Class cEnumB
   End Enum
 
   Public Enum CkLayoutBlockType
-    HandCk = 1
-    HandStub = 2
-    StdCk = 3
-    StdMsg = 4
-    StdSetupData = 5
-    StdStub = 6
-    ZfoldAddr = 7
-    ZfoldCk = 8
-    ZfoldStub = 9
+    HandCk = CkBlock.CheckHandwritten
+    HandStub = CkBlock.StubHandwritten
+    StdCk = CkBlock.Check
+    StdMsg = CkBlock.Message
+    StdSetupData = CkBlock.Data
+    StdStub = CkBlock.Stub
+    ZfoldAddr = CkBlock.ZAddress
+    ZfoldCk = CkBlock.ZCheck
+    ZfoldStub = CkBlock.ZStub
   End Enum
 
   Public Enum CoAnchor
