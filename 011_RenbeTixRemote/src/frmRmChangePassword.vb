@@ -40,7 +40,7 @@ Public Class frmRmChangePassword
         Else
             ' The current password is checked only by the service. On failure the form stays open
             ' with all entries kept, so the user can retry.
-            If cRmBase.Service.ChangePassword(intId, strName, txtCurrent.Text, txtNew.Text) Then
+            If cRmBase.Service.User_ChangePassword(intId, strName, cRmBase.CurrentUser.CustomerNo, txtCurrent.Text, txtNew.Text) Then
                 MessageBox.Show("Your password has been changed.", "Password Changed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.Close()
             Else
