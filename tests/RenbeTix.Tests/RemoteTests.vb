@@ -159,4 +159,25 @@ Public Class RemoteTests
     Assert.Equal(Proxy.Availability.Unknown, cRmBase.Service.PySet_GetAvailability(li_Id))
   End Sub
 
+  <Fact>
+  Public Sub EmployeeSetHandedInIsListedTakenAndDeleted()
+    ' as the remote client program hands one in
+    Dim lo_Doc As New Xml.XmlDocument
+    lo_Doc.LoadXml("<Employee><SSAN>123-45-6789</SSAN><Name>Dee Poe</Name></Employee>")
+    Dim lo_Set As New Proxy.cEmSet With {.CoGUID = mo_Fx.CoGUID, .CustomerNo = mo_Fx.CustomerNo, .Name = "Dee Poe", .XMLDoc = lo_Doc}
+    Assert.Equal(Proxy.Result.AddedOK, cRmBase.Service.EmSet_PostComplete(lo_Set))
+
+    ' frmRmEmployeeSel's list and the set it takes
+    Dim lo_Row As DataRow = cRmBase.Service.EmSetList_GetByCoGUID(mo_Fx.CoGUID).Tables(0).Select("Name = 'Dee Poe'")(0)
+    Assert.Equal(CInt(Proxy.Availability.Unlocked), CInt(lo_Row("Availability")))
+    Assert.Equal(CInt(Proxy.Status.Complete), CInt(lo_Row("Status")))
+    Dim lo_Taken As Proxy.cEmSet = cRmBase.Service.EmSet_GetById(CInt(lo_Row("Id")))
+    Assert.Equal("123-45-6789", lo_Taken.XMLDoc.SelectSingleNode("//SSAN").InnerText)
+
+    Assert.True(cRmBase.Service.EmSet_SetStatusAndAvailability(lo_Taken.Id, Proxy.Status.Processed, Proxy.Availability.LockedByProcessor))
+    Assert.Equal(Proxy.Availability.LockedByProcessor, cRmBase.Service.EmSet_GetAvailability(lo_Taken.Id))
+    Assert.Equal(Proxy.Result.OK, cRmBase.Service.EmSet_Delete(lo_Taken.Id, "123-45-6789"))
+    Assert.Equal(Proxy.Result.NotFound, cRmBase.Service.EmSet_GetById(lo_Taken.Id).Result)
+  End Sub
+
 End Class
