@@ -2193,15 +2193,15 @@ Public Class cEnumB
     JET = 1
     SQL = 2
     IBM_DB2_ODBC = 3
-    JetOLEDB_4_0 = 4
-    JETProvider = 5
-    Microsoft_Jet_OLEDB_4_0 = 6
-    MSSQL = 7
+    JetOLEDB_4_0 = JET
+    JETProvider = JET
+    Microsoft_Jet_OLEDB_4_0 = JET
+    MSSQL = SQL
     None = 8
-    SQLOLEDB = 9
-    SQLOLEDB_1 = 10
-    SQLProvider = 11
-    SQLServer = 12
+    SQLOLEDB = SQL
+    SQLOLEDB_1 = SQL
+    SQLProvider = SQL
+    SQLServer = SQL
     Text = 13
   End Enum
 
