@@ -894,7 +894,7 @@ Calculate:
                     c_Pot = c_Pot / n_Counter
 
                     ' cGen.Round is applied here and again in the final step.
-                    c_Pot = cGen.Round(c_Pot)
+                    c_Pot = cGen.Round(c_Pot, cEnum.Round.OneCent)
 
                 Case "IL"
                     c_Pot = ao_PyDed.Pot * CDec(ae_Frequency)
@@ -917,7 +917,7 @@ Calculate:
                 Case "IA"
                     ' The first table applies to pay dates in January through March and the second
                     ' from April on.
-                    If mdate.PayDate.Month < 4 Then
+                    If Me.PayDate.Month < 4 Then
                         z_Values(0) = 0
                         z_Percents(0) = 0.0036
                         z_Values(1) = 1269
@@ -983,7 +983,7 @@ Calculate:
                     c_Pot = c_Pot / n_Counter
 
                     ' The IA amount is rounded here and then again in the final step.
-                    c_Pot = cGen.Round(c_Pot)
+                    c_Pot = cGen.Round(c_Pot, cEnum.Round.OneCent)
 
                 Case "KS"
                     Select Case .MaritalStatus
@@ -1171,7 +1171,7 @@ Calculate:
                     c_Pot = c_Pot / n_Counter
 
                     ' The ME amount is rounded here and again at the end.
-                    c_Pot = cGen.Round(c_Pot)
+                    c_Pot = cGen.Round(c_Pot, cEnum.Round.OneCent)
 
                 Case "MD"
                     Select Case .MaritalStatus
@@ -1793,7 +1793,7 @@ Calculate:
                     c_Pot = c_Pot / n_Counter
 
                     ' The NC amount is rounded here and again at the end.
-                    c_Pot = cGen.Round(c_Pot)
+                    c_Pot = cGen.Round(c_Pot, cEnum.Round.OneCent)
 
                 Case "ND"
                     ' Only status 0 uses the single table. Every other status shares the second
@@ -2325,7 +2325,7 @@ Calculate:
         ' and WV set it in this method. Every other state uses whatever flag ao_PyDed already
         ' carries.
         If ao_PyDed.Round Then
-            ao_PyDed.Amount = cGen.Round(c_Pot)
+            ao_PyDed.Amount = cGen.Round(c_Pot, cEnum.Round.OneCent)
         Else
             ao_PyDed.Amount = cGen.Round(c_Pot, RenbeTix.Support.cEnum.Round.Truncate)
         End If

@@ -1,19 +1,46 @@
 ''' <summary>
-''' Reads INI values through the Windows API and tests single bits in flag strings.
+''' Reads INI values and tests single bits in flag strings.
 ''' </summary>
 Module modConSolvino_OLDRoutines
 
     ''' <summary>
-    ''' The ANSI entry point. The API writes into the string passed as lpReturnedString and returns
-    ''' the number of characters copied, excluding the terminator.
+    ''' Reads one key of an INI-style file the way the Windows call of this name does: section and
+    ''' key match without regard to case, the value is trimmed and loses one pair of enclosing
+    ''' quotes, and a missing file, section or key gives lpDefault. The value is written into
+    ''' lpReturnedString followed by a null, cut to nSize - 1 characters, and its length is
+    ''' returned. A null ends each text argument.
     ''' </summary>
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" _
-                            (ByVal lpApplicationName As String, _
+    Public Function GetPrivateProfileString(ByVal lpApplicationName As String, _
                             ByVal lpKeyName As String, _
                             ByVal lpDefault As String, _
-                            ByVal lpReturnedString As String, _
+                            ByRef lpReturnedString As String, _
                             ByVal nSize As Integer, _
                             ByVal lpFileName As String) As Integer
+        Dim ls_Section As String = lpApplicationName.Split(Chr(0))(0).Trim
+        Dim ls_Key As String = lpKeyName.Split(Chr(0))(0).Trim
+        Dim ls_Value As String = lpDefault.Split(Chr(0))(0).TrimEnd
+        Dim ls_File As String = lpFileName.Split(Chr(0))(0)
+        Dim lb_InSection As Boolean = False
+        If System.IO.File.Exists(ls_File) Then
+            For Each ls_Line As String In System.IO.File.ReadAllLines(ls_File, System.Text.Encoding.Default)
+                ls_Line = ls_Line.Trim
+                If ls_Line.StartsWith("[") AndAlso ls_Line.IndexOf("]") > 0 Then
+                    lb_InSection = String.Compare(ls_Line.Substring(1, ls_Line.IndexOf("]") - 1).Trim, ls_Section, True) = 0
+                ElseIf lb_InSection AndAlso ls_Line.IndexOf("=") > 0 _
+                        AndAlso String.Compare(ls_Line.Substring(0, ls_Line.IndexOf("=")).Trim, ls_Key, True) = 0 Then
+                    ls_Value = ls_Line.Substring(ls_Line.IndexOf("=") + 1).Trim
+                    If ls_Value.Length > 1 AndAlso (ls_Value.StartsWith("""") AndAlso ls_Value.EndsWith("""") _
+                            OrElse ls_Value.StartsWith("'") AndAlso ls_Value.EndsWith("'")) Then
+                        ls_Value = ls_Value.Substring(1, ls_Value.Length - 2)
+                    End If
+                    Exit For
+                End If
+            Next
+        End If
+        If ls_Value.Length > nSize - 1 Then ls_Value = ls_Value.Substring(0, Math.Max(nSize - 1, 0))
+        lpReturnedString = ls_Value & Chr(0) & Mid(lpReturnedString, ls_Value.Length + 2)
+        Return ls_Value.Length
+    End Function
 
 #Region "File Read  Routines"
 
@@ -98,8 +125,8 @@ Module modConSolvino_OLDRoutines
 
         li_Test = Asc(Mid(as_String, li_Byte + 1, 1))
 
-        ' Sgn yields 0 or 1, which converts to False or True.
-        Return Sgn(li_Test And (2 ^ li_IndByte))
+        ' Math.Sign yields 0 or 1, which converts to False or True.
+        Return Math.Sign(li_Test And (2 ^ li_IndByte))
 
     End Function
 
