@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Holds one company leave type's year-to-date figures; every setter stores its value unchecked.
 ''' </summary>
-Friend Class clsPyLvYTD
+Public Class clsPyLvYTD
     Private mi_IdCoLv As Int32 = 0
     Private ms_Title As String = ""
     Private ms_ShortTitle As String = ""

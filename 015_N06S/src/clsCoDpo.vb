@@ -4,7 +4,7 @@ Imports RenbeTix.Support
 ''' Payroll deposit payee record mapped to one aCoDpo row, with its deposit lines from aCoDpoLine
 ''' kept in LineAL. An Id of 0 means the record has not been saved yet.
 ''' </summary>
-Friend Class clsCoDpo
+Public Class clsCoDpo
 	Private mi_Id As Integer
 	Private mi_IdCkAct As Integer
 	Private me_Status As cEnum.Status

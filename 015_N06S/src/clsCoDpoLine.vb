@@ -5,7 +5,7 @@ Imports RenbeTix.Support.cEnum
 ''' One deposit report line, stored as a row in aCoDpoLine. An Id of 0 marks a line that has not
 ''' been saved yet.
 ''' </summary>
-Friend Class clsCoDpoLine
+Public Class clsCoDpoLine
     Private mi_Index As Integer
     Private mi_Id As Integer
     Private mi_IdCoDpo As Integer

@@ -4,7 +4,7 @@ Imports RenbeTix.Support
 ''' One job classification row. JobType 1 to 4 picks the table (aDp, aJ1, aJ2, aJ3), and every query
 ''' below depends on that choice. An Id of 0 marks a record not yet saved.
 ''' </summary>
-Friend Class clsCoJob
+Public Class clsCoJob
 
     Private mi_Id As Integer
     Private mi_SId As Integer

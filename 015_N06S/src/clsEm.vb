@@ -13,7 +13,7 @@ Imports RenbeTix.Support.cGen
 ''' One employee record with its child lists. An Id of 0 marks a record not yet in aEm; Save
 ''' inserts it and assigns the Id.
 ''' </summary>
-Friend Class clsEm
+Public Class clsEm
 
     'member variables
     Private mi_Id As Integer

@@ -7,7 +7,7 @@ Imports RenbeTix.Support
 ''' <summary>
 ''' One direct-deposit account for an employee, stored as one row of aEmDD.
 ''' </summary>
-Friend Class clsEmDD
+Public Class clsEmDD
 
     ''' <summary>
     ''' A new unsaved account. Id stays 0, so the first Save inserts a row. These values repeat the

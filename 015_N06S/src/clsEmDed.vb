@@ -9,7 +9,7 @@ Imports RenbeTix.Support
 ''' title, tax and list settings come from the company deduction in aCoDed. Sorts by
 ''' ListPosition.
 ''' </summary>
-Friend Class clsEmDed
+Public Class clsEmDed
        Implements IComparable
 
 	''' <summary>

@@ -8,7 +8,7 @@ Imports RenbeTix.Support
 ''' One training course for an employee, stored as one row of aEmEd. Status decides what Save
 ''' does with the row.
 ''' </summary>
-Friend Class clsEmEd
+Public Class clsEmEd
 	Public Sub New()
 
 	End Sub

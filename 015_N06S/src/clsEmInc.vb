@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 ''' ListPosition come from aCoInc and are not saved. Flags, Calculation, Rate, Basis and the shift
 ''' fields are stored in aEmInc.
 ''' </summary>
-Friend Class clsEmInc
+Public Class clsEmInc
     Implements IComparable
     Private me_Status As Status = Status.Display
     Private ms_Title As String

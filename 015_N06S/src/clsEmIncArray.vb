@@ -3,7 +3,7 @@
 ''' List of clsEmInc for one employee, with repair and recalculation of shift earnings that take
 ''' their rate from another earning.
 ''' </summary>
-Friend Class clsEmIncArray
+Public Class clsEmIncArray
     Inherits System.Collections.ArrayList
 
     ''' <summary>

@@ -6,7 +6,7 @@ Imports RenbeTix.Support.cEnum
 ''' Abbreviation, ListPosition, Anchor and Calculation are copied from aCoLv and are never written
 ''' back; Save stores only the aEmLv columns.
 ''' </summary>
-Friend Class clsEmLv
+Public Class clsEmLv
     Implements IComparable
     Private ms_Title As String
     Private ms_Abbreviation As String

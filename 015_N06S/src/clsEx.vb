@@ -11,7 +11,7 @@ Imports RenbeTix.Support
 ''' file and program paths, the settings section, four lists of account mappings (payroll, tax
 ''' deposits, deduction deposits, company payments) and the list of missing accounts.
 ''' </summary>
-Friend Class clsEx
+Public Class clsEx
 
 #Region "Declarations"
 

@@ -1,6 +1,6 @@
 Imports RenbeTix
 
-Friend Class clsPa
+Public Class clsPa
 
 #Region " Declarations "
 

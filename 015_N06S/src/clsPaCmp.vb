@@ -4,7 +4,7 @@ Imports System.Data.OleDb
 ''' Holds one pay-line component, merging aPaCmp or aRcCmp values with the title and reporting data
 ''' of its aCoCmp type.
 ''' </summary>
-Friend Class clsPaCmp
+Public Class clsPaCmp
 
 #Region " Declarations "
 

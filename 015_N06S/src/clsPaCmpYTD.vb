@@ -2,7 +2,7 @@
 ''' Year-to-date totals of one company pay item, keyed by IdCoCmp, with hours, pieces, sales and
 ''' amount kept apart.
 ''' </summary>
-Friend Class clsPaCmpYTD
+Public Class clsPaCmpYTD
 
     Private mi_IdCoCmp As Integer
     Private ms_Title As String

@@ -1,6 +1,6 @@
 Imports RenbeTix.Support
 
-Friend Class clsPaDD
+Public Class clsPaDD
 
     ''' <summary>
     ''' Index is never saved and no constructor sets it; it stays 0 until the caller assigns it.

@@ -6,7 +6,7 @@ Imports RenbeTix.Support
 ''' is part of 'Payment Transaction Data'
 ''' </summary>
 ''' <remarks></remarks>
-Friend Class clsPaJb
+Public Class clsPaJb
 
     Private mi_Id As Integer
     Private mi_IdPa As Integer

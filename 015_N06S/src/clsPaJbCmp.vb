@@ -5,7 +5,7 @@ Imports RenbeTix.Support
 ''' ReportCode and ListPosition come from the joined aCoCmp record, and Save never writes them
 ''' back.
 ''' </summary>
-Friend Class clsPaJbCmp
+Public Class clsPaJbCmp
 
 #Region " Class Variables "
 

@@ -5,7 +5,7 @@ Imports RenbeTix.Support
 ''' fields taken from aCoTax. It is built from a schedule entry (aRcTax), from a saved aPaTax row,
 ''' or from an aCoTax record.
 ''' </summary>
-Friend Class clsPaTax
+Public Class clsPaTax
 
 #Region " Class Variables "
 

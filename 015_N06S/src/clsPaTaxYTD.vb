@@ -4,7 +4,7 @@ Imports RenbeTix.Support
 ''' Holds one tax's year-to-date totals: the amount subject to tax and the amount withheld. It has
 ''' no database code of its own, so the caller fills it.
 ''' </summary>
-Friend Class clsPaTaxYTD
+Public Class clsPaTaxYTD
 
 #Region " Class Variables "
 

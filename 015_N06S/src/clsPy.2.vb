@@ -1,5 +1,5 @@
 Imports RenbeTix.Support
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
     'Variables To Calculate
 

@@ -1,6 +1,6 @@
 Imports RenbeTix.Support
 
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
 #Region " Public Functions "
 

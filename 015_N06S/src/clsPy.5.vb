@@ -1,6 +1,6 @@
 Imports RenbeTix.Support
 
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
   ' Variables have been seperated into Base Variables and Derived Variables.
   ' Base Variables - Stored in Database

@@ -4,7 +4,7 @@ Option Explicit On
 Imports RenbeTix.Support.cEnum
 Imports RenbeTix.Support.cGen
 
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
 #Region " Properties "
 

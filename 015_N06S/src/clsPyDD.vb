@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Friend Class clsPyDD
+Public Class clsPyDD
 
     Private mi_Index As Integer
 

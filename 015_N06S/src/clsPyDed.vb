@@ -7,7 +7,7 @@ Imports RenbeTix.Support.cEnum
 ''' Holds one company deduction's year-to-date totals as plain values. Nothing here reads from or
 ''' writes to the database.
 ''' </summary>
-Friend Class clsPyDedYTD
+Public Class clsPyDedYTD
     '
 '---------------------------
 '   MODULE-LEVEL VARIABLES 
@@ -79,7 +79,7 @@ Friend Class clsPyDedYTD
     '
 End Class
 '
-Friend Class clsPyDed
+Public Class clsPyDed
     '
     '---------------------------
     '   MODULE-LEVEL VARIABLES 

@@ -5,7 +5,7 @@ Imports RenbeTix.Support
 ''' and ReportCode come from the company item in aCoInc. Only the constructors set them, and Save
 ''' does not write them.
 ''' </summary>
-Friend Class clsPyInc
+Public Class clsPyInc
 
     Private mi_Id As Integer
     Private mi_IdPy As Integer

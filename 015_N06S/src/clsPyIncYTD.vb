@@ -2,7 +2,7 @@
 ''' Year-to-date totals of one company income item. It only holds values and does no database
 ''' access.
 ''' </summary>
-Friend Class clsPyIncYTD
+Public Class clsPyIncYTD
 
     Private mi_IdCoInc As Integer
     Private ms_Title As String

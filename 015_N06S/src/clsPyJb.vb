@@ -4,7 +4,7 @@ Imports RenbeTix.Support
 ''' One pay's job package: the three job Ids and the income items, saved to aPyJb with the items in
 ''' aPyJbInc. TotalHours and TotalAmount hold values only after Calculate has run.
 ''' </summary>
-Friend Class clsPyJb
+Public Class clsPyJb
 
     Private mi_Id As Integer                                                        ' PK
     Private mi_IdPy As Integer                                                      ' Id of related pay

@@ -5,7 +5,7 @@ Imports RenbeTix.Support
 ''' One payee record with its lists of components, taxes and direct deposits. Id 0 means the record
 ''' is not yet saved, and Save inserts or updates on that basis.
 ''' </summary>
-Friend Class clsRc
+Public Class clsRc
 	
 	Private mi_Id As Integer 'id of the object
 	Private mi_IdCkAct As Integer 'cash account from which salaries are disburse

@@ -5,7 +5,7 @@ Imports RenbeTix
 ''' stored in aRcCmp. Title, abbreviation and list position are always read from aCoCmp and are not
 ''' saved.
 ''' </summary>
-Friend Class clsRcCmp
+Public Class clsRcCmp
     Implements IComparable
 	Private me_Status As Support.cEnum.Status
 	Private ms_Title As String

@@ -4,7 +4,7 @@ Imports RenbeTix
 ''' Direct-deposit instruction for one recipient, stored in aRcDD. Unlike the tax and contribution
 ''' entries, Status itself is saved and reloaded.
 ''' </summary>
-Friend Class clsRcDD
+Public Class clsRcDD
 
 	Private mi_Id As Integer = 0
 	Private mi_IdRc As Integer

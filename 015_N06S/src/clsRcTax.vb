@@ -5,7 +5,7 @@ Imports RenbeTix
 ''' exemptions and cutoff are stored in aRcTax. Title, anchor, state, deduction type, report code
 ''' and list position always come from aCoTax and are never saved here.
 ''' </summary>
-Friend Class clsRcTax
+Public Class clsRcTax
     Implements IComparable
 
 	Private me_Status As Support.cEnum.Status
