@@ -95,6 +95,8 @@ Public Class cEnum_Solvino
         IncomeDiv_NonCashLiquidity = ppCA_NonCashDistributions
         Interest_Interest = ppCA_InterestIncome
         Interest_USGovernment = ppCA_USSavingsBonds
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        None = ppCA_None
     End Enum
 
     ''' <summary>
@@ -109,6 +111,28 @@ Public Class cEnum_Solvino
         ppIM_Fixed = 5
         ppIM_PercentOfSales = 6
         ppIM_HourlyNoCount = 7
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        AmountByClass = 8
+        ByHours = 9
+        cAmount = 10
+        cCountPercent = 11
+        cCountPercentCut = 12
+        cPercent = 13
+        Daily = 14
+        Flat = 15
+        Flat_Amount = 16
+        GrossMultiple = 17
+        Hourly = ppIM_Hourly
+        Hrs_Piece_X_Rate = 18
+        Hrs_TUAW_X_Rate = 19
+        Monthly = 20
+        Percent_Current = 21
+        Percent_YTD = 22
+        PercentBasePay = 23
+        PercentbyClass = 24
+        PercentOfOvertime = 25
+        PerPay = 26
+        Yearly = 27
     End Enum
 
     ''' <summary>
@@ -283,6 +307,28 @@ Public Class cEnum_Solvino
         dban_SimpleE = ppDA_US_SIMPLE_E
         dban_SarsepE = ppDA_US_SARSEP_E
         dban_SarsepC = ppDA_US_SARSEP_C
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        _103 = 103
+        _126 = 126
+        _127 = 127
+        _133 = 133
+        _134 = 134
+        _199 = 199
+        CkFIT = 407
+        CkLIT = 408
+        NHW1 = 409
+        NHW2 = 410
+        Overtime = 411
+        PAFUI = 412
+        SUI = 413
+        SUIDC = 414
+        SUIIL = 415
+        SUTA = 416
+        SUTADC = 417
+        SUTAIL = 418
+        WH1 = 419
+        WH2 = 420
+        WH3 = 421
     End Enum
 
     ''' <summary>
@@ -313,6 +359,53 @@ Public Class cEnum_Solvino
         ppDM_MatchEmployee = 21
         ppDM_US_OHSchool = 22
         ppDM_US_EIC_Married = 23
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        AllReportingAgents = 24
+        AmountByEmployee = 25
+        AvgWeight = 26
+        BasisWage = 27
+        c100Percent = 28
+        c2Base = 29
+        c2Percent_PayCmp_Tax = 30
+        c2Percent_Wage_Tax = 31
+        c2Percent_Wage_TaxSupp = 32
+        c2Rate = 33
+        CARES = 34
+        CARESHours = 35
+        cBase = 36
+        cClientWorkersCompUI = 37
+        cFica = 38
+        cLess = 39
+        cNon_Tax = 40
+        cNonTax = 41
+        cPercent_cYTD_Max = 42
+        cPercent_TaxSupp = 43
+        cRate = 44
+        cTax = 45
+        ctd_cAmount = 46
+        Cumulative = 47
+        cWage = 48
+        cYTD_UI_Tax = 49
+        EIC = 50
+        EmployerMatch = 51
+        Fixed = ppDM_Fixed
+        Flat = 52
+        Flat_Dollars_Per_Period = 53
+        Flex = 54
+        Fraction = 55
+        GarnishRule = 56
+        OverFixed = 57
+        OverPercent = 58
+        Percent = ppDM_Percent
+        Percent_of_Net = 59
+        Percentage_of_Wages = 60
+        PercentGross = 61
+        PercentNet = 62
+        PercentnetByEmployee = 63
+        ScheduleD = 64
+        Units_Times_Rate = 65
+        Vacation = 66
+        William = 67
     End Enum
 
     Public Enum ppTDOption
@@ -392,6 +485,8 @@ Public Class cEnum_Solvino
         ForeStRep = ppTT_US_ForeignTax
         StCo = ppTT_US_IN_County
         Sth = ppTT_US_MA_HLTH
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        A0001 = 201
     End Enum
 
     ''' <summary>
@@ -422,6 +517,10 @@ Public Class cEnum_Solvino
         pp1099MISC = 1
         pp1099DIV = 2
         pp1099INT = 3
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        pp1099M = pp1099MISC
+        pp1099A = 4
+        pp1099B = 5
     End Enum
 
     Public Enum ppForm1099Box
@@ -466,6 +565,33 @@ Public Class cEnum_Solvino
         ppTB_TAX_11 = 64
 
         pbCB_NONE = 70
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        No_Affiliation = pbCB_NONE
+        B1099_MISC_Rents = ppCB_MISC_1
+        B1099_MISC_Royalties = ppCB_MISC_2
+        B1099_MISC_Other_Income = ppCB_MISC_3
+        B1099_MISC_Fed_Tax_Withheld = ppTB_TAX_4
+        B1099_MISC_Fishing_Boat = ppCB_MISC_5
+        B1099_MISC_Medical = ppCB_MISC_6
+        B1099_MISC_NonEmployee_Comp = ppCB_MISC_7
+        B1099_MISC_Substitute_Payments = ppCB_MISC_8
+        B1099_MISC_Crop_Insurance = ppCB_MISC_10
+        B1099_INT_Interest = ppCB_INT_1
+        B1099_R_Gross_Distribution = 71
+        B1099_R_Taxable_Amount = 72
+        B1099_R_Capital_Gain = 73
+        B1099_R_Fed_Tax_Withheld = 74
+        B1099_R_Net_Unrealized = 75
+        B1099_R_Employee_Contributions = 76
+        B1099_R_Other = 77
+        B1099_R_State_Tax_Withheld = 78
+        B1099_INT_Fed_Tax_Withheld = 79
+        B1099_MISC_State_Tax_Withheld = 80
+        W2G_Winnings = 81
+        W2G_Fed_Tax_Withheld = 82
+        W2G_Other_Winnings = 83
+        W2G_State_Tax_Withheld = 84
+        W2G_Local_Tax_Withheld = 85
     End Enum
 
     Public Enum ppRpGroup
@@ -489,6 +615,19 @@ Public Class cEnum_Solvino
         ppRp_Deduction_1099 = 12
         ppRp_DeductionRate_1099 = 13
         ppRp_Box_1099 = 14
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        _1099 = 22
+        Deduction = ppRp_Deduction
+        Employee = 15
+        Income = ppRp_Income
+        Other = ppRp_Other
+        Sale = 16
+        SaleLimit = 17
+        Tax = ppRp_Tax
+        TaxWage = 18
+        Vacation = 19
+        VacationPay = 20
+        Wage = 21
     End Enum
 
     ''' <summary>
@@ -577,6 +716,32 @@ Public Class cEnum_Solvino
         ppRpOI_FedEIN = -352
         ppRpOI_DateStart = -353
         ppRpOI_FormType = -354
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        Accumulated = 0
+        AccumulatedLineBefore = 1
+        CoDedLimit_Available = 2
+        CoDedLimit_Withheld = 3
+        CoTax_Taxable = 4
+        CoTax_Withheld = 5
+        DaysRemaining = 6
+        DaysSince = 7
+        EmpDedLimit_Available = 8
+        EmpDedLimit_Exceeded = 9
+        EmpDedLimit_Reached = 10
+        EmpDedLimit_Withheld = 11
+        EmpTax_Taxable = 12
+        EmpTax_Withheld = 13
+        HasChanged = 14
+        LastDayOfMonth = 15
+        LvPersonalLeave = 16
+        LvSickLeave = 17
+        LvVacation = 18
+        Month = 19
+        Payroll1 = 20
+        Payroll2 = 21
+        Quarter = 22
+        Voided = 23
+        Week = 24
     End Enum
 
     Public Enum ppRpIdentifier
@@ -847,6 +1012,130 @@ Public Class cEnum_Solvino
         ppRpCON_US_StateUI = 10201
         ppRpCON_US_StateWageList = 10202
         ppRpCON_US_StateWH = 10203
+        ' Names the conversions of 015 use (after the existing values, or the member of the same name they stand for)
+        Check = 10204
+        Ck_DirectDepCheck = 10205
+        Ck_RegularCheck = 10206
+        Co_DedNonPreTaxSum = 10207
+        Co_DedPreTaxSum = 10208
+        Co_DedReport = 10209
+        Co_Deductions12 = 10210
+        Co_Deductions13 = 10211
+        Co_EarningsSummary = 10212
+        Co_LvAccrued = 10213
+        Co_LvAccruedByDep = 10214
+        Co_LvBalance = 10215
+        Co_LvByDepartment = 10216
+        Co_LvClosing = 10217
+        Co_LvHistoric = 10218
+        Co_LvLiableHistoric = 10219
+        Co_LvLiableHistoricByDep = 10220
+        Co_LvReport = 10221
+        Co_LvSummary = 10222
+        Co_LvTaken = 10223
+        Co_MasterControlTotals = 10224
+        Co_SaleLiabByEmployeeByMonth = 10225
+        Co_SaleLiabByEmployeeCumulat = 10226
+        Co_TaxesLiability = 10227
+        Co_TaxesQuarterly = 10228
+        Co_TaxesSummary = 10229
+        Co_TaxLiabByDepartment = 10230
+        Co_TaxLiabByDepartmentDet = 10231
+        Co_TaxReportCombined = 10232
+        Co_VacationPayByDepartment = 10233
+        Co_VacationPayHistory = 10234
+        Co_VacationPaySummary = 10235
+        EEO1Job = 10236
+        EEO1Prevailing = 10237
+        EEO2Prevailing = 10238
+        EEO3Prevailing = 10239
+        EEO4Prevailing = 10240
+        Part2Act1Demographics = 10241
+        Part2Act1EEO = 10242
+        Part2Act1Hire = 10243
+        PayrollBarCodes = 10244
+        PayrollNSFCheck = 10245
+        PayrollPPBaseContracts = 10246
+        PayrollPPCreditTOD = 10247
+        PayrollPPDirectDeposit = 10248
+        PayrollPPWkrsComp = 10249
+        RpStackBO = 10250
+        RpStackMsp = 10251
+        RpVarAcl = 10252
+        RpVarAlm = 10253
+        RpVarFac = 10254
+        RpVarInv = 10255
+        RpVarPrc = 10256
+        RpVarRta = 10257
+        RstAclEmp = 10258
+        RstAclPeriod = 10259
+        RstAclPrd = 10260
+        RstAclSto = 10261
+        RstAclYear = 10262
+        RstAlmImp = 10263
+        RstAlmInt = 10264
+        RstAlmNac = 10265
+        RstAlmPrd = 10266
+        RstBo = 10267
+        RstClientDiv = 10268
+        RstFacTot = 10269
+        RstFamDiv = 10270
+        RstFamSto = 10271
+        RstInvAlm = 10272
+        RstInvEmp = 10273
+        RstInvImp = 10274
+        RstInvInt = 10275
+        RstInvNac = 10276
+        RstInvPdv = 10277
+        RstInvPrd = 10278
+        RstInvSto = 10279
+        RstInvTra = 10280
+        RstLATot = 10281
+        RstLoan = 10282
+        RstMmp = 10283
+        RstMppTot = 10284
+        RstMspPln = 10285
+        RstMspPva = 10286
+        RstPct = 10287
+        RstPrcMlc = 10288
+        RstPrcMlp = 10289
+        RstPrcPro = 10290
+        RstPrcRpv = 10291
+        RstPrcTsp = 10292
+        RstPrd = 10293
+        RstPurchInv = 10294
+        RstPVCTot = 10295
+        RstQty = 10296
+        RstRATot = 10297
+        RstRot = 10298
+        RstRtaEmp = 10299
+        RstRtaImp = 10300
+        RstRtaInt = 10301
+        RstRtaNac = 10302
+        RstRtaPdv = 10303
+        RstRtaPrd = 10304
+        RstRtaTra = 10305
+        RstTot = 10306
+        Stack = 10307
+        Time = 10308
+        TplHdf = 10309
+        TplHdfRange = 10310
+        VarCboAlm = 10311
+        VarCboFam = 10312
+        VarCboPrd = 10313
+        VarCboTpc = 10314
+        VarCboUsr = 10315
+        VarPpoIm = 10316
+        VarPpoIng = 10317
+        VarPpoNc = 10318
 
     End Enum
+    ''' <summary>
+    ''' Federal marital status of an employee tax deduction as the conversions store it.
+    ''' </summary>
+    Public Enum ppFedMarital
+        [Single] = 0
+        Married = 1
+    End Enum
+
 End Class

@@ -1122,7 +1122,7 @@ Public Class clsPa
                 lk_PyDed.Round = ao_PaTax.Round
                 ' mc_FedTotal must already hold the anchored taxes, so this relies on the loop
                 ' order in Calculate.
-                clsPy.CalculateDedState(lk_PyDed, me_Frequency, mc_FedTotal, 0, 0, 0)
+                clsPy.CalculateDedState(lk_PyDed, me_Frequency, mc_FedTotal, 0, 0, 0, Me.PayDate)
                 ao_PaTax.Amount = lk_PyDed.Amount
         End Select
     End Sub

@@ -48,7 +48,7 @@ Partial Public Class clsPy
         Case 2
           ' The federal, FICA and Medicare totals must be set before a state deduction is
           ' calculated.
-          CalculateDedState(ao_PyDed, Me.me_Frequency, Me.mc_FedTotal, Me.mc_FICATotal, Me.mc_MedTotal, Me.mc_FICAMedYTD)
+          CalculateDedState(ao_PyDed, Me.me_Frequency, Me.mc_FedTotal, Me.mc_FICATotal, Me.mc_MedTotal, Me.mc_FICAMedYTD, Me.PayDate)
 
         Case 102, 103, 104, 100, 101, 105
           CalculateDedLocal(ao_PyDed, Me.me_Frequency)

@@ -14,7 +14,7 @@ Partial Class clsPy
                                         , ByVal ac_FedTotal As Decimal _
                                         , ByVal ac_FICATotal As Decimal _
                                         , ByVal ac_MedTotal As Decimal _
-                                        , ByVal ac_FICAMedYTD As Decimal)
+                                        , ByVal ac_FICAMedYTD As Decimal, ByVal ad_PayDate As Date)
         Dim n_Counter As Integer
         Dim n_BracketRecords As Integer
         Dim b_Include As Boolean
@@ -917,7 +917,7 @@ Calculate:
                 Case "IA"
                     ' The first table applies to pay dates in January through March and the second
                     ' from April on.
-                    If Me.PayDate.Month < 4 Then
+                    If ad_PayDate.Month < 4 Then
                         z_Values(0) = 0
                         z_Percents(0) = 0.0036
                         z_Values(1) = 1269

@@ -133,7 +133,7 @@ Partial Public Class clsPy
 
         'mc_Weeks is calculated from the standard length of the pay period,
         'based on Frequency, although non-standard pay periods will give a slightly imprecise result.
-        mc_Weeks = cGen.Round(CDec(52 / me_Frequency), RenbeTix.Support.cEnum.Round.Normal)
+        mc_Weeks = RenbeTix.Support.cGen.Round(CDec(52 / me_Frequency), RenbeTix.Support.cEnum.Round.Normal)
 
         'clsPyInc
         lo_Cmd.CommandText = _
@@ -393,7 +393,7 @@ Partial Public Class clsPy
         mb_PayByTime = False
         me_Frequency = Frequency.Weekly
         ' Same weeks formula as for a new pay, based on the Weekly frequency.
-        mc_Weeks = cGen.Round(CDec(52 / me_Frequency), RenbeTix.Support.cEnum.Round.Normal)
+        mc_Weeks = RenbeTix.Support.cGen.Round(CDec(52 / me_Frequency), RenbeTix.Support.cEnum.Round.Normal)
 
     End Sub
 

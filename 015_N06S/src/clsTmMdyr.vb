@@ -1,6 +1,6 @@
 Imports RenbeTix.Support
 
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
    '---------------------------------------------------------------------------------------
    ' procedure : ModifyText

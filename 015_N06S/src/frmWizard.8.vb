@@ -244,7 +244,7 @@ Partial Public Class frmWizard
                 ' Bit positions passed to fb_spBitCheck are 1-based, so Groups(n) takes bit n + 1.
                 ' For example, Groups(0) takes bit 1 and Groups(7) takes bit 8.
                 For n = 0 To 7
-                    o.Groups(n) = modConSolvino_OLDRoutines.fb_spBitCheck(s2, CShort(n + 1))
+                    o.Group(n) = modConSolvino_OLDRoutines.fb_spBitCheck(s2, CShort(n + 1))
                 Next
 
                 'V.	Employee Other
