@@ -29,6 +29,24 @@ Public Class cDbCommon
         NoAccess
         DBDoesNotExist
         DeleteFailed
+        ' Names the setup program (015) compares these results and its own SQL copy and delete
+        ' results with, each with the value of the result it stands for
+        Success = OK
+        TaskComplete = OK
+        dbeNone = OK
+        AlreadyExists = DBAlreadyExists
+        DatabaseExists = DBAlreadyExists
+        DatabaseAlreadyExists = DBAlreadyExists
+        dbeExists = DBAlreadyExists
+        DatabaseNotFound = DBDoesNotExist
+        dbeGet = DBDoesNotExist
+        DatabaseAccessDenied = NoAccess
+        dbeNotEncrypted = NoAccess
+        UserNotAuthorized = DeleteFailed
+        dbeDelete = DeleteFailed
+        CriticalComponent = NoMdbFile
+        Error_ = CauseUnknown
+        NotADatabase = 11
     End Enum
     ''' <summary>
     ''' Status values searched for in the company tables: dbeTrue an active record, dbeStatus an
