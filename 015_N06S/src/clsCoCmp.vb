@@ -9,7 +9,7 @@ Imports RenbeTix.Support
 Public Class clsCoCmp
 
 	'_________________________________________________________________   New
-	Friend Sub New(ByVal ae_FormType As cEnum.Form1099Type)
+	Public Sub New(ByVal ae_FormType As cEnum.Form1099Type)
 
 		'// Default Values
 		mi_Id = 0
@@ -172,7 +172,7 @@ Public Class clsCoCmp
 			mi_Id = Value
 		End Set
 	End Property
-	Friend Property Status() As cEnum.Status
+	Public Property Status() As cEnum.Status
 		Get
 			Status = me_Status
 		End Get
@@ -180,7 +180,7 @@ Public Class clsCoCmp
 			me_Status = Value
 		End Set
 	End Property
-	Friend Property RecordType() As cEnum.RecordType
+	Public Property RecordType() As cEnum.RecordType
 		Get
 			RecordType = me_RecordType
 		End Get
@@ -204,7 +204,7 @@ Public Class clsCoCmp
 			ms_Abbreviation = Value
 		End Set
 	End Property
-	Friend Property Anchor() As cEnum.CmpAnchor
+	Public Property Anchor() As cEnum.CmpAnchor
 		Get
 			Anchor = me_Anchor
 		End Get
@@ -212,7 +212,7 @@ Public Class clsCoCmp
 			me_Anchor = Value
 		End Set
 	End Property
-	Friend Property SAnchor() As cEnum_Solvino.ppCmpAnchor
+	Public Property SAnchor() As cEnum_Solvino.ppCmpAnchor
 		Get
 			SAnchor = me_SAnchor
 		End Get
@@ -236,7 +236,7 @@ Public Class clsCoCmp
 			ms_Flags = Value
 		End Set
 	End Property
-	Friend Property Calculation() As cEnum.CmpCalculation
+	Public Property Calculation() As cEnum.CmpCalculation
 		Get
 			Calculation = me_Calculation
 		End Get
@@ -260,7 +260,7 @@ Public Class clsCoCmp
 			mc_Basis = Value
 		End Set
 	End Property
-	Friend Property FormType() As cEnum.Form1099Type
+	Public Property FormType() As cEnum.Form1099Type
 		Get
 			FormType = me_FormType
 		End Get
@@ -268,7 +268,7 @@ Public Class clsCoCmp
 			me_FormType = Value
 		End Set
 	End Property
-	Friend Property Box() As cEnum.Form1099Box
+	Public Property Box() As cEnum.Form1099Box
 		Get
 			Box = me_Box
 		End Get

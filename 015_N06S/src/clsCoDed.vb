@@ -12,7 +12,7 @@ Imports RenbeTix.Database
 Public Class clsCoDed
 
        '_________________________________________________________________   New
-       Friend Sub New(ByVal ae_TaxDed As cEnum.TaxDed)
+       Public Sub New(ByVal ae_TaxDed As cEnum.TaxDed)
 
            Dim l_cmd As New OleDb.OleDbCommand, li_NewId As Integer
 
@@ -259,7 +259,7 @@ Public Class clsCoDed
        End Function
 
        '_________________________________________________________________   GetId
-       Friend Shared Function GetId(ByVal ae_Anchor As cEnum.DedAnchor, ByVal as_State As String) As Integer
+       Public Shared Function GetId(ByVal ae_Anchor As cEnum.DedAnchor, ByVal as_State As String) As Integer
            '// Used internally to access Pay Codes (Gross/Taxes) and retrieve the Id.
            '// Use == as_State == " " to access state independt taxes (such as FIT)
 
@@ -314,7 +314,7 @@ Public Class clsCoDed
                mi_IdCoDpoLine = Value
            End Set
        End Property
-       Friend Property Status() As cEnum.Status
+       Public Property Status() As cEnum.Status
            Get
                Status = me_Status
            End Get
@@ -330,7 +330,7 @@ Public Class clsCoDed
                mi_SId = Value
            End Set
        End Property
-       Friend Property RecordType() As cEnum.RecordType
+       Public Property RecordType() As cEnum.RecordType
            Get
                RecordType = me_RecordType
            End Get
@@ -363,7 +363,7 @@ Public Class clsCoDed
            End Set
        End Property
 
-	Friend Property TaxDed() As cEnum.TaxDed
+	Public Property TaxDed() As cEnum.TaxDed
 		Get
 			TaxDed = me_TaxDed
 		End Get
@@ -372,7 +372,7 @@ Public Class clsCoDed
 		End Set
 	End Property
 
-	Friend Property Payer() As cEnum.DedPayer
+	Public Property Payer() As cEnum.DedPayer
 		Get
 			Payer = me_Payer
 		End Get
@@ -380,7 +380,7 @@ Public Class clsCoDed
 			me_Payer = Value
 		End Set
 	End Property
-	Friend Property Anchor() As cEnum.DedAnchor
+	Public Property Anchor() As cEnum.DedAnchor
 		Get
 			Anchor = me_Anchor
 		End Get
@@ -423,7 +423,7 @@ Public Class clsCoDed
                mi_Pattern = Value
            End Set
        End Property
-       Friend Property PatternType() As cEnumB.DedPatternType
+       Public Property PatternType() As cEnumB.DedPatternType
            Get
                PatternType = me_PatternType
            End Get
@@ -466,7 +466,7 @@ Public Class clsCoDed
                mb_IsLocalTax = Value
            End Set
        End Property
-       Friend Property Calculation() As cEnum.DedCalculation
+       Public Property Calculation() As cEnum.DedCalculation
            Get
                Calculation = me_Calculation
            End Get
@@ -523,7 +523,7 @@ Public Class clsCoDed
                mc_Wagebase = Value
            End Set
        End Property
-       Friend Property Priority() As cEnum.DedPriority
+       Public Property Priority() As cEnum.DedPriority
            Get
                Priority = me_Priority
            End Get
@@ -555,7 +555,7 @@ Public Class clsCoDed
                ms_TaxTypeCode = Value
            End Set
        End Property
-       Friend Property ReportCode() As cEnum.ReportCode
+       Public Property ReportCode() As cEnum.ReportCode
            Get
                ReportCode = me_ReportCode
            End Get
@@ -563,7 +563,7 @@ Public Class clsCoDed
                me_ReportCode = Value
            End Set
        End Property
-       Friend Property ModCodeC() As cEnumB.DedModCodeC
+       Public Property ModCodeC() As cEnumB.DedModCodeC
            Get
                ModCodeC = me_ModCodeC
            End Get
@@ -571,7 +571,7 @@ Public Class clsCoDed
                me_ModCodeC = Value
            End Set
        End Property
-       Friend Property ModCodeE() As cEnumB.DedModCodeE
+       Public Property ModCodeE() As cEnumB.DedModCodeE
            Get
                ModCodeE = me_ModCodeE
            End Get

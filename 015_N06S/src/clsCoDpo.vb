@@ -492,7 +492,7 @@ Public Class clsCoDpo
 		End Set
 	End Property
 
-	Friend Property Status() As cEnum.Status
+	Public Property Status() As cEnum.Status
 		Get
 			Return me_Status
 		End Get

@@ -129,7 +129,7 @@ Public Class clsCoDpoLine
     ''' Anchors are looked up within one company deposit. This gives 0 when no line has that
     ''' anchor.
     ''' </summary>
-    Friend Shared Function GetId(ByVal ai_IdCoDpo As Integer, ByVal ae_Anchor As DpoLineAnchor) As Integer
+    Public Shared Function GetId(ByVal ai_IdCoDpo As Integer, ByVal ae_Anchor As DpoLineAnchor) As Integer
         Dim lo_Command As New OleDb.OleDbCommand
         Dim li_Id As Integer
 
@@ -180,7 +180,7 @@ Public Class clsCoDpoLine
             mi_IdCoDpo = Value
         End Set
     End Property
-    Friend Property Status() As Status
+    Public Property Status() As Status
         Get
             Return me_Status
         End Get
@@ -188,7 +188,7 @@ Public Class clsCoDpoLine
             me_Status = Value
         End Set
     End Property
-    Friend Property RecordType() As RecordType
+    Public Property RecordType() As RecordType
         Get
             Return me_RecordType
         End Get
@@ -236,7 +236,7 @@ Public Class clsCoDpoLine
             mi_ListPosition = Value
         End Set
     End Property
-    Friend Property Anchor() As DpoLineAnchor
+    Public Property Anchor() As DpoLineAnchor
         Get
             Return me_Anchor
         End Get

@@ -183,7 +183,7 @@ Public Class clsCoInc
     ''' No matching SAnchor gives CInt(Nothing) = 0. If several rows match, the first one returned
     ''' wins.
     ''' </summary>
-    Friend Shared Function Find(ByRef ao_Cnn As OleDb.OleDbConnection, ByVal ai_SAnchor As cEnum_Solvino.ppIncAnchor) As Integer
+    Public Shared Function Find(ByRef ao_Cnn As OleDb.OleDbConnection, ByVal ai_SAnchor As cEnum_Solvino.ppIncAnchor) As Integer
         Dim lo_Cmd As OleDb.OleDbCommand
         lo_Cmd = New OleDb.OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
@@ -194,7 +194,7 @@ Public Class clsCoInc
     ''' <summary>
     ''' No matching Anchor gives 0.
     ''' </summary>
-    Friend Shared Function GetId(ByVal ae_Anchor As cEnum.IncAnchor) As Integer
+    Public Shared Function GetId(ByVal ae_Anchor As cEnum.IncAnchor) As Integer
         Dim lo_Cmd As OleDb.OleDbCommand
         lo_Cmd = New OleDb.OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
@@ -281,7 +281,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property Status() As cEnum.Status
+    Public Property Status() As cEnum.Status
         Get
             Return me_Status
         End Get
@@ -299,7 +299,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property RecordType() As cEnum.RecordType
+    Public Property RecordType() As cEnum.RecordType
         Get
             Return me_RecordType
         End Get
@@ -326,7 +326,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property Anchor() As cEnum.IncAnchor
+    Public Property Anchor() As cEnum.IncAnchor
         Get
             Return me_Anchor
         End Get
@@ -335,7 +335,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property SAnchor() As cEnum_Solvino.ppIncAnchor
+    Public Property SAnchor() As cEnum_Solvino.ppIncAnchor
         Get
             Return me_SAnchor
         End Get
@@ -371,7 +371,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property Calculation() As cEnum.IncCalculation
+    Public Property Calculation() As cEnum.IncCalculation
         Get
             Return me_Calculation
         End Get
@@ -407,7 +407,7 @@ Public Class clsCoInc
         End Set
     End Property
 
-    Friend Property ReportCode() As cEnum.ReportCode
+    Public Property ReportCode() As cEnum.ReportCode
         Get
             Return me_ReportCode
         End Get

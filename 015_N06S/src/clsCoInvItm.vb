@@ -307,7 +307,7 @@ Public Class clsCoInvItm
         End Set
     End Property
 
-    Friend Property MastStatus() As RenbeTix.Support.cEnum.Status
+    Public Property MastStatus() As RenbeTix.Support.cEnum.Status
         Get
             MastStatus = me_MastStatus
         End Get
@@ -361,7 +361,7 @@ Public Class clsCoInvItm
         End Set
     End Property
 
-    Friend Property Calc() As RenbeTix.Support.cEnumB.InvCalc
+    Public Property Calc() As RenbeTix.Support.cEnumB.InvCalc
         Get
             Calc = me_Calc
         End Get

@@ -413,7 +413,7 @@ Public Class clsCoJob
         End Set
     End Property
 
-    Friend Property Status() As cEnum.Status
+    Public Property Status() As cEnum.Status
         Get
             Return me_Status
         End Get

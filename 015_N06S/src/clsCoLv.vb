@@ -160,7 +160,7 @@ Public Class clsCoLv
     End Set
   End Property
 
-  Friend Property Status() As cEnum.Status
+  Public Property Status() As cEnum.Status
     Get
       Return me_Status
     End Get
@@ -169,7 +169,7 @@ Public Class clsCoLv
     End Set
   End Property
 
-  Friend Property RecordType() As cEnum.RecordType
+  Public Property RecordType() As cEnum.RecordType
     Get
       Return me_RecordType
     End Get
@@ -205,7 +205,7 @@ Public Class clsCoLv
     End Set
   End Property
 
-  Friend Property Anchor() As cEnum.LvAnchor
+  Public Property Anchor() As cEnum.LvAnchor
     Get
       Return me_Anchor
     End Get
@@ -223,7 +223,7 @@ Public Class clsCoLv
     End Set
   End Property
 
-  Friend Property EarnCalculation() As cEnum.LvEarnCalculation
+  Public Property EarnCalculation() As cEnum.LvEarnCalculation
     Get
       Return me_EarnCalculation
     End Get
@@ -232,7 +232,7 @@ Public Class clsCoLv
     End Set
   End Property
 
-  Friend Property UseCalculation() As cEnum.LvUseCalculation
+  Public Property UseCalculation() As cEnum.LvUseCalculation
     Get
       Return me_UseCalculation
     End Get

@@ -185,7 +185,7 @@ Public Class clsCoState
     End Set
   End Property
 
-  Friend Property Status() As cEnum.Status
+  Public Property Status() As cEnum.Status
     Get
       Return me_Status
     End Get

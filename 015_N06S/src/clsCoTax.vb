@@ -38,7 +38,7 @@ Public Class clsCoTax
     ''' Anchor, but never below 1000. For example, a stored maximum of 1204 gives 1205, and a
     ''' maximum of 37 gives 1000.
     ''' </summary>
-    Friend Sub New(ByVal ae_TaxDed As TaxDed)
+    Public Sub New(ByVal ae_TaxDed As TaxDed)
 
         ' Find new Tax Anchor (lowest Anchor allowed is 1000)
         Dim lo_Cmd As New OleDbCommand
@@ -252,7 +252,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property Status() As Status
+    Public Property Status() As Status
         Get
             Status = me_Status
         End Get
@@ -270,7 +270,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property RecordType() As RecordType
+    Public Property RecordType() As RecordType
         Get
             RecordType = me_RecordType
         End Get
@@ -306,7 +306,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property TaxDed() As TaxDed
+    Public Property TaxDed() As TaxDed
         Get
             TaxDed = me_TaxDed
         End Get
@@ -315,7 +315,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property Anchor() As TaxAnchor
+    Public Property Anchor() As TaxAnchor
         Get
             Anchor = me_Anchor
         End Get
@@ -360,7 +360,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property Calculation() As TaxCalculation
+    Public Property Calculation() As TaxCalculation
         Get
             Calculation = me_Calculation
         End Get
@@ -396,7 +396,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property FormType() As Form1099Type
+    Public Property FormType() As Form1099Type
         Get
             FormType = me_FormType
         End Get
@@ -405,7 +405,7 @@ Public Class clsCoTax
         End Set
     End Property
 
-    Friend Property Box() As Form1099Box
+    Public Property Box() As Form1099Box
         Get
             Box = me_Box
         End Get

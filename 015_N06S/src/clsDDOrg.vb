@@ -197,7 +197,7 @@ Public Class clsDDOrg
         End Set
     End Property
 
-    Friend Property Status() As Status
+    Public Property Status() As Status
         Get
             Status = me_Status
         End Get
@@ -233,7 +233,7 @@ Public Class clsDDOrg
         End Set
     End Property
 
-    Friend Property OriginatorOption() As DDOriginatorOption
+    Public Property OriginatorOption() As DDOriginatorOption
         Get
             OriginatorOption = me_OriginatorOption
         End Get

@@ -376,7 +376,7 @@ Public Class clsDefInvItm
         End Set
     End Property
 
-    Friend Property MastStatus() As RenbeTix.Support.cEnum.Status
+    Public Property MastStatus() As RenbeTix.Support.cEnum.Status
         Get
             Return me_MastStatus
         End Get
@@ -430,7 +430,7 @@ Public Class clsDefInvItm
         End Set
     End Property
 
-    Friend Property Calc() As RenbeTix.Support.cEnumB.InvCalc
+    Public Property Calc() As RenbeTix.Support.cEnumB.InvCalc
         Get
             Return me_Calc
         End Get

@@ -1392,7 +1392,7 @@ Public Class clsEm
 
 
     'array lists for clsCompany.CreateEm
-    Friend Property IncAL() As clsEmIncArray
+    Public Property IncAL() As clsEmIncArray
         Get
             Return mo_IncAL
         End Get

@@ -185,7 +185,7 @@ Public Class clsEmDed
            End Set
        End Property
        Private me_Status As cEnum.Status = cEnum.Status.Active
-       Friend Property Status() As cEnum.Status
+       Public Property Status() As cEnum.Status
            Get
                Return me_Status
            End Get

@@ -211,7 +211,7 @@ Public Class clsEmInc
     End Property
 
     ' E
-    Friend Property Status() As Status
+    Public Property Status() As Status
         Get
             Status = me_Status
         End Get

@@ -200,7 +200,7 @@ Public Class clsEmLv
         End Set
     End Property
 
-    Friend Property Status() As Status
+    Public Property Status() As Status
         Get
             Status = me_Status
         End Get

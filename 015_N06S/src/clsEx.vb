@@ -44,7 +44,7 @@ Public Class clsEx
     ''' All labels, paths and the settings section are fixed here from the identifier. Identifiers
     ''' with no case, such as hEmployee and hRecipient, leave them all Nothing.
     ''' </summary>
-    Friend Sub New(ByVal ae_Identifier As cEnumB.ExIdentifier)
+    Public Sub New(ByVal ae_Identifier As cEnumB.ExIdentifier)
 
         me_Identifier = ae_Identifier
         Select Case me_Identifier
@@ -290,7 +290,7 @@ Public Class clsEx
     ''' <summary>
     ''' Returns Nothing for identifiers not listed, such as GL_Peachtree and GL_Department.
     ''' </summary>
-    Friend Shared Function GetTitle(ByVal ae_Identifier As cEnumB.ExIdentifier) As String
+    Public Shared Function GetTitle(ByVal ae_Identifier As cEnumB.ExIdentifier) As String
         Select Case ae_Identifier
             Case cEnumB.ExIdentifier.CheckPeachtree : Return "Business!"
             Case cEnumB.ExIdentifier.CharterGL : Return "Charter Software"
@@ -331,7 +331,7 @@ Public Class clsEx
         go_Company.SaveSetting(ms_Section, as_Key, as_Value)
 
     End Sub
-    Friend Function GetAccount(ByVal ae_Identifier As cEnumB.ExIdentifier, ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Family As cEnum.ExFamily, ByVal ai_IdItem As Integer) As String
+    Public Function GetAccount(ByVal ae_Identifier As cEnumB.ExIdentifier, ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Family As cEnum.ExFamily, ByVal ai_IdItem As Integer) As String
 
         ' Get Exported Account.
         Dim lo_Cmd As New OleDb.OleDbCommand
@@ -364,7 +364,7 @@ Public Class clsEx
     ''' Picks the list layout for the target and modifier, then marks the reloaded category as
     ''' unchanged.
     ''' </summary>
-    Friend Sub FillAccounts(ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Modifier As cEnumB.ExModifier)
+    Public Sub FillAccounts(ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Modifier As cEnumB.ExModifier)
 
         Select Case me_Identifier
             Case cEnumB.ExIdentifier.CharterGL
@@ -895,7 +895,7 @@ Public Class clsEx
     ''' Builds Charter's lists grouped by department or job. Only Py and Pa are handled; other
     ''' categories leave every list untouched.
     ''' </summary>
-    Friend Sub FillAccounts_Charter(ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Modifier As cEnumB.ExModifier)
+    Public Sub FillAccounts_Charter(ByVal ae_Category As cEnumB.ExCategory, ByVal ae_Modifier As cEnumB.ExModifier)
 
         Dim lo_Cmd As New OleDb.OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
@@ -1018,7 +1018,7 @@ Public Class clsEx
     ''' Records an account that has no mapping, with its title and side label, for the
     ''' missing-accounts list.
     ''' </summary>
-    Friend Sub AddToMissingAccounts(ByVal ae_Category As cEnumB.ExCategory, _
+    Public Sub AddToMissingAccounts(ByVal ae_Category As cEnumB.ExCategory, _
                                                     ByVal ae_Family As cEnum.ExFamily, _
                                                     ByVal ai_IdItem As Integer)
 
@@ -1164,7 +1164,7 @@ Public Class clsEx
     ''' stay those of the original target, while Title, ShowHelp and FillAccounts follow the new
     ''' value.
     ''' </summary>
-    Friend Property Identifier() As cEnumB.ExIdentifier
+    Public Property Identifier() As cEnumB.ExIdentifier
         Get
             Identifier = me_Identifier
         End Get

@@ -10,7 +10,7 @@ Public Class clsExMissingAccount
     Private mi_IdItem As Integer
     Private ms_Description As String
     Private ms_Type As String
-    Friend Sub New(ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
+    Public Sub New(ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                        ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                         ByVal ai_IdItem As Integer, _
                            ByVal as_Description As String, _
@@ -21,12 +21,12 @@ Public Class clsExMissingAccount
         ms_Description = as_Description
         ms_Type = as_Type
     End Sub
-    Friend ReadOnly Property Category() As RenbeTix.Support.cEnumB.ExCategory
+    Public ReadOnly Property Category() As RenbeTix.Support.cEnumB.ExCategory
         Get
             Category = me_Category
         End Get
     End Property
-    Friend ReadOnly Property Family() As RenbeTix.Support.cEnum.ExFamily
+    Public ReadOnly Property Family() As RenbeTix.Support.cEnum.ExFamily
         Get
             Family = me_Family
         End Get
@@ -76,7 +76,7 @@ Public Class clsExAccount
     ''' Loads the link stored for an item whatever its department and job level. Title and DpoTitle
     ''' are only kept in memory and never saved.
     ''' </summary>
-    Friend Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
+    Public Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
                    ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                        ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                            ByVal ai_IdItem As Integer, _
@@ -123,7 +123,7 @@ Public Class clsExAccount
     ''' Loads the link for one exact department and job-level combination, keeping the given levels
     ''' for Save.
     ''' </summary>
-    Friend Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
+    Public Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
                        ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                            ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                                ByVal ai_IdItem As Integer, _
@@ -178,7 +178,7 @@ Public Class clsExAccount
     ''' Builds an unsaved link without reading the database. Id stays 0, Account is empty, and
     ''' department and job levels default to 1, so Save inserts.
     ''' </summary>
-    Friend Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
+    Public Sub New(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
                    ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                        ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                            ByVal ai_IdItem As Integer)
@@ -254,7 +254,7 @@ Public Class clsExAccount
     ''' Returns the account stored for one exact key, or an empty string when the stored account is
     ''' null.
     ''' </summary>
-    Friend Shared Function GetAccount(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
+    Public Shared Function GetAccount(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
                                  ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                                       ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                                           ByVal ai_IdItem As Integer, _
@@ -298,7 +298,7 @@ Public Class clsExAccount
     ''' Nothing. An empty string means the item had a null anchor or an anchor with no standard
     ''' account. For example, a sick leave incidence gives "6020".
     ''' </summary>
-    Friend Shared Function GetDefaultAccount(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
+    Public Shared Function GetDefaultAccount(ByVal ae_Identifier As RenbeTix.Support.cEnumB.ExIdentifier, _
                                  ByVal ae_Category As RenbeTix.Support.cEnumB.ExCategory, _
                                       ByVal ae_Family As RenbeTix.Support.cEnum.ExFamily, _
                                           ByVal ai_IdItem As Integer) As String
@@ -444,7 +444,7 @@ Public Class clsExAccount
             mi_Index = value
         End Set
     End Property
-    Friend Property Status() As RenbeTix.Support.cEnum.Status
+    Public Property Status() As RenbeTix.Support.cEnum.Status
         Get
             Status = me_Status
         End Get
@@ -452,17 +452,17 @@ Public Class clsExAccount
             me_Status = value
         End Set
     End Property
-    Friend ReadOnly Property Identifier() As RenbeTix.Support.cEnumB.ExIdentifier
+    Public ReadOnly Property Identifier() As RenbeTix.Support.cEnumB.ExIdentifier
         Get
             Identifier = me_Identifier
         End Get
     End Property
-    Friend ReadOnly Property Category() As RenbeTix.Support.cEnumB.ExCategory
+    Public ReadOnly Property Category() As RenbeTix.Support.cEnumB.ExCategory
         Get
             Category = me_Category
         End Get
     End Property
-    Friend ReadOnly Property Family() As RenbeTix.Support.cEnum.ExFamily
+    Public ReadOnly Property Family() As RenbeTix.Support.cEnum.ExFamily
         Get
             Family = me_Family
         End Get

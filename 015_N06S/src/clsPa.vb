@@ -87,7 +87,7 @@ Public Class clsPa
             mi_IdUser = Value
         End Set
     End Property
-    Friend Property FormType() As Support.cEnum.Form1099Type
+    Public Property FormType() As Support.cEnum.Form1099Type
         Get
             Return me_FormType
         End Get
@@ -103,7 +103,7 @@ Public Class clsPa
             mb_PayByJob = Value
         End Set
     End Property
-    Friend Property Status() As Support.cEnum.Status
+    Public Property Status() As Support.cEnum.Status
         Get
             Return me_Status
         End Get
@@ -175,7 +175,7 @@ Public Class clsPa
             md_EndDate = Value
         End Set
     End Property
-    Friend Property Frequency() As Support.cEnum.Frequency
+    Public Property Frequency() As Support.cEnum.Frequency
         Get
             Return me_Frequency
         End Get
@@ -828,7 +828,7 @@ Public Class clsPa
     End Sub
 
     'Set switch state and save
-    Friend Sub ThrowSwitch(ByVal ae_Switch As Support.cEnum.PySwitches, ByVal ab_State As Boolean)
+    Public Sub ThrowSwitch(ByVal ae_Switch As Support.cEnum.PySwitches, ByVal ab_State As Boolean)
         Dim lk_Command As New OleDb.OleDbCommand
         Dim ls_Switches As String
 

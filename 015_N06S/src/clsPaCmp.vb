@@ -279,7 +279,7 @@ Public Class clsPaCmp
 		End Set
 	End Property
 
-	Friend Property Calculation() As cEnum.CmpCalculation
+	Public Property Calculation() As cEnum.CmpCalculation
 		Get
 			Return me_Calculation
 		End Get
@@ -360,7 +360,7 @@ Public Class clsPaCmp
 		End Get
 	End Property
 
-	Friend ReadOnly Property Anchor() As cEnum.CmpAnchor
+	Public ReadOnly Property Anchor() As cEnum.CmpAnchor
 		Get
 			Return me_Anchor
 		End Get
@@ -372,13 +372,13 @@ Public Class clsPaCmp
 		End Get
 	End Property
 
-	Friend ReadOnly Property ReportCode() As cEnum.ReportCode
+	Public ReadOnly Property ReportCode() As cEnum.ReportCode
 		Get
 			Return me_ReportCode
 		End Get
 	End Property
 
-	Friend ReadOnly Property Box() As cEnum.Form1099Box
+	Public ReadOnly Property Box() As cEnum.Form1099Box
 		Get
 			Return me_Box
 		End Get

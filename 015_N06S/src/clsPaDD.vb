@@ -197,7 +197,7 @@ Public Class clsPaDD
     ''' <value>DDCalculation</value>
     ''' <returns>DDCalculation</returns>
     ''' <remarks></remarks>
-    Friend Property Calculation() As cEnum.DDCalculation
+    Public Property Calculation() As cEnum.DDCalculation
         Get
             Return me_Calculation
         End Get
@@ -228,7 +228,7 @@ Public Class clsPaDD
     ''' <value>DDTransactionCode</value>
     ''' <returns>DDTransactionCode</returns>
     ''' <remarks></remarks>
-    Friend Property TransactionCode() As cEnum.DDTransactionCode
+    Public Property TransactionCode() As cEnum.DDTransactionCode
         Get
             Return me_TransactionCode
         End Get

@@ -54,7 +54,7 @@ Public Class clsPaJbCmp
     End Set
   End Property
 
-  Friend Property Calculation() As cEnum.CmpCalculation
+  Public Property Calculation() As cEnum.CmpCalculation
     Get
       Return Me.me_Calculation
     End Get
@@ -99,7 +99,7 @@ Public Class clsPaJbCmp
     End Set
   End Property
 
-  Friend ReadOnly Property Box() As cEnum.Form1099Box
+  Public ReadOnly Property Box() As cEnum.Form1099Box
     Get
       Return Me.me_Box
     End Get
@@ -120,7 +120,7 @@ Public Class clsPaJbCmp
     End Get
   End Property
 
-  Friend ReadOnly Property ReportCode() As cEnum.ReportCode
+  Public ReadOnly Property ReportCode() As cEnum.ReportCode
     Get
       Return Me.me_ReportCode
     End Get

@@ -203,7 +203,7 @@ Public Class clsPaTax
   End Property
 
 
-  Friend ReadOnly Property Anchor() As cEnum.TaxAnchor
+  Public ReadOnly Property Anchor() As cEnum.TaxAnchor
     Get
       Return Me.me_Anchor
     End Get
@@ -221,19 +221,19 @@ Public Class clsPaTax
     End Get
   End Property
 
-  Friend ReadOnly Property TaxDed() As cEnum.TaxDed
+  Public ReadOnly Property TaxDed() As cEnum.TaxDed
     Get
       Return Me.me_TaxDed
     End Get
   End Property
 
-  Friend ReadOnly Property ReportCode() As cEnum.ReportCode
+  Public ReadOnly Property ReportCode() As cEnum.ReportCode
     Get
       Return Me.me_ReportCode
     End Get
   End Property
 
-  Friend ReadOnly Property Box() As cEnum.Form1099Box
+  Public ReadOnly Property Box() As cEnum.Form1099Box
     Get
       Return Me.me_Box
     End Get

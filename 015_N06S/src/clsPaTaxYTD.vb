@@ -42,7 +42,7 @@ Public Class clsPaTaxYTD
   End Property
 
 
-  Friend Property TaxDed() As cEnum.TaxDed
+  Public Property TaxDed() As cEnum.TaxDed
     Get
       Return Me.me_TaxDed
     End Get

@@ -158,7 +158,7 @@ Partial Public Class clsPy
         lo_Cmd.ExecuteNonQuery()
     End Sub
 
-    Friend Sub ThrowSwitch(ByVal ae_Switch As cEnum.PySwitches, ByVal ab_State As Boolean)
+    Public Sub ThrowSwitch(ByVal ae_Switch As cEnum.PySwitches, ByVal ab_State As Boolean)
         Dim lo_Cmd As New OleDb.OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
         lo_Cmd.CommandText = "SELECT Switches FROM aPy WHERE Id = " & CStr(mi_Id)

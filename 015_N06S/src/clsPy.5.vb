@@ -84,7 +84,7 @@ Partial Public Class clsPy
     End Set
   End Property
 
-  Friend Property Status() As cEnum.Status
+  Public Property Status() As cEnum.Status
     Get
       Return me_Status
     End Get

@@ -149,7 +149,7 @@ Public Class clsRc
 	''' Creates a new unsaved record (Id 0) for a form type. When ai_IdDefaultRc is not 0, it names
 	''' an existing record used as a template.
 	''' </summary>
-	Friend Sub New(ByVal ae_FormType As cEnum.Form1099Type, Optional ByVal ai_IdDefaultRc As Integer = 0, Optional ByVal as_State As String = "")
+	Public Sub New(ByVal ae_FormType As cEnum.Form1099Type, Optional ByVal ai_IdDefaultRc As Integer = 0, Optional ByVal as_State As String = "")
 		'called from FrmRc
 		mi_Id = 0
 		mi_IdCkAct = cGen.FindCkAct(go_Company.Connection)
@@ -695,7 +695,7 @@ Public Class clsRc
 		End If
 	End Function
 	
-	Friend Shared Function GetName(ByVal ai_Id As Integer, ByVal ae_Format As cEnum.FormatName) As String
+	Public Shared Function GetName(ByVal ai_Id As Integer, ByVal ae_Format As cEnum.FormatName) As String
 		Dim lo_Cmd As New OleDbCommand
 		lo_Cmd.Connection = go_Company.Connection
 		lo_Cmd.CommandText = "SELECT Prefix, FirstName, MiddleName, LastName, Suffix " & _
@@ -759,7 +759,7 @@ Public Class clsRc
 		End Set
 	End Property
 	
-	Friend Property FormType() As cEnum.Form1099Type
+	Public Property FormType() As cEnum.Form1099Type
 		Get
 			Return me_FormType
 		End Get
@@ -768,7 +768,7 @@ Public Class clsRc
 		End Set
 	End Property
 	
-	Friend Property Status() As cEnum.Status
+	Public Property Status() As cEnum.Status
 		Get
 			Return me_Status
 		End Get
@@ -786,7 +786,7 @@ Public Class clsRc
 		End Set
 	End Property
 	
-	Friend Property Name() As cName
+	Public Property Name() As cName
 		Get
 			Name = mo_Name
 		End Get
@@ -883,7 +883,7 @@ Public Class clsRc
 		End Set
 	End Property
 	
-	Friend Property Frequency() As cEnum.Frequency
+	Public Property Frequency() As cEnum.Frequency
 		Get
 			Return me_Frequency
 		End Get
@@ -919,7 +919,7 @@ Public Class clsRc
 		End Set
 	End Property
 	
-	Friend Property Address() As cAddress
+	Public Property Address() As cAddress
 		Get
 			Address = mo_Address
 		End Get

@@ -150,7 +150,7 @@ Public Class clsRcCmp
 		End Set
 	End Property
 
-	Friend Property Status() As Support.cEnum.Status
+	Public Property Status() As Support.cEnum.Status
 		Get
 			Return me_Status
 		End Get
@@ -209,7 +209,7 @@ Public Class clsRcCmp
 			ms_Flags = Value
 		End Set
 	End Property
-	Friend Property Calculation() As Support.cEnum.CmpCalculation
+	Public Property Calculation() As Support.cEnum.CmpCalculation
 		Get
 			Return me_Calculation
 		End Get

@@ -126,7 +126,7 @@ Public Class clsRcDD
 		End Set
 	End Property
 
-	Friend Property Status() As Support.cEnum.Status
+	Public Property Status() As Support.cEnum.Status
 		Get
 			Return me_Status
 		End Get
@@ -161,7 +161,7 @@ Public Class clsRcDD
 			ms_Account = Value
 		End Set
 	End Property
-	Friend Property Calculation() As Support.cEnum.DDCalculation
+	Public Property Calculation() As Support.cEnum.DDCalculation
 		Get
 			Return me_Calculation
 		End Get
@@ -188,7 +188,7 @@ Public Class clsRcDD
 		End Set
 	End Property
 
-	Friend Property TransactionCode() As Support.cEnum.DDTransactionCode
+	Public Property TransactionCode() As Support.cEnum.DDTransactionCode
 		Get
 			Return me_TransactionCode
 		End Get

@@ -34,7 +34,7 @@ Public Class clsRcTax
 
 
 	'New Tax-------------------------------------
-	Friend Sub New(ByVal ai_IdRc As Integer, ByVal ai_IdCoTax As Integer, ByVal ae_FormType As Support.cEnum.Form1099Type)
+	Public Sub New(ByVal ai_IdRc As Integer, ByVal ai_IdCoTax As Integer, ByVal ae_FormType As Support.cEnum.Form1099Type)
 		' Builds a new, unsaved entry (Id 0) from company tax mi_IdCoTax. Status is Changed, so
 		' the first Save inserts it.
 		Dim lco_Cmd As New OleDbCommand
@@ -201,7 +201,7 @@ Public Class clsRcTax
 		End Set
 	End Property
 
-	Friend Property Status() As Support.cEnum.Status
+	Public Property Status() As Support.cEnum.Status
 		Get
 			Return me_Status
 		End Get
@@ -234,7 +234,7 @@ Public Class clsRcTax
 		End Get
 	End Property
 
-	Friend ReadOnly Property Anchor() As Support.cEnum.TaxAnchor
+	Public ReadOnly Property Anchor() As Support.cEnum.TaxAnchor
 		Get
 			Return me_Anchor
 		End Get
@@ -244,7 +244,7 @@ Public Class clsRcTax
 			Return ms_TaxState
 		End Get
 	End Property
-	Friend ReadOnly Property TaxDed() As Support.cEnum.TaxDed
+	Public ReadOnly Property TaxDed() As Support.cEnum.TaxDed
 		Get
 			Return me_TaxDed
 		End Get
@@ -257,7 +257,7 @@ Public Class clsRcTax
 			ms_Title = Value
 		End Set
 	End Property
-	Friend Property Calculation() As Support.cEnum.TaxCalculation
+	Public Property Calculation() As Support.cEnum.TaxCalculation
 		Get
 			Return me_Calculation
 		End Get

@@ -341,7 +341,7 @@ Public Class clsTmMdyr : Implements IComparable
          me_Mode = Value
       End Set
    End Property
-   Friend Property Status() As cEnum.Status
+   Public Property Status() As cEnum.Status
       Get
          Status = me_Status
       End Get
@@ -879,7 +879,7 @@ Public Class TGeneral
    ' date      : 11/15/09
    '---------------------------------------------------------------------------------------
    '
-   Friend Shared Function StatusAsString(ByVal ae_Status() As cEnum.Status) As String
+   Public Shared Function StatusAsString(ByVal ae_Status() As cEnum.Status) As String
       Dim li_Count As Integer = 0
       Dim lb_Error As Boolean
 
