@@ -13,7 +13,7 @@ Partial Public Class frmWizard
 	Inherits System.Windows.Forms.Form
     '
     '=======================================================================================
-	Private Sub frmWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub frmWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '
         'Create an instance of the Converter object
         '=======================================================================================
@@ -46,7 +46,7 @@ Partial Public Class frmWizard
         Show_Welcome()
     End Sub
     '
-    Private Sub frmWizard_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmWizard_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         'Finished with this form, pop it off the stack
         '=======================================================================================
         N06S.modMain.go_FormStack.Pop()
