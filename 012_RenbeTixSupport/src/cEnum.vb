@@ -3444,16 +3444,22 @@ Public Class cEnum
         Active = 1
     End Enum
 
+    ''' <summary>
+    ''' Bit numbers in the two-digit aEm Switches text (0 to 7, as EmSwitches): the employee setup
+    ''' reads officer, statutory, family and seasonal at 3, 4, 5 and 6; a new employee clears bits
+    ''' 4, 3, 5, 6 and 7, which clsEm's other constructor names Calculator, CkOnly, UseDDPrenote,
+    ''' PayDedsInCk and CkHasInc.
+    ''' </summary>
     Public Enum EmSwitch
-        Calculator = 1
-        CkHasInc = 2
+        Calculator = 4
+        CkHasInc = 7
         CkOnly = 3
-        FamilyMember = 4
-        Officer = 5
+        FamilyMember = 5
+        Officer = 3
         PayDedsInCk = 6
-        Seasonal = 7
-        Statutory = 8
-        UseDDPrenote = 9
+        Seasonal = 6
+        Statutory = 4
+        UseDDPrenote = 5
     End Enum
 
     Public Enum enumPyStatus

@@ -788,8 +788,9 @@ Public Class cEnumB
     Nemesis = 2
     Database = 3
     NoSource = 4
-    SrcNemesis = 5
-    SrcSolvino = 6
+    ' The setup program stores a source under these names and compares it under the ones above.
+    SrcNemesis = Nemesis
+    SrcSolvino = Solvino
   End Enum
 
   ''' <summary>
@@ -2193,15 +2194,17 @@ Public Class cEnumB
     JET = 1
     SQL = 2
     IBM_DB2_ODBC = 3
-    JetOLEDB_4_0 = 4
-    JETProvider = 5
-    Microsoft_Jet_OLEDB_4_0 = 6
-    MSSQL = 7
-    None = 8
-    SQLOLEDB = 9
-    SQLOLEDB_1 = 10
-    SQLProvider = 11
-    SQLServer = 12
+    ' The setup program stores a provider under one name and compares it under another (and
+    ' cProgram under JET and SQL), so the names of each engine share its value.
+    JetOLEDB_4_0 = JET
+    JETProvider = JET
+    Microsoft_Jet_OLEDB_4_0 = JET
+    MSSQL = SQL
+    None = Unknown
+    SQLOLEDB = SQL
+    SQLOLEDB_1 = SQL
+    SQLProvider = SQL
+    SQLServer = SQL
     Text = 13
   End Enum
 

@@ -13,8 +13,16 @@ Imports N06S
 <Collection("N06S globals")>
 Public Class N06STests
 
+  ''' <summary>
+  ''' A control of the form by its field name (the designer's Friend WithEvents field).
+  ''' </summary>
   Private Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
-    Return CType(ao_Form.Controls.Find(as_Name, True)(0), T)
+    Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+    Dim lo_Property As Reflection.PropertyInfo = ao_Form.GetType().GetProperty(as_Name, le_Any)
+    If lo_Property IsNot Nothing Then Return CType(lo_Property.GetValue(ao_Form, Nothing), T)
+    Dim lo_Field As Reflection.FieldInfo = If(ao_Form.GetType().GetField("_" & as_Name, le_Any), ao_Form.GetType().GetField(as_Name, le_Any))
+    Assert.True(lo_Field IsNot Nothing, as_Name)
+    Return CType(lo_Field.GetValue(ao_Form), T)
   End Function
 
   ''' <summary>
