@@ -129,4 +129,71 @@ Public Class N06STests
     End Try
   End Sub
 
+  <Fact>
+  Public Sub SqlServerTransferCopiesLastYearsDatabasesAndConvertsTheCommonDataAndTheCompany()
+    ' Last year on a SQL Server (the stand-in): common database N05 with one company, N05_Harbor.
+    Dim lo_Setup As New RenbeTix.Database.cSQLSetup
+    lo_Setup.ServerName = "PAYSRV" & Guid.NewGuid.ToString("N").Substring(0, 8)
+    lo_Setup.PasswordOption = True
+    lo_Setup.UserName = ""
+    lo_Setup.Password = ""
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.OK, New RenbeTix.Database.cDbCommon().CreateSQL(lo_Setup))
+    Dim lo_Old As New cProgram
+    lo_Old.Persisted.Provider = cEnumB.Provider.SQL
+    lo_Old.Persisted.SQLServer = lo_Setup.ServerName
+    lo_Old.Persisted.SQLPasswordOption = True
+    Assert.True(lo_Old.SetCmnConnection())
+    lo_Old.SaveSetting("Reports", "Preparer Name", "R. Lindqvist")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateSQL("Harbor Bakery", "3.06.0103", lo_Setup, "N05_Harbor"))
+    cCo.AddToCmn("Harbor Bakery", "N05_Harbor", 0, lo_Old.Connection)
+    modMain.go_Program = lo_Old
+    modMain.go_User = New cUser(1, lo_Old.Connection)
+    modMain.go_Company = New cCo(lo_Old.Connection, cEnumB.Provider.SQL, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N05_Harbor"))
+    Dim lo_Em As New clsEm("7", 0, "ME")
+    lo_Em.Name.Last = "Thibodeau"
+    lo_Em.Name.First = "Rene"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    modMain.go_Company.Close()
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N06", "N05", lo_Setup, "N06", "N05"))
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Delete("N06", lo_Setup))
+
+    ' The transfer, step by step as the wizard's SQL Server pages run it.
+    modMain.go_Program = New cProgram
+    modMain.go_Program.Persisted.Provider = cEnumB.Provider.SQLProvider
+    modMain.go_Program.Persisted.SQLServer = lo_Setup.ServerName
+    modMain.go_Program.Persisted.SQLPasswordOption = True
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    ' A second copy finds the new common database there already.
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.AlreadyExists, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    Assert.True(modMain.go_Program.SetCmnConnection())
+    clsConNemesis_Common.ApplyOldUpdates()
+    clsConNemesis_Common.ApplyNewUpdates()
+    clsConNemesis_Common.ApplyNewChanges()
+    clsConNemesis_Common.InitialReSet(Nothing)
+    clsConNemesis_Common.UpdateStructure()
+    Assert.Equal("R. Lindqvist", modMain.go_Program.GetSetting("Paid Preparer", "Name", ""))
+    Assert.Equal("", modMain.go_Program.GetSetting("Reports", "Preparer Name", ""))
+    modMain.go_Program.Connection.Open()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT FileSpec, OldFileSpec, AddedThisYear FROM aCompany WHERE Name = 'Harbor Bakery'", modMain.go_Program.Connection)
+    Using lo_Reader As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
+      Assert.True(lo_Reader.Read())
+      Assert.Equal("", CStr(lo_Reader("FileSpec")))
+      Assert.Equal("N05_Harbor", CStr(lo_Reader("OldFileSpec")))
+      Assert.False(CBool(lo_Reader("AddedThisYear")))
+    End Using
+    modMain.go_Program.Connection.Close()
+
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05_Harbor", "N06_Harbor", lo_Setup, "N05", "N06"))
+    Assert.True(clsConNemesis_Support.SQLDB_Exist("N06_Harbor", lo_Setup))
+    modMain.go_Company = New cCo(modMain.go_Program.Connection, cEnumB.Provider.SQLOLEDB, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N06_Harbor"))
+    clsConNemesis_Company.UpdateStructure()
+    Assert.Equal("Harbor Bakery", modMain.go_Company.GetSetting("Identification", "DBA Name", ""))
+    modMain.go_Company.Command.CommandText = "SELECT FirstName FROM aEm WHERE LastName = 'Thibodeau'"
+    Assert.Equal("Rene", CStr(modMain.go_Company.Command.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
 End Class
