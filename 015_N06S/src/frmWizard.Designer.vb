@@ -2,8 +2,8 @@ Partial Public Class frmWizard
     Inherits System.Windows.Forms.Form
 
     Private WithEvents mo_Doc As System.Drawing.Printing.PrintDocument
-    Private WithEvents mo_DBCompany As RenbeTix.Database.cDbCompany
-    Private WithEvents mo_DBCommon As RenbeTix.Database.cDbCommon
+    Private WithEvents mo_DBCompany As New RenbeTix.Database.cDbCompany
+    Private WithEvents mo_DBCommon As New RenbeTix.Database.cDbCommon
 
     'Form overrides dispose to clean up the component list.
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)

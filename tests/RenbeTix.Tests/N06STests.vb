@@ -196,4 +196,71 @@ Public Class N06STests
     modMain.go_Company.Close()
   End Sub
 
+  <Fact>
+  Public Sub TransferWizardFromTheOlderProductReadsItsSettingsFilesIntoANewCommonDatabase()
+    ' The older product's common folder: the company list S05.SYS (128-character records: sort
+    ' key, then the company's settings file), the common settings file S05.cmn and one company
+    ' settings file, both INI style.
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
+        "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
+        "[service bureau]" & vbCrLf & _
+        "Name=""Lakeside Payroll Service""" & vbCrLf & _
+        "Address1=14 Quay Street" & vbCrLf & _
+        "City=Portland" & vbCrLf & "State=ME" & vbCrLf & "Postal Code=04101" & vbCrLf & _
+        "Include Invoice Memo=True" & vbCrLf & _
+        "Invoice Memo=Thank you for your business" & vbCrLf & _
+        "Last Invoice=1042" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      lo_Next.PerformClick()                                   ' Inactive
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      Assert.True(lo_Next.Enabled)
+
+      Dim lo_New As New cProgram
+      lo_New.Persisted.JETCommonFolder = ls_NewFolder
+      Assert.True(lo_New.SetCmnConnection())
+      Assert.Equal("2", lo_New.GetSetting("Program", "Company Sort", ""))
+      Dim lo_Bureau As New clsDefOptSerBur(lo_New.Connection)
+      Assert.Equal("Lakeside Payroll Service", lo_Bureau.SerBurName)
+      Assert.Equal("14 Quay Street", lo_Bureau.Street1)
+      Assert.Equal("04101", lo_Bureau.Postal)
+      Assert.True(lo_Bureau.IncludeMemo)
+      Assert.Equal("Thank you for your business", lo_Bureau.InvMemo)
+      Assert.Equal("1042", lo_Bureau.GlbInvNum)
+
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      ' The company list: deleted records are passed over, names come from the companies' files.
+      Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Wizard, "lstCoList")
+      Assert.Equal(1, lo_List.Items.Count)
+      Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
+    Finally
+      If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+    End Try
+  End Sub
+
 End Class
