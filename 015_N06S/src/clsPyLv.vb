@@ -17,6 +17,7 @@ Public Class clsPyLv
     Private md_EndDate As Date
     Private mc_Rate As Decimal
     Private mc_Amount As Decimal
+    Private mc_AmountInitial As Decimal
 
     Private ms_Title As String
     Private ms_Abbreviation As String
@@ -106,6 +107,7 @@ Public Class clsPyLv
         md_EndDate = lo_Reader.Item("EndDate")
         mc_Rate = lo_Reader.Item("Rate")
         mc_Amount = lo_Reader.Item("Amount")
+        mc_AmountInitial = mc_Amount
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
         mb_OvertimeFlag = lo_Reader.Item("OvertimeFlag")
@@ -257,6 +259,15 @@ Public Class clsPyLv
         Set(ByVal Value As Decimal)
             mc_Amount = Value
         End Set
+    End Property
+
+    ''' <summary>
+    ''' The amount the line had when it was read (0 for a new line).
+    ''' </summary>
+    Public ReadOnly Property AmountInitial() As Decimal
+        Get
+            Return mc_AmountInitial
+        End Get
     End Property
 
     Public ReadOnly Property Title() As String
