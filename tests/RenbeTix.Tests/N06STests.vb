@@ -57,6 +57,13 @@ Public Class N06STests
     Dim ls_OldCommon As String = LastYear(ls_OldCoFile)
     Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
     Directory.CreateDirectory(ls_NewFolder)
+    ' Last year's program kept its common database as N05.cmn and named its folder in the registry.
+    Dim ls_OldFolder As String = Path.GetDirectoryName(ls_OldCommon)
+    File.Copy(ls_OldCommon, Path.Combine(ls_OldFolder, "N05.cmn"))
+    Dim lo_Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\RenbeTix\2005\")
+    lo_Key.SetValue("Provider", "JET")
+    lo_Key.SetValue("JET Folder", ls_OldFolder)
+    lo_Key.Close()
 
     ' The setup program's own start, behind the activation check.
     modMain.go_Program = New cProgram
@@ -80,8 +87,9 @@ Public Class N06STests
       lo_Next.PerformClick()                                   ' Inactive
       Ctl(Of RadioButton)(lo_Wizard, "rdoArchive_Active").Checked = True
       lo_Next.PerformClick()                                   ' Archive
-      Ctl(Of RadioButton)(lo_Wizard, "rdoOldCommonDatabase_JET").Checked = True
-      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonDatabase_JETFile").Text = ls_OldCommon
+      ' The page offers last year's common database that the registry names.
+      Assert.True(Ctl(Of RadioButton)(lo_Wizard, "rdoOldCommonDatabase_JET").Checked)
+      Assert.Equal(ls_OldFolder & "\N05.cmn", Ctl(Of TextBox)(lo_Wizard, "txtOldCommonDatabase_JETFile").Text)
       lo_Next.PerformClick()                                   ' OldCommonDatabase
       Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
       lo_Next.PerformClick()                                   ' JETCommonFolder: copies and converts the common data
@@ -126,6 +134,7 @@ Public Class N06STests
       Assert.True(File.Exists(ls_OldCoFile))
     Finally
       If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+      Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\RenbeTix\2005")
     End Try
   End Sub
 
