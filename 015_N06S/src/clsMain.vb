@@ -38,7 +38,7 @@ Public Class clsMain
         Dim lo_Process As New Process
 
         Try
-            lo_Process.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\N" & "06" & "P.exe"
+            lo_Process.StartInfo.FileName = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), "N" & "06" & "P.exe")
             lo_Process.StartInfo.WindowStyle = ProcessWindowStyle.Normal
             lo_Process.Start()
         Catch ex As Exception
