@@ -20,9 +20,10 @@ Public Module modMain
     Public DTCHAR As String = "#"
 
     ''' <summary>
-    ''' Indexed by a company deduction's Id: True where that deduction is active.
+    ''' Indexed by a company deduction's Id (0 to 280): True where that deduction is taken in the
+    ''' pays being built. Every deduction is taken unless one is switched off.
     ''' </summary>
-    Public gb_DedActive(280) As Boolean
+    Public gb_DedActive() As Boolean = Enumerable.Repeat(True, 281).ToArray()
 
     ''' <summary>
     ''' Old-to-new Id maps (clsConMdYr_OldEmRcIdToNewId) of employees, recipients and master
