@@ -11,6 +11,9 @@ Public Class frmActivation
 
     Private Sub frmActivation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'logic for activation entry
+        ' Every page takes the place and size the designer gives the activation page.
+        mo_Location = pnlAct.Location
+        mo_Size = pnlAct.Size
         Me.ShowAct()
     End Sub
 

@@ -43,6 +43,9 @@ Partial Public Class frmWizard
         '
         'Set up for the wizard
         '=======================================================================================
+        ' Every page takes the place and size the designer gives the company list page.
+        mo_location = pnlCoList.Location
+        mo_Size = pnlCoList.Size
         Show_Welcome()
     End Sub
     '
