@@ -5,7 +5,7 @@ Imports RenbeTix.Support
 ''' ReportCode and ListPosition come from the joined aCoCmp record, and Save never writes them
 ''' back.
 ''' </summary>
-Friend Class clsPaJbCmp
+Public Class clsPaJbCmp
 
 #Region " Class Variables "
 
@@ -54,7 +54,7 @@ Friend Class clsPaJbCmp
     End Set
   End Property
 
-  Friend Property Calculation() As cEnum.CmpCalculation
+  Public Property Calculation() As cEnum.CmpCalculation
     Get
       Return Me.me_Calculation
     End Get
@@ -99,7 +99,7 @@ Friend Class clsPaJbCmp
     End Set
   End Property
 
-  Friend ReadOnly Property Box() As cEnum.Form1099Box
+  Public ReadOnly Property Box() As cEnum.Form1099Box
     Get
       Return Me.me_Box
     End Get
@@ -120,7 +120,7 @@ Friend Class clsPaJbCmp
     End Get
   End Property
 
-  Friend ReadOnly Property ReportCode() As cEnum.ReportCode
+  Public ReadOnly Property ReportCode() As cEnum.ReportCode
     Get
       Return Me.me_ReportCode
     End Get
