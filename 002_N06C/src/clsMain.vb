@@ -35,7 +35,7 @@ Public Class clsMain
 		If Not go_Program.SetupComplete Then
 			Try
 				s_ExePath = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
-				oneProcess.StartInfo.FileName = s_ExePath & "\N" & "06" & "S.exe"
+				oneProcess.StartInfo.FileName = System.IO.Path.Combine(s_ExePath, "N" & "06" & "S.exe")
 				oneProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 				oneProcess.Start()
 				End
@@ -151,7 +151,7 @@ Public Class clsMain
 
 		Try
 			s_ExePath = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
-			oneProcess.StartInfo.FileName = s_ExePath & "\N" & "06" & "P.exe"
+			oneProcess.StartInfo.FileName = System.IO.Path.Combine(s_ExePath, "N" & "06" & "P.exe")
 			oneProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 			' Makes the main program start without its splash screen.
 			oneProcess.StartInfo.Arguments = "/NOSPLASH"
