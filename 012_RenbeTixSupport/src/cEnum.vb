@@ -3229,40 +3229,40 @@ Public Class cEnum
         NumericOnly
         AccountNumber
         MICRAccountNumber
-        _SocialSecurity = 10
-        Account = 11
-        AddressPostalCode = 12
-        BankAccount = 13
-        CoRouteNo = 14
-        DataFederalEIN = 15
+        _SocialSecurity = SSAN
+        Account = AccountNumber
+        AddressPostalCode = PostalCode
+        BankAccount = AccountNumber
+        CoRouteNo = ACH
+        DataFederalEIN = EIN
         DataInteger = 16
-        DataPostalCode = 17
-        DataSsan = 18
-        DataTelephone = 19
-        e_EIN = 20
-        e_RoutingTransitNo = 21
-        edEIN_FEIN = 22
-        edPostalCode = 23
-        edUSTelephone = 24
-        FederalTaxID = 25
-        FEIN = 26
+        DataPostalCode = PostalCode
+        DataSsan = SSAN
+        DataTelephone = Telephone
+        e_EIN = EIN
+        e_RoutingTransitNo = ACH
+        edEIN_FEIN = EIN
+        edPostalCode = PostalCode
+        edUSTelephone = Telephone
+        FederalTaxID = EIN
+        FEIN = EIN
         IsDecimal = 27
         IsNumeric = 28
-        IsRoutingNumber = 29
+        IsRoutingNumber = ACH
         Numeric = 30
         NumericNullZeroOK = 31
-        Phone = 32
-        PhoneNumber = 33
-        SocSecNum = 34
-        SSN = 35
+        Phone = Telephone
+        PhoneNumber = Telephone
+        SocSecNum = SSAN
+        SSN = SSAN
         [String] = 36
-        String_EIN = 37
-        String_Phone = 38
-        String_PostalCode = 39
-        String_SSAN = 40
+        String_EIN = EIN
+        String_Phone = Telephone
+        String_PostalCode = PostalCode
+        String_SSAN = SSAN
         TIN = 41
-        Zip = 42
-        ZipCode = 43
+        Zip = PostalCode
+        ZipCode = PostalCode
         ZipCodeBoth = 44
 	End Enum
 
@@ -3444,16 +3444,22 @@ Public Class cEnum
         Active = 1
     End Enum
 
+    ''' <summary>
+    ''' Bit numbers in the two-digit aEm Switches text (0 to 7, as EmSwitches): the employee setup
+    ''' reads officer, statutory, family and seasonal at 3, 4, 5 and 6; a new employee clears bits
+    ''' 4, 3, 5, 6 and 7, which clsEm's other constructor names Calculator, CkOnly, UseDDPrenote,
+    ''' PayDedsInCk and CkHasInc.
+    ''' </summary>
     Public Enum EmSwitch
-        Calculator = 1
-        CkHasInc = 2
+        Calculator = 4
+        CkHasInc = 7
         CkOnly = 3
-        FamilyMember = 4
-        Officer = 5
+        FamilyMember = 5
+        Officer = 3
         PayDedsInCk = 6
-        Seasonal = 7
-        Statutory = 8
-        UseDDPrenote = 9
+        Seasonal = 6
+        Statutory = 4
+        UseDDPrenote = 5
     End Enum
 
     Public Enum enumPyStatus

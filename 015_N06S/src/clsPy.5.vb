@@ -1,6 +1,6 @@
 Imports RenbeTix.Support
 
-Partial Friend Class clsPy
+Partial Public Class clsPy
 
   ' Variables have been seperated into Base Variables and Derived Variables.
   ' Base Variables - Stored in Database
@@ -84,7 +84,7 @@ Partial Friend Class clsPy
     End Set
   End Property
 
-  Friend Property Status() As cEnum.Status
+  Public Property Status() As cEnum.Status
     Get
       Return me_Status
     End Get

@@ -1,0 +1,275 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports RenbeTix.Common
+Imports RenbeTix.Company
+Imports N06S
+
+''' <summary>
+''' 015 N06S, the setup program: the transfer wizard (frmWizard) walked page by page as a user walks
+''' it, from last year's common database and a company made through the programs' own code, and the
+''' conversion classes it runs. The program objects are built as N06S builds them after the
+''' activation check.
+''' </summary>
+<Collection("N06S globals")>
+Public Class N06STests
+
+  ''' <summary>
+  ''' A control of the form by its field name (the designer's Friend WithEvents field).
+  ''' </summary>
+  Private Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
+    Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+    Dim lo_Property As Reflection.PropertyInfo = ao_Form.GetType().GetProperty(as_Name, le_Any)
+    If lo_Property IsNot Nothing Then Return CType(lo_Property.GetValue(ao_Form, Nothing), T)
+    Dim lo_Field As Reflection.FieldInfo = If(ao_Form.GetType().GetField("_" & as_Name, le_Any), ao_Form.GetType().GetField(as_Name, le_Any))
+    Assert.True(lo_Field IsNot Nothing, as_Name)
+    Return CType(lo_Field.GetValue(ao_Form), T)
+  End Function
+
+  ''' <summary>
+  ''' Last year's data: a common database with a designee setting in its old place, and one company
+  ''' with an employee (015's clsEm) and an old-style company setting. Returns the common database.
+  ''' </summary>
+  Private Shared Function LastYear(ByRef as_CoFile As String) As String
+    Dim lo_Old As cProgram = Nothing
+
+    as_CoFile = CompanyTests.NewCompany(lo_Old, "Harbor Bakery")
+    lo_Old.SaveSetting("Reports", "3rd Party Name", "Lakeside Payroll Service")
+
+    modMain.go_Program = lo_Old
+    modMain.go_User = New cUser(1, lo_Old.Connection)
+    modMain.go_Company = New cCo(lo_Old.Connection, lo_Old.Persisted.Provider)
+    Assert.True(modMain.go_Company.Open(as_CoFile))
+    modMain.go_Company.SaveSetting("Federal", "Company Type", "1")
+    Dim lo_Em As New clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    modMain.go_Company.Close()
+    modMain.go_Company = Nothing
+
+    Return lo_Old.JETCommonFileSpec
+  End Function
+
+  <Fact>
+  Public Sub TransferWizardMovesLastYearToANewJetCommonDatabaseAndConvertsTheCompany()
+    Dim ls_OldCoFile As String = Nothing
+    Dim ls_OldCommon As String = LastYear(ls_OldCoFile)
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_NewFolder)
+    ' Last year's program kept its common database as N05.cmn and named its folder in the registry.
+    Dim ls_OldFolder As String = Path.GetDirectoryName(ls_OldCommon)
+    File.Copy(ls_OldCommon, Path.Combine(ls_OldFolder, "N05.cmn"))
+    Dim lo_Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\RenbeTix\2005\")
+    lo_Key.SetValue("Provider", "JET")
+    lo_Key.SetValue("JET Folder", ls_OldFolder)
+    lo_Key.Close()
+
+    ' The setup program's own start, behind the activation check.
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Nemesis").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      Ctl(Of RadioButton)(lo_Wizard, "rdoCoNotes_Copy").Checked = True
+      lo_Next.PerformClick()                                   ' CoNotes
+      Ctl(Of RadioButton)(lo_Wizard, "rdoEmNotes_Copy").Checked = True
+      lo_Next.PerformClick()                                   ' EmNotes
+      Ctl(Of RadioButton)(lo_Wizard, "rdoInactive_Active").Checked = True
+      lo_Next.PerformClick()                                   ' Inactive
+      Ctl(Of RadioButton)(lo_Wizard, "rdoArchive_Active").Checked = True
+      lo_Next.PerformClick()                                   ' Archive
+      ' The page offers last year's common database that the registry names.
+      Assert.True(Ctl(Of RadioButton)(lo_Wizard, "rdoOldCommonDatabase_JET").Checked)
+      Assert.Equal(ls_OldFolder & "\N05.cmn", Ctl(Of TextBox)(lo_Wizard, "txtOldCommonDatabase_JETFile").Text)
+      lo_Next.PerformClick()                                   ' OldCommonDatabase
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: copies and converts the common data
+      Assert.True(File.Exists(Path.Combine(ls_NewFolder, "N06.cmn")))
+      Assert.True(lo_Next.Enabled)
+      lo_Next.PerformClick()                                   ' JETCopyDatabase
+      Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Wizard, "lstCoList")
+      Assert.Equal(1, lo_List.Items.Count)
+      lo_Next.PerformClick()                                   ' CoList
+      Dim ls_NewCoFile As String = Ctl(Of TextBox)(lo_Wizard, "txtJETCoSetup_NewFile").Text
+      lo_Next.PerformClick()                                   ' JETCoSetup: converts the company
+      Assert.Contains("Harbor Bakery", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+      lo_Next.PerformClick()                                   ' CoConvert
+      lo_Next.PerformClick()                                   ' Done
+      Assert.True(lo_Wizard.IsDisposed OrElse Not lo_Wizard.Visible)
+
+      ' The new year's common database lists the company at its new file, flagged for N06C's
+      ' compaction, and has the designee setting in its new place.
+      Dim lo_New As New cProgram
+      lo_New.Persisted.JETCommonFolder = ls_NewFolder
+      Assert.True(lo_New.SetCmnConnection())
+      Assert.Equal("Lakeside Payroll Service", lo_New.GetSetting("3rd Party Designee", "Name", ""))
+      Assert.Equal("", lo_New.GetSetting("Reports", "3rd Party Name", ""))
+      lo_New.Connection.Open()
+      Dim lo_Cmd As New OleDb.OleDbCommand("SELECT FileSpec, Compact FROM aCompany WHERE Name = 'Harbor Bakery'", lo_New.Connection)
+      Using lo_Reader As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
+        Assert.True(lo_Reader.Read())
+        Assert.Equal(ls_NewCoFile, CStr(lo_Reader("FileSpec")))
+        Assert.True(CBool(lo_Reader("Compact")))
+      End Using
+      lo_New.Connection.Close()
+      Assert.True(File.Exists(ls_NewCoFile))
+
+      ' The company came over with its employee, and its settings in the new places.
+      Dim lo_Co As New cCo(lo_New.Connection, lo_New.Persisted.Provider)
+      Assert.True(lo_Co.Open(ls_NewCoFile))
+      Assert.Equal("Harbor Bakery", lo_Co.GetSetting("Identification", "DBA Name", ""))
+      lo_Co.Command.CommandText = "SELECT LastName FROM aEm WHERE EmNumber = '101'"
+      Assert.Equal("Okafor", CStr(lo_Co.Command.ExecuteScalar()))
+      lo_Co.Close()
+      ' Last year's company file is left as it was.
+      Assert.True(File.Exists(ls_OldCoFile))
+    Finally
+      If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+      Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\RenbeTix\2005")
+    End Try
+  End Sub
+
+  <Fact>
+  Public Sub SqlServerTransferCopiesLastYearsDatabasesAndConvertsTheCommonDataAndTheCompany()
+    ' Last year on a SQL Server (the stand-in): common database N05 with one company, N05_Harbor.
+    Dim lo_Setup As New RenbeTix.Database.cSQLSetup
+    lo_Setup.ServerName = "PAYSRV" & Guid.NewGuid.ToString("N").Substring(0, 8)
+    lo_Setup.PasswordOption = True
+    lo_Setup.UserName = ""
+    lo_Setup.Password = ""
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.OK, New RenbeTix.Database.cDbCommon().CreateSQL(lo_Setup))
+    Dim lo_Old As New cProgram
+    lo_Old.Persisted.Provider = cEnumB.Provider.SQL
+    lo_Old.Persisted.SQLServer = lo_Setup.ServerName
+    lo_Old.Persisted.SQLPasswordOption = True
+    Assert.True(lo_Old.SetCmnConnection())
+    lo_Old.SaveSetting("Reports", "Preparer Name", "R. Lindqvist")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateSQL("Harbor Bakery", "3.06.0103", lo_Setup, "N05_Harbor"))
+    cCo.AddToCmn("Harbor Bakery", "N05_Harbor", 0, lo_Old.Connection)
+    modMain.go_Program = lo_Old
+    modMain.go_User = New cUser(1, lo_Old.Connection)
+    modMain.go_Company = New cCo(lo_Old.Connection, cEnumB.Provider.SQL, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N05_Harbor"))
+    Dim lo_Em As New clsEm("7", 0, "ME")
+    lo_Em.Name.Last = "Thibodeau"
+    lo_Em.Name.First = "Rene"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    modMain.go_Company.Close()
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N06", "N05", lo_Setup, "N06", "N05"))
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Delete("N06", lo_Setup))
+
+    ' The transfer, step by step as the wizard's SQL Server pages run it.
+    modMain.go_Program = New cProgram
+    modMain.go_Program.Persisted.Provider = cEnumB.Provider.SQLProvider
+    modMain.go_Program.Persisted.SQLServer = lo_Setup.ServerName
+    modMain.go_Program.Persisted.SQLPasswordOption = True
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    ' A second copy finds the new common database there already.
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.AlreadyExists, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    Assert.True(modMain.go_Program.SetCmnConnection())
+    clsConNemesis_Common.ApplyOldUpdates()
+    clsConNemesis_Common.ApplyNewUpdates()
+    clsConNemesis_Common.ApplyNewChanges()
+    clsConNemesis_Common.InitialReSet(Nothing)
+    clsConNemesis_Common.UpdateStructure()
+    Assert.Equal("R. Lindqvist", modMain.go_Program.GetSetting("Paid Preparer", "Name", ""))
+    Assert.Equal("", modMain.go_Program.GetSetting("Reports", "Preparer Name", ""))
+    modMain.go_Program.Connection.Open()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT FileSpec, OldFileSpec, AddedThisYear FROM aCompany WHERE Name = 'Harbor Bakery'", modMain.go_Program.Connection)
+    Using lo_Reader As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
+      Assert.True(lo_Reader.Read())
+      Assert.Equal("", CStr(lo_Reader("FileSpec")))
+      Assert.Equal("N05_Harbor", CStr(lo_Reader("OldFileSpec")))
+      Assert.False(CBool(lo_Reader("AddedThisYear")))
+    End Using
+    modMain.go_Program.Connection.Close()
+
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05_Harbor", "N06_Harbor", lo_Setup, "N05", "N06"))
+    Assert.True(clsConNemesis_Support.SQLDB_Exist("N06_Harbor", lo_Setup))
+    modMain.go_Company = New cCo(modMain.go_Program.Connection, cEnumB.Provider.SQLOLEDB, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N06_Harbor"))
+    clsConNemesis_Company.UpdateStructure()
+    Assert.Equal("Harbor Bakery", modMain.go_Company.GetSetting("Identification", "DBA Name", ""))
+    modMain.go_Company.Command.CommandText = "SELECT FirstName FROM aEm WHERE LastName = 'Thibodeau'"
+    Assert.Equal("Rene", CStr(modMain.go_Company.Command.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub TransferWizardFromTheOlderProductReadsItsSettingsFilesIntoANewCommonDatabase()
+    ' The older product's common folder: the company list S05.SYS (128-character records: sort
+    ' key, then the company's settings file), the common settings file S05.cmn and one company
+    ' settings file, both INI style.
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
+        "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
+        "[service bureau]" & vbCrLf & _
+        "Name=""Lakeside Payroll Service""" & vbCrLf & _
+        "Address1=14 Quay Street" & vbCrLf & _
+        "City=Portland" & vbCrLf & "State=ME" & vbCrLf & "Postal Code=04101" & vbCrLf & _
+        "Include Invoice Memo=True" & vbCrLf & _
+        "Invoice Memo=Thank you for your business" & vbCrLf & _
+        "Last Invoice=1042" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      lo_Next.PerformClick()                                   ' Inactive
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      Assert.True(lo_Next.Enabled)
+
+      Dim lo_New As New cProgram
+      lo_New.Persisted.JETCommonFolder = ls_NewFolder
+      Assert.True(lo_New.SetCmnConnection())
+      Assert.Equal("2", lo_New.GetSetting("Program", "Company Sort", ""))
+      Dim lo_Bureau As New clsDefOptSerBur(lo_New.Connection)
+      Assert.Equal("Lakeside Payroll Service", lo_Bureau.SerBurName)
+      Assert.Equal("14 Quay Street", lo_Bureau.Street1)
+      Assert.Equal("04101", lo_Bureau.Postal)
+      Assert.True(lo_Bureau.IncludeMemo)
+      Assert.Equal("Thank you for your business", lo_Bureau.InvMemo)
+      Assert.Equal("1042", lo_Bureau.GlbInvNum)
+
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      ' The company list: deleted records are passed over, names come from the companies' files.
+      Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Wizard, "lstCoList")
+      Assert.Equal(1, lo_List.Items.Count)
+      Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
+    Finally
+      If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+    End Try
+  End Sub
+
+End Class
