@@ -11,7 +11,7 @@ Public Class clsPyLv
     Private mi_IdPy As Integer
     Private mi_IdCoLv As Integer
     Private me_UseEarn As cEnum.LvUseEarn
-    Private me_Calculation As cEnum.LvCalculation
+    Private me_Calculation As Integer
     Private mi_AnnualUpdate As Integer
     Private md_BeginDate As Date
     Private md_EndDate As Date
@@ -205,11 +205,15 @@ Public Class clsPyLv
         End Set
     End Property
 
-    Public Property Calculation() As cEnum.LvCalculation
+    ''' <summary>
+    ''' A cEnum.LvCalculation value, or one raised by 1000 where an imported pay gives the amount
+    ''' (PrivaDex's Payroll), so it is kept as an Integer.
+    ''' </summary>
+    Public Property Calculation() As Integer
         Get
             Return me_Calculation
         End Get
-        Set(ByVal Value As cEnum.LvCalculation)
+        Set(ByVal Value As Integer)
             me_Calculation = Value
         End Set
     End Property

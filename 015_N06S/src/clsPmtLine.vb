@@ -2,7 +2,7 @@
 ''' One payment line toward a company deposit line. Id 0 marks a line not yet stored; Save inserts
 ''' it and then stores the new identity in Id.
 ''' </summary>
-Friend Class clsPmtLine
+Public Class clsPmtLine
 
   Dim mi_Id As Integer
   Dim mi_IdPmt As Integer
@@ -208,7 +208,7 @@ Friend Class clsPmtLine
     End Get
   End Property
 
-  Friend ReadOnly Property Anchor() As Support.cEnum.DpoLineAnchor
+  Public ReadOnly Property Anchor() As Support.cEnum.DpoLineAnchor
     Get
       Anchor = me_Anchor
     End Get

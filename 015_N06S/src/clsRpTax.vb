@@ -1,11 +1,11 @@
-Imports PrivaDex.RenbeTix.Support
+Imports RenbeTix.Support
 
 ''' <summary>
 ''' Shared aggregation helpers for the tax reports. Each result array is indexed directly by a
 ''' database Id, so every array is sized to the MAX(Id) of its table rather than to the row count.
 ''' </summary>
-Friend Class clsRpTax
-    Friend Shared Function PyAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date, ByVal ab_Do941 As Boolean, ByVal ab_DoUI As Boolean) As PyAddupType
+Public Class clsRpTax
+    Public Shared Function PyAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date, ByVal ab_Do941 As Boolean, ByVal ab_DoUI As Boolean) As PyAddupType
         Dim l_DayAddup(2, 31) As Decimal
         Dim l_NonSSDayAddup(2, 31) As Decimal
         Dim ldec_CoTaxDED As Decimal = Nothing
@@ -271,7 +271,7 @@ Friend Class clsRpTax
         Return ltyp_PyAddup
     End Function
 
-    Friend Shared Function PmtAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date) As PmtAddupType
+    Public Shared Function PmtAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date) As PmtAddupType
         Dim loda_Command As New OleDb.OleDbCommand
         Dim loda_DataAdapter As OleDb.OleDbDataAdapter
         Dim lodr_Reader As OleDb.OleDbDataReader
@@ -343,7 +343,7 @@ Friend Class clsRpTax
 
     End Function
 
-    Friend Shared Function PaAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date, ByVal ab_Do945 As Boolean) As PaAddupType
+    Public Shared Function PaAddup(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date, ByVal ab_Do945 As Boolean) As PaAddupType
         Dim loda_Command As New OleDb.OleDbCommand
         Dim loda_DataAdapter As OleDb.OleDbDataAdapter
         Dim lodr_Reader As OleDb.OleDbDataReader
@@ -450,7 +450,7 @@ Friend Class clsRpTax
         Return ltyp_PaAddup
     End Function
 
-    Friend Structure DedAddupType
+    Public Structure DedAddupType
         Public HasDedData As Boolean
         Public HasDedDataInPay As Boolean
         Public IdCoDpo As Integer
@@ -475,7 +475,7 @@ Friend Class clsRpTax
         Dim Amount As Decimal
     End Structure
 
-    Friend Structure PyAddupType
+    Public Structure PyAddupType
         Public TotalNet As Decimal
         Public TotalNegativeNet As Decimal
         Public TotalTips As Decimal
@@ -485,11 +485,11 @@ Friend Class clsRpTax
         Public Daily941(,) As Decimal
     End Structure
 
-    Friend Structure PmtAddupType
+    Public Structure PmtAddupType
         Public CoDpoData() As CoDpoAddupType
     End Structure
 
-    Friend Structure CoDpoAddupType
+    Public Structure CoDpoAddupType
         Public HasDpoData As Boolean
         Public TaxDed As RenbeTix.Support.cEnum.TaxDed
         Public PaymentAmount As Decimal
@@ -502,7 +502,7 @@ Friend Class clsRpTax
         Dim Amount As Decimal
     End Structure
 
-    Friend Structure PaAddupType
+    Public Structure PaAddupType
         Public TotalNet As Decimal
         Public TotalNegativeNet As Decimal
         Public CmpData() As CmpAddupType
@@ -516,7 +516,7 @@ Friend Class clsRpTax
         Public Amount As Decimal
     End Structure
 
-    Friend Structure TaxAddupType
+    Public Structure TaxAddupType
         Public HasTaxData As Boolean
         Public HasTaxDataInPay As Boolean
         Public IdCoDpo As Integer
@@ -526,6 +526,12 @@ Friend Class clsRpTax
         Public State As String
         Public Amount As Decimal
     End Structure
+
+    ''' <summary>
+    ''' The employee data of the state reports (clsRpTX_State_XX.3.vb), which declare it and use no member of it.
+    ''' </summary>
+    Public Class AR_EmDataType
+    End Class
 
     ' a...frig, late 941, there has to be a better place than this
     Public Shared Function MonthlyEmployment(ByVal ad_DateStart As Date, ByVal ad_DateEnd As Date, _
