@@ -788,8 +788,9 @@ Public Class cEnumB
     Nemesis = 2
     Database = 3
     NoSource = 4
-    SrcNemesis = 5
-    SrcSolvino = 6
+    ' The setup program stores a source under these names and compares it under the ones above.
+    SrcNemesis = Nemesis
+    SrcSolvino = Solvino
   End Enum
 
   ''' <summary>
@@ -1403,7 +1404,7 @@ Public Class cEnumB
     _Text = 2
     Alpha = 3
     Both = 4
-    BWUDate = 5
+    BWUDate = DatePicker ' the date mode of CustomInput; custom field types store 1 for Date
     standard = 6
   End Enum
 
@@ -2193,15 +2194,17 @@ Public Class cEnumB
     JET = 1
     SQL = 2
     IBM_DB2_ODBC = 3
-    JetOLEDB_4_0 = 4
-    JETProvider = 5
-    Microsoft_Jet_OLEDB_4_0 = 6
-    MSSQL = 7
-    None = 8
-    SQLOLEDB = 9
-    SQLOLEDB_1 = 10
-    SQLProvider = 11
-    SQLServer = 12
+    ' The setup program stores a provider under one name and compares it under another (and
+    ' cProgram under JET and SQL), so the names of each engine share its value.
+    JetOLEDB_4_0 = JET
+    JETProvider = JET
+    Microsoft_Jet_OLEDB_4_0 = JET
+    MSSQL = SQL
+    None = Unknown
+    SQLOLEDB = SQL
+    SQLOLEDB_1 = SQL
+    SQLProvider = SQL
+    SQLServer = SQL
     Text = 13
   End Enum
 
@@ -3175,19 +3178,20 @@ Public Class cEnumB
     IncludeCanada = 2
     IncludeUSPlusMU = 3 '--- US plus additional territories 
     IncludeAll = 100
-    Abbreviation = 101
-    Both = 102
-    Company_Level = 103
-    Defined = 104
-    eUnassigned1 = 105
-    Low48 = 106
-    OwnerState = 107
-    Payroll = 108
-    standard = 109
-    States = 110
-    UnitedStates = 111
-    USA = 112
-    USAInclOther = 113
+    ' The names the forms give their state lists take the set StateNames fills for them.
+    Abbreviation = IncludeAll
+    Both = IncludeAll
+    Company_Level = IncludeUS
+    Defined = IncludeAll
+    eUnassigned1 = IncludeUS
+    Low48 = IncludeUS
+    OwnerState = IncludeUS
+    Payroll = IncludeUS
+    standard = IncludeAll
+    States = IncludeUS
+    UnitedStates = IncludeUS
+    USA = IncludeUS
+    USAInclOther = IncludeUSPlusMU
   End Enum
 
   ''' <summary>
