@@ -2503,7 +2503,7 @@ Public Class cEnum
         Hourly_NoHours = 7
         Hourly_Rate = 65
         HourlyAmount = 66
-        Hours = 67
+        Hours = Hourly
         Hours_Amount = 8
         HoursAmount = 8
         HoursRate1 = 68
@@ -3017,7 +3017,7 @@ Public Class cEnum
         Invalid = 51
         IsActive = 1
         lActiveStatus = 1
-        Layaway = 52
+        Layaway = Active
         lDeletedStatus = 5
         Maintained = Active
         Mod_Lock = 54
@@ -3704,7 +3704,7 @@ Public Class cEnum
         Closed = 2
         COMPUTED = 3
         Final = 4
-        Paid = 5
+        Paid = 1
         Payroll = 6
         Posted = 7
         Verified = 8

@@ -45,6 +45,32 @@ Public Class PrivaDexTests
         Dump(em.Incomes, w)
         Dump(em.Taxes, w)
         Dump(em.Deductions, w)
+        Dim rc As New PrivaDex.Recipient(PrivaDex.ppxEnum.FormType.MISC)
+        rc.FirstName = "Lee" : rc.LastName = "Park" : rc.SSAN = "987-65-4321"
+        rc.Save()
+        w.WriteLine("rc " & rc.Id)
+        Dump(PrivaDex.Recipient.GetRecipients(), w)
+        Dump(PrivaDex.Company.Get1099Compensations(), w)
+        Dump(PrivaDex.Company.Get1099Taxes(), w)
+        Dim doc As New System.Xml.XmlDocument
+        doc.LoadXml("<Payroll><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+          "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours><Income_Rate>20</Income_Rate></Income_Hourly></Payroll_Record></Payroll>")
+        File.AppendAllText("/tmp/pdx/steps.txt", "pay" & vbLf)
+        Dump(PrivaDex.Payroll.PayEmployees(doc, #6/30/2006#, #6/24/2006#, #6/30/2006#, PrivaDex.ppxEnum.ExistingRecordOption.Skip), w)
+        File.AppendAllText("/tmp/pdx/steps.txt", "paid" & vbLf)
+        Dim doc2 As New System.Xml.XmlDocument
+        doc2.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Form1099_Record><Recipient_SSAN>987-65-4321</Recipient_SSAN>" & _
+          "<Compensation_Amount><Compensation_Abbreviation>Non Em</Compensation_Abbreviation><Compensation_Amount>500</Compensation_Amount></Compensation_Amount></Form1099_Record></Pay>")
+        Dump(PrivaDex.Payroll.PayRecipients(doc2, #6/30/2006#, #6/24/2006#, #6/30/2006#, PrivaDex.ppxEnum.ExistingRecordOption.Skip), w)
+        File.AppendAllText("/tmp/pdx/steps.txt", "rc paid" & vbLf)
+        Dump(PrivaDex.Report.PayrollDates(), w)
+        Dump(PrivaDex.Report.PayrollRecords(#1/1/2006#, #12/31/2006#), w)
+        Dump(PrivaDex.Report.Form1099Dates(), w)
+        Dump(PrivaDex.Report.Form1099Records(#1/1/2006#, #12/31/2006#), w)
+        File.AppendAllText("/tmp/pdx/steps.txt", "summary" & vbLf)
+        Dump(PrivaDex.Report.Summary(#1/1/2006#, #12/31/2006#, True, True, True, True), w)
+        File.AppendAllText("/tmp/pdx/steps.txt", "detail" & vbLf)
+        Dump(PrivaDex.Report.Detail(#1/1/2006#, #12/31/2006#, True, True, True, True), w)
       Catch ex As Exception
         w.WriteLine(ex.ToString)
       End Try
