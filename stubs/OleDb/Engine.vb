@@ -94,7 +94,9 @@ Namespace System.Data.OleDb
                         Dim n As Integer = lo_R.FieldCount
                         Dim lo_Set As New ResultSet With {.Names = New String(n - 1) {}, .Declared = New String(n - 1) {}, .Types = New Type(n - 1) {}, .Widths = New Integer(n - 1) {}}
                         For li As Integer = 0 To n - 1
-                            lo_Set.Names(li) = lo_R.GetName(li)
+                            ' SQLite names a column of a parenthesized join that another table of the join
+                            ' shares "Name:1"; Jet gives the column's own name.
+                            lo_Set.Names(li) = Regex.Replace(lo_R.GetName(li), ":\d+$", "")
                             lo_Set.Declared(li) = lo_R.GetDataTypeName(li)
                             lo_Set.Types(li) = Store.TypeOfDeclared(lo_Set.Declared(li))
                             lo_Set.Widths(li) = Store.FixedWidth(lo_Set.Declared(li))
