@@ -18,15 +18,21 @@ Public Class PrivaDexTests
   Private Const YearEnd As Date = #12/31/2006#
 
   ''' <summary>
-  ''' A new common database and company, with the program settings in the registry where PrivaDex
-  ''' reads them. Returns the company's file spec.
+  ''' A new common database and company, made as the programs make them (008's databases, the
+  ''' company stamped with the program's version and listed in the common database), with the
+  ''' program settings in the registry where PrivaDex reads them. Returns the company's file spec.
   ''' </summary>
   Private Shared Function NewCompany(ByVal as_Name As String) As String
-    Dim lo_Program As cProgram = Nothing
-    Dim ls_FileSpec As String = CompanyTests.NewCompany(lo_Program, as_Name)
+    Dim lo_Program As New cProgram
+    Dim ls_FileSpec As String
 
     lo_Program.Persisted.Provider = cEnumB.Provider.JET
+    lo_Program.Persisted.JETCommonFolder = CommonTests.NewCommonFolder()
     lo_Program.SavePersistedData()
+    Assert.True(lo_Program.SetCmnConnection())
+    ls_FileSpec = System.IO.Path.Combine(lo_Program.Persisted.JETCommonFolder, as_Name.Replace(" ", ""))
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, lo_Program.Version, ls_FileSpec))
+    RenbeTix.Company.cCo.AddToCmn(as_Name, ls_FileSpec, 0, lo_Program.Connection)
     Return ls_FileSpec
   End Function
 
