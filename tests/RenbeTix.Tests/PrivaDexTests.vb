@@ -169,6 +169,29 @@ Public Class PrivaDexTests
   End Sub
 
   <Fact>
+  Public Sub AddsADepartmentThatAPayIsBookedTo()
+    Dim lo_Co As PrivaDex.Company = CompanyWithPeople("Delta Warehousing")
+    Dim lo_Dp As New Department()
+    lo_Dp.Title = "Shipping and Receiving Department, North Dock"
+    lo_Dp.Abbreviation = "SHIPPING-N"
+    lo_Dp.Save()
+
+    Dim lo_Found As New Department("SHIPPING")
+    Assert.Equal(lo_Dp.Id, lo_Found.Id)
+    Assert.Equal("Shipping and Receiving Departm", lo_Found.Title)
+    Assert.Contains("SHIPPING", Column(Department.GetDepartments(), "Abbreviation"))
+    Assert.Throws(Of DepartmentNotFoundException)(Function() New Department("NODEPT"))
+
+    Dim lo_Doc As XmlDocument = EmployeeHours("123-45-6789", "10", "15")
+    Dim lo_Dept As XmlElement = lo_Doc.CreateElement("Department_Abbreviation")
+    lo_Dept.InnerText = "shipping"
+    lo_Doc.SelectSingleNode("//Payroll_Record").AppendChild(lo_Dept)
+    Assert.True(CBool(Payroll.PayEmployees(lo_Doc, PayDate, PeriodStart, PayDate, ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT IdDp FROM aPy", N06S.modMain.go_Company.Connection)
+    Assert.Equal(lo_Dp.Id, CInt(lo_Cmd.ExecuteScalar()))
+  End Sub
+
+  <Fact>
   Public Sub PaysEmployeesAndSkipsOrDoublesUpAnExistingPay()
     Dim lo_Co As PrivaDex.Company = CompanyWithPeople("Maple Freight")
 
