@@ -28,11 +28,19 @@ Public Class PrivaDexTests
 
     lo_Program.Persisted.Provider = cEnumB.Provider.JET
     lo_Program.Persisted.JETCommonFolder = CommonTests.NewCommonFolder()
-    lo_Program.SavePersistedData()
     Assert.True(lo_Program.SetCmnConnection())
     ls_FileSpec = System.IO.Path.Combine(lo_Program.Persisted.JETCommonFolder, as_Name.Replace(" ", ""))
     Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, lo_Program.Version, ls_FileSpec))
     RenbeTix.Company.cCo.AddToCmn(as_Name, ls_FileSpec, 0, lo_Program.Connection)
+    ' Other test classes save the settings file beside the test host at the same time.
+    For li_Try As Integer = 1 To 10
+      Try
+        lo_Program.SavePersistedData()
+        Exit For
+      Catch ex As System.IO.IOException When li_Try < 10
+        Threading.Thread.Sleep(200)
+      End Try
+    Next
     Return ls_FileSpec
   End Function
 
