@@ -1537,8 +1537,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
@@ -1627,8 +1627,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
@@ -2364,8 +2364,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)

@@ -241,4 +241,50 @@ Public Class CheckTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Every element the new common database's built-in styles hold (008) is one the editor (007) knows:
+  ''' it gets a title and a sample text, so its block opens with a filled, named label for each.
+  ''' The check block of each holds the amount in figures and the date.
+  ''' </summary>
+  <Fact>
+  Public Sub BuiltInStylesHoldOnlyElementsTheEditorShows()
+    Dim lo_Program As cProgram = NewProgram()
+    Dim lo_Ids As New List(Of Integer)
+    lo_Program.Connection.Open()
+    Try
+      Using lo_Reader As OleDbDataReader = New OleDbCommand("SELECT Id FROM aCkStyle", lo_Program.Connection).ExecuteReader()
+        While lo_Reader.Read()
+          lo_Ids.Add(CInt(lo_Reader("Id")))
+        End While
+      End Using
+    Finally
+      lo_Program.Connection.Close()
+    End Try
+    Assert.Equal(10, lo_Ids.Count)
+
+    Dim lo_Unknown As New List(Of String)
+    Dim li_Elements As Integer
+    For Each li_Id As Integer In lo_Ids
+      Dim lo_Style As New cCkStyle(lo_Program.Connection, li_Id)
+      Assert.NotEmpty(lo_Style.BlockAL)
+      For Each lo_Block As cCkBlock In lo_Style.BlockAL
+        ' The check of every style prints its amount, in figures, beside the date.
+        If lo_Block.Identifier = cEnumB.CkBlock.Check OrElse lo_Block.Identifier = cEnumB.CkBlock.ZCheck Then
+          Dim lo_Kinds As List(Of cEnumB.CkElement) = lo_Block.ElementAL.Cast(Of cCkElement).Select(Function(e) e.Identifier).ToList()
+          Assert.Contains(cEnumB.CkElement.CHECK_AmountWithDollarSign, lo_Kinds)
+          Assert.Contains(cEnumB.CkElement.CHECK_DateOfCheck, lo_Kinds)
+        End If
+        For Each lo_Element As cCkElement In lo_Block.ElementAL
+          li_Elements += 1
+          If String.IsNullOrEmpty(lo_Element.DisplayTitle) OrElse String.IsNullOrEmpty(lo_Element.DisplayText) OrElse lo_Element.DisplayWidth = 0 _
+             OrElse cCkElement.TitleAsString(lo_Element.Identifier) = "" Then
+            lo_Unknown.Add(lo_Style.Title & ": " & lo_Element.Identifier.ToString() & " (" & CInt(lo_Element.Identifier) & ")")
+          End If
+        Next
+      Next
+    Next
+    Assert.True(li_Elements > 100)
+    Assert.Empty(lo_Unknown)
+  End Sub
+
 End Class
