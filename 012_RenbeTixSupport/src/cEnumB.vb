@@ -530,7 +530,7 @@ Public Class cEnumB
     Payee = CHECK_Payee
     Payee2 = 1352
     PayeeNameAddress = CHECK_PayeeNameAndAddress
-    Payer = 1354
+    Payer = CHECK_CompanyNameAndAddress
     PayToLine = CHECKMICR_Line_PayTo
     PaytoText = CHECK_Payee
     PaytoText1000 = SETUP_Payee
@@ -572,7 +572,7 @@ Public Class cEnumB
     Serial = 1393
     Signature = CHECK_SignatureBlock
     SignatureLine = CHECKMICR_SignatureLine
-    SpelledAmount = 1396
+    SpelledAmount = CHECK_AmountInWords
     SSAN = STUB_SSAN
     StateAllowances = STUB_StateExemptionsB
     StateExemptions = STUB_StateExemptionsA
