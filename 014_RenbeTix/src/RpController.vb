@@ -650,7 +650,7 @@ Partial Class clsRpController
         End Get
     End Property
 
-    Property FirstIndex(ByVal ai_Index As Integer) As Integer
+    Default Property FirstIndex(ByVal ai_Index As Integer) As Integer
         Get
             ' Throws if no index has been set yet, since the array is still Nothing, or if
             ' ai_Index is past the last index set.
