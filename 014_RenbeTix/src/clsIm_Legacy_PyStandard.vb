@@ -83,9 +83,9 @@ Public Class clsIm_Legacy_PyStandard
   ''' picked up, so P records are not imported again on a rerun.
   ''' </summary>
   Public Sub DoImport()
-    Dim lv_Em As RenbeTix.clsPy
-    Dim lv_EmInc As RenbeTix.clsPyInc
-    Dim lv_EmJb As RenbeTix.clsPyJb
+    Dim lv_Em As clsPy
+    Dim lv_EmInc As clsPyInc
+    Dim lv_EmJb As clsPyJb
     Dim lv_EmJbInc As clsPyJbInc
     Dim lr_Data As PyStandardType
     Dim ma_Em(0) As ImEmType

@@ -181,7 +181,7 @@ Partial Public Class frmDDProcess
                       le_DDTrans = DDTransactionCode.LoanCredit) Then
                         li_CountZeroSkip += 1
                     ElseIf Not clsCMain.IsPermissionGranted( _
-                      Me.mo_Permissions, RenbeTix.clsEm.GetGroup(CInt(lo_Row.Item("IdEm"))), _
+                      Me.mo_Permissions, clsEm.GetGroup(CInt(lo_Row.Item("IdEm"))), _
                       cEnumB.UserPermission.DD_Orig) Then
                         li_Count15Skip += 1
                     Else

@@ -11,7 +11,7 @@ Imports System.IO
 Public Class frmExFile
 
 #Region " Properties "
-    Private mo_Ex As RenbeTix.clsEx
+    Private mo_Ex As clsEx
 
     Private mi_SizeNormal As Integer
     Private mi_SizeAdvanced As Integer
@@ -60,7 +60,7 @@ Public Class frmExFile
 
         'Add any initialization after the InitializeComponent() call
         Me.MdiParent = fMain
-        mo_Ex = New RenbeTix.clsEx(ae_Identifier)
+        mo_Ex = New clsEx(ae_Identifier)
 
         Me.Height = 220
         Me.Width = 644

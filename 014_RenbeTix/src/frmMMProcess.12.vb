@@ -16,11 +16,9 @@ Partial Public Class frmMMProcess
     Inherits System.Windows.Forms.Form
 
 #Region " Private Structures "
-    Private mu_StateData As StateDataType
 #End Region
 
 
-    Private mc_RTAmount As Decimal
 
     ''' <summary>
     ''' Builds the 275-character totals line (276 for Q3). Each field is inserted at its start
