@@ -758,7 +758,7 @@ Continuing3:
         Next
         ' Each add button refuses the 19th item because the checks test for exactly 18. Only the
         ' add buttons apply this limit.
-        ms_text = "No more than 18 items can be added to this list. You may want to consider removing" & ControlChars.LineFeed
+        ms_text = "No more than 18 items can be added to this list. You may want to consider removing" & ControlChars.Lf
         ms_text &= "a ""single"" item and replacing it will an ""Apply to All"""
         ms_text &= " item."
     End Sub
@@ -804,7 +804,7 @@ Continuing3:
                 ' The default sort is EmployeeFamily, so an unset sort setting blocks the add.
                 If mo_Ex.GetSetting("Sort ItemsPy", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     Dim ls_Msg As String = ""
-                    ls_Msg = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_Msg = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_Msg &= "Group by: Payroll Items on the prior screen."
                     MessageBox.Show(ls_Msg, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -812,7 +812,7 @@ Continuing3:
             ElseIf me_Category = ExCategory.Recipients Then
                 If mo_Ex.GetSetting("Sort ItemsPa", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     Dim ls_Msg As String = ""
-                    ls_Msg = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_Msg = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_Msg &= "Group by: Form 1099 Data on the prior screen."
                     MessageBox.Show(ls_Msg, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -877,7 +877,7 @@ Finished:
             Case ExCategory.Employees
                 If Me.mo_Ex.GetSetting("Sort ItemsPy", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     ls_text = ""
-                    ls_text = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_text = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_text &= "Group by: Payroll Items on the prior screen."
                     MessageBox.Show(ls_text, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -885,7 +885,7 @@ Finished:
             Case ExCategory.Recipients
                 If Me.mo_Ex.GetSetting("Sort ItemsPa", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     ls_text = ""
-                    ls_text = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_text = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_text &= "Group by: Form 1099 Data on the prior screen."
                     MessageBox.Show(ls_text, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -959,7 +959,7 @@ Finished:
             Case ExCategory.Employees
                 If Me.mo_Ex.GetSetting("Sort ItemsPy", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     ls_text = ""
-                    ls_text = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_text = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_text &= "Group by: Payroll Items on the prior screen."
                     MessageBox.Show(ls_text, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -967,7 +967,7 @@ Finished:
             Case ExCategory.Recipients
                 If Me.mo_Ex.GetSetting("Sort ItemsPa", CStr(SortItems.EmployeeFamily)) <> CStr(SortItems.Item_Or_DataItem) Then
                     ls_text = ""
-                    ls_text = "Before you can add to this list, you must choose" & ControlChars.LineFeed
+                    ls_text = "Before you can add to this list, you must choose" & ControlChars.Lf
                     ls_text &= "Group by: Form 1099 Data on the prior screen."
                     MessageBox.Show(ls_text, "Change Sort Option", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo Finished
@@ -1645,8 +1645,8 @@ Finished:
                     Case ExCategory.Employees
                         If Me.mo_Ex.GetSetting("Sort ItemsPy", CStr(SortItems.EmployeeFamily)) = CStr(SortItems.Item_Or_DataItem) Then
                             ls_text = ""
-                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Employee Record " & ControlChars.LineFeed
-                            ls_text &= "to One Job list, Summarize Based on One Job list, or check the option to Breakdown" & ControlChars.LineFeed
+                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Employee Record " & ControlChars.Lf
+                            ls_text &= "to One Job list, Summarize Based on One Job list, or check the option to Breakdown" & ControlChars.Lf
                             ls_text &= "net pay by employee jobs." & ControlChars.CrLf & ControlChars.CrLf
                             ls_text &= "If you have changed the way net pay is allocated, verify the account " & ControlChars.CrLf
                             ls_text &= "number for net pay is correct. "
@@ -1656,8 +1656,8 @@ Finished:
                     Case ExCategory.Recipients
                         If Me.mo_Ex.GetSetting("Sort ItemsPa", CStr(SortItems.EmployeeFamily)) = CStr(SortItems.Item_Or_DataItem) Then
                             ls_text = ""
-                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Recipient Record " & ControlChars.LineFeed
-                            ls_text &= "to One Job list, Summarize Based on One Job list, or check the option to Breakdown" & ControlChars.LineFeed
+                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Recipient Record " & ControlChars.Lf
+                            ls_text &= "to One Job list, Summarize Based on One Job list, or check the option to Breakdown" & ControlChars.Lf
                             ls_text &= "net pay by employee jobs." & ControlChars.CrLf & ControlChars.CrLf
                             ls_text &= "If you have changed the way net pay is allocated, verify the account " & ControlChars.CrLf
                             ls_text &= "number for net pay is correct. "
@@ -1672,9 +1672,9 @@ Finished:
                     Case ExCategory.Employees
                         If Me.mo_Ex.GetSetting("Sort ItemsPy", CStr(SortItems.EmployeeFamily)) = CStr(SortItems.EmployeeFamily) Then
                             ls_text = ""
-                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Employee Record " & ControlChars.LineFeed
+                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Employee Record " & ControlChars.Lf
                             ls_text &= "to One Job list, or check the option to Breakdown net pay by employee jobs." & ControlChars.CrLf & ControlChars.CrLf
-                            ls_text &= "If you have changed the way net pay is allocated, verify the account" & ControlChars.LineFeed
+                            ls_text &= "If you have changed the way net pay is allocated, verify the account" & ControlChars.Lf
                             ls_text &= "number for net pay is correct. "
                             MessageBox.Show(ls_text, "Net Pay Option", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             GoTo Finished
@@ -1682,9 +1682,9 @@ Finished:
                     Case ExCategory.Recipients
                         If Me.mo_Ex.GetSetting("Sort ItemsPa", CStr(SortItems.EmployeeFamily)) = CStr(SortItems.EmployeeFamily) Then
                             ls_text = ""
-                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Recipient Record " & ControlChars.LineFeed
+                            ls_text = "Before you can exit, Net Pay needs to be added to the Assign Recipient Record " & ControlChars.Lf
                             ls_text &= "to One Job list, or check the option to Breakdown  net pay by employee jobs." & ControlChars.CrLf & ControlChars.CrLf
-                            ls_text &= "If you have changed the way net pay is allocated, verify the account" & ControlChars.LineFeed
+                            ls_text &= "If you have changed the way net pay is allocated, verify the account" & ControlChars.Lf
                             ls_text &= "number for net pay is correct. "
                             MessageBox.Show(ls_text, "Net Pay Option", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             GoTo Finished
@@ -1695,7 +1695,7 @@ Finished:
             ' one message is shown per Close.
             If bNoAllowNetPayCredit Then
                 ls_text = ""
-                ls_text &= "To summarize All Credits based on Multi Jobs, you must check the option " & ControlChars.LineFeed
+                ls_text &= "To summarize All Credits based on Multi Jobs, you must check the option " & ControlChars.Lf
                 Select Case Me.me_Category
                     Case ExCategory.Employees
                         ls_text &= "to Breakdown net pay by employee jobs also."
@@ -1705,7 +1705,7 @@ Finished:
                 MessageBox.Show(ls_text, "Net Pay Option", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             ElseIf bNetPayInMultiSum = True Then
                 ls_text = ""
-                ls_text &= "To summarize Net Pay based on Multi Jobs, you must check the option to " & ControlChars.LineFeed
+                ls_text &= "To summarize Net Pay based on Multi Jobs, you must check the option to " & ControlChars.Lf
                 Select Case Me.me_Category
                     Case ExCategory.Employees
                         ls_text &= "Breakdown net pay by employee jobs also."
@@ -1725,12 +1725,12 @@ Finished:
                     Select Case Me.me_Category
                         Case ExCategory.Employees
                             ls_text = ""
-                            ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Net Pay from " & ControlChars.LineFeed
+                            ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Net Pay from " & ControlChars.Lf
                             ls_text &= "Assign Employee Record to One Job list."
                             MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Case ExCategory.Recipients
                             ls_text = ""
-                            ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Net Pay from " & ControlChars.LineFeed
+                            ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Net Pay from " & ControlChars.Lf
                             ls_text &= "Assign Recipient Record to One Job list."
                             MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End Select
@@ -1740,12 +1740,12 @@ Finished:
             Select Case Me.me_Category
                 Case ExCategory.Employees
                     ls_text = ""
-                    ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Apply to All Credits from " & ControlChars.LineFeed
-                    ls_text &= "Assign Employee Record to One Job list." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Apply to All Credits from " & ControlChars.Lf
+                    ls_text &= "Assign Employee Record to One Job list." & ControlChars.Lf & ControlChars.Lf
                 Case ExCategory.Recipients
                     ls_text = ""
-                    ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Apply to All Credits from " & ControlChars.LineFeed
-                    ls_text &= "Assign Recipient Record to One Job list." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Apply to All Credits from " & ControlChars.Lf
+                    ls_text &= "Assign Recipient Record to One Job list." & ControlChars.Lf & ControlChars.Lf
             End Select
             ls_text &= "Try replacing All Credits with All Income Credits and All Tax/Deduction Credits."
             For n = 0 To Me.LvAssign.Items.Count - 1
@@ -1760,12 +1760,12 @@ Finished:
                     Select Case Me.me_Category
                         Case ExCategory.Employees
                             ls_text = ""
-                            ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Net Pay from " & ControlChars.LineFeed
+                            ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Net Pay from " & ControlChars.Lf
                             ls_text &= "Summarize Based on One Job list."
                             MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Case ExCategory.Recipients
                             ls_text = ""
-                            ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Net Pay from " & ControlChars.LineFeed
+                            ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Net Pay from " & ControlChars.Lf
                             ls_text &= "Summarize Based on One Job list."
                             MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End Select
@@ -1777,12 +1777,12 @@ Finished:
             Select Case Me.me_Category
                 Case ExCategory.Employees
                     ls_text = ""
-                    ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Apply to All Credits from " & ControlChars.LineFeed
-                    ls_text &= "Summarize Based on One Job list." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "Either uncheck the Breakdown net pay by employee jobs option or remove Apply to All Credits from " & ControlChars.Lf
+                    ls_text &= "Summarize Based on One Job list." & ControlChars.Lf & ControlChars.Lf
                 Case ExCategory.Recipients
                     ls_text = ""
-                    ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Apply to All Credits from " & ControlChars.LineFeed
-                    ls_text &= "Summarize Based on One Job list." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "Either uncheck the Breakdown net pay by recipient jobs option or remove Apply to All Credits from " & ControlChars.Lf
+                    ls_text &= "Summarize Based on One Job list." & ControlChars.Lf & ControlChars.Lf
             End Select
             ls_text &= "Try replacing All Credits with All Income Credits and All Tax/Deduction Credits."
             For n = 0 To Me.LvOneJob.Items.Count - 1
@@ -1814,11 +1814,11 @@ Finished:
                     Select Case Me.me_Category
                         Case ExCategory.Employees
                             ls_text = ""
-                            ls_text = "You must first remove Net Pay from Assign Employee Record to One Job list " & ControlChars.LineFeed
+                            ls_text = "You must first remove Net Pay from Assign Employee Record to One Job list " & ControlChars.Lf
                             ls_text &= "before you can check this option."
                         Case ExCategory.Recipients
                             ls_text = ""
-                            ls_text = "You must first remove Net Pay from Assign Recipient Record to One Job list " & ControlChars.LineFeed
+                            ls_text = "You must first remove Net Pay from Assign Recipient Record to One Job list " & ControlChars.Lf
                             ls_text &= "before you can check this option."
                     End Select
                     MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1829,11 +1829,11 @@ Finished:
             ls_text = ""
             Select Case Me.me_Category
                 Case ExCategory.Employees
-                    ls_text = "You must first remove All Credits from Assign Employee Record to One Job list " & ControlChars.LineFeed
-                    ls_text &= "before you can check this option." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "You must first remove All Credits from Assign Employee Record to One Job list " & ControlChars.Lf
+                    ls_text &= "before you can check this option." & ControlChars.Lf & ControlChars.Lf
                 Case ExCategory.Recipients
-                    ls_text = "You must first remove All Credits from Assign Recipient Record to One Job list." & ControlChars.LineFeed
-                    ls_text &= "before you can check this option." & ControlChars.LineFeed & ControlChars.LineFeed
+                    ls_text = "You must first remove All Credits from Assign Recipient Record to One Job list." & ControlChars.Lf
+                    ls_text &= "before you can check this option." & ControlChars.Lf & ControlChars.Lf
             End Select
             ls_text &= "Try replacing All Credits with All Income Credits and All Tax/Deduction Credits."
             For n = 0 To Me.LvAssign.Items.Count - 1
@@ -1847,7 +1847,7 @@ Finished:
             For n = 0 To Me.LvOneJob.Items.Count - 1
                 If Me.LvOneJob.Items(n).SubItems(2).Text = CStr(cEnum.ExFamily.NetPay_EE) Then
                     ls_text = ""
-                    ls_text &= "You must first remove Net Pay from Summarize Based on One Job list " & ControlChars.LineFeed
+                    ls_text &= "You must first remove Net Pay from Summarize Based on One Job list " & ControlChars.Lf
                     ls_text &= "before you can check this option."
                     MessageBox.Show(ls_text, "Net Pay Options", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Me.chkNetPay.Checked = False
@@ -1855,8 +1855,8 @@ Finished:
                 End If
             Next
             ls_text = ""
-            ls_text = "You must first remove All Credits from Summarize Based on One Job list " & ControlChars.LineFeed
-            ls_text &= "before you can check this option." & ControlChars.LineFeed & ControlChars.LineFeed
+            ls_text = "You must first remove All Credits from Summarize Based on One Job list " & ControlChars.Lf
+            ls_text &= "before you can check this option." & ControlChars.Lf & ControlChars.Lf
             ls_text &= "Try replacing All Credits with All Income Credits and All Tax/Deduction Credits."
 
             For n = 0 To Me.LvOneJob.Items.Count - 1
