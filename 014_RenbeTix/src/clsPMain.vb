@@ -221,6 +221,36 @@ Partial Public Class clsPMain
     End Sub
 
     ' ************************************************************************************
+    ' Brings the main window up to date with the open company (or none): caption, the mode
+    ' the company was left in (saved by clsCMain on closing), recent companies and report stacks
+    ' ************************************************************************************
+    Public Shared Sub Init()
+        Dim lb_Open As Boolean = go_Company.IsOpen
+
+        If lb_Open Then
+            fMain.Text = go_Program.Name & " - " & go_Company.Name
+            clsPMain.SwitchMode(CType(CInt(go_Company.GetSetting("Program", "Mode", CStr(CInt(Support.cEnum.ProgramMode.Payroll)))), Support.cEnum.ProgramMode), False)
+            clsPMain.StackMenuBuilder()
+        Else
+            fMain.Text = go_Program.Name
+        End If
+        fMain.SetLastFour()
+
+        ' Company menus and toolbars work only on an open company
+        fMain.mnuFileClose.Enabled = lb_Open
+        fMain.mnuFileDelete.Enabled = lb_Open
+        fMain.mnuImport.Enabled = lb_Open
+        fMain.mnuExport.Enabled = lb_Open
+        fMain.mnuSetup.Enabled = lb_Open
+        fMain.mnuActivities.Enabled = lb_Open
+        fMain.mnuReports.Enabled = lb_Open
+        fMain.mnuReports1099.Enabled = lb_Open
+        fMain.pnlToolbarPayroll.Enabled = lb_Open
+        fMain.pnlToolBar1099.Enabled = lb_Open
+        fMain.mnuTest.Visible = go_Program.TechSupport
+    End Sub
+
+    ' ************************************************************************************
     ' Switches modes between Payroll and 1099
     ' ************************************************************************************
     Friend Shared Sub SwitchMode(ByVal ae_ProgramMode As Support.cEnum.ProgramMode, Optional ByVal ab_ClearForms As Boolean = True)
