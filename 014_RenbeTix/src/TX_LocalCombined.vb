@@ -126,7 +126,7 @@ Exit_Generate:
                     ' counted from 1; the printing pass uses these values to stop at ToPage.
                     If go_RpController.MeasurePages Then
                         go_RpController.TotalPages += 1
-                        go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+                        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
                     End If
 
                     Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -200,7 +200,7 @@ Exit_Generate:
                             ' of the last wanted page. For example, with ToPage 3 and Page(3) =
                             ' 40, the check fails at the end of page 2 (index 40) and passes at
                             ' the end of page 3.
-                            If go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+                            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 
                                 PArgs.HasMorePages = False
 
@@ -466,7 +466,7 @@ Exit_Generate:
                     go_RpController.PageNumber += 1
                     If go_RpController.MeasurePages Then
                         go_RpController.TotalPages += 1
-                        go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+                        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
                     End If
 
                     Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -560,7 +560,7 @@ Exit_Generate:
                         If go_RpController.MeasurePages Then
                             PArgs.HasMorePages = True
                         Else
-                            If go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+                            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 
                                 PArgs.HasMorePages = False
 

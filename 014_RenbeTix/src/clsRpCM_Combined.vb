@@ -1568,7 +1568,7 @@ Public Class clsRpCM_Combined
             go_RpController.PageNumber += 1
             If go_RpController.MeasurePages = True Then
                 go_RpController.TotalPages += 1
-                go_RpController.PageStartIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
 
             TopPos = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, ms_RpTitle, go_RpController.DateString)
@@ -1698,7 +1698,7 @@ Public Class clsRpCM_Combined
                 If go_RpController.MeasurePages = False Then
                     ' In the real pass, printing stops once PrintIndex passes the first row
                     ' recorded for ToPage, so the job ends with page ToPage.
-                    If go_RpController.PrintIndex > go_RpController.PageStartIndex(go_RpController.ToPage) Then
+                    If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                         PArgs.HasMorePages = False
                         Exit Sub
                     End If

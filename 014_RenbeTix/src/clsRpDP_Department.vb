@@ -1662,7 +1662,7 @@ Public Class clsRpDP_Department
       If go_RpController.MeasurePages Then
         go_RpController.TotalPages += 1
         ' Pages are numbered from 1, and PageIndex(n) is the row index that starts page n.
-        go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       lf_Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, ms_RpTitle, go_RpController.DateString)
@@ -1840,7 +1840,7 @@ Public Class clsRpDP_Department
         If Not go_RpController.MeasurePages Then
           ' When printing a page range, output ends once page ToPage, which starts at row
           ' PageIndex(ToPage), has been drawn.
-          If go_RpController.PrintIndex > go_RpController.PageIndex(go_RpController.ToPage) Then
+          If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
             PArgs.HasMorePages = False
             Return
           End If

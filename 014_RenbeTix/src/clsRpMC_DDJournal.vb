@@ -93,7 +93,7 @@ Public Class clsRpMC_DDJournal
       go_RpController.PageNumber += 1
       If go_RpController.MeasurePages Then
         go_RpController.TotalPages += 1
-        go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       lf_Top = clsRpSupport.Heading(PArgs, go_RpController, mo_DDOrg.OriginatorName, go_RpController.Title, go_RpController.DateString)
@@ -216,7 +216,7 @@ Public Class clsRpMC_DDJournal
       If lf_Top > go_RpController.PageBottom - 75 Then  'allow for page nbr after PageBottom
         ' Outside a measuring pass, printing stops after page ToPage, using the start indexes
         ' stored in Page.
-        If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+        If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
           PArgs.HasMorePages = False
         Else
           PArgs.HasMorePages = True

@@ -62,7 +62,7 @@ Public Class clsRpMC_DDLog
       go_RpController.PageNumber += 1
       If go_RpController.MeasurePages Then
         go_RpController.TotalPages += 1
-        go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       lf_Top = clsRpSupport.Heading(PArgs, go_RpController, "Originator: " & ms_RpData(0), _
@@ -84,7 +84,7 @@ Public Class clsRpMC_DDLog
       If lf_Top > go_RpController.PageBottom - 75 Then
         ' Outside a measuring pass, printing stops after page ToPage, using the start indexes
         ' stored in Page while measuring.
-        If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+        If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
           PArgs.HasMorePages = False
         Else
           PArgs.HasMorePages = True

@@ -51,7 +51,7 @@ Public Class clsRpMC_EFileLog
       mo_RpCtrl.PageNumber += 1
       If mo_RpCtrl.MeasurePages Then
         mo_RpCtrl.TotalPages += 1
-        mo_RpCtrl.Page(mo_RpCtrl.TotalPages) = mo_RpCtrl.PrintIndex
+        mo_RpCtrl.FirstIndex(mo_RpCtrl.TotalPages) = mo_RpCtrl.PrintIndex
       End If
       lf_Top = clsRpSupport.Heading(PArgs, mo_RpCtrl, ms_RpData(0), _
         mo_RpCtrl.Title, ms_RpData(1))
@@ -72,7 +72,7 @@ Public Class clsRpMC_EFileLog
       If lf_Top > mo_RpCtrl.PageBottom - 75 Then
         ' Outside a measuring pass, printing stops after page ToPage, whose starting index was
         ' stored in Page while measuring.
-        If Not mo_RpCtrl.MeasurePages AndAlso mo_RpCtrl.PrintIndex > mo_RpCtrl.Page(mo_RpCtrl.ToPage) Then
+        If Not mo_RpCtrl.MeasurePages AndAlso mo_RpCtrl.PrintIndex > mo_RpCtrl.FirstIndex(mo_RpCtrl.ToPage) Then
           PArgs.HasMorePages = False
         Else
           PArgs.HasMorePages = True

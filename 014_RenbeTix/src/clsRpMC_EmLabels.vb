@@ -174,7 +174,7 @@ Public Class clsRpMC_EmLabels
     If go_RpController.MeasurePages Then
       go_RpController.TotalPages += 1
       ' When measuring, records the index of the employee that starts each page.
-      go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+      go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
     End If
     ' Only the first page starts at position MiscIntB, so labels already used on a partly used
     ' sheet can be skipped. Later pages fill from position 0.

@@ -57,7 +57,7 @@ Public Class clsRpMC_MMLog
             If mo_RpCtrl.MeasurePages Then
                 mo_RpCtrl.TotalPages += 1
                 ' Records the first row of each page so a later pass can stop at ToPage.
-                mo_RpCtrl.Page(mo_RpCtrl.TotalPages) = mo_RpCtrl.PrintIndex
+                mo_RpCtrl.FirstIndex(mo_RpCtrl.TotalPages) = mo_RpCtrl.PrintIndex
             End If
             lf_Top = clsRpSupport.Heading(PArgs, mo_RpCtrl, ms_RpData(0), mo_RpCtrl.Title, ms_RpData(1))
             lf_Top += 10
@@ -79,7 +79,7 @@ Public Class clsRpMC_MMLog
                 If Not mo_RpCtrl.MeasurePages Then
                     ' When not measuring, Page(ToPage) is the first row of the last chosen page.
                     ' Passing it means that page is full, so printing ends.
-                    If mo_RpCtrl.PrintIndex > mo_RpCtrl.Page(mo_RpCtrl.ToPage) Then
+                    If mo_RpCtrl.PrintIndex > mo_RpCtrl.FirstIndex(mo_RpCtrl.ToPage) Then
                         PArgs.HasMorePages = False
                         Exit Do
                     End If

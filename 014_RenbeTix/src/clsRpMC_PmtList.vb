@@ -122,7 +122,7 @@ Public Class clsRpMC_PmtList
 
         If go_RpController.MeasurePages Then
           go_RpController.TotalPages += 1
-          go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
 
         y1 = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -204,7 +204,7 @@ Public Class clsRpMC_PmtList
         If y1 > go_RpController.PageBottom - 75 Then
           If go_RpController.MeasurePages = False Then
             ' PageIndex holds each page's first row, so printing stops after page ToPage.
-            If go_RpController.PrintIndex > go_RpController.PageIndex(go_RpController.ToPage) Then
+            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
               PArgs.HasMorePages = False
               Exit Sub
             Else

@@ -81,7 +81,7 @@ Public Class clsRpMC_PyBatch
         go_RpController.PageNumber += 1
         If go_RpController.MeasurePages Then
           go_RpController.TotalPages += 1
-          go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
 
         y1 = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -143,7 +143,7 @@ Public Class clsRpMC_PyBatch
           If go_RpController.MeasurePages = False Then
             ' PageIndex from the measuring pass holds each page's first row, so this ends the job
             ' after page ToPage.
-            If go_RpController.PrintIndex > go_RpController.PageIndex(go_RpController.ToPage) Then
+            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
               PArgs.HasMorePages = False
               Exit Sub
             Else

@@ -173,7 +173,7 @@ Public Class clsRpMC_RcLabels
     If go_RpController.MeasurePages Then
       go_RpController.TotalPages += 1
       ' While measuring, remember the first record of each page, indexed from 1.
-      go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+      go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
     End If
 
     ' Only page 1 starts at slot MiscIntB, leaving the earlier slots unprinted. Every later page

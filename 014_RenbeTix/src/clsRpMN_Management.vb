@@ -1885,7 +1885,7 @@ Public Class clsRpMN_Management
          go_RpController.PageNumber += 1
          If go_RpController.MeasurePages Then
             go_RpController.TotalPages += 1
-            go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+            go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
          End If
 
          'PRINT HEADING
@@ -1954,7 +1954,7 @@ Public Class clsRpMN_Management
                   ' CHECK IF PAGE NEEDS TO BE DISPLAYED AGAIN
 
                   If Not go_RpController.MeasurePages AndAlso _
-                     go_RpController.PrintIndex > go_RpController.PageIndex(go_RpController.ToPage) Then
+                     go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                      ' When not measuring, printing stops at a page end once PrintIndex is past
                      ' the first row recorded for page ToPage.
                      PArgs.HasMorePages = False

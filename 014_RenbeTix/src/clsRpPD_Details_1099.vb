@@ -118,7 +118,7 @@ Public Class clsRpPD_Details_1099
         go_RpController.TotalPages += 1
         ' While measuring, this records the first payee index of each page, so a later print of a
         ' page range can start at the right payee.
-        go_RpController.Item(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       lf_YMin = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)

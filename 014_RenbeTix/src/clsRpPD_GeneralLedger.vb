@@ -745,7 +745,7 @@ Public Class clsRpPD_GeneralLedger
         .TotalPages += 1
         ' A measuring pass records the PrintIndex that each page starts at. A later ranged print
         ' compares against PageInfo(ToPage), so the measuring pass must run first.
-        .PageInfo(.TotalPages) = .PrintIndex
+        .FirstIndex(.TotalPages) = .PrintIndex
       End If
 
       ' Print the Heading.
@@ -869,7 +869,7 @@ Public Class clsRpPD_GeneralLedger
           If Not .MeasurePages Then
             ' During a real print this stops once PrintIndex passes the start recorded for page
             ' ToPage. A measuring pass always runs to the end of the data.
-            If .PrintIndex > .PageInfo(.ToPage) Then
+            If .PrintIndex > .FirstIndex(.ToPage) Then
               ' Stop printing when the last page in the 'Page Range' has printed.
               PArgs.HasMorePages = False
               Exit Do

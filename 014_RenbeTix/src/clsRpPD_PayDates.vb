@@ -105,7 +105,7 @@ Public Class clsRpPD_PayDates
 
             go_RpController.PageNumber += 1
             go_RpController.TotalPages += 1
-            go_RpController.PageStartIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+            go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             loStartY = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, "")
             loStartY += loFont.GetHeight(PArgs.Graphics)
             PArgs.Graphics.DrawString("No Payroll Data", loFont, loBrush, IndentX(Col), loStartY)
@@ -119,7 +119,7 @@ Public Class clsRpPD_PayDates
                 ' page number.
                 go_RpController.PageNumber += 1
                 go_RpController.TotalPages += 1
-                go_RpController.PageStartIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
                 loStartY = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, "")
                 Col = 0
             End If

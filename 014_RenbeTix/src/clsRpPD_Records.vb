@@ -278,7 +278,7 @@ Public Class clsRpPD_Records
         go_RpController.TotalPages += 1
         ' This stores the list position where each page begins. The print pass uses it to find
         ' where the requested range ends, so it only holds for the same list contents.
-        go_RpController.PageList(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       '------------------------------------------------------------------------------
@@ -444,7 +444,7 @@ Public Class clsRpPD_Records
           ' PageList(ToPage) is the first record of the last requested page. PrintIndex only
           ' passes it after that page is printed. For example, with PageList(4) = 120, the page
           ' ending at 120 continues, and the next break stops printing.
-          If go_RpController.PrintIndex > go_RpController.PageList(go_RpController.ToPage) Then
+          If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
             PArgs.HasMorePages = False
             Exit Do
           End If

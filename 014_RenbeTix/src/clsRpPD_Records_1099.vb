@@ -275,7 +275,7 @@ Public Class clsRpPD_Records_1099
         go_RpController.TotalPages += 1
         ' This records the list position that starts each page. The print pass stops by these
         ' positions, so they only hold while the list contents stay the same.
-        go_RpController.PageList(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       '------------------------------------------------------------------------------
@@ -425,7 +425,7 @@ Public Class clsRpPD_Records_1099
           ' ToPage ends with PrintIndex equal to it, so printing continues. Only after page ToPage
           ' itself does PrintIndex pass it. For example, with PageList(3) = 80, page 3 prints and
           ' then printing stops.
-          If go_RpController.PrintIndex > go_RpController.PageList(go_RpController.ToPage) Then
+          If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
             PArgs.HasMorePages = False
             Exit Do
           End If

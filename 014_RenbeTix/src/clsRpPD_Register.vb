@@ -3383,7 +3383,7 @@ Public Class clsRpPD_Register
 				.TotalPages += 1
 				' Page(n) records the row index at which page n starts; the ToPage test below
 				' compares against it.
-				.Page(.TotalPages) = .PrintIndex
+				.FirstIndex(.TotalPages) = .PrintIndex
 				dY = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
 			End With
 			
@@ -3404,7 +3404,7 @@ Public Class clsRpPD_Register
 				With go_RpController
 					.PageNumber += 1
 					.TotalPages += 1
-					.Page(.TotalPages) = .PrintIndex
+					.FirstIndex(.TotalPages) = .PrintIndex
 					dY = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
 				End With
 				
@@ -3546,7 +3546,7 @@ Public Class clsRpPD_Register
 					' While measuring, pages are counted to the end. When printing, the job stops
 					' once PrintIndex passes the row index recorded in Page(ToPage).
 					If go_RpController.MeasurePages = False Then
-						If go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+						If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 							PArgs.HasMorePages = False
 							Exit Do
 						End If

@@ -417,7 +417,7 @@ Public Class clsRpPD_Totals_1099
                 go_RpController.TotalPages += 1
                 ' In the measuring pass, the starting row index of each page is stored under its
                 ' page number. The printing pass uses this to find where page ToPage begins.
-                go_RpController.ArrayList(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
             lf_Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
         End If
@@ -541,7 +541,7 @@ Public Class clsRpPD_Totals_1099
                 ' In the printing pass, PrintIndex passing the first row of page ToPage means that
                 ' page is finished. The job then stops even though rows remain.
                 If Not go_RpController.MeasurePages _
-                            AndAlso go_RpController.PrintIndex > go_RpController.ArrayList(go_RpController.ToPage) Then
+                            AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                     PArgs.HasMorePages = False
                     Exit Do
                 End If

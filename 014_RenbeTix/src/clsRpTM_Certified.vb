@@ -995,7 +995,7 @@ Public Class clsRpTM_Certified
       ' printing pass then uses it to stop after ToPage.
       If go_RpController.MeasurePages Then
         go_RpController.TotalPages += 1
-        go_RpController.Item(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       lf_PrintY = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, "Problem Log")
@@ -1050,7 +1050,7 @@ Public Class clsRpTM_Certified
           ' printing stops once the index passes the start of the page after ToPage.
           If lf_PrintY > (go_RpController.PageBottom - 75) Then
             If (Not go_RpController.MeasurePages) AndAlso _
-               (go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage)) Then
+               (go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage)) Then
               PArgs.HasMorePages = False
               Exit Do
             Else

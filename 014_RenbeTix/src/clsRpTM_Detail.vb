@@ -504,7 +504,7 @@ Public Class clsRpTM_Detail
       ' pass uses this to stop at ToPage.
       If go_RpController.MeasurePages Then
         go_RpController.TotalPages += 1
-        go_RpController.Pages(go_RpController.TotalPages) = go_RpController.PrintIndex
+        go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
       End If
 
       ' Page is available, so we print
@@ -732,7 +732,7 @@ Public Class clsRpTM_Detail
             ' When not measuring, Pages(ToPage) is the index of the first row on page ToPage. Once
             ' the cursor passes it, that page has been drawn and the job ends. This depends on a
             ' measuring pass having filled Pages first.
-            If go_RpController.PrintIndex > go_RpController.Pages(go_RpController.ToPage) Then
+            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
               PArgs.HasMorePages = False : Exit Sub
             End If
           End If

@@ -93,7 +93,7 @@ Public Class clsRpTS_CoDedList
 			go_RpController.PageNumber += 1
 			If go_RpController.MeasurePages = True Then
 				go_RpController.TotalPages += 1
-				go_RpController.NewBlockPage(go_RpController.TotalPages) = go_RpController.PrintIndex
+				go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
 			End If
 			ln_Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, "")
 		End If
@@ -304,7 +304,7 @@ Public Class clsRpTS_CoDedList
 			' means this page is ToPage, so printing stops.
 			If ln_Y > go_RpController.PageBottom - (11 * ln_LineHeight) Then
 				If go_RpController.MeasurePages = False _
-				And go_RpController.PrintIndex > go_RpController.NewBlockPage(go_RpController.ToPage) Then
+				And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 					PArgs.HasMorePages = False
 				Else
 					PArgs.HasMorePages = True

@@ -98,7 +98,7 @@ Public Class clsRpTS_CoDpoList
 			go_RpController.PageNumber += 1
 			If go_RpController.MeasurePages = True Then
 				go_RpController.TotalPages += 1
-				go_RpController.NewBlockPage(go_RpController.TotalPages) = go_RpController.PrintIndex
+				go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
 			End If
 			ln_Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, "")
 		End If
@@ -246,7 +246,7 @@ Public Class clsRpTS_CoDpoList
 				' the first line, the header is drawn again there.
 				If ln_Y > go_RpController.PageBottom - 50 Then
 					If go_RpController.MeasurePages = False _
-					And go_RpController.PrintIndex > go_RpController.NewBlockPage(go_RpController.ToPage) Then
+					And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 						PArgs.HasMorePages = False
 						Exit Sub
 					Else
@@ -295,7 +295,7 @@ Public Class clsRpTS_CoDpoList
 
 				If ln_Y > go_RpController.PageBottom - 75 Then
 					If go_RpController.MeasurePages = False _
-					And go_RpController.PrintIndex > go_RpController.NewBlockPage(go_RpController.ToPage) Then
+					And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 						PArgs.HasMorePages = False
 						Exit Sub
 					Else
@@ -315,7 +315,7 @@ Public Class clsRpTS_CoDpoList
 			' between lines.
 			If ln_Y > go_RpController.PageBottom - 125 Then
 				If go_RpController.MeasurePages = False _
-				And go_RpController.PrintIndex > go_RpController.NewBlockPage(go_RpController.ToPage) Then
+				And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 					PArgs.HasMorePages = False
 				Else
 					PArgs.HasMorePages = True

@@ -270,7 +270,7 @@ Public Class clsRpTX_ExcessTips
                 go_RpController.PageNumber = go_RpController.PageNumber + 1
                 If go_RpController.MeasurePages Then
                     go_RpController.TotalPages = go_RpController.TotalPages + 1
-                    go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+                    go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
                 End If
                 mf_YPos = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
                 mf_YPos = mf_YPos + 10
@@ -372,7 +372,7 @@ Public Class clsRpTX_ExcessTips
                     '*******************************************
                     '***** CONTROL FOR LAST PAGE SELECTION *****
                     '*******************************************
-                    If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+                    If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                         PArgs.HasMorePages = False
                         Exit While
                     Else

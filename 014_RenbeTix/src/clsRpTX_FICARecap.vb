@@ -209,7 +209,7 @@ Public Class clsRpTX_FICARecap
                 go_RpController.TotalPages += 1
                 ' During a measuring pass, this records the first row index of each page so a
                 ' later print can stop at ToPage.
-                go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
 
             c_Y = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -312,7 +312,7 @@ Public Class clsRpTX_FICARecap
                 ' In a real print run, printing stops once the index has passed the first row of
                 ' page ToPage. Page() is filled only during a measuring pass.
                 If Not go_RpController.MeasurePages _
-                        AndAlso go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+                        AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                     'This is the last page
                     PArgs.HasMorePages = False
                 Else

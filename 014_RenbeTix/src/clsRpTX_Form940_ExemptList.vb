@@ -226,7 +226,7 @@ Public Class clsRpTX_Form940_ExemptList
                 .PageNumber += 1
                 If .MeasurePages Then
                     .TotalPages += 1
-                    .Item(.TotalPages) = .PrintIndex
+                    .FirstIndex(.TotalPages) = .PrintIndex
                 End If
 
                 l_Line = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
@@ -272,7 +272,7 @@ Public Class clsRpTX_Form940_ExemptList
                     If Not .MeasurePages Then
                         ' When printing a page range, stop once rows past the start of ToPage have
                         ' been printed.
-                        If .PrintIndex > .Item(.ToPage) Then
+                        If .PrintIndex > .FirstIndex(.ToPage) Then
                             PArgs.HasMorePages = False
                             Exit Do
                         End If

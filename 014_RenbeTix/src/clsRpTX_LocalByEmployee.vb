@@ -139,7 +139,7 @@ Public Class clsRpTX_LocalByEmployee
           go_RpController.TotalPages += 1
           ' Page(n) records the index of the first row on page n during the measuring pass. The
           ' loop below uses it to stop after the last requested page.
-          go_RpController.Page(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
 
         'heading
@@ -197,7 +197,7 @@ Public Class clsRpTX_LocalByEmployee
         ' following row. When not measuring, printing ends once the last row of ToPage is out.
         If lf_Y > go_RpController.PageBottom - 75 Then
           If Not go_RpController.MeasurePages AndAlso _
-             go_RpController.PrintIndex > go_RpController.Page(go_RpController.ToPage) Then
+             go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
             PArgs.HasMorePages = False
           Else
             PArgs.HasMorePages = True

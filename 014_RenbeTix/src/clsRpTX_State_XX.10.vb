@@ -837,7 +837,7 @@ Partial Public Class clsRpTX_State_XX
                'MeasurePages option is set. Normally we set a start and end page,
                'meaning we will end this method after we print the last page we
                'have requested.
-               If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage) Then
+               If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                   PArgs.HasMorePages = False
                   Exit Do
                Else

@@ -131,7 +131,7 @@ Partial Public Class clsRpTX_State_XX
                ' When not measuring, printing stops once PrintIndex passes the value Item gives
                ' for ToPage. When measuring, it continues while rows remain. If the list runs out
                ' first, HasMorePages keeps whatever the caller set.
-               If go_RpController.MeasurePages = False And go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage) Then
+               If go_RpController.MeasurePages = False And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
                   PArgs.HasMorePages = False
                   Exit Do
                Else

@@ -152,7 +152,7 @@ Partial Public Class clsRpTX_State_XX
 					' Both operands of And are evaluated, so Item(ToPage) is read even while
 					' measuring pages. Printing stops once the index passes the value stored for
 					' ToPage.
-					If Not go_RpController.MeasurePages And go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage) Then
+					If Not go_RpController.MeasurePages And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 						PArgs.HasMorePages = False
 						Exit Do
 					Else
@@ -617,7 +617,7 @@ Partial Public Class clsRpTX_State_XX
 				l_GoController = go_RpController
 				l_GoController.PrintIndex = l_GoController.PrintIndex + 1
 				If l_SngWk2 > go_RpController.PageBottom - 75 Then
-					If Not go_RpController.MeasurePages And go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage) Then
+					If Not go_RpController.MeasurePages And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
 						PArgs.HasMorePages = False
 						Exit Do
 					Else

@@ -259,7 +259,7 @@ Partial Class clsRpTX_State_XX
         ' asking for another page.
         If ls_X > go_RpController.PageBottom - (PAGE_Margin_Bottom + LINE_Height) Then
           If go_RpController.MeasurePages = False Then
-            If go_RpController.PrintIndex > go_RpController.Item(go_RpController.ToPage) Then
+            If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
               PArgs.HasMorePages = False
               Exit Do
             End If

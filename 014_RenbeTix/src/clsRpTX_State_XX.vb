@@ -373,7 +373,7 @@ Partial Public Class clsRpTX_State_XX
         ' wage row under its page number.
         If go_RpController.MeasurePages Then
           go_RpController.TotalPages += 1
-          go_RpController.PageBreak(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
         l_Top = clsRpSupport.Heading(PArgs, go_RpController, go_Company.Name, go_RpController.Title, go_RpController.DateString)
         l_Top += 15
@@ -439,7 +439,7 @@ Partial Public Class clsRpTX_State_XX
         go_RpController.PageNumber += 1
         If go_RpController.MeasurePages Then
           go_RpController.TotalPages += 1
-          go_RpController.PageBreak(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
 
         'Print any other forms here:
@@ -459,7 +459,7 @@ Partial Public Class clsRpTX_State_XX
         go_RpController.PageNumber += 1
         If go_RpController.MeasurePages Then
           go_RpController.TotalPages += 1
-          go_RpController.PageBreak(go_RpController.TotalPages) = go_RpController.PrintIndex
+          go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
         End If
 
         '-- Print the subreport.

@@ -440,7 +440,7 @@ Public Class frmRpStackMod
         lo_ParentNode.Nodes.Add(lo_Node)
         lo_CM.CommandText = "SELECT Id, Title " & _
         "FROM aCoDed " & _
-        "WHERE IsLocalTax <> 0 AND Status = " & CStr(clsRpController.Status_Active) & " " & _
+        "WHERE IsLocalTax <> 0 AND Status = " & CStr(cEnum.Status.Active) & " " & _
         "ORDER BY LISTPOSITION"
         lo_DA = New OleDbDataAdapter
         lo_DA.SelectCommand = lo_CM
@@ -617,7 +617,7 @@ Public Class frmRpStackMod
         ' LvSummary node carrying its Id, titled from the row rather than from the item.
         lo_CM.CommandText = "SELECT Id, Title " & _
         "FROM aCoLv " & _
-        "WHERE Status = " & CStr(clsRpController.Status_Active) & " AND RecordType <> " & CStr(clsLv.RecordTypes.Code) & " " & _
+        "WHERE Status = " & CStr(cEnum.Status.Active) & " AND RecordType <> " & CStr(clsLv.RecordTypes.Code) & " " & _
         "ORDER BY ListPosition"
         lo_DR = lo_CM.ExecuteReader
         Do While lo_DR.Read = True

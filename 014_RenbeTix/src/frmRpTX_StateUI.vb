@@ -422,7 +422,7 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
             ' While measuring, this records the data index each page starts at.
             If modMain.go_RpController.MeasurePages Then
                 modMain.go_RpController.TotalPages += 1
-                modMain.go_RpController.PageIndex(modMain.go_RpController.TotalPages) = modMain.go_RpController.PrintIndex
+                modMain.go_RpController.FirstIndex(modMain.go_RpController.TotalPages) = modMain.go_RpController.PrintIndex
             End If
 
             lf_YPos = clsRpSupport.Heading(PArgs, modMain.go_RpController, modMain.go_Company.Name, modMain.go_RpController.Title, modMain.go_RpController.DateString)
