@@ -55,7 +55,7 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 		lstTax.Items.Clear()
 		
 		Do While lrdr_Reader.Read
-            lstTax.Items.Add(New RenbeTix.Utility.cListItem(CStr(lrdr_Reader.Item("Title")), CInt(lrdr_Reader.Item("Id"))))
+            lstTax.Items.Add(New cListItem(CStr(lrdr_Reader.Item("Title")), CInt(lrdr_Reader.Item("Id"))))
         Loop
 
         ' The reader must be closed before the same command runs the deduction query. An open
@@ -94,7 +94,7 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 
         lstDed.Items.Clear()
         Do While lrdr_Reader.Read
-            lstDed.Items.Add(New RenbeTix.Utility.cListItem(CStr(lrdr_Reader.Item("Title")), CInt(lrdr_Reader.Item("Id"))))
+            lstDed.Items.Add(New cListItem(CStr(lrdr_Reader.Item("Title")), CInt(lrdr_Reader.Item("Id"))))
         Loop
 
         lrdr_Reader.Close()
@@ -251,13 +251,13 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 		
 		Dim li_SelIndex As Integer
 		Dim li_InsertIndex As Integer
-        Dim selected As RenbeTix.Utility.cListItem
+        Dim selected As cListItem
 
 		li_SelIndex = lstTax.SelectedIndex
 		
 		If li_SelIndex < 0 Then Exit Sub
 		
-        selected = CType(lstTax.Items(lstTax.SelectedIndex), RenbeTix.Utility.cListItem)
+        selected = CType(lstTax.Items(lstTax.SelectedIndex), cListItem)
 		li_InsertIndex = li_SelIndex - 1
 		If li_InsertIndex >= 0 Then
 			lstTax.Items.RemoveAt(lstTax.SelectedIndex)
@@ -320,13 +320,13 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 		
 		Dim li_SelIndex As Integer
 		Dim li_InsertIndex As Integer
-        Dim selected As RenbeTix.Utility.cListItem
+        Dim selected As cListItem
 
 		li_SelIndex = lstDed.SelectedIndex
 		
 		If li_SelIndex < 0 Then Exit Sub
 		
-        selected = CType(lstDed.Items(lstDed.SelectedIndex), RenbeTix.Utility.cListItem)
+        selected = CType(lstDed.Items(lstDed.SelectedIndex), cListItem)
 		li_InsertIndex = li_SelIndex + 1
 		If li_InsertIndex <= lstDed.Items.Count - 1 Then
 			lstDed.Items.RemoveAt(lstDed.SelectedIndex)

@@ -22,10 +22,10 @@ Partial Public Class frmRpMN_Management_Setup_1099
 			loLst.SetSelected(li_Index, True)
 			mi_MaxIndex = mi_MaxIndex + 1
 			
-            Dim loSelect As RenbeTix.clsRpItem
+            Dim loSelect As clsRpItem
 			loSelect = loLst.Items.Item(li_Index)
 			
-			Dim loRpi As New RenbeTix.clsRpItem
+			Dim loRpi As New clsRpItem
             loRpi.Abbreviation = loSelect.Abbreviation
             loRpi.Family = loSelect.Family
             loRpi.IdItem = loSelect.IdItem
@@ -56,7 +56,7 @@ Partial Public Class frmRpMN_Management_Setup_1099
 	drp30.DragDrop, drp31.DragDrop, drp32.DragDrop, _
 	drp33.DragDrop, drp34.DragDrop, drp35.DragDrop
 		
-        Dim rpi As New RenbeTix.clsRpItem
+        Dim rpi As New clsRpItem
 		Dim drp As RenbeTix.Controls.DropBox = sender
 		
 		'---NOT'S THE WAY I LIKE TO DO THINGS1, HAD TO HACK------------------------------
@@ -122,8 +122,8 @@ Partial Public Class frmRpMN_Management_Setup_1099
 		'---need an index bump---
 		mi_MaxIndex = mi_MaxIndex + 1
 		
-        Dim loRpExist As RenbeTix.clsRpItem
-        Dim loRpClon As New RenbeTix.clsRpItem
+        Dim loRpExist As clsRpItem
+        Dim loRpClon As New clsRpItem
 		
 		loRpClon.Family = loDP.RpItem.Family
 		loRpClon.IdItem = loDP.RpItem.IdItem
@@ -146,7 +146,7 @@ Partial Public Class frmRpMN_Management_Setup_1099
 		'---------------------------------------------------------------------------------
 		
 		'---set the DragBox item to a new blank one---
-		loDP.RpItem = New RenbeTix.clsRpItem
+		loDP.RpItem = New clsRpItem
 		
         Dim loDO As DataObject = New DataObject(RpItemFormat.Name, loRpClon)
 		
@@ -164,11 +164,11 @@ Partial Public Class frmRpMN_Management_Setup_1099
 			If TypeOf crt_ctlObject Is RenbeTix.Controls.DropBox Then
 				' Every box is blanked first, so a box whose item was marked Changed ends up empty
 				' rather than keeping its old item.
-				CType(crt_ctlObject, RenbeTix.Controls.DropBox).RpItem = New RenbeTix.clsRpItem
+				CType(crt_ctlObject, RenbeTix.Controls.DropBox).RpItem = New clsRpItem
 			End If
 		Next
 		
-        Dim loRpItem As RenbeTix.clsRpItem
+        Dim loRpItem As clsRpItem
 		For Each loRpItem In go_RpController.RpItemAL
 			If loRpItem.Status = RenbeTix.Support.cEnum.Status.New_ Then
 				For Each crt_ctlObject In pnlIn.Controls

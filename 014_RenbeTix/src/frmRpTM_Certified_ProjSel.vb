@@ -59,8 +59,8 @@ Partial Public Class frmRpTM_Certified_ProjSel
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim oObj As RenbeTix.clsCertifiedProject
-        oObj = New RenbeTix.clsCertifiedProject
+        Dim oObj As clsCertifiedProject
+        oObj = New clsCertifiedProject
         Dim pnl As RenbeTix.frmRpTM_Certified_ProjSetup
         pnl = New RenbeTix.frmRpTM_Certified_ProjSetup(oObj)
         pnl.ShowDialog()
@@ -75,11 +75,11 @@ Partial Public Class frmRpTM_Certified_ProjSel
 
     Private Sub btnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModify.Click
 
-        Dim oObj As RenbeTix.clsCertifiedProject
+        Dim oObj As clsCertifiedProject
         Dim pnl As RenbeTix.frmRpTM_Certified_ProjSetup
 
         If lst.Items.Count > 0 Then
-            oObj = New RenbeTix.clsCertifiedProject(CType(lst.SelectedItem, cListItem).Id)
+            oObj = New clsCertifiedProject(CType(lst.SelectedItem, cListItem).Id)
             pnl = New RenbeTix.frmRpTM_Certified_ProjSetup(oObj)
             pnl.ShowDialog()
             Fill()
@@ -89,11 +89,11 @@ Partial Public Class frmRpTM_Certified_ProjSel
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
-        Dim oObj As RenbeTix.clsCertifiedProject
+        Dim oObj As clsCertifiedProject
         Dim pnl As RenbeTix.frmRpTM_Certified_Leadin
 
         If lst.Items.Count > 0 Then
-            oObj = New RenbeTix.clsCertifiedProject(CType(lst.SelectedItem, cListItem).Id)
+            oObj = New clsCertifiedProject(CType(lst.SelectedItem, cListItem).Id)
             pnl = New RenbeTix.frmRpTM_Certified_Leadin(oObj)
             pnl.MdiParent = fMain
             ' The report form opens modeless as an MDI child, so this dialog stays open behind it.
@@ -109,8 +109,8 @@ Partial Public Class frmRpTM_Certified_ProjSel
         If lst.Items.Count > 0 Then
             Dim iID As Integer
             iID = CType(lst.SelectedItem, cListItem).Id
-            Dim oObj As RenbeTix.clsCertifiedProject
-            oObj = New RenbeTix.clsCertifiedProject(iID)
+            Dim oObj As clsCertifiedProject
+            oObj = New clsCertifiedProject(iID)
             ' The prompt shows the title loaded from the database, not the list text.
             If MessageBox.Show("Are you sure you want to delete " & oObj.Title & "?", "Delete Project", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 oObj.Delete()
