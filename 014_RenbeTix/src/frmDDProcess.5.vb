@@ -60,7 +60,7 @@ Partial Public Class frmDDProcess
 
         If Me.chkIncludeForm1099DIV.Checked Then
             ls_SQL = "SELECT DISTINCT PayDate FROM aPa INNER JOIN aPaDD ON aPa.Id = aPaDD.IdPa WHERE PayDate BETWEEN " & DTCHAR & CStr(md_Beginning) & DTCHAR & " AND " & DTCHAR & CStr(md_Ending) & DTCHAR & " AND Status = " & CStr(PayStatus.Verified)
-            ls_SQL &= " AND FormType = " & CStr(FormType.form1099DIV) & " "
+            ls_SQL &= " AND FormType = " & CStr(cEnum.Form1099Type.DIV) & " "
             If Me.chkExcludeProcessed.Checked Then
                 ls_SQL &= "AND IsProcessed = 0 "
             End If
@@ -182,7 +182,7 @@ Partial Public Class frmDDProcess
                 ao_Cmd.CommandText = "SELECT aRc.Id as IdRc, FirstName, MiddleName, LastName, SSAN, aPa.IdCkAct, aPaDD.Id as IdPaDD, BankACH, " &
                                      "aPaDD.Account, Amount, TransactionCode, IsProcessed FROM aRc INNER JOIN (aPa INNER JOIN aPaDD ON " &
                                      "aPa.Id = aPaDD.IdPa) ON aRc.Id = aPa.IdRc WHERE aPa.Status = " & CStr(PayStatus.Verified) & " AND " &
-                                     "aPa.PayDate = " & DTCHAR & CStr(ld_1099DIVData(li_J)) & DTCHAR & " AND aPa.FormType = " & CStr(FormType.form1099DIV) & " " &
+                                     "aPa.PayDate = " & DTCHAR & CStr(ld_1099DIVData(li_J)) & DTCHAR & " AND aPa.FormType = " & CStr(cEnum.Form1099Type.DIV) & " " &
                                                     "ORDER BY aPa.IdCkAct, aRc.ListPosition"
 
                 lo_DA = New OleDb.OleDbDataAdapter
