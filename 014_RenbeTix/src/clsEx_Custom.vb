@@ -183,14 +183,14 @@ Public Class clsEx_Custom
                         ' ---- reset switch if user checked it
                         If lb_IncAll Then
                             If .Status = RenbeTix.Support.cEnum.Status.Active Then
-                                If BitCheck(.Switches, 2) = True Then
-                                    .Switches = BitReset(.Switches, 2)
+                                If cGen.BitCheck(.Switches, 2) = True Then
+                                    .Switches = cGen.BitReset(.Switches, 2)
                                 End If
                             End If
                         End If
 
                         ' ---- process item if user wants it
-                        If Not BitCheck(.Switches, 2) Then
+                        If Not cGen.BitCheck(.Switches, 2) Then
                             ' Non-active items are treated as reversals. They are exported only
                             ' when "Reversing" is on, and their amounts are written with the sign
                             ' flipped. For example, 125.5 becomes "-125.50".
@@ -446,14 +446,14 @@ Public Class clsEx_Custom
                         ' ---- reset switch if user checked it
                         If lb_IncAll Then
                             If .Status = RenbeTix.Support.cEnum.Status.Active Then
-                                If BitCheck(.Switches, 2) = True Then
-                                    .Switches = BitReset(.Switches, 2)
+                                If cGen.BitCheck(.Switches, 2) = True Then
+                                    .Switches = cGen.BitReset(.Switches, 2)
                                 End If
                             End If
                         End If
 
                         ' ---- process item if user wants it
-                        If Not BitCheck(.Switches, 2) Then
+                        If Not cGen.BitCheck(.Switches, 2) Then
                             If (.Status = RenbeTix.Support.cEnum.Status.Active) Or lb_IncReversing Then
                                 Select Case .Status
                                     Case RenbeTix.Support.cEnum.Status.Active
@@ -617,14 +617,14 @@ Public Class clsEx_Custom
                         ' ---- reset switch if user checked it
                         If lb_IncAll Then
                             If .Status = RenbeTix.Support.cEnum.Status.Active Then
-                                If BitCheck(.Switches, 2) = True Then
-                                    .Switches = BitReset(.Switches, 2)
+                                If cGen.BitCheck(.Switches, 2) = True Then
+                                    .Switches = cGen.BitReset(.Switches, 2)
                                 End If
                             End If
                         End If
 
                         ' ---- process item if user wants it
-                        If Not BitCheck(.Switches, 2) Then
+                        If Not cGen.BitCheck(.Switches, 2) Then
                             If (.Status = RenbeTix.Support.cEnum.Status.Active) Or lb_IncReversing Then
                                 Select Case .Status
                                     Case RenbeTix.Support.cEnum.Status.Active
@@ -787,14 +787,14 @@ Public Class clsEx_Custom
                         ' ---- reset switch if user checked it
                         If lb_IncAll Then
                             If .Status = RenbeTix.Support.cEnum.Status.Active Then
-                                If BitCheck(.Switches, 2) = True Then
-                                    .Switches = BitReset(.Switches, 2)
+                                If cGen.BitCheck(.Switches, 2) = True Then
+                                    .Switches = cGen.BitReset(.Switches, 2)
                                 End If
                             End If
                         End If
 
                         ' ---- process item if user wants it
-                        If Not BitCheck(.Switches, 2) Then
+                        If Not cGen.BitCheck(.Switches, 2) Then
                             If (.Status = RenbeTix.Support.cEnum.Status.Active) Or lb_IncReversing Then
                                 Select Case .Status
                                     Case RenbeTix.Support.cEnum.Status.Active

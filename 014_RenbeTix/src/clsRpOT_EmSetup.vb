@@ -525,28 +525,28 @@ Public Class clsRpOT_EmSetup
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
       ' Switches bits read on this sheet: 0 federal, 1 state, 2 local withholding, 3 corporate
       ' officer, 4 statutory, 5 family member, 6 seasonal.
-      If BitCheck(mo_Em.Switches, 4) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 4) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' corporate officer
       y += f_Body.GetHeight(PArgs.Graphics)
       s_Text = "Corporate Officer:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 3) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 3) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' seasonal worker
       y += f_Body.GetHeight(PArgs.Graphics)
       s_Text = "Seasonal Employee:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 6) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 6) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       'family member working for company
       y += f_Body.GetHeight(PArgs.Graphics)
       s_Text = "Family Member:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 5) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 5) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' date hired
@@ -624,7 +624,7 @@ Public Class clsRpOT_EmSetup
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
       ' Bit 0 of MonthlyEmployment picks Automatic or Manual; bits 1 to 12 are January to
       ' December.
-      If BitCheck(mo_Em.MonthlyEmployment, 0) Then s_Text = "Automatic" Else s_Text = "Manual"
+      If cGen.BitCheck(mo_Em.MonthlyEmployment, 0) Then s_Text = "Automatic" Else s_Text = "Manual"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       y += f_Body.GetHeight(PArgs.Graphics)
@@ -664,7 +664,7 @@ Public Class clsRpOT_EmSetup
 
       y += f_Body.GetHeight(PArgs.Graphics)
       For i_Loop = 1 To 12
-        If BitCheck(mo_Em.MonthlyEmployment, i_Loop) Then s_Text = "Y" Else s_Text = "N"
+        If cGen.BitCheck(mo_Em.MonthlyEmployment, i_Loop) Then s_Text = "Y" Else s_Text = "N"
         PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, (r_Col(9) + (i_Loop - 1) * r_Width), y)
       Next
 
@@ -694,21 +694,21 @@ Public Class clsRpOT_EmSetup
       y += f_Body.GetHeight(PArgs.Graphics) * 2
       s_Text = "Withhold Federal:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 0) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 0) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' withhold state 
       y += f_Body.GetHeight(PArgs.Graphics)
       s_Text = "Withhold State:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 1) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 1) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' withhold local
       y += f_Body.GetHeight(PArgs.Graphics)
       s_Text = "Withhold Local:"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(6), y)
-      If BitCheck(mo_Em.Switches, 2) Then s_Text = "Yes" Else s_Text = "No"
+      If cGen.BitCheck(mo_Em.Switches, 2) Then s_Text = "Yes" Else s_Text = "No"
       PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, r_Col(9), y)
 
       ' retirement plan

@@ -250,7 +250,7 @@ Public Class clsRpTX_StateWH
       ' This must run before printing, because PrintPage resumes from these indexes on every page.
       go_RpController.PrintIndex = 0    'This is index of the RpPayDate arraylist
       go_RpController.PrintIndexA = mi_StartQuarter   'This is the quarter number
-      go_RpController.PrintIndexB = FirstMonthOfQuarter(mi_StartQuarter)   'This is the month number (1 to 12)
+      go_RpController.PrintIndexB = cGenB.FirstMonthOfQuarter(mi_StartQuarter)   'This is the month number (1 to 12)
       go_RpController.PageNumber = 0
 
    End Sub
@@ -299,7 +299,7 @@ Public Class clsRpTX_StateWH
 
       ' A zero month index restarts at the first month of the start quarter.
       If go_RpController.PrintIndexB = 0 Then
-         go_RpController.PrintIndexB = FirstMonthOfQuarter(mi_StartQuarter)
+         go_RpController.PrintIndexB = cGenB.FirstMonthOfQuarter(mi_StartQuarter)
       End If
 
       ' A Data Option value that matches no case leaves both flags False, the same as
@@ -319,7 +319,7 @@ Public Class clsRpTX_StateWH
 
       ' Once every month through the end quarter has printed, nothing is drawn and HasMorePages
       ' stays False.
-      If go_RpController.PrintIndexB <= LastMonthOfQuarter(mi_EndQuarter) Then
+      If go_RpController.PrintIndexB <= cGenB.LastMonthOfQuarter(mi_EndQuarter) Then
 
          go_RpController.PageNumber = go_RpController.PageNumber + 1
          If go_RpController.MeasurePages Then
@@ -366,7 +366,7 @@ Public Class clsRpTX_StateWH
             ' gap before its first detail.
             lb_NewMonth = True
 
-            Do While go_RpController.PrintIndexB <= LastMonthOfQuarter(mi_EndQuarter)
+            Do While go_RpController.PrintIndexB <= cGenB.LastMonthOfQuarter(mi_EndQuarter)
 
                ' Pay dates are in date order, so a month's entries are contiguous and the first
                ' entry of another month ends this month. PrintIndex and PrintIndexB live on the
@@ -581,9 +581,9 @@ Public Class clsRpTX_StateWH
 
       ' This is the same walk as PrintPage, but done in one pass with local indexes, so the
       ' controller's print position is left unchanged.
-      li_Month = FirstMonthOfQuarter(mi_StartQuarter)
+      li_Month = cGenB.FirstMonthOfQuarter(mi_StartQuarter)
       li_Index = 0
-      Do While li_Month <= LastMonthOfQuarter(mi_EndQuarter)
+      Do While li_Month <= cGenB.LastMonthOfQuarter(mi_EndQuarter)
          Do While li_Index <= mo_RpPayDateAL.Count - 1
             lu_RpPayDate = mo_RpPayDateAL(li_Index)
             If lu_RpPayDate.Month = li_Month Then

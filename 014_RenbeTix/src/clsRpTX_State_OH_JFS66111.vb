@@ -24,7 +24,7 @@ Friend Shared Sub Generate()
   
   Cursor.Current = Cursors.WaitCursor
     
-  intQtr = Quarter(go_RpController.DateEnd)
+  intQtr = cGen.Quarter(go_RpController.DateEnd)
       
 ' *** Create xml report ***
 
@@ -82,7 +82,7 @@ Friend Shared Sub GenerateFinal()
   Dim curAdjustment As Decimal
   Dim curPayThisAmount As Decimal
 
-  sTag = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  sTag = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
     
 ' *** Load the saved values ***
 

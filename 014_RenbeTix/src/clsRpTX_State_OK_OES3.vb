@@ -30,7 +30,7 @@ Friend Shared Sub Generate()
   
   Cursor.Current = Cursors.WaitCursor
     
-  intQtr = Quarter(go_RpController.DateEnd)
+  intQtr = cGen.Quarter(go_RpController.DateEnd)
       
 ' *** Create xml report ***
 
@@ -105,7 +105,7 @@ Friend Shared Sub GenerateFinal()
 
   ' For a period ending in quarter 3 this gives "Qtr 3 ", so saved keys read like "Qtr 3
   ' Interest".
-  sTag = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  sTag = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
     
 ' *** Add the Disk option ***
 

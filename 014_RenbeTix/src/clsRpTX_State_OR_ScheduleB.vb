@@ -38,7 +38,7 @@ Public Class clsRpTX_State_OR_ScheduleB
         ' Day slots run 0 to 31, so the day of month indexes directly and slot 0 is never filled.
         ReDim mu_RpData.Daily(2, 31)
         ReDim mu_RpData.Monthly(3)
-        ln_Quarter = Quarter(go_RpController.DateEnd)
+        ln_Quarter = cGen.Quarter(go_RpController.DateEnd)
         lo_Cmd = New OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
         With lo_Cmd

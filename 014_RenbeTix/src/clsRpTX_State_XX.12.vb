@@ -151,9 +151,9 @@ Partial Public Class clsRpTX_State_XX
 
     Dim ls_rpTag As String = "TX_" & go_RpController.State & "_StateUI"
     Dim ls_Key As String = _
-        "Qtr " & Quarter(go_RpController.DateEnd) & " "
+        "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
     Dim ldDueDateOfQuarter As Date
-    ldDueDateOfQuarter = cGenB.DueDateOfQuarter(Quarter(go_RpController.DateEnd))
+    ldDueDateOfQuarter = cGenB.DueDateOfQuarter(cGen.Quarter(go_RpController.DateEnd))
 
     ' The due date is read under the report's own Tag, while employee counts use the
     ' "TX_<state>_StateUI" section. Keys are prefixed by quarter, e.g. "Qtr 2 Due Date". The
@@ -441,7 +441,7 @@ Partial Public Class clsRpTX_State_XX
                 lnFactorX + 20, ldY)
           Next ln_Line
           'CoAddress
-          ls_Data = CStr(Quarter(go_RpController.DateEnd) + 1) & "06"
+          ls_Data = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "06"
           .DrawString(ls_Data, lp_BFont, lpBrush, _
               lnFactorX + 50, lnFactorY + (ll_YScale * 16) + 3)
           'PeriodDate
@@ -523,7 +523,7 @@ Partial Public Class clsRpTX_State_XX
           .DrawString(clsCoState.GetAccountUI("SD"), lp_BFont, lpBrush, _
               lnFactorX + 110, _
               lnFactorY + (ll_YScale * 8) - 7)
-          ls_Data = CStr(Quarter(go_RpController.DateEnd) + 1) & "06"
+          ls_Data = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "06"
           .DrawString(ls_Data, lp_BFont, lpBrush, _
               lnFactorX + 330, lnFactorY + (ll_YScale * 8) - 7)
           'PeriodDate

@@ -12,10 +12,10 @@ Partial Public Class clsRpTX_State_XX
         ' The trailing space builds per-quarter setting keys such as "Qtr 2 Due Date" and "Qtr 2
         ' Interest".
         Dim ls_QrtvMonth As String = _
-          "Qtr " & Quarter(go_RpController.DateEnd) & " "
+          "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
         Dim ll_DefaultDue As Date = _
           DueDateOfQuarter( _
-            Quarter(go_RpController.DateEnd))
+            cGen.Quarter(go_RpController.DateEnd))
         Dim lo_RpTax As RpTaxType
 
         ' A due date saved for this quarter wins. Without one, the quarter's default due date is
@@ -251,7 +251,7 @@ Partial Public Class clsRpTX_State_XX
                 .DrawString(ls_Prn, lo_Font, lo_Brush, _
                   lf_OffsetX + 80, lf_Y)
 
-                ls_Prn = Quarter(go_RpController.DateEnd) + 1 & "/2006"
+                ls_Prn = cGen.Quarter(go_RpController.DateEnd) + 1 & "/2006"
                 .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 230, lf_Y)
 
                 ls_Prn = Format(go_RpController.DateEnd, "MM/dd/yy")
@@ -473,7 +473,7 @@ Partial Public Class clsRpTX_State_XX
                     .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 65, _
                       lf_Y)
                     'due date
-                    ls_Prn = Quarter(go_RpController.DateEnd) + 1 & "/2006"
+                    ls_Prn = cGen.Quarter(go_RpController.DateEnd) + 1 & "/2006"
                     .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 250, _
                       lf_Y)
                     ls_Prn = Format(mu_RpData.DateDue, "MM/dd/yy")
@@ -489,7 +489,7 @@ Partial Public Class clsRpTX_State_XX
                       lf_Y)
                 Else
                     lf_Y = lf_OffsetY + lf_FormLine * 4 - 8
-                    ls_Prn = Quarter(go_RpController.DateEnd) + 1 & "/2006"
+                    ls_Prn = cGen.Quarter(go_RpController.DateEnd) + 1 & "/2006"
                     .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 425, _
                       lf_Y)
                     ls_Prn = clsCoState.GetAccountUI("TN")
@@ -653,7 +653,7 @@ Partial Public Class clsRpTX_State_XX
             .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 360, _
               lf_Y)
             'period
-            ls_Prn = Quarter(go_RpController.DateEnd) + 1 & "/2006"
+            ls_Prn = cGen.Quarter(go_RpController.DateEnd) + 1 & "/2006"
             .DrawString(ls_Prn, lo_Font, lo_Brush, lf_OffsetX + 600, _
               lf_Y)
 
@@ -856,7 +856,7 @@ Partial Public Class clsRpTX_State_XX
 
         Dim ls_SectionUI As String = "TX_" & go_RpController.State & "_StateUI"
         Dim ls_QrtvMonth As String = _
-          "Qtr " & Quarter(go_RpController.DateEnd) & " "
+          "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
         Dim ll_TaxIndex As Integer
         Dim lo_RpTax As RpTaxType
 
@@ -887,7 +887,7 @@ Partial Public Class clsRpTX_State_XX
 
         Dim ll_DefaultDue As Date = _
           DueDateOfQuarter( _
-            Quarter(go_RpController.DateEnd))
+            cGen.Quarter(go_RpController.DateEnd))
 
         mu_RpData.DateDue = go_Company.GetSettingYear( _
           "Report:" & go_RpController.Tag, ls_QrtvMonth & "Due Date", _

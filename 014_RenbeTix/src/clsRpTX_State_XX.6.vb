@@ -18,7 +18,7 @@ Private Shared Sub HI_UCB6_GenerateFinal()
   'EMPLOYMENT DATA
 
   ls_Segment = "TX_" & go_RpController.State & "_StateUI"
-  ls_Key = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  ls_Key = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
   ' Settings are kept per quarter, e.g. "Qtr 2 Month 1 Employee Count". A missing setting reads as
   ' 0, and text that is not a number makes CInt throw.
   mu_RpEmCount.Month1 = CInt(go_Company.GetSettingYear("Report:" & ls_Segment, ls_Key & "Month 1 Employee Count", "0"))
@@ -286,7 +286,7 @@ Private Shared Sub KY_UI3_GenerateFinal()
   'GET SAVED DATA
 
   ls_Segment = "TX_" & go_RpController.State & "_StateUI"
-  ls_Key = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  ls_Key = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
 
   lo_Line = CType(mo_RpTaxAL(5), RpTaxType)
   lo_Line.Amount = CDec(go_Company.GetSettingYear("Report:" & go_RpController.Tag, ls_Key & "Interest", "0"))
@@ -424,7 +424,7 @@ Private Shared Sub KY_UI3_PrintOnForm(ByVal PArgs As Printing.PrintPageEventArgs
     ''''''''''''''''''''''''''''''''''''''''''''
     ' QUARTER DUE
     ''''''''''''''''''''''''''''''''''''''''''''
-    ls_Value = CStr(Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+    ls_Value = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lf_Left + 95, lf_Right + 815)
 
     ''''''''''''''''''''''''''''''''''''''''''''

@@ -63,10 +63,10 @@ Partial Public Class frmCoTaxMod
         ' CoTax Calculation Methods
         With cboCalculation
             .DisplayMember = "Display"
-            .Items.Add(New cListItem(TaxCalculationAsString(cEnum.TaxCalculation.NumberOfHour), cEnum.TaxCalculation.NumberOfHour))
-            .Items.Add(New cListItem(TaxCalculationAsString(cEnum.TaxCalculation.hoursPerDollarGross), cEnum.TaxCalculation.hoursPerDollarGross))
-            .Items.Add(New cListItem(TaxCalculationAsString(cEnum.TaxCalculation.CheckNumber), cEnum.TaxCalculation.CheckNumber))
-            .Items.Add(New cListItem(TaxCalculationAsString(cEnum.TaxCalculation.FlatAmount), cEnum.TaxCalculation.FlatAmount))
+            .Items.Add(New cListItem(cGenB.TaxCalculationAsString(cEnum.TaxCalculation.NumberOfHour), cEnum.TaxCalculation.NumberOfHour))
+            .Items.Add(New cListItem(cGenB.TaxCalculationAsString(cEnum.TaxCalculation.hoursPerDollarGross), cEnum.TaxCalculation.hoursPerDollarGross))
+            .Items.Add(New cListItem(cGenB.TaxCalculationAsString(cEnum.TaxCalculation.CheckNumber), cEnum.TaxCalculation.CheckNumber))
+            .Items.Add(New cListItem(cGenB.TaxCalculationAsString(cEnum.TaxCalculation.FlatAmount), cEnum.TaxCalculation.FlatAmount))
         End With
 
         ' CoTax Form 1099 Boxes
@@ -74,18 +74,18 @@ Partial Public Class frmCoTaxMod
             .DisplayMember = "Display"
             ' No box is always the first choice. Tax and deduction records each get their own set
             ' of boxes after it.
-            .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.NoBox), cEnum.Form1099Box.NoBox)) ' No box (means it does not appear on the 1099 form)
+            .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.NoBox), cEnum.Form1099Box.NoBox)) ' No box (means it does not appear on the 1099 form)
             ' Tax boxes
             Select Case mo_CoTax.TaxDed
                 Case cEnum.TaxDed.Tax
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.Fed1099_Withheld), cEnum.Form1099Box.Fed1099_Withheld))
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.State1099_Withheld), cEnum.Form1099Box.State1099_Withheld))
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.General1099_Withheld), cEnum.Form1099Box.General1099_Withheld))
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.Local1099_Withheld), cEnum.Form1099Box.Local1099_Withheld))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.Fed1099_Withheld), cEnum.Form1099Box.Fed1099_Withheld))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.State1099_Withheld), cEnum.Form1099Box.State1099_Withheld))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.General1099_Withheld), cEnum.Form1099Box.General1099_Withheld))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.Local1099_Withheld), cEnum.Form1099Box.Local1099_Withheld))
                     ' Deduction boxes
                 Case cEnum.TaxDed.Ded
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.General1099_Reportable), cEnum.Form1099Box.General1099_Reportable))
-                    .Items.Add(New cListItem(Form1099BoxAsString(cEnum.Form1099Box.Federal1099_Reportable), cEnum.Form1099Box.Federal1099_Reportable))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.General1099_Reportable), cEnum.Form1099Box.General1099_Reportable))
+                    .Items.Add(New cListItem(cGenB.Form1099BoxAsString(cEnum.Form1099Box.Federal1099_Reportable), cEnum.Form1099Box.Federal1099_Reportable))
             End Select
         End With
 
@@ -338,9 +338,9 @@ Partial Public Class frmCoTaxMod
         ' Any TaxDed other than Tax or Ded shows no help.
         Select Case mo_CoTax.TaxDed
             Case cEnum.TaxDed.Tax
-                ShowHelpTopic(fMain, "CoTaxMod_Tax")
+                cGenB.ShowHelpTopic(fMain, "CoTaxMod_Tax")
             Case cEnum.TaxDed.Ded
-                ShowHelpTopic(fMain, "CoTaxMod_Ded")
+                cGenB.ShowHelpTopic(fMain, "CoTaxMod_Ded")
         End Select
     End Sub
     '---------------------------------------------------------------------------------------
@@ -377,7 +377,7 @@ Partial Public Class frmCoTaxMod
     Private Sub txtTitle_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtTitle.Validating
         ' ProperNoun with autocapitals
         If go_User.Setting_AutoCapitals Then
-            txtTitle.Text = ProperNoun(txtTitle.Text)
+            txtTitle.Text = cGenB.ProperNoun(txtTitle.Text)
         End If
     End Sub
     '---------------------------------------------------------------------------------------
@@ -387,7 +387,7 @@ Partial Public Class frmCoTaxMod
     Private Sub txtAbbreviation_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtAbbreviation.Validating
         ' ProperNoun with autocapitals
         If go_User.Setting_AutoCapitals Then
-            txtAbbreviation.Text = ProperNoun(txtAbbreviation.Text)
+            txtAbbreviation.Text = cGenB.ProperNoun(txtAbbreviation.Text)
         End If
     End Sub
     '---------------------------------------------------------------------------------------

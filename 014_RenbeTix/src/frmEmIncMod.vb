@@ -145,7 +145,7 @@ Public Class frmEmIncMod
                 If lo_EmDed.Status = Status.Active Then
                     ' Only active deductions are listed. Each one's check mirrors the bit numbered
                     ' by its IdCoDed in Flags.
-                    If BitCheck(mo_EmInc.Flags, lo_EmDed.IdCoDed) Then
+                    If cGen.BitCheck(mo_EmInc.Flags, lo_EmDed.IdCoDed) Then
                         .Items.Add(New cListItem(lo_EmDed.Title, lo_EmDed.IdCoDed), True)
                     Else
                         .Items.Add(New cListItem(lo_EmDed.Title, lo_EmDed.IdCoDed), False)
@@ -290,9 +290,9 @@ Public Class frmEmIncMod
         For li_Indx = 0 To Me.lst.Items.Count - 1
             li_Item = DirectCast(Me.lst.Items(li_Indx), cListItem).Id
             If Me.lst.GetItemCheckState(li_Indx) = CheckState.Checked Then
-                ls_Flags = BitSet(ls_Flags, li_Item)
+                ls_Flags = cGen.BitSet(ls_Flags, li_Item)
             Else
-                ls_Flags = BitReset(ls_Flags, li_Item)
+                ls_Flags = cGen.BitReset(ls_Flags, li_Item)
             End If
         Next
         mo_EmInc.Flags = ls_Flags

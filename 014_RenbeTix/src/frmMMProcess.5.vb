@@ -27,7 +27,7 @@ Partial Public Class frmMMProcess
     ls_Tag = go_RpController.Tag
     ' Prefix for the yearly setting keys. If Quarter returns 2, the key reads "Qtr 2 Month 1
     ' Employee Count".
-    ls_Quarter = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+    ls_Quarter = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
 
     Select Case as_State
       Case "DC"

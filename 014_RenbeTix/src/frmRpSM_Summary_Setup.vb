@@ -367,8 +367,8 @@ Public Class frmRpSM_Summary_Setup
                 lstMan.Enabled = True
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeDepartment)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeDepartment)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeDepartment)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeDepartment)
                 ' Every management entry uses the same literal Family of 12, so IdItem alone tells
                 ' them apart. That literal IdItem is the value saved, so it must match the member
                 ' used for Title.
@@ -377,148 +377,148 @@ Public Class frmRpSM_Summary_Setup
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeDivision)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeDivision)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeDivision)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeDivision)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 3                      ' cEn.RpManagementItem.EeDivision
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeJob)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeJob)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeJob)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeJob)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 4                      ' cEn.RpManagementItem.EeJob
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeLocation)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeLocation)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeLocation)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeLocation)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 5                      ' cEn.RpManagementItem.EeLocation
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeReportsTo)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeReportsTo)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeReportsTo)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeReportsTo)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 20                      ' cEn.RpManagementItem.EeReportsTo
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeTitle)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeTitle)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeTitle)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeTitle)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 30                      ' cEn.RpManagementItem.EeTitle
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeUnion)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeUnion)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeUnion)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeUnion)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 31                      ' cEn.RpManagementItem.EeUnion
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedA)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedA)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedA)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedA)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 32                      ' cEn.RpManagementItem.EeUserDefinedA
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedB)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedB)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedB)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedB)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 33                      ' cEn.RpManagementItem.EeUserDefinedB
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedC)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedC)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeUserDefinedC)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeUserDefinedC)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 34                      ' cEn.RpManagementItem.EeUserDefinedC
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeDeptReportsTo)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeDeptReportsTo)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeDeptReportsTo)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeDeptReportsTo)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 36                      ' cEn.RpManagementItem.EeDeptReportsTo
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeDeptTitle)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeDeptTitle)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeDeptTitle)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeDeptTitle)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 37                      ' cEn.RpManagementItem.EeDeptTitle
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EePosition)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EePosition)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EePosition)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EePosition)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 41                      ' cEn.RpManagementItem.EePosition
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EePosReportsTo)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EePosReportsTo)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EePosReportsTo)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EePosReportsTo)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 42                      ' cEn.RpManagementItem.EePosReportsTo
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EePosTitle)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EePosTitle)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EePosTitle)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EePosTitle)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 43                      ' cEn.RpManagementItem.EePosTitle
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EePosUnion)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EePosUnion)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EePosUnion)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EePosUnion)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 44                      ' cEn.RpManagementItem.EePosUnion
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EePositions)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EePositions)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EePositions)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EePositions)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 45                      ' cEn.RpManagementItem.EePositions
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.EeSupervisor)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.EeSupervisor)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.EeSupervisor)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.EeSupervisor)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 46                      ' cEn.RpManagementItem.EeSupervisor
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.CurrentPositionItem)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.CurrentPositionItem)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.CurrentPositionItem)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.CurrentPositionItem)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 60                      ' cEn.RpManagementItem.CurrentPositionItem
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.CurrentSalary)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.CurrentSalary)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.CurrentSalary)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.CurrentSalary)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 70                      ' cEn.RpManagementItem.CurrentSalary
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.CurrentWage)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.CurrentWage)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.CurrentWage)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.CurrentWage)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 71                      ' cEn.RpManagementItem.CurrentWage
                 lstMan.Items.Add(lo_RpItem)
 
                 lo_RpItem = New clsRpItem
-                lo_RpItem.Title = ManagementItemAsString(cEnumB.RpManagementItem.CurrentUnionRate)
-                lo_RpItem.Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.CurrentUnionRate)
+                lo_RpItem.Title = cGenB.ManagementItemAsString(cEnumB.RpManagementItem.CurrentUnionRate)
+                lo_RpItem.Abbreviation = cGenB.ManagementAbbreviation(cEnumB.RpManagementItem.CurrentUnionRate)
                 lo_RpItem.Family = 12
                 lo_RpItem.IdItem = 72                      ' cEn.RpManagementItem.CurrentUnionRate
                 lstMan.Items.Add(lo_RpItem)
@@ -1326,7 +1326,7 @@ Public Class frmRpSM_Summary_Setup
 
         If go_User.Setting_AutoCapitals = True Then
             ' This handler is wired only to the two text boxes, so the cast to TextBox holds.
-            CType(sender, TextBox).Text = ProperNoun(CType(sender, TextBox).Text)
+            CType(sender, TextBox).Text = cGenB.ProperNoun(CType(sender, TextBox).Text)
         End If
 
     End Sub
@@ -1344,6 +1344,6 @@ Public Class frmRpSM_Summary_Setup
         ShowHelp()
     End Sub
     Private Sub ShowHelp()
-        ShowHelpTopic(fMain, "RpSM_Setup")
+        cGenB.ShowHelpTopic(fMain, "RpSM_Setup")
     End Sub
 End Class

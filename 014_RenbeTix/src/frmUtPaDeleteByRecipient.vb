@@ -160,15 +160,15 @@ Public Class frmUtPaDeleteByRecipient
                     ' A non-negative check number, or any of switch bits 0 to 2, makes the record
                     ' void instead of deleted. This only applies when voiding is checked;
                     ' otherwise every matching record is deleted.
-                    If check_number >= 0 Or BitCheck(sw, 0) Or BitCheck(sw, 1) Or BitCheck(sw, 2) Then
+                    If check_number >= 0 Or cGen.BitCheck(sw, 0) Or cGen.BitCheck(sw, 1) Or cGen.BitCheck(sw, 2) Then
                         recStatus = Status.Void
                         marked += 1
                         ' Bit 2 is toggled, not set, so a record that already has it leaves with
                         ' it cleared.
-                        If BitCheck(sw, 2) Then
-                            sw = BitReset(sw, 2)
+                        If cGen.BitCheck(sw, 2) Then
+                            sw = cGen.BitReset(sw, 2)
                         Else
-                            sw = BitSet(sw, 2)
+                            sw = cGen.BitSet(sw, 2)
                         End If
                     Else
                         recStatus = Status.Deleted
