@@ -118,7 +118,7 @@ Public Class clsRpOT_CoList
             ' The measuring pass records the first record index of each page in ToPage.
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages += 1
-                go_RpController.ToPage(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
             lsng_LineTop = clsRpSupport.Heading(PArgs, go_RpController, go_Program.Name & " " & go_Program.Year, "Company List", ls_Data)
             'Allow an extra line.
@@ -164,7 +164,7 @@ Public Class clsRpOT_CoList
             'Check to see if we have reached the bottom of the page.
             If lsng_LineTop > go_RpController.PageBottom - 75 Then
                 If go_RpController.MeasurePages = False Then  'Printing.
-                    If go_RpController.PrintIndex > go_RpController.ToPage(go_RpController.ToPage) Then 'PageIndex starts with 1, not 0.
+                    If go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then 'PageIndex starts with 1, not 0.
                         PArgs.HasMorePages = False
                         Exit Sub
                     End If
