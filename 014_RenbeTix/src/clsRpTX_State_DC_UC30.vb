@@ -117,22 +117,22 @@ Public Class clsRpTX_STate_DC_UC30
         ' 1400 - Interest
         lyDecInt = CDec(go_Company.GetSettingYear("Report:" & go_RpController.Tag, lyCap & "Interest", "0"))
         lyDecTot += lyDecInt
-        doc.SelectSingleNode("//UIData/Interest").InnerText = Format(lyDecInt, "0.00")
+        doc.SelectSingleNode("//UIData/Interest").InnerText = Strings.Format(lyDecInt, "0.00")
 
         ' 1600 - Penalty
         lyDecPen = CDec(go_Company.GetSettingYear("Report:" & go_RpController.Tag, lyCap & "Penalty", "0"))
         lyDecTot += lyDecPen
-        doc.SelectSingleNode("//UIData/Penalty").InnerText = Format(lyDecPen, "0.00")
+        doc.SelectSingleNode("//UIData/Penalty").InnerText = Strings.Format(lyDecPen, "0.00")
 
         ' Credit
         lyDecCred = CDec(go_Company.GetSettingYear("Report:" & go_RpController.Tag, lyCap & "Credit", "0"))
         ' If Credit exceeds the rest of the total, Remittance is written as a negative figure,
         ' e.g. "-5.00".
         lyDecTot -= lyDecCred
-        doc.SelectSingleNode("//UIData/Credit").InnerText = Format(lyDecCred, "0.00")
+        doc.SelectSingleNode("//UIData/Credit").InnerText = Strings.Format(lyDecCred, "0.00")
 
         ' Total
-        doc.SelectSingleNode("//UIData/Remittance").InnerText = Format(lyDecTot, "0.00")
+        doc.SelectSingleNode("//UIData/Remittance").InnerText = Strings.Format(lyDecTot, "0.00")
 
         ' * MagMedia
         doc.SelectSingleNode("//Options/MagMedia").InnerText = _

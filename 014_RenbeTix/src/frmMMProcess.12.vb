@@ -3,7 +3,6 @@
 #Region " Imports "
 
 Imports System.Data.SqlClient
-Imports System.Data.sqldbtype
 Imports System.Text
 Imports System.Management
 Imports RenbeTix.Support

@@ -13,33 +13,33 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
 	''' report before running it or opening its layout.
 	''' </summary>
 	Private Sub rpbDN_Status_ClickRun() Handles rpbDN_Status.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.DN_Status, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_Status, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbDN_LiabilityByDeposit_ClickLayout() Handles rpbDN_LiabilityByDeposit.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDeposit, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDeposit, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbDN_LiabilityByDeposit_ClickRun() Handles rpbDN_LiabilityByDeposit.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDeposit, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDeposit, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbDN_LiabilityByDed_ClickLayout() Handles rpbDN_LiabilityByDed.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDed, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDed, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbDN_LiabilityByDed_ClickRun() Handles rpbDN_LiabilityByDed.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDed, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_LiabilityByDed, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbDN_Retirement_ClickLayout() Handles rpbDN_Retirement.ClickLayout
 
-		go_RpController = New clsRpController(RpIdentifier.DN_Retirement, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_Retirement, "**", 0, Nothing)
 		RpLayout()
 
 	End Sub
@@ -61,17 +61,17 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
 	End Sub
 
 	Private Sub rpbDN_Retirement_ClickRun() Handles rpbDN_Retirement.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.DN_Retirement, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.DN_Retirement, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbCoList_ClickLayout() Handles rpbCoList.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_CoList, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoList, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbCoList_ClickRun() Handles rpbCoList.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_CoList, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoList, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
@@ -85,22 +85,22 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
 	End Sub
 
 	Private Sub rpbCoNotes_ClickLayout() Handles rpbCoNotes.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_CoNotes, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoNotes, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbCoNotes_ClickRun() Handles rpbCoNotes.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_CoNotes, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoNotes, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbCoAddress_ClickLayout() Handles rpbCoAddress.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_CoAddress, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoAddress, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbCoAddress_ClickRun() Handles rpbCoAddress.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_CoAddress, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_CoAddress, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
@@ -110,32 +110,32 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
 	End Sub
 
 	Private Sub rpbEmSetup_ClickLayout() Handles rpbEmSetup.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_EmSetup, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_EmSetup, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbEmSetup_ClickRun() Handles rpbEmSetup.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_EmSetup, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_EmSetup, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbEmNotes_ClickLayout() Handles rpbEmNotes.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_EmNotes, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_EmNotes, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbEmNotes_ClickRun() Handles rpbEmNotes.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_EmNotes, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_EmNotes, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
 	Private Sub rpbAbbreviations_ClickLayout() Handles rpbAbbreviations.ClickLayout
-		go_RpController = New clsRpController(RpIdentifier.OT_Abbreviations, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_Abbreviations, "**", 0, Nothing)
 		RpLayout()
 	End Sub
 
 	Private Sub rpbabbreviations_ClickRun() Handles rpbAbbreviations.ClickRun
-		go_RpController = New clsRpController(RpIdentifier.OT_Abbreviations, "**", 0, vbNullString)
+		go_RpController = New clsRpController(RpIdentifier.OT_Abbreviations, "**", 0, Nothing)
 		RpRun()
 	End Sub
 
