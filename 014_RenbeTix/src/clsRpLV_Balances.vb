@@ -156,7 +156,7 @@ Public Class clsRpLV_Balances
 
             lo_RowData = New RowDataType
             lo_RowData.IdEm = lo_Row.Item("Id")
-            lo_RowData.Name = FormatName( _
+            lo_RowData.Name = cGen.FormatName( _
                  go_Company.NameFormat, lo_Row.Item("FirstName"), lo_Row.Item("MiddleName"), _
                  lo_Row.Item("LastName"), lo_Row.Item("Prefix"), lo_Row.Item("Suffix"))
             lo_RowData.LvItemAL = New ArrayList()

@@ -144,7 +144,7 @@ Public Class clsRpMC_EmWorksheet
                     ' "0.00####" shows 2 to 6 decimals, so 12.5 prints as "12.50". Calculation 3
                     ' shows basis per pay period: basis 52000 at frequency 52 prints "1000.00".
                     Case 1, 2, 6, 7 : ls_Amount = Format(lo_Inc.Rate, "0.00####")
-                    Case 3 : ls_Amount = Format(Round(lo_Inc.Basis / lr_Employee.Frequency, 1), "0.00")
+                    Case 3 : ls_Amount = Format(cGen.Round(lo_Inc.Basis / lr_Employee.Frequency, 1), "0.00")
                     Case Else : ls_Amount = Format(lo_Inc.Basis, "0.00")
                   End Select
                   ' Only the first income matching the column is used.
@@ -299,7 +299,7 @@ Public Class clsRpMC_EmWorksheet
               If lo_Inc.IdCoInc = lr_Item(ln_C).IdItem Then
                 Select Case lo_Inc.Calculation
                   Case 1, 2, 6, 7 : ls_Amount = Format(lo_Inc.Rate, "0.00####")
-                  Case 3 : ls_Amount = Format(Round(lo_Inc.Basis / lr_Employee.Frequency, 1), "0.00")
+                  Case 3 : ls_Amount = Format(cGen.Round(lo_Inc.Basis / lr_Employee.Frequency, 1), "0.00")
                   Case Else : ls_Amount = Format(lo_Inc.Basis, "0.00")
                 End Select
                 Exit For

@@ -151,7 +151,7 @@ Public Class clsRpTM_Summary
                 o_RpData = New TmDataType
 
                 With o_RpData
-                    .Name = FormatName(go_Company.NameFormat, o_DataReader("FirstName"), _
+                    .Name = cGen.FormatName(go_Company.NameFormat, o_DataReader("FirstName"), _
                         o_DataReader("MiddleName"), o_DataReader("LastName"), _
                         o_DataReader("Prefix"), o_DataReader("Suffix"))
                     ' A row with a null EntryMode adds nothing to any column, though the employee

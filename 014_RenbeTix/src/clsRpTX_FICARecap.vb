@@ -96,7 +96,7 @@ Public Class clsRpTX_FICARecap
             n_Id = CInt(o_DataRow.Item("Id"))
             o_RpData = New RpDataType
             With o_RpData
-                .Name = FormatName(go_Company.NameFormat, CStr(o_DataRow.Item("FirstName")), CStr(o_DataRow.Item("MiddleName")), CStr(o_DataRow.Item("LastName")), CStr(o_DataRow.Item("Prefix")), CStr(o_DataRow.Item("Suffix")))
+                .Name = cGen.FormatName(go_Company.NameFormat, CStr(o_DataRow.Item("FirstName")), CStr(o_DataRow.Item("MiddleName")), CStr(o_DataRow.Item("LastName")), CStr(o_DataRow.Item("Prefix")), CStr(o_DataRow.Item("Suffix")))
             End With
 
             o_Command.CommandText = "SELECT aCoDed.Anchor, aPyDed.Pot, aPyDed.Amount FROM aPy " & _
@@ -124,7 +124,7 @@ Public Class clsRpTX_FICARecap
                     ' sums of rounded amounts. For example, a Pot of 1234.56 at a rate of 6.2
                     ' gives 76.54272, which rounds to 76.54. Over many rows the total can differ
                     ' by cents from total wages times the rate.
-                    c_Amt = Round(CDec(o_Reader.Item("Pot")) * mc_FICARate / 100, cEnum.Round.Normal)
+                    c_Amt = cGen.Round(CDec(o_Reader.Item("Pot")) * mc_FICARate / 100, cEnum.Round.Normal)
                     o_RpData.FICAAtRate += c_Amt
                     o_TotalsData.FICAAtRate += c_Amt
                     c_Amt = CDec(o_Reader.Item("Amount"))
@@ -134,7 +134,7 @@ Public Class clsRpTX_FICARecap
                     c_Amt = CDec(o_Reader.Item("Pot"))
                     o_RpData.MedWages += c_Amt
                     o_TotalsData.MedWages += c_Amt
-                    c_Amt = Round(CDec(o_Reader.Item("Pot")) * mc_MedRate / 100, cEnum.Round.Normal)
+                    c_Amt = cGen.Round(CDec(o_Reader.Item("Pot")) * mc_MedRate / 100, cEnum.Round.Normal)
                     o_RpData.MedAtRate += c_Amt
                     o_TotalsData.MedAtRate += c_Amt
                     c_Amt = CDec(o_Reader.Item("Amount"))

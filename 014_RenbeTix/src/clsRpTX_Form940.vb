@@ -237,7 +237,7 @@ Public Class clsRpTX_Form940
 				End If
 
 				' Any quarter value other than 0, 1 or 2 is counted in the fourth quarter.
-				Select Case Quarter(lo_Dr("PayDate"))
+				Select Case cGen.Quarter(lo_Dr("PayDate"))
 					Case 0 : mc_QuarterPot(0) += lo_Dr("Pot")
 					Case 1 : mc_QuarterPot(1) += lo_Dr("Pot")
 					Case 2 : mc_QuarterPot(2) += lo_Dr("Pot")

@@ -71,7 +71,7 @@ Public Class clsRpTX_LocalByEmployee
     Do While lo_DataReader.Read
       'add data to the report data collection
       lo_Data = New RpDataType
-      lo_Data.Name = FormatName(go_Company.NameFormat, _
+      lo_Data.Name = cGen.FormatName(go_Company.NameFormat, _
                                  CStr(lo_DataReader("FirstName")), _
                                  CStr(lo_DataReader("MiddleName")), _
                                  CStr(lo_DataReader("LastName")), _

@@ -305,8 +305,8 @@ Public Class clsRpTX_ScheduleH
             & " AND aCoDed.Anchor = " & DedAnchor.Worked_In_NC _
             & " AND aCoDed.TaxState = ?" _
             & " AND aPmtLine.ApplyToLiability <> 0" _
-            & " AND (aPmt.QuarterApply BETWEEN " & Quarter(StateData.dFrom) _
-            & " AND " & Quarter(StateData.dTo) & ")"
+            & " AND (aPmt.QuarterApply BETWEEN " & cGen.Quarter(StateData.dFrom) _
+            & " AND " & cGen.Quarter(StateData.dTo) & ")"
             cn.Parameters.AddWithValue("@TaxState", If(StateData.aName, String.Empty))
 
             If IsDBNull(cn.ExecuteScalar) Then
@@ -327,8 +327,8 @@ Public Class clsRpTX_ScheduleH
             & " AND aPmt.Status = " & cEnumP.Pmt.Edited _
             & " AND aPmtLine.ApplyToLiability <> 0" _
             & " AND aPmtLine.IsRefund <> 0" _
-            & " AND (aPmt.QuarterApply BETWEEN " & Quarter(StateData.dFrom) _
-            & " AND " & Quarter(StateData.dTo) & ")"
+            & " AND (aPmt.QuarterApply BETWEEN " & cGen.Quarter(StateData.dFrom) _
+            & " AND " & cGen.Quarter(StateData.dTo) & ")"
 
             If Not IsDBNull(cn.ExecuteScalar) Then
                 StateData.iPaid += cn.ExecuteScalar
@@ -482,7 +482,7 @@ Public Class clsRpTX_ScheduleH
 
         Dim oFont As Font = go_RpController.BodyFont
         Dim oBrush As Brush = New SolidBrush(Color.Black)
-        Dim iToQuarter As Integer = Quarter(go_RpController.DateStart)
+        Dim iToQuarter As Integer = cGen.Quarter(go_RpController.DateStart)
         Dim sString As String, i As Integer, [iS] As Single
         Dim iString As Single, sString1 As String, sString2 As String
         Dim oSize As SizeF

@@ -339,7 +339,7 @@ Partial Public Class clsRpTX_State_XX
 
         .DrawString(loWageType.SSAN, lp_BFont, lpBrush, la_X(ln_SSAN), y)
 
-        ls_Data = FormatName(FormatName.FL_M_LS, loWageType.FirstName, _
+        ls_Data = cGen.FormatName(FormatName.FL_M_LS, loWageType.FirstName, _
             loWageType.MiddleName, loWageType.LastName, loWageType.Prefix, _
             loWageType.Suffix)
         .DrawString(ls_Data, lp_BFont, lpBrush, la_X(ln_Name), y)
@@ -544,7 +544,7 @@ Partial Public Class clsRpTX_State_XX
         ' Dashes in the SSAN print as spaces on the form.
         .DrawString(loWageType.SSAN.Replace("-", " "), lp_BFont, lpBrush, _
             lnFactorX + 30, ldY)
-        ls_Data = UCase(FormatName(FormatName.FL_M_LS, loWageType.FirstName, _
+        ls_Data = UCase(cGen.FormatName(FormatName.FL_M_LS, loWageType.FirstName, _
             loWageType.MiddleName, loWageType.LastName, loWageType.Prefix, _
             loWageType.Suffix))
         .DrawString(ls_Data, lp_BFont, lpBrush, _

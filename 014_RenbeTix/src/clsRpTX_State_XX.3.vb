@@ -278,7 +278,7 @@ Partial Public Class clsRpTX_State_XX
 		l_Ck = "TX_" & go_RpController.State & "_StateUI"
 		' Prefixes every setting key, so counts and amounts are stored separately for each
 		' quarter.
-		l_SegmentS = "Qtr " & CStr(Quarter(go_RpController.DateEnd)) & " "
+		l_SegmentS = "Qtr " & CStr(cGen.Quarter(go_RpController.DateEnd)) & " "
 		
 		mu_RpEmCount.Month1 = go_Company.GetSettingYear("Report:" & l_Ck, l_SegmentS & "Month 1 Employee Count", "0")
 		mu_RpEmCount.Month2 = go_Company.GetSettingYear("Report:" & l_Ck, l_SegmentS & "Month 2 Employee Count", "0")
@@ -303,7 +303,7 @@ Partial Public Class clsRpTX_State_XX
 		End With
 		
 		' Computed due date, used only when no due date has been saved for this quarter.
-		l_Date = DueDateOfQuarter(CInt(Quarter(go_RpController.DateEnd)))
+		l_Date = DueDateOfQuarter(CInt(cGen.Quarter(go_RpController.DateEnd)))
 		mu_RpData.DateDue = go_Company.GetSettingYear("Report:" & go_RpController.Tag, l_SegmentS & "Due Date", CStr(l_Date))
 		
 		' The summary form is always one page.
@@ -471,7 +471,7 @@ Partial Public Class clsRpTX_State_XX
 				.DrawString(l_CompanyRecord.AccountUI, l_PrintFont, l_PrintBrush, l_X + 60, l_Y + (l_Step * 11))
 				
 				
-				l_Fixed2 = CStr(Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
 				.DrawString(l_Fixed2, l_PrintFont, l_PrintBrush, l_X + 280, l_Y + (l_Step * 11))
 				.DrawString(Format(mu_RpData.DateDue, go_Company.DateFormat), l_PrintFont, l_PrintBrush, l_X + 490, l_Y + (l_Step * 11))
 				l_LineY = l_Y + (l_Step * 14)
@@ -534,8 +534,8 @@ Partial Public Class clsRpTX_State_XX
 			mu_RpData.TotalPages += 1
 		Next 
 		
-		l_SegmentStr = "Qtr " & CStr(Quarter(go_RpController.DateEnd)) & " "
-		l_Date = DueDateOfQuarter(CInt(Quarter(go_RpController.DateEnd)))
+		l_SegmentStr = "Qtr " & CStr(cGen.Quarter(go_RpController.DateEnd)) & " "
+		l_Date = DueDateOfQuarter(CInt(cGen.Quarter(go_RpController.DateEnd)))
 		' The section name is fixed to the one CO_UITR1_GenerateFinal builds for state CO,
 		' whatever the controller's Tag.
 		mu_RpData.DateDue = go_Company.GetSettingYear("Report:TX_CO_StateUI", l_SegmentStr & "Due Date", CStr(l_Date))
@@ -685,7 +685,7 @@ Partial Public Class clsRpTX_State_XX
 			If go_RpController.FormOption = 3 Or (go_RpController.FormOptionCont And Not (go_RpController.PageNumber = 1)) Then
 				l_CompanyRecord = New clsCoState(go_RpController.State)
 				.DrawString(l_CompanyRecord.AccountUI, l_PrintFont, l_PrintBrush, l_X + 60, l_Y + (l_Step * 11))
-				l_Fixed2 = CStr(Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
 				.DrawString(l_Fixed2, l_PrintFont, l_PrintBrush, l_X + 280, l_Y + (l_Step * 11))
 				.DrawString(Format(mu_RpData.DateDue, go_Company.DateFormat), l_PrintFont, l_PrintBrush, l_X + 490, l_Y + (l_Step * 11))
 				l_LineY = l_Y + (l_Step * 14)

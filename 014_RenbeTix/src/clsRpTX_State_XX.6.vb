@@ -141,7 +141,7 @@ Private Shared Sub HI_UCB6_PrintWork(ByVal PArgs As Printing.PrintPageEventArgs,
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(10), lf_Y)
-    ls_Value = FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(11), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
     lf_Value = lr_X(12)
@@ -534,7 +534,7 @@ Private Shared Sub MA_HIList_PrintWork(ByVal PArgs As Printing.PrintPageEventArg
 
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
-    ls_Value = FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(10), lf_Y)
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(11), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
@@ -626,7 +626,7 @@ Private Shared Sub MI_UA1017_PrintWork(ByVal PArgs As Printing.PrintPageEventArg
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(0), lf_Y)
-    ls_Value = FormatName(cEnum.FormatName.FirstMiLast, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.FirstMiLast, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(1), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
     lf_Value = lr_X(2)

@@ -48,7 +48,7 @@ Public Class frmIm_Legacy_Payroll
         ld_Date = DateSerial( _
             CInt(go_Program.Year), _
             Month(Today), _
-            Day(Today))
+            DateAndTime.Day(Today))
         Me.dtpPayDate.Value = ld_Date
         ' The default period is seven days ending on the pay date, e.g. 9 Mar to 15 Mar.
         Me.dtpBeginning.Value = ld_Date.AddDays(-6)

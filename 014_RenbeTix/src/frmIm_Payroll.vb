@@ -79,7 +79,7 @@ Public Class frmIm_Payroll
 
         ' DateSerial rolls over out-of-range days, so on 29 February in a non-leap payroll year
         ' the default becomes 1 March.
-        ldt_Default = DateSerial(CInt(go_Program.Year), Month(Today), Day(Today))
+        ldt_Default = DateSerial(CInt(go_Program.Year), Month(Today), DateAndTime.Day(Today))
         dtpPayDate.Value = ldt_Default
         ' The period defaults to seven days ending on the pay date, e.g. a pay date of 3/10 gives
         ' 3/4 through 3/10.

@@ -122,7 +122,7 @@ Public Class frmPmtLiability
         If mo_Pmt.ProgramMode = ProgramMode.Payroll Then
             Dim lo_Official As clsRpTax.PyAddupType
 
-            If Quarter(ldt_From) = Quarter(ldt_To) Then
+            If cGen.Quarter(ldt_From) = cGen.Quarter(ldt_To) Then
                 lo_Official = clsRpTax.PyAddup(ldt_From, ldt_To, True, True)
                 ' Rows start at index 1, so element 0 of DedData is never added. A result
                 ' whose upper bound is 0 adds nothing.
@@ -173,7 +173,7 @@ Public Class frmPmtLiability
         Else
             Dim lo_Official As clsRpTax.PaAddupType
 
-            If Quarter(ldt_From) = Quarter(ldt_To) Then
+            If cGen.Quarter(ldt_From) = cGen.Quarter(ldt_To) Then
                 lo_Official = clsRpTax.PaAddup(ldt_From, ldt_To, True)
                 For li_Row = 1 To lo_Official.TaxData.GetUpperBound(0)
                     For Each lo_Liability As clsLiability In mo_LiabilityAL
@@ -317,7 +317,7 @@ Public Class frmPmtLiability
                 dtpTo.Value = LastDateOfMonth(li_Month)
 
             Case 2 'Quarter
-                li_Quarter = Quarter(ldt_LastPayDate)
+                li_Quarter = cGen.Quarter(ldt_LastPayDate)
                 'from - to  = the first-last dates of the quarter
                 dtpFrom.Value = FirstDateOfQuarter(li_Quarter)
                 dtpTo.Value = LastDateOfQuarter(li_Quarter)

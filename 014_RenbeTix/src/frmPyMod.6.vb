@@ -607,7 +607,7 @@ Partial Public Class frmPyMod
 
         If lfrm_NewDed.DialogResult = DialogResult.OK Then
 
-            lo_Ded = New clsPyDed(lfrm_NewDed.IdCoDed, mo_Py.Id, CInt(Quarter(mo_Py.PayDate)))
+            lo_Ded = New clsPyDed(lfrm_NewDed.IdCoDed, mo_Py.Id, CInt(cGen.Quarter(mo_Py.PayDate)))
             lo_Ded.Index = mo_Py.DedAL.Count + 1
             mo_Py.DedAL.Add(lo_Ded)
 

@@ -95,7 +95,7 @@ Partial Public Class frmPySel
         lblAfterTheFact.Visible = go_Company.GetSetting("Settings", "After the Fact", "False")
         ' Today's month and day are moved into the program year. A leap day in a non-leap program
         ' year rolls over to the next day, as DateSerial normalises the overflow.
-        Dim mdCurrent As Date = DateSerial(go_Program.Year, Month(Today), Day(Today))
+        Dim mdCurrent As Date = DateSerial(go_Program.Year, Month(Today), DateAndTime.Day(Today))
 
         chkPayDate.Checked = go_Company.GetSetting("Payroll", "Pay Date Lock", "0")
         If chkPayDate.Checked Then

@@ -93,7 +93,7 @@ Public Class frmRcFind
 				Case 3 : lli_Item.SubItems(0).Text = "Archive"
 			End Select
 
-			Dim ls_Name As String = FormatName( _
+			Dim ls_Name As String = cGen.FormatName( _
 				go_Company.NameFormat, _
 				CType(lo_Reader.Item("FirstName"), String), _
 				CType(lo_Reader.Item("MiddleName"), String), _

@@ -390,7 +390,7 @@ Partial Public Class frmRpDates
 
         If rdoRange.Checked = True Then
             ' Default to today's date
-            ldDate = DateSerial(CInt(go_Program.Year), Month(Today), Day(Today))
+            ldDate = DateSerial(CInt(go_Program.Year), Month(Today), DateAndTime.Day(Today))
             dtpStart.Value = ldDate
             dtpEnd.Value = ldDate
         Else

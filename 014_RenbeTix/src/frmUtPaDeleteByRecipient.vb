@@ -38,7 +38,7 @@ Public Class frmUtPaDeleteByRecipient
         lstRecipients.DisplayMember = "Display"
         lstRecipients.Items.Clear()
         Do While dr.Read
-            rcName = FormatName(go_Company.NameFormat, dr("FirstName"), dr("MiddleName"), dr("LastName"), dr("Prefix"), dr("Suffix"))
+            rcName = cGen.FormatName(go_Company.NameFormat, dr("FirstName"), dr("MiddleName"), dr("LastName"), dr("Prefix"), dr("Suffix"))
             lstRecipients.Items.Add(New cListItem(rcName, True, dr("Id"), 0))
         Loop
         dr.Close()
