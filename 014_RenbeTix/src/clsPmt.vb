@@ -31,7 +31,7 @@ Friend Class clsPmt
   Dim ms_Switches As String
 
   Dim ms_Title As String
-  Dim me_Anchor As Support.cEnum.DpoAnchor
+  Dim mi_Anchor As Integer
   Dim me_TaxDed As Support.cEnum.TaxDed
   Dim me_ProgramMode As Support.cEnum.ProgramMode
 
@@ -161,7 +161,7 @@ Friend Class clsPmt
     lC_Dr = lC_Cmm.ExecuteReader
     If lC_Dr.Read() Then
       ms_Title = lC_Dr.Item("Title").ToString
-      me_Anchor = CType(lC_Dr.Item("Anchor"), Support.cEnum.DpoAnchor)
+      mi_Anchor = CInt(lC_Dr.Item("Anchor"))
       me_TaxDed = CType(lC_Dr.Item("TaxDed"), Support.cEnum.TaxDed)
       me_ProgramMode = CType(lC_Dr.Item("ProgramMode"), Support.cEnum.ProgramMode)
     End If
@@ -544,9 +544,12 @@ Friend Class clsPmt
     End Get
   End Property
 
-  Public ReadOnly Property Anchor() As Support.cEnum.DpoAnchor
+  ''' <summary>
+  ''' The deposit type's anchor (a cEnum.DpoAnchor value).
+  ''' </summary>
+  Public ReadOnly Property Anchor() As Integer
     Get
-      Anchor = me_Anchor
+      Anchor = mi_Anchor
     End Get
   End Property
 

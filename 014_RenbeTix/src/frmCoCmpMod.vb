@@ -209,7 +209,7 @@ Partial Public Class frmCoCmpMod
 
         Dim ls_Entry As String
         Dim li_I, li_Id As Integer
-        Dim li_Flags As Integer
+        Dim li_Flags As String
 
         ls_Entry = txtTitle.Text.Trim
         If (ls_Entry = "") Then

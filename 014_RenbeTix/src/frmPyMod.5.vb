@@ -514,7 +514,7 @@ Partial Public Class frmPyMod
       ' 45 hours with 5 overtime at 8.00 gives 40*8.00 + 5*12.00 = 380.00.
       ldc_MinWage = (mo_Py.Hours - mo_Py.OTHours) * mc_MinWage
       ldc_MinWage = ldc_MinWage + (mo_Py.OTHours * mc_MinWage * 1.5D)
-      ldc_MinWage = cGen.Round(ldc_MinWage, Round.Nearest_Cent)
+      ldc_MinWage = cGen.Round(ldc_MinWage, cEnum.Round.Nearest_Cent)
 
       If mo_Py.MinWage < ldc_MinWage Then
         ls_Msg = "This payroll does not appear to meet the minimum wage requirement of" & vbCrLf

@@ -426,7 +426,7 @@ Partial Public Class frmPyMod
         Do While lrdr_EdCheck.Read
             ls_AlertText = "Employee: " & ms_EmName & vbCrLf
             ls_AlertText &= "Course: " & lrdr_EdCheck("Course") & vbCrLf
-            ls_AlertText &= "Expiration Date: " & Format(CDate(lrdr_EdCheck("DateExpire")), go_Company.DateFormat)
+            ls_AlertText &= "Expiration Date: " & Strings.Format(CDate(lrdr_EdCheck("DateExpire")), go_Company.DateFormat)
             MessageBox.Show(ls_AlertText, "Education / Training Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Loop
 
@@ -557,7 +557,7 @@ Partial Public Class frmPyMod
 
             Next
 
-            lfrm_Lv = New frmPyLvMod(lo_Lv, ms_EmName, Format(ln_Balance, "0.00"))
+            lfrm_Lv = New frmPyLvMod(lo_Lv, ms_EmName, Strings.Format(ln_Balance, "0.00"))
 
             Cursor.Current = Cursors.Default
 
@@ -693,11 +693,11 @@ Partial Public Class frmPyMod
             Else
                 ' The result is written into the cell and the edit handler is called directly, so
                 ' the record is recalculated before Enter is sent.
-                grdInc.Row(Row).Cell(Column).Text = Format(lfrmSpCalculator.Value, "0.00")
+                grdInc.Row(Row).Cell(Column).Text = Strings.Format(lfrmSpCalculator.Value, "0.00")
                 grdInc.PlaceTextBox()
                 grdInc_EditComplete(Row, Column)
                 SendKeys.Send("{ENTER}")
-                grdInc.CurrentText = Format(lfrmSpCalculator.Value, "0.00")
+                grdInc.CurrentText = Strings.Format(lfrmSpCalculator.Value, "0.00")
             End If
         End If
     End Sub
@@ -787,7 +787,7 @@ Partial Public Class frmPyMod
 
         '37357358 Moved Following to top of routine and changed instancing
         lfrmPyGrossUp = New frmPyModGrossUp()
-        lfrmPyGrossUp.txtNet.Text = Format(mo_Py.NetPay, "0.00")                '37107269
+        lfrmPyGrossUp.txtNet.Text = Strings.Format(mo_Py.NetPay, "0.00")                '37107269
         lfrmPyGrossUp.cboInc.DisplayMember = "Title"
         For Each loInc In mo_Py.IncAL
             If Not loInc.NonMonetary Then

@@ -308,9 +308,7 @@ Partial Public Class frmRpSel
     ''' </summary>
     Private Sub rpbTM_CertifiedPayroll_ClickRun() Handles rpbTM_CertifiedPayroll.ClickRun
         If go_Permissions.Checked(UserPermission.CertifiedPayroll) Then
-            ' This constructor call passes only the identifier, unlike the four-argument calls
-            ' used everywhere else on this form.
-            go_RpController = New clsRpController(RpIdentifier.CertifiedPayroll)
+            go_RpController = New clsRpController(RpIdentifier.CertifiedPayroll, "**", 0, Nothing)
             RpRun()
             ' Exit Sub keeps the refusal message from showing after a permitted run. Without it,
             ' every authorised user would also see the message.
