@@ -47,6 +47,16 @@ Public Class cDbCommon
         CriticalComponent = NoMdbFile
         Error_ = CauseUnknown
         NotADatabase = 11
+        ' Names the main program (014) compares the results of CreateJET and CreateSQL with
+        ExistingData = DBAlreadyExists
+        YourVerIsOld = DBAlreadyExists
+        MissingComponent = NoMdbFile
+        CriticalComponentMissing = NoMdbFile
+        UnableToCreate = NoCmnFile
+        AccessDenied = NoAccess
+        ServerUnavailable = NoServer
+        InvalidSQLServer = NoServer
+        InvalidSQLUserName = BadLogin
     End Enum
     ''' <summary>
     ''' Status values searched for in the company tables: dbeTrue an active record, dbeStatus an

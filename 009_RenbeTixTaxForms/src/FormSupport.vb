@@ -19,6 +19,52 @@ Public Class FormSupport
 		DataWithLabel       'Print data with labels.
 		FormOnly            'Print only form on blank paper.
 		FormAndData         'Print data with labels and form.
+		Both = FormAndData
+		FORM_AND_DATA = FormAndData
+		Full = FormAndData
+		Image = FormAndData
+		PrintFormData = FormAndData
+		PrintForm_PrintData = FormAndData
+		ShowEverything = FormAndData
+		ShowDataAndForm = FormAndData
+		eBothAsFormat = FormAndData
+		Process = FormAndData
+		PreprintedForm = FormAndData
+		CustomPrint = FormAndData
+		FullPageLaser = FormAndData
+		BlankPaperWithForm = FormAndData
+		FORM_ONLY = FormOnly
+		Form = FormOnly
+		Outline = FormOnly
+		PrintForm = FormOnly
+		PrintForm_NoData = FormOnly
+		ProcessOnly = FormOnly
+		eFormOverrideData = FormOnly
+		DATA_ONLY = DataOnly
+		Data = DataOnly
+		PrintData = DataOnly
+		Pre = DataOnly
+		DataOnPreprint = DataOnly
+		DataNoForm = DataOnly
+		eDataOnly = DataOnly
+		Preprinted = DataOnly
+		ShowOnlyData = DataOnly
+		Blank = DataWithLabel
+		DataOnPlain = DataWithLabel
+		BlankPaperWithoutForm = DataWithLabel
+		Plain = DataWithLabel
+		PrintData_NoForm = DataWithLabel
+		eDataAsText = DataWithLabel
+		PrintNone = 0       'Print nothing (matches none of the four).
+		NoPrint = 0
+		PrintOff = 5
+		Digital = 6
+		ShowDataAndTotals = 7
+		PrimaryAndKeep = 8
+		Preview = 16
+		Print = 32
+		Variable = 64
+		CurrentPageNotInSync = 3
 	End Enum
 
 #End Region

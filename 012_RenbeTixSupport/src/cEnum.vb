@@ -1786,6 +1786,11 @@ Public Class cEnum
         Withholding = 708
         Resource = 709
         Self_balancing = 710
+        EmployerDeduction = 581
+        PaymentExpense = 666
+        PaymentRefund = 711
+        PaymentLiability = 712
+        CompensationExpense = 713
     End Enum
 
     Public Enum Form1099Box
@@ -2567,6 +2572,9 @@ Public Class cEnum
         WageHourRate = 121
         WageHourSalary = 122
         Weeks = 123
+        HourlyRate = 1
+        Hourly_NotCounted = 7
+        SalesCommission = 6
     End Enum
 
     Public Enum JobType As Byte
@@ -2782,6 +2790,7 @@ Public Class cEnum
         View = 55
         Accounting = 56
         Convert = 57
+        Service = 58
     End Enum
 
     Public Enum PySwitches
@@ -3070,6 +3079,8 @@ Public Class cEnum
         Zero = 98
         _Historical = 99
         Completed = 100
+        Current = 1
+        PayrollFinalized = 1
     End Enum
 
     ''' <summary>
@@ -3264,6 +3275,7 @@ Public Class cEnum
         Zip = PostalCode
         ZipCode = PostalCode
         ZipCodeBoth = 44
+        Decimal_P = 27
 	End Enum
 
     Public Enum AccessControl
@@ -3317,6 +3329,7 @@ Public Class cEnum
         Grand = 2
         PerEm = 3
         User = 4
+        PrdReported = 5
     End Enum
 
     Public Enum CmpReport
@@ -3438,10 +3451,14 @@ Public Class cEnum
 
     Public Enum EmployeeStatus
         Active = 1
+        Suspended = 2
     End Enum
 
     Public Enum EmStatus
         Active = 1
+        Inactive = 2
+        Archive = 3
+        Terminated = 2
     End Enum
 
     Public Enum EmSwitch
@@ -3614,11 +3631,13 @@ Public Class cEnum
     Public Enum Payer
         Employee = 1
         Employer = 2
+        Company = 2
     End Enum
 
     Public Enum PaymentStatus
         Active = 1
         ChkActPmt = 2
+        Final = 1
     End Enum
 
     Public Enum PayrollFormType
@@ -3629,6 +3648,7 @@ Public Class cEnum
         PA = 1
         Printed = 2
         Closed = 3
+        Active = 1
     End Enum
 
     Public Enum PayrollType
@@ -3641,6 +3661,8 @@ Public Class cEnum
         Computed = 3
         OK = 4
         Paid = 5
+        Active = 1
+        Verified = 24
     End Enum
 
     Public Enum PmtLineAnchor
@@ -3660,6 +3682,7 @@ Public Class cEnum
         Printed = 4
         Verified = 5
         Entity_Pmt = 6
+        Posted = 3
     End Enum
 
     Public Enum PostStatus
@@ -3702,6 +3725,7 @@ Public Class cEnum
         Payroll = 6
         Posted = 7
         Verified = 8
+        Included = 1
     End Enum
 
     Public Enum PySw

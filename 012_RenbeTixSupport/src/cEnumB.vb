@@ -679,6 +679,7 @@ Public Class cEnumB
     PyRoll = 34
     PyTaxDeposit = 35
     RC = 36
+    EFTPS = 37
   End Enum
 
   Public Enum CkStyleAnchor As Integer
@@ -956,6 +957,7 @@ Public Class cEnumB
     None = 0
     Basic = 1
     NTLM = 2
+    Anonymous = 0
   End Enum
 
   ''' <summary>
@@ -1061,6 +1063,10 @@ Public Class cEnumB
     Tax = 70
     Taxes = 71
     Wages = 72
+    IncomeType = 73
+    Compensation = 74
+    PmtLine = 75
+    PmtDedLine = 76
   End Enum
 
   ''' <summary>
@@ -1186,6 +1192,7 @@ Public Class cEnumB
     Vend_IBank = 192
     XP = 193
     YesICanDetail = 194
+    PayCodeNonTaxable = 3
   End Enum
 
   Public Enum ExModifier As Integer
@@ -1296,6 +1303,7 @@ Public Class cEnumB
     UnknownError = 46
     Warning = 47
     Zero = 48
+    SuccessWithMissingAccounts = 49
   End Enum
 
   ''' <summary>
@@ -2183,6 +2191,7 @@ Public Class cEnumB
     X_Com_POP_Mail = 115
     X_Com_Web = 116
     X_Prepare_EFT_Files = 117
+    EmplPlus = 118
   End Enum
 
   ''' <summary>
@@ -2459,6 +2468,7 @@ Public Class cEnumB
     Voids = 101
     WithoutPageEject = 102
     Work = 103
+    rpfoLaser = 104
   End Enum
 
   Public Enum RpItemFamily As Integer
@@ -3391,6 +3401,7 @@ Public Class cEnumB
     W = 341
     W1099_Process_Magnetic_Media = 342
     W2 = 343
+    RpPayroll = 344
   End Enum
 
   Public Enum UserSetting As Integer
@@ -3696,6 +3707,57 @@ Public Class cEnumB
     TrnCode = 9181
     W_Begin_Date = 9182
     W_End_Date = 9183
+    ApplyAllCredit_EE = 9004
+    ApplyAllDebit_EE = 9005
+    ApplyAllIncDebit_EE = 9006
+    ApplyAllIncCredit_EE = 9007
+    ApplyAllTaxDedDebit_EE = 9008
+    ApplyAllTaxDedCredit_EE = 9009
+    ApplyAllNonRateIncDebit_EE = 9010
+    ApplyAllNonRateIncCredit_EE = 9011
+    ApplyAllRateIncDebit_EE = 9012
+    ApplyAllRateIncCredit_EE = 9013
+    ApplyAllTaxDebit_EE = 9014
+    ApplyAllTaxCredit_EE = 9015
+    ApplyAllDedDebit_EE = 9016
+    ApplyAllDedCredit_EE = 9017
+    PayDateEmpex02 = 1
+    PayItemEmpex04 = 2
+    HoursEmpex05 = 3
+    RateEmpex07 = 5
+    NegativeCredit = 8
+    DebitCredit = 9
+    GLAccount = 10
+    CheckNumber = 11
+    WorkPeriodBeginnigDate = 12
+    WorkPeriodEndingDate = 13
+    PayFrequency = 14
+    ExportPeriodStartDate = 17
+    ExportPeriodEndDate = 18
+    ExportDate = 19
+    MidInit = 103
+    AddressOne = 106
+    AddressTwo = 107
+    Postal = 111
+    EmNum = 114
+    RcAccount = 118
+    Contract = 119
+    Custom1Em = 121
+    Custom2Em = 122
+    Custom3Em = 123
+    Custom4Em = 124
+    Custom5Em = 125
+    Custom6Em = 126
+    Custom7Em = 127
+    Custom8Em = 128
+    TitleDept = 200
+    AbbDept = 201
+    TitleCode = 202
+    AbbCode = 203
+    TitleClass = 204
+    AbbClass = 205
+    TitleCateg = 206
+    AbbCateg = 207
   End Enum
 
   Public Enum ActiveStatus
@@ -3708,6 +3770,9 @@ Public Class cEnumB
 
   Public Enum AuthorizationType
     Department = 1
+    AllLogonnames = 3
+    MainPasswordOnly = 4
+    AllMainPasswords = 1
   End Enum
 
   Public Enum BaseStatus
