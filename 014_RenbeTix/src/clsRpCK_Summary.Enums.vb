@@ -11,4 +11,19 @@ Partial Public Class clsRpCK_Summary
         TextFile = 3
     End Enum
 
+    ''' <summary>
+    ''' The markers a payment's CheckNumber holds in place of a number, as cEnum.CheckNum.
+    ''' </summary>
+    Private Enum CheckNumber
+        None = Support.cEnum.CheckNum.None
+        EFTPS = Support.cEnum.CheckNum.EFTPS
+    End Enum
+
+    ''' <summary>
+    ''' Bit of the check account's Options that numbers checks downward, as cEnum.CkActOptions.
+    ''' </summary>
+    Private Enum CkActOp
+        CheckDescending = Support.cEnum.CkActOptions.IncrementInReverse
+    End Enum
+
 End Class

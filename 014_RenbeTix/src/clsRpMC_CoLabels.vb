@@ -155,7 +155,7 @@ Public Class clsRpMC_CoLabels
 
         ' Page pause
         If Not go_RpController.IsDisplayed And go_RpController.PagePause Then
-            ls_AskMS = "Are you ready to print page " & cConvert.ToString(go_RpController.PageNumber) & "?"
+            ls_AskMS = "Are you ready to print page " & Convert.ToString(go_RpController.PageNumber) & "?"
             ls_AskMS = ls_AskMS & "   "
             If MessageBox.Show(ls_AskMS, go_RpController.Title, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
                 PArgs.Cancel = True

@@ -20,7 +20,7 @@ Public Class clsRpOT_EmSetup
     mo_Em = New clsEm(go_RpController.IdItem, True)
 
     'check permission before running report
-    If Not IsPermissionGranted(go_Permissions, mo_Em.Group, cEnumB.UserPermission.Employee) Then
+    If Not clsCMain.IsPermissionGranted(go_Permissions, mo_Em.Group, cEnumB.UserPermission.Employee) Then
       go_RpController.PermissionOK = False
       Exit Sub
     Else

@@ -97,7 +97,7 @@ Public Class clsRpTX_StateWH
             mu_RpMonth(li_Index) = New RpMonthType
          End With
          mu_RpMonth(li_Index).Index = li_Index
-         mu_RpMonth(li_Index).Name = MonthsAsString(li_Index)
+         mu_RpMonth(li_Index).Name = cGenB.MonthsAsString(li_Index)
          mu_RpMonth(li_Index).Pot = 0
          mu_RpMonth(li_Index).Amount = 0
          mu_RpMonth(li_Index).Deposit = 0
@@ -107,7 +107,7 @@ Public Class clsRpTX_StateWH
             mu_RpQuarter(li_Index) = New RpQuarterType
          End With
          mu_RpQuarter(li_Index).Index = li_Index
-         mu_RpQuarter(li_Index).Name = QuarterAsString(li_Index)
+         mu_RpQuarter(li_Index).Name = cGenB.QuarterAsString(li_Index)
          mu_RpQuarter(li_Index).Pot = 0
          mu_RpQuarter(li_Index).Amount = 0
          mu_RpQuarter(li_Index).Deposit = 0

@@ -14,7 +14,7 @@ Partial Public Class clsRpTX_State_XX
         Dim ls_QrtvMonth As String = _
           "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
         Dim ll_DefaultDue As Date = _
-          DueDateOfQuarter( _
+          cGenB.DueDateOfQuarter( _
             cGen.Quarter(go_RpController.DateEnd))
         Dim lo_RpTax As RpTaxType
 
@@ -886,7 +886,7 @@ Partial Public Class clsRpTX_State_XX
         mo_RpTaxAL(5) = lo_RpTax
 
         Dim ll_DefaultDue As Date = _
-          DueDateOfQuarter( _
+          cGenB.DueDateOfQuarter( _
             cGen.Quarter(go_RpController.DateEnd))
 
         mu_RpData.DateDue = go_Company.GetSettingYear( _

@@ -10,4 +10,10 @@ Partial Public Class frmDDProcess
         Company_Assigned_ID = cEnumB.DDCompanyIdOption.UseAssigned
     End Enum
 
+    ''' <summary>
+    ''' Status of a pay record with deposits (aPy.Status), as cEnum.Status.
+    ''' </summary>
+    Private Enum DDStatus
+        Active = Support.cEnum.Status.Active
+    End Enum
 End Class

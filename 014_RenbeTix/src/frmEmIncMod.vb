@@ -356,7 +356,7 @@ Public Class frmEmIncMod
         'check to see if the entered value is valid number
         If mb_ValidationOn = False Then Exit Sub
 
-        If Not IsValid(Me.txtRate.Text, ValidateDataType.Decimal_P, False) Then
+        If Not cGen.IsValid(Me.txtRate.Text, ValidateDataType.Decimal_P, False) Then
             e.Cancel = True
             erp.SetError(Me.txtRate, "Must be numeric.")
             Dim ls_Msg As String
@@ -400,7 +400,7 @@ Public Class frmEmIncMod
         'check to see if the entered value is valid number
         If mb_ValidationOn = False Then Exit Sub
 
-        If Not IsValid(Me.txtAmount.Text, ValidateDataType.Decimal_P, False) Then
+        If Not cGen.IsValid(Me.txtAmount.Text, ValidateDataType.Decimal_P, False) Then
             e.Cancel = True
             erp.SetError(Me.txtAmount, "Must be numeric.")
             Dim ls_Msg As String

@@ -126,7 +126,7 @@ Public Class frmPaSel
         If go_Program.Demo Then
             ' t receives the date shown in the message, and no list is filled for a date outside
             ' the trial window.
-            If Not IsDemoDateOK(cEnum.ProgramMode.Payroll1099, d, t) Then
+            If Not PGeneral.IsDemoDateOK(cEnum.ProgramMode.Payroll1099, d, t) Then
                 s = "This is a TRIAL edtion of RenbeTix Payroll.  Data can only be entered for 30 days." _
                     & "  Your first Form 1099 data was entered on " & Format(t, go_Company.DateFormat) & "."
                 MessageBox.Show(s, "Trial Edition", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -199,7 +199,7 @@ Partial Public Class frmPyMod
       Else
         ' A single employee without permission gets a message and the fill stops with Unknown.
         ls_Message = _
-          GetName(lo_Item.Id, go_Company.NameFormat) & _
+          clsEm.GetName(lo_Item.Id, go_Company.NameFormat) & _
           vbCrLf & _
           vbCrLf
         ls_Message &= _
@@ -219,7 +219,7 @@ Partial Public Class frmPyMod
     ' that id is loaded.
     If lo_Item.IdAux = 0 Then
 
-      ld_LastPayDate = GetLastPayDate(lo_Item.Id)
+      ld_LastPayDate = clsEm.GetLastPayDate(lo_Item.Id)
       ' A pay date earlier than this employee's last pay date needs confirmation. The last
       ' argument is True only for the first employee in the list.
       If md_PayDate < ld_LastPayDate Then

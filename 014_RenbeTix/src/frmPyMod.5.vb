@@ -562,7 +562,7 @@ Partial Public Class frmPyMod
       CType(mo_ToPayAL.Item(mi_ToPayIndex), cListItem).IdAux = mo_Py.Id
       CType(mo_ToPayAL.Item(mi_ToPayIndex), cListItem).Status = mo_Py.Status
 
-      PlayWav()
+      PGeneral.PlayWav()
 
       Cursor.Current = Cursors.Default
     End If

@@ -295,7 +295,7 @@ Partial Public Class frmRcMod
         'Save success
         mo_Rc.Save()
         ' Read only after mo_Rc.Save(), so the caller gets the Id the save leaves on the record.
-        IdSelected = mo_Rc.Id
+        clsPMain.IdSelected = mo_Rc.Id
 
         Select Case mo_Rc.FormType
             Case Form1099Type.MISC

@@ -10,4 +10,14 @@ Partial Public Class frmRpSel
         ScheduleH = cEnumB.CoType.ScheduleH
     End Enum
 
+    ''' <summary>
+    ''' The same setting read as the company type: regular (941), farm (943), household
+    ''' (Schedule H) or annual (944).
+    ''' </summary>
+    Private Enum CompanyDefType
+        Regular = cEnumB.CoType.Regular
+        AgencyFarm = cEnumB.CoType.Type943
+        AgencyHouseholdCrew = cEnumB.CoType.ScheduleH
+        AgencySummer = cEnumB.CoType.Type944
+    End Enum
 End Class

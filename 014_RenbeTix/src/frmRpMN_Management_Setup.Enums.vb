@@ -1,0 +1,10 @@
+Partial Public Class frmRpMN_Management_Setup
+
+    ''' <summary>
+    ''' Deductions, not taxes (aCoDed.TaxDed), as cEnum.TaxDed.
+    ''' </summary>
+    Private Enum ded2TaxDed
+        [True] = Support.cEnum.TaxDed.Deduction
+    End Enum
+
+End Class
