@@ -216,7 +216,7 @@ Public Class clsEx_MoneyManager
 					ls_Account = "0"
 				End If
 
-				lu_SW.WriteLine("P" & lo_Em.Name.FormattedAs)
+				lu_SW.WriteLine("P" & lo_Em.Name.FormattedAs(go_Company.NameFormat))
 
 				' Writes one A line per address line.
 				For i As Integer = 0 To lo_Em.Address.Lines2.GetUpperBound(0)

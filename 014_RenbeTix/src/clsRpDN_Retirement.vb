@@ -117,15 +117,15 @@ Public Class clsRpDN_Retirement
     Select Case CInt(go_Company.GetSetting("Report: DN Retirement", "Include Option", "2"))
       Case 0 'Active and terminated employees
         sSelect = sSelect & "FROM aEm " & _
-                            "WHERE aEm.Status = " & clsEm.Status.Active & " OR aEm.Status = " & clsEm.Status.Terminated & " " & _
+                            "WHERE aEm.Status = " & EmStatus.Active & " OR aEm.Status = " & EmStatus.Terminated & " " & _
                             "ORDER BY ListPosition"
       Case 1 'Active employees only
         sSelect = sSelect & "FROM aEm " & _
-                            "WHERE aEm.Status = " & clsEm.Status.Active & " " & _
+                            "WHERE aEm.Status = " & EmStatus.Active & " " & _
                             "ORDER BY ListPosition"
       Case 2 'Active and terminated employees with the base deduction
         sSelect = sSelect & "FROM aEm INNER JOIN aEmDed ON aEm.Id = aEmDed.IdEm " & _
-                            "WHERE aEmDed.IdCoDed = " & IdPlanRetire & " AND (aEm.Status = " & clsEm.Status.Active & " OR " & "aEm.Status = " & clsEm.Status.Terminated & ") " & _
+                            "WHERE aEmDed.IdCoDed = " & IdPlanRetire & " AND (aEm.Status = " & EmStatus.Active & " OR " & "aEm.Status = " & EmStatus.Terminated & ") " & _
                             "ORDER BY ListPosition"
       Case 3 'Show only Employees with a Pay with PayDate between the dates entered
         sSelect = sSelect & "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _

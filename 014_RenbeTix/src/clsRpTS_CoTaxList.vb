@@ -75,7 +75,7 @@ Public Class clsRpTS_CoTaxList
 
         PArgs.HasMorePages = False
         Do While go_RpController.PrintIndex <= mo_DataAL.Count - 1
-            ct = New clsCoTax(mo_DataAL(go_RpController.PrintIndex))
+            ct = New clsCoTax(CInt(mo_DataAL(go_RpController.PrintIndex)))
 
             y1 += LineHeight 'blank line
             ' Top of the block; each later column resets y1 to it.

@@ -58,7 +58,7 @@ Partial Friend Class frmCoSelArchive
         lst.ValueMember = "Key"
         lst.Items.Clear()
         Do While odtr.Read
-            lst.Items.Add(New cListItem(odtr.Item("Name"), odtr.Item("FileSpec"), odtr.Item("Id")))
+            lst.Items.Add(New cListItem(CStr(odtr.Item("Name")), CStr(odtr.Item("FileSpec")), CInt(odtr.Item("Id"))))
         Loop
         odtr.Close()
         go_Program.Connection.Close()

@@ -327,7 +327,7 @@ Partial Public Class frmRcMod
       cboJobDp.DisplayMember = "Display"
       cboJobDp.Items.Clear()
       While loc_reader.Read()
-        cboJobDp.Items.Add(New cListItem(loc_reader("Title"), loc_reader("Id")))
+        cboJobDp.Items.Add(New cListItem(CStr(loc_reader("Title")), CInt(loc_reader("Id"))))
       End While
       loc_reader.Close()
       Dim I As Integer
@@ -343,7 +343,7 @@ Partial Public Class frmRcMod
       cboJobJ1.DisplayMember = "Display"
       cboJobJ1.Items.Clear()
       While loc_reader.Read()
-        cboJobJ1.Items.Add(New cListItem(loc_reader("Title"), loc_reader("Id")))
+        cboJobJ1.Items.Add(New cListItem(CStr(loc_reader("Title")), CInt(loc_reader("Id"))))
       End While
       loc_reader.Close()
       For I = 0 To cboJobJ1.Items.Count - 1
@@ -355,7 +355,7 @@ Partial Public Class frmRcMod
       cboJobJ2.DisplayMember = "Display"
       cboJobJ2.Items.Clear()
       While loc_reader.Read()
-        cboJobJ2.Items.Add(New cListItem(loc_reader("Title"), loc_reader("Id")))
+        cboJobJ2.Items.Add(New cListItem(CStr(loc_reader("Title")), CInt(loc_reader("Id"))))
       End While
       loc_reader.Close()
       For I = 0 To cboJobJ2.Items.Count - 1
@@ -367,7 +367,7 @@ Partial Public Class frmRcMod
       cboJobJ3.DisplayMember = "Display"
       cboJobJ3.Items.Clear()
       While loc_reader.Read()
-        cboJobJ3.Items.Add(New cListItem(loc_reader("Title"), loc_reader("Id")))
+        cboJobJ3.Items.Add(New cListItem(CStr(loc_reader("Title")), CInt(loc_reader("Id"))))
       End While
       loc_reader.Close()
       For I = 0 To cboJobJ3.Items.Count - 1

@@ -50,9 +50,9 @@ Public Class frmRpPD_Register_Setup
             If lrdr("InRegister") Then
                 ' The row Id is kept with the title so that OK can write InRegister back to the
                 ' same aCkAct row.
-                lst.Items.Add(New cListItem(lrdr("Title"), lrdr("Id")), True)
+                lst.Items.Add(New cListItem(CStr(lrdr("Title")), CInt(lrdr("Id"))), True)
             Else
-                lst.Items.Add(New cListItem(lrdr("Title"), lrdr("Id")), False)
+                lst.Items.Add(New cListItem(CStr(lrdr("Title")), CInt(lrdr("Id"))), False)
             End If
         Loop
         ' The reader holds the shared company connection until it is closed. It is closed here,

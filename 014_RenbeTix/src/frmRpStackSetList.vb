@@ -24,7 +24,7 @@ Public Class frmRpStackSetList
     Me.lst.Items.Clear()
     Me.lst.DisplayMember = "Display"
     While lo_Reader.Read
-      Me.lst.Items.Add(New cListItem(lo_Reader("Name"), lo_Reader("Id")))
+      Me.lst.Items.Add(New cListItem(CStr(lo_Reader("Name")), CInt(lo_Reader("Id"))))
     End While
     lo_Reader.Close()
 

@@ -57,7 +57,7 @@ Public Class frmRpTX_FUTA
         ' y 46, down to the 940 button, so every "No" leads to Form 940.
         Left = rpb940.Left + 100
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black), Left, _
-        pnlQ1.Top + pnlQ1.Height / 2, Left, rpb940.Top)
+        pnlQ1.Top + pnlQ1.Height \ 2, Left, rpb940.Top)
         TriangleDown(e, Left, rpb940.Top)
 
         Dim Right As Single

@@ -75,7 +75,7 @@ Public Class frmSpSelectForm
         lo_Dr = lo_Cmd.ExecuteReader
         Me.lst.DisplayMember = "Display"
         While lo_Dr.Read
-          lst.Items.Add(New cListItem(lo_Dr("Title"), lo_Dr("Id")))
+          lst.Items.Add(New cListItem(CStr(lo_Dr("Title")), CInt(lo_Dr("Id"))))
         End While
         lo_Dr.Close()
 
@@ -87,7 +87,7 @@ Public Class frmSpSelectForm
         lo_Dr = lo_Cmd.ExecuteReader
         Me.lst.DisplayMember = "Display"
         While lo_Dr.Read
-          lst.Items.Add(New cListItem(lo_Dr("Title"), lo_Dr("Id")))
+          lst.Items.Add(New cListItem(CStr(lo_Dr("Title")), CInt(lo_Dr("Id"))))
         End While
         lo_Dr.Close()
 
@@ -99,7 +99,7 @@ Public Class frmSpSelectForm
         lo_Dr = lo_Cmd.ExecuteReader
         Me.lst.DisplayMember = "Display"
         While lo_Dr.Read
-          lst.Items.Add(New cListItem(lo_Dr("Title"), lo_Dr("Id")))
+          lst.Items.Add(New cListItem(CStr(lo_Dr("Title")), CInt(lo_Dr("Id"))))
         End While
         lo_Dr.Close()
 
@@ -111,7 +111,7 @@ Public Class frmSpSelectForm
         lo_Dr = lo_Cmd.ExecuteReader
         Me.lst.DisplayMember = "Display"
         While lo_Dr.Read
-          lst.Items.Add(New cListItem(lo_Dr("Title"), lo_Dr("Id")))
+          lst.Items.Add(New cListItem(CStr(lo_Dr("Title")), CInt(lo_Dr("Id"))))
         End While
         lo_Dr.Close()
     End Select

@@ -69,7 +69,7 @@ Public Class frmTmType3_Setup
         While Dr.Read
             ' One item object is shared by all seven lists. Each list keeps its own selection, and
             ' only the Id is read back when saving.
-            Dim Item As New cListItem(Dr("Title"), Dr("Id"))
+            Dim Item As New cListItem(CStr(Dr("Title")), CInt(Dr("Id")))
 
             Me.cboOTNone.Items.Add(Item)
             Me.cboOTPayroll_Rg.Items.Add(Item)

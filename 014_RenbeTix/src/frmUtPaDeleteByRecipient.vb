@@ -39,7 +39,7 @@ Public Class frmUtPaDeleteByRecipient
         lstRecipients.Items.Clear()
         Do While dr.Read
             rcName = cGen.FormatName(go_Company.NameFormat, dr("FirstName"), dr("MiddleName"), dr("LastName"), dr("Prefix"), dr("Suffix"))
-            lstRecipients.Items.Add(New cListItem(rcName, True, dr("Id"), 0))
+            lstRecipients.Items.Add(New cListItem(rcName, True, CInt(dr("Id")), 0))
         Loop
         dr.Close()
 
