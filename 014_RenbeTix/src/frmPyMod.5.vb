@@ -22,7 +22,7 @@ Partial Public Class frmPyMod
     Dim lc_Lv As clsPyLv
     Dim li_A As Integer
 
-    GP.SetRequiredColors(Me)
+    PGeneral.SetRequiredColors(Me)
 
     txtId.Text = mo_Py.Id
 

@@ -99,4 +99,23 @@ Public Class PGeneral
 
 #End Region
 
+#Region " SetRequiredColors "
+
+    ''' <summary>
+    ''' Gives the entry fields a form marks as required (Tag "Required") the required-field
+    ''' background, in every container of the form.
+    ''' </summary>
+    Public Shared Sub SetRequiredColors(ByVal ao_Control As Control)
+
+        For Each lo_Control As Control In ao_Control.Controls
+            If TypeOf lo_Control.Tag Is String AndAlso CStr(lo_Control.Tag) = "Required" Then
+                lo_Control.BackColor = SystemColors.Info
+            End If
+            SetRequiredColors(lo_Control)
+        Next
+
+    End Sub
+
+#End Region
+
 End Class
