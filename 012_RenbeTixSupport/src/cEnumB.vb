@@ -4132,4 +4132,32 @@ Public Class cEnumB
   End Enum
 #End Region
 
+#Region " Payroll totals (014) "
+  ''' <summary>
+  ''' Earning calculations the payroll totals report reads from aPyInc.Calculation, as
+  ''' cEnum.IncCalculation: hours (hourly, hours and amount), pieces and sales.
+  ''' </summary>
+  Public Enum PayrollCal As Integer
+    AmtHours = cEnum.IncCalculation.Hourly
+    AmtLbsHour = cEnum.IncCalculation.HoursAndAmount
+    AmtPieces = cEnum.IncCalculation.Piece
+    AmtSales = cEnum.IncCalculation.PercentOfSales
+  End Enum
+
+  ''' <summary>
+  ''' Taxes or deductions (aCoDed.TaxDed), as cEnum.TaxDed.
+  ''' </summary>
+  Public Enum PayrollTaxDed As Integer
+    Tax = cEnum.TaxDed.Tax
+    Ded = cEnum.TaxDed.Deduction
+  End Enum
+
+  ''' <summary>
+  ''' Leave earned (aPyLv.UseEarn), as cEnum.LvUseEarn.
+  ''' </summary>
+  Public Enum PayStLv As Integer
+    UseEarned = cEnum.LvUseEarn.Earn
+  End Enum
+#End Region
+
 End Class

@@ -1002,4 +1002,12 @@ Public Class clsRpSupport
   End Function
 
 
+  ''' <summary>
+  ''' Sets the page up for a report: drawing in display units (hundredths of an inch on a printer),
+  ''' the units the controller's page margins and sizes are given in.
+  ''' </summary>
+  Friend Shared Sub RptSetUp(ByVal PArgs As System.Drawing.Printing.PrintPageEventArgs, ByVal ao_RpCtrl As clsRpController)
+    PArgs.Graphics.PageUnit = GraphicsUnit.Display
+  End Sub
+
 End Class

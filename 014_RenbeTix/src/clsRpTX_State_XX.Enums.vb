@@ -22,4 +22,17 @@ Partial Public Class clsRpTX_State_XX
         End Enum
     End Class
 
+    ''' <summary>
+    ''' A saved payment (aPmt.Status, Active or Void in clsPmt) and the state unemployment
+    ''' payment (aCoDpo.Anchor) the Hawaii overpayment line reads.
+    ''' </summary>
+    Private Class Data
+        Public Enum PmtStatus
+            Valid = Support.cEnum.Status.Active
+        End Enum
+        Public Enum PayType
+            Tax = Support.cEnum.DpoAnchor.StateUI
+        End Enum
+    End Class
+
 End Class
