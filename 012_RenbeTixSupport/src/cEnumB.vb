@@ -3402,7 +3402,7 @@ Public Class cEnumB
     W = 341
     W1099_Process_Magnetic_Media = 342
     W2 = 343
-    RpPayroll = 344
+    RpPayroll = 64
   End Enum
 
   Public Enum UserSetting As Integer

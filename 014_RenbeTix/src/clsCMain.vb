@@ -188,7 +188,7 @@ Public Class clsCMain
                go_Permissions = New cPermissions(go_Program.Connection, lo_Company.Id, go_User.Id)
                ' The current company is closed only after the new one passed every check, so a
                ' refusal leaves it open.
-               If go_Permissions.Checked(cEnumB.UserPermission.ProgramOptions) Then
+               If go_Permissions.Checked(cEnumB.UserPermission.OpenCompany) Then
                   ' Save last company before opening a new company!
                   If go_Company.IsOpen Then
                      go_Company.SaveSetting("Program", "Mode", CStr(CInt(go_Program.ProgramMode)))

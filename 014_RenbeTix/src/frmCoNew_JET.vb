@@ -113,10 +113,10 @@ TryAgain:
                 go_Company.Close(False)
                 ' If opening does not return Opened, the dialog stays up with no message, and the
                 ' previous company has already been closed.
-                If clsCMain.OpenCompany(OpenCoCaller.CoNew, _
+                If clsCMain.OpenCompany(OpenCoCaller.OpenCoCreate, _
                                     0, _
                                     ls_Data) = _
-                    cEnumB.OpenCoResults.Opened Then
+                    cEnumB.OpenCoResults.Success Then
                     'init stuff for the fms
                     clsPMain.Init()
                     ' Copy the program's GUID and authorization into the new company's
@@ -206,7 +206,7 @@ Get_Out:
 
         'switch mode so we can use mo_dbCMN
         If go_Program.ProgramMode <> ProgramMode.Common Then
-            Call clsPMain.SwitchMode(ProgramMode.Common, True)
+            Call clsPMain.SwitchMode(ProgramMode.Common, False)
         End If
         ' Take the first PayN.D06 not already in the common folder, comparing names
         ' case-insensitively. With Pay1.D06 and Pay2.D06 present, this gives Pay3.D06. The folder

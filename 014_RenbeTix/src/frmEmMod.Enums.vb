@@ -1,13 +1,13 @@
 Partial Public Class frmEmMod
 
     ''' <summary>
-    ''' First of the eight consecutive group permissions (groups A to H) each check reads: the
-    ''' group choice (as frmRcMod reads All_Groups), modifying and reporting on an employee.
+    ''' First of the eight consecutive group permissions (groups A to H) each check reads: viewing,
+    ''' modifying and reporting on the employees of a group (cEnumB.UserPermission's blocks of 8).
     ''' </summary>
     Private Enum modEnum
-        UPMCepPay_EmGroupAModify = Support.cEnumB.UserPermission.All_Groups
-        UPMCepPay_AccountDirtyGroupA = Support.cEnumB.UserPermission.PyModifyEmployeeGroupA
-        UPMCepPay_ReportAccountsGroupA = Support.cEnumB.UserPermission.PyEmployeeReportsGroupA
+        UPMCepPay_EmGroupAModify = Support.cEnumB.UserPermission.PyViewEmployee
+        UPMCepPay_AccountDirtyGroupA = Support.cEnumB.UserPermission.PyModifyEmployee
+        UPMCepPay_ReportAccountsGroupA = Support.cEnumB.UserPermission.PyEmployeeReports
     End Enum
 
 End Class
