@@ -124,6 +124,7 @@ Public Class clsCMain
          ' File-based callers open by as_FileSpec. All others open by ai_Id.
          Select Case ae_Caller
             Case Support.cEnumB.OpenCoCaller.OpenCoCreate, _
+                 Support.cEnumB.OpenCoCaller.CoSel, Support.cEnumB.OpenCoCaller.coSelJET, Support.cEnumB.OpenCoCaller.coSelSQL, Support.cEnumB.OpenCoCaller.FileOpen, Support.cEnumB.OpenCoCaller.eCoFind, _
                  Support.cEnumB.OpenCoCaller.OpenCoConvert, _
                  Support.cEnumB.OpenCoCaller.OpenCoInstall, _
                  Support.cEnumB.OpenCoCaller.OpenCoOpenFile, _

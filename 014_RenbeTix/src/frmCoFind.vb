@@ -120,7 +120,7 @@ Public Class frmCoFind
       ' shown.
       ls_FileSpec = Me.lsv.SelectedItems.Item(0).SubItems.Item(3).Text
       li_Result = clsCMain.OpenCompany(cEnumB.OpenCoCaller.eCoFind, 0, ls_FileSpec)
-      If li_Result = cEnumB.OpenCoResults.Opened _
+      If li_Result = cEnumB.OpenCoResults.Success _
         Or li_Result = cEnumB.OpenCoResults.ReOpened Then
         clsPMain.Init()
         ' This form is pushed before the edit screen is shown. Open instead clears the stack and
@@ -164,7 +164,7 @@ Public Class frmCoFind
       ' Index 3 is the FileSpec subitem, as in btnModify_Click.
       ls_FileSpec = Me.lsv.SelectedItems.Item(0).SubItems.Item(3).Text
       li_Result = clsCMain.OpenCompany(cEnumB.OpenCoCaller.eCoFind, 0, ls_FileSpec)
-      If li_Result = cEnumB.OpenCoResults.Opened _
+      If li_Result = cEnumB.OpenCoResults.Success _
         Or li_Result = cEnumB.OpenCoResults.ReOpened Then
         clsPMain.Init()
         go_FormStack.Clear()

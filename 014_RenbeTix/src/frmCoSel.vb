@@ -115,7 +115,7 @@ Public Class frmCoSel
             ' Find case
             Dim l_Item As cListItem = CType(lst.SelectedItem, cListItem)
             Select Case clsCMain.OpenCompany(OpenCoCaller.CoSel, 0, l_Item.Key)
-                Case OpenCoResults.Open
+                Case OpenCoResults.Success
                     ' Actions:
                     '   - Save List Positions
                     ' Init needs to be run whenever an Open has occured
@@ -204,7 +204,7 @@ Public Class frmCoSel
             Dim l_Id As String = CType(lst.SelectedItem, cListItem).Key
             Dim lresult As OpenCoResults = clsCMain.OpenCompany(OpenCoCaller.CoSel, 0, l_Id)
 
-            If lresult = OpenCoResults.Open Then
+            If lresult = OpenCoResults.Success Then
                 ' Actions:
                 '   - Call CoMod
                 clsPMain.Init()
@@ -250,7 +250,7 @@ Public Class frmCoSel
                     clsCo.AddToCmn(l_Name, l_CoFrm.DataBaseName, 0, go_Program.Connection)
                     ' Group options are copied only when the open succeeds. The list is refilled
                     ' either way, since the company was already added.
-                    If clsCMain.OpenCompany(OpenCoCaller.coSelSQL, 0, l_CoFrm.DataBaseName) = OpenCoResults.Open Then
+                    If clsCMain.OpenCompany(OpenCoCaller.coSelSQL, 0, l_CoFrm.DataBaseName) = OpenCoResults.Success Then
                         ' The Em and Rc group settings are read from the company and written
                         ' through the program connection, once for each mode.
                         l_GroupFlag = CType(go_Company.GetSetting("Em Groups", "Use Groups", "0"), Boolean)
@@ -286,7 +286,7 @@ Public Class frmCoSel
                     MessageBox.Show(l_MsgStr, "Unable to Access Data", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     clsCo.AddToCmn(l_Name, l_DlgBox.FileName, 0, go_Program.Connection)
-                    If clsCMain.OpenCompany(OpenCoCaller.coSelJET, 0, l_DlgBox.FileName) = OpenCoResults.Open Then
+                    If clsCMain.OpenCompany(OpenCoCaller.coSelJET, 0, l_DlgBox.FileName) = OpenCoResults.Success Then
                         l_GroupFlag = CType(go_Company.GetSetting("Em Groups", "Use Groups", "0"), Boolean)
                         l_Connection = go_Program.Connection
                         go_Company.SaveGroupsOption(l_Connection, ProgramMode.EM, l_GroupFlag)
