@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Lets the user pick a folder. DirectoryPath is "" when the dialog is cancelled.
 ''' </summary>
-Friend Class cFolderBrowser
+Public Class cFolderBrowser
 
     Private ms_Description As String = ""
     Private ms_DirectoryPath As String = ""

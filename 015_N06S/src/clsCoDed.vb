@@ -11,6 +11,23 @@ Imports RenbeTix.Database
 ''' </summary>
 Public Class clsCoDed
 
+       ''' <summary>The TaxDed values of aCoDed, as callers name them.</summary>
+       Public Enum DedTaxType
+           Tax = cEnum.TaxDed.Tax
+           Deduction = cEnum.TaxDed.Deduction
+       End Enum
+
+       ''' <summary>The Anchor values of aCoDed, as callers name them.</summary>
+       Public Enum EnumAnchor
+           Tax_SWH = cEnum.DedAnchor.State
+           Tax_FUTA = cEnum.DedAnchor.FUTA
+       End Enum
+
+       ''' <summary>The Status values of aCoDed, as callers name them.</summary>
+       Public Enum DedTaxStatus
+           Active = cEnum.Status.Active
+       End Enum
+
        '_________________________________________________________________   New
        Public Sub New(ByVal ae_TaxDed As cEnum.TaxDed)
 

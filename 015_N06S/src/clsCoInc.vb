@@ -6,6 +6,13 @@ Imports RenbeTix.Database
 ''' </summary>
 Public Class clsCoInc
 
+    ' The Calculation values of aCoInc whose incomes also report hours, pieces or sales.
+    Public Const cv_HrlHrs As Integer = cEnum.IncCalculation.Hourly
+    Public Const cv_SlrHrs As Integer = cEnum.IncCalculation.Salary
+    Public Const cv_DpsHrs As Integer = cEnum.IncCalculation.HoursAndAmount
+    Public Const cv_Pcs As Integer = cEnum.IncCalculation.Piece
+    Public Const cv_Sls As Integer = cEnum.IncCalculation.PercentOfSales
+
     Private mi_Id As Integer
     Private me_Status As cEnum.Status
     Private mi_SId As Integer

@@ -8,6 +8,13 @@ Imports RenbeTix.Support
 ''' One leave type in aCoLv, with its list position, anchor, and accrual and usage rules.
 ''' </summary>
 Public Class clsCoLv
+
+  ''' <summary>
+  ''' The program's hidden leave type (aCoLv.RecordType), as cEnum.RecordType.
+  ''' </summary>
+  Public Enum LvRecordType
+    Charges = cEnum.RecordType.PermanentHidden
+  End Enum
   Private mi_Id As Integer
   Private me_Status As cEnum.Status
   Private me_RecordType As cEnum.RecordType

@@ -15,6 +15,28 @@ Imports RenbeTix.Support.cGen
 ''' </summary>
 Public Class clsEm
 
+    ''' <summary>
+    ''' Employee fields a report item of family Em names by its IdItem, numbered as
+    ''' cEnumB.RpManagementItem.
+    ''' </summary>
+    Public Enum Fields
+        EmpNumber = cEnumB.RpManagementItem.EmNumber
+        Status = cEnumB.RpManagementItem.Status
+        DOB = cEnumB.RpManagementItem.DateOfBirth
+        Phone = cEnumB.RpManagementItem.HomePhone
+        RetireAccount = cEnumB.RpManagementItem.RetireAccount
+        RetireDateEligible = cEnumB.RpManagementItem.RetireDateEligible
+        RetireDateEnrollment = cEnumB.RpManagementItem.RetireDateEnrollment
+    End Enum
+
+    ''' <summary>The further employee fields of report items of family Em, numbered as Fields.</summary>
+    Public Enum FieldsB
+        SSAN = cEnumB.RpManagementItem.SSAN
+        DateHired = cEnumB.RpManagementItem.DateHired
+        DateReHired = cEnumB.RpManagementItem.DateRehired
+        DateTerm = cEnumB.RpManagementItem.DateTerminated
+    End Enum
+
     'member variables
     Private mi_Id As Integer
     Private mi_IdCkAct As Integer
@@ -1000,6 +1022,16 @@ Public Class clsEm
     Public Property Group(ByVal ai_Index As Integer) As Boolean
         Get
             ' ai_Index must be 0 to 7.
+            Return mb_Group(ai_Index)
+        End Get
+        Set(ByVal Value As Boolean)
+            mb_Group(ai_Index) = Value
+        End Set
+    End Property
+
+    ''' <summary>Group membership by index 0 to 7 (groups A to H), the same as Group(ai_Index).</summary>
+    Default Public Property Item(ByVal ai_Index As Integer) As Boolean
+        Get
             Return mb_Group(ai_Index)
         End Get
         Set(ByVal Value As Boolean)

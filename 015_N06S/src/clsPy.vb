@@ -6,6 +6,18 @@ Imports RenbeTix.Support.cGen
 
 Partial Public Class clsPy
 
+    ''' <summary>The Status of a saved pay in aPy (Status.Active), as callers name it.</summary>
+    Public Enum cnEnum_Status
+        Active = Status.Active
+    End Enum
+
+    ''' <summary>The pay header's status values in aPy, as callers name them.</summary>
+    Public Class PayHeader
+        Public Enum StatusTypes
+            Final = Status.Active
+        End Enum
+    End Class
+
 #Region " Properties "
 
     Private mi_Id As Integer                'PRIMARY KEY

@@ -17,6 +17,9 @@ Public Class clsPyJbInc
     Private ms_Title As String
     Private ms_Abbreviation As String
     Private me_Anchor As cEnum.IncAnchor
+    Private mi_ListPosition As Integer
+    Private me_ReportCode As cEnum.ReportCode
+    Private mb_NonMonetary As Boolean
 
     Private mi_Index As Integer
 
@@ -46,7 +49,7 @@ Public Class clsPyJbInc
         Dim lo_Reader As OleDb.OleDbDataReader
 
         lo_Command.Connection = go_Company.Connection
-        lo_Command.CommandText = "SELECT Id, Title, Abbreviation, Anchor, Calculation, Rate " & _
+        lo_Command.CommandText = "SELECT Id, Title, Abbreviation, Anchor, Calculation, Rate, ListPosition, ReportCode " & _
                 "FROM aCoInc WHERE Id = " & ai_IdCoInc
         lo_Reader = lo_Command.ExecuteReader
         lo_Reader.Read()
@@ -61,6 +64,10 @@ Public Class clsPyJbInc
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
         me_Anchor = lo_Reader.Item("Anchor")
+        mi_ListPosition = lo_Reader.Item("ListPosition")
+        me_ReportCode = lo_Reader.Item("ReportCode")
+        ' True when any bit of the NonMonetary flag is set in ReportCode.
+        mb_NonMonetary = (me_ReportCode And cEnum.ReportCode.NonMonetary) <> 0
 
         lo_Reader.Close()
 
@@ -77,7 +84,7 @@ Public Class clsPyJbInc
         Dim lo_Reader As OleDb.OleDbDataReader
 
         lo_Command.Connection = go_Company.Connection
-        lo_Command.CommandText = "SELECT aPyJbInc.*, Title, Abbreviation, Anchor " & _
+        lo_Command.CommandText = "SELECT aPyJbInc.*, Title, Abbreviation, Anchor, ListPosition, ReportCode " & _
                 "FROM aCoInc INNER JOIN aPyJbInc ON aCoInc.Id = aPyJbInc.IdCoInc " & _
                 "WHERE aPyJbInc.Id = " & ai_Id
         lo_Reader = lo_Command.ExecuteReader
@@ -93,6 +100,10 @@ Public Class clsPyJbInc
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
         me_Anchor = lo_Reader.Item("Anchor")
+        mi_ListPosition = lo_Reader.Item("ListPosition")
+        me_ReportCode = lo_Reader.Item("ReportCode")
+        ' True when any bit of the NonMonetary flag is set in ReportCode.
+        mb_NonMonetary = (me_ReportCode And cEnum.ReportCode.NonMonetary) <> 0
 
         lo_Reader.Close()
 
@@ -113,6 +124,9 @@ Public Class clsPyJbInc
         ms_Title = ao_PyJbInc.Title
         ms_Abbreviation = ao_PyJbInc.Abbreviation
         me_Anchor = ao_PyJbInc.Anchor
+        mi_ListPosition = ao_PyJbInc.ListPosition
+        me_ReportCode = ao_PyJbInc.ReportCode
+        mb_NonMonetary = ao_PyJbInc.NonMonetary
         mi_Index = ao_PyJbInc.Index
 
     End Sub
@@ -254,6 +268,26 @@ Public Class clsPyJbInc
         Set(ByVal Value As Integer)
             mi_Index = Value
         End Set
+    End Property
+
+    ''' <summary>The company income's list position, read from aCoInc.</summary>
+    Public ReadOnly Property ListPosition() As Integer
+        Get
+            Return mi_ListPosition
+        End Get
+    End Property
+
+    ''' <summary>The company income's report code, read from aCoInc.</summary>
+    Public ReadOnly Property ReportCode() As cEnum.ReportCode
+        Get
+            Return me_ReportCode
+        End Get
+    End Property
+
+    Public ReadOnly Property NonMonetary() As Boolean
+        Get
+            Return mb_NonMonetary
+        End Get
     End Property
 
 End Class

@@ -17,6 +17,8 @@ Public Class clsPyLv
     Private md_EndDate As Date
     Private mc_Rate As Decimal
     Private mc_Amount As Decimal
+    ' The amount as created or read from aPyLv, before any edit.
+    Private mc_AmountInitial As Decimal
 
     Private ms_Title As String
     Private ms_Abbreviation As String
@@ -25,6 +27,25 @@ Public Class clsPyLv
     Private mc_MaxBalance As Decimal
 
     Private mi_Index As Integer
+
+    ''' <summary>
+    ''' An empty line; the caller fills it.
+    ''' </summary>
+    Sub New()
+
+        mi_Id = 0
+        mi_IdPy = 0
+        mi_IdCoLv = 0
+        md_BeginDate = #1/1/1753#
+        md_EndDate = #1/1/1753#
+        mc_Rate = 0
+        mc_Amount = 0
+        mc_AmountInitial = 0
+        ms_Title = ""
+        ms_Abbreviation = ""
+        mc_MaxBalance = -1
+
+    End Sub
 
     ' new 1
     ''' <summary>
@@ -65,6 +86,7 @@ Public Class clsPyLv
         mi_AnnualUpdate = 0
         md_EndDate = #1/1/1753#
         mc_Amount = 0
+        mc_AmountInitial = 0
 
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
@@ -106,6 +128,7 @@ Public Class clsPyLv
         md_EndDate = lo_Reader.Item("EndDate")
         mc_Rate = lo_Reader.Item("Rate")
         mc_Amount = lo_Reader.Item("Amount")
+        mc_AmountInitial = mc_Amount
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
         mb_OvertimeFlag = lo_Reader.Item("OvertimeFlag")
@@ -259,10 +282,20 @@ Public Class clsPyLv
         End Set
     End Property
 
-    Public ReadOnly Property Title() As String
+    ''' <summary>The amount as created or read from aPyLv, before any edit.</summary>
+    Public ReadOnly Property AmountInitial() As Decimal
+        Get
+            Return mc_AmountInitial
+        End Get
+    End Property
+
+    Public Property Title() As String
         Get
             Return ms_Title
         End Get
+        Set(ByVal Value As String)
+            ms_Title = Value
+        End Set
     End Property
 
     Public ReadOnly Property Abbreviation() As String

@@ -826,6 +826,18 @@ Public Class clsRc
 	End Property
 	
 	''' <summary>
+	''' Group membership by index 0 to 7 (groups A to H), the same as Group(ai_Index).
+	''' </summary>
+	Default Public Property Item(ByVal ai_Index As Integer) As Boolean
+		Get
+			Return mb_Group(ai_Index)
+		End Get
+		Set(ByVal Value As Boolean)
+			mb_Group(ai_Index) = Value
+		End Set
+	End Property
+	
+	''' <summary>
 	''' Returns the internal array itself, so changes made by the caller reach this object. Save
 	''' indexes 0 to 7, so a replacement array needs at least eight elements.
 	''' </summary>

@@ -506,6 +506,12 @@ Public Class TGeneral
       DecimalHour12 = 3
       DecimalHour24 = 4
       HoursMinutesSeconds = 5
+      ' HonorTmd has no case in the formatting functions.
+      HonorTmd = 6
+      TwelveHour = Hour12
+      TwentyFourHour = Hour24
+      DecimalTwelveHour = DecimalHour12
+      DecimalTwentyFourHour = DecimalHour24
    End Enum
 
    Public Enum ppTmRoundOption
@@ -513,6 +519,12 @@ Public Class TGeneral
       OnePlace = 2
       QuarterHour = 3
       NextQuarterHour = 4
+      ' Exact has no case in HoursFromTimes, so the hours stay unrounded.
+      Exact = 5
+      TwoDecimal = TwoPlaces
+      NearestTenth = OnePlace
+      NearestQuarter = QuarterHour
+      UpQuarter = NextQuarterHour
    End Enum
 
    ''' <summary>
@@ -537,6 +549,7 @@ Public Class TGeneral
       GPiece_Mode = 71 'Employee/Dated/Income/(Piece)
       GSales_Mode = 72 'Employee/Dated/Income/(Sales)
       GOther_Mode = 73 'Employee/Dated/Income/(Other)
+      GBatch_Mode = GOther_Mode
 
       H_Mode = 80 'Employee/Dated/Job
       I_Mode = 90 'Employee/Dated/Job2
