@@ -124,6 +124,7 @@ Public Class clsCMain
          ' File-based callers open by as_FileSpec. All others open by ai_Id.
          Select Case ae_Caller
             Case Support.cEnumB.OpenCoCaller.OpenCoCreate, _
+                 Support.cEnumB.OpenCoCaller.CoSel, Support.cEnumB.OpenCoCaller.coSelJET, Support.cEnumB.OpenCoCaller.coSelSQL, Support.cEnumB.OpenCoCaller.FileOpen, Support.cEnumB.OpenCoCaller.eCoFind, _
                  Support.cEnumB.OpenCoCaller.OpenCoConvert, _
                  Support.cEnumB.OpenCoCaller.OpenCoInstall, _
                  Support.cEnumB.OpenCoCaller.OpenCoOpenFile, _
@@ -188,7 +189,7 @@ Public Class clsCMain
                go_Permissions = New cPermissions(go_Program.Connection, lo_Company.Id, go_User.Id)
                ' The current company is closed only after the new one passed every check, so a
                ' refusal leaves it open.
-               If go_Permissions.Checked(cEnumB.UserPermission.ProgramOptions) Then
+               If go_Permissions.Checked(cEnumB.UserPermission.OpenCompany) Then
                   ' Save last company before opening a new company!
                   If go_Company.IsOpen Then
                      go_Company.SaveSetting("Program", "Mode", CStr(CInt(go_Program.ProgramMode)))

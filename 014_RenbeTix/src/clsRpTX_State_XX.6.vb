@@ -18,7 +18,7 @@ Private Shared Sub HI_UCB6_GenerateFinal()
   'EMPLOYMENT DATA
 
   ls_Segment = "TX_" & go_RpController.State & "_StateUI"
-  ls_Key = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  ls_Key = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
   ' Settings are kept per quarter, e.g. "Qtr 2 Month 1 Employee Count". A missing setting reads as
   ' 0, and text that is not a number makes CInt throw.
   mu_RpEmCount.Month1 = CInt(go_Company.GetSettingYear("Report:" & ls_Segment, ls_Key & "Month 1 Employee Count", "0"))
@@ -141,7 +141,7 @@ Private Shared Sub HI_UCB6_PrintWork(ByVal PArgs As Printing.PrintPageEventArgs,
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(10), lf_Y)
-    ls_Value = FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(11), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
     lf_Value = lr_X(12)
@@ -286,7 +286,7 @@ Private Shared Sub KY_UI3_GenerateFinal()
   'GET SAVED DATA
 
   ls_Segment = "TX_" & go_RpController.State & "_StateUI"
-  ls_Key = "Qtr " & Quarter(go_RpController.DateEnd) & " "
+  ls_Key = "Qtr " & cGen.Quarter(go_RpController.DateEnd) & " "
 
   lo_Line = CType(mo_RpTaxAL(5), RpTaxType)
   lo_Line.Amount = CDec(go_Company.GetSettingYear("Report:" & go_RpController.Tag, ls_Key & "Interest", "0"))
@@ -424,7 +424,7 @@ Private Shared Sub KY_UI3_PrintOnForm(ByVal PArgs As Printing.PrintPageEventArgs
     ''''''''''''''''''''''''''''''''''''''''''''
     ' QUARTER DUE
     ''''''''''''''''''''''''''''''''''''''''''''
-    ls_Value = CStr(Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+    ls_Value = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lf_Left + 95, lf_Right + 815)
 
     ''''''''''''''''''''''''''''''''''''''''''''
@@ -534,7 +534,7 @@ Private Shared Sub MA_HIList_PrintWork(ByVal PArgs As Printing.PrintPageEventArg
 
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
-    ls_Value = FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.LastFirstMI, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(10), lf_Y)
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(11), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
@@ -626,7 +626,7 @@ Private Shared Sub MI_UA1017_PrintWork(ByVal PArgs As Printing.PrintPageEventArg
     lo_Wage = CType(mo_RpWageAL(go_RpController.PrintIndex), RpWageType)
 
     PArgs.Graphics.DrawString(lo_Wage.SSAN, lf_Body, lo_Brush, lr_X(0), lf_Y)
-    ls_Value = FormatName(cEnum.FormatName.FirstMiLast, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
+    ls_Value = cGen.FormatName(cEnum.FormatName.FirstMiLast, lo_Wage.FirstName, lo_Wage.MiddleName, lo_Wage.LastName, lo_Wage.Prefix, lo_Wage.Suffix)
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lr_X(1), lf_Y)
     ls_Value = Format(lo_Wage.SubjectWages, "0.00")
     lf_Value = lr_X(2)

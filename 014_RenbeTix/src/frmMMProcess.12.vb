@@ -3,7 +3,6 @@
 #Region " Imports "
 
 Imports System.Data.SqlClient
-Imports System.Data.sqldbtype
 Imports System.Text
 Imports System.Management
 Imports RenbeTix.Support
@@ -16,11 +15,9 @@ Partial Public Class frmMMProcess
     Inherits System.Windows.Forms.Form
 
 #Region " Private Structures "
-    Private mu_StateData As StateDataType
 #End Region
 
 
-    Private mc_RTAmount As Decimal
 
     ''' <summary>
     ''' Builds the 275-character totals line (276 for Q3). Each field is inserted at its start

@@ -1,5 +1,8 @@
 Imports RenbeTix.Support
 
+' The main program's report code names this class RenbeTix.clsRpTax.
+Namespace Global.RenbeTix
+
 ''' <summary>
 ''' Shared aggregation helpers for the tax reports. Each result array is indexed directly by a
 ''' database Id, so every array is sized to the MAX(Id) of its table rather than to the row count.
@@ -602,3 +605,5 @@ Public Class clsRpTax
     End Function
 
 End Class
+
+End Namespace
