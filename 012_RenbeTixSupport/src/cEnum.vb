@@ -3408,8 +3408,8 @@ Public Class cEnum
     End Enum
 
     Public Enum DedOrder
-        Fiet = 1
-        Fitwt = 2
+        Fiet = DedPriority.p2
+        Fitwt = DedPriority.Preferred_Withhold
     End Enum
 
     Public Enum DedStatus
