@@ -43,7 +43,7 @@ Public Class CheckTests
   ''' Runs ao_Action on the dialog of type T once it is shown (a modal dialog holds the test's own
   ''' call until it closes). A failure is kept for the test and closes the dialog.
   ''' </summary>
-  Private Shared Sub WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T), ByVal ao_Failures As List(Of Exception))
+  Friend Shared Sub WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T), ByVal ao_Failures As List(Of Exception))
     Dim lo_Timer As New Timer With {.Interval = 50}
     AddHandler lo_Timer.Tick,
       Sub()

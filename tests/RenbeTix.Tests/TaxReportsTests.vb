@@ -9,16 +9,17 @@ Imports RenbeTix.Common
 ''' </summary>
 Public Class TaxReportsTests
 
-  ''' <summary>The main program started behind the activation check, with a new Jet company open.</summary>
+  ''' <summary>
+  ''' The main program started behind the activation check, with a new Jet company (made by 008 as
+  ''' the new-company form makes it, listed in the common database) opened as File > Open opens it.
+  ''' </summary>
   Friend Shared Sub StartWithCompany(ByVal as_Name As String)
     MainProgramTests.StartMain()
-    Dim lo_New As New RenbeTix.frmCoNew_JET
-    lo_New.MdiParent = RenbeTix.modMain.fMain
-    RenbeTix.modMain.go_FormStack.Push(lo_New)
-    lo_New.Show()
-    Application.DoEvents()
-    lo_New.txtName.Text = as_Name
-    lo_New.btnOK.PerformClick()
+    Dim ls_FileSpec As String = Path.Combine(RenbeTix.modMain.go_Program.Persisted.JETCommonFolder, "Pay1.D06")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, RenbeTix.modMain.go_Program.Version, ls_FileSpec))
+    RenbeTix.Company.cCo.AddToCmn(as_Name, ls_FileSpec, 0, RenbeTix.modMain.go_Program.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_FileSpec))
+    RenbeTix.clsPMain.Init()
     Application.DoEvents()
     Assert.True(RenbeTix.modMain.go_Company.IsOpen)
   End Sub
@@ -56,7 +57,66 @@ Public Class TaxReportsTests
     Return lo_List
   End Function
 
+  ''' <summary>A private shared field of a report class (the data it builds for its pages).</summary>
+  Friend Shared Function ReportField(Of T)(ByVal ao_Type As Type, ByVal as_Name As String) As T
+    Return CType(ao_Type.GetField(as_Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), T)
+  End Function
+
+  ''' <summary>Each page of the open report drawn onto a bitmap through the controller's page handler, as the preview draws it (Mono's preview needs a printer).</summary>
+  Friend Shared Function DrawPages() As Integer
+    Dim lo_Make As Reflection.MethodInfo = GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Dim li_Pages As Integer = 0
+    Dim lb_More As Boolean = True
+    Do While lb_More AndAlso li_Pages < 20
+      Using lo_Bmp As New Drawing.Bitmap(850, 1100)
+        Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
+          Dim lo_Args As New System.Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), New System.Drawing.Printing.PageSettings())
+          lo_Make.Invoke(RenbeTix.modMain.go_RpController, {Nothing, lo_Args})
+          lb_More = lo_Args.HasMorePages
+        End Using
+      End Using
+      li_Pages += 1
+    Loop
+    Return li_Pages
+  End Function
+
+  Private Shared ReadOnly Quarter1 As Date() = New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#}
+
   <Fact>
+  Public Sub Form941ShowsTheQuartersWagesAndTaxes()
+    StartWithCompany("Quarry Hill Stoneworks")
+    Dim lo_Pys As New List(Of N06S.clsPy)
+    lo_Pys.AddRange(PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1))
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1))
+    ' A pay in the second quarter stays out.
+    PayEmployee("103", "Park", "345-67-8901", 30D, New Date() {#4/7/2006#})
+    Dim lc_FIT As Decimal = 0
+    For Each lo_Py As N06S.clsPy In lo_Pys
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT += lo_Ded.Amount
+      Next
+    Next
+    Dim lc_Wages As Decimal = 3 * 40 * 20D + 3 * 40 * 15D
+    Assert.True(lc_FIT > 0)
+
+    ' What Reports > Tax Reports > Form 941 runs once the first quarter is chosen in the date
+    ' prompt (frmRpDates): the controller for report 1105 builds the form's data.
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_US_Form941, "**", 0, Nothing)
+    RenbeTix.modMain.go_RpController.DateStart = #1/1/2006#
+    RenbeTix.modMain.go_RpController.DateEnd = #3/31/2006#
+    RenbeTix.modMain.go_RpController.Generate()
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_Form941), "doc")
+    Dim lo_941 As Xml.XmlNode = lo_Xml.SelectSingleNode("//*[local-name()='IRS941']")
+    Assert.Equal(2, CInt(lo_941.SelectSingleNode("*[local-name()='NumberOfEmployees']").InnerText))
+    Assert.Equal(lc_Wages, CDec(lo_941.SelectSingleNode("*[local-name()='TotalWages']").InnerText))
+    Assert.Equal(lc_FIT, CDec(lo_941.SelectSingleNode("*[local-name()='TotalIncomeTaxWithheld']").InnerText))
+    Assert.Equal(lc_Wages, CDec(lo_941.SelectSingleNode("*[local-name()='TaxableSocialSecurityWages']").InnerText))
+    Assert.Equal(Math.Round(lc_Wages * 0.124D, 2), CDec(lo_941.SelectSingleNode("*[local-name()='TaxOnSocialSecurityWages']").InnerText))
+    Assert.True(DrawPages() >= 2)
+  End Sub
+
+  <Fact(Skip:="explore")>
   Public Sub Explore()
     StartWithCompany("Quarry Hill Stoneworks")
     Dim lo_Pys = PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#})
