@@ -9,7 +9,7 @@ Imports RenbeTix.Support
 ''' title, tax and list settings come from the company deduction in aCoDed. Sorts by
 ''' ListPosition.
 ''' </summary>
-Friend Class clsEmDed
+Public Class clsEmDed
        Implements IComparable
 
 	''' <summary>
@@ -185,7 +185,7 @@ Friend Class clsEmDed
            End Set
        End Property
        Private me_Status As cEnum.Status = cEnum.Status.Active
-       Friend Property Status() As cEnum.Status
+       Public Property Status() As cEnum.Status
            Get
                Return me_Status
            End Get

@@ -1,6 +1,6 @@
 Imports RenbeTix
 
-Friend Class clsPa
+Public Class clsPa
 
 #Region " Declarations "
 
@@ -87,7 +87,7 @@ Friend Class clsPa
             mi_IdUser = Value
         End Set
     End Property
-    Friend Property FormType() As Support.cEnum.Form1099Type
+    Public Property FormType() As Support.cEnum.Form1099Type
         Get
             Return me_FormType
         End Get
@@ -103,7 +103,7 @@ Friend Class clsPa
             mb_PayByJob = Value
         End Set
     End Property
-    Friend Property Status() As Support.cEnum.Status
+    Public Property Status() As Support.cEnum.Status
         Get
             Return me_Status
         End Get
@@ -175,7 +175,7 @@ Friend Class clsPa
             md_EndDate = Value
         End Set
     End Property
-    Friend Property Frequency() As Support.cEnum.Frequency
+    Public Property Frequency() As Support.cEnum.Frequency
         Get
             Return me_Frequency
         End Get
@@ -828,7 +828,7 @@ Friend Class clsPa
     End Sub
 
     'Set switch state and save
-    Friend Sub ThrowSwitch(ByVal ae_Switch As Support.cEnum.PySwitches, ByVal ab_State As Boolean)
+    Public Sub ThrowSwitch(ByVal ae_Switch As Support.cEnum.PySwitches, ByVal ab_State As Boolean)
         Dim lk_Command As New OleDb.OleDbCommand
         Dim ls_Switches As String
 
@@ -1122,7 +1122,7 @@ Friend Class clsPa
                 lk_PyDed.Round = ao_PaTax.Round
                 ' mc_FedTotal must already hold the anchored taxes, so this relies on the loop
                 ' order in Calculate.
-                clsPy.CalculateDedState(lk_PyDed, me_Frequency, mc_FedTotal, 0, 0, 0)
+                clsPy.CalculateDedState(lk_PyDed, me_Frequency, mc_FedTotal, 0, 0, 0, Me.PayDate)
                 ao_PaTax.Amount = lk_PyDed.Amount
         End Select
     End Sub

@@ -5,7 +5,7 @@ Imports RenbeTix
 ''' stored in aRcCmp. Title, abbreviation and list position are always read from aCoCmp and are not
 ''' saved.
 ''' </summary>
-Friend Class clsRcCmp
+Public Class clsRcCmp
     Implements IComparable
 	Private me_Status As Support.cEnum.Status
 	Private ms_Title As String
@@ -150,7 +150,7 @@ Friend Class clsRcCmp
 		End Set
 	End Property
 
-	Friend Property Status() As Support.cEnum.Status
+	Public Property Status() As Support.cEnum.Status
 		Get
 			Return me_Status
 		End Get
@@ -209,7 +209,7 @@ Friend Class clsRcCmp
 			ms_Flags = Value
 		End Set
 	End Property
-	Friend Property Calculation() As Support.cEnum.CmpCalculation
+	Public Property Calculation() As Support.cEnum.CmpCalculation
 		Get
 			Return me_Calculation
 		End Get
