@@ -179,7 +179,7 @@ Public Class frmMastBillItmSetup
         End Try
 
 
-        Dim o_MasInvItm As PeltaNo.clsMasInvItm
+        Dim o_MasInvItm As clsMasInvItm
         Dim LvItem As ListViewItem
         LvMst.Items.Clear()
         Dim c As Integer = 0

@@ -47,6 +47,7 @@ Public Class clsCoInOptions
             If lo_Dtb.Rows.Count > 0 Then
                 lo_Drw = lo_Dtb.Rows(0)
                 mi_Id = lo_Drw("Id")
+                LoadInv(lo_Drw)
                 If Not IsDBNull(lo_Drw("CoStatus")) Then me_CoStatus = lo_Drw("CoStatus")
                 If Not IsDBNull(lo_Drw("IncludeMemo")) Then mb_IncludeMemo = lo_Drw("IncludeMemo")
                 If Not IsDBNull(lo_Drw("InvMemo")) Then ms_InvMemo = lo_Drw("InvMemo")
@@ -121,6 +122,7 @@ Public Class clsCoInOptions
             lo_Drw("City") = ms_City
             lo_Drw("State") = ms_State
             lo_Drw("PostalCode") = ms_Postal
+            SaveInv(lo_Drw)
             If mi_Id = 0 Then lo_Dtb.Rows.Add(lo_Drw)
             lo_Adp.Update(lo_Dtb)
             If mi_Id = 0 Then

@@ -49,6 +49,7 @@ Public Class clsDefOptSerBur
             If lo_Dtb.Rows.Count > 0 Then
                 lo_Drw = lo_Dtb.Rows(0)
                 mi_Id = lo_Drw("Id")
+                LoadInv(lo_Drw)
                 If Not IsDBNull(lo_Drw("CoStatus")) Then me_CoStatus = lo_Drw("CoStatus")
                 If Not IsDBNull(lo_Drw("IncludeMemo")) Then mb_IncludeMemo = lo_Drw("IncludeMemo")
                 If Not IsDBNull(lo_Drw("InvMemo")) Then ms_InvMemo = lo_Drw("InvMemo")
@@ -108,6 +109,7 @@ Public Class clsDefOptSerBur
             lo_Drw("City") = ms_City
             lo_Drw("State") = ms_State
             lo_Drw("PostalCode") = ms_Postal
+            SaveInv(lo_Drw)
             If mi_Id = 0 Then lo_Dtb.Rows.Add(lo_Drw)
             lo_Adp.Update(lo_Dtb)
             If mi_Id = 0 Then
