@@ -1546,9 +1546,9 @@ Public Class cEnumB
     NotTaxableAmount = 100092
     NotUsed = 100093
     Only1item = 100094
-    Pa1099DDCount = 100095
-    PaCkCount = 100096
-    PaCount = 100097
+    Pa1099DDCount = AmtPer1099DD
+    PaCkCount = AmtPer1099ChkPnt
+    PaCount = AmtPer1099Rec
     PayrollCheck = 100098
     PayrollChecksPrinted = AmtPerPayChkPnt
     PayrollDDProcessed = AmtPerPayDD
@@ -1582,9 +1582,9 @@ Public Class cEnumB
     PrevBalAdjTot = 100128
     PrevBalMs = 100129
     PrevBalSelInv = 100130
-    PyCkCount = 100131
-    PyCount = 100132
-    PyDdCount = 100133
+    PyCkCount = AmtPerPayChkPnt
+    PyCount = AmtPerPayRec
+    PyDdCount = AmtPerPayDD
     Rate = 100134
     Rate_Per100Qt = 100135
     RateRanges = 100136
@@ -1637,19 +1637,19 @@ Public Class cEnumB
     Inv_GlbPrintInvNum = 35005 '"Inv_GlbPrintInvNum"
     Inv_CoPrintInvNum = 35006 '"Inv_CoPrintInvNum"
     Inv_PrintNote = 35007 '"Inv_PrintNote"
-    BR = 35008
-    CoInvActivity = 35009
-    Display = 35010
-    DisplayOnScrn = 35011
-    Email = 35012
-    Form1096 = 35013
-    Form1096Print = 35014
-    Form1099 = 35015
-    Form1099Print = 35016
-    GlbInvActivity = 35017
+    BR = Inv_PrintNote
+    CoInvActivity = Inv_CoPrintInvNum
+    Display = Inv_Paper
+    DisplayOnScrn = Inv_Paper
+    Email = Inv_Email
+    Form1096 = Inv_CoPrintInvNum
+    Form1096Print = Inv_Paper
+    Form1099 = Inv_GlbPrintInvNum
+    Form1099Print = Inv_Email
+    GlbInvActivity = Inv_GlbPrintInvNum
     LabelAvery4170CheckPrint = 35018
-    LabelAvery8160LetterPrint = 35019
-    Print = 35020
+    LabelAvery8160LetterPrint = Inv_Paper
+    Print = Inv_Paper
   End Enum
 
   Public Enum InvLevel As Integer

@@ -195,13 +195,13 @@ Public Class clsCoPrintInvNum
         X(3) = X(2) + 135 * lf_PWidth
         X(4) = X(3) + 90 * lf_PWidth - 8
 
-        ' When measuring, PageArray records the first row index of each page, starting at
+        ' When measuring, FirstIndex records the first row index of each page, starting at
         ' index 1.
         If go_RpController.PrintIndex <= mo_RpDataAL.Count - 1 Then
             go_RpController.PageNumber = go_RpController.PageNumber + 1
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages = go_RpController.TotalPages + 1
-                go_RpController.PageArray(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
 
             If go_InvActivity = cEnumB.InvActivity.Active Then

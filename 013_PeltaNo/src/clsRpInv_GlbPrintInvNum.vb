@@ -155,13 +155,13 @@ Public Class clsRpInv_GlbPrintInvNum
         X(4) = X(3) + 85 * lf_PWidth - 8
 
         ' The heading and page count are produced only while rows remain. When measuring,
-        ' PageArray records the first row index of each page, with TotalPages incremented
+        ' FirstIndex records the first row index of each page, with TotalPages incremented
         ' first so it counts from 1.
         If go_RpController.PrintIndex <= mo_RpDataAL.Count - 1 Then
             go_RpController.PageNumber = go_RpController.PageNumber + 1
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages = go_RpController.TotalPages + 1
-                go_RpController.PageArray(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
 
             If go_InvActivity = cEnumB.InvActivity.Active Then

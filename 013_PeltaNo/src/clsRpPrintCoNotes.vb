@@ -155,11 +155,11 @@ Public Class clsRpPrintCoNotes
 
             go_RpController.PageNumber = go_RpController.PageNumber + 1
 
-            ' During the measuring pass, PageIndex(n) keeps the index of the first row printed on
+            ' During the measuring pass, FirstIndex(n) keeps the index of the first row printed on
             ' page n.
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages = go_RpController.TotalPages + 1
-                go_RpController.PageIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
+                go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
             End If
 
             go_RpController.Title = "Notes-Invoice Update Report"
