@@ -3027,7 +3027,7 @@ Public Class cEnum
         NEW_BLANK = 58
         New_or_Edit = 59
         NEW_RECORD = 6
-        NewRec = 6
+        NewRec = Active
         NO_CHANGE = 60
         NoData = 61
         NonDeleted = 62
