@@ -13,8 +13,16 @@ Imports N06S
 <Collection("N06S globals")>
 Public Class N06STests
 
+  ''' <summary>
+  ''' A control of the form by its field name (the designer's Friend WithEvents field).
+  ''' </summary>
   Private Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
-    Return CType(ao_Form.Controls.Find(as_Name, True)(0), T)
+    Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+    Dim lo_Property As Reflection.PropertyInfo = ao_Form.GetType().GetProperty(as_Name, le_Any)
+    If lo_Property IsNot Nothing Then Return CType(lo_Property.GetValue(ao_Form, Nothing), T)
+    Dim lo_Field As Reflection.FieldInfo = If(ao_Form.GetType().GetField("_" & as_Name, le_Any), ao_Form.GetType().GetField(as_Name, le_Any))
+    Assert.True(lo_Field IsNot Nothing, as_Name)
+    Return CType(lo_Field.GetValue(ao_Form), T)
   End Function
 
   ''' <summary>
@@ -116,6 +124,140 @@ Public Class N06STests
       lo_Co.Close()
       ' Last year's company file is left as it was.
       Assert.True(File.Exists(ls_OldCoFile))
+    Finally
+      If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+    End Try
+  End Sub
+
+  <Fact>
+  Public Sub SqlServerTransferCopiesLastYearsDatabasesAndConvertsTheCommonDataAndTheCompany()
+    ' Last year on a SQL Server (the stand-in): common database N05 with one company, N05_Harbor.
+    Dim lo_Setup As New RenbeTix.Database.cSQLSetup
+    lo_Setup.ServerName = "PAYSRV" & Guid.NewGuid.ToString("N").Substring(0, 8)
+    lo_Setup.PasswordOption = True
+    lo_Setup.UserName = ""
+    lo_Setup.Password = ""
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.OK, New RenbeTix.Database.cDbCommon().CreateSQL(lo_Setup))
+    Dim lo_Old As New cProgram
+    lo_Old.Persisted.Provider = cEnumB.Provider.SQL
+    lo_Old.Persisted.SQLServer = lo_Setup.ServerName
+    lo_Old.Persisted.SQLPasswordOption = True
+    Assert.True(lo_Old.SetCmnConnection())
+    lo_Old.SaveSetting("Reports", "Preparer Name", "R. Lindqvist")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateSQL("Harbor Bakery", "3.06.0103", lo_Setup, "N05_Harbor"))
+    cCo.AddToCmn("Harbor Bakery", "N05_Harbor", 0, lo_Old.Connection)
+    modMain.go_Program = lo_Old
+    modMain.go_User = New cUser(1, lo_Old.Connection)
+    modMain.go_Company = New cCo(lo_Old.Connection, cEnumB.Provider.SQL, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N05_Harbor"))
+    Dim lo_Em As New clsEm("7", 0, "ME")
+    lo_Em.Name.Last = "Thibodeau"
+    lo_Em.Name.First = "Rene"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    modMain.go_Company.Close()
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N06", "N05", lo_Setup, "N06", "N05"))
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Delete("N06", lo_Setup))
+
+    ' The transfer, step by step as the wizard's SQL Server pages run it.
+    modMain.go_Program = New cProgram
+    modMain.go_Program.Persisted.Provider = cEnumB.Provider.SQLProvider
+    modMain.go_Program.Persisted.SQLServer = lo_Setup.ServerName
+    modMain.go_Program.Persisted.SQLPasswordOption = True
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    ' A second copy finds the new common database there already.
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.AlreadyExists, clsConNemesis_Support.SQLDB_Copy("N05", "N06", lo_Setup, "N05", "N06"))
+    Assert.True(modMain.go_Program.SetCmnConnection())
+    clsConNemesis_Common.ApplyOldUpdates()
+    clsConNemesis_Common.ApplyNewUpdates()
+    clsConNemesis_Common.ApplyNewChanges()
+    clsConNemesis_Common.InitialReSet(Nothing)
+    clsConNemesis_Common.UpdateStructure()
+    Assert.Equal("R. Lindqvist", modMain.go_Program.GetSetting("Paid Preparer", "Name", ""))
+    Assert.Equal("", modMain.go_Program.GetSetting("Reports", "Preparer Name", ""))
+    modMain.go_Program.Connection.Open()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT FileSpec, OldFileSpec, AddedThisYear FROM aCompany WHERE Name = 'Harbor Bakery'", modMain.go_Program.Connection)
+    Using lo_Reader As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
+      Assert.True(lo_Reader.Read())
+      Assert.Equal("", CStr(lo_Reader("FileSpec")))
+      Assert.Equal("N05_Harbor", CStr(lo_Reader("OldFileSpec")))
+      Assert.False(CBool(lo_Reader("AddedThisYear")))
+    End Using
+    modMain.go_Program.Connection.Close()
+
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.Success, clsConNemesis_Support.SQLDB_Copy("N05_Harbor", "N06_Harbor", lo_Setup, "N05", "N06"))
+    Assert.True(clsConNemesis_Support.SQLDB_Exist("N06_Harbor", lo_Setup))
+    modMain.go_Company = New cCo(modMain.go_Program.Connection, cEnumB.Provider.SQLOLEDB, lo_Setup)
+    Assert.True(modMain.go_Company.Open("N06_Harbor"))
+    clsConNemesis_Company.UpdateStructure()
+    Assert.Equal("Harbor Bakery", modMain.go_Company.GetSetting("Identification", "DBA Name", ""))
+    modMain.go_Company.Command.CommandText = "SELECT FirstName FROM aEm WHERE LastName = 'Thibodeau'"
+    Assert.Equal("Rene", CStr(modMain.go_Company.Command.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub TransferWizardFromTheOlderProductReadsItsSettingsFilesIntoANewCommonDatabase()
+    ' The older product's common folder: the company list S05.SYS (128-character records: sort
+    ' key, then the company's settings file), the common settings file S05.cmn and one company
+    ' settings file, both INI style.
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
+        "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
+        "[service bureau]" & vbCrLf & _
+        "Name=""Lakeside Payroll Service""" & vbCrLf & _
+        "Address1=14 Quay Street" & vbCrLf & _
+        "City=Portland" & vbCrLf & "State=ME" & vbCrLf & "Postal Code=04101" & vbCrLf & _
+        "Include Invoice Memo=True" & vbCrLf & _
+        "Invoice Memo=Thank you for your business" & vbCrLf & _
+        "Last Invoice=1042" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      lo_Next.PerformClick()                                   ' Inactive
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      Assert.True(lo_Next.Enabled)
+
+      Dim lo_New As New cProgram
+      lo_New.Persisted.JETCommonFolder = ls_NewFolder
+      Assert.True(lo_New.SetCmnConnection())
+      Assert.Equal("2", lo_New.GetSetting("Program", "Company Sort", ""))
+      Dim lo_Bureau As New clsDefOptSerBur(lo_New.Connection)
+      Assert.Equal("Lakeside Payroll Service", lo_Bureau.SerBurName)
+      Assert.Equal("14 Quay Street", lo_Bureau.Street1)
+      Assert.Equal("04101", lo_Bureau.Postal)
+      Assert.True(lo_Bureau.IncludeMemo)
+      Assert.Equal("Thank you for your business", lo_Bureau.InvMemo)
+      Assert.Equal("1042", lo_Bureau.GlbInvNum)
+
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      ' The company list: deleted records are passed over, names come from the companies' files.
+      Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Wizard, "lstCoList")
+      Assert.Equal(1, lo_List.Items.Count)
+      Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
     Finally
       If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
     End Try
