@@ -3776,18 +3776,18 @@ Public Class cEnum
     End Enum
 
     Public Enum Sort
-        Amount_Asc = 1
-        Amount_Desc = 2
-        DateInvNum_Asc = 3
-        DateInvNum_Desc = 4
-        DateInvNumz_Asc = 5
-        DateInvNumz_Desc = 6
-        Grid_InOrd_Asc = 7
-        Grid_InOrd_Desc = 8
-        InvNum_Asc = 9
-        InvNum_Desc = 10
-        InvNumz_Asc = 11
-        InvNumz_Desc = 12
+        Amount_Asc = 28
+        Amount_Desc = 29
+        DateInvNum_Asc = 24
+        DateInvNum_Desc = 25
+        DateInvNumz_Asc = 26
+        DateInvNumz_Desc = 27
+        Grid_InOrd_Asc = 30
+        Grid_InOrd_Desc = 31
+        InvNum_Asc = 20
+        InvNum_Desc = 21
+        InvNumz_Asc = 22
+        InvNumz_Desc = 23
     End Enum
 
     Public Enum StatusType

@@ -1426,8 +1426,8 @@ Public Class cEnumB
     CoByDateByNum = 1
     InvNum = 2
     InvDate = 3
-    CoDateInvNum = 4
-    NumericOrder = 5
+    CoDateInvNum = CoByDateByNum
+    NumericOrder = InvNum
   End Enum
 
   Public Enum InvCalc As Integer
@@ -1701,32 +1701,32 @@ Public Class cEnumB
     AmtDec = 29
     ActualOrderAsc = 30
     ActualOrderDec = 31
-    ActOrderAsc = 32
-    ActOrderDesc = 33
-    AmountAsc = 34
-    AmountDesc = 35
-    CoRevSeq = 36
-    CoSeq = 37
+    ActOrderAsc = ActualOrderAsc
+    ActOrderDesc = ActualOrderDec
+    AmountAsc = AmtAsc
+    AmountDesc = AmtDec
+    CoRevSeq = ActualOrderDec
+    CoSeq = ActualOrderAsc
     Current = 38
-    DateInvIdAlphaAsc = 39
-    DateInvIdAlphaDesc = 40
-    DateInvIdNumericAsc = 41
-    DateInvIdNumericDesc = 42
-    InvDateNew = 43
-    InvDateNewP = 44
-    InvDateOld = 45
-    InvDateOldP = 46
-    InvIdAlphaAsc = 47
-    InvIdAlphaDesc = 48
-    InvIdNumericAsc = 49
-    InvIdNumericDesc = 50
-    InvNumberHiLo = 51
-    InvNumberLoHi = 52
-    InvNumberRevP = 53
-    NumericOrder = 54
-    Staff = 55
-    TotAmtHiLo = 56
-    TotAmtLoHi = 57
+    DateInvIdAlphaAsc = DateAlphaNumAsc
+    DateInvIdAlphaDesc = DateAlphaNumDec
+    DateInvIdNumericAsc = DateNumAsc
+    DateInvIdNumericDesc = DateNumDec
+    InvDateNew = DateAlphaNumDec
+    InvDateNewP = DateNumDec
+    InvDateOld = DateAlphaNumAsc
+    InvDateOldP = DateNumAsc
+    InvIdAlphaAsc = AlphaNumAsc
+    InvIdAlphaDesc = AlphaNumDec
+    InvIdNumericAsc = NumAsc
+    InvIdNumericDesc = NumDec
+    InvNumberHiLo = AlphaNumDec
+    InvNumberLoHi = AlphaNumAsc
+    InvNumberRevP = NumDec
+    NumericOrder = NumAsc
+    Staff = AlphaNumAsc
+    TotAmtHiLo = AmtAsc
+    TotAmtLoHi = AmtDec
   End Enum
 
   '--- Defines the default titles for the various fee, being the repetative text

@@ -53,7 +53,7 @@ Public Class frmPrintInvoices
 
                 .Items.Add(New cListItem("Company, Date, Then Invoice Numbers", InvActivitySort.CoDateInvNum))
                 .Items.Add(New cListItem("Invoice Numbers Only", InvActivitySort.InvNum))
-                .Items.Add(New cListItem("Invoice Date Only", InvActivitySort.InvNum))
+                .Items.Add(New cListItem("Invoice Date Only", InvActivitySort.InvDate))
 
                 ' The default Id must match one of the items added above. Otherwise SelectedIndex
                 ' stays -1 and the cast in btnPrint_Click fails on Nothing.
