@@ -67,60 +67,30 @@ Partial Public Class frmMain
         End With
     End Sub
 
-    'Run Invoice and Billing Program
+    'Run Invoice and Billing Program: the invoicing module (PeltaNo.dll, beside this program), its invoice list
     '---------------------------------------------------------------------------------------
     Private Sub mnuActExternalInvoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuActExternalInvoice.Click
         If Not clsCMain.ClearAllForms Then Exit Sub
-        Dim asPath As String
-        Dim auProc As System.Diagnostics.Process
-        Dim asCommand As String
-
-        'Compute the path of this program
-        asPath = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
-
-        'Create a process object and put it in settings
-        auProc = New System.Diagnostics.Process
-        ' N06B.exe must sit in the same folder as this program's executable. The path is rebuilt
-        ' here from Application.ExecutablePath rather than taken from asPath.
-        auProc.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\N06B.exe"
-        auProc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-
-        'Put the appropriate command line parameters in
-        asCommand = ""
-        ' Authorization defaults to "1" when the setting is absent, and that leaves the argument
-        ' string empty. A non-numeric value makes CInt throw here, before the Try block, so that
-        ' error is not logged by the Catch below.
-        Select Case CInt(go_Program.GetSetting("Program", "Authorization", "1"))
-            ' Value 2 passes /PASSWORD. Value 3 passes /USER: followed by the current user's Id,
-            ' for example /USER:7 when go_User.Id is 7. Any other value passes no arguments.
-            Case 2 : asCommand = "/PASSWORD"
-            Case 3 : asCommand = "/USER:" & CStr(go_User.Id)
-        End Select
-        auProc.StartInfo.Arguments = asCommand
-
-        'Start Invoicing &Billing
-        Try
-            ' Process.Start throws when N06B.exe is missing or cannot run, which sends control to
-            ' the Catch block with this program still open.
-            auProc.Start()
-            ' Once the invoicing program has started, this program shuts down. Terminate has to
-            ' run first, because End stops the process at once and no code after it runs.
-            Call clsCMain.Terminate()
-            End
-        Catch ue As Exception
-            ' This is reached only when Start failed. On success, End has already stopped the
-            ' program.
-            Call clsPMain.Init()
-            MessageBox.Show("The invoicing program is not available.", "No Invoice Program", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            With New clsSpLog()
-                ' asPath is reused here as the log header. Chr(13) & Chr(10) puts the file name
-                ' and the exception text on separate lines. The exception text from ToString
-                ' includes the type, message and stack trace.
-                asPath = "*** Log Point 1: File = " & auProc.StartInfo.FileName & Chr(13) & Chr(10)
-                .AddData(asPath & ue.ToString)
-            End With
-        End Try
+        Activator.CreateInstance(PeltaNoType("frmInvList"), 0, 0).Show()
     End Sub
+
+    'Invoice numbers activity of the company or of every company (global numbering)
+    Private Sub mnuInvNum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCoInvNum.Click, mnuGlbInvNum.Click
+        Activator.CreateInstance(PeltaNoType("frmPrintInvoices"), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, _
+            New Object() {If(sender Is mnuGlbInvNum, cEnumB.InvLevel.GlobalInv, cEnumB.InvLevel.CompanyLevel)}, Nothing).ShowDialog()
+    End Sub
+
+    'Invoice notes report of the company
+    Private Sub mnuCoNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCoNotes.Click
+        Dim lo_Rp As Object = Activator.CreateInstance(PeltaNoType("clsRpInvCont"), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, _
+            New Object() {cEnumB.InvIdentRL.BR, 0}, Nothing)
+        PeltaNoType("modMain").GetField("go_RpController").SetValue(Nothing, lo_Rp)
+        lo_Rp.ReSet() : lo_Rp.Generate() : lo_Rp.Display()
+    End Sub
+
+    Private Function PeltaNoType(ByVal as_Name As String) As System.Type
+        Return Reflection.Assembly.LoadFrom(System.IO.Path.Combine(Application.StartupPath, "PeltaNo.dll")).GetType("PeltaNo." & as_Name, True)
+    End Function
 
     '- Reports Menu
     '---------------------------------------------------------------------------------------
