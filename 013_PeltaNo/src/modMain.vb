@@ -22,9 +22,15 @@ Public Module modMain
     Public go_GlbInvActivitySort As RenbeTix.Support.cEnumB.InvActivitySort
     Public go_InvActivity As RenbeTix.Support.cEnumB.InvActivity
 
+    ''' <summary>
+    ''' The main program's window (its frmMain, an MDI parent) among the open forms; Nothing while it is not open.
+    ''' </summary>
     Public ReadOnly Property fMain() As Global.RenbeTix.frmMain
         Get
-            Return Global.RenbeTix.modMain.fMain
+            For Each lo_Form As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                If TypeOf lo_Form Is Global.RenbeTix.frmMain Then Return CType(lo_Form, Global.RenbeTix.frmMain)
+            Next
+            Return Nothing
         End Get
     End Property
 

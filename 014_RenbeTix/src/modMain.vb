@@ -4,12 +4,12 @@
 ''' The globals the payroll business classes of N06S read as well (go_Program, go_Company,
 ''' go_User, go_FormStack, DTCHAR) are kept in N06S.modMain, so both see the same object.
 ''' </summary>
-Public Module modMain
+Friend Module modMain
 
     ''' <summary>
     ''' The report being set up, printed or previewed.
     ''' </summary>
-    Friend go_RpController As clsRpController
+    Public go_RpController As clsRpController
 
     ''' <summary>
     ''' The main window (an MDI parent); Sub Main shows it and runs the program on it.

@@ -1,0 +1,269 @@
+Imports System.Data.OleDb
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RenbeTix.Common
+Imports RenbeTix.Company
+
+''' <summary>
+''' 013 PeltaNo, the invoicing module: a company's invoice items taken from master billing items, an
+''' invoice created for a pay date with its counts and totals, saved and read back, shown in the invoice
+''' preview, the company's invoice options and the invoice numbers report, through the module's own
+''' classes over a company the way the main program opens it (behind the activation check).
+''' </summary>
+Public Class PeltaNoTests
+
+  Private Shared ReadOnly md_PayDate As Date = #3/13/2026#
+
+  ''' <summary>
+  ''' A new common database and company, opened and put in the globals as the main program does; one
+  ''' employee with three pays: two on the pay date (one a check, one a direct deposit without a check
+  ''' number) and one a week earlier.
+  ''' </summary>
+  Private Shared Function OpenCompany() As cCo
+    Dim lo_Program As cProgram = Nothing
+    Dim ls_File As String = CompanyTests.NewCompany(lo_Program, "Lakeside Invoicing")
+
+    N06S.modMain.go_Program = lo_Program
+    N06S.modMain.go_User = New cUser(1, lo_Program.Connection)
+    N06S.modMain.go_FormStack = New cFormStack
+    N06S.modMain.DTCHAR = "#"
+    N06S.modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
+    Assert.True(N06S.modMain.go_Company.Open(ls_File))
+    If lo_Program.Connection.State = ConnectionState.Open Then lo_Program.Connection.Close()
+
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    AddPay(lo_Em.Id, md_PayDate, 1001)
+    AddPay(lo_Em.Id, md_PayDate, -1)
+    AddPay(lo_Em.Id, md_PayDate.AddDays(-7), 1000)
+    Return N06S.modMain.go_Company
+  End Function
+
+  Private Shared Sub AddPay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal ai_CheckNumber As Integer)
+    Dim lo_Cmd As New OleDbCommand("INSERT INTO aPy (IdEm, Status, PayDate, CheckNumber, GrossPay, NetPay) VALUES (?, ?, ?, ?, ?, ?)",
+        N06S.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("IdEm", ai_IdEm)
+    lo_Cmd.Parameters.AddWithValue("Status", CInt(cEnum.Status.Active))
+    lo_Cmd.Parameters.AddWithValue("PayDate", ad_PayDate)
+    lo_Cmd.Parameters.AddWithValue("CheckNumber", ai_CheckNumber)
+    lo_Cmd.Parameters.AddWithValue("GrossPay", 500D)
+    lo_Cmd.Parameters.AddWithValue("NetPay", 400D)
+    lo_Cmd.ExecuteNonQuery()
+  End Sub
+
+  ''' <summary>
+  ''' A master billing item written to the common database, then put on the company's invoice item list
+  ''' (frmMastItmAdd, then frmCoItmAdd's Add).
+  ''' </summary>
+  Private Shared Sub AddItem(ByVal as_Title As String, ByVal ae_Calc As cEnumB.InvCalc, ByVal ad_Rate As Decimal,
+      Optional ByVal ad_FixedCount As Decimal = 0, Optional ByVal ab_ApplyNeg As Boolean = False,
+      Optional ByVal ab_NoEffectTtl As Boolean = False)
+    Dim lo_Mas As New N06S.clsMasInvItm
+    lo_Mas.Title = as_Title
+    lo_Mas.KeyWord = as_Title
+    lo_Mas.Status = cEnum.Status.Active
+    lo_Mas.Calc = ae_Calc
+    lo_Mas.Rate = ad_Rate
+    lo_Mas.FixedCount = ad_FixedCount
+    lo_Mas.ApplyNeg = ab_ApplyNeg
+    lo_Mas.NoEffectTtl = ab_NoEffectTtl
+    lo_Mas.PrintCount = True
+    lo_Mas.PrintRate = True
+    lo_Mas.Save(N06S.modMain.go_Program.Connection)
+    Assert.NotEqual(0, lo_Mas.Id)
+
+    Dim lo_Co As New PeltaNo.clsCoInvItm(New N06S.clsMasInvItm(N06S.modMain.go_Program.Connection, lo_Mas.Id))
+    lo_Co.ListPosition = lo_Mas.Id
+    lo_Co.Save(N06S.modMain.go_Company.Connection)
+  End Sub
+
+  ''' <summary>
+  ''' The invoice report controller as the invoice list makes it (its constructor is the module's own).
+  ''' </summary>
+  Private Shared Function NewController(ByVal ae_Identifier As cEnumB.InvIdentRL) As PeltaNo.clsRpInvCont
+    PeltaNo.modMain.go_RpController = CType(Activator.CreateInstance(GetType(PeltaNo.clsRpInvCont),
+        BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Object() {ae_Identifier, 0}, Nothing), PeltaNo.clsRpInvCont)
+    Return PeltaNo.modMain.go_RpController
+  End Function
+
+  ''' <summary>
+  ''' frmInvList's Add: the period from frmInvDates, then a new invoice from the company's items.
+  ''' </summary>
+  Private Shared Function NewInvoice() As PeltaNo.clsInv
+    Dim lo_Rp As PeltaNo.clsRpInvCont = NewController(cEnumB.InvIdentRL.Display)
+    lo_Rp.DateStart = md_PayDate
+    lo_Rp.DateEnd = md_PayDate
+    Return New PeltaNo.clsInv(N06S.modMain.go_Company.Connection, 0D)
+  End Function
+
+  Private Shared Function Item(ByVal ao_Inv As PeltaNo.clsInv, ByVal as_Title As String) As PeltaNo.clsInvoiceItems
+    For Each lo_Itm As PeltaNo.clsInvoiceItems In ao_Inv.ItmAL
+      If lo_Itm.Title = as_Title Then Return lo_Itm
+    Next
+    Throw New Xunit.Sdk.XunitException("No invoice item " & as_Title)
+  End Function
+
+  <Fact>
+  Public Sub CreatesAnInvoiceForAPayDateWithItsCountsAndTotalsAndReadsItBack()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 25D, 1D)
+        AddItem("Payroll Records Processed", cEnumB.InvCalc.PayrollRecordsProcessed, 2.5D)
+        AddItem("Payroll Checks Printed", cEnumB.InvCalc.PayrollChecksPrinted, 0.4D)
+
+        Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
+        Assert.Equal(3, lo_Inv.ItmAL.Count)
+        ' Only the pays of the pay date count; the direct deposit has no check.
+        Assert.Equal(2.0, Item(lo_Inv, "Payroll Records Processed").QtyCount)
+        Assert.Equal(1.0, Item(lo_Inv, "Payroll Checks Printed").QtyCount)
+        Assert.Equal(1.0, Item(lo_Inv, "Basic Service").QtyCount)
+        Assert.Equal(5D, Item(lo_Inv, "Payroll Records Processed").Amount)
+        Assert.Equal(30.4D, lo_Inv.InvTotal)
+        Assert.Equal(30.4D, lo_Inv.InvSubTotal)
+        Assert.Equal(0D, lo_Inv.InvCredit)
+
+        lo_Inv.InvoiceNumber = "1"
+        lo_Inv.InvNumeric = 1
+        lo_Inv.InvBeginDate = md_PayDate
+        lo_Inv.InvEndDate = md_PayDate
+        lo_Inv.Save(lo_Co.Connection)
+        Assert.NotEqual(0, lo_Inv.Id)
+
+        Dim lo_Again As New PeltaNo.clsInv(lo_Co.Connection, lo_Inv.Id)
+        Assert.Equal("1", lo_Again.InvoiceNumber)
+        Assert.Equal(3, lo_Again.ItmAL.Count)
+        Assert.Equal(30.4D, lo_Again.InvTotal)
+        ' The invoice list shows it (Status NewRec).
+        Assert.Equal(1, CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT COUNT(*) FROM aInvoice WHERE Status = " & CInt(cEnum.Status.NewRec))))
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub CreditItemsLowerTheTotalAndNoEffectItemsLeaveIt()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 40D, 1D)
+        AddItem("Loyalty Credit", cEnumB.InvCalc.BasicService, 7.5D, 1D, ab_ApplyNeg:=True)
+        AddItem("Courtesy Review", cEnumB.InvCalc.BasicService, 12D, 1D, ab_NoEffectTtl:=True)
+
+        Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
+        Assert.Equal(40D, lo_Inv.InvSubTotal)
+        Assert.Equal(7.5D, lo_Inv.InvCredit)
+        Assert.Equal(32.5D, lo_Inv.InvTotal)
+
+        ' The printed lines end with the three summary rows.
+        Dim lo_Lines As ArrayList = PeltaNo.clsRpInv.GetInvLines(lo_Inv)
+        Dim lo_Total As PeltaNo.clsRpInv.ItemLine = CType(lo_Lines(lo_Lines.Count - 1), PeltaNo.clsRpInv.ItemLine)
+        Assert.Equal("32.50", lo_Total.Total)
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub ShowsTheSavedInvoiceInThePreview()
+    Using lo_Watch As New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Payroll Records Processed", cEnumB.InvCalc.PayrollRecordsProcessed, 3D)
+        Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
+        lo_Inv.InvoiceNumber = "7"
+        lo_Inv.Save(lo_Co.Connection)
+
+        ' frmCoInvoice's Print, with the main window open (the preview is its MDI child).
+        Dim lo_Main As New RenbeTix.frmMain
+        lo_Main.Show()
+        Dim lo_Rp As PeltaNo.clsRpInvCont = NewController(cEnumB.InvIdentRL.Display)
+        lo_Rp.IdItem = lo_Inv.Id
+        lo_Rp.Generate()
+        Assert.True(lo_Rp.ItemsOK)
+        lo_Rp.Display()
+        Dim lo_Report As Form = Application.OpenForms.OfType(Of PeltaNo.frmInvReport)().Single()
+        Try
+          Dim ld_Until As Date = Date.Now.AddSeconds(20)
+          Do While lo_Rp.TotalPages = 0 And Date.Now < ld_Until
+            Application.DoEvents()
+          Loop
+          Assert.Equal(1, lo_Rp.TotalPages)
+          Assert.Equal("Invoice", lo_Rp.Title)
+        Finally
+          lo_Report.Close()
+          lo_Main.Close()
+        End Try
+        Assert.Empty(lo_Watch.Messages)
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub SavesTheCompanyInvoiceOptions()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim lo_Opt As New N06S.clsCoInOptions(lo_Co.Connection)
+        ' The new company's options row (008): company numbering not chosen, sorted by invoice id.
+        Assert.Equal(CInt(cEnumB.InvSort.Staff), lo_Opt.InvSort)
+        lo_Opt.GlbNumUse = 101
+        lo_Opt.InvSort = cEnum.Sort.Amount_Desc
+        lo_Opt.EMail1 = "billing@lakeside.example"
+        lo_Opt.ESubject = 3
+        lo_Opt.UseMasterOnly = True
+        lo_Opt.TrnNoteDate = md_PayDate
+        lo_Opt.Save(lo_Co.Connection)
+
+        Dim lo_Again As New N06S.clsCoInOptions(lo_Co.Connection)
+        Assert.Equal(101, lo_Again.GlbNumUse)
+        Assert.Equal(CInt(cEnum.Sort.Amount_Desc), lo_Again.InvSort)
+        Assert.Equal("billing@lakeside.example", lo_Again.EMail1)
+        Assert.Equal(3, lo_Again.ESubject)
+        Assert.True(lo_Again.UseMasterOnly)
+        Assert.Equal(md_PayDate, lo_Again.TrnNoteDate.Date)
+        Assert.Equal(1, CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT COUNT(*) FROM aCoInvOpt")))
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub TheInvoiceNumbersReportListsTheCompanysInvoicesInTheChosenOrder()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 10D, 1D)
+        For Each ls_Num As String In New String() {"12", "9"}
+          Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
+          lo_Inv.InvoiceNumber = ls_Num
+          lo_Inv.InvNumeric = CInt(ls_Num)
+          lo_Inv.Save(lo_Co.Connection)
+        Next
+
+        ' frmPrintInvoices (company level), sorted by invoice number (numeric), active only.
+        PeltaNo.modMain.go_CoInvActivitySort = cEnumB.InvSort.InvIdNumericAsc
+        PeltaNo.modMain.go_InvActivity = cEnumB.InvActivity.Active
+        Dim lo_Rp As PeltaNo.clsRpInvCont = NewController(cEnumB.InvIdentRL.CoInvActivity)
+        lo_Rp.ReSet()
+        lo_Rp.Generate()
+        Assert.True(lo_Rp.ItemsOK)
+        Dim lo_Rows As ArrayList = CType(GetType(PeltaNo.clsCoPrintInvNum).GetField("mo_RpDataAL",
+            BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), ArrayList)
+        Assert.Equal(2, lo_Rows.Count)
+        Assert.Equal("9", CStr(lo_Rows(0).GetType().GetField("InvNum").GetValue(lo_Rows(0))))
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+End Class
