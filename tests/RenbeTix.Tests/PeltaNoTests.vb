@@ -10,6 +10,7 @@ Imports RenbeTix.Company
 ''' preview, the company's invoice options and the invoice numbers report, through the module's own
 ''' classes over a company the way the main program opens it (behind the activation check).
 ''' </summary>
+<Collection("N06S globals")>
 Public Class PeltaNoTests
 
   Private Shared ReadOnly md_PayDate As Date = #3/13/2026#
