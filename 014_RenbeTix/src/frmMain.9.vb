@@ -71,7 +71,11 @@ Partial Public Class frmMain
     '---------------------------------------------------------------------------------------
     Private Sub mnuActExternalInvoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuActExternalInvoice.Click
         If Not clsCMain.ClearAllForms Then Exit Sub
-        Activator.CreateInstance(PeltaNoType("frmInvList"), 0, 0).Show()
+        Try
+            Activator.CreateInstance(PeltaNoType("frmInvList"), 0, 0).Show()
+        Catch ue As System.IO.FileNotFoundException
+            MessageBox.Show("The invoicing program is not available.", "No Invoice Program", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
     'Invoice numbers activity of the company or of every company (global numbering)

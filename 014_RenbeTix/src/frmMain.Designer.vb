@@ -16,9 +16,9 @@ Partial Class frmMain
 		MyBase.Dispose(disposing)
 	End Sub
     Friend WithEvents mnuUtilRestore As System.Windows.Forms.MenuItem
-    Friend WithEvents mnuCoInvNum As New System.Windows.Forms.MenuItem("Company Invoice Numbers Activity...")
-    Friend WithEvents mnuGlbInvNum As New System.Windows.Forms.MenuItem("Global Invoice Numbers Activity...")
-    Friend WithEvents mnuCoNotes As New System.Windows.Forms.MenuItem("Invoice Notes...")
+    Public WithEvents mnuCoInvNum As New System.Windows.Forms.MenuItem("Company Invoice Numbers Activity...")
+    Public WithEvents mnuGlbInvNum As New System.Windows.Forms.MenuItem("Global Invoice Numbers Activity...")
+    Public WithEvents mnuCoNotes As New System.Windows.Forms.MenuItem("Invoice Notes...")
     Friend WithEvents mnuMain As System.Windows.Forms.MainMenu
     Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
