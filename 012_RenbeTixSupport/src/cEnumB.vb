@@ -2210,7 +2210,6 @@ Public Class cEnumB
     Microsoft_Jet_OLEDB_4_0 = JET
     MSSQL = SQL
     None = Unknown
-    None = 8
     SQLOLEDB = SQL
     SQLOLEDB_1 = SQL
     SQLProvider = SQL
