@@ -9,7 +9,8 @@ Imports RenbeTix.Support
 ''' rates and amounts, and its totals. A new invoice (Id 0) takes the company's memo, terms and address
 ''' choices and the next number of the numbering system the company uses (company or global); Save writes
 ''' it, Print shows it in the invoice preview through go_RpController. Closing returns to the invoice list
-''' in the sort it was opened with.
+''' in the sort it was opened with. A saved invoice opened again keeps the parts the company's options make
+''' read-only.
 ''' </summary>
 Public Class frmCoInvoice
     Inherits System.Windows.Forms.Form
@@ -196,6 +197,13 @@ Public Class frmCoInvoice
         dtpInvDate.Value = mo_Inv.InvoiceDate
         lblPeriod.Text = "Period: " & Format(mo_Inv.InvBeginDate, go_Company.DateFormat) & " - " & _
             Format(mo_Inv.InvEndDate, go_Company.DateFormat)
+        ' The company's read-only choices for a modified (saved) invoice.
+        If mo_Inv.Id <> 0 Then
+            txtInvNum.ReadOnly = mo_CoOptions.ROModInv Or mo_CoOptions.ROInvNum
+            dtpInvDate.Enabled = Not (mo_CoOptions.ROModInv Or mo_CoOptions.ROInvDate)
+            btnApply.Enabled = Not (mo_CoOptions.ROModInv Or mo_CoOptions.ROInvGrid)
+            txtQty.ReadOnly = mo_CoOptions.ROPreQty
+        End If
         Fill()
     End Sub
 
