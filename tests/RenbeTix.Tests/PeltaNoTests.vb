@@ -173,6 +173,8 @@ Public Class PeltaNoTests
   <Fact>
   Public Sub ShowsTheSavedInvoiceInThePreview()
     Using lo_Watch As New DialogWatch()
+      ' The main program started (its main window is the preview's MDI parent), then the company.
+      MainProgramTests.StartMain()
       Dim lo_Co As cCo = OpenCompany()
       Try
         AddItem("Payroll Records Processed", cEnumB.InvCalc.PayrollRecordsProcessed, 3D)
@@ -180,9 +182,7 @@ Public Class PeltaNoTests
         lo_Inv.InvoiceNumber = "7"
         lo_Inv.Save(lo_Co.Connection)
 
-        ' frmCoInvoice's Print, with the main window open (the preview is its MDI child).
-        Dim lo_Main As New RenbeTix.frmMain
-        lo_Main.Show()
+        ' frmCoInvoice's Print.
         Dim lo_Rp As PeltaNo.clsRpInvCont = NewController(cEnumB.InvIdentRL.Display)
         lo_Rp.IdItem = lo_Inv.Id
         lo_Rp.Generate()
@@ -198,7 +198,6 @@ Public Class PeltaNoTests
           Assert.Equal("Invoice", lo_Rp.Title)
         Finally
           lo_Report.Close()
-          lo_Main.Close()
         End Try
         Assert.Empty(lo_Watch.Messages)
       Finally
