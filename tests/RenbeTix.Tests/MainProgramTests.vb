@@ -8,6 +8,7 @@ Imports RenbeTix.Common
 ''' payroll mode, the objects handed to the parts), then a new Jet company made through
 ''' frmCoNew_JET's own OK.
 ''' </summary>
+<Collection("N06S globals")>
 Public Class MainProgramTests
 
   ''' <summary>
