@@ -1547,8 +1547,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
@@ -1637,8 +1637,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
@@ -2374,8 +2374,8 @@ Public Class cDbCommon
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)
 
-        '     Amount Words
-        loElement = New cCkElement(cEnumB.CkElement.AmountLine)
+        '     Amount
+        loElement = New cCkElement(cEnumB.CkElement.AmountNoCurrency60)
         loElement.X = 780
         loElement.Y = 108
         loCkBlock.ElementAL.Add(loElement)

@@ -19,7 +19,6 @@ Public Class clsPyJbInc
     Private me_Anchor As cEnum.IncAnchor
     Private mi_ListPosition As Integer
     Private me_ReportCode As cEnum.ReportCode
-    Private mb_NonMonetary As Boolean
 
     Private mi_Index As Integer
 
@@ -66,8 +65,6 @@ Public Class clsPyJbInc
         me_Anchor = lo_Reader.Item("Anchor")
         mi_ListPosition = lo_Reader.Item("ListPosition")
         me_ReportCode = lo_Reader.Item("ReportCode")
-        ' True when any bit of the NonMonetary flag is set in ReportCode.
-        mb_NonMonetary = (me_ReportCode And cEnum.ReportCode.NonMonetary) <> 0
 
         lo_Reader.Close()
 
@@ -102,8 +99,6 @@ Public Class clsPyJbInc
         me_Anchor = lo_Reader.Item("Anchor")
         mi_ListPosition = lo_Reader.Item("ListPosition")
         me_ReportCode = lo_Reader.Item("ReportCode")
-        ' True when any bit of the NonMonetary flag is set in ReportCode.
-        mb_NonMonetary = (me_ReportCode And cEnum.ReportCode.NonMonetary) <> 0
 
         lo_Reader.Close()
 
@@ -126,7 +121,6 @@ Public Class clsPyJbInc
         me_Anchor = ao_PyJbInc.Anchor
         mi_ListPosition = ao_PyJbInc.ListPosition
         me_ReportCode = ao_PyJbInc.ReportCode
-        mb_NonMonetary = ao_PyJbInc.NonMonetary
         mi_Index = ao_PyJbInc.Index
 
     End Sub
@@ -261,6 +255,27 @@ Public Class clsPyJbInc
         End Set
     End Property
 
+    Public ReadOnly Property ListPosition() As Integer
+        Get
+            Return mi_ListPosition
+        End Get
+    End Property
+
+    Public ReadOnly Property ReportCode() As cEnum.ReportCode
+        Get
+            Return me_ReportCode
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' True when the company income's report code carries the NonMonetary flag.
+    ''' </summary>
+    Public ReadOnly Property NonMonetary() As Boolean
+        Get
+            Return (me_ReportCode And cEnum.ReportCode.NonMonetary) <> 0
+        End Get
+    End Property
+
     Public Property Index() As Integer
         Get
             Return mi_Index
@@ -268,26 +283,6 @@ Public Class clsPyJbInc
         Set(ByVal Value As Integer)
             mi_Index = Value
         End Set
-    End Property
-
-    ''' <summary>The company income's list position, read from aCoInc.</summary>
-    Public ReadOnly Property ListPosition() As Integer
-        Get
-            Return mi_ListPosition
-        End Get
-    End Property
-
-    ''' <summary>The company income's report code, read from aCoInc.</summary>
-    Public ReadOnly Property ReportCode() As cEnum.ReportCode
-        Get
-            Return me_ReportCode
-        End Get
-    End Property
-
-    Public ReadOnly Property NonMonetary() As Boolean
-        Get
-            Return mb_NonMonetary
-        End Get
     End Property
 
 End Class

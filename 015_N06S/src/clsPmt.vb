@@ -4,7 +4,7 @@
 ''' inserts it and then stores the new identity in Id. Title, Anchor, TaxDed and ProgramMode are
 ''' read from the deposit type.
 ''' </summary>
-Friend Class clsPmt
+Public Class clsPmt
 
   Dim mi_Id As Integer
   Dim mi_IdCoDpo As Integer
