@@ -681,7 +681,7 @@ Public Class cEnumB
     PyRoll = Payroll
     PyTaxDeposit = Deposit
     RC = 36
-    EFTPS = 37
+    EFTPS = Deposit
   End Enum
 
   Public Enum CkStyleAnchor As Integer
