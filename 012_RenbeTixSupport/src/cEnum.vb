@@ -618,7 +618,7 @@ Public Class cEnum
         Fed_SS_ER = 1155
         Fed_Unemp_Tax = FUTA
         Fed_WH = 1157
-        FedBase = 1158
+        FedBase = Fed
         FedEIC = 1159
         Federal = 1160
         Federal_And_State_Filing_Status = 1161
@@ -629,11 +629,11 @@ Public Class cEnum
         FederalWH3 = 1166
         FedERTC = 1167
         FedI = 1168
-        FedSup = 1169
+        FedSup = FedFixed
         FedTax = 1170
         FedWh = 1171
         FedWhSupp = 1172
-        FICA = 1173
+        FICA = FICA_E
         Fica_Company = 4
         FICA_EE = 1174
         Fica_Employee = 5
@@ -690,7 +690,7 @@ Public Class cEnum
         LocalTax = 1223
         LOTAX = 1224
         MaritalDeduction = 1225
-        Med = 1226
+        Med = Medicare_E
         MED_EE = 1227
         Med_Tax = 1228
         Med_Wages = 1229
@@ -2503,7 +2503,7 @@ Public Class cEnum
         Hourly_NoHours = 7
         Hourly_Rate = 65
         HourlyAmount = 66
-        Hours = 67
+        Hours = Hourly
         Hours_Amount = 8
         HoursAmount = 8
         HoursRate1 = 68
@@ -2936,7 +2936,7 @@ Public Class cEnum
         RUp2 = 17
         ToDollar = 2
         ToFull = 18
-        Truncate = 19
+        Truncate = TruncateToCents
         TwoPlaces = 1
         Up = 20
         Whole = 2

@@ -112,6 +112,11 @@ Namespace System.Data.OleDb
                 For li = 0 To lo_Set.Names.Length - 1
                     If String.Equals(lo_Set.Names(li), name, StringComparison.OrdinalIgnoreCase) Then Return li
                 Next
+                ' Jet names a column written "Table.Column" by its column alone; where the FROM nests
+                ' its joins in brackets SQLite names the second column of a name "Column:1".
+                For li = 0 To lo_Set.Names.Length - 1
+                    If lo_Set.Names(li).StartsWith(name & ":", StringComparison.OrdinalIgnoreCase) Then Return li
+                Next
             End If
             Throw New IndexOutOfRangeException(name)
         End Function

@@ -1,0 +1,223 @@
+Imports RenbeTix.Common
+Imports RenbeTix.Company
+Imports N06S
+
+''' <summary>
+''' The shared business classes of 015 (N06S) that run a payroll: an employee (clsEm with its
+''' incomes and deductions) in a company that 008 creates, a pay (clsPy) calculated, saved and read
+''' back with its year-to-date figures, and the rules the calculation rests on. The globals are set
+''' as the programs set them after the activation check.
+''' </summary>
+<Collection("N06S globals")>
+Public Class PayrollTests
+
+  ''' <summary>
+  ''' A new company database with 008's default federal taxes and deductions, open as go_Company.
+  ''' </summary>
+  Private Shared Sub OpenNewCompany(ByVal as_Name As String)
+    Dim lo_Program As cProgram = Nothing
+    Dim ls_CoFile As String = CompanyTests.NewCompany(lo_Program, as_Name)
+    modMain.go_Program = lo_Program
+    modMain.go_User = New cUser(1, lo_Program.Connection)
+    modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
+    Assert.True(modMain.go_Company.Open(ls_CoFile))
+    modMain.DTCHAR = "#"
+  End Sub
+
+  ''' <summary>
+  ''' The company deduction that 008 writes with this anchor, or with this title.
+  ''' </summary>
+  Private Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Anchor = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(ae_Anchor))
+    Return CInt(lo_Cmd.ExecuteScalar())
+  End Function
+
+  Private Shared Function CoDed(ByVal as_Title As String) As Integer
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Title = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Title", as_Title)
+    Return CInt(lo_Cmd.ExecuteScalar())
+  End Function
+
+  ''' <summary>
+  ''' An employee paid by the hour (the company's Regular Hourly Wages) at ac_Rate, with federal
+  ''' income tax (marital status, exemptions), social security and Medicare, and the given
+  ''' deductions at a fixed amount each (IdCoDed, amount).
+  ''' </summary>
+  Private Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal ac_Rate As Decimal, _
+      ByVal ai_MaritalStatus As Integer, ByVal ai_Exemptions As Integer, _
+      ByVal ParamArray ao_Fixed() As KeyValuePair(Of Integer, Decimal)) As clsEm
+    Dim lo_Em As New clsEm(as_Number, 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    For Each lo_Inc As clsEmInc In lo_Em.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
+    Next
+    Dim lo_Fed As New clsEmDed(0, CoDed(cEnum.DedAnchor.Fed_Income_Tax))
+    lo_Fed.MaritalStatus = ai_MaritalStatus
+    lo_Fed.ExemptionsA = ai_Exemptions
+    lo_Em.DedAL.Add(lo_Fed)
+    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Social_Security)))
+    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Medicare)))
+    For Each lo_Pair As KeyValuePair(Of Integer, Decimal) In ao_Fixed
+      Dim lo_Ded As New clsEmDed(0, lo_Pair.Key)
+      lo_Ded.Basis = lo_Pair.Value
+      lo_Em.DedAL.Add(lo_Ded)
+    Next
+    lo_Em.Save()
+    Return lo_Em
+  End Function
+
+  ''' <summary>
+  ''' A weekly pay for the employee as the program builds one (clsPy from the employee and the
+  ''' pay date), with the hours entered on the regular income, calculated and saved. Returns its Id.
+  ''' </summary>
+  Private Shared Function RunPay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal ac_Hours As Decimal) As Integer
+    Dim lo_Py As New clsPy(ad_PayDate, ad_PayDate.AddDays(-6), ad_PayDate, ai_IdEm)
+    For Each lo_Inc As clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = ac_Hours
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Save()
+    Return lo_Py.Id
+  End Function
+
+  Private Shared Function Ded(ByVal ao_Py As clsPy, ByVal ai_IdCoDed As Integer) As clsPyDed
+    For Each lo_Ded As clsPyDed In ao_Py.DedAL
+      If lo_Ded.IdCoDed = ai_IdCoDed Then Return lo_Ded
+    Next
+    Throw New Xunit.Sdk.XunitException("no deduction " & ai_IdCoDed & " on the pay")
+  End Function
+
+  Private Shared Function DedYTD(ByVal ao_Py As clsPy, ByVal ai_IdCoDed As Integer) As clsPyDedYTD
+    For Each lo_Ded As clsPyDedYTD In ao_Py.DedYTDAL
+      If lo_Ded.IdCoDed = ai_IdCoDed Then Return lo_Ded
+    Next
+    Throw New Xunit.Sdk.XunitException("no year-to-date deduction " & ai_IdCoDed)
+  End Function
+
+  <Fact>
+  Public Sub HourlyPayrollIsCalculatedSavedAndReadBackWithYearToDateFigures()
+    OpenNewCompany("Harbor Bakery")
+    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim li_Union As Integer = CoDed("Union Dues")
+    Dim lo_Em As clsEm = NewHourlyEmployee("101", 15D, 0, 1, New KeyValuePair(Of Integer, Decimal)(li_Union, 20D))
+
+    Dim li_First As Integer = RunPay(lo_Em.Id, #1/6/2006#, 40D)
+
+    Dim lo_Py As New clsPy(li_First, True)
+    Assert.Equal(lo_Em.Id, lo_Py.IdEm)
+    Assert.Equal(#1/6/2006#, lo_Py.PayDate)
+    Assert.Equal(600D, lo_Py.GrossPay)
+    ' Social security 6.2% and Medicare 1.45% of the taxable wage.
+    Assert.Equal(37.2D, Ded(lo_Py, li_FICA).Amount)
+    Assert.Equal(8.7D, Ded(lo_Py, li_Med).Amount)
+    ' 2006 percentage method, single, one exemption: 600 x 52 - 3,300 = 27,900 a year;
+    ' 10% of 2,650..10,000 (735.00) + 15% of 10,000..27,900 (2,685.00) = 3,420.00 / 52 = 65.77.
+    Assert.Equal(65.77D, Ded(lo_Py, li_Fed).Amount)
+    Assert.Equal(20D, Ded(lo_Py, li_Union).Amount)
+    Assert.Equal(600D - 37.2D - 8.7D - 65.77D - 20D, lo_Py.NetPay)
+
+    ' A second week, 36 hours; its year to date holds both pays.
+    Dim li_Second As Integer = RunPay(lo_Em.Id, #1/13/2006#, 36D)
+    Dim lo_Py2 As New clsPy(li_Second, True)
+    Assert.Equal(540D, lo_Py2.GrossPay)
+    Assert.Equal(33.48D, Ded(lo_Py2, li_FICA).Amount)
+    Dim lo_IncYTD As clsPyIncYTD = Assert.Single(lo_Py2.IncYTDAL.Cast(Of clsPyIncYTD).Where(Function(o) o.Amount <> 0))
+    Assert.Equal(76D, lo_IncYTD.Hours)
+    Assert.Equal(1140D, lo_IncYTD.Amount)
+    Assert.Equal(37.2D + 33.48D, DedYTD(lo_Py2, li_FICA).Amount)
+    Assert.Equal(1140D, DedYTD(lo_Py2, li_FICA).Pot)
+    Assert.Equal(8.7D + 7.83D, DedYTD(lo_Py2, li_Med).Amount)
+    Assert.Equal(40D, DedYTD(lo_Py2, li_Union).Amount)
+    ' The first pay's year to date does not count the later one.
+    Assert.Equal(37.2D, DedYTD(New clsPy(li_First, True), li_FICA).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub SocialSecurityStopsAtItsWageBaseWhileMedicareGoesOn()
+    OpenNewCompany("Tidewater Consulting")
+    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = NewHourlyEmployee("7", 2300D, 1, 2)
+
+    Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(92000D, lo_First.GrossPay)
+    Assert.Equal(5704D, Ded(lo_First, li_FICA).Amount)
+    ' Only 94,200 - 92,000 = 2,200 of the second 92,000 is under the 2006 base.
+    Dim lo_Second As New clsPy(RunPay(lo_Em.Id, #1/13/2006#, 40D), True)
+    Assert.Equal(136.4D, Ded(lo_Second, li_FICA).Amount)
+    Assert.Equal(1334D, Ded(lo_Second, li_Med).Amount)
+    ' Past the base nothing more is taken.
+    Dim lo_Third As New clsPy(RunPay(lo_Em.Id, #1/20/2006#, 40D), True)
+    Assert.Equal(0D, Ded(lo_Third, li_FICA).Amount)
+    Assert.Equal(1334D, Ded(lo_Third, li_Med).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub CafeteriaPlanIsTakenBeforeTaxesAndUnionDuesAfter()
+    OpenNewCompany("Lakeside Foods")
+    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = NewHourlyEmployee("12", 15D, 0, 1, _
+        New KeyValuePair(Of Integer, Decimal)(CoDed("Cafeteria Plan"), 100D), _
+        New KeyValuePair(Of Integer, Decimal)(CoDed("Union Dues"), 20D))
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #2/3/2006#, 40D), True)
+    Assert.Equal(600D, lo_Py.GrossPay)
+    ' The taxes see 600 - 100 = 500.
+    Assert.Equal(31D, Ded(lo_Py, li_FICA).Amount)
+    Assert.Equal(7.25D, Ded(lo_Py, li_Med).Amount)
+    ' 500 x 52 - 3,300 = 22,700: 735.00 + 15% of 12,700 = 2,640.00 / 52 = 50.77.
+    Assert.Equal(50.77D, Ded(lo_Py, li_Fed).Amount)
+    Assert.Equal(600D - 100D - 20D - 31D - 7.25D - 50.77D, lo_Py.NetPay)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub TaxesRoundHalfUpToTheCent()
+    OpenNewCompany("Quayside Tools")
+    Dim lo_Em As clsEm = NewHourlyEmployee("3", 15.325D, 0, 1)
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #3/3/2006#, 40D), True)
+    Assert.Equal(613D, lo_Py.GrossPay)
+    ' 38.006 and 8.8885 go to 38.01 and 8.89.
+    Assert.Equal(38.01D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Social_Security)).Amount)
+    Assert.Equal(8.89D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Medicare)).Amount)
+    ' 613 x 52 - 3,300 = 28,576: 735.00 + 15% of 18,576 = 3,521.40 / 52 = 67.7192 -> 67.72.
+    Assert.Equal(67.72D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Fed_Income_Tax)).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
+  Public Sub StateTaxIsCutToTheCentUnlessTheStateRoundsIt()
+    ' Ohio, weekly 613.00, one exemption: 613 x 52 - 650 = 31,226 a year through the 2006 table
+    ' gives 985.26 / 52 = 18.9473 a week.
+    Dim lo_Ded As New clsPyDed
+    lo_Ded.TaxState = "OH"
+    lo_Ded.Pot = 613D
+    lo_Ded.ExemptionsA = 1
+    lo_Ded.Round = False
+    clsPy.CalculateDedState(lo_Ded, cEnum.Frequency.Weekly, 67.72D, 38.01D, 8.89D, 0D, #3/3/2006#)
+    Assert.Equal(18.94D, lo_Ded.Amount)
+    lo_Ded.Round = True
+    clsPy.CalculateDedState(lo_Ded, cEnum.Frequency.Weekly, 67.72D, 38.01D, 8.89D, 0D, #3/3/2006#)
+    Assert.Equal(18.95D, lo_Ded.Amount)
+  End Sub
+
+  <Fact>
+  Public Sub APayForAnEmployeeNotOnFileIsRefusedAndNothingIsSaved()
+    OpenNewCompany("Granite Works")
+    Assert.ThrowsAny(Of Exception)(Function() New clsPy(#1/6/2006#, #12/31/2005#, #1/6/2006#, 999))
+    modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aPy"
+    Assert.Equal(0, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
+End Class
