@@ -3597,11 +3597,11 @@ Public Class cEnum
     End Enum
 
     Public Enum PaTaxCalculation
-        Dollar = 1
-        Federal = 2
-        Percent = 3
-        PercentHours = 4
-        State = 5
+        Dollar = 5
+        Federal = 1
+        Percent = 4
+        PercentHours = 3
+        State = 2
         TipsGross = 6
     End Enum
 

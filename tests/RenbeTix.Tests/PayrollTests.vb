@@ -139,6 +139,37 @@ Public Class PayrollTests
   End Sub
 
   <Fact>
+  Public Sub A1099PaymentWithFederalWithholdingIsCalculatedSavedAndReadBack()
+    OpenNewCompany("Seaview Properties")
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoTax WHERE Anchor = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(cEnum.TaxAnchor.Fed))
+    Dim li_Fed As Integer = CInt(lo_Cmd.ExecuteScalar())
+    ' A recipient of form MISC with the company's federal income tax (25% as 008 sets it up).
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Lindqvist"
+    lo_Rc.Name.First = "Rolf"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.TaxAL.Add(New clsRcTax(0, li_Fed, cEnum.Form1099Type.MISC))
+    lo_Rc.Save()
+
+    Dim lo_Pa As New clsPa(#3/31/2006#, #3/1/2006#, #3/31/2006#, lo_Rc.Id)
+    For Each lo_Cmp As clsPaCmp In lo_Pa.CmpAL
+      If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+    Next
+    lo_Pa.Calculate(True)
+    lo_Pa.Save()
+
+    Dim lo_Back As New clsPa(lo_Pa.Id, True)
+    Assert.Equal(lo_Rc.Id, lo_Back.IdRc)
+    Assert.Equal(1500D, lo_Back.GrossPay)
+    Dim lo_Tax As clsPaTax = Assert.Single(lo_Back.TaxAL.Cast(Of clsPaTax)())
+    Assert.Equal(li_Fed, lo_Tax.IdCoTax)
+    Assert.Equal(375D, lo_Tax.Amount)
+    Assert.Equal(1125D, lo_Back.NetPay)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
   Public Sub SocialSecurityStopsAtItsWageBaseWhileMedicareGoesOn()
     OpenNewCompany("Tidewater Consulting")
     Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
