@@ -3189,7 +3189,7 @@ Public Class cEnum
         Company = 8
         ctAbsorption = 9
         ctDeduction = 2
-        CutoffTax = 10
+        CutoffTax = Deduction
         Ded = 2
         Deduct = 2
         DeductionPayment = 11
@@ -3214,7 +3214,7 @@ Public Class cEnum
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
         TaxWithheld = 26
-        WageTax = 27
+        WageTax = [Tax]
         Deposit = 28
         NonTaxPay = 29
     End Enum

@@ -191,6 +191,26 @@ Public Class PayrollTests
   End Sub
 
   <Fact>
+  Public Sub ADeductionStopsAtItsAnnualLimit()
+    OpenNewCompany("Baypoint Clinic")
+    Dim li_FSA As Integer = CoDed("Flex Spending Acct (Dep Care)")
+    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    ' 3,000 a pay toward the dependent care account, whose 2006 limit (008's default) is 5,000.
+    Dim lo_Em As clsEm = NewHourlyEmployee("21", 100D, 1, 2, New KeyValuePair(Of Integer, Decimal)(li_FSA, 3000D))
+
+    Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(3000D, Ded(lo_First, li_FSA).Amount)
+    Assert.Equal(62D, Ded(lo_First, li_FICA).Amount)
+    ' Only 2,000 is left under the limit, and the taxes see 4,000 - 2,000.
+    Dim lo_Second As New clsPy(RunPay(lo_Em.Id, #1/13/2006#, 40D), True)
+    Assert.Equal(2000D, Ded(lo_Second, li_FSA).Amount)
+    Assert.Equal(124D, Ded(lo_Second, li_FICA).Amount)
+    Dim lo_Third As New clsPy(RunPay(lo_Em.Id, #1/20/2006#, 40D), True)
+    Assert.Equal(0D, Ded(lo_Third, li_FSA).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  <Fact>
   Public Sub CafeteriaPlanIsTakenBeforeTaxesAndUnionDuesAfter()
     OpenNewCompany("Lakeside Foods")
     Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
