@@ -618,7 +618,7 @@ Public Class cEnum
         Fed_SS_ER = 1155
         Fed_Unemp_Tax = FUTA
         Fed_WH = 1157
-        FedBase = 1158
+        FedBase = Fed
         FedEIC = 1159
         Federal = 1160
         Federal_And_State_Filing_Status = 1161
@@ -629,11 +629,11 @@ Public Class cEnum
         FederalWH3 = 1166
         FedERTC = 1167
         FedI = 1168
-        FedSup = 1169
+        FedSup = FedFixed
         FedTax = 1170
         FedWh = 1171
         FedWhSupp = 1172
-        FICA = 1173
+        FICA = FICA_E
         Fica_Company = 4
         FICA_EE = 1174
         Fica_Employee = 5
@@ -690,7 +690,7 @@ Public Class cEnum
         LocalTax = 1223
         LOTAX = 1224
         MaritalDeduction = 1225
-        Med = 1226
+        Med = Medicare_E
         MED_EE = 1227
         Med_Tax = 1228
         Med_Wages = 1229
@@ -2945,7 +2945,7 @@ Public Class cEnum
         RUp2 = 17
         ToDollar = 2
         ToFull = 18
-        Truncate = 19
+        Truncate = TruncateToCents
         TwoPlaces = 1
         Up = 20
         Whole = 2
@@ -3200,7 +3200,7 @@ Public Class cEnum
         Company = 8
         ctAbsorption = 9
         ctDeduction = 2
-        CutoffTax = 10
+        CutoffTax = Deduction
         Ded = 2
         Deduct = 2
         DeductionPayment = 11
@@ -3225,7 +3225,7 @@ Public Class cEnum
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
         TaxWithheld = 26
-        WageTax = 27
+        WageTax = [Tax]
         Deposit = 28
         NonTaxPay = 29
     End Enum
@@ -3614,11 +3614,11 @@ Public Class cEnum
     End Enum
 
     Public Enum PaTaxCalculation
-        Dollar = 1
-        Federal = 2
-        Percent = 3
-        PercentHours = 4
-        State = 5
+        Dollar = 5
+        Federal = 1
+        Percent = 4
+        PercentHours = 3
+        State = 2
         TipsGross = 6
     End Enum
 
