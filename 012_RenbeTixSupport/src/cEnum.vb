@@ -2456,7 +2456,7 @@ Public Class cEnum
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19
         AlwaysManual = Variable
-        Amount = 21
+        Amount = Fixed
         AmountByAcct = 22
         Annual = 23
         Annual_ProgrammedAmount = 24
@@ -2535,7 +2535,7 @@ Public Class cEnum
         PartialSLProgAmt = 88
         Pennies = 89
         PEO = 90
-        Percent = 91
+        Percent = Salary
         Percent_Sales = 6
         PercentBasis = 92
         PercentByAcct = 93

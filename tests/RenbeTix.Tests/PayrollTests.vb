@@ -263,6 +263,22 @@ Public Class PayrollTests
   End Sub
 
   <Fact>
+  Public Sub ASalaryIsPaidAsItsAnnualBasisOverThePayPeriodsOfAYear()
+    OpenNewCompany("Salaried")
+    Dim lo_Em As clsEm = NewHourlyEmployee("200", 0D, 1, 0)
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoInc WHERE Anchor = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(cEnum.IncAnchor.Salary))
+    Dim lo_Salary As New clsEmInc(lo_Em.Id, CInt(lo_Cmd.ExecuteScalar()))
+    lo_Salary.Basis = 52000D
+    lo_Em.IncAL.Add(lo_Salary)
+    lo_Em.Save()
+    Dim lo_Py As New clsPy(New Date(2006, 1, 6), New Date(2005, 12, 31), New Date(2006, 1, 6), lo_Em.Id)
+    lo_Py.Calculate(True)
+    ' A weekly pay is 52,000 / 52.
+    Assert.Equal(1000D, lo_Py.GrossPay)
+  End Sub
+
+  <Fact>
   Public Sub APayForAnEmployeeNotOnFileIsRefusedAndNothingIsSaved()
     OpenNewCompany("Granite Works")
     Assert.ThrowsAny(Of Exception)(Function() New clsPy(#1/6/2006#, #12/31/2005#, #1/6/2006#, 999))
