@@ -35,14 +35,20 @@ Module Program
                 If ls_Ext <> ".dll" AndAlso ls_Ext <> ".exe" Then Continue For
                 Dim ls_Name As String = Path.GetFileNameWithoutExtension(ls_File)
                 If String.Equals(ls_Name, ls_StandIn, StringComparison.OrdinalIgnoreCase) OrElse IsFramework(ls_Name) Then Continue For
-                Try
-                    If Retarget(ls_File, lo_StandInName) Then
-                        li_Changed += 1
-                        Console.WriteLine("Retarget: " & Path.GetFileName(ls_File) & " now uses " & ls_StandIn & " for System.Data.OleDb")
-                    End If
-                Catch ex As BadImageFormatException
-                    ' not a .NET assembly
-                End Try
+                ' The build may still be copying a file into the folder: a file that can't be read yet is tried again.
+                For li_Try As Integer = 1 To 10
+                    Try
+                        If Retarget(ls_File, lo_StandInName) Then
+                            li_Changed += 1
+                            Console.WriteLine("Retarget: " & Path.GetFileName(ls_File) & " now uses " & ls_StandIn & " for System.Data.OleDb")
+                        End If
+                        Exit For
+                    Catch ex As Exception When li_Try < 10
+                        Thread.Sleep(500)
+                    Catch ex As BadImageFormatException
+                        ' not a .NET assembly
+                    End Try
+                Next
             Next
         End Using
         Return 0
