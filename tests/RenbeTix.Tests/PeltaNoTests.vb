@@ -76,7 +76,7 @@ Public Class PeltaNoTests
     lo_Mas.Save(N06S.modMain.go_Program.Connection)
     Assert.NotEqual(0, lo_Mas.Id)
 
-    Dim lo_Co As New PeltaNo.clsCoInvItm(New N06S.clsMasInvItm(N06S.modMain.go_Program.Connection, lo_Mas.Id))
+    Dim lo_Co As New N06S.clsCoInvItm(New N06S.clsMasInvItm(N06S.modMain.go_Program.Connection, lo_Mas.Id))
     lo_Co.ListPosition = lo_Mas.Id
     lo_Co.Save(N06S.modMain.go_Company.Connection)
   End Sub
