@@ -1872,7 +1872,7 @@ Public Class cEnumB
     CoSel = 17
     coSelJET = 18
     coSelSQL = 19
-    DataRestore = 20
+    DataRestore = OpenCoRestore
     DirectDepositFile = 21
     eCoFind = 22
     FileOpen = 23
@@ -3249,7 +3249,7 @@ Public Class cEnumB
     All_Groups = 183
     Allow_Reports_1099 = 184
     AP_Invoice = 185
-    Backup_Access = 186
+    Backup_Access = BackupData
     CanDelete = 187
     CanModify = 188
     CanModifyCompany = 189
@@ -3330,10 +3330,10 @@ Public Class cEnumB
     Payroll_Processing = 264
     PayrollData = 265
     PayrollDDAH = 266
-    PayrollDelete = 267
+    PayrollDelete = PaEnterData
     PayrollEditPayroll = 268
     PayrollPaychecks = 269
-    PayrollRecord_Delete = 270
+    PayrollRecord_Delete = PyEnterData
     PayrollViewReports = 271
     PermissionRecipientDelete = 272
     PermissionRecipientModify0 = 273
@@ -3397,7 +3397,7 @@ Public Class cEnumB
     UP_SETUP_PRINTING = 331
     UP_SETUP_REPORTS = 332
     UpClientData = 333
-    UpdateAndDelete = 334
+    UpdateAndDelete = PyEnterData
     UseForms1099 = 335
     UserPermissionCanEditCompany = 336
     View = 337

@@ -17,7 +17,8 @@ Public Class clsCMain
          End If
          f.Close()
       Next
-      If fMain.MdiChildren.Length > 0 Then
+      ' A closed child that Mono's MDI client still lists is disposed: it no longer counts.
+      If Array.Exists(fMain.MdiChildren, Function(f) Not f.IsDisposed) Then
          Return False
       Else
          modMain.go_FormStack.Clear()

@@ -7,18 +7,16 @@ Imports System.Runtime.InteropServices
 Public Class frmUtBackup
 
     ''' <summary>
-    ''' GetDriveTypeA takes a root path such as "A:\" and returns a drive type code; btnOK_Click
+    ''' As kernel32's GetDriveTypeA: takes a root path such as "A:\" and returns a drive type code; btnOK_Click
     ''' treats only 2 as removable.
     ''' </summary>
-    <DllImport("kernel32", _
-EntryPoint:="GetDriveTypeA", _
-ExactSpelling:=True, _
-CharSet:=CharSet.Ansi, _
-SetLastError:=True)> _
-    Private Shared Function GetDriveType( _
-            <MarshalAs(UnmanagedType.VBByRefStr)> ByRef nDrive As String) As Integer
-        ' Placeholder declaration for GetDriveTypeA,
-        ' defined in Kernel32.DLL
+    Private Shared Function GetDriveType(ByRef nDrive As String) As Integer
+        ' DriveInfo.DriveType numbers drive types as GetDriveTypeA does (2 = removable, 1 = no root).
+        Try
+            Return CInt(New DriveInfo(nDrive).DriveType)
+        Catch ex As ArgumentException
+            Return 1
+        End Try
     End Function
 
 

@@ -58,7 +58,7 @@ Public Class frmUtRestore
             li_End = ls_XML.IndexOf("</RenbeTix_Backup>")
             ' Only the first 1000 characters of Backup.xml are read, so the whole header must fit
             ' in them. If either marker is missing, IndexOf returns -1 and Substring throws.
-            ls_XML = ls_XML.Substring(li_Start, li_End - li_Start + 17)
+            ls_XML = ls_XML.Substring(li_Start, li_End - li_Start + 18)
 
             lo_XML = New Xml.XmlDocument
             ' Without a resolver, no external DTDs or entities are fetched while the header is

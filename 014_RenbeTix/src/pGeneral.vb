@@ -2,7 +2,15 @@ Imports System.Management
 Imports RenbeTix.Support
 
 Public Class PGeneral
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
+    ''' <summary>As winmm's PlaySoundA: plays the sound file asynchronously; 0 when it can't.</summary>
+    Private Shared Function PlaySound(ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
+        Try
+            Call New System.Media.SoundPlayer(lpszSoundName).Play()
+            Return 1
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
 
 #Region " PlayWav "
 
@@ -64,21 +72,11 @@ Public Class PGeneral
 
         Dim lnFreeSpace As ULong
 
-        Dim lo_ManagementClass As New ManagementClass("Win32_LogicalDisk")
-        Dim lo_ManagementObjectCollection As ManagementObjectCollection
-        Dim lo_ManagementObject As ManagementObject
-
-        lo_ManagementObjectCollection = lo_ManagementClass.GetInstances()
-
-        For Each lo_ManagementObject In lo_ManagementObjectCollection
-
-            ' Must match the disk's Name exactly, such as "C:". Returns 0 when no drive matches.
-            If CStr(lo_ManagementObject("Name")) = as_Drive Then
-                lnFreeSpace = DirectCast(lo_ManagementObject("FreeSpace"), ULong)
-                Exit For
-            End If
-
-        Next
+        ' The drive is named as in "C:"; DriveInfo stands for WMI's Win32_LogicalDisk. 0 when no drive matches.
+        Try
+            lnFreeSpace = CULng(New IO.DriveInfo(as_Drive).AvailableFreeSpace)
+        Catch ex As Exception
+        End Try
 
         Return CLng(lnFreeSpace.ToString())
 

@@ -13,6 +13,8 @@ Friend NotInheritable Class DialogWatch
 
   Private WithEvents mo_Timer As New Timer With {.Interval = 100}
   Public ReadOnly Messages As New List(Of String)
+  ''' <summary>The button a question box is answered with; None closes it.</summary>
+  Public Answer As DialogResult = DialogResult.None
 
   Public Sub New()
     mo_Timer.Start()
@@ -23,7 +25,7 @@ Friend NotInheritable Class DialogWatch
       If lo_Form.GetType().Name = "MessageBoxForm" Then
         Dim lo_Text = lo_Form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Messages.Add(lo_Form.Text & ": " & If(lo_Text Is Nothing, "", CStr(lo_Text.GetValue(lo_Form))))
-        lo_Form.Close()
+        If Answer = DialogResult.None Then lo_Form.Close() Else lo_Form.DialogResult = Answer
       End If
     Next
   End Sub

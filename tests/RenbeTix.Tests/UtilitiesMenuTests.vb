@@ -1,0 +1,177 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Windows.Forms
+Imports PrivaDex
+
+''' <summary>
+''' 014 N06P, the Utilities menu: backup and restore of a company through the zip stand-in, delete
+''' payroll data by date and change a pay date, each on a company the main program made and a
+''' payroll paid into it, driven through the forms the menu items open.
+''' </summary>
+<Collection("N06S globals")>
+Public Class UtilitiesMenuTests
+
+  Private Shared ReadOnly FirstPay As Date = #6/16/2006#
+  Private Shared ReadOnly SecondPay As Date = #6/30/2006#
+  Private Shared mb_Handled As Boolean
+
+  ''' <summary>
+  ''' The main program started behind the activation check, a Jet company made through
+  ''' frmCoNew_JET's OK, one employee and a pay on each of two dates.
+  ''' </summary>
+  Friend Shared Function PaidCompany(ByVal as_Name As String) As String
+    ' An error in a form's Load (frmCoMod's, which the new company opens) would end the
+    ' application's forms, the main window with them; it is written out instead.
+    If Not mb_Handled Then AddHandler Application.ThreadException, Sub(o, e) Console.WriteLine(e.Exception.ToString())
+    mb_Handled = True
+    MainProgramTests.StartMain()
+    Dim lo_New As New RenbeTix.frmCoNew_JET
+    lo_New.MdiParent = RenbeTix.modMain.fMain
+    RenbeTix.modMain.go_FormStack.Push(lo_New)
+    lo_New.Show()
+    Application.DoEvents()
+    lo_New.txtName.Text = as_Name
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+
+    Dim lo_Em As New Employee()
+    lo_Em.FirstName = "Ada"
+    lo_Em.LastName = "Okafor"
+    lo_Em.SSAN = "123456789"
+    lo_Em.Save()
+    For Each ld_Date As Date In {FirstPay, SecondPay}
+      Dim lo_Doc As New Xml.XmlDocument
+      lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+        "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours>" & _
+        "<Income_Rate>20</Income_Rate></Income_Hourly></Payroll_Record></Pay>")
+      Assert.True(CBool(Payroll.PayEmployees(lo_Doc, ld_Date, ld_Date.AddDays(-13), ld_Date, _
+        ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Next
+    Return RenbeTix.modMain.go_Company.Database
+  End Function
+
+  ''' <summary>The active pay dates and the year-to-date net pay of the open company.</summary>
+  Friend Shared Function ActivePayDates() As List(Of Date)
+    Dim lo_List As New List(Of Date)
+    For Each lo_Row As DataRow In Report.PayrollDates().Tables(0).Rows
+      lo_List.Add(CDate(lo_Row("PayDate")))
+    Next
+    Return lo_List
+  End Function
+
+  Private Shared Function YtdNet() As Decimal
+    Dim lo_Cmd As New OleDbCommand("SELECT SUM(NetPay) FROM aPy WHERE Status = ? AND PayDate BETWEEN ? AND ?", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.Add("@Status", OleDbType.Integer).Value = CInt(cEnum.Status.Active)
+    lo_Cmd.Parameters.Add("@From", OleDbType.Date).Value = #1/1/2006#
+    lo_Cmd.Parameters.Add("@To", OleDbType.Date).Value = #12/31/2006#
+    Dim lo_Sum As Object = lo_Cmd.ExecuteScalar()
+    Return If(IsDBNull(lo_Sum), 0D, CDec(lo_Sum))
+  End Function
+
+  Private Shared Function IndexOfDate(ByVal ao_List As ListBox, ByVal ad_Date As Date) As Integer
+    For li_Index As Integer = 0 To ao_List.Items.Count - 1
+      If CType(ao_List.Items(li_Index), RenbeTix.Support.cListDate).ListDate = ad_Date Then Return li_Index
+    Next
+    Return -1
+  End Function
+
+  <Fact>
+  Public Sub DeletesThePayrollsOfADateAndTheYearToDateFollows()
+    PaidCompany("Birchwood Bakery")
+    Dim ld_Ytd As Decimal = YtdNet()
+    Assert.True(ld_Ytd > 0D)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmUtDeleteByDate
+      lo_Form.Show()
+      Application.DoEvents()
+      Assert.Equal(2, lo_Form.lst.Items.Count)
+
+      ' No date chosen: OK stays off, and a click deletes nothing.
+      Assert.False(lo_Form.btnOK.Enabled)
+      lo_Form.btnOK.PerformClick()
+      Assert.Equal(New List(Of Date) From {FirstPay, SecondPay}, ActivePayDates())
+
+      lo_Form.chk.Checked = False
+      lo_Form.lst.SetSelected(IndexOfDate(lo_Form.lst, SecondPay), True)
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was deleted.", String.Join("|", lo_Watch.Messages))
+      Assert.Equal(1, lo_Form.lst.Items.Count)
+      lo_Form.Close()
+    End Using
+
+    Assert.Equal(New List(Of Date) From {FirstPay}, ActivePayDates())
+    Assert.Equal(ld_Ytd / 2D, YtdNet())
+  End Sub
+
+  <Fact>
+  Public Sub ChangesAPayDateAndTheReportsShowTheNewDate()
+    PaidCompany("Harbor Light Cafe")
+    Dim ld_New As Date = #6/29/2006#
+
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Form As New RenbeTix.frmUtChangePaydate
+      lo_Form.Show()
+      Application.DoEvents()
+      ' The latest date is chosen, and the calendar runs from the day after the one before it.
+      Assert.Equal(SecondPay, CType(lo_Form.lst.SelectedItem, RenbeTix.Support.cListDate).ListDate)
+      Assert.Equal(FirstPay.AddDays(1), lo_Form.cal.MinDate)
+      lo_Form.cal.SetDate(ld_New)
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Payroll Date Change Complete.", String.Join("|", lo_Watch.Messages))
+    End Using
+
+    Assert.Equal(New List(Of Date) From {FirstPay, ld_New}, ActivePayDates())
+    Assert.Equal(1, Report.PayrollRecords(ld_New, ld_New).Tables(0).Rows.Count)
+    Assert.Equal(0, Report.PayrollRecords(SecondPay, SecondPay).Tables(0).Rows.Count)
+  End Sub
+
+  <Fact>
+  Public Sub BacksUpACompanyAndRestoresItOverAChangedCompany()
+    Dim ls_Company As String = PaidCompany("Oakmont Landscaping")
+    Dim ls_Backup As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Oakmont.B06")
+
+    Application.DoEvents()
+    Assert.True(RenbeTix.clsCMain.ClearAllForms())
+    Using lo_Watch As New DialogWatch
+      Dim lo_Backup As New RenbeTix.frmUtBackup
+      lo_Backup.Show()
+      Application.DoEvents()
+      lo_Backup.txtFile.Text = ls_Backup
+      lo_Backup.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.True(File.Exists(ls_Backup), String.Join("|", lo_Watch.Messages))
+      Assert.Contains("Oakmont Landscaping backup complete", String.Join("|", lo_Watch.Messages))
+    End Using
+    Assert.Equal(ls_Backup, RenbeTix.modMain.go_Company.GetSetting("Utilities", "Backup File", ""))
+
+    ' The company changes after the backup: its last payroll is deleted.
+    Dim lo_Cmd As New OleDbCommand("DELETE FROM aPy WHERE PayDate = ?", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.Add("@PayDate", OleDbType.Date).Value = SecondPay
+    lo_Cmd.ExecuteNonQuery()
+    Assert.Equal(New List(Of Date) From {FirstPay}, ActivePayDates())
+
+    ' The menu item closes the company before the restore form opens.
+    Assert.True(RenbeTix.clsCMain.ClearAllForms())
+    RenbeTix.modMain.go_Company.Close(False)
+    RenbeTix.clsPMain.Init()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Restore As New RenbeTix.frmUtRestore(ls_Backup)
+      lo_Restore.Show()
+      Application.DoEvents()
+      Assert.Equal("Oakmont Landscaping", lo_Restore.txtCoName.Text)
+      Assert.Equal(ls_Company, lo_Restore.txtCoFile.Text)
+      lo_Restore.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("has been restored", String.Join("|", lo_Watch.Messages))
+    End Using
+
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal("Oakmont Landscaping", RenbeTix.modMain.go_Company.Name)
+    Assert.Equal(New List(Of Date) From {FirstPay, SecondPay}, ActivePayDates())
+  End Sub
+
+End Class
