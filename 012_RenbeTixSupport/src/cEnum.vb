@@ -1746,11 +1746,11 @@ Public Class cEnum
         Py_Ctp_CoExpenses = 668
         Py_CTP_NonMonetary = 669
         Py_Ex_Expense_Employer = 670
-        PyDed = 671
+        PyDed = Ded
         PyDedEe = 672
         PyDedEr = 673
         PyDedNonMon = 674
-        PyInc = 675
+        PyInc = Inc
         PyIncome = 676
         PyNetFamily = 677
         R1099 = 678
@@ -2835,7 +2835,7 @@ Public Class cEnum
         OddSetup = 24
         Other = 25
         Payroll = BuiltIn
-        Payroll_Check_Acct = 27
+        Payroll_Check_Acct = Normal
         PreDefined = 28
         [ReadOnly] = 29
         RecordParent = 30

@@ -1060,7 +1060,7 @@ Public Class cEnumB
     PyDeductions = 64
     PyRecord = 65
     PyTaxDed = 66
-    Receivable = 67
+    Receivable = Py
     Recipients = 68
     Reportable = 69
     Tax = 70

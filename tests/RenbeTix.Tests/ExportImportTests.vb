@@ -1,0 +1,47 @@
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>
+''' 014 N06P, File > Export and File > Import: a paid payroll exported through frmExFile to a
+''' format's file with the accounts set up for it, and files made by hand imported.
+''' </summary>
+<Collection("N06S globals")>
+Public Class ExportImportTests
+
+  <Fact>
+  Public Sub ExportsAPayrollToQuickBooksWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Juniper Print Shop")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.iif")
+
+    ' The account setup as frmExAccounts saves it: the payroll list of the format, one account typed in.
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quickbooks)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "Wages Expense"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quickbooks)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+      ' The export log follows in the report preview; what it shows is not the export's result.
+    End Using
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal("!TRNS" & vbTab & "TRNSTYPE" & vbTab & "DATE" & vbTab & "ACCNT", String.Join(vbTab, la_Lines(0).Split(CChar(vbTab)).Take(4)))
+    ' One check a pay: the bank account credited with the net pay, wages debited to their account.
+    Dim la_Checks = la_Lines.Where(Function(l) l.StartsWith("TRNS" & vbTab & "CHECK")).Select(Function(l) l.Split(CChar(vbTab))).ToList()
+    Assert.Equal(2, la_Checks.Count)
+    Assert.Equal({"06/16/06", "06/30/06"}, la_Checks.Select(Function(a) a(2)).ToArray())
+    Assert.All(la_Checks, Sub(a) Assert.Equal("-800.00", a(5)))
+    Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "06/30/06" & vbTab & "Wages Expense" & vbTab & "800.00", la_Lines)
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "ENDTRNS"))
+  End Sub
+
+End Class
