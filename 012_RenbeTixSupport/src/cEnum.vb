@@ -2444,14 +2444,14 @@ Public Class cEnum
         PercentOfSales
         HourlyNoCount
         HoursAndAmount
-        _F3HoursPieces = 9
+        _F3HoursPieces = Piece
         _FAGI = 10
         _FedTaxabledOT = 11
-        _Hours = 12
+        _Hours = PercentOfSales
         _NonHourly = 13
         _SelectPeriod = 14
-        _StdHourlyF1 = 15
-        _StdHourlyF2 = 16
+        _StdHourlyF1 = Hourly
+        _StdHourlyF2 = HourlyNoCount
         ActualHours = 17
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19

@@ -1393,19 +1393,19 @@ Public Class cEnumB
     Timesheet_XML_File = 30
     Employee_XML_File = 40
     Recipient_XML_File = 50
-    Employees = 51
-    Form1099 = 52
-    Pa = 53
-    Payroll = 54
-    PayrollAdvanced = 55
+    Employees = Employee_XML_File
+    Form1099 = Form1099_XML_File
+    Pa = Form1099_XML_File
+    Payroll = Payroll_XML_File
+    PayrollAdvanced = Legacy_PyAdvanced
     PayrollLegacy = 56
-    PayrollStandard = 57
-    Py = 58
-    Py_LegacyAdvanced = 59
-    Py_LegacyStandard = 60
-    Recipients = 61
-    Timesheet = 62
-    Tm = 63
+    PayrollStandard = Legacy_PyStandard
+    Py = Payroll_XML_File
+    Py_LegacyAdvanced = Legacy_PyAdvanced
+    Py_LegacyStandard = Legacy_PyStandard
+    Recipients = Recipient_XML_File
+    Timesheet = Timesheet_XML_File
+    Tm = Timesheet_XML_File
   End Enum
 
   Public Enum InputMode As Byte

@@ -44,4 +44,46 @@ Public Class ExportImportTests
     Assert.Equal(2, la_Lines.Count(Function(l) l = "ENDTRNS"))
   End Sub
 
+  ''' <summary>What the last payroll import logged, record by record (clsIm_Payroll's log for its report).</summary>
+  Private Shared Function PayrollImportLog() As List(Of String)
+    Dim lo_Log = CType(GetType(RenbeTix.clsIm_Payroll).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
+    Dim lo_List As New List(Of String)
+    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
+    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
+      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
+    Next
+    Return lo_List
+  End Function
+
+  <Fact>
+  Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.xml")
+    Dim ld_PayDate As Date = #7/14/2006#
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Pay><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN><Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation>" & _
+      "<Income_Hours>10</Income_Hours><Income_Rate>15</Income_Rate></Income_Hourly></Payroll_Record>" & _
+      "<Payroll_Record><Employee_SSAN>555-12-3456</Employee_SSAN><Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation>" & _
+      "<Income_Hours>8</Income_Hours><Income_Rate>15</Income_Rate></Income_Hourly></Payroll_Record></Pay>")
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmIm_Payroll
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpPayDate.Value = ld_PayDate
+      lo_Form.dtpBeginning.Value = ld_PayDate.AddDays(-13)
+      lo_Form.dtpEnding.Value = ld_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' The good record is a pay on the date; the second names no employee and is logged, not paid.
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", PayrollImportLog()))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(150D, CDec(lo_Records.Rows(0)("NetPay")))
+    Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", PayrollImportLog())
+  End Sub
+
 End Class
