@@ -86,4 +86,41 @@ Public Class ExportImportTests
     Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", PayrollImportLog())
   End Sub
 
+  <Fact>
+  Public Sub ExportsTheEmployeesAndImportsThemIntoASecondCompany()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Larch Street Deli")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "employees.xml")
+    ' The file name as the export's setup form saves it.
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Export As New RenbeTix.frmEx_Employees
+      lo_Export.Show()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Export.lst.Items.Count)
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+
+    UtilitiesMenuTests.NewCompany("Larch Street Catering")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Import As New RenbeTix.frmIm_Employees
+      lo_Import.Show()
+      Application.DoEvents()
+      lo_Import.txtFile.Text = ls_File
+      lo_Import.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT LastName, FirstName, SSAN FROM aEm", RenbeTix.modMain.go_Company.Connection)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(lo_Cmd.ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal({"Okafor", "Ada"}, {CStr(lo_Table.Rows(0)("LastName")), CStr(lo_Table.Rows(0)("FirstName"))})
+    Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
+  End Sub
+
 End Class

@@ -25,15 +25,7 @@ Public Class UtilitiesMenuTests
     If Not mb_Handled Then AddHandler Application.ThreadException, Sub(o, e) Console.WriteLine(e.Exception.ToString())
     mb_Handled = True
     MainProgramTests.StartMain()
-    Dim lo_New As New RenbeTix.frmCoNew_JET
-    lo_New.MdiParent = RenbeTix.modMain.fMain
-    RenbeTix.modMain.go_FormStack.Push(lo_New)
-    lo_New.Show()
-    Application.DoEvents()
-    lo_New.txtName.Text = as_Name
-    lo_New.btnOK.PerformClick()
-    Application.DoEvents()
-    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    NewCompany(as_Name)
 
     Dim lo_Em As New Employee()
     lo_Em.FirstName = "Ada"
@@ -50,6 +42,20 @@ Public Class UtilitiesMenuTests
     Next
     Return RenbeTix.modMain.go_Company.Database
   End Function
+
+  ''' <summary>A new Jet company made and opened through frmCoNew_JET's OK.</summary>
+  Friend Shared Sub NewCompany(ByVal as_Name As String)
+    Dim lo_New As New RenbeTix.frmCoNew_JET
+    lo_New.MdiParent = RenbeTix.modMain.fMain
+    RenbeTix.modMain.go_FormStack.Push(lo_New)
+    lo_New.Show()
+    Application.DoEvents()
+    lo_New.txtName.Text = as_Name
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal(as_Name, RenbeTix.modMain.go_Company.Name)
+  End Sub
 
   ''' <summary>The active pay dates and the year-to-date net pay of the open company.</summary>
   Friend Shared Function ActivePayDates() As List(Of Date)
