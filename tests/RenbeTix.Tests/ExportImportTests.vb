@@ -123,4 +123,31 @@ Public Class ExportImportTests
     Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
   End Sub
 
+  <Fact>
+  Public Sub ImportsATimesheetFileMadeByHand()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Bike Repair")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "timesheet.xml")
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Timesheet><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Timesheet_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+      "<Timesheet_HoursOnly><Date>07/10/2006</Date><Hours>7.5</Hours></Timesheet_HoursOnly>" & _
+      "<Timesheet_HoursOnly><Date>07/11/2006</Date><Hours>lots</Hours></Timesheet_HoursOnly></Timesheet_Record></Timesheet>")
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmIm_Timesheet
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' The day with hours is a timesheet record; the day with no number is not.
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT PunchIn, Hours FROM aTm", RenbeTix.modMain.go_Company.Connection)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(lo_Cmd.ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal(#7/10/2006#, CDate(lo_Table.Rows(0)("PunchIn")).Date)
+    Assert.Equal(7.5D, CDec(lo_Table.Rows(0)("Hours")))
+  End Sub
+
 End Class
