@@ -1617,7 +1617,7 @@ Public Class cEnum
         ChecksNet = 539
         ChecksNonMon = 540
         Cmp = 541
-        CoDed = 542
+        CoDed = CoDeduction
         CoDposCheckingDefault = 543
         Company = 544
         CompanyDeduction = 545
@@ -1625,7 +1625,7 @@ Public Class cEnum
         CompanyTax = 547
         CoTaxEr = 548
         Credit = 549
-        Ded = 550
+        Ded = Deduction
         DedPayment = 551
         Deduction_EE = 552
         Deduction_ER = 553
@@ -1696,7 +1696,7 @@ Public Class cEnum
         Heading = 618
         Hours = 619
         Human = 620
-        Inc = 621
+        Inc = Income
         Income_EE = 622
         Income_ER = 623
         Income_RE = 624
@@ -1712,7 +1712,7 @@ Public Class cEnum
         Liability_Refund = 634
         LINE = 635
         MONETARY = 636
-        Net = 637
+        Net = NetPay
         NET_PAY = 638
         NetOnly = 639
         NetPay_EE = 640
@@ -1778,11 +1778,11 @@ Public Class cEnum
         TaxLineRefund = 700
         Total = 701
         TotalCompTax = 702
-        WagesDedEmployee = 703
-        WagesDedEmployer = 704
+        WagesDedEmployee = Ded
+        WagesDedEmployer = CoDed
         WagesNonMonetary = 705
-        WagesPayrollClear = 706
-        WagesWages = 707
+        WagesPayrollClear = Net
+        WagesWages = Inc
         Withholding = 708
         Resource = 709
         Self_balancing = 710

@@ -1031,7 +1031,7 @@ Public Class cEnumB
     Expense_Form1099 = 35
     Expense_Payroll = 36
     ExpenseAccount = 37
-    ExpImportAccount = 38
+    ExpImportAccount = Py
     FileFormatD = 39
     FormBox = 40
     Income = 41
@@ -1065,7 +1065,7 @@ Public Class cEnumB
     Reportable = 69
     Tax = 70
     Taxes = 71
-    Wages = 72
+    Wages = Py
     IncomeType = 73
     Compensation = 74
     PmtLine = 75

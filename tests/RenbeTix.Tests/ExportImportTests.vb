@@ -150,4 +150,35 @@ Public Class ExportImportTests
     Assert.Equal(7.5D, CDec(lo_Table.Rows(0)("Hours")))
   End Sub
 
+  <Fact>
+  Public Sub ExportsAPayrollToTheGenericGLDetailFileWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Quarry Hill Books")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "gl.csv")
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "5000 Wages"
+      If lo_Account.Title = "Net Pay" Then lo_Account.Account = "1010 Payroll Clearing"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.GenericGLS_Detail)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' Only the pay of 6/30 is in the range: wages debited, net pay credited to the clearing account.
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""5000 Wages"",""06/30/06"",""800.00"","""",""Regular Hourly Wages"",""0"",""Okafor, Ada"))
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""1010 Payroll Clearing"",""06/30/06"","""",""800.00"",""Net Pay"",""0"",""Okafor, Ada"))
+    Assert.DoesNotContain(la_Lines, Function(l) l.Contains("06/16/06"))
+  End Sub
+
 End Class
