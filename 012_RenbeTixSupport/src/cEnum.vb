@@ -2812,7 +2812,7 @@ Public Class cEnum
         PermanentHidden = 1
         Permanent
         Normal
-        Actual = 4
+        Actual = PermanentHidden
         Add = User
         BuiltIn = 6
         cLIst = 7

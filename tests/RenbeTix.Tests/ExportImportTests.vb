@@ -181,4 +181,37 @@ Public Class ExportImportTests
     Assert.DoesNotContain(la_Lines, Function(l) l.Contains("06/16/06"))
   End Sub
 
+  <Fact>
+  Public Sub ExportsAPayrollToQuickenWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Tamarack Tile")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.qif")
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quicken)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.FullAccountStructure)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "Payroll:Wages"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quicken)
+      lo_Form.Show()
+      Application.DoEvents()
+      ' The payroll checking account the pays were written on is the one offered.
+      Assert.Equal("Payroll Checking Account", CType(lo_Form.cboCkAct.SelectedItem, RenbeTix.Support.cListItem).Display)
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal("!Type:Bank", la_Lines(0))
+    ' Two checks of 800.00, each split to the wages account.
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "T-800.00"))
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "SPayroll:Wages"))
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "$-800.00"))
+  End Sub
+
 End Class
