@@ -180,4 +180,23 @@ Public Class UtilitiesMenuTests
     Assert.Equal(New List(Of Date) From {FirstPay, SecondPay}, ActivePayDates())
   End Sub
 
+  <Fact>
+  Public Sub DeletesAnEmployeesPayrollOfADate()
+    PaidCompany("Willow Lane Kennels")
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmUtDeleteByEmployee
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.lstEmployees.SelectedIndex = 0
+      lo_Form.lstDates.SetSelected(IndexOfDate(lo_Form.lstDates, SecondPay), True)
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Delete Payroll by Employee", String.Join("|", lo_Watch.Messages))
+      lo_Form.Close()
+    End Using
+
+    Assert.Equal(New List(Of Date) From {FirstPay}, ActivePayDates())
+  End Sub
+
 End Class
