@@ -1031,7 +1031,7 @@ Public Class cEnumB
     Expense_Form1099 = 35
     Expense_Payroll = 36
     ExpenseAccount = 37
-    ExpImportAccount = 38
+    ExpImportAccount = Py
     FileFormatD = 39
     FormBox = 40
     Income = 41
@@ -1060,12 +1060,12 @@ Public Class cEnumB
     PyDeductions = 64
     PyRecord = 65
     PyTaxDed = 66
-    Receivable = 67
+    Receivable = Py
     Recipients = 68
     Reportable = 69
     Tax = 70
     Taxes = 71
-    Wages = 72
+    Wages = Py
     IncomeType = 73
     Compensation = 74
     PmtLine = 75
@@ -1393,19 +1393,19 @@ Public Class cEnumB
     Timesheet_XML_File = 30
     Employee_XML_File = 40
     Recipient_XML_File = 50
-    Employees = 51
-    Form1099 = 52
-    Pa = 53
-    Payroll = 54
-    PayrollAdvanced = 55
+    Employees = Employee_XML_File
+    Form1099 = Form1099_XML_File
+    Pa = Form1099_XML_File
+    Payroll = Payroll_XML_File
+    PayrollAdvanced = Legacy_PyAdvanced
     PayrollLegacy = 56
-    PayrollStandard = 57
-    Py = 58
-    Py_LegacyAdvanced = 59
-    Py_LegacyStandard = 60
-    Recipients = 61
-    Timesheet = 62
-    Tm = 63
+    PayrollStandard = Legacy_PyStandard
+    Py = Payroll_XML_File
+    Py_LegacyAdvanced = Legacy_PyAdvanced
+    Py_LegacyStandard = Legacy_PyStandard
+    Recipients = Recipient_XML_File
+    Timesheet = Timesheet_XML_File
+    Tm = Timesheet_XML_File
   End Enum
 
   Public Enum InputMode As Byte
@@ -1872,7 +1872,7 @@ Public Class cEnumB
     CoSel = 17
     coSelJET = 18
     coSelSQL = 19
-    DataRestore = 20
+    DataRestore = OpenCoRestore
     DirectDepositFile = 21
     eCoFind = 22
     FileOpen = 23
@@ -3249,7 +3249,7 @@ Public Class cEnumB
     All_Groups = 183
     Allow_Reports_1099 = 184
     AP_Invoice = 185
-    Backup_Access = 186
+    Backup_Access = BackupData
     CanDelete = 187
     CanModify = 188
     CanModifyCompany = 189
@@ -3330,10 +3330,10 @@ Public Class cEnumB
     Payroll_Processing = 264
     PayrollData = 265
     PayrollDDAH = 266
-    PayrollDelete = 267
+    PayrollDelete = PaEnterData
     PayrollEditPayroll = 268
     PayrollPaychecks = 269
-    PayrollRecord_Delete = 270
+    PayrollRecord_Delete = PyEnterData
     PayrollViewReports = 271
     PermissionRecipientDelete = 272
     PermissionRecipientModify0 = 273
@@ -3397,7 +3397,7 @@ Public Class cEnumB
     UP_SETUP_PRINTING = 331
     UP_SETUP_REPORTS = 332
     UpClientData = 333
-    UpdateAndDelete = 334
+    UpdateAndDelete = PyEnterData
     UseForms1099 = 335
     UserPermissionCanEditCompany = 336
     View = 337

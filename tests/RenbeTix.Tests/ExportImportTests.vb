@@ -1,0 +1,217 @@
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>
+''' 014 N06P, File > Export and File > Import: a paid payroll exported through frmExFile to a
+''' format's file with the accounts set up for it, and files made by hand imported.
+''' </summary>
+<Collection("N06S globals")>
+Public Class ExportImportTests
+
+  <Fact>
+  Public Sub ExportsAPayrollToQuickBooksWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Juniper Print Shop")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.iif")
+
+    ' The account setup as frmExAccounts saves it: the payroll list of the format, one account typed in.
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quickbooks)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "Wages Expense"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quickbooks)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+      ' The export log follows in the report preview; what it shows is not the export's result.
+    End Using
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal("!TRNS" & vbTab & "TRNSTYPE" & vbTab & "DATE" & vbTab & "ACCNT", String.Join(vbTab, la_Lines(0).Split(CChar(vbTab)).Take(4)))
+    ' One check a pay: the bank account credited with the net pay, wages debited to their account.
+    Dim la_Checks = la_Lines.Where(Function(l) l.StartsWith("TRNS" & vbTab & "CHECK")).Select(Function(l) l.Split(CChar(vbTab))).ToList()
+    Assert.Equal(2, la_Checks.Count)
+    Assert.Equal({"06/16/06", "06/30/06"}, la_Checks.Select(Function(a) a(2)).ToArray())
+    Assert.All(la_Checks, Sub(a) Assert.Equal("-800.00", a(5)))
+    Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "06/30/06" & vbTab & "Wages Expense" & vbTab & "800.00", la_Lines)
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "ENDTRNS"))
+  End Sub
+
+  ''' <summary>What the last payroll import logged, record by record (clsIm_Payroll's log for its report).</summary>
+  Private Shared Function PayrollImportLog() As List(Of String)
+    Dim lo_Log = CType(GetType(RenbeTix.clsIm_Payroll).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
+    Dim lo_List As New List(Of String)
+    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
+    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
+      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
+    Next
+    Return lo_List
+  End Function
+
+  <Fact>
+  Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.xml")
+    Dim ld_PayDate As Date = #7/14/2006#
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Pay><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN><Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation>" & _
+      "<Income_Hours>10</Income_Hours><Income_Rate>15</Income_Rate></Income_Hourly></Payroll_Record>" & _
+      "<Payroll_Record><Employee_SSAN>555-12-3456</Employee_SSAN><Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation>" & _
+      "<Income_Hours>8</Income_Hours><Income_Rate>15</Income_Rate></Income_Hourly></Payroll_Record></Pay>")
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmIm_Payroll
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpPayDate.Value = ld_PayDate
+      lo_Form.dtpBeginning.Value = ld_PayDate.AddDays(-13)
+      lo_Form.dtpEnding.Value = ld_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' The good record is a pay on the date; the second names no employee and is logged, not paid.
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", PayrollImportLog()))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(150D, CDec(lo_Records.Rows(0)("NetPay")))
+    Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", PayrollImportLog())
+  End Sub
+
+  <Fact>
+  Public Sub ExportsTheEmployeesAndImportsThemIntoASecondCompany()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Larch Street Deli")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "employees.xml")
+    ' The file name as the export's setup form saves it.
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Export As New RenbeTix.frmEx_Employees
+      lo_Export.Show()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Export.lst.Items.Count)
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+
+    UtilitiesMenuTests.NewCompany("Larch Street Catering")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Import As New RenbeTix.frmIm_Employees
+      lo_Import.Show()
+      Application.DoEvents()
+      lo_Import.txtFile.Text = ls_File
+      lo_Import.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT LastName, FirstName, SSAN FROM aEm", RenbeTix.modMain.go_Company.Connection)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(lo_Cmd.ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal({"Okafor", "Ada"}, {CStr(lo_Table.Rows(0)("LastName")), CStr(lo_Table.Rows(0)("FirstName"))})
+    Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
+  End Sub
+
+  <Fact>
+  Public Sub ImportsATimesheetFileMadeByHand()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Bike Repair")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "timesheet.xml")
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Timesheet><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Timesheet_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+      "<Timesheet_HoursOnly><Date>07/10/2006</Date><Hours>7.5</Hours></Timesheet_HoursOnly>" & _
+      "<Timesheet_HoursOnly><Date>07/11/2006</Date><Hours>lots</Hours></Timesheet_HoursOnly></Timesheet_Record></Timesheet>")
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmIm_Timesheet
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' The day with hours is a timesheet record; the day with no number is not.
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT PunchIn, Hours FROM aTm", RenbeTix.modMain.go_Company.Connection)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(lo_Cmd.ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal(#7/10/2006#, CDate(lo_Table.Rows(0)("PunchIn")).Date)
+    Assert.Equal(7.5D, CDec(lo_Table.Rows(0)("Hours")))
+  End Sub
+
+  <Fact>
+  Public Sub ExportsAPayrollToTheGenericGLDetailFileWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Quarry Hill Books")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "gl.csv")
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "5000 Wages"
+      If lo_Account.Title = "Net Pay" Then lo_Account.Account = "1010 Payroll Clearing"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.GenericGLS_Detail)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    ' Only the pay of 6/30 is in the range: wages debited, net pay credited to the clearing account.
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""5000 Wages"",""06/30/06"",""800.00"","""",""Regular Hourly Wages"",""0"",""Okafor, Ada"))
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""1010 Payroll Clearing"",""06/30/06"","""",""800.00"",""Net Pay"",""0"",""Okafor, Ada"))
+    Assert.DoesNotContain(la_Lines, Function(l) l.Contains("06/16/06"))
+  End Sub
+
+  <Fact>
+  Public Sub ExportsAPayrollToQuickenWithItsAccountsAndAmounts()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Tamarack Tile")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.qif")
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quicken)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.FullAccountStructure)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "Payroll:Wages"
+    Next
+    lo_Ex.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quicken)
+      lo_Form.Show()
+      Application.DoEvents()
+      ' The payroll checking account the pays were written on is the one offered.
+      Assert.Equal("Payroll Checking Account", CType(lo_Form.cboCkAct.SelectedItem, RenbeTix.Support.cListItem).Display)
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal("!Type:Bank", la_Lines(0))
+    ' Two checks of 800.00, each split to the wages account.
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "T-800.00"))
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "SPayroll:Wages"))
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "$-800.00"))
+  End Sub
+
+End Class
