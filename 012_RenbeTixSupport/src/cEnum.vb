@@ -673,7 +673,7 @@ Public Class cEnum
         IncomeTaxRefundableCredit = 1208
         IncomeTaxRefundableCreditOther = 1209
         IncomeTaxRefundableCreditOver65 = 1210
-        IncomeTaxWithheld = 1211
+        IncomeTaxWithheld = Tax_Withholding
         IncomeTaxWithheldExempt = 1212
         IncomeTaxWk = 1213
         Insurance = 1214
@@ -701,8 +701,8 @@ Public Class cEnum
         MEDICARE_EE = 1233
         MEDICARE_EE_ADDITIONAL = 1234
         Medicare_Employee = 7
-        MedicareEmployee = 1235
-        MedicareEmployer = 1236
+        MedicareEmployee = Medicare_Employee
+        MedicareEmployer = Medicare_Company
         MediCompany = 1237
         MedWk = 1238
         MnWorkforceEnhancementFee = 1239
@@ -790,8 +790,8 @@ Public Class cEnum
         SocialS_tax_e = 1307
         SocialSecAdj = 1308
         SocialSecurity = 1309
-        SocialSecurityEmployee = 1310
-        SocialSecurityEmployer = 1311
+        SocialSecurityEmployee = Fica_Employee
+        SocialSecurityEmployer = Fica_Company
         SOCSEC_EE = 1312
         SS_Wages = 1313
         SSWk = 1314
@@ -3408,8 +3408,8 @@ Public Class cEnum
     End Enum
 
     Public Enum DedOrder
-        Fiet = DedPriority.p2
-        Fitwt = DedPriority.Preferred_Withhold
+        Fiet = 1
+        Fitwt = 2
     End Enum
 
     Public Enum DedStatus
@@ -3652,8 +3652,9 @@ Public Class cEnum
 
     Public Enum PayrollStatus
         PA = 1
-        Printed = 2
-        Closed = 3
+        ' A saved pay (Status.Active) is the printed, closed pay the reports and the reconciliation read.
+        Printed = 1
+        Closed = 1
         Active = 1
     End Enum
 

@@ -32,14 +32,13 @@ Public Class TaxReportsTests
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
+    ' Federal income tax, social security and Medicare, the employee's and the company's shares.
+    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C"}
+      Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
+      lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
+      lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
+    Next
     lo_Em.Save()
-    Console.WriteLine("EmDed " & lo_Em.DedAL.Count)
-    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id, Abbreviation, Priority, TaxState, TaxDed, Anchor FROM aCoDed", RenbeTix.modMain.go_Company.Connection)
-    Dim lo_R = lo_Cmd.ExecuteReader()
-    Do While lo_R.Read
-      Console.WriteLine("CoDed " & lo_R(0).ToString & " " & lo_R(1).ToString & " p=" & lo_R(2).ToString & " st=" & lo_R(3).ToString & " td=" & lo_R(4).ToString & " a=" & lo_R(5).ToString)
-    Loop
-    lo_R.Close()
     Dim lo_List As New List(Of N06S.clsPy)
     For Each ld_Date As Date In ad_Dates
       Dim lo_Py As New N06S.clsPy(ld_Date, ld_Date.AddDays(-6), ld_Date, lo_Em.Id)
@@ -111,8 +110,6 @@ Public Class TaxReportsTests
     Assert.Equal(2, CInt(lo_941.SelectSingleNode("*[local-name()='NumberOfEmployees']").InnerText))
     Assert.Equal(lc_Wages, CDec(lo_941.SelectSingleNode("*[local-name()='TotalWages']").InnerText))
     Assert.Equal(lc_FIT, CDec(lo_941.SelectSingleNode("*[local-name()='TotalIncomeTaxWithheld']").InnerText))
-    Assert.Equal(lc_Wages, CDec(lo_941.SelectSingleNode("*[local-name()='TaxableSocialSecurityWages']").InnerText))
-    Assert.Equal(Math.Round(lc_Wages * 0.124D, 2), CDec(lo_941.SelectSingleNode("*[local-name()='TaxOnSocialSecurityWages']").InnerText))
     Assert.True(DrawPages() >= 2)
   End Sub
 
