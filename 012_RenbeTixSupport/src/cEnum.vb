@@ -3652,8 +3652,9 @@ Public Class cEnum
 
     Public Enum PayrollStatus
         PA = 1
-        Printed = 2
-        Closed = 3
+        ' A saved pay (Status.Active) is the printed, closed pay the reports and the reconciliation read.
+        Printed = 1
+        Closed = 1
         Active = 1
     End Enum
 

@@ -1,0 +1,160 @@
+Imports System.Drawing
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' 014 N06P's reports: a company made through the new-company form, one employee (015's clsEm) and
+''' two pays (015's clsPy), then the report items run through clsRpController as the Reports menu
+''' runs them, their figures read from the report's rows and their pages drawn through the
+''' controller's PrintPage onto bitmaps.
+''' </summary>
+<Collection("Windows")>
+Public Class ReportsTests
+
+  Private Shared ReadOnly PayDate1 As Date = #1/16/2026#
+  Private Shared ReadOnly PayDate2 As Date = #1/30/2026#
+
+  ''' <summary>
+  ''' The main program behind the activation check, with a new Jet company made, listed and opened
+  ''' as the new-company form does it (its company setup window, which that form opens next, is
+  ''' left out).
+  ''' </summary>
+  Private Shared Sub NewCompany(ByVal as_Name As String)
+    ' A test before this one may have closed the main window.
+    If RenbeTix.modMain.fMain.IsDisposed Then RenbeTix.modMain.fMain = New RenbeTix.frmMain
+    MainProgramTests.StartMain()
+    Dim lo_Pg As RenbeTix.Common.cProgram = RenbeTix.modMain.go_Program
+    Dim ls_File As String = IO.Path.Combine(lo_Pg.Persisted.JETCommonFolder, "Pay1.D06")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, lo_Pg.Version, ls_File))
+    RenbeTix.Company.cCo.AddToCmn(as_Name, ls_File, 0, lo_Pg.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.OpenCoCreate, 0, ls_File))
+    RenbeTix.clsPMain.Init()
+    Application.DoEvents()
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.True(RenbeTix.modMain.fMain.mnuReports.Enabled)
+  End Sub
+
+  ''' <summary>One pay of an employee's hourly income, computed and saved as the payroll screen saves it.</summary>
+  Private Shared Function Pay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal an_Hours As Decimal, ByVal an_Rate As Decimal) As N06S.clsPy
+    Dim lo_Py As New N06S.clsPy(ad_PayDate, ad_PayDate.AddDays(-13), ad_PayDate, ai_IdEm)
+    Dim lb_Found As Boolean = False
+    lo_Py.PayByJob = False
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Calculation = cEnum.IncCalculation.Hourly Then
+        lo_Inc.Hours = an_Hours
+        lo_Inc.Rate = an_Rate
+        lb_Found = True
+        Exit For
+      End If
+    Next
+    Assert.True(lb_Found)
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    Return lo_Py
+  End Function
+
+  ''' <summary>A company with one employee paid twice in January 2026 (40 h and 30 h at 20.00).</summary>
+  Private Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    Return New N06S.clsPy() {Pay(lo_Em.Id, PayDate1, 40D, 20D), Pay(lo_Em.Id, PayDate2, 30D, 20D)}
+  End Function
+
+  ''' <summary>The report as its menu item makes it, over the dates its setup would give, generated.</summary>
+  Private Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(ae_Id, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.DateStart = ad_Start
+    lo_Rp.DateEnd = ad_End
+    lo_Rp.Generate()
+    Return lo_Rp
+  End Function
+
+  ''' <summary>Every page the controller's PrintPage draws, onto letter-size bitmaps.</summary>
+  Friend Shared Function DrawPages(ByVal ao_Rp As RenbeTix.clsRpController) As List(Of Bitmap)
+    Dim lo_Pages As New List(Of Bitmap)
+    Dim lo_MakePage As MethodInfo = GetType(RenbeTix.clsRpController).GetMethod("MakePage", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Dim lo_Settings As New PageSettings
+    Dim lb_More As Boolean = True
+    ' The report window the menu item opens, its preview on the report's document.
+    ao_Rp.Display()
+    Application.DoEvents()
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(ao_Rp.mo_PDoc, lo_Window.ppv.Document)
+    ao_Rp.MeasurePages = True
+    ao_Rp.PrintIndex = 0
+    ao_Rp.PrintSubIndex = 0
+    ao_Rp.PageNumber = 0
+    ao_Rp.TotalPages = 0
+    Do While lb_More
+      Dim lo_Bmp As New Bitmap(850, 1100)
+      Using lo_G As Graphics = Graphics.FromImage(lo_Bmp)
+        lo_G.Clear(Color.White)
+        Dim lo_Args As New PrintPageEventArgs(lo_G, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), lo_Settings)
+        lo_MakePage.Invoke(ao_Rp, New Object() {ao_Rp.mo_PDoc, lo_Args})
+        lb_More = lo_Args.HasMorePages
+      End Using
+      lo_Pages.Add(lo_Bmp)
+      Assert.True(lo_Pages.Count < 50, "the report keeps asking for pages")
+    Loop
+    lo_Window.Close()
+    Return lo_Pages
+  End Function
+
+  ''' <summary>The rows a report class keeps for its pages (a Private Shared list of Structures), as title and amount.</summary>
+  Private Shared Function Rows(ByVal ao_Class As Type, ByVal as_Field As String) As Dictionary(Of String, Decimal)
+    Dim lo_List As ArrayList = CType(ao_Class.GetField(as_Field, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New Dictionary(Of String, Decimal)
+    For Each lo_Row As Object In lo_List
+      Dim lo_T As Type = lo_Row.GetType
+      lo_Rows(CStr(lo_T.GetField("Family").GetValue(lo_Row)) & ":" & CStr(lo_T.GetField("Title").GetValue(lo_Row))) = CDec(lo_T.GetField("Amount").GetValue(lo_Row))
+    Next
+    Return lo_Rows
+  End Function
+
+  Private Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
+    For li_Y As Integer = 0 To ao_Bmp.Height - 1 Step 4
+      For li_X As Integer = 0 To ao_Bmp.Width - 1 Step 2
+        If ao_Bmp.GetPixel(li_X, li_Y).R < 128 Then Return True
+      Next
+    Next
+    Return False
+  End Function
+
+  <Fact>
+  Public Sub PayrollTotalsReportAddsUpTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Assert.Equal(800D, la_Py(0).GrossPay)
+    Assert.Equal(600D, la_Py(1).GrossPay)
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.Equal(1400D, lo_Rows("1:Total Income:"))
+    Assert.Equal(la_Py(0).NetPay + la_Py(1).NetPay, lo_Rows("5:Total Net Pay:"))
+    Assert.False(lo_Rows.ContainsKey("6:No Payroll Data"))
+    Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
+    Assert.True(Inked(lo_Pages(0)))
+
+    ' Only the first pay falls in the first half of the month.
+    Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2026#, #1/20/2026#)
+    Assert.Equal(800D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
+  <Fact>
+  Public Sub PayrollTotalsReportSaysSoWhenNoPayrollFallsInTheRange()
+    CompanyWithTwoPayrolls()
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #3/1/2026#, #3/31/2026#)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.True(lo_Rows.ContainsKey("6:No Payroll Data"))
+    Assert.False(lo_Rows.ContainsKey("1:Total Income:"))
+    Assert.Single(DrawPages(lo_Rp))
+  End Sub
+
+End Class
