@@ -135,6 +135,7 @@ Public Class ReportsTests
 
     Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2026#, #1/31/2026#)
     Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Payroll Totals Report", lo_Rp.Title)
     Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
     Assert.Equal(1400D, lo_Rows("1:Total Income:"))
     Assert.Equal(la_Py(0).NetPay + la_Py(1).NetPay, lo_Rows("5:Total Net Pay:"))
@@ -155,6 +156,59 @@ Public Class ReportsTests
     Assert.True(lo_Rows.ContainsKey("6:No Payroll Data"))
     Assert.False(lo_Rows.ContainsKey("1:Total Income:"))
     Assert.Single(DrawPages(lo_Rp))
+  End Sub
+
+  ''' <summary>A report's layout as its setup window saves it: the listed items in one line, the report's other items removed.</summary>
+  Private Shared Sub Layout(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ParamArray aa_Items As Integer()())
+    Dim lo_Cn As OleDb.OleDbConnection = RenbeTix.modMain.go_Company.Connection
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aRpItem WHERE RpIdentifier = " & CInt(ae_Id), lo_Cn)
+    Dim lo_Ids As New List(Of Integer)
+    Using lo_Dr As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader
+      While lo_Dr.Read
+        lo_Ids.Add(CInt(lo_Dr(0)))
+      End While
+    End Using
+    For Each li_Id As Integer In lo_Ids
+      Dim lo_Old As New clsRpItem(lo_Cn, li_Id)
+      lo_Old.Status = cEnum.Status.Deleted
+      lo_Old.Save(lo_Cn)
+    Next
+    For li_Col As Integer = 0 To aa_Items.Length - 1
+      Dim lo_Item As New clsRpItem(ae_Id, CType(aa_Items(li_Col)(0), cEnumB.RpItemFamily), aa_Items(li_Col)(1))
+      lo_Item.LinNumber = 0
+      lo_Item.ColNumber = li_Col
+      lo_Item.Status = cEnum.Status.Active
+      lo_Item.Save(lo_Cn)
+    Next
+  End Sub
+
+  ''' <summary>The summary report's rows (one a person, totals last) as the amounts of their cells.</summary>
+  Private Shared Function SummaryRows() As List(Of Decimal())
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New List(Of Decimal())
+    For Each lo_Row As Object In lo_List
+      Dim lo_Cells As ArrayList = CType(lo_Row.GetType.GetField("SmItemAL").GetValue(lo_Row), ArrayList)
+      lo_Rows.Add(lo_Cells.Cast(Of Object).Select(Function(c) CDec(c.GetType.GetField("Amount").GetValue(c))).ToArray)
+    Next
+    Return lo_Rows
+  End Function
+
+  <Fact>
+  Public Sub PayDateSummaryReportGivesEachEmployeesIncomeAndNetPayOverTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' Total income and net pay (predefined items 1 and 4).
+    Layout(cEnumR.RpIdentifier.PD_Summary, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome},
+           New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.NetPay})
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Summary, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Summary", lo_Rp.ButtonText)
+    Dim lo_Rows As List(Of Decimal()) = SummaryRows()
+    Assert.Equal(2, lo_Rows.Count)
+    Dim ln_Net As Decimal = la_Py(0).NetPay + la_Py(1).NetPay
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows(0))
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows(1))
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
   End Sub
 
 End Class
