@@ -211,4 +211,58 @@ Public Class ReportsTests
     Assert.True(Inked(DrawPages(lo_Rp)(0)))
   End Sub
 
+
+  ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
+  Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
+    Dim lo_Timer As New Timer With {.Interval = 100}
+    AddHandler lo_Timer.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                  If TypeOf lo_Form Is T AndAlso lo_Form.Visible Then
+                                    lo_Timer.Stop()
+                                    ao_Action(CType(lo_Form, T))
+                                    Exit For
+                                  End If
+                                Next
+                              End Sub
+    lo_Timer.Start()
+    Return lo_Timer
+  End Function
+
+  <Fact>
+  Public Sub AStackOfTwoReportsRunsFromTheReportStacksMenu()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    lo_Stack.Name = "Month End"
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_PayDates))
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_Totals))
+    lo_Stack.Save()
+    RenbeTix.clsPMain.StackMenuBuilder()
+    Assert.True(RenbeTix.modMain.fMain.mnuRpStack.Enabled)
+    Dim lo_Item As MenuItem = RenbeTix.modMain.fMain.mnuRpStack.MenuItems(0)
+    Assert.Equal("Month End", lo_Item.Text)
+
+    ' The stack prints on the (PDF) printer with no printer dialog; its dates come from the dates window.
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/31/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Item.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    lo_Dates.Dispose()
+
+    ' The last report of the stack, the payroll totals, was made over the dates chosen and printed.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, lo_Rp.Identifier)
+    Assert.True(lo_Rp.IsStacked)
+    Assert.Equal(#1/31/2026#, lo_Rp.DateEnd)
+    Assert.True(lo_Rp.PageNumber > 0)
+    Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
 End Class
