@@ -265,4 +265,44 @@ Public Class ReportsTests
     Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
   End Sub
 
+
+  ''' <summary>
+  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date reports
+  ''' but the details list (105), and the Summary reports but the two by-employee ones (320, 321).
+  ''' </summary>
+  Private Shared ReadOnly MenuReports As Integer() = {100, 101, 102, 103, 104, 106, 107, 108,
+      300, 301, 302, 310, 311, 312, 313, 314, 315}
+
+  <Fact>
+  Public Sub EachMenuReportGeneratesAndDrawsItsPagesOnTheTwoPayrollCompany()
+    CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of String)
+    Dim lo_Modal As New Timer With {.Interval = 200}
+    AddHandler lo_Modal.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                  If lo_Form.Modal Then
+                                    lo_Failures.Add("window " & lo_Form.GetType.Name & " " & lo_Form.Text)
+                                    lo_Form.Close()
+                                  End If
+                                Next
+                              End Sub
+    lo_Modal.Start()
+    For Each li_Id As Integer In MenuReports
+      Try
+        CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
+        Dim lo_Rp As RenbeTix.clsRpController = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
+        If Not Inked(lo_Pages(0)) Then lo_Failures.Add(li_Id & ": blank page")
+      Catch ex As Exception
+        Dim lo_Ex As Exception = If(ex.InnerException, ex)
+        lo_Failures.Add(li_Id & ": " & lo_Ex.GetType.Name & " " & lo_Ex.Message & " " & lo_Ex.StackTrace.Split(CChar(vbLf)).FirstOrDefault(Function(l) l.Contains("RenbeTix.")))
+        For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+          lo_F.Close()
+        Next
+      End Try
+    Next
+    lo_Modal.Dispose()
+    Assert.Empty(lo_Failures)
+  End Sub
+
 End Class
