@@ -305,4 +305,20 @@ Public Class ReportsTests
     Assert.Empty(lo_Failures)
   End Sub
 
+
+  <Fact>
+  Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpPD_Totals.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, RenbeTix.modMain.go_RpController.Identifier)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(RenbeTix.modMain.go_RpController.mo_PDoc, lo_Window.ppv.Document)
+    Assert.Same(RenbeTix.modMain.fMain, lo_Window.MdiParent)
+    lo_Window.Close()
+  End Sub
+
 End Class
