@@ -1,0 +1,324 @@
+Imports System.Drawing
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' 014 N06P's reports: a company made through the new-company form, one employee (015's clsEm) and
+''' two pays (015's clsPy), then the report items run through clsRpController as the Reports menu
+''' runs them, their figures read from the report's rows and their pages drawn through the
+''' controller's PrintPage onto bitmaps.
+''' </summary>
+<Collection("Windows")>
+Public Class ReportsTests
+
+  Private Shared ReadOnly PayDate1 As Date = #1/16/2026#
+  Private Shared ReadOnly PayDate2 As Date = #1/30/2026#
+
+  ''' <summary>
+  ''' The main program behind the activation check, with a new Jet company made, listed and opened
+  ''' as the new-company form does it (its company setup window, which that form opens next, is
+  ''' left out).
+  ''' </summary>
+  Private Shared Sub NewCompany(ByVal as_Name As String)
+    ' A test before this one may have closed the main window.
+    If RenbeTix.modMain.fMain.IsDisposed Then RenbeTix.modMain.fMain = New RenbeTix.frmMain
+    MainProgramTests.StartMain()
+    Dim lo_Pg As RenbeTix.Common.cProgram = RenbeTix.modMain.go_Program
+    Dim ls_File As String = IO.Path.Combine(lo_Pg.Persisted.JETCommonFolder, "Pay1.D06")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(as_Name, lo_Pg.Version, ls_File))
+    RenbeTix.Company.cCo.AddToCmn(as_Name, ls_File, 0, lo_Pg.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.OpenCoCreate, 0, ls_File))
+    RenbeTix.clsPMain.Init()
+    Application.DoEvents()
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.True(RenbeTix.modMain.fMain.mnuReports.Enabled)
+  End Sub
+
+  ''' <summary>One pay of an employee's hourly income, computed and saved as the payroll screen saves it.</summary>
+  Private Shared Function Pay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal an_Hours As Decimal, ByVal an_Rate As Decimal) As N06S.clsPy
+    Dim lo_Py As New N06S.clsPy(ad_PayDate, ad_PayDate.AddDays(-13), ad_PayDate, ai_IdEm)
+    Dim lb_Found As Boolean = False
+    lo_Py.PayByJob = False
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Calculation = cEnum.IncCalculation.Hourly Then
+        lo_Inc.Hours = an_Hours
+        lo_Inc.Rate = an_Rate
+        lb_Found = True
+        Exit For
+      End If
+    Next
+    Assert.True(lb_Found)
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    Return lo_Py
+  End Function
+
+  ''' <summary>A company with one employee paid twice in January 2026 (40 h and 30 h at 20.00).</summary>
+  Private Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    Return New N06S.clsPy() {Pay(lo_Em.Id, PayDate1, 40D, 20D), Pay(lo_Em.Id, PayDate2, 30D, 20D)}
+  End Function
+
+  ''' <summary>The report as its menu item makes it, over the dates its setup would give, generated.</summary>
+  Private Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(ae_Id, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.DateStart = ad_Start
+    lo_Rp.DateEnd = ad_End
+    lo_Rp.Generate()
+    Return lo_Rp
+  End Function
+
+  ''' <summary>Every page the controller's PrintPage draws, onto letter-size bitmaps.</summary>
+  Friend Shared Function DrawPages(ByVal ao_Rp As RenbeTix.clsRpController) As List(Of Bitmap)
+    Dim lo_Pages As New List(Of Bitmap)
+    Dim lo_MakePage As MethodInfo = GetType(RenbeTix.clsRpController).GetMethod("MakePage", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Dim lo_Settings As New PageSettings
+    Dim lb_More As Boolean = True
+    ' The report window the menu item opens, its preview on the report's document.
+    ao_Rp.Display()
+    Application.DoEvents()
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(ao_Rp.mo_PDoc, lo_Window.ppv.Document)
+    ao_Rp.MeasurePages = True
+    ao_Rp.PrintIndex = 0
+    ao_Rp.PrintSubIndex = 0
+    ao_Rp.PageNumber = 0
+    ao_Rp.TotalPages = 0
+    Do While lb_More
+      Dim lo_Bmp As New Bitmap(850, 1100)
+      Using lo_G As Graphics = Graphics.FromImage(lo_Bmp)
+        lo_G.Clear(Color.White)
+        Dim lo_Args As New PrintPageEventArgs(lo_G, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), lo_Settings)
+        lo_MakePage.Invoke(ao_Rp, New Object() {ao_Rp.mo_PDoc, lo_Args})
+        lb_More = lo_Args.HasMorePages
+      End Using
+      lo_Pages.Add(lo_Bmp)
+      Assert.True(lo_Pages.Count < 50, "the report keeps asking for pages")
+    Loop
+    lo_Window.Close()
+    Return lo_Pages
+  End Function
+
+  ''' <summary>The rows a report class keeps for its pages (a Private Shared list of Structures), as title and amount.</summary>
+  Private Shared Function Rows(ByVal ao_Class As Type, ByVal as_Field As String) As Dictionary(Of String, Decimal)
+    Dim lo_List As ArrayList = CType(ao_Class.GetField(as_Field, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New Dictionary(Of String, Decimal)
+    For Each lo_Row As Object In lo_List
+      Dim lo_T As Type = lo_Row.GetType
+      lo_Rows(CStr(lo_T.GetField("Family").GetValue(lo_Row)) & ":" & CStr(lo_T.GetField("Title").GetValue(lo_Row))) = CDec(lo_T.GetField("Amount").GetValue(lo_Row))
+    Next
+    Return lo_Rows
+  End Function
+
+  Private Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
+    For li_Y As Integer = 0 To ao_Bmp.Height - 1 Step 4
+      For li_X As Integer = 0 To ao_Bmp.Width - 1 Step 2
+        If ao_Bmp.GetPixel(li_X, li_Y).R < 128 Then Return True
+      Next
+    Next
+    Return False
+  End Function
+
+  <Fact>
+  Public Sub PayrollTotalsReportAddsUpTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Assert.Equal(800D, la_Py(0).GrossPay)
+    Assert.Equal(600D, la_Py(1).GrossPay)
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Payroll Totals Report", lo_Rp.Title)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.Equal(1400D, lo_Rows("1:Total Income:"))
+    Assert.Equal(la_Py(0).NetPay + la_Py(1).NetPay, lo_Rows("5:Total Net Pay:"))
+    Assert.False(lo_Rows.ContainsKey("6:No Payroll Data"))
+    Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
+    Assert.True(Inked(lo_Pages(0)))
+
+    ' Only the first pay falls in the first half of the month.
+    Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2026#, #1/20/2026#)
+    Assert.Equal(800D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
+  <Fact>
+  Public Sub PayrollTotalsReportSaysSoWhenNoPayrollFallsInTheRange()
+    CompanyWithTwoPayrolls()
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #3/1/2026#, #3/31/2026#)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.True(lo_Rows.ContainsKey("6:No Payroll Data"))
+    Assert.False(lo_Rows.ContainsKey("1:Total Income:"))
+    Assert.Single(DrawPages(lo_Rp))
+  End Sub
+
+  ''' <summary>A report's layout as its setup window saves it: the listed items in one line, the report's other items removed.</summary>
+  Private Shared Sub Layout(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ParamArray aa_Items As Integer()())
+    Dim lo_Cn As OleDb.OleDbConnection = RenbeTix.modMain.go_Company.Connection
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aRpItem WHERE RpIdentifier = " & CInt(ae_Id), lo_Cn)
+    Dim lo_Ids As New List(Of Integer)
+    Using lo_Dr As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader
+      While lo_Dr.Read
+        lo_Ids.Add(CInt(lo_Dr(0)))
+      End While
+    End Using
+    For Each li_Id As Integer In lo_Ids
+      Dim lo_Old As New clsRpItem(lo_Cn, li_Id)
+      lo_Old.Status = cEnum.Status.Deleted
+      lo_Old.Save(lo_Cn)
+    Next
+    For li_Col As Integer = 0 To aa_Items.Length - 1
+      Dim lo_Item As New clsRpItem(ae_Id, CType(aa_Items(li_Col)(0), cEnumB.RpItemFamily), aa_Items(li_Col)(1))
+      lo_Item.LinNumber = 0
+      lo_Item.ColNumber = li_Col
+      lo_Item.Status = cEnum.Status.Active
+      lo_Item.Save(lo_Cn)
+    Next
+  End Sub
+
+  ''' <summary>The summary report's rows (one a person, totals last) as the amounts of their cells.</summary>
+  Private Shared Function SummaryRows() As List(Of Decimal())
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New List(Of Decimal())
+    For Each lo_Row As Object In lo_List
+      Dim lo_Cells As ArrayList = CType(lo_Row.GetType.GetField("SmItemAL").GetValue(lo_Row), ArrayList)
+      lo_Rows.Add(lo_Cells.Cast(Of Object).Select(Function(c) CDec(c.GetType.GetField("Amount").GetValue(c))).ToArray)
+    Next
+    Return lo_Rows
+  End Function
+
+  <Fact>
+  Public Sub PayDateSummaryReportGivesEachEmployeesIncomeAndNetPayOverTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' Total income and net pay (predefined items 1 and 4).
+    Layout(cEnumR.RpIdentifier.PD_Summary, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome},
+           New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.NetPay})
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Summary, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Summary", lo_Rp.ButtonText)
+    Dim lo_Rows As List(Of Decimal()) = SummaryRows()
+    Assert.Equal(2, lo_Rows.Count)
+    Dim ln_Net As Decimal = la_Py(0).NetPay + la_Py(1).NetPay
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows(0))
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows(1))
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
+  End Sub
+
+
+  ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
+  Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
+    Dim lo_Timer As New Timer With {.Interval = 100}
+    AddHandler lo_Timer.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                  If TypeOf lo_Form Is T AndAlso lo_Form.Visible Then
+                                    lo_Timer.Stop()
+                                    ao_Action(CType(lo_Form, T))
+                                    Exit For
+                                  End If
+                                Next
+                              End Sub
+    lo_Timer.Start()
+    Return lo_Timer
+  End Function
+
+  <Fact>
+  Public Sub AStackOfTwoReportsRunsFromTheReportStacksMenu()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    lo_Stack.Name = "Month End"
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_PayDates))
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_Totals))
+    lo_Stack.Save()
+    RenbeTix.clsPMain.StackMenuBuilder()
+    Assert.True(RenbeTix.modMain.fMain.mnuRpStack.Enabled)
+    Dim lo_Item As MenuItem = RenbeTix.modMain.fMain.mnuRpStack.MenuItems(0)
+    Assert.Equal("Month End", lo_Item.Text)
+
+    ' The stack prints on the (PDF) printer with no printer dialog; its dates come from the dates window.
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/31/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Item.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    lo_Dates.Dispose()
+
+    ' The last report of the stack, the payroll totals, was made over the dates chosen and printed.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, lo_Rp.Identifier)
+    Assert.True(lo_Rp.IsStacked)
+    Assert.Equal(#1/31/2026#, lo_Rp.DateEnd)
+    Assert.True(lo_Rp.PageNumber > 0)
+    Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
+
+  ''' <summary>
+  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date reports
+  ''' but the details list (105), and the Summary reports but the two by-employee ones (320, 321).
+  ''' </summary>
+  Private Shared ReadOnly MenuReports As Integer() = {100, 101, 102, 103, 104, 106, 107, 108,
+      300, 301, 302, 310, 311, 312, 313, 314, 315}
+
+  <Fact>
+  Public Sub EachMenuReportGeneratesAndDrawsItsPagesOnTheTwoPayrollCompany()
+    CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of String)
+    Dim lo_Modal As New Timer With {.Interval = 200}
+    AddHandler lo_Modal.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                  If lo_Form.Modal Then
+                                    lo_Failures.Add("window " & lo_Form.GetType.Name & " " & lo_Form.Text)
+                                    lo_Form.Close()
+                                  End If
+                                Next
+                              End Sub
+    lo_Modal.Start()
+    For Each li_Id As Integer In MenuReports
+      Try
+        CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
+        Dim lo_Rp As RenbeTix.clsRpController = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
+        If Not Inked(lo_Pages(0)) Then lo_Failures.Add(li_Id & ": blank page")
+      Catch ex As Exception
+        Dim lo_Ex As Exception = If(ex.InnerException, ex)
+        lo_Failures.Add(li_Id & ": " & lo_Ex.GetType.Name & " " & lo_Ex.Message & " " & lo_Ex.StackTrace.Split(CChar(vbLf)).FirstOrDefault(Function(l) l.Contains("RenbeTix.")))
+        For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+          lo_F.Close()
+        Next
+      End Try
+    Next
+    lo_Modal.Dispose()
+    Assert.Empty(lo_Failures)
+  End Sub
+
+
+  <Fact>
+  Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpPD_Totals.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, RenbeTix.modMain.go_RpController.Identifier)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(RenbeTix.modMain.go_RpController.mo_PDoc, lo_Window.ppv.Document)
+    Assert.Same(RenbeTix.modMain.fMain, lo_Window.MdiParent)
+    lo_Window.Close()
+  End Sub
+
+End Class
