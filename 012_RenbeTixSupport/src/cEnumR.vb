@@ -1069,7 +1069,6 @@ Public Class cEnumR
 		EEO5_3 = 30293
 		EEO6C = 30294
 		EEO7 = 30295
-		EIC941 = TX_US_FormW3
 		EIC941 = 1121
 		EmApPayable = 30297
 		EmApPayableFederal941 = 30298
@@ -1280,8 +1279,6 @@ Public Class cEnumR
 		ImportListing = 30473
 		ImportLog = 30474
 		INCombinedLocalTaxReport = 30475
-		IncomeStatement = 30476
-		IncomeStmtBY1099 = TX_US_Form944
 		IncomeStatement = 106
 		IncomeStmtBY1099 = 1109
 		IndexReport = 30478
@@ -1320,12 +1317,9 @@ Public Class cEnumR
 		LastRaise = 30507
 		lCoLabels = 30508
 		lCust = 30509
-		LeaveSummary = 30510
-		LedgerAccount = 30511
 		LedgerAccountFrom1099 = TX_US_Form940_ExemptList
 		LeaveSummary = LV_Balances
 		LedgerAccount = 105
-		LedgerAccountFrom1099 = 30512
 		lForm1099 = 30513
 		List_of_records_IRIS = 30514
 		List_UnionCode = 30515
@@ -1514,14 +1508,12 @@ Public Class cEnumR
 		NameAddress = 30654
 		NC_UI = 30655
 		NC_UI101 = 30656
-		NEC1099 = TX_US_ScheduleH
 		NEC1099 = 1108
 		New_Jersey_Magnetic_Filing = 30658
 		New_York_W2_Wage_Report = 30659
 		NewHire = 30660
 		NH_DES200 = 30661
 		NH_UI_U65 = 30662
-		NineOneOneX = TX_US_FormW2
 		NineOneOneX = 1120
 		NJ_NJ927 = 30664
 		NJ_UI = 30665
@@ -1579,9 +1571,6 @@ Public Class cEnumR
 		PA_UC2A = 30715
 		PA_UI_UC2A = 30716
 		PAAnnualKPL = 30717
-		Page1099 = TX_US_Form940
-		Page2020 = 30719
-		Page940 = TX_US_Form945
 		Page1099 = 1101
 		Page2020 = 11002
 		Page940 = 1107
@@ -2637,7 +2626,6 @@ Public Class cEnumR
 		SumTaxFree = SM_User1
 		SumTaxFreeAdjustments = SM_User4
 		SumTaxSummary = 31436
-		SumTipsAdjustments = 31437
 		Tax940 = TX_US_Form940
 		Tax940ExemptList = TX_US_Form940_ExemptList
 		Tax940Summary = TX_US_Form940EZ
@@ -2646,13 +2634,6 @@ Public Class cEnumR
 		Tax943 = TX_US_Form943
 		Tax944 = TX_US_Form944
 		SumTipsAdjustments = SM_User5
-		Tax940 = 31438
-		Tax940ExemptList = 31439
-		Tax940Summary = 31440
-		Tax940WageList = 31441
-		Tax941 = 31442
-		Tax943 = 31443
-		Tax944 = 31444
 		TaxAccountsAll = 31445
 		TaxAccountsPs = 31446
 		TaxBills = 450
@@ -2733,10 +2714,8 @@ Public Class cEnumR
 		TaxPtTx940 = 31507
 		TaxPtTx940S = 31508
 		TaxPtTx941 = 31509
-		TaxReturn = TX_US_Form943
 		TaxScheduleH = TX_US_ScheduleH
 		TaxReturn = 1106
-		TaxScheduleH = 31511
 		TaxState_CT_941 = 966
 		TaxState_TN_RF1 = 31512
 		TaxStateAl_CR4 = 31513
@@ -2851,8 +2830,6 @@ Public Class cEnumR
 		TN_UI_EFT = 31588
 		TowSubjUnempl = 31589
 		TowSubjUnemplEmp = 31590
-		TrialBalance = 31591
-		TrialBalanceWks = TX_US_Form941
 		TrialBalance = 101
 		TrialBalanceWks = 1105
 		TsDailyDetReport = 31593
@@ -3007,7 +2984,6 @@ Public Class cEnumR
 		VA_VECFC20 = 31638
 		VA_VECFC21 = 31639
 		VA_VL = 31640
-		Vendor1099 = TX_US_Form940EZ
 		Vendor1099 = 1102
 		VendorW2 = 31642
 		VendorW2c = 31643
@@ -3048,8 +3024,6 @@ Public Class cEnumR
 		W2_WI2007 = 31678
 		W2Sorted = 31679
 		W2W3Forms = TX_US_FormW3
-		W4Effective2024 = 31681
-		W2W3Forms = 31680
 		W4Effective2024 = 2450
 		WA_EMS5208AB = 31682
 		WA_IIF_Form_5208 = 5212

@@ -112,17 +112,4 @@ Public Class TaxReportsTests
     Assert.Equal(lc_FIT, CDec(lo_941.SelectSingleNode("*[local-name()='TotalIncomeTaxWithheld']").InnerText))
     Assert.True(DrawPages() >= 2)
   End Sub
-
-  <Fact(Skip:="explore")>
-  Public Sub Explore()
-    StartWithCompany("Quarry Hill Stoneworks")
-    Dim lo_Pys = PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#})
-    For Each lo_Py As N06S.clsPy In lo_Pys
-      Console.WriteLine("Net " & lo_Py.NetPay)
-      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
-        Console.WriteLine("  " & lo_Ded.Title & " " & lo_Ded.Amount & " " & CStr(lo_Ded.TaxDed))
-      Next
-    Next
-  End Sub
-
 End Class
