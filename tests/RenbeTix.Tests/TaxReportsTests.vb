@@ -66,6 +66,7 @@ Public Class TaxReportsTests
     Dim lo_Make As Reflection.MethodInfo = GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
     Dim li_Pages As Integer = 0
     Dim lb_More As Boolean = True
+    RenbeTix.modMain.go_RpController.PageNumber = 0
     Do While lb_More AndAlso li_Pages < 20
       Using lo_Bmp As New Drawing.Bitmap(850, 1100)
         Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
@@ -98,12 +99,16 @@ Public Class TaxReportsTests
     Dim lc_Wages As Decimal = 3 * 40 * 20D + 3 * 40 * 15D
     Assert.True(lc_FIT > 0)
 
-    ' What Reports > Tax Reports > Form 941 runs once the first quarter is chosen in the date
-    ' prompt (frmRpDates): the controller for report 1105 builds the form's data.
-    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_US_Form941, "**", 0, Nothing)
-    RenbeTix.modMain.go_RpController.DateStart = #1/1/2006#
-    RenbeTix.modMain.go_RpController.DateEnd = #3/31/2006#
-    RenbeTix.modMain.go_RpController.Generate()
+    ' Reports > Tax Reports > Form 941, the first quarter chosen in the date prompt.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
 
     Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_Form941), "doc")
     Dim lo_941 As Xml.XmlNode = lo_Xml.SelectSingleNode("//*[local-name()='IRS941']")
