@@ -631,7 +631,7 @@ Public Class cEnum
         FedI = 1168
         FedSup = FedFixed
         FedTax = 1170
-        FedWh = 1171
+        FedWh = Tax_Withholding
         FedWhSupp = 1172
         FICA = FICA_E
         Fica_Company = 4
@@ -704,7 +704,7 @@ Public Class cEnum
         MedicareEmployee = Medicare_Employee
         MedicareEmployer = Medicare_Company
         MediCompany = 1237
-        MedWk = 1238
+        MedWk = Medicare_Employee
         MnWorkforceEnhancementFee = 1239
         Mswtf = 1240
         NHCostEmployee = 1241
@@ -794,7 +794,7 @@ Public Class cEnum
         SocialSecurityEmployer = Fica_Company
         SOCSEC_EE = 1312
         SS_Wages = 1313
-        SSWk = 1314
+        SSWk = Fica_Employee
         SSWW_Tax = 1315
         State_AlabamaESA = 110
         State_AlaskaUIEmployee = 100
@@ -3667,7 +3667,7 @@ Public Class cEnum
         Closed = 2
         Computed = 3
         OK = 4
-        Paid = 5
+        Paid = Active
         Active = 1
         Verified = 24
     End Enum

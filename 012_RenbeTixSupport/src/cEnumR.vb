@@ -2961,7 +2961,7 @@ Public Class cEnumR
 		TXAnnualKPL = 31616
 		TXDRates = 31617
 		TXF941G = 31618
-		TxFormW2 = 31619
+		TxFormW2 = TX_US_FormW2
 		TXFUTAS = 31620
 		TXLocal = 31621
 		TXLocalEMP = 31622
@@ -3022,7 +3022,7 @@ Public Class cEnumR
 		W2_SC2007 = 31676
 		W2_VA2006 = 31677
 		W2_WI2007 = 31678
-		W2Sorted = 31679
+		W2Sorted = TX_US_FormW2
 		W2W3Forms = TX_US_FormW3
 		W4Effective2024 = 2450
 		WA_EMS5208AB = 31682

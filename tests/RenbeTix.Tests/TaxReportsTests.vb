@@ -117,4 +117,28 @@ Public Class TaxReportsTests
     Assert.Equal(lc_FIT, CDec(lo_941.SelectSingleNode("*[local-name()='TotalIncomeTaxWithheld']").InnerText))
     Assert.True(DrawPages() >= 2)
   End Sub
+
+  <Fact>
+  Public Sub FormW2ListsEachEmployeeWithTheYearsWagesAndWithholding()
+    StartWithCompany("Ridgeway Joinery")
+    Dim lc_FIT As Decimal = 0
+    For Each lo_Py As N06S.clsPy In PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#, #6/9/2006#})
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT += lo_Ded.Amount
+      Next
+    Next
+    Assert.True(lc_FIT > 0)
+
+    ' Reports > Tax Reports > Form W-2 opens the W-2 list of the year's employees.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Assert.Equal(1, lo_Sel.lst.Items.Count)
+    Dim lu_W2 As RenbeTix.clsRpTX_FormW2.W2Type = RenbeTix.clsRpTX_FormW2.GetData(CType(lo_Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType))
+    Assert.Equal("123-45-6789", lu_W2.SSAN)
+    Assert.Equal(1600D, lu_W2.FedWages)
+    Assert.Equal(lc_FIT, lu_W2.FedTax)
+    Assert.Equal(1600D, lu_W2.SSWages)
+  End Sub
+
 End Class
