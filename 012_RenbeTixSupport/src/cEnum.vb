@@ -2504,7 +2504,7 @@ Public Class cEnum
         GP = 61
         GrossMultiple = 62
         GrossUp = 63
-        Hour = 64
+        Hour = Hourly
         Hourly_NoHours = 7
         Hourly_Rate = 65
         HourlyAmount = 66

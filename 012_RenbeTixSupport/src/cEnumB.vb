@@ -3308,7 +3308,7 @@ Public Class cEnumB
     LeaveView = 242
     ManagementEditEmployees = 243
     ManPayrollCount = 244
-    Modify = 245
+    Modify = PyEnterData
     P_01_3_Employees = 246
     PaAggregateReports = 247
     PaDeposit1099Report = 248
@@ -3399,7 +3399,7 @@ Public Class cEnumB
     UpClientData = 333
     UpdateAndDelete = 334
     UseForms1099 = 335
-    UserPermissionCanEditCompany = 336
+    UserPermissionCanEditCompany = ModifyCompany
     View = 337
     View_Detail = 338
     View_Form1099DIV = 339

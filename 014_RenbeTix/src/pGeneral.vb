@@ -2,7 +2,15 @@ Imports System.Management
 Imports RenbeTix.Support
 
 Public Class PGeneral
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
+    ''' <summary>As winmm's PlaySoundA: plays the sound file asynchronously; 0 when it can't.</summary>
+    Private Shared Function PlaySound(ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
+        Try
+            Call New System.Media.SoundPlayer(lpszSoundName).Play()
+            Return 1
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
 
 #Region " PlayWav "
 

@@ -1,0 +1,203 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports N06S
+
+''' <summary>
+''' 014 N06P, the Activities menu: payroll entry (frmPySel, frmPyMod), timesheets, deposits, checks,
+''' direct deposit and 1099 payments, driven from the running main window the way its handlers
+''' open them, and checked in the company database.
+''' </summary>
+Public Class ActivitiesMenuTests
+
+  Private Shared ReadOnly md_PayDate As Date = #1/13/2006#
+
+  ''' <summary>
+  ''' The main program behind the activation check with a new Jet company made by frmCoNew_JET's OK.
+  ''' </summary>
+  Private Shared Sub StartWithCompany(ByVal as_Name As String)
+    MainProgramTests.StartMain()
+    Dim lo_New As New RenbeTix.frmCoNew_JET
+    lo_New.MdiParent = RenbeTix.modMain.fMain
+    RenbeTix.modMain.go_FormStack.Push(lo_New)
+    lo_New.Show()
+    Application.DoEvents()
+    lo_New.txtName.Text = as_Name
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    ' The company setup window that a new company opens (Setup's job) is put away unsaved.
+    For Each lo_Child As Form In RenbeTix.modMain.fMain.MdiChildren
+      lo_Child.Dispose()
+    Next
+    RenbeTix.modMain.go_FormStack.Clear()
+    Application.DoEvents()
+  End Sub
+
+  Private Shared Function Scalar(ByVal as_Sql As String, ByVal ParamArray ao_Values() As Object) As Object
+    Dim lo_Cmd As New OleDbCommand(as_Sql, RenbeTix.modMain.go_Company.Connection)
+    For Each lo_Value As Object In ao_Values
+      lo_Cmd.Parameters.AddWithValue("@p" & lo_Cmd.Parameters.Count, lo_Value)
+    Next
+    Return lo_Cmd.ExecuteScalar()
+  End Function
+
+  Private Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
+    Return CInt(Scalar("SELECT Id FROM aCoDed WHERE Anchor = ?", CInt(ae_Anchor)))
+  End Function
+
+  ''' <summary>
+  ''' An hourly employee (the company's regular wages at ac_Rate) with federal income tax (single,
+  ''' one exemption), social security and Medicare, saved as the employee screens save one.
+  ''' </summary>
+  Private Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal ac_Rate As Decimal) As clsEm
+    Dim lo_Em As New clsEm(as_Number, 0, "OH")
+    lo_Em.Name.Last = as_Last
+    lo_Em.Name.First = "Pat"
+    lo_Em.Name.Middle = ""
+    For Each lo_Inc As clsEmInc In lo_Em.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
+    Next
+    Dim lo_Fed As New clsEmDed(0, CoDed(cEnum.DedAnchor.Fed_Income_Tax))
+    lo_Fed.MaritalStatus = 0
+    lo_Fed.ExemptionsA = 1
+    lo_Em.DedAL.Add(lo_Fed)
+    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Social_Security)))
+    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Medicare)))
+    lo_Em.Save()
+    Return lo_Em
+  End Function
+
+  Private Shared Function Field(ByVal ao_Object As Object, ByVal as_Name As String) As Object
+    Return ao_Object.GetType().GetField(as_Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Object)
+  End Function
+
+  Private Shared Sub Invoke(ByVal ao_Object As Object, ByVal as_Name As String, ByVal ParamArray ao_Args() As Object)
+    ao_Object.GetType().GetMethod(as_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(ao_Object, ao_Args)
+  End Sub
+
+  Private Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
+    ao_Item.PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  ''' <summary>
+  ''' Types the hours into the regular wages row of frmPyMod's income grid, as the grid's editor
+  ''' commits a cell (the cell takes the text, then the form's EditComplete handler runs).
+  ''' </summary>
+  Private Shared Sub EnterHours(ByVal ao_Form As RenbeTix.frmPyMod, ByVal ac_Hours As Decimal)
+    Dim lo_Py As clsPy = DirectCast(Field(ao_Form, "mo_Py"), clsPy)
+    Dim li_Index As Integer = -1
+    For Each lo_Inc As clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then li_Index = lo_Inc.Index
+    Next
+    For li_Row As Integer = 0 To ao_Form.grdInc.Rows - 1
+      If ao_Form.grdInc.Row(li_Row).Cell(4).Text = CStr(li_Index) Then
+        ao_Form.grdInc.Row(li_Row).Cell(1).Text = CStr(ac_Hours)
+        Invoke(ao_Form, "grdInc_EditComplete", li_Row, 1)
+        For Each lo_Inc As clsPyInc In lo_Py.IncAL
+          Console.WriteLine("DIAG inc {0} calc={1} hours={2} rate={3} amt={4} gross={5}", lo_Inc.Title, lo_Inc.Calculation, lo_Inc.Hours, lo_Inc.Rate, lo_Inc.Amount, lo_Py.GrossPay)
+        Next
+        Return
+      End If
+    Next
+    Throw New Xunit.Sdk.XunitException("no regular wages row in the income grid")
+  End Sub
+
+  Private Shared Function OpenForm(Of T As Form)() As T
+    For Each lo_Form As Form In Application.OpenForms
+      If TypeOf lo_Form Is T AndAlso lo_Form.Visible Then Return DirectCast(lo_Form, T)
+    Next
+    Throw New Xunit.Sdk.XunitException("no open " & GetType(T).Name)
+  End Function
+
+  ''' <summary>
+  ''' Activities > Enter Payroll Data for two employees on one pay date: frmPySel lists both, Enter
+  ''' Payroll Data opens frmPyMod for the two, hours go into the income grid, clsPy.Calculate gives
+  ''' gross, federal income tax, social security, Medicare and net, Next saves the first and OK the
+  ''' second; frmPySel then lists both with records, and opening one shows the saved figures again.
+  ''' </summary>
+  Friend Shared Function EnterPayrollForTwo() As Integer()
+    Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
+
+    Console.WriteLine("DIAG enabled={0} act={1} children={2}", RenbeTix.modMain.fMain.mnuActDataPay.Enabled, RenbeTix.modMain.fMain.mnuActivities.Enabled, String.Join(",", RenbeTix.modMain.fMain.MdiChildren.Select(Function(f) f.GetType().Name)))
+    ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    Console.WriteLine("DIAG children={0} open={1}", String.Join(",", RenbeTix.modMain.fMain.MdiChildren.Select(Function(f) f.GetType().Name & f.Visible)), String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & f.Visible)))
+    Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+    lo_Sel.dtpPayDate.Value = md_PayDate
+    lo_Sel.dtpBeginDate.Value = md_PayDate.AddDays(-6)
+    lo_Sel.dtpEndDate.Value = md_PayDate
+    Invoke(lo_Sel, "Fill")
+    Assert.Equal(2, lo_Sel.lstToBePaid.Items.Count)
+    lo_Sel.lstToBePaid.SetSelected(0, True)
+    lo_Sel.lstToBePaid.SetSelected(1, True)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+
+    Dim lo_Mod As RenbeTix.frmPyMod = OpenForm(Of RenbeTix.frmPyMod)()
+    Assert.Contains("Alvarez", lo_Mod.txtEmployee.Text)
+    EnterHours(lo_Mod, 40D)
+    Dim lo_Py As clsPy = DirectCast(Field(lo_Mod, "mo_Py"), clsPy)
+    Assert.Equal(600D, lo_Py.GrossPay)
+    lo_Mod.btnNext.PerformClick()
+    Application.DoEvents()
+    Assert.Contains("Brennan", lo_Mod.txtEmployee.Text)
+    EnterHours(lo_Mod, 30D)
+    lo_Mod.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.True(lo_Mod.IsDisposed OrElse Not lo_Mod.Visible)
+
+    Dim li_A As Integer = CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_A.Id))
+    Dim li_B As Integer = CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_B.Id))
+    Return New Integer() {li_A, li_B}
+  End Function
+
+  Private Shared Function Ded(ByVal ao_Py As clsPy, ByVal ae_Anchor As cEnum.DedAnchor) As Decimal
+    Dim li_Id As Integer = CoDed(ae_Anchor)
+    For Each lo_Ded As clsPyDed In ao_Py.DedAL
+      If lo_Ded.IdCoDed = li_Id Then Return lo_Ded.Amount
+    Next
+    Throw New Xunit.Sdk.XunitException("no deduction " & ae_Anchor.ToString())
+  End Function
+
+  <Fact>
+  Public Sub PayrollForTwoEmployeesIsEnteredCalculatedSavedAndShownAgain()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+
+      ' 40 h x 15.00 and 30 h x 20.00; social security 6.2%, Medicare 1.45%; 2006 federal
+      ' percentage method, weekly, single, one exemption: (600 x 52 - 3,300) = 27,900 a year,
+      ' 735.00 + 15% of 17,900 = 3,420.00 / 52 = 65.77.
+      Dim lo_A As New clsPy(la_Ids(0), True)
+      Assert.Equal(md_PayDate, lo_A.PayDate)
+      Assert.Equal(600D, lo_A.GrossPay)
+      Assert.Equal(37.2D, Ded(lo_A, cEnum.DedAnchor.Employee_Social_Security))
+      Assert.Equal(8.7D, Ded(lo_A, cEnum.DedAnchor.Employee_Medicare))
+      Assert.Equal(65.77D, Ded(lo_A, cEnum.DedAnchor.Fed_Income_Tax))
+      Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_A.NetPay)
+      Dim lo_B As New clsPy(la_Ids(1), True)
+      Assert.Equal(600D, lo_B.GrossPay)
+      Assert.Equal(lo_A.NetPay, lo_B.NetPay)
+
+      ' The selection form lists both with records now; opening one shows the saved pay again.
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(0, lo_Sel.lstToBePaid.Items.Count)
+      Assert.Equal(2, lo_Sel.lstWithRecords.Items.Count)
+      Dim lo_Again As New RenbeTix.frmPyMod(New ArrayList From {lo_Sel.lstWithRecords.Items(0)}, md_PayDate, md_PayDate, md_PayDate)
+      RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+      lo_Again.Show()
+      lo_Again.FirstTry()
+      Application.DoEvents()
+      Assert.Contains("Alvarez", lo_Again.txtEmployee.Text)
+      Assert.Equal(la_Ids(0), CInt(lo_Again.txtId.Text))
+      Assert.Equal(600D, DirectCast(Field(lo_Again, "mo_Py"), clsPy).GrossPay)
+      lo_Again.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+End Class
