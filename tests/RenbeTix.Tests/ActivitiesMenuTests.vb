@@ -96,9 +96,6 @@ Public Class ActivitiesMenuTests
       If ao_Form.grdInc.Row(li_Row).Cell(4).Text = CStr(li_Index) Then
         ao_Form.grdInc.Row(li_Row).Cell(1).Text = CStr(ac_Hours)
         Invoke(ao_Form, "grdInc_EditComplete", li_Row, 1)
-        For Each lo_Inc As clsPyInc In lo_Py.IncAL
-          Console.WriteLine("DIAG inc {0} calc={1} hours={2} rate={3} amt={4} gross={5}", lo_Inc.Title, lo_Inc.Calculation, lo_Inc.Hours, lo_Inc.Rate, lo_Inc.Amount, lo_Py.GrossPay)
-        Next
         Return
       End If
     Next
@@ -122,9 +119,7 @@ Public Class ActivitiesMenuTests
     Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
     Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
 
-    Console.WriteLine("DIAG enabled={0} act={1} children={2}", RenbeTix.modMain.fMain.mnuActDataPay.Enabled, RenbeTix.modMain.fMain.mnuActivities.Enabled, String.Join(",", RenbeTix.modMain.fMain.MdiChildren.Select(Function(f) f.GetType().Name)))
     ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
-    Console.WriteLine("DIAG children={0} open={1}", String.Join(",", RenbeTix.modMain.fMain.MdiChildren.Select(Function(f) f.GetType().Name & f.Visible)), String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & f.Visible)))
     Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
     lo_Sel.dtpPayDate.Value = md_PayDate
     lo_Sel.dtpBeginDate.Value = md_PayDate.AddDays(-6)
