@@ -2812,7 +2812,7 @@ Public Class cEnum
         PermanentHidden = 1
         Permanent
         Normal
-        Actual = 4
+        Actual = PermanentHidden
         Add = User
         BuiltIn = 6
         cLIst = 7
@@ -2843,7 +2843,7 @@ Public Class cEnum
         Standard = 32
         User = 33
         UserGenerated = 34
-        System = 35
+        System = PermanentHidden
         Block = 36
     End Enum
 

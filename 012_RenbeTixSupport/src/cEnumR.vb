@@ -781,11 +781,11 @@ Public Class cEnumR
 		Check1_Normal_Laser = 30076
 		CheckAuditReports = 30077
 		CheckListing = 30078
-		CheckOnPlainPaper = 30079
+		CheckOnPlainPaper = CK_Check
 		Checks = 30080
-		ChecksByEmail = 30081
-		ChecksByEmployee = 30082
-		ChecksOnPaper = 30083
+		ChecksByEmail = SummaryEmail
+		ChecksByEmployee = SummaryOnPlainPaper
+		ChecksOnPaper = CheckOnPlainPaper
 		CheckStubs = 30084
 		ChecPriReps = 30085
 		ChecPriReps_B = 30086
@@ -2017,7 +2017,7 @@ Public Class cEnumR
 		rp21255 = 31143
 		rp21425 = 31144
 		rp21426 = 31145
-		rp2200_10180_check = 31146
+		rp2200_10180_check = CheckOnPlainPaper
 		rp2500_bedarf_angemeldet_Gesamt = 31147
 		rp2501_bewohner_abgetreten = 31148
 		rp2505_Mutationen = 31149
@@ -2614,8 +2614,8 @@ Public Class cEnumR
 		SummaryCoCheck1099ByEmployee = 31422
 		SummaryCoCheck1099Form = 31423
 		SummaryCombined1099 = 31424
-		SummaryEmail = 31425
-		SummaryOnPlainPaper = 31426
+		SummaryEmail = CK_Email
+		SummaryOnPlainPaper = CK_Summary
 		SummPrinting = 31427
 		SumPayBreakdown = 31428
 		SumPayroll = 31429

@@ -195,4 +195,61 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Enter Payroll Data with no employee chosen in either list opens no payroll form and says so.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollWithNoEmployeeChosenIsRefused()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.ClearSelected()
+      Assert.False(lo_Sel.btnEnterData.Enabled)
+      ' The lists' double click runs the same handler as the button.
+      Invoke(lo_Sel, "btnEnterData_Click", lo_Sel.lstToBePaid, EventArgs.Empty)
+      For li_Wait As Integer = 1 To 30
+        Application.DoEvents()
+        If lo_Watch.Messages.Count > 0 Then Exit For
+        Threading.Thread.Sleep(50)
+      Next
+      Assert.Equal({": No employees selected"}, lo_Watch.Messages.ToArray())
+      Assert.False(Application.OpenForms.OfType(Of RenbeTix.frmPyMod)().Any())
+      Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aPy")))
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub ChecksForThePayrollPrint()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      ' The payroll's checking account gets a check style and a bank, as Setup's account form saves them.
+      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0))))
+      lo_Act.BankACH = "041000124"
+      lo_Act.Account = "123456789"
+      lo_Act.LastCheckNumber = 1000
+      Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
+      lo_Cmn.Open()
+      lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
+      lo_Cmn.Close()
+      lo_Act.Save()
+      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      Console.WriteLine("DIAG items={0} num={1} acts={2} id={3} st={4} cbo={5} msgs={6}", lo_Sel.lsv.Items.Count, lo_Sel.txtNumber.Text, Scalar("SELECT COUNT(*) FROM aCkAct"), lo_Act.Id, Scalar("SELECT Status & '/' & RecordType FROM aCkAct"), lo_Sel.cboCkAct.Items.Count, String.Join(";", lo_Watch.Messages))
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        Console.WriteLine("DIAG " & String.Join("|", lo_Item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)))
+        lo_Item.Selected = True
+      Next
+      RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+      lo_Sel.btnCheckPrint.PerformClick()
+      Application.DoEvents()
+      Console.WriteLine("DIAG msgs " & String.Join(";", lo_Watch.Messages))
+      Console.WriteLine("DIAG ck " & String.Join(",", la_Ids.Select(Function(x) CStr(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", x)))))
+    End Using
+  End Sub
+
 End Class
