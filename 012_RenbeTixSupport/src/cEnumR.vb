@@ -1860,7 +1860,7 @@ Public Class cEnumR
 		ReceiptRegister = 30990
 		Recipients = 30991
 		RegisterBillPayment = 30992
-		RegisterCheck = 30993
+		RegisterCheck = 2200
 		RegisterDeposit = 30994
 		RegisterGeneral = 30995
 		RegisterStatement = 30996

@@ -222,33 +222,70 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
+  ''' account with their net pay; Print runs both through the check printer (clsRpCK_Check) onto the
+  ''' account's printer, which numbers them from the next check number; a check page is then drawn
+  ''' as the preview draws it, onto a bitmap, and the amount the printer writes in words is the net.
+  ''' </summary>
   <Fact>
-  Public Sub ChecksForThePayrollPrint()
+  Public Sub ChecksForThePayrollAreListedNumberedAndDrawn()
     StartWithCompany("Juniper Landscaping")
     Using lo_Watch As New DialogWatch
       Dim la_Ids As Integer() = EnterPayrollForTwo()
-      ' The payroll's checking account gets a check style and a bank, as Setup's account form saves them.
-      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0))))
+      ' The payroll's checking account gets a check style, bank and printer, as Setup's account form saves them.
+      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct)
       lo_Act.BankACH = "041000124"
       lo_Act.Account = "123456789"
       lo_Act.LastCheckNumber = 1000
+      lo_Act.PrintSetup.PrinterName = "PDF"
+      lo_Act.PaperSourceKind = RenbeTix.modMain.go_User.PaperSource
+      lo_Act.PaperSourceName = RenbeTix.modMain.go_User.PaperSourceName
       Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
       lo_Cmn.Open()
       lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
       lo_Cmn.Close()
       lo_Act.Save()
+      RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+
       ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
       Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
-      Console.WriteLine("DIAG items={0} num={1} acts={2} id={3} st={4} cbo={5} msgs={6}", lo_Sel.lsv.Items.Count, lo_Sel.txtNumber.Text, Scalar("SELECT COUNT(*) FROM aCkAct"), lo_Act.Id, Scalar("SELECT Status & '/' & RecordType FROM aCkAct"), lo_Sel.cboCkAct.Items.Count, String.Join(";", lo_Watch.Messages))
+      Assert.Equal("1001", lo_Sel.txtNumber.Text)
+      Assert.Equal(2, lo_Sel.lsv.Items.Count)
       For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
-        Console.WriteLine("DIAG " & String.Join("|", lo_Item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)))
+        Assert.Equal("488.33", lo_Item.SubItems(10).Text)
         lo_Item.Selected = True
       Next
-      RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
       lo_Sel.btnCheckPrint.PerformClick()
       Application.DoEvents()
-      Console.WriteLine("DIAG msgs " & String.Join(";", lo_Watch.Messages))
-      Console.WriteLine("DIAG ck " & String.Join(",", la_Ids.Select(Function(x) CStr(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", x)))))
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(1001, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
+      Assert.Equal(1002, New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct).LastCheckNumber)
+      Assert.Equal("1003", lo_Sel.txtNumber.Text)
+
+      ' The preview's page of the last check, drawn onto a bitmap (the controller is marked as
+      ' displaying, so the drawing numbers nothing).
+      Dim lo_Ctl As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      lo_Ctl.GetType().GetField("mb_IsDisplayed", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Ctl, True)
+      Using lo_Bitmap As New Drawing.Bitmap(850, 1100)
+        Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bitmap)
+          lo_G.Clear(Drawing.Color.White)
+          RenbeTix.clsRpCK_Check.PrintPage(New Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Printing.PageSettings()))
+        End Using
+        Dim li_Dark As Integer = 0
+        For li_Y As Integer = 0 To lo_Bitmap.Height - 1 Step 4
+          For li_X As Integer = 0 To lo_Bitmap.Width - 1 Step 4
+            If lo_Bitmap.GetPixel(li_X, li_Y).GetBrightness() < 0.5F Then li_Dark += 1
+          Next
+        Next
+        Assert.True(li_Dark > 100, "the check page is blank")
+      End Using
+      Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
+      ' The amount in words the check printer writes for the net pay.
+      Dim ls_Words As String = CStr(GetType(RenbeTix.clsRpCK_Check).GetMethod("AmountToWords", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Decimal), GetType(Boolean)}, Nothing).Invoke(Nothing, New Object() {488.33D, False}))
+      Assert.StartsWith("Four Hundred Eighty-Eight Dollars and Thirty-Three", ls_Words)
     End Using
   End Sub
 
