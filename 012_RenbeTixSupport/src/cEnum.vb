@@ -618,7 +618,7 @@ Public Class cEnum
         Fed_SS_ER = 1155
         Fed_Unemp_Tax = FUTA
         Fed_WH = 1157
-        FedBase = 1158
+        FedBase = Fed
         FedEIC = 1159
         Federal = 1160
         Federal_And_State_Filing_Status = 1161
@@ -629,11 +629,11 @@ Public Class cEnum
         FederalWH3 = 1166
         FedERTC = 1167
         FedI = 1168
-        FedSup = 1169
+        FedSup = FedFixed
         FedTax = 1170
         FedWh = 1171
         FedWhSupp = 1172
-        FICA = 1173
+        FICA = FICA_E
         Fica_Company = 4
         FICA_EE = 1174
         Fica_Employee = 5
@@ -690,7 +690,7 @@ Public Class cEnum
         LocalTax = 1223
         LOTAX = 1224
         MaritalDeduction = 1225
-        Med = 1226
+        Med = Medicare_E
         MED_EE = 1227
         Med_Tax = 1228
         Med_Wages = 1229
@@ -2456,7 +2456,7 @@ Public Class cEnum
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19
         AlwaysManual = Variable
-        Amount = 21
+        Amount = Fixed
         AmountByAcct = 22
         Annual = 23
         Annual_ProgrammedAmount = 24
@@ -2535,7 +2535,7 @@ Public Class cEnum
         PartialSLProgAmt = 88
         Pennies = 89
         PEO = 90
-        Percent = 91
+        Percent = Salary
         Percent_Sales = 6
         PercentBasis = 92
         PercentByAcct = 93
@@ -2945,7 +2945,7 @@ Public Class cEnum
         RUp2 = 17
         ToDollar = 2
         ToFull = 18
-        Truncate = 19
+        Truncate = TruncateToCents
         TwoPlaces = 1
         Up = 20
         Whole = 2
@@ -3036,7 +3036,7 @@ Public Class cEnum
         NEW_BLANK = 58
         New_or_Edit = 59
         NEW_RECORD = 6
-        NewRec = 6
+        NewRec = Active
         NO_CHANGE = 60
         NoData = 61
         NonDeleted = 62
@@ -3200,7 +3200,7 @@ Public Class cEnum
         Company = 8
         ctAbsorption = 9
         ctDeduction = 2
-        CutoffTax = 10
+        CutoffTax = Deduction
         Ded = 2
         Deduct = 2
         DeductionPayment = 11
@@ -3225,7 +3225,7 @@ Public Class cEnum
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
         TaxWithheld = 26
-        WageTax = 27
+        WageTax = [Tax]
         Deposit = 28
         NonTaxPay = 29
     End Enum
@@ -3614,11 +3614,11 @@ Public Class cEnum
     End Enum
 
     Public Enum PaTaxCalculation
-        Dollar = 1
-        Federal = 2
-        Percent = 3
-        PercentHours = 4
-        State = 5
+        Dollar = 5
+        Federal = 1
+        Percent = 4
+        PercentHours = 3
+        State = 2
         TipsGross = 6
     End Enum
 
@@ -3776,18 +3776,18 @@ Public Class cEnum
     End Enum
 
     Public Enum Sort
-        Amount_Asc = 1
-        Amount_Desc = 2
-        DateInvNum_Asc = 3
-        DateInvNum_Desc = 4
-        DateInvNumz_Asc = 5
-        DateInvNumz_Desc = 6
-        Grid_InOrd_Asc = 7
-        Grid_InOrd_Desc = 8
-        InvNum_Asc = 9
-        InvNum_Desc = 10
-        InvNumz_Asc = 11
-        InvNumz_Desc = 12
+        Amount_Asc = 28
+        Amount_Desc = 29
+        DateInvNum_Asc = 24
+        DateInvNum_Desc = 25
+        DateInvNumz_Asc = 26
+        DateInvNumz_Desc = 27
+        Grid_InOrd_Asc = 30
+        Grid_InOrd_Desc = 31
+        InvNum_Asc = 20
+        InvNum_Desc = 21
+        InvNumz_Asc = 22
+        InvNumz_Desc = 23
     End Enum
 
     Public Enum StatusType
