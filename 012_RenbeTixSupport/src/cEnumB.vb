@@ -3318,7 +3318,7 @@ Public Class cEnumB
     PaProcessDDGroupA = 252
     PaRecipientReportsGroupA = 253
     PaViewRecipientGroupA = 254
-    Pay = 255
+    Pay = ViewDeposits
     Pay_Pay = 256
     PayBillsWizard = 257
     Paychecks = 258
@@ -3403,7 +3403,7 @@ Public Class cEnumB
     View = 337
     View_Detail = 338
     View_Form1099DIV = PaProcessDD
-    View_Only = 340
+    View_Only = ModifyDeposits
     W = 341
     W1099_Process_Magnetic_Media = 342
     W2 = 343

@@ -289,4 +289,36 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Activities > Enter Deposit and Payment Data: frmPmtSel, Add's list of deposit types
+  ''' (frmPmtTypeSel), the first type opens frmPmtMod for a new payment; an amount typed into its
+  ''' first line makes the payment amount, and OK saves the payment with its lines.
+  ''' </summary>
+  <Fact>
+  Public Sub TaxDepositIsEnteredAndSaved()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_Sel As RenbeTix.frmPmtSel = OpenForm(Of RenbeTix.frmPmtSel)()
+      Assert.True(lo_Sel.btnAdd.Enabled)
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(lo_Sel)
+      lo_Type.Show()
+      Application.DoEvents()
+      Assert.True(lo_Type.lst.Items.Count > 0)
+      lo_Type.lst.SelectedIndex = 0
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = OpenForm(Of RenbeTix.frmPmtMod)()
+      Assert.True(lo_Mod.grd.Rows > 0)
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      Invoke(lo_Mod, "grd_EditComplete", 0, 1)
+      Assert.Equal("250.75", lo_Mod.txtPaymentAmount.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aPmt")))
+      Assert.Equal(250.75D, CDec(Scalar("SELECT PaymentAmount FROM aPmt")))
+    End Using
+  End Sub
+
 End Class
