@@ -2756,7 +2756,7 @@ Public Class cEnum
         cProgramModeEm = 26
         current = 27
         Development = 28
-        EM = 29
+        EM = Payroll
         Employee = 30
         Employees = 31
         EmployeeW2 = 32
@@ -2777,7 +2777,7 @@ Public Class cEnum
         PR = Payroll
         prForm1099 = 2
         prPayroll = 1
-        Rc = 46
+        Rc = Form1099
         Recipient = 47
         RecipientMISC = 48
         Remote = 49

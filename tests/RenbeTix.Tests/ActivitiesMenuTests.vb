@@ -321,4 +321,45 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' In 1099 mode (Switch Mode), Enter Payroll Data opens frmPaSel; a payment entered for a
+  ''' recipient in frmPaMod's compensation grid is calculated and saved.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentIsEnteredInForm1099Mode()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(1, lo_Sel.lstToBePaid.Items.Count)
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      Dim li_Row As Integer = -1
+      For li_R As Integer = 0 To lo_Mod.grdCmp.Rows - 1
+        If lo_Mod.grdCmp.Row(li_R).Cell(4).Text <> "" AndAlso li_Row < 0 Then li_Row = li_R
+      Next
+      Assert.True(li_Row >= 0)
+      lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+      lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+      lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
+      Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(lo_Rc.Id, CInt(Scalar("SELECT IdRc FROM aPa")))
+      Assert.Equal(500D, CDec(Scalar("SELECT NetPay FROM aPa")))
+    End Using
+  End Sub
+
 End Class
