@@ -1617,7 +1617,7 @@ Public Class cEnum
         ChecksNet = 539
         ChecksNonMon = 540
         Cmp = 541
-        CoDed = 542
+        CoDed = CoDeduction
         CoDposCheckingDefault = 543
         Company = 544
         CompanyDeduction = 545
@@ -1625,7 +1625,7 @@ Public Class cEnum
         CompanyTax = 547
         CoTaxEr = 548
         Credit = 549
-        Ded = 550
+        Ded = Deduction
         DedPayment = 551
         Deduction_EE = 552
         Deduction_ER = 553
@@ -1696,7 +1696,7 @@ Public Class cEnum
         Heading = 618
         Hours = 619
         Human = 620
-        Inc = 621
+        Inc = Income
         Income_EE = 622
         Income_ER = 623
         Income_RE = 624
@@ -1712,7 +1712,7 @@ Public Class cEnum
         Liability_Refund = 634
         LINE = 635
         MONETARY = 636
-        Net = 637
+        Net = NetPay
         NET_PAY = 638
         NetOnly = 639
         NetPay_EE = 640
@@ -1746,11 +1746,11 @@ Public Class cEnum
         Py_Ctp_CoExpenses = 668
         Py_CTP_NonMonetary = 669
         Py_Ex_Expense_Employer = 670
-        PyDed = 671
+        PyDed = Ded
         PyDedEe = 672
         PyDedEr = 673
         PyDedNonMon = 674
-        PyInc = 675
+        PyInc = Inc
         PyIncome = 676
         PyNetFamily = 677
         R1099 = 678
@@ -1778,11 +1778,11 @@ Public Class cEnum
         TaxLineRefund = 700
         Total = 701
         TotalCompTax = 702
-        WagesDedEmployee = 703
-        WagesDedEmployer = 704
+        WagesDedEmployee = Ded
+        WagesDedEmployer = CoDed
         WagesNonMonetary = 705
-        WagesPayrollClear = 706
-        WagesWages = 707
+        WagesPayrollClear = Net
+        WagesWages = Inc
         Withholding = 708
         Resource = 709
         Self_balancing = 710
@@ -2444,14 +2444,14 @@ Public Class cEnum
         PercentOfSales
         HourlyNoCount
         HoursAndAmount
-        _F3HoursPieces = 9
+        _F3HoursPieces = Piece
         _FAGI = 10
         _FedTaxabledOT = 11
-        _Hours = 12
+        _Hours = PercentOfSales
         _NonHourly = 13
         _SelectPeriod = 14
-        _StdHourlyF1 = 15
-        _StdHourlyF2 = 16
+        _StdHourlyF1 = Hourly
+        _StdHourlyF2 = HourlyNoCount
         ActualHours = 17
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19
@@ -2835,7 +2835,7 @@ Public Class cEnum
         OddSetup = 24
         Other = 25
         Payroll = BuiltIn
-        Payroll_Check_Acct = 27
+        Payroll_Check_Acct = Normal
         PreDefined = 28
         [ReadOnly] = 29
         RecordParent = 30
@@ -3652,8 +3652,9 @@ Public Class cEnum
 
     Public Enum PayrollStatus
         PA = 1
-        Printed = 2
-        Closed = 3
+        ' A saved pay (Status.Active) is the printed, closed pay the reports and the reconciliation read.
+        Printed = 1
+        Closed = 1
         Active = 1
     End Enum
 

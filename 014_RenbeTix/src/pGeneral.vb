@@ -72,21 +72,11 @@ Public Class PGeneral
 
         Dim lnFreeSpace As ULong
 
-        Dim lo_ManagementClass As New ManagementClass("Win32_LogicalDisk")
-        Dim lo_ManagementObjectCollection As ManagementObjectCollection
-        Dim lo_ManagementObject As ManagementObject
-
-        lo_ManagementObjectCollection = lo_ManagementClass.GetInstances()
-
-        For Each lo_ManagementObject In lo_ManagementObjectCollection
-
-            ' Must match the disk's Name exactly, such as "C:". Returns 0 when no drive matches.
-            If CStr(lo_ManagementObject("Name")) = as_Drive Then
-                lnFreeSpace = DirectCast(lo_ManagementObject("FreeSpace"), ULong)
-                Exit For
-            End If
-
-        Next
+        ' The drive is named as in "C:"; DriveInfo stands for WMI's Win32_LogicalDisk. 0 when no drive matches.
+        Try
+            lnFreeSpace = CULng(New IO.DriveInfo(as_Drive).AvailableFreeSpace)
+        Catch ex As Exception
+        End Try
 
         Return CLng(lnFreeSpace.ToString())
 
