@@ -779,12 +779,9 @@ Public Class cEnumR
 		ChartOfAccounts = 111
 		Check = 30075
 		Check1_Normal_Laser = 30076
-		CheckAuditReports = 30077
-		CheckListing = 30078
-		CheckOnPlainPaper = CK_Check
 		CheckAuditReports = 2403
 		CheckListing = 2402
-		CheckOnPlainPaper = 30079
+		CheckOnPlainPaper = CK_Check
 		Checks = 30080
 		ChecksByEmail = SummaryEmail
 		ChecksByEmployee = SummaryOnPlainPaper
@@ -1862,11 +1859,6 @@ Public Class cEnumR
 		ReceiptList = 30989
 		ReceiptRegister = 30990
 		Recipients = 30991
-		RegisterBillPayment = 30992
-		RegisterCheck = 2200
-		RegisterDeposit = 30994
-		RegisterGeneral = 30995
-		RegisterStatement = 30996
 		RegisterBillPayment = 108
 		RegisterCheck = 2200
 		RegisterDeposit = 102
