@@ -2504,7 +2504,7 @@ Public Class cEnum
         GP = 61
         GrossMultiple = 62
         GrossUp = 63
-        Hour = 64
+        Hour = Hourly
         Hourly_NoHours = 7
         Hourly_Rate = 65
         HourlyAmount = 66
@@ -2756,7 +2756,7 @@ Public Class cEnum
         cProgramModeEm = 26
         current = 27
         Development = 28
-        EM = 29
+        EM = Payroll
         Employee = 30
         Employees = 31
         EmployeeW2 = 32
@@ -2777,7 +2777,7 @@ Public Class cEnum
         PR = Payroll
         prForm1099 = 2
         prPayroll = 1
-        Rc = 46
+        Rc = Form1099
         Recipient = 47
         RecipientMISC = 48
         Remote = 49
@@ -2843,7 +2843,7 @@ Public Class cEnum
         Standard = 32
         User = 33
         UserGenerated = 34
-        System = 35
+        System = PermanentHidden
         Block = 36
     End Enum
 
