@@ -3328,12 +3328,6 @@ Public Class cEnumB
     Payroll_Can_View_Reports = PyAgReports
     Payroll_Data = PyAgReports
     Payroll_Processing = PyAgReports
-    PayrollData = 265
-    PayrollDDAH = PyAgReports
-    PayrollDelete = PaEnterData
-    PayrollEditPayroll = PyAgReports
-    PayrollPaychecks = PyListReports
-    PayrollRecord_Delete = PyEnterData
     PayrollData = PaEnterData
     PayrollDelete = PaEnterData
     PayrollRecord_Delete = PyEnterData
