@@ -7,6 +7,19 @@ Imports System.Windows.Forms
 ''' </summary>
 <Collection("N06S globals")>
 Public Class ExportImportTests
+  Implements IDisposable
+
+  ''' <summary>
+  ''' The export and import logs stay open in the main window's report window; each test leaves the
+  ''' program with its windows closed, as the next menu item needs.
+  ''' </summary>
+  Public Sub Dispose() Implements IDisposable.Dispose
+    For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+      If lo_Form IsNot RenbeTix.modMain.fMain AndAlso lo_Form.IsMdiChild Then lo_Form.Dispose()
+    Next
+    Application.DoEvents()
+  End Sub
+
 
   <Fact>
   Public Sub ExportsAPayrollToQuickBooksWithItsAccountsAndAmounts()
