@@ -117,11 +117,27 @@ Module Program
             Next
             Dim lo_Write As New WriterParameters()
             If lb_Symbols Then lo_Write.WriteSymbols = True
-            lo_Module.Write(as_File, lo_Write)
+            ' Written beside the file first and then copied over it, so a write that fails never leaves it cut short.
+            Dim ls_Temp As String = as_File & ".retarget"
+            lo_Module.Write(ls_Temp, lo_Write)
+            CopyOver(ls_Temp, as_File)
+            If lb_Symbols Then CopyOver(Path.ChangeExtension(ls_Temp, ".pdb"), ls_Pdb)
             Verify(lo_Module, as_File, ao_StandIn.Name)
             Return True
         End Using
     End Function
+
+    Private Sub CopyOver(ByVal as_From As String, ByVal as_To As String)
+        For li_Try As Integer = 1 To 20
+            Try
+                File.Copy(as_From, as_To, True)
+                File.Delete(as_From)
+                Return
+            Catch ex As IOException When li_Try < 20
+                Thread.Sleep(500)
+            End Try
+        Next
+    End Sub
 
     ''' <summary>Warns (in MSBuild's format) of each OleDb type or member the file uses that the stand-in lacks.</summary>
     Private Sub Verify(ByVal ao_Module As ModuleDefinition, ByVal as_File As String, ByVal as_StandIn As String)
