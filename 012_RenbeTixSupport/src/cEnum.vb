@@ -586,8 +586,8 @@ Public Class cEnum
         EDU_ASSISTANCE_EE_N = 1123
         EDU_ASSISTANCE_ER_N = 1124
         Education_Savings_Account = HealthSavings_E
-        EE_MED = 1126
-        EE_SST = 1127
+        EE_MED = Medicare_E
+        EE_SST = FICA_E
         EESpouse = 1128
         EIC = 1129
         EICAdvance = 1130
@@ -1264,7 +1264,7 @@ Public Class cEnum
         OR_Multnomah                '104
 
         UserDefined = 1000
-        Amt = 1001
+        Amt = Form941
         CountyTax = IN_County
         Disability = PR_SDI
         DPO__STANDARD__IN_CITYTAX = 1004
