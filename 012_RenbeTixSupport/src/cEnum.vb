@@ -2492,7 +2492,7 @@ Public Class cEnum
         Difference = 50
         Duration = 51
         eAmount = 52
-        Earning = 53
+        Earning = Hourly
         FaceAmount = 54
         FederalWages = 55
         Fixed_Amount = 5
@@ -2506,7 +2506,7 @@ Public Class cEnum
         GrossUp = 63
         Hour = 64
         Hourly_NoHours = 7
-        Hourly_Rate = 65
+        Hourly_Rate = Hourly
         HourlyAmount = 66
         Hours = Hourly
         Hours_Amount = 8

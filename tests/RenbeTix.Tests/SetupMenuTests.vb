@@ -62,4 +62,83 @@ Public Class SetupMenuTests
     lo_Again.btnCancel.PerformClick()
   End Sub
 
+  ''' <summary>
+  ''' Waits (on the window's timer, so also inside a modal loop) for a form of type T to be shown, then
+  ''' runs the action on it once: how a test fills the modal forms the lists open.
+  ''' </summary>
+  Private NotInheritable Class OnForm(Of T As Form)
+    Implements IDisposable
+    Private WithEvents mo_Timer As New Timer With {.Interval = 100}
+    Private ReadOnly mo_Action As Action(Of T)
+    Public Done As Boolean
+    Public Sub New(ByVal ao_Action As Action(Of T))
+      mo_Action = ao_Action
+      mo_Timer.Start()
+    End Sub
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mo_Timer.Tick
+      If Done Then Return
+      For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        If TypeOf lo_Form Is T AndAlso lo_Form.Visible Then
+          Done = True
+          mo_Timer.Stop()
+          mo_Action(CType(lo_Form, T))
+          Return
+        End If
+      Next
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+      mo_Timer.Stop()
+      mo_Timer.Dispose()
+    End Sub
+  End Class
+
+  Private Shared Function Scalar(ByVal as_Sql As String) As Object
+    Return New System.Data.OleDb.OleDbCommand(as_Sql, RenbeTix.modMain.go_Company.Connection).ExecuteScalar()
+  End Function
+
+  <Fact>
+  Public Sub IncomeTaxAndDeductionListsAddAnItemEach()
+    StartWithCompany("Alder Street Bakery")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Income List: Add opens the income form; OK saves it into the list.
+      RenbeTix.modMain.fMain.mnuSetupInc.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.Income)
+      Assert.True(lo_List.Visible)
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
+                                                  f.txtTitle.Text = "Harvest Bonus"
+                                                  f.txtAbbreviation.Text = "HBON"
+                                                  f.btnOK.PerformClick()
+                                                End Sub)
+        lo_List.btnAdd.PerformClick()
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")))
+
+      ' Setup > Company > Tax List and Deduction List: Add opens the tax/deduction form.
+      For Each lo_Item In {New With {.Menu = RenbeTix.modMain.fMain.mnuSetupTax, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Tax, .Title = "Township Levy", .Abbr = "TWPL"},
+                           New With {.Menu = RenbeTix.modMain.fMain.mnuSetupDed, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Deduction, .Title = "Union Dues", .Abbr = "UNDU"}}
+        lo_Item.Menu.PerformClick()
+        Application.DoEvents()
+        lo_List = RenbeTix.frmCoFacSel.DefInstance(lo_Item.Factor)
+        Assert.True(lo_List.Visible)
+        li_Count = lo_List.lst.Items.Count
+        Dim ls_Title As String = lo_Item.Title, ls_Abbr As String = lo_Item.Abbr
+        Using New OnForm(Of RenbeTix.frmCoDedMod)(Sub(f)
+                                                    f.txtTitle.Text = ls_Title
+                                                    f.txtAbbreviation.Text = ls_Abbr
+                                                    If f.cboCalculation.SelectedIndex < 0 Then f.cboCalculation.SelectedIndex = 0
+                                                    f.txtRate.Text = "1.5"
+                                                    f.btnOK.PerformClick()
+                                                  End Sub)
+          lo_List.btnAdd.PerformClick()
+        End Using
+        Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoDed WHERE Title = '" & ls_Title & "'")))
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
