@@ -71,6 +71,7 @@ Public Class SetupMenuTests
     Private WithEvents mo_Timer As New Timer With {.Interval = 100}
     Private ReadOnly mo_Action As Action(Of T)
     Public Done As Boolean
+    Public Failed As Boolean
     Public Sub New(ByVal ao_Action As Action(Of T))
       mo_Action = ao_Action
       mo_Timer.Start()
@@ -81,7 +82,20 @@ Public Class SetupMenuTests
         If TypeOf lo_Form Is T AndAlso lo_Form.Visible Then
           Done = True
           mo_Timer.Stop()
-          mo_Action(CType(lo_Form, T))
+          ' Run after this tick, so message boxes the form shows are closed by DialogWatch's timer.
+          Dim lo_Found As T = CType(lo_Form, T)
+          lo_Form.BeginInvoke(New MethodInvoker(Sub()
+                                                  Try
+                                                    mo_Action(lo_Found)
+                                                  Finally
+                                                    ' A form its own OK left open is closed, so the test fails instead of waiting.
+                                                    If lo_Found.Visible Then
+                                                      Failed = True
+                                                      lo_Found.DialogResult = DialogResult.Abort
+                                                      lo_Found.Hide()
+                                                    End If
+                                                  End Try
+                                                End Sub))
           Return
         End If
       Next
@@ -109,16 +123,22 @@ Public Class SetupMenuTests
       Using New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
                                                   f.txtTitle.Text = "Harvest Bonus"
                                                   f.txtAbbreviation.Text = "HBON"
+                                                  ' A new income starts subject to both federal withholding and its fixed-rate
+                                                  ' pair, which the form refuses; the user leaves the fixed rate out.
+                                                  For li_Item As Integer = 0 To f.lst.Items.Count - 1
+                                                    If f.lst.Items(li_Item).ToString().Contains("Fixed") OrElse CType(f.lst.Items(li_Item), RenbeTix.Support.cListItem).Display.Contains("Fixed") Then f.lst.SetItemChecked(li_Item, False)
+                                                  Next
                                                   f.btnOK.PerformClick()
                                                 End Sub)
         lo_List.btnAdd.PerformClick()
       End Using
+      Assert.Empty(lo_Watch.Messages)
       Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")))
+      Assert.Equal("1 income", CInt(Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")) & " income")
 
       ' Setup > Company > Tax List and Deduction List: Add opens the tax/deduction form.
       For Each lo_Item In {New With {.Menu = RenbeTix.modMain.fMain.mnuSetupTax, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Tax, .Title = "Township Levy", .Abbr = "TWPL"},
-                           New With {.Menu = RenbeTix.modMain.fMain.mnuSetupDed, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Deduction, .Title = "Union Dues", .Abbr = "UNDU"}}
+                           New With {.Menu = RenbeTix.modMain.fMain.mnuSetupDed, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Deduction, .Title = "Tool Rental", .Abbr = "TOOL"}}
         lo_Item.Menu.PerformClick()
         Application.DoEvents()
         lo_List = RenbeTix.frmCoFacSel.DefInstance(lo_Item.Factor)
@@ -135,7 +155,7 @@ Public Class SetupMenuTests
           lo_List.btnAdd.PerformClick()
         End Using
         Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoDed WHERE Title = '" & ls_Title & "'")))
+        Assert.Equal("1 " & ls_Title, CInt(Scalar("SELECT COUNT(*) FROM aCoDed WHERE Title = '" & ls_Title & "'")) & " " & ls_Title)
       Next
       Assert.Empty(lo_Watch.Messages)
     End Using
