@@ -3246,7 +3246,7 @@ Public Class cEnum
         BankAccount = AccountNumber
         CoRouteNo = ACH
         DataFederalEIN = EIN
-        DataInteger = 16
+        DataInteger = NumericOnly
         DataPostalCode = PostalCode
         DataSsan = SSAN
         DataTelephone = Telephone
@@ -3258,10 +3258,10 @@ Public Class cEnum
         FederalTaxID = EIN
         FEIN = EIN
         IsDecimal = 27
-        IsNumeric = 28
+        IsNumeric = NumericOnly
         IsRoutingNumber = ACH
-        Numeric = 30
-        NumericNullZeroOK = 31
+        Numeric = NumericOnly
+        NumericNullZeroOK = NumericOnly
         Phone = Telephone
         PhoneNumber = Telephone
         SocSecNum = SSAN

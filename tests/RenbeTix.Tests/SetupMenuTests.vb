@@ -161,4 +161,36 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub EmployeeSelectionAddsAnEmployeeAndRefusesAnEmptyLastName()
+    StartWithCompany("Juniper Flats Nursery")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Employees > Employee Selection, then Add: the employee form opens beside the list.
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmEmSel = RenbeTix.frmEmSel.DefInstance
+      Assert.True(lo_Sel.Visible)
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+
+      ' OK with no last name is refused with the form's message, and nothing is written.
+      lo_Mod.txtFirstName.Text = "Odalys"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Threading.Thread.Sleep(300)
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("You must enter at least a last name for the employee."))
+      Assert.True(lo_Mod.Visible)
+      Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aEm WHERE FirstName = 'Odalys'")))
+
+      lo_Mod.txtLastName.Text = "Verhoeven"
+      lo_Watch.Messages.Clear()
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEm WHERE LastName = 'Verhoeven' AND FirstName = 'Odalys'")))
+    End Using
+  End Sub
+
 End Class
