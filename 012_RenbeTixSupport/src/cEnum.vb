@@ -618,7 +618,7 @@ Public Class cEnum
         Fed_SS_ER = 1155
         Fed_Unemp_Tax = FUTA
         Fed_WH = 1157
-        FedBase = 1158
+        FedBase = Fed
         FedEIC = 1159
         Federal = 1160
         Federal_And_State_Filing_Status = 1161
@@ -629,11 +629,11 @@ Public Class cEnum
         FederalWH3 = 1166
         FedERTC = 1167
         FedI = 1168
-        FedSup = 1169
+        FedSup = FedFixed
         FedTax = 1170
         FedWh = 1171
         FedWhSupp = 1172
-        FICA = 1173
+        FICA = FICA_E
         Fica_Company = 4
         FICA_EE = 1174
         Fica_Employee = 5
@@ -690,7 +690,7 @@ Public Class cEnum
         LocalTax = 1223
         LOTAX = 1224
         MaritalDeduction = 1225
-        Med = 1226
+        Med = Medicare_E
         MED_EE = 1227
         Med_Tax = 1228
         Med_Wages = 1229
@@ -1617,7 +1617,7 @@ Public Class cEnum
         ChecksNet = 539
         ChecksNonMon = 540
         Cmp = 541
-        CoDed = 542
+        CoDed = CoDeduction
         CoDposCheckingDefault = 543
         Company = 544
         CompanyDeduction = 545
@@ -1625,7 +1625,7 @@ Public Class cEnum
         CompanyTax = 547
         CoTaxEr = 548
         Credit = 549
-        Ded = 550
+        Ded = Deduction
         DedPayment = 551
         Deduction_EE = 552
         Deduction_ER = 553
@@ -1696,7 +1696,7 @@ Public Class cEnum
         Heading = 618
         Hours = 619
         Human = 620
-        Inc = 621
+        Inc = Income
         Income_EE = 622
         Income_ER = 623
         Income_RE = 624
@@ -1712,7 +1712,7 @@ Public Class cEnum
         Liability_Refund = 634
         LINE = 635
         MONETARY = 636
-        Net = 637
+        Net = NetPay
         NET_PAY = 638
         NetOnly = 639
         NetPay_EE = 640
@@ -1746,11 +1746,11 @@ Public Class cEnum
         Py_Ctp_CoExpenses = 668
         Py_CTP_NonMonetary = 669
         Py_Ex_Expense_Employer = 670
-        PyDed = 671
+        PyDed = Ded
         PyDedEe = 672
         PyDedEr = 673
         PyDedNonMon = 674
-        PyInc = 675
+        PyInc = Inc
         PyIncome = 676
         PyNetFamily = 677
         R1099 = 678
@@ -1778,11 +1778,11 @@ Public Class cEnum
         TaxLineRefund = 700
         Total = 701
         TotalCompTax = 702
-        WagesDedEmployee = 703
-        WagesDedEmployer = 704
+        WagesDedEmployee = Ded
+        WagesDedEmployer = CoDed
         WagesNonMonetary = 705
-        WagesPayrollClear = 706
-        WagesWages = 707
+        WagesPayrollClear = Net
+        WagesWages = Inc
         Withholding = 708
         Resource = 709
         Self_balancing = 710
@@ -2444,19 +2444,19 @@ Public Class cEnum
         PercentOfSales
         HourlyNoCount
         HoursAndAmount
-        _F3HoursPieces = 9
+        _F3HoursPieces = Piece
         _FAGI = 10
         _FedTaxabledOT = 11
-        _Hours = 12
+        _Hours = PercentOfSales
         _NonHourly = 13
         _SelectPeriod = 14
-        _StdHourlyF1 = 15
-        _StdHourlyF2 = 16
+        _StdHourlyF1 = Hourly
+        _StdHourlyF2 = HourlyNoCount
         ActualHours = 17
         ALEPer1000Hours = 18
         AllNoRateNoHrs = 19
         AlwaysManual = Variable
-        Amount = 21
+        Amount = Fixed
         AmountByAcct = 22
         Annual = 23
         Annual_ProgrammedAmount = 24
@@ -2504,7 +2504,7 @@ Public Class cEnum
         GP = 61
         GrossMultiple = 62
         GrossUp = 63
-        Hour = 64
+        Hour = Hourly
         Hourly_NoHours = 7
         Hourly_Rate = Hourly
         HourlyAmount = 66
@@ -2535,7 +2535,7 @@ Public Class cEnum
         PartialSLProgAmt = 88
         Pennies = 89
         PEO = 90
-        Percent = 91
+        Percent = Salary
         Percent_Sales = 6
         PercentBasis = 92
         PercentByAcct = 93
@@ -2756,7 +2756,7 @@ Public Class cEnum
         cProgramModeEm = 26
         current = 27
         Development = 28
-        EM = 29
+        EM = Payroll
         Employee = 30
         Employees = 31
         EmployeeW2 = 32
@@ -2777,7 +2777,7 @@ Public Class cEnum
         PR = Payroll
         prForm1099 = 2
         prPayroll = 1
-        Rc = 46
+        Rc = Form1099
         Recipient = 47
         RecipientMISC = 48
         Remote = 49
@@ -2812,7 +2812,7 @@ Public Class cEnum
         PermanentHidden = 1
         Permanent
         Normal
-        Actual = 4
+        Actual = PermanentHidden
         Add = User
         BuiltIn = 6
         cLIst = 7
@@ -2835,7 +2835,7 @@ Public Class cEnum
         OddSetup = 24
         Other = 25
         Payroll = BuiltIn
-        Payroll_Check_Acct = 27
+        Payroll_Check_Acct = Normal
         PreDefined = 28
         [ReadOnly] = 29
         RecordParent = 30
@@ -2843,7 +2843,7 @@ Public Class cEnum
         Standard = 32
         User = 33
         UserGenerated = 34
-        System = 35
+        System = PermanentHidden
         Block = 36
     End Enum
 
@@ -2945,7 +2945,7 @@ Public Class cEnum
         RUp2 = 17
         ToDollar = 2
         ToFull = 18
-        Truncate = 19
+        Truncate = TruncateToCents
         TwoPlaces = 1
         Up = 20
         Whole = 2
@@ -3036,7 +3036,7 @@ Public Class cEnum
         NEW_BLANK = 58
         New_or_Edit = 59
         NEW_RECORD = 6
-        NewRec = 6
+        NewRec = Active
         NO_CHANGE = 60
         NoData = 61
         NonDeleted = 62
@@ -3200,7 +3200,7 @@ Public Class cEnum
         Company = 8
         ctAbsorption = 9
         ctDeduction = 2
-        CutoffTax = 10
+        CutoffTax = Deduction
         Ded = 2
         Deduct = 2
         DeductionPayment = 11
@@ -3225,7 +3225,7 @@ Public Class cEnum
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
         TaxWithheld = 26
-        WageTax = 27
+        WageTax = [Tax]
         Deposit = 28
         NonTaxPay = 29
     End Enum
@@ -3614,11 +3614,11 @@ Public Class cEnum
     End Enum
 
     Public Enum PaTaxCalculation
-        Dollar = 1
-        Federal = 2
-        Percent = 3
-        PercentHours = 4
-        State = 5
+        Dollar = 5
+        Federal = 1
+        Percent = 4
+        PercentHours = 3
+        State = 2
         TipsGross = 6
     End Enum
 
@@ -3652,8 +3652,9 @@ Public Class cEnum
 
     Public Enum PayrollStatus
         PA = 1
-        Printed = 2
-        Closed = 3
+        ' A saved pay (Status.Active) is the printed, closed pay the reports and the reconciliation read.
+        Printed = 1
+        Closed = 1
         Active = 1
     End Enum
 
@@ -3776,18 +3777,18 @@ Public Class cEnum
     End Enum
 
     Public Enum Sort
-        Amount_Asc = 1
-        Amount_Desc = 2
-        DateInvNum_Asc = 3
-        DateInvNum_Desc = 4
-        DateInvNumz_Asc = 5
-        DateInvNumz_Desc = 6
-        Grid_InOrd_Asc = 7
-        Grid_InOrd_Desc = 8
-        InvNum_Asc = 9
-        InvNum_Desc = 10
-        InvNumz_Asc = 11
-        InvNumz_Desc = 12
+        Amount_Asc = 28
+        Amount_Desc = 29
+        DateInvNum_Asc = 24
+        DateInvNum_Desc = 25
+        DateInvNumz_Asc = 26
+        DateInvNumz_Desc = 27
+        Grid_InOrd_Asc = 30
+        Grid_InOrd_Desc = 31
+        InvNum_Asc = 20
+        InvNum_Desc = 21
+        InvNumz_Asc = 22
+        InvNumz_Desc = 23
     End Enum
 
     Public Enum StatusType
