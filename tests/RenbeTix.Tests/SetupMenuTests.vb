@@ -8,9 +8,11 @@ Imports RenbeTix.Common
 ''' read back from the company database or the form opened again.
 ''' </summary>
 Public Class SetupMenuTests
+  Implements IDisposable
 
   ''' <summary>The main program started as MainProgramTests does, with a new Jet company open.</summary>
   Private Shared Sub StartWithCompany(ByVal as_Name As String)
+    CloseWindows()
     MainProgramTests.StartMain()
     Dim lo_New As New RenbeTix.frmCoNew_JET
     lo_New.MdiParent = RenbeTix.modMain.fMain
@@ -21,6 +23,23 @@ Public Class SetupMenuTests
     lo_New.btnOK.PerformClick()
     Application.DoEvents()
     Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+  End Sub
+
+  ''' <summary>Windows other tests left open inside the shared main window are disposed.</summary>
+  Private Shared Sub CloseWindows()
+    For Each lo_Form As Form In RenbeTix.modMain.fMain.MdiChildren
+      lo_Form.Dispose()
+    Next
+    RenbeTix.modMain.go_FormStack.Clear()
+    Application.DoEvents()
+  End Sub
+
+  Public Sub New()
+    CloseWindows()
+  End Sub
+
+  Public Sub Dispose() Implements IDisposable.Dispose
+    CloseWindows()
   End Sub
 
   <Fact>
