@@ -27,6 +27,9 @@ Public Class SetupMenuTests
 
   ''' <summary>Windows other tests left open inside the shared main window are disposed.</summary>
   Private Shared Sub CloseWindows()
+    For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+      If lo_Form IsNot RenbeTix.modMain.fMain AndAlso (lo_Form.IsMdiChild OrElse lo_Form.Modal) Then lo_Form.Dispose()
+    Next
     For Each lo_Form As Form In RenbeTix.modMain.fMain.MdiChildren
       lo_Form.Dispose()
     Next
