@@ -586,8 +586,8 @@ Public Class cEnum
         EDU_ASSISTANCE_EE_N = 1123
         EDU_ASSISTANCE_ER_N = 1124
         Education_Savings_Account = HealthSavings_E
-        EE_MED = 1126
-        EE_SST = 1127
+        EE_MED = Medicare_E
+        EE_SST = FICA_E
         EESpouse = 1128
         EIC = 1129
         EICAdvance = 1130
@@ -1264,7 +1264,7 @@ Public Class cEnum
         OR_Multnomah                '104
 
         UserDefined = 1000
-        Amt = 1001
+        Amt = Form941
         CountyTax = IN_County
         Disability = PR_SDI
         DPO__STANDARD__IN_CITYTAX = 1004
@@ -2492,7 +2492,7 @@ Public Class cEnum
         Difference = 50
         Duration = 51
         eAmount = 52
-        Earning = 53
+        Earning = Hourly
         FaceAmount = 54
         FederalWages = 55
         Fixed_Amount = 5
@@ -2506,7 +2506,7 @@ Public Class cEnum
         GrossUp = 63
         Hour = Hourly
         Hourly_NoHours = 7
-        Hourly_Rate = 65
+        Hourly_Rate = Hourly
         HourlyAmount = 66
         Hours = Hourly
         Hours_Amount = 8
@@ -3246,7 +3246,7 @@ Public Class cEnum
         BankAccount = AccountNumber
         CoRouteNo = ACH
         DataFederalEIN = EIN
-        DataInteger = 16
+        DataInteger = NumericOnly
         DataPostalCode = PostalCode
         DataSsan = SSAN
         DataTelephone = Telephone
@@ -3258,10 +3258,10 @@ Public Class cEnum
         FederalTaxID = EIN
         FEIN = EIN
         IsDecimal = 27
-        IsNumeric = 28
+        IsNumeric = NumericOnly
         IsRoutingNumber = ACH
-        Numeric = 30
-        NumericNullZeroOK = 31
+        Numeric = NumericOnly
+        NumericNullZeroOK = NumericOnly
         Phone = Telephone
         PhoneNumber = Telephone
         SocSecNum = SSAN
