@@ -14,10 +14,7 @@ Public Class ExportImportTests
   ''' program with its windows closed, as the next menu item needs.
   ''' </summary>
   Public Sub Dispose() Implements IDisposable.Dispose
-    For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-      If lo_Form IsNot RenbeTix.modMain.fMain AndAlso lo_Form.IsMdiChild Then lo_Form.Dispose()
-    Next
-    Application.DoEvents()
+    SetupMenuTests.CloseWindows()
   End Sub
 
 

@@ -26,7 +26,7 @@ Public Class SetupMenuTests
   End Sub
 
   ''' <summary>Windows other tests left open inside the shared main window are disposed.</summary>
-  Private Shared Sub CloseWindows()
+  Friend Shared Sub CloseWindows()
     For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
       If lo_Form IsNot RenbeTix.modMain.fMain AndAlso (lo_Form.IsMdiChild OrElse lo_Form.Modal) Then lo_Form.Dispose()
     Next
