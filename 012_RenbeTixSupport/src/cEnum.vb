@@ -3345,12 +3345,12 @@ Public Class cEnum
     End Enum
 
     Public Enum CoDedAnchor
-        FUI = 1
-        SUI_TX = 2
+        FUI = DedAnchor.FUTA
+        SUI_TX = DedAnchor.StateUI
     End Enum
 
     Public Enum CoDpoAnchor
-        DEPOSITS = 1
+        DEPOSITS = DpoAnchor.FUTA
         EXPENSE = 2
         taxWH = 3
     End Enum
@@ -3726,7 +3726,7 @@ Public Class cEnum
     Public Enum PyStatus
         Calculated = 1
         Closed = 2
-        COMPUTED = 3
+        COMPUTED = 1
         Final = 4
         Paid = 1
         Payroll = 6

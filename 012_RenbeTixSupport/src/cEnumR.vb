@@ -1192,9 +1192,9 @@ Public Class cEnumR
 		Form943 = 30395
 		Form944 = 30396
 		Form945 = TX_US_Form945
-		FORM_940 = 941
+		FORM_940 = TX_US_Form940
 		FORM_940_CLNT = 30398
-		FORM_940_EZ = 30399
+		FORM_940_EZ = TX_US_Form940EZ
 		FORM_940_EZ_CLNT = 30400
 		FormScheduleH = 30401
 		FormW3 = TX_US_FormW3

@@ -32,8 +32,8 @@ Public Class TaxReportsTests
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
-    ' Federal income tax, social security and Medicare, the employee's and the company's shares.
-    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C"}
+    ' Federal income tax, social security and Medicare, the employee's and the company's shares, and FUTA.
+    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C", "FUTA"}
       Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
       lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
       lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
@@ -139,6 +139,40 @@ Public Class TaxReportsTests
     Assert.Equal(1600D, lu_W2.FedWages)
     Assert.Equal(lc_FIT, lu_W2.FedTax)
     Assert.Equal(1600D, lu_W2.SSWages)
+  End Sub
+
+  <Fact>
+  Public Sub Form940AgreesWithThePayrolls()
+    StartWithCompany("Millbrook Cooperage")
+    ' 4,800.00 and 3,600.00 in the first quarter; the first employee's pays go on past FUTA's 7,000.00 base in the second.
+    Dim ld_Dates As Date() = New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#, #3/24/2006#, #4/7/2006#, #5/5/2006#, #6/2/2006#}
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 30D, ld_Dates)
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 30D, ld_Dates.Take(3).ToArray()))
+    ' The FUTA taxable wages each pay recorded, by quarter.
+    Dim lc_Pot(3) As Decimal
+    For li_Pay As Integer = 0 To lo_Pys.Count - 1
+      For Each lo_Ded As N06S.clsPyDed In lo_Pys(li_Pay).DedAL
+        If lo_Ded.Abbreviation = "FUTA" Then lc_Pot((ld_Dates(li_Pay Mod 7).Month - 1) \ 3) += lo_Ded.Pot
+      Next
+    Next
+
+    ' Reports > Tax Reports > FUTA Reports > Form 940, through the date prompt.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+
+    ' Line 3, total payments, holds every wage paid; the taxable wages and the quarters' liability
+    ' follow the pays' FUTA lines, and the tax is 6.2% of the taxable wages less the state credit (none here).
+    Assert.Equal(10 * 1200D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
+    Assert.Equal(lc_Pot.Sum(), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    Assert.Equal(lc_Pot, RenbeTix.clsRpTX_Form940.mc_QuarterPot)
+    Assert.Equal(Math.Round(lc_Pot.Sum() * 0.062D, 0, MidpointRounding.AwayFromZero), RenbeTix.clsRpTX_Form940.mc_FUTATax)
+    Assert.Equal(RenbeTix.clsRpTX_Form940.mc_FUTATax, RenbeTix.clsRpTX_Form940.mc_QuarterAmount.Sum())
+    Assert.Equal(RenbeTix.clsRpTX_Form940.mc_TotalPayments, RenbeTix.clsRpTX_Form940.mc_TaxableWages + RenbeTix.clsRpTX_Form940.mc_Sum2and3)
+    Assert.True(DrawPages() >= 2)
   End Sub
 
 End Class
