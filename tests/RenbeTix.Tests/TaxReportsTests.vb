@@ -175,4 +175,45 @@ Public Class TaxReportsTests
     Assert.True(DrawPages() >= 2)
   End Sub
 
+  <Fact>
+  Public Sub FormW2sPreviewAndPrintWithTheEmployeesWages()
+    StartWithCompany("Hollins Wheelwrights")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#})
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#1/13/2006#, #2/10/2006#})
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    For li_Item As Integer = 0 To lo_Sel.lst.Items.Count - 1
+      lo_Sel.lst.SetSelected(li_Item, True)
+    Next
+
+    ' Preview: each employee's W-2 on screen, Next steps to the second.
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_FormW2_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Preview)().Single()
+    Dim lo_Shown As New Dictionary(Of String, String)
+    For li_Em As Integer = 1 To 2
+      lo_Shown(lo_Preview.lbl_EmSSAN.Text) = lo_Preview.lbl_FedWages.Text & " " & lo_Preview.lbl_SSWages.Text & " " & (lo_Preview.lbl_FedTax.Text <> "")
+      lo_Preview.btnNext.PerformClick()
+    Next
+    Assert.Equal("800.00 800.00 True", lo_Shown("123-45-6789"))
+    Assert.Equal("1200.00 1200.00 True", lo_Shown("234-56-7890"))
+    lo_Preview.Close()
+
+    ' Print: both W-2s go to the printer, two to a page.
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    Dim lo_Print As RenbeTix.frmRpTX_FormW2_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Print)().Single()
+    Dim li_Pages As Integer = 0
+    AddHandler RenbeTix.modMain.go_RpController.mo_PDoc.PrintPage, Sub(sender, e) li_Pages += 1
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(1, li_Pages)
+    Assert.Equal(2, RenbeTix.modMain.go_RpController.PrintIndex)
+  End Sub
+
 End Class
