@@ -26,14 +26,14 @@ Public Class TaxReportsTests
 
   ''' <summary>An employee paid 40 hours at the given rate on each pay date.</summary>
   Friend Shared Function PayEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal as_SSAN As String, _
-                                     ByVal ac_Rate As Decimal, ByVal ad_Dates() As Date) As List(Of N06S.clsPy)
+                                     ByVal ac_Rate As Decimal, ByVal ad_Dates() As Date, ByVal ParamArray as_More() As String) As List(Of N06S.clsPy)
     Dim lo_Em As New N06S.clsEm(as_Number, 0, "OH")
     lo_Em.Name.Last = as_Last
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
     ' Federal income tax, social security and Medicare, the employee's and the company's shares, and FUTA.
-    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C", "FUTA"}
+    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C", "FUTA"}.Concat(as_More)
       Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
       lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
       lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
@@ -214,6 +214,57 @@ Public Class TaxReportsTests
     End Using
     Assert.Equal(1, li_Pages)
     Assert.Equal(2, RenbeTix.modMain.go_RpController.PrintIndex)
+  End Sub
+
+  <Fact>
+  Public Sub TheStateUIReportIsSetUpAndDrawnFromTheStateTaxReports()
+    StartWithCompany("Canal Street Bindery")
+    ' Ohio, as the company's taxation state, with its unemployment tax on the company.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_UI.Title = "Ohio Unemployment"
+    lo_UI.Abbreviation = "OH UI"
+    lo_UI.Anchor = cEnum.DedAnchor.StateUI
+    lo_UI.TaxState = "OH"
+    lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Save()
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")
+
+    ' Reports > Tax Reports > State Tax Reports lists Ohio's reports.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateUI)
+
+    ' Setup: the first quarter, then the setup window keeps the month's employee count on OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   CheckTests.WhenShown(Of RenbeTix.frmRpTX_StateUI_Setup)(Sub(u)
+                                                                                                             u.txtMonth1.Text = "2"
+                                                                                                             u.btnOK.PerformClick()
+                                                                                                           End Sub, lo_Failures)
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("2", RenbeTix.modMain.go_Company.GetSettingYear("Report:TX_OH_StateUI", "Qtr 0 Month 1 Employee Count", ""))
+
+    ' OK runs the report over the first quarter: the quarter's wages, and its page drawn.
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Rows As ArrayList = RenbeTix.clsRpTX_StateUI.mo_RpDataAL
+    Dim lu_Wages As RenbeTix.clsRpTX_StateUI.RpDataType = CType(lo_Rows(0), RenbeTix.clsRpTX_StateUI.RpDataType)
+    Assert.Equal("Total wages paid", lu_Wages.Verbiage)
+    Assert.Equal(3 * 40 * 20D + 3 * 40 * 15D, lu_Wages.Amount)
+    Assert.Equal(1, DrawPages())
   End Sub
 
 End Class
