@@ -470,10 +470,10 @@ Public Class cEnum
         AK = 1009
         AKLaborJob = 1010
         AlEsa = 1011
-        Anchor90_WithholdingTax = 1012
-        Anchor91_WithholdingTaxAdd = 1013
-        Anchor92_WithholdingTaxFix = 1014
-        Anchor93_UnempInsemp = 1015
+        Anchor90_WithholdingTax = State
+        Anchor91_WithholdingTaxAdd = StateAdd
+        Anchor92_WithholdingTaxFix = StateFixed
+        Anchor93_UnempInsemp = StateUI
         Ann_MWP = FedFixed
         Annual_Fed_Unemp_Max = EIC_Dual
         BonusToApply = 1018
@@ -924,8 +924,8 @@ Public Class cEnum
         TX_SUTA = 545
         TX_SUTA_Taxable = 546
         TX_UI = 547
-        TxSt = 1385
-        TxStSupp = 1386
+        TxSt = State
+        TxStSupp = StateAdd
         TXTGC = 1387
         TXXT = 1388
         UC_EE = 1389

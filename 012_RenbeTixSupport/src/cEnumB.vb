@@ -3366,7 +3366,7 @@ Public Class cEnumB
     ReportDN_Retirement = PyAgReports
     ReportFinishChange = PyAgReports
     ReportPayroll = PyAgReports
-    ReportProcessView = 303
+    ReportProcessView = PyAgReports
     Reports_Check_AP = PaPrintChecks
     Reports_Check_Payroll = PyPrintChecks
     Reports_Management = PyListReports

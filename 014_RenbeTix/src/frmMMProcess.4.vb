@@ -289,9 +289,9 @@ Partial Public Class frmMMProcess
                         mc_RSTax = Decimal.Zero
                         ' Open the selected company.
                         le_OpenCoResult = clsCMain.OpenCompany(cEnumB.OpenCoCaller.MagMedia, li_Process(li_Counter), "")
-                        ' If company open successful.
+                        ' If company open successful (the company already open counts).
                         If le_OpenCoResult = cEnumB.OpenCoResults.Success _
-                         Or le_OpenCoResult = cEnumB.OpenCoResults.SuccessCreated Then
+                         Or le_OpenCoResult = cEnumB.OpenCoResults.SuccessCreated Or le_OpenCoResult = cEnumB.OpenCoResults.AlreadyOpen Then
                             ' Use the current company connection for all queries.
                             lcmd_Command.Connection = go_Company.Connection
                             ' Get list of employees.

@@ -267,4 +267,94 @@ Public Class TaxReportsTests
     Assert.Equal(1, DrawPages())
   End Sub
 
+  <Fact>
+  Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
+    StartWithCompany("Tollgate Ropeworks")
+    ' Ohio, with its income tax on the employees.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    Dim lo_OH As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_OH.Title = "Ohio Income Tax"
+    lo_OH.Abbreviation = "OH Tax"
+    lo_OH.Anchor = cEnum.DedAnchor.State
+    lo_OH.TaxState = "OH"
+    lo_OH.Rate0 = 2D
+    lo_OH.Save()
+    Dim lc_FIT As New Dictionary(Of String, Decimal)
+    For Each lo_Em As Object() In New Object() {New Object() {"101", "Okafor", "212-45-6789", 20D, 2}, New Object() {"102", "Lindqvist", "234-56-7890", 15D, 1}}
+      Dim ld_Dates As Date() = New Date() {#1/13/2006#, #2/10/2006#}.Take(CInt(lo_Em(4))).ToArray()
+      lc_FIT(CStr(lo_Em(2)).Replace("-", "")) = 0
+      For Each lo_Py As N06S.clsPy In PayEmployee(CStr(lo_Em(0)), CStr(lo_Em(1)), CStr(lo_Em(2)), CDec(lo_Em(3)), ld_Dates, "OH Tax")
+        For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+          If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT(CStr(lo_Em(2)).Replace("-", "")) += lo_Ded.Amount
+        Next
+      Next
+    Next
+
+    ' Setup > Magnetic Media Submitter.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmMMSubmitter)(Sub(f)
+                                                       f.txtName.Text = "Tollgate Ropeworks"
+                                                       f.txtPIN.Text = "12345678"
+                                                       f.txtFEIN.Text = "31-1234567"
+                                                       f.txtDelivery.Text = "12 Canal Street"
+                                                       f.txtCity.Text = "Dayton"
+                                                       f.txtPostalCode.Text = "45402"
+                                                       f.btnOK.PerformClick()
+                                                     End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    ' Form W-2 > Mag Media (the W-2 list shows that button only with the electronic payroll feature,
+    ' which this edition does not have: the window is opened as the button opens it), this company,
+    ' the file made in the folder chosen.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_W2Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Assert.False(lo_W2Sel.btnMagMedia.Visible)
+    RenbeTix.modMain.go_FormStack.Push(lo_W2Sel)
+    Dim lo_MMSel As New RenbeTix.frmMMSel With {.MdiParent = RenbeTix.modMain.fMain}
+    lo_MMSel.Show()
+    Application.DoEvents()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    lo_Process.txtFile.Text = "W2REPORT"
+    lo_Process.chkState.Checked = True
+    lo_Process.rdoStateAll.Checked = True
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' The submitter (RA) from Setup, the employer (RE), then for each employee the federal record (RW)
+    ' and the Ohio record (RS), the total (RT) and the final record (RF), each 512 characters; amounts in cents.
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "W2REPORT")
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(512, l.Length))
+    Assert.Equal({"RA", "RE", "RW", "RS", "RW", "RS", "RT", "RF"}, ls_Lines.Select(Function(l) l.Substring(0, 2)).ToArray())
+    Assert.StartsWith("RA311234567" & "12345678", ls_Lines(0))
+    Dim lc_Wages As New Dictionary(Of String, Decimal) From {{"212456789", 1600D}, {"234567890", 600D}}
+    For Each ls_RW As String In ls_Lines.Where(Function(l) l.StartsWith("RW"))
+      Dim ls_SSAN As String = ls_RW.Substring(2, 9)
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(187, 11))
+      Assert.Equal(Cents(lc_FIT(ls_SSAN)), ls_RW.Substring(198, 11))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(209, 11))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(231, 11))
+      Dim ls_RS As String = ls_Lines(Array.IndexOf(ls_Lines, ls_RW) + 1)
+      Assert.Equal("39", ls_RS.Substring(2, 2))
+      Assert.Equal(ls_SSAN, ls_RS.Substring(9, 9))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RS.Substring(275, 11))
+    Next
+    Assert.Equal("0000002" & Cents(2200D).PadLeft(15, "0"c), ls_Lines(6).Substring(2, 22))
+  End Sub
+
+  ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
+  Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
+    Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
+  End Function
+
 End Class
