@@ -2250,7 +2250,7 @@ Public Class cEnumR
 		RpTX_ExcessTips = 1626
 		RpTX_FICARecap = 1627
 		RpTX_FL_UCT6 = 1628
-		RpTX_Form1096 = 1629
+		RpTX_Form1096 = TX_US_Form1096
 		rpTX_Form1096_Sel = TX_US_Form1096
 		rpTX_Form1099INT_Sel = 1631
 		rpTX_Form1099MISC_Sel = TX_US_Form1099MISC

@@ -352,6 +352,65 @@ Public Class TaxReportsTests
     Assert.Equal("0000002" & Cents(2200D).PadLeft(15, "0"c), ls_Lines(6).Substring(2, 22))
   End Sub
 
+  <Fact>
+  Public Sub InForm1099ModeA1099MISCAndThe1096PreviewAndPrint()
+    StartWithCompany("Juniper Orchards")
+    ' A recipient of form MISC paid nonemployee compensation in two payments.
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+      Next
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+
+    ' Reports > Tax Reports > Form 1099 > Form 1099-MISC: the recipient's form on screen, then printed.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.Equal(1, lo_Sel.lst.Items.Count)
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Contains("Castillo", lo_Preview.lblMISC_RcName.Text)
+    Assert.Equal("3000.00", lo_Preview.lblMISC_NonEmployee.Text)
+    lo_Preview.Close()
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    Dim lo_Print As RenbeTix.frmRpTX_Form1099_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Print)().Single()
+    Dim li_Pages As Integer = 0
+    AddHandler RenbeTix.modMain.go_RpController.mo_PDoc.PrintPage, Sub(sender, e) li_Pages += 1
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(1, li_Pages)
+
+    ' Reports > Tax Reports > Form 1096, for the 1099-MISC forms: one form, its compensation, its page.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+    Application.DoEvents()
+    Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+    lo_1096.rdoMISC.Checked = True
+    lo_1096.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+    Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
+    Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Assert.Equal(1, DrawPages())
+  End Sub
+
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
   Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
