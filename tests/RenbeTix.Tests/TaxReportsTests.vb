@@ -411,6 +411,68 @@ Public Class TaxReportsTests
     Assert.Equal(1, DrawPages())
   End Sub
 
+  ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
+  Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
+    Dim lc_Sum As Decimal = 0
+    For Each lo_Row As Object In ReportField(Of Array)(ao_Class, as_Array)
+      lc_Sum += CDec(lo_Row.GetType.GetField(as_Field).GetValue(lo_Row))
+    Next
+    Return lc_Sum
+  End Function
+
+  <Fact>
+  Public Sub TaxStatusAndTaxLiabilityShowThePaysTaxesAndTheLocalAndAuxiliaryListsOpen()
+    StartWithCompany("Harbor Lane Bakery")
+    Dim lc_Taxes As Decimal = 0
+    For Each lo_Py As N06S.clsPy In PayEmployee("101", "Okafor", "212-45-6789", 20D, Quarter1)
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        lc_Taxes += lo_Ded.Amount
+      Next
+    Next
+    Assert.True(lc_Taxes > 0)
+    Dim lo_Failures As New List(Of String)
+    Dim lo_Modal As New Timer With {.Interval = 200}
+    AddHandler lo_Modal.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                  If TypeOf lo_Form Is RenbeTix.frmRpDates Then
+                                    ' The liability reports' dates: the first quarter.
+                                    CType(lo_Form, RenbeTix.frmRpDates).rdo1Q.Checked = True
+                                    CType(lo_Form, RenbeTix.frmRpDates).btnOK.PerformClick()
+                                  Else
+                                    lo_Failures.Add("window " & lo_Form.GetType.Name & " " & lo_Form.Text)
+                                    lo_Form.Close()
+                                  End If
+                                Next
+                              End Sub
+    lo_Modal.Start()
+    Try
+      ' Reports > Tax Reports > Tax Status (the year) and Tax Liability by Deposit Type and by Tax (the first
+      ' quarter; their last row is the total of the others): the pays' taxes, a page each.
+      Dim lo_Reports As New Dictionary(Of MenuItem, Func(Of Decimal)) From {
+        {RenbeTix.modMain.fMain.mnuRpTX_Status, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Status), "mu_Status", "LiabilityTotal")},
+        {RenbeTix.modMain.fMain.mnuRpTX_LiabilityByDeposit, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Liability), "mu_RpData", "Amount") / 2},
+        {RenbeTix.modMain.fMain.mnuRpTX_LiabilityByTax, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Liability), "mu_RpData", "Amount") / 2}}
+      For Each lo_Report As KeyValuePair(Of MenuItem, Func(Of Decimal)) In lo_Reports
+        lo_Report.Key.PerformClick()
+        Application.DoEvents()
+        Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+        Assert.Equal(lc_Taxes, lo_Report.Value.Invoke())
+        Assert.Equal(1, DrawPages())
+      Next
+
+      ' Local and Auxiliary Tax Reports open their lists of reports.
+      RenbeTix.modMain.fMain.mnuRpTX_LocalReports.PerformClick()
+      Application.DoEvents()
+      Assert.Single(Application.OpenForms.OfType(Of RenbeTix.frmRpTX_LocalSel)())
+      RenbeTix.modMain.fMain.mnuRpTX_AuxReports.PerformClick()
+      Application.DoEvents()
+      Assert.Single(Application.OpenForms.OfType(Of RenbeTix.frmRpTX_AuxSel)())
+    Finally
+      lo_Modal.Dispose()
+    End Try
+    Assert.Empty(lo_Failures)
+  End Sub
+
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
   Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
