@@ -3271,7 +3271,7 @@ Public Class cEnum
         String_Phone = Telephone
         String_PostalCode = PostalCode
         String_SSAN = SSAN
-        TIN = 41
+        TIN = EIN
         Zip = PostalCode
         ZipCode = PostalCode
         ZipCodeBoth = 44

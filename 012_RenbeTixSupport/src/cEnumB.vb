@@ -1788,8 +1788,8 @@ Public Class cEnumB
     All = 3
     Combine = 4
     Current = 5
-    Include_Multiple_Companies = 6
-    Include_Only_Current_Company = 7
+    Include_Multiple_Companies = MultiCo
+    Include_Only_Current_Company = SingleCo
     MultiCo = 8
     Separate = 9
     SingleCo = 10
@@ -3405,7 +3405,7 @@ Public Class cEnumB
     View_Form1099DIV = PaProcessDD
     View_Only = ModifyDeposits
     W = ModifyCompany
-    W1099_Process_Magnetic_Media = 342
+    W1099_Process_Magnetic_Media = PaAgReports
     W2 = PyAgReports
     RpPayroll = 64
   End Enum

@@ -437,7 +437,7 @@ Public Class frmMM1099Process
 
                     ' Only NoPeriod and IsOK open results are processed. Any other result skips
                     ' the company without a log entry.
-                    If le_Return = cEnumB.OpenCoResults.NoPeriod Or le_Return = cEnumB.OpenCoResults.IsOK Then
+                    If le_Return = cEnumB.OpenCoResults.NoPeriod Or le_Return = cEnumB.OpenCoResults.IsOK Or le_Return = cEnumB.OpenCoResults.AlreadyOpen Then
                         mi_LogIndex += 1
                         ReDim Preserve ms_Log(mi_LogIndex)
                         ms_Log(mi_LogIndex) = ""

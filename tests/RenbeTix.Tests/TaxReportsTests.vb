@@ -355,23 +355,7 @@ Public Class TaxReportsTests
   <Fact>
   Public Sub InForm1099ModeA1099MISCAndThe1096PreviewAndPrint()
     StartWithCompany("Juniper Orchards")
-    ' A recipient of form MISC paid nonemployee compensation in two payments.
-    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
-    lo_Rc.Name.Last = "Castillo"
-    lo_Rc.Name.First = "Rosa"
-    lo_Rc.Name.Middle = ""
-    lo_Rc.Save()
-    For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
-      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
-      For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
-        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
-      Next
-      lo_Pa.Calculate(True)
-      lo_Pa.Save()
-    Next
-    RenbeTix.modMain.fMain.mnuMode.PerformClick()
-    Application.DoEvents()
-    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
 
     ' Reports > Tax Reports > Form 1099 > Form 1099-MISC: the recipient's form on screen, then printed.
     RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
@@ -471,6 +455,79 @@ Public Class TaxReportsTests
       lo_Modal.Dispose()
     End Try
     Assert.Empty(lo_Failures)
+  End Sub
+
+  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
+  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = as_Last
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = as_SSAN
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+      Next
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+  End Sub
+
+  <Fact>
+  Public Sub The1099ElectronicFileHoldsTheRecipientsCompensation()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+
+    ' Setup > Magnetic Media Submitter is, in 1099 mode, the transmitter.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmMM1099Transmitter)(Sub(f)
+                                                             f.txtTransmitterName.Text = "Juniper Orchards"
+                                                             f.txtTransmitterCode.Text = "12A34"
+                                                             f.txtTransmitterTIN.Text = "31-1234567"
+                                                             f.txtContactName.Text = "Rosa Castillo"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    ' Form 1099-MISC > Mag Media (shown with the magnetic media feature, which this edition does not
+    ' have: the window is opened as the button opens it), this company, the file made in the folder chosen.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.False(lo_Sel.btnMagMedia.Visible)
+    RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+    Dim lo_MMSel As New RenbeTix.frmMM1099Sel With {.MdiParent = RenbeTix.modMain.fMain}
+    lo_MMSel.Show()
+    Application.DoEvents()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMM1099Process = Application.OpenForms.OfType(Of RenbeTix.frmMM1099Process)().Single()
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
+    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "IRSTAX")
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
+    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
+    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
+    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
   End Sub
 
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
