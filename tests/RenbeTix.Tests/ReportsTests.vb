@@ -56,7 +56,7 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>A company with one employee paid twice in January 2026 (40 h and 30 h at 20.00).</summary>
-  Private Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
+  Friend Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
     NewCompany("Birch Lane Bakery")
     Dim lo_Em As New N06S.clsEm("101", 0, "OH")
     lo_Em.Name.Last = "Okafor"
@@ -67,7 +67,7 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>The report as its menu item makes it, over the dates its setup would give, generated.</summary>
-  Private Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
+  Friend Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
     RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(ae_Id, "**", 0, Nothing)
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
     lo_Rp.DateStart = ad_Start
@@ -118,7 +118,7 @@ Public Class ReportsTests
     Return lo_Rows
   End Function
 
-  Private Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
+  Friend Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
     For li_Y As Integer = 0 To ao_Bmp.Height - 1 Step 4
       For li_X As Integer = 0 To ao_Bmp.Width - 1 Step 2
         If ao_Bmp.GetPixel(li_X, li_Y).R < 128 Then Return True
