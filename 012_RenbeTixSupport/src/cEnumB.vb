@@ -2570,9 +2570,9 @@ Public Class cEnumB
     CmpHr = 323
     Co = 324
     CoDedicated = 325
-    CoDeduction = 326
-    CoHours = 327
-    CoInc = 328
+    CoDeduction = Deduction
+    CoHours = IncomeHours
+    CoInc = Income
     Com = 329
     Company = 330
     Company_Hours = 331
@@ -2589,7 +2589,7 @@ Public Class cEnumB
     Contact = 342
     ContributionPlan = Predefined
     CoSim = 344
-    CoTax = 345
+    CoTax = Tax
     Cumulative = Compensation
     Custom = 347
     Custom1099 = 348
@@ -2681,10 +2681,10 @@ Public Class cEnumB
     lRpCoCustIrs = 434
     lRpLabelItem = 435
     lRpManagementItem = 436
-    LvEarned = 437
+    LvEarned = LeaveEarned
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
-    LvUsed = 440
+    LvUsed = LeaveUsed
     LvWithdrawAccrual = 441
     LvWithdrawAccrualBalance = 442
     LvWithdrawAdvance = 443
@@ -2700,7 +2700,7 @@ Public Class cEnumB
     [Nothing] = 453
     Number = 454
     Other = 455
-    OtherDP = 456
+    OtherDP = Predefined
     OtherRate = 457
     Others = 458
     PaBox = 459
@@ -2714,12 +2714,12 @@ Public Class cEnumB
     PayrollSummaryOther = 467
     PayrollSummaryTax = 468
     Pension = 469
-    PyDedEe = 470
-    PyDedEr = 471
-    PyInc = 472
-    PyIncH = 473
-    PyLvEarn = 474
-    PyLvOffset = 475
+    PyDedEe = CoDeduction
+    PyDedEr = CoTax
+    PyInc = CoInc
+    PyIncH = CoHours
+    PyLvEarn = LvEarned
+    PyLvOffset = LvUsed
     QTD = 476
     Quantity = 477
     RateD = 478
@@ -2759,7 +2759,7 @@ Public Class cEnumB
     wks_Total = 512
     wks_Va_Calculation = 513
     wks_Va_Condition = 514
-    Ytd = 515
+    Ytd = OtherDP
   End Enum
 
   Public Enum RpLabelItem As Short
@@ -3957,21 +3957,21 @@ Public Class cEnumB
   End Enum
 
   Public Enum IdItem
-    CheckNumber = 1
-    NetPay = 2
-    TotalDeductions = 3
-    TotalHours = 4
-    TotalIncome = 5
-    TotalIncomeLessFringe = 6
-    TotalIncomeLessReimb = 7
-    TotalLvEarn = 8
-    TotalLvUsed = 9
-    TotalPieces = 10
-    TotalSales = 11
-    TotalTaxes = 12
-    TotalTaxesAndDeductions = 13
-    TotalTaxesCo = 14
-    TotalTaxesEm = 15
+    CheckNumber = RpPredefinedItem.CheckNumber
+    NetPay = RpPredefinedItem.NetPay
+    TotalDeductions = RpPredefinedItem.TotalDeductions
+    TotalHours = RpPredefinedItem.TotalHours
+    TotalIncome = RpPredefinedItem.TotalIncome
+    TotalIncomeLessFringe = RpPredefinedItem.TotalIncomeLessFringe
+    TotalIncomeLessReimb = RpPredefinedItem.TotalIncomeLessReimbursemnts
+    TotalLvEarn = RpPredefinedItem.TotalLeaveEarned
+    TotalLvUsed = RpPredefinedItem.TotalLeaveUsed
+    TotalPieces = RpPredefinedItem.TotalPieces
+    TotalSales = RpPredefinedItem.TotalSales
+    TotalTaxes = RpPredefinedItem.TotalTaxes
+    TotalTaxesAndDeductions = RpPredefinedItem.TotalTaxesAndDeductions
+    TotalTaxesCo = RpPredefinedItem.TotalTaxes_Company
+    TotalTaxesEm = RpPredefinedItem.TotalTaxes_Employee
   End Enum
 
   Public Enum IncCalculationMethod
@@ -4107,20 +4107,20 @@ Public Class cEnumB
 
   Public Enum YtdItem
     Contractor_Comp = 1
-    DedAft_AlwaysTax = 2
-    DedEr_AlwaysTax = 3
-    Deductions = 4
-    Earnings = 5
-    Federal_Withheld = 6
-    Gross = 7
-    Hrs_Flat = 8
-    Hrs_Piece = 9
-    Hrs_WH = 10
-    LvPaid = 11
-    LvTaken = 12
+    DedAft_AlwaysTax = 20
+    DedEr_AlwaysTax = 21
+    Deductions = IdItem.TotalDeductions
+    Earnings = IdItem.TotalIncome
+    Federal_Withheld = 22
+    Gross = IdItem.TotalIncomeLessFringe
+    Hrs_Flat = 23
+    Hrs_Piece = IdItem.TotalPieces
+    Hrs_WH = IdItem.TotalHours
+    LvPaid = IdItem.TotalLvEarn
+    LvTaken = IdItem.TotalLvUsed
     MedCompSelfEmp = 13
     MedTaxGross = 14
-    NetPay = 15
+    NetPay = IdItem.NetPay
     Nonemployee_Comp = 16
     OtherIncome = 17
     SSTaxGross = 18

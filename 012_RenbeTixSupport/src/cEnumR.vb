@@ -735,7 +735,7 @@ Public Class cEnumR
 		AnaTaxCustom = DN_LiabilityByDed
 		AnaTaxLiability = DN_LiabilityByDpo
 		AnaTaxStatus = DN_Status
-		AnnualByEmployee = 30036
+		AnnualByEmployee = SM_ByEmployee1
 		APY_LIST = 30037
 		ARAnnualKPL = 30038
 		aRcWorksheets1 = 30039
@@ -760,7 +760,7 @@ Public Class cEnumR
 		BankRecLandscape = 1386
 		BreakoutGLEntries = 30057
 		ByDueDate = 30058
-		ByEmployee = 30059
+		ByEmployee = SM_ByEmployee0
 		CA_DE6 = 30060
 		CA_DE7 = 30061
 		CA_DE88ALL = 30062
@@ -964,7 +964,7 @@ Public Class cEnumR
 		DeducTaxReport = DN_LiabilityByDed
 		DeducTaxStatusReport = DN_Status
 		DeducTaxTyReport = DN_LiabilityByDpo
-		DeductionAccountsAll = 30212
+		DeductionAccountsAll = DN_LiabilityByDed
 		[Default] = DefaultReport
 		DEPARTMENT_JOB_ANALYSIS = 30214
 		DepartmentAdjustments1099 = DP_User2_1099
@@ -987,7 +987,7 @@ Public Class cEnumR
 		DepoRx1099ReqrRep = PD_Deposit_1099
 		DepositAccountsAll = 30233
 		DepositAccountsPs = 30234
-		DepositPays = 30235
+		DepositPays = DN_LiabilityByDpo
 		Dept1099Basic = DP_DepartmentOverview_1099
 		Dept1099UserFive = DP_User4_1099
 		Dept1099UserFour = DP_User3_1099
@@ -1331,7 +1331,7 @@ Public Class cEnumR
 		LV_Summaries = 2304
 		LvBalancesAccrued = LV_Balances
 		LvBalancesReport = LV_Balances
-		LvDetails = 30523
+		LvDetails = LV_Details
 		LvDetailsReport = LV_Details
 		LvEarned = 30525
 		LvHistory = 30526
@@ -1505,7 +1505,7 @@ Public Class cEnumR
 		MultiCmpMCPyBatch = 30651
 		MultiCmpMCTmLog = 30652
 		NachaACH = 2302
-		NameAddress = 30654
+		NameAddress = DefaultReport
 		NC_UI = 30655
 		NC_UI101 = 30656
 		NEC1099 = 1108
@@ -1610,7 +1610,7 @@ Public Class cEnumR
 		PayDates = 30754
 		PayDateSelect = [Default]
 		PayDed = 30756
-		PayDetails = 30757
+		PayDetails = PD_Details
 		PayDetRep = PD_Details
 		PayFTWCHK = 30759
 		PayLgCk = 30760
@@ -1698,7 +1698,7 @@ Public Class cEnumR
 		PaySummUserTwo = SM_User1
 		PayTotRep = PD_Totals
 		PayWeek = 30842
-		PD = 30843
+		PD = PD_Details_1099
 		PD_CheckRegister1099 = 118
 		PD_Deposit1099 = 119
 		PD_Details1099 = 120
@@ -2055,10 +2055,10 @@ Public Class cEnumR
 		rpBL_Detail = 31181
 		rpBL_Summary = 31182
 		rpBL_Vouchers = 31183
-		rpCD_ByEmployee = 31184
-		rpCD_ByEmployeeDetail = 31185
-		rpCD_ByRecipient = 31186
-		rpCD_ByRecipientDetail = 31187
+		rpCD_ByEmployee = SM_ByEmployee0
+		rpCD_ByEmployeeDetail = SM_ByEmployee1
+		rpCD_ByRecipient = SM_ByRecipient0
+		rpCD_ByRecipientDetail = SM_ByRecipient1
 		rpCD_CreditDebitPrev = 31188
 		rpCD_CreditDebits = 31189
 		rpCD_CreditDebitsPD = 31190
@@ -2077,8 +2077,8 @@ Public Class cEnumR
 		rpCK_CheckRegister = 2206
 		rpCK_CheckRegisterPD = 2207
 		rpCK_CheckRegisterSummary = 2208
-		rpCK_ChecksByEmployee = 2209
-		rpCK_ChecksByRecipient = 2210
+		rpCK_ChecksByEmployee = PD_Details
+		rpCK_ChecksByRecipient = PD_Details_1099
 		rpCK_DirectDeposit = 2211
 		rpCK_DirectDeposit_Auths = 2212
 		rpCK_ManualChecks = 2213
@@ -2126,13 +2126,13 @@ Public Class cEnumR
 		rpEM_LeaveSummary = 31212
 		rpEM_Overview = 31213
 		rpEM_Payroll = 31214
-		rpEM_postTransactional = 31215
-		rpEM_preTransactional = 31216
+		rpEM_postTransactional = OT_EmNotes
+		rpEM_preTransactional = OT_EmSetup
 		rpEM_RtwSummary = 31217
 		rpEM_speciality_cost_distribution = 31218
 		rpEM_VacationSummary = 31219
 		rpEM_YrSummary = 31220
-		rpEmReview = 31221
+		rpEmReview = LV_Details
 		rpEmW4_Statuses = 31222
 		rpEx_Log = 31223
 		rpFormAdpt_t = 31224
@@ -2204,8 +2204,8 @@ Public Class cEnumR
 		rpPR_941e = 31268
 		rpPR_Quarterly = 31269
 		RpRc_LabelS = 31270
-		rpRC_postTransactional = 31271
-		rpRC_preTransactional = 31272
+		rpRC_postTransactional = OT_RcNotes
+		rpRC_preTransactional = OT_RcSetup
 		rpSM_ByRecipient0 = 374
 		rpSM_ByRecipient1 = 375
 		rpSM_Overview = 376
@@ -2218,7 +2218,7 @@ Public Class cEnumR
 		rpTaxableTipsAutoAllocate = 31275
 		RpTM = 31276
 		rpTM_Certified_ProjSel = TM_CertifiedPayroll
-		rpTM_CertifiedByEmployee = 2452
+		rpTM_CertifiedByEmployee = TM_EmployeeDetail
 		rpTM_CertifiedWorkSummary = 2453
 		rpTM_PrevailingRateSummary = 2454
 		RpTs = 31277
@@ -2233,7 +2233,7 @@ Public Class cEnumR
 		RpTX_944 = 950
 		rpTX_945 = TX_US_Form945
 		RpTX_AL_UCCR4 = 1612
-		rpTX_AuxByEmployee = 1613
+		rpTX_AuxByEmployee = TX_Aux_SubjectWagesByEmployee
 		rpTX_AuxLiability = 1614
 		rpTX_AuxLiabilityPeriodic = 1615
 		rpTX_AuxLiabilityTransmittal = 1616
@@ -2515,7 +2515,7 @@ Public Class cEnumR
 		SemiMonthlyUser5 = 31354
 		SendAPIBackupCard = 2032
 		SendReports = 2016
-		SM = 31357
+		SM = SM_ByRecipient0
 		SM_1099_Misc = 381
 		SM_ByRecipient01099 = 382
 		SM_ByRecipient11099 = 383
@@ -2586,7 +2586,7 @@ Public Class cEnumR
 		StatisticsComparison = 116
 		StockLedger = 1806
 		STWVacation = 31396
-		Subject = 31397
+		Subject = TX_Aux_SubjectWagesByEmployee
 		Sum1099Arear = 31398
 		Sum1099Ck = 31399
 		Sum1099Com = 31400
@@ -2816,7 +2816,7 @@ Public Class cEnumR
 		TM_StateReport = 2466
 		TM_Status = 2467
 		TM_SummaryHours = 2468
-		TmEmployee = 31577
+		TmEmployee = TM_EmployeeDetail
 		TmProcess = 31578
 		TmsEmDedList = 31579
 		TmsEmIncList = 31580
@@ -2969,7 +2969,7 @@ Public Class cEnumR
 		TXStartS = 31624
 		TXState_RW = 31625
 		TxStatusAccrual = 31626
-		TxStatusDeduction = 31627
+		TxStatusDeduction = DN_Status
 		TxStatusTax = 31628
 		Under941 = 31629
 		Under941Sum = 31630

@@ -212,6 +212,45 @@ Public Class ReportsTests
   End Sub
 
 
+  ''' <summary>The department report's rows (by breakout, totals last) as whether each is the totals row and the amounts of its cells.</summary>
+  Private Shared Function DepartmentRows() As List(Of KeyValuePair(Of Boolean, Decimal()))
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpDP_Department).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New List(Of KeyValuePair(Of Boolean, Decimal()))
+    For Each lo_Row As Object In lo_List
+      Dim lo_Cells As ArrayList = CType(lo_Row.GetType.GetField("SmItemAL", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(lo_Row), ArrayList)
+      Dim lb_Total As Boolean = CBool(lo_Row.GetType.GetField("IsTotal", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(lo_Row))
+      lo_Rows.Add(New KeyValuePair(Of Boolean, Decimal())(lb_Total, lo_Cells.Cast(Of Object).Select(Function(c) CDec(c.GetType.GetField("Amount", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(c))).ToArray))
+    Next
+    Return lo_Rows
+  End Function
+
+  <Fact>
+  Public Sub DepartmentOverviewReportGivesEachEmployeesHourlyIncomeAndNetPayOverTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim li_IdCoInc As Integer = la_Py(0).IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
+    ' As the report's setup window saves them: the hourly income (an income of the list) and net
+    ' pay (one of the other items), broken out by employee.
+    Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.CoInc, li_IdCoInc},
+           New Integer() {cEnumB.RpItemFamily.OtherDP, cEnumB.IdItem.NetPay})
+    Dim lo_Breakout As New RenbeTix.clsRpBreakout(cEnumB.BreakoutFamily.Independant, cEnumR.RpIdentifier.DP_DepartmentOverview, cEnumB.Breakout.Employee)
+    lo_Breakout.ListPosition = 1
+    lo_Breakout.Save()
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Department Overview Report", lo_Rp.Title)
+    Dim ln_Net As Decimal = la_Py(0).NetPay + la_Py(1).NetPay
+    Dim lo_Rows As List(Of KeyValuePair(Of Boolean, Decimal())) = DepartmentRows()
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows.Single(Function(r) Not r.Key).Value)
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows.Last.Value)
+    Assert.True(lo_Rows.Last.Key)
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
+
+    ' Only the second pay falls in the second half of the month.
+    Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/20/2026#, #1/31/2026#)
+    Assert.Equal(New Decimal() {600D, la_Py(1).NetPay}, DepartmentRows().Last.Value)
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
@@ -267,15 +306,25 @@ Public Class ReportsTests
 
 
   ''' <summary>
-  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date reports
-  ''' but the details list (105), and the Summary reports but the two by-employee ones (320, 321).
+  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
+  ''' Summary, Combined, Department/Job, Deduction, Leave, Timesheet and Other reports and the
+  ''' management education report, in both modes where the menu has a Form 1099 one.
   ''' </summary>
   Private Shared ReadOnly MenuReports As Integer() = {100, 101, 102, 103, 104, 106, 107, 108,
-      300, 301, 302, 310, 311, 312, 313, 314, 315}
+      110, 111, 112, 114, 300, 301, 302, 310, 311, 312, 313, 314, 315, 350, 360, 361, 362, 363,
+      400, 401, 402, 410, 411, 412, 413, 414, 415, 450, 460, 461, 462, 463, 505,
+      600, 601, 610, 611, 612, 613, 614, 615, 650, 651, 660, 661, 662, 663, 664,
+      1800, 1802, 1804, 1806, 1901, 1902, 1903, 1904, 2301, 2302, 2400, 2401, 2403}
+
+  ''' <summary>
+  ''' The reports whose menu item lists the employees first (frmRpEmSel): they run over the
+  ''' employee picked, or for the details report over each pay picked.
+  ''' </summary>
+  Private Shared ReadOnly EmployeeReports As Integer() = {105, 320, 321, 1910, 1911, 2303, 2402}
 
   <Fact>
   Public Sub EachMenuReportGeneratesAndDrawsItsPagesOnTheTwoPayrollCompany()
-    CompanyWithTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
     Dim lo_Failures As New List(Of String)
     Dim lo_Modal As New Timer With {.Interval = 200}
     AddHandler lo_Modal.Tick, Sub()
@@ -287,10 +336,24 @@ Public Class ReportsTests
                                 Next
                               End Sub
     lo_Modal.Start()
-    For Each li_Id As Integer In MenuReports
+    For Each li_Id As Integer In MenuReports.Concat(EmployeeReports)
       Try
         CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
-        Dim lo_Rp As RenbeTix.clsRpController = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        Dim lo_Rp As RenbeTix.clsRpController
+        If EmployeeReports.Contains(li_Id) Then
+          ' As frmRpEmSel's Display button leaves it: the rows picked, the first one's employee.
+          lo_Rp = New RenbeTix.clsRpController(CType(li_Id, cEnumR.RpIdentifier), "**", 0, Nothing)
+          RenbeTix.modMain.go_RpController = lo_Rp
+          lo_Rp.DateStart = #1/1/2026#
+          lo_Rp.DateEnd = #1/31/2026#
+          For Each lo_Py As N06S.clsPy In If(li_Id = 105, la_Py, {la_Py(0)})
+            lo_Rp.Items.Add(New cListItem("", lo_Py.IdEm, lo_Py.Id))
+          Next
+          lo_Rp.IdItem = la_Py(0).IdEm
+          lo_Rp.Generate()
+        Else
+          lo_Rp = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        End If
         Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
         If Not Inked(lo_Pages(0)) Then lo_Failures.Add(li_Id & ": blank page")
       Catch ex As Exception
