@@ -98,110 +98,110 @@ Partial Public Class frmRpSel
     ''' item.
     ''' </summary>
     Private Sub rpbMN_User0_ClickLayout() Handles rpbMN_User0.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User0, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User0, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User0_ClickSetup() Handles rpbMN_User0.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User0, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User0, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User0.ButtonText = GetButtonText(RpIdentifier.SM_User0)
-            fMain.mnuRpMN_User0.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User0)
+            rpbMN_User0.ButtonText = GetButtonText(RpIdentifier.MN_User0)
+            fMain.mnuRpMN_User0.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User0)
         End If
     End Sub
     Private Sub rpbMN_User0_ClickRun() Handles rpbMN_User0.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User0, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User0, "**", 0, Nothing)
         RpRun()
     End Sub
 
     Private Sub rpbMN_User1_ClickLayout() Handles rpbMN_User1.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User1, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User1, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User1_ClickSetup() Handles rpbMN_User1.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User1, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User1, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User1.ButtonText = GetButtonText(RpIdentifier.SM_User1)
-            fMain.mnuRpMN_User1.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User1)
+            rpbMN_User1.ButtonText = GetButtonText(RpIdentifier.MN_User1)
+            fMain.mnuRpMN_User1.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User1)
         End If
     End Sub
     Private Sub rpbMN_User1_ClickRun() Handles rpbMN_User1.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User1, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User1, "**", 0, Nothing)
         RpRun()
     End Sub
 
     Private Sub rpbMN_User2_ClickLayout() Handles rpbMN_User2.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User2, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User2, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User2_ClickSetup() Handles rpbMN_User2.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User2, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User2, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User2.ButtonText = GetButtonText(RpIdentifier.SM_User2)
-            fMain.mnuRpMN_User2.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User2)
+            rpbMN_User2.ButtonText = GetButtonText(RpIdentifier.MN_User2)
+            fMain.mnuRpMN_User2.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User2)
         End If
     End Sub
     Private Sub rpbMN_User2_ClickRun() Handles rpbMN_User2.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User2, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User2, "**", 0, Nothing)
         RpRun()
     End Sub
 
     Private Sub rpbMN_User3_ClickLayout() Handles rpbMN_User3.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User3, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User3, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User3_ClickSetup() Handles rpbMN_User3.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User3, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User3, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User3.ButtonText = GetButtonText(RpIdentifier.SM_User3)
-            fMain.mnuRpMN_User3.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User3)
+            rpbMN_User3.ButtonText = GetButtonText(RpIdentifier.MN_User3)
+            fMain.mnuRpMN_User3.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User3)
         End If
     End Sub
     Private Sub rpbMN_User3_ClickRun() Handles rpbMN_User3.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User3, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User3, "**", 0, Nothing)
         RpRun()
     End Sub
 
     Private Sub rpbMN_User4_ClickLayout() Handles rpbMN_User4.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User4, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User4, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User4_ClickSetup() Handles rpbMN_User4.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User4, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User4, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User4.ButtonText = GetButtonText(RpIdentifier.SM_User4)
-            fMain.mnuRpMN_User4.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User4)
+            rpbMN_User4.ButtonText = GetButtonText(RpIdentifier.MN_User4)
+            fMain.mnuRpMN_User4.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User4)
         End If
     End Sub
     Private Sub rpbMN_User4_ClickRun() Handles rpbMN_User4.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User4, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User4, "**", 0, Nothing)
         RpRun()
     End Sub
 
     Private Sub rpbMN_User5_ClickLayout() Handles rpbMN_User5.ClickLayout
-        go_RpController = New clsRpController(RpIdentifier.SM_User5, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User5, "**", 0, Nothing)
         RpLayout()
     End Sub
     Private Sub rpbMN_User5_ClickSetup() Handles rpbMN_User5.ClickSetup
         go_FormStack.Push(Me)
-        go_RpController = New clsRpController(RpIdentifier.SM_User5, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User5, "**", 0, Nothing)
         Dim frm As New frmRpMN_Management_Setup
         If frm.ShowDialog(Me) = DialogResult.OK Then
-            rpbMN_User5.ButtonText = GetButtonText(RpIdentifier.SM_User5)
-            fMain.mnuRpMN_User5.Text = clsRpSupport.GetTitleText(RpIdentifier.SM_User5)
+            rpbMN_User5.ButtonText = GetButtonText(RpIdentifier.MN_User5)
+            fMain.mnuRpMN_User5.Text = clsRpSupport.GetTitleText(RpIdentifier.MN_User5)
         End If
     End Sub
     Private Sub rpbMN_User5_ClickRun() Handles rpbMN_User5.ClickRun
-        go_RpController = New clsRpController(RpIdentifier.SM_User5, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MN_User5, "**", 0, Nothing)
         RpRun()
     End Sub
 #End Region

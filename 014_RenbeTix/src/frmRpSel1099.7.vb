@@ -21,7 +21,7 @@ Partial Public Class frmRpSel1099
 
 	''' <summary>
 	''' Opens the department setup for this user report. go_RpController is replaced before the
-	''' dialog opens, so the shared controller names DP_User1 while setup is shown. On OK the
+	''' dialog opens, so the shared controller names DP_User1_1099 while setup is shown. On OK the
 	''' caption is read again, so the tab button and the main menu item show the same updated text.
 	''' </summary>
 	Private Sub rpbDP_User1_ClickSetup() Handles rpbDP_User1.ClickSetup
@@ -29,7 +29,7 @@ Partial Public Class frmRpSel1099
 		modMain.go_FormStack.Push(Me)
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User1, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User1_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Dim lfrm_Setup As New frmRpDP_Department_Setup_1099
 
@@ -37,8 +37,8 @@ Partial Public Class frmRpSel1099
 
 			' Both captions are read from the database after the dialog closes. The button uses
 			' the ButtonText column and the menu uses GetTitleText.
-			Me.rpbDP_User1.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User1) & "..."
-			modMain.fMain.mnuRp1099DP_User1.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User1) & "..."
+			Me.rpbDP_User1.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User1_1099) & "..."
+			modMain.fMain.mnuRp1099DP_User1.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User1_1099) & "..."
 
 		End If
 
@@ -52,7 +52,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User1_ClickRun() Handles rpbDP_User1.ClickRun
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User1, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User1_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpRun()
 
@@ -65,7 +65,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User2_ClickLayout() Handles rpbDP_User2.ClickLayout
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User2, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User2_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpLayout()
 
@@ -79,14 +79,14 @@ Partial Public Class frmRpSel1099
 		modMain.go_FormStack.Push(Me)
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User2, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User2_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Dim lfrm_Setup As New frmRpDP_Department_Setup_1099
 
 		If lfrm_Setup.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-			Me.rpbDP_User2.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User2) & "..."
-			modMain.fMain.mnuRp1099DP_User2.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User2) & "..."
+			Me.rpbDP_User2.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User2_1099) & "..."
+			modMain.fMain.mnuRp1099DP_User2.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User2_1099) & "..."
 
 		End If
 
@@ -95,7 +95,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User2_ClickRun() Handles rpbDP_User2.ClickRun
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User2, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User2_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpRun()
 
@@ -108,7 +108,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User3_ClickLayout() Handles rpbDP_User3.ClickLayout
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User3, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User3_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpLayout()
 
@@ -122,14 +122,14 @@ Partial Public Class frmRpSel1099
 		modMain.go_FormStack.Push(Me)
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User3, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User3_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Dim lfrm_Setup As New frmRpDP_Department_Setup_1099
 
 		If lfrm_Setup.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-			Me.rpbDP_User3.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User3) & "..."
-			modMain.fMain.mnuRp1099DP_User3.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User3) & "..."
+			Me.rpbDP_User3.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User3_1099) & "..."
+			modMain.fMain.mnuRp1099DP_User3.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User3_1099) & "..."
 
 		End If
 
@@ -138,7 +138,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User3_ClickRun() Handles rpbDP_User3.ClickRun
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User3, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User3_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpRun()
 
@@ -151,7 +151,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User4_ClickLayout() Handles rpbDP_User4.ClickLayout
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User4, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User4_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.rpLayout()
 
@@ -165,14 +165,14 @@ Partial Public Class frmRpSel1099
 		modMain.go_FormStack.Push(Me)
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User4, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User4_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Dim lfrm_Setup As New frmRpDP_Department_Setup_1099
 
 		If lfrm_Setup.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-			Me.rpbDP_User4.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User4) & "..."
-			modMain.fMain.mnuRp1099DP_User4.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User4) & "..."
+			Me.rpbDP_User4.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User4_1099) & "..."
+			modMain.fMain.mnuRp1099DP_User4.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User4_1099) & "..."
 
 		End If
 
@@ -181,7 +181,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User4_ClickRun() Handles rpbDP_User4.ClickRun
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User4, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User4_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpRun()
 
@@ -194,7 +194,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User5_ClickLayout() Handles rpbDP_User5.ClickLayout
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User5, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User5_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpLayout()
 
@@ -208,14 +208,14 @@ Partial Public Class frmRpSel1099
 		modMain.go_FormStack.Push(Me)
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User5, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User5_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Dim lfrm_Setup As New frmRpDP_Department_Setup_1099
 
 		If lfrm_Setup.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-			Me.rpbDP_User5.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User5) & "..."
-			modMain.fMain.mnuRp1099DP_User5.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User5) & "..."
+			Me.rpbDP_User5.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User5_1099) & "..."
+			modMain.fMain.mnuRp1099DP_User5.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.DP_User5_1099) & "..."
 
 		End If
 
@@ -224,7 +224,7 @@ Partial Public Class frmRpSel1099
 	Private Sub rpbDP_User5_ClickRun() Handles rpbDP_User5.ClickRun
 
 		modMain.go_RpController = New clsRpController _
-		(cEnumR.RpIdentifier.DP_User5, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
+		(cEnumR.RpIdentifier.DP_User5_1099, "**", cEnumB.RpMode.DefaultEnabled, Nothing)
 
 		Me.RpRun()
 
@@ -1023,11 +1023,11 @@ Partial Public Class frmRpSel1099
 				Me.rpbDP_DepartmentOverview.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_DepartmentOverview) & "..."
 				Me.rpbDP_JobCodeOverview.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_JobCodeOverview) & "..."
 				Me.rpbDP_User0.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User0) & "..."
-				Me.rpbDP_User1.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User1) & "..."
-				Me.rpbDP_User2.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User2) & "..."
-				Me.rpbDP_User3.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User3) & "..."
-				Me.rpbDP_User4.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User4) & "..."
-				Me.rpbDP_User5.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User5) & "..."
+				Me.rpbDP_User1.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User1_1099) & "..."
+				Me.rpbDP_User2.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User2_1099) & "..."
+				Me.rpbDP_User3.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User3_1099) & "..."
+				Me.rpbDP_User4.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User4_1099) & "..."
+				Me.rpbDP_User5.ButtonText = GetButtonText(cEnumR.RpIdentifier.DP_User5_1099) & "..."
 
 				If go_Permissions.Checked(cEnumB.UserPermission.ReportsEmployees) = False Then
 

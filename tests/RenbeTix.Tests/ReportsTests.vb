@@ -369,6 +369,49 @@ Public Class ReportsTests
   End Sub
 
 
+  ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
+  Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
+    CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
+  End Sub
+
+  <Fact>
+  Public Sub ToolbarReportsButtonRunsTheSummaryOverviewFromItsTab()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabSummary
+      Application.DoEvents()
+      ClickRun(lo_Sel.rpbSM_Overview)
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.SM_Overview, lo_Rp.Identifier)
+    Assert.Equal("Summary Report - Overview", lo_Rp.Title)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
+    lo_Window.Close()
+  End Sub
+
+  <Fact>
+  Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRp1099SM_Overview.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.SM_Overview_1099, lo_Rp.Identifier)
+    Assert.Equal("Form 1099 Summary Report - Overview", lo_Rp.Title)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
+    lo_Window.Close()
+  End Sub
+
   <Fact>
   Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
     CompanyWithTwoPayrolls()
