@@ -224,17 +224,23 @@ Public Class ReportsTests
     Return lo_Rows
   End Function
 
-  <Fact>
-  Public Sub DepartmentOverviewReportGivesEachEmployeesHourlyIncomeAndNetPayOverTwoPayrolls()
-    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
-    Dim li_IdCoInc As Integer = la_Py(0).IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
-    ' As the report's setup window saves them: the hourly income (an income of the list) and net
-    ' pay (one of the other items), broken out by employee.
+  ''' <summary>
+  ''' The department overview's layout as its setup windows save it: the hourly income (an income of
+  ''' the list) and net pay (one of the other items), broken out by employee.
+  ''' </summary>
+  Private Shared Sub DepartmentLayout(ByVal ao_Py As N06S.clsPy)
+    Dim li_IdCoInc As Integer = ao_Py.IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
     Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.CoInc, li_IdCoInc},
            New Integer() {cEnumB.RpItemFamily.OtherDP, cEnumB.IdItem.NetPay})
     Dim lo_Breakout As New RenbeTix.clsRpBreakout(cEnumB.BreakoutFamily.Independant, cEnumR.RpIdentifier.DP_DepartmentOverview, cEnumB.Breakout.Employee)
     lo_Breakout.ListPosition = 1
     lo_Breakout.Save()
+  End Sub
+
+  <Fact>
+  Public Sub DepartmentOverviewReportGivesEachEmployeesHourlyIncomeAndNetPayOverTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    DepartmentLayout(la_Py(0))
 
     Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
     Assert.True(lo_Rp.PermissionOK)
@@ -410,6 +416,36 @@ Public Class ReportsTests
     Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
     Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
     lo_Window.Close()
+  End Sub
+
+  <Fact>
+  Public Sub ReportWindowsFileButtonSendsTheDepartmentOverviewToACommaDelimitedFile()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    DepartmentLayout(la_Py(0))
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
+    lo_Rp.Display()
+    Application.DoEvents()
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.True(lo_Window.btnFile.Visible)
+    Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "department.csv")
+    Dim lo_ToFile As Timer = WhenShown(Of RenbeTix.frmRpToFile)(Sub(f)
+                                                                  f.txtFile.Text = ls_File
+                                                                  f.cboDelimiter.SelectedIndex = cEnumB.RpDelimiter.Comma
+                                                                  f.chkHeading.Checked = True
+                                                                  f.chkQuotes.Checked = False
+                                                                  f.btnFile.PerformClick()
+                                                                  f.Close()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Window.btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages, Function(m) m.StartsWith("Report to File: The report file has been created"))
+    End Using
+    lo_ToFile.Dispose()
+    lo_Window.Close()
+    Dim la_Lines As String() = IO.File.ReadAllLines(ls_File)
+    Dim ls_Net As String = (la_Py(0).NetPay + la_Py(1).NetPay).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
+    Assert.Contains(la_Lines, Function(l) l.Contains("Okafor") AndAlso l.Contains("1400.00") AndAlso l.Contains(ls_Net))
   End Sub
 
   <Fact>
