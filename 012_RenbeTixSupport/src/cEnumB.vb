@@ -1934,7 +1934,7 @@ Public Class cEnumB
     ReOpened = 29
     ReusingCurrent = 30
     SetupIncomplete = 31
-    Success = 32
+    Success = OK
     SuccessCreated = 33
   End Enum
 
