@@ -199,7 +199,9 @@ Partial Public Class cDbCompany
          ls_ConnectString = ls_ConnectString & "Initial Catalog = " & as_DatabaseName
          lo_Cn = New OleDbConnection(ls_ConnectString)
          lo_Cn.Open()
-         If InitializeDatabase(lo_Cn, as_CompanyName, as_Version) Then
+         Dim lb_Initialized As Boolean = InitializeDatabase(lo_Cn, as_CompanyName, as_Version)
+         lo_Cn.Close()
+         If lb_Initialized Then
             Return cEnumB.NewCoStatus.NoError
          Else
             Return cEnumB.NewCoStatus.JetFileCreateFailure

@@ -1830,7 +1830,7 @@ Public Class cEnumB
     BadCompanyName = 13
     BadCoName = 14
     BadDatabaseFileSpec = 15
-    BadDataBaseName = 16
+    BadDataBaseName = IllegalCharInName
     BadDataFileSpec = 17
     BadJetFileSpec = 18
     BadName = 19
@@ -1838,14 +1838,14 @@ Public Class cEnumB
     Blank = 21
     DatabaseAlreadyExists = 12
     DatabaseError = 22
-    DataBaseExists = 23
+    DataBaseExists = DatabaseAlreadyExists
     DbDirectorySetupFailure = 6
     ErrorInvalidDBName = 24
     IllegalCharInName = 25
     JetFileCreateFailure = 4
     JetFileExists = 3
-    MissingDataBase = 26
-    MissingName = 27
+    MissingDataBase = BadSqlDatabase
+    MissingName = BadCompanyName
     NoError = 0
     Success = 28
   End Enum
@@ -1970,8 +1970,8 @@ Public Class cEnumB
     None = 1
     Required = 2
     Logon = 3
-    Password = 4
-    UserPassword = 5
+    Password = Required
+    UserPassword = Logon
   End Enum
 
   Public Enum PasswordType As Integer
@@ -1979,13 +1979,13 @@ Public Class cEnumB
     Company = 2
     Administrator = 3
     User = 4
-    AdministratorPassword = 5
-    AppAccess = 6
-    CompanyPassword = 7
-    Logon = 8
-    MainPassword = 9
-    Modify = 10
-    Program = 11
+    AdministratorPassword = User
+    AppAccess = System
+    CompanyPassword = Company
+    Logon = UserPassword
+    MainPassword = System
+    Modify = UserPassword
+    Program = System
     Temporary = 12
     UserPassword = 13
   End Enum
@@ -3777,7 +3777,7 @@ Public Class cEnumB
   Public Enum AuthorizationType
     Department = 1
     AllLogonnames = 3
-    MainPasswordOnly = 4
+    MainPasswordOnly = 2
     AllMainPasswords = 1
   End Enum
 

@@ -23,7 +23,7 @@ Public Class frmCoNew_SQL
 	
   Private Sub frmCoNew_SQL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load'- frmCoNew_SQL_Load -- Initialize the form ----
     If go_Program.ProgramMode <> Support.cEnum.ProgramMode.NoCompany Then
-      clsPMain.SwitchMode(Support.cEnum.ProgramMode.NoCompany, True)
+      clsPMain.SwitchMode(Support.cEnum.ProgramMode.NoCompany, False)
     End If
     ' The form is not visible yet during Load, and Focus does nothing on a hidden control, so the
     ' form is shown first.
@@ -165,7 +165,7 @@ Public Class frmCoNew_SQL
     ' The open company is closed before the new one is opened by its database name.
     go_Company.Close(False)
     ' If the open fails, this form stays open and the new entry remains registered.
-    If clsCMain.OpenCompany(Support.cEnumB.OpenCoCaller.Menu_Company_NewCo, 0, ls_DataBase) = Support.cEnumB.OpenCoResults.Normal Then
+    If clsCMain.OpenCompany(Support.cEnumB.OpenCoCaller.OpenCoCreate, 0, ls_DataBase) = Support.cEnumB.OpenCoResults.Success Then
       clsPMain.Init()
       '   Store the GUID so that the New Company won't require another unlock code
       ls_Msg = go_Program.GetSetting("Program", "GUID", "")

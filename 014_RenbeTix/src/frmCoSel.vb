@@ -281,7 +281,7 @@ Public Class frmCoSel
                 l_GUID = clsCo.GetGUID(l_DlgBox.FileName, True)
                 ' Data may be opened only when its GUID is "UNLOCKED" or equals this copy's stored
                 ' GUID.
-                If l_GUID <> "UNLOCKED" And l_GUID <> go_Program.GetSetting("Idenfication", "GUID", "") Then
+                If l_GUID <> "UNLOCKED" And l_GUID <> go_Program.GetSetting("Program", "GUID", "") Then
                     l_MsgStr = "The data you are trying to use is associated with another copy of " & go_Program.Name & " and cannot be opened in this copy."
                     MessageBox.Show(l_MsgStr, "Unable to Access Data", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else

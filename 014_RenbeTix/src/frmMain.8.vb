@@ -281,7 +281,7 @@ Partial Public Class frmMain
 
                 ' The file opens only when its lock reads "UNLOCKED" or equals the GUID stored in
                 ' this copy's settings.
-                If (ls_Lock <> "UNLOCKED") And (ls_Lock <> go_Program.GetSetting("Idenfication", "GUID", "")) Then
+                If (ls_Lock <> "UNLOCKED") And (ls_Lock <> go_Program.GetSetting("Program", "GUID", "")) Then
                     ls_Msg = "The data you are trying to use is associated with another copy of " & go_Program.Name & " and cannot be opened in this copy."
                     MessageBox.Show(ls_Msg, "Unable to Access Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else

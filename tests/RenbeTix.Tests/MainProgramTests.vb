@@ -5,8 +5,9 @@ Imports RenbeTix.Common
 ''' <summary>
 ''' 014 N06P, the main program: its start path from after the activation check, as clsPMain.Main
 ''' sets it up (the program object on a common database, the signed-in user, the main window in
-''' payroll mode, the objects handed to the parts), then a new Jet company made through
-''' frmCoNew_JET's own OK.
+''' payroll mode, the objects handed to the parts), then the File menu (new, open, close and delete
+''' a company on Jet files and on SQL Server, the last-used companies, Log Off) and Switch Mode,
+''' each through the main window's own menu items.
 ''' </summary>
 <Collection("N06S globals")>
 Public Class MainProgramTests
@@ -20,6 +21,24 @@ Public Class MainProgramTests
     RenbeTix.modMain.go_Program = New cProgram
     RenbeTix.modMain.go_Program.Persisted.Provider = cEnumB.Provider.JET
     RenbeTix.modMain.go_Program.Persisted.JETCommonFolder = CommonTests.NewCommonFolder()
+    ShowMain()
+  End Sub
+
+  ''' <summary>
+  ''' StartMain on the SQL Server provider (the stand-in): the common database N06 is made on the
+  ''' server as the Start Wizard makes it; the program signs on with Windows security.
+  ''' </summary>
+  Friend Shared Sub StartMainOnSqlServer(ByVal as_Server As String)
+    Dim lo_Setup As New RenbeTix.Database.cSQLSetup With {.ServerName = as_Server, .PasswordOption = True, .UserName = "", .Password = ""}
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.OK, New RenbeTix.Database.cDbCommon().CreateSQL(lo_Setup))
+    RenbeTix.modMain.go_Program = New cProgram
+    RenbeTix.modMain.go_Program.Persisted.Provider = cEnumB.Provider.SQL
+    RenbeTix.modMain.go_Program.Persisted.SQLServer = as_Server
+    RenbeTix.modMain.go_Program.Persisted.SQLPasswordOption = True
+    ShowMain()
+  End Sub
+
+  Private Shared Sub ShowMain()
     Assert.True(RenbeTix.modMain.go_Program.SetCmnConnection())
     RenbeTix.modMain.go_User = New cUser(1, RenbeTix.modMain.go_Program.Connection)
 
@@ -62,6 +81,214 @@ Public Class MainProgramTests
     ' The program's authorization is copied into the new company.
     Assert.Equal(RenbeTix.modMain.go_Program.GetSetting("Program", "Authorization", "1"), _
                  RenbeTix.modMain.go_Company.GetSetting("Identification", "Lock Option", ""))
+  End Sub
+
+
+  Private Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
+    ao_Item.PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  ''' <summary>A new Jet company made through File > New Company and frmCoNew_JET's OK.</summary>
+  Private Shared Sub NewJetCompany(ByVal as_Name As String)
+    ClickMenu(RenbeTix.modMain.fMain.mnuFileNew)
+    Dim lo_New As RenbeTix.frmCoNew_JET = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmCoNew_JET)().Single()
+    lo_New.txtName.Text = as_Name
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(as_Name, RenbeTix.modMain.go_Company.Name)
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>
+  ''' Answers the file dialog shown next (Mono's FileDialog form) with this file, as a user types
+  ''' its name and clicks Open.
+  ''' </summary>
+  Private Shared Sub WhenFileDialogShown(ByVal as_FileSpec As String)
+    Dim lo_Timer As New Timer With {.Interval = 50}
+    AddHandler lo_Timer.Tick,
+      Sub()
+        Dim lo_Form As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "DialogForm")
+        If lo_Form Is Nothing Then Return
+        lo_Timer.Stop()
+        lo_Timer.Dispose()
+        Dim lo_Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim lo_Owner As Object = Nothing
+        For Each lo_Field As Reflection.FieldInfo In lo_Form.GetType().GetFields(lo_Flags)
+          If GetType(CommonDialog).IsAssignableFrom(lo_Field.FieldType) Then lo_Owner = lo_Field.GetValue(lo_Form)
+        Next
+        CType(GetType(FileDialog).GetField("fileNameComboBox", lo_Flags).GetValue(lo_Owner), ComboBox).Text = as_FileSpec
+        CType(GetType(FileDialog).GetField("openSaveButton", lo_Flags).GetValue(lo_Owner), Button).PerformClick()
+      End Sub
+    lo_Timer.Start()
+  End Sub
+
+  ''' <summary>
+  ''' File menu on the SQL Server provider: New Company opens frmCoNew_SQL, whose OK makes the
+  ''' database N06_name on the server and opens it; Close closes it, Open Company reopens it by
+  ''' the database name typed into frmCoOpen_SQL, and Delete Company drops the database and takes
+  ''' it off the list.
+  ''' </summary>
+  <Fact>
+  Public Sub SqlServerCompanyIsCreatedClosedReopenedAndDeletedFromTheFileMenu()
+    Dim ls_Folder As String = DatabaseTests.NewFolder()
+    Dim ls_Saved As String = Environment.GetEnvironmentVariable("RENBETIX_SQL_FOLDER")
+    Environment.SetEnvironmentVariable("RENBETIX_SQL_FOLDER", ls_Folder)
+    Try
+      SetupMenuTests.CloseWindows()
+      StartMainOnSqlServer("PAYROLL1")
+      Dim ls_File As String = Path.Combine(ls_Folder, "PAYROLL1", "N06_HarborLight.sqlite")
+      Using lo_Watch As New DialogWatch
+        ClickMenu(RenbeTix.modMain.fMain.mnuFileNew)
+        Dim lo_New As RenbeTix.frmCoNew_SQL = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmCoNew_SQL)().Single()
+        lo_New.txtCoName.Text = "Harbor Light Bakery"
+        lo_New.txtDBName.Text = "HarborLight"
+        lo_New.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      Assert.True(File.Exists(ls_File))
+      Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+      Assert.Equal("N06_HarborLight", RenbeTix.modMain.go_Company.Database)
+      Assert.Contains("Harbor Light Bakery", RenbeTix.modMain.fMain.Text)
+      Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
+      SetupMenuTests.CloseWindows()
+
+      ' A database of that name is there already: the form asks whether to replace it; No keeps it.
+      Using lo_Watch As New DialogWatch With {.Answer = DialogResult.No}
+        ClickMenu(RenbeTix.modMain.fMain.mnuFileNew)
+        Dim lo_New As RenbeTix.frmCoNew_SQL = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmCoNew_SQL)().Single()
+        lo_New.txtCoName.Text = "Harbor Light Cafe"
+        lo_New.txtDBName.Text = "N06_HarborLight"
+        lo_New.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(1, lo_Watch.Messages.Count)
+        Assert.StartsWith("Database Already Exists: N06_HarborLight", lo_Watch.Messages(0))
+        Assert.True(lo_New.Visible)
+      End Using
+      Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
+      Assert.Equal("Harbor Light Bakery", RenbeTix.Company.cCo.GetName("N06_HarborLight"))
+      SetupMenuTests.CloseWindows()
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuFileClose)
+      Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+      Assert.False(RenbeTix.modMain.fMain.mnuFileClose.Enabled)
+
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmCoOpen_SQL)(
+        Sub(f)
+          f.txtDataBase.Text = "HarborLight"
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      ClickMenu(RenbeTix.modMain.fMain.mnuFileOpen)
+      Assert.Empty(lo_Failures)
+      Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+      Assert.Equal("Harbor Light Bakery", RenbeTix.modMain.go_Company.Name)
+
+      Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+        ClickMenu(RenbeTix.modMain.fMain.mnuFileDelete)
+        Assert.Equal(1, lo_Watch.Messages.Count)
+        Assert.StartsWith("Delete Company: This will remove Harbor Light Bakery", lo_Watch.Messages(0))
+      End Using
+      Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+      Assert.False(File.Exists(ls_File))
+      Assert.Equal(0, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Finally
+      Environment.SetEnvironmentVariable("RENBETIX_SQL_FOLDER", ls_Saved)
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' File menu on Jet files: the last-used companies are listed under File and open the company
+  ''' chosen; Log Off reopens the last company; Open Company opens a closed company's file (the
+  ''' file carries this copy's GUID); Delete Company deletes the open company's file and its entry.
+  ''' </summary>
+  <Fact>
+  Public Sub JetCompanyIsReopenedFromTheLastUsedListAndByItsFileAndDeleted()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Cedar Ridge Roofing")
+    Dim ls_Cedar As String = RenbeTix.modMain.go_Company.Database
+    NewJetCompany("Alder Creek Farms")
+    Dim ls_Alder As String = RenbeTix.modMain.go_Company.Database
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+
+    ' Newest first: Alder Creek, then Cedar Ridge.
+    Assert.True(lo_Main.mnuLastFour0.Visible)
+    Assert.Equal("&1 Alder Creek Farms", lo_Main.mnuLastFour0.Text)
+    Assert.Equal("&2 Cedar Ridge Roofing", lo_Main.mnuLastFour1.Text)
+    Assert.False(lo_Main.mnuLastFour2.Visible)
+    ClickMenu(lo_Main.mnuLastFour1)
+    Assert.Equal("Cedar Ridge Roofing", RenbeTix.modMain.go_Company.Name)
+    Assert.Equal("&1 Cedar Ridge Roofing", lo_Main.mnuLastFour0.Text)
+    Assert.Equal("&2 Alder Creek Farms", lo_Main.mnuLastFour1.Text)
+
+    ' Log Off closes the company and opens the user's last one again.
+    ClickMenu(lo_Main.mnuExitLogOff)
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal(ls_Cedar, RenbeTix.modMain.go_Company.Database)
+
+    ClickMenu(lo_Main.mnuFileClose)
+    Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+    Using lo_Watch As New DialogWatch
+      WhenFileDialogShown(ls_Alder)
+      ClickMenu(lo_Main.mnuFileOpen)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal("Alder Creek Farms", RenbeTix.modMain.go_Company.Name)
+
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      ClickMenu(lo_Main.mnuFileDelete)
+      Assert.Equal(1, lo_Watch.Messages.Count)
+    End Using
+    Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.False(File.Exists(ls_Alder))
+    Assert.True(File.Exists(ls_Cedar))
+    Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Assert.Equal("&1 Cedar Ridge Roofing", lo_Main.mnuLastFour1.Text)
+    Assert.False(lo_Main.mnuLastFour0.Visible)
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Switch Mode turns payroll mode into Form 1099 mode and back: the toolbar, the
+  ''' mode label, the menu item's text and the mode's menus change with it, and the company opens
+  ''' again in the mode it was closed in.
+  ''' </summary>
+  <Fact>
+  Public Sub SwitchModeChangesToolbarAndMenusBetweenPayrollAnd1099Mode()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Maple Street Diner")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Assert.Equal(cEnum.ProgramMode.Payroll, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.True(lo_Main.pnlToolbarPayroll.Visible)
+    Assert.False(lo_Main.pnlToolBar1099.Visible)
+
+    ClickMenu(lo_Main.mnuMode)
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.False(lo_Main.pnlToolbarPayroll.Visible)
+    Assert.True(lo_Main.pnlToolBar1099.Visible)
+    Assert.Equal("Form 1099 Mode", lo_Main.lblMode.Text)
+    Assert.Equal("Switch to Payroll Mode", lo_Main.mnuMode.Text)
+    Assert.True(lo_Main.mnuReports1099.Visible)
+    Assert.False(lo_Main.mnuReports.Visible)
+    Assert.True(lo_Main.mnuSetupRc.Visible)
+    Assert.False(lo_Main.mnuSetupEm.Visible)
+
+    ' Left in 1099 mode (Log Off saves the mode with the company), the company opens again in it.
+    ClickMenu(lo_Main.mnuExitLogOff)
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal("Form 1099 Mode", lo_Main.lblMode.Text)
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+
+    ClickMenu(lo_Main.mnuMode)
+    Assert.Equal(cEnum.ProgramMode.Payroll, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.True(lo_Main.pnlToolbarPayroll.Visible)
+    Assert.False(lo_Main.pnlToolBar1099.Visible)
+    Assert.Equal("Payroll Mode", lo_Main.lblMode.Text)
+    Assert.True(lo_Main.mnuReports.Visible)
+    Assert.True(lo_Main.mnuSetupEm.Visible)
   End Sub
 
 End Class
