@@ -1918,12 +1918,12 @@ Public Class cEnumB
     IllegalVersion = 13
     IsOK = 14
     MissingSQLProgFiles = 15
-    NewMasterFileOK = 16
+    NewMasterFileOK = Success
     NoBackup = 17
     NoPeriod = 18
     NoPrivileges = 19
     Normal = 20
-    NormalOK = 21
+    NormalOK = Success
     NormalOpen = 22
     OkInsufficientAccess = 23
     Open = 24

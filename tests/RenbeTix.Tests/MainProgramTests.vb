@@ -39,6 +39,8 @@ Public Class MainProgramTests
   End Sub
 
   Private Shared Sub ShowMain()
+    ' The program starts with no company open (one an earlier test left open is closed).
+    RenbeTix.modMain.go_Company.Close(False)
     Assert.True(RenbeTix.modMain.go_Program.SetCmnConnection())
     RenbeTix.modMain.go_User = New cUser(1, RenbeTix.modMain.go_Program.Connection)
 
@@ -289,6 +291,191 @@ Public Class MainProgramTests
     Assert.Equal("Payroll Mode", lo_Main.lblMode.Text)
     Assert.True(lo_Main.mnuReports.Visible)
     Assert.True(lo_Main.mnuSetupEm.Visible)
+  End Sub
+
+  ''' <summary>
+  ''' File > User Settings saves the signed-in user's choices with the user; File > System Settings >
+  ''' Report Printer Options set to the installation's printer makes User Settings leave the printer
+  ''' alone.
+  ''' </summary>
+  <Fact>
+  Public Sub UserSettingsAndReportPrinterOptionsAreSaved()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Dim lb_Capitals As Boolean = RenbeTix.modMain.go_User.Setting_AutoCapitals
+    Using lo_Watch As New DialogWatch
+      ClickMenu(lo_Main.mnuUserSettings)
+      Dim lo_Settings As RenbeTix.frmUserSettings = RenbeTix.frmUserSettings.DefInstance
+      Assert.True(lo_Settings.Visible)
+      Assert.True(lo_Settings.cboPrinter.Enabled)
+      Assert.NotEqual(-1, lo_Settings.cboPrinter.SelectedIndex)
+      lo_Settings.chkAutoCapitals.Checked = Not lb_Capitals
+      lo_Settings.chkUseSound.Checked = False
+      ' Mono lists a CUPS printer's trays from its PPD's InputSlot, which the PDF printer here has
+      ' none of; the tray a printer lists is added as FillPaperSource adds it.
+      lo_Settings.cboPaperSource.Items.Add(New RenbeTix.Support.cListItem("Automatically Select", CInt(Drawing.Printing.PaperSourceKind.AutomaticFeed)))
+      lo_Settings.cboPaperSource.SelectedIndex = lo_Settings.cboPaperSource.Items.Count - 1
+      lo_Settings.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.True(lo_Settings.IsDisposed)
+    End Using
+    Dim lo_User As New cUser(1, RenbeTix.modMain.go_Program.Connection)
+    Assert.Equal(Not lb_Capitals, lo_User.Setting_AutoCapitals)
+    Assert.False(lo_User.Setting_UseSound)
+    Assert.Equal("Automatically Select", lo_User.PaperSourceName)
+
+    ClickMenu(lo_Main.mnuPrinterOptions)
+    Dim lo_Printer As RenbeTix.frmMainPrinterOption = RenbeTix.frmMainPrinterOption.DefInstance
+    Assert.True(lo_Printer.rdoUser.Checked)
+    lo_Printer.rdoInstallation.Checked = True
+    Assert.True(lo_Printer.cboPrinter.Enabled)
+    lo_Printer.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Equal("Computer", RenbeTix.modMain.go_Program.GetSetting("Program", "Printer Option", ""))
+    Assert.Equal(lo_Printer.cboPrinter.Text, RenbeTix.modMain.go_Program.Persisted.PrinterName)
+
+    ClickMenu(lo_Main.mnuUserSettings)
+    Assert.False(RenbeTix.frmUserSettings.DefInstance.cboPrinter.Enabled)
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>
+  ''' File > System Settings > Email Setup keeps the mail server settings in the common database.
+  ''' </summary>
+  <Fact>
+  Public Sub EmailSetupSavesTheMailServerSettings()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmMainEmailSetup)(
+      Sub(f)
+        Assert.Equal("25", f.txtPort.Text)
+        Assert.False(f.txtUserName.Enabled)
+        f.txtServer.Text = "smtp.localhost"
+        f.txtPort.Text = "2525"
+        f.cboAuthentication.SelectedIndex = 1
+        Assert.True(f.txtUserName.Enabled)
+        f.txtUserName.Text = "payroll"
+        f.cboEncoding.SelectedIndex = 4
+        f.btnOK.PerformClick()
+      End Sub, lo_Failures)
+    ClickMenu(RenbeTix.modMain.fMain.mnuEmailSetup)
+    Assert.Empty(lo_Failures)
+    Assert.Equal("smtp.localhost", RenbeTix.modMain.go_Program.GetSetting("Email", "SMTP Server", ""))
+    Assert.Equal("2525", RenbeTix.modMain.go_Program.GetSetting("Email", "Port", ""))
+    Assert.Equal("1", RenbeTix.modMain.go_Program.GetSetting("Email", "Authentication", ""))
+    Assert.Equal("payroll", RenbeTix.modMain.go_Program.GetSetting("Email", "User Name", ""))
+    Assert.Equal("4", RenbeTix.modMain.go_Program.GetSetting("Email", "Encoding", ""))
+  End Sub
+
+  ''' <summary>
+  ''' File > System Settings > Database Option moves the common data to a new folder: the common
+  ''' database is made there, the program's settings point at it and the open company is closed.
+  ''' </summary>
+  <Fact>
+  Public Sub DatabaseOptionMovesTheCommonDataToANewFolder()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Quarry Hill Stone")
+    Dim ls_Folder As String = DatabaseTests.NewFolder()
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuDatabaseOption)
+      Dim lo_Form As RenbeTix.frmMainDatabaseOption = RenbeTix.frmMainDatabaseOption.DefInstance
+      Assert.True(lo_Form.Visible)
+      Assert.Equal(RenbeTix.modMain.go_Program.Persisted.JETCommonFolder, lo_Form.txtJET.Text)
+      lo_Form.txtJET.Text = ls_Folder
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.True(File.Exists(Path.Combine(ls_Folder, "N06.cmn")))
+    Assert.Equal(ls_Folder, RenbeTix.modMain.go_Program.Persisted.JETCommonFolder)
+    Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal(0, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Assert.False(RenbeTix.modMain.fMain.mnuFileClose.Enabled)
+  End Sub
+
+  ''' <summary>
+  ''' File > System Settings > Password Options set to a system password: the new password is asked
+  ''' for and kept, every company's lock option follows, and File > Log Off asks for the password.
+  ''' </summary>
+  <Fact>
+  Public Sub PasswordOptionsSetASystemPasswordThatLogOffAsksFor()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Willow Bend Nursery")
+    ClickMenu(RenbeTix.modMain.fMain.mnuFileClose)
+    Dim lo_Failures As New List(Of Exception)
+    Dim lb_Asked As Boolean = False
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmMainPasswordOption)(
+        Sub(f)
+          Assert.True(f.rdoNone.Checked)
+          f.rdoPassword.Checked = True
+          f.chkPasswordSystem.Checked = True
+          CheckTests.WhenShown(Of RenbeTix.frmMainPasswordNew)(
+            Sub(n)
+              n.txtPassword.Text = "Tulip"
+              n.txtVerify.Text = "tulip"
+              n.btnOK.PerformClick()
+            End Sub, lo_Failures)
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      ClickMenu(RenbeTix.modMain.fMain.mnuPasswordOption)
+      Assert.Empty(lo_Failures)
+      ' The reminder about company passwords.
+      Assert.Equal(1, lo_Watch.Messages.Count)
+      Assert.StartsWith("Company Password:", lo_Watch.Messages(0))
+    End Using
+    Assert.Equal(CStr(CInt(cEnumB.PasswordOption.Password)), RenbeTix.modMain.go_Program.GetSetting("Program", "Authorization", ""))
+    Assert.True(CBool(RenbeTix.modMain.go_Program.GetSetting("Program", "System Password", "False")))
+    Assert.Equal(RenbeTix.Support.cGenB.EncryptString("TULIP"), RenbeTix.modMain.go_Program.GetSetting("Program", "Control", ""))
+
+    ' Log Off asks for the system password before the last company opens again.
+    CheckTests.WhenShown(Of RenbeTix.frmMainPassword)(
+      Sub(p)
+        lb_Asked = True
+        p.txt.Text = "tulip"
+        p.btnOK.PerformClick()
+      End Sub, lo_Failures)
+    ClickMenu(RenbeTix.modMain.fMain.mnuExitLogOff)
+    Assert.Empty(lo_Failures)
+    Assert.True(lb_Asked)
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal(CStr(CInt(cEnumB.PasswordOption.Password)), RenbeTix.modMain.go_Company.GetSetting("Identification", "Lock Option", ""))
+  End Sub
+
+  ''' <summary>
+  ''' Help > Show Tip of the Week: clearing "show at startup" is kept for the next start; Help >
+  ''' About shows the program's About box.
+  ''' </summary>
+  <Fact>
+  Public Sub HelpMenuShowsTheTipOfTheWeekAndTheAboutBox()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.About.frmTipOfWeek)(
+      Sub(f)
+        Dim lo_Show As CheckBox = CType(f.Controls.Find("chk", True)(0), CheckBox)
+        Assert.True(lo_Show.Checked)
+        lo_Show.Checked = False
+        f.Close()
+      End Sub, lo_Failures)
+    ClickMenu(RenbeTix.modMain.fMain.mnuHelp_TipOfWeek)
+    Assert.Empty(lo_Failures)
+    Assert.False(CBool(RenbeTix.modMain.go_Program.GetSetting("Program", "Show Tip of Week", "True")))
+
+    Dim ls_Title As String = ""
+    CheckTests.WhenShown(Of RenbeTix.About.frmAbout)(
+      Sub(f)
+        ls_Title = f.Text
+        f.Close()
+      End Sub, lo_Failures)
+    ClickMenu(RenbeTix.modMain.fMain.mnuAbout)
+    Assert.Empty(lo_Failures)
+    Assert.Equal(" About RenbeTix Payroll Plus 2006", ls_Title)
   End Sub
 
 End Class
