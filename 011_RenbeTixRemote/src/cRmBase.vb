@@ -11,8 +11,11 @@ Public Class cRmBase
 
     Private Shared mo_Service As Global.RenbeTix.VELRIVIK.Service
 
-    ''' <summary>The remote user who signed in; the forms read Id, CustomerNo and the name parts.</summary>
-    Public Shared CurrentUser As VELRIVIK.cUser
+    ''' <summary>
+    ''' The remote user who signed in, as the service client returns it (014's cRm.CurrentUser is this one); the forms
+    ''' read Id, CustomerNo and the name parts.
+    ''' </summary>
+    Public Shared CurrentUser As Global.RenbeTix.VELRIVIK.cUser
 
     ''' <summary>The program's core objects (user settings such as Setting_TabOnEnter).</summary>
     Public Shared Core As RenbeTix.Common.CoreType

@@ -26,7 +26,7 @@ Public Class frmRmChangePassword
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim intId As Integer = cRmBase.CurrentUser.Id
         Dim strName As String = cGen.FormatName(cEnum.FormatName.Display, cRmBase.CurrentUser.FirstName, _
-                                                cRmBase.CurrentUser.MiddleName, cRmBase.CurrentUser.LastName, _
+                                                "", cRmBase.CurrentUser.LastName, _
                                                 "", "")
 
         ' Two empty entries count as a match and are still sent to the service.

@@ -1519,7 +1519,7 @@ Public Class cEnumR
 		NJ_UI = 30665
 		NJ_UI_DI_C = 30666
 		NJ_WR30 = 30667
-		NONE = 30668
+		NONE = Selective   ' the default report layout: 008 FillRpLayout writes its row as Selective, cRxLayout.LoadDefault reads it as None
 		North_Carolina_Magnetic_Filing = 30669
 		NsfCheck = 30670
 		NV_NUC4072 = 30671

@@ -6,11 +6,28 @@
 ''' </summary>
 Public Module cRm
 
-    ''' <summary>The client of the remote payroll service; made by Init.</summary>
-    Public Service As VELRIVIK.Service
+    ''' <summary>The client of the remote payroll service: 011's cRmBase.Service, so both parts use one client.</summary>
+    Public Property Service() As VELRIVIK.Service
+        Get
+            Return RenbeTix.Remote.cRmBase.Service
+        End Get
+        Set(ByVal Value As VELRIVIK.Service)
+            RenbeTix.Remote.cRmBase.Service = Value
+        End Set
+    End Property
 
-    ''' <summary>The remote user who signed in (frmRmUserSignIn), Nothing after a refused sign-in.</summary>
-    Public CurrentUser As VELRIVIK.cUser
+    ''' <summary>
+    ''' The remote user who signed in (frmRmUserSignIn), Nothing after a refused sign-in: 011's cRmBase.CurrentUser,
+    ''' so 011's forms see the same user.
+    ''' </summary>
+    Public Property CurrentUser() As VELRIVIK.cUser
+        Get
+            Return RenbeTix.Remote.cRmBase.CurrentUser
+        End Get
+        Set(ByVal Value As VELRIVIK.cUser)
+            RenbeTix.Remote.cRmBase.CurrentUser = Value
+        End Set
+    End Property
 
     ''' <summary>True while a remote user is signed in; signing out (frmRmMenu) clears it.</summary>
     Public CurrentUserValid As Boolean
@@ -22,14 +39,12 @@ Public Module cRm
     Public UpdateEmFlag As Boolean
 
     ''' <summary>
-    ''' Makes the service client once, at the address of the setting RENBETIX_REMOTE_URL (see cRmBase.ServiceUrl),
-    ''' so the address written in the client is not used. Called before every use of the remote data system.
+    ''' Hands the program's core objects to 011's cRmBase (its forms read the user's settings there). Called before
+    ''' every use of the remote data system; the service client is made by cRmBase.Service on first use, at the
+    ''' address of the setting RENBETIX_REMOTE_URL, so the address written in the client is not used.
     ''' </summary>
     Public Sub Init()
-        If Service Is Nothing Then
-            Service = New VELRIVIK.Service
-            Service.Url = RenbeTix.Remote.cRmBase.ServiceUrl()
-        End If
+        RenbeTix.Remote.cRmBase.Core = gu_Core
     End Sub
 
     ''' <summary>Whether a remote user is signed in.</summary>

@@ -24,6 +24,8 @@ Public Class RemoteFixture
     lo_Port.Stop()
     Host = New RemoteService.cSoapHost(li_Port, DbFile)
     Host.Start()
+    ' a client made for an earlier stand-in is made again at this one's address
+    cRmBase.Service = Nothing
     ' the setting that points the client at this machine; cRmBase reads it when it makes the service client
     Environment.SetEnvironmentVariable("RENBETIX_REMOTE_URL", Host.Url)
 
@@ -85,8 +87,7 @@ Public Class RemoteTests
     Assert.Equal(Proxy.Result.AddedOK, cRmBase.Service.User_Add(lo_New))
     Dim lo_User As Proxy.cUser = cRmBase.Service.User_SignIn("clerk", "PASSWORD")
     ' what frmRmChangePassword sends: the signed-in user's id, name and customer number
-    cRmBase.CurrentUser = New Remote.VELRIVIK.cUser With {.Id = lo_User.Id, .CustomerNo = lo_User.CustomerNo,
-      .FirstName = lo_User.FirstName, .LastName = lo_User.LastName}
+    cRmBase.CurrentUser = lo_User
 
     Assert.False(cRmBase.Service.User_ChangePassword(cRmBase.CurrentUser.Id, "Cy Roe", cRmBase.CurrentUser.CustomerNo, "wrong", "n3w"))
     Assert.True(cRmBase.Service.User_ChangePassword(cRmBase.CurrentUser.Id, "Cy Roe", cRmBase.CurrentUser.CustomerNo, "PASSWORD", "n3w"))
