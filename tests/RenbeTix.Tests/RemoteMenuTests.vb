@@ -166,7 +166,13 @@ Public Class RemoteMenuTests
     Assert.Equal(RenbeTix.cRm.CurrentUser.CustomerNo, CInt(lo_Row("CustomerNo")))
     Dim lo_Set As Proxy.cPySet = cRmBase.Service.PySet_ProcessById(CInt(lo_Row("Id")), "Cedar Hill Farm")
     Assert.Equal("Cedar Hill Farm", lo_Set.CoName)
-    Assert.Equal(2, lo_Set.PyDoc.SelectNodes("//PayrollRecords/Record").Count)
+    Dim lo_Names As New List(Of String)
+    For Each lo_Record As Xml.XmlNode In lo_Set.PyDoc.SelectNodes("//PayrollRecords/Record")
+      lo_Names.Add(lo_Record.SelectSingleNode("Name").InnerText.Trim())
+      Assert.NotNull(lo_Record.SelectSingleNode("Inc[Abbreviation='Rg Wages']"))
+    Next
+    Assert.Equal({"Okafor, Ada", "Lindqvist, Ada"}, lo_Names)
+    Assert.Equal("Week 23", lo_Set.PyDoc.SelectSingleNode("//Header/Title").InnerText)
   End Sub
 
   <Fact>

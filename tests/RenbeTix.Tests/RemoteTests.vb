@@ -85,12 +85,29 @@ Public Class RemoteTests
     Dim lo_New As New Proxy.cUser With {.UserName = "clerk", .Password = "PASSWORD", .FirstName = "Cy", .LastName = "Roe",
       .UserType = Proxy.UserType.Client, .Status = Proxy.Status.Active, .CustomerNo = mo_Fx.CustomerNo, .CoGUID = mo_Fx.CoGUID}
     Assert.Equal(Proxy.Result.AddedOK, cRmBase.Service.User_Add(lo_New))
-    Dim lo_User As Proxy.cUser = cRmBase.Service.User_SignIn("clerk", "PASSWORD")
-    ' what frmRmChangePassword sends: the signed-in user's id, name and customer number
-    cRmBase.CurrentUser = lo_User
+    cRmBase.CurrentUser = cRmBase.Service.User_SignIn("clerk", "PASSWORD")
 
-    Assert.False(cRmBase.Service.User_ChangePassword(cRmBase.CurrentUser.Id, "Cy Roe", cRmBase.CurrentUser.CustomerNo, "wrong", "n3w"))
-    Assert.True(cRmBase.Service.User_ChangePassword(cRmBase.CurrentUser.Id, "Cy Roe", cRmBase.CurrentUser.CustomerNo, "PASSWORD", "n3w"))
+    ' 011's password form for the signed-in user: a wrong current password leaves the form open, the right one closes it
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of frmRmChangePassword)(
+        Sub(f)
+          Dim lo_Text = Function(as_Name As String) CType(f.Controls.Find(as_Name, True)(0), Windows.Forms.TextBox)
+          lo_Text("txtCurrent").Text = "wrong"
+          lo_Text("txtNew").Text = "n3w"
+          lo_Text("txtConfirm").Text = "n3w"
+          CType(f.Controls.Find("btnOK", True)(0), Windows.Forms.Button).PerformClick()
+          Assert.True(f.Visible)
+          lo_Text("txtCurrent").Text = "PASSWORD"
+          CType(f.Controls.Find("btnOK", True)(0), Windows.Forms.Button).PerformClick()
+          Assert.False(f.Visible)
+        End Sub, lo_Failures)
+      Using lo_Form As New frmRmChangePassword
+        lo_Form.ShowDialog()
+      End Using
+      Assert.Empty(lo_Failures)
+      Assert.Equal({"Password Change Failed: Your password was not changed.", "Password Changed: Your password has been changed."}, lo_Watch.Messages)
+    End Using
 
     Assert.Equal(Proxy.Result.BadSignIn, cRmBase.Service.User_SignIn("clerk", "PASSWORD").Result)
     Assert.Equal(Proxy.Result.OK, cRmBase.Service.User_SignIn("clerk", "n3w").Result)
