@@ -3050,7 +3050,7 @@ Public Class cEnum
         Punching = 70
         Removed = 71
         Reviewed = 72
-        Saved = 73
+        Saved = 1
         SetActvAcctNo = 74
         STATUS_NORMAL = 75
         StillEqual = 76

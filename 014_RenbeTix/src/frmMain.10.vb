@@ -541,7 +541,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Starts the URL as a process. With the .NET Framework default of shell execute, Windows opens
-    ''' it in the default browser.
+    ''' it in the default browser. When no browser can be started, a warning names the URL.
     ''' </summary>
     Private Sub OpenWebLink(ByVal as_URL As String)
         Dim ProcessStartInfo As System.Diagnostics.ProcessStartInfo
@@ -553,7 +553,11 @@ Partial Public Class frmMain
         ProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
 
         Proc.StartInfo = ProcessStartInfo
-        Proc.Start()
+        Try
+            Proc.Start()
+        Catch e_Err As Exception
+            MessageBox.Show("Unable to open " & as_URL & ".", "Web Resources", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
 
     End Sub
 

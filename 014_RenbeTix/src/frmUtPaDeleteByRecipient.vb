@@ -152,7 +152,7 @@ Public Class frmUtPaDeleteByRecipient
                 id_R = CType(dr("IdRc"), Integer)
                 ' Rows the user may not delete are skipped silently and counted in neither total.
                 ' This is why the "none found" message mentions permissions.
-                If Not clsCMain.IsPermissionGranted(go_Permissions, clsRc.GetGroup(id_R), UserPermission.EmployerResidents + UserPermission.Delete) Then GoTo NextAttempt
+                If Not clsCMain.IsPermissionGranted(go_Permissions, clsRc.GetGroup(id_R), UserPermission.PayrollDelete) Then GoTo NextAttempt
                 check_number = dr("CheckNumber")
                 sw = dr("Switches")
 

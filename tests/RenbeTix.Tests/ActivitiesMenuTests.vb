@@ -43,7 +43,7 @@ Public Class ActivitiesMenuTests
     Return lo_Cmd.ExecuteScalar()
   End Function
 
-  Private Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
+  Friend Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
     Return CInt(Scalar("SELECT Id FROM aCoDed WHERE Anchor = ?", CInt(ae_Anchor)))
   End Function
 
@@ -51,7 +51,7 @@ Public Class ActivitiesMenuTests
   ''' An hourly employee (the company's regular wages at ac_Rate) with federal income tax (single,
   ''' one exemption), social security and Medicare, saved as the employee screens save one.
   ''' </summary>
-  Private Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal ac_Rate As Decimal) As clsEm
+  Friend Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal ac_Rate As Decimal) As clsEm
     Dim lo_Em As New clsEm(as_Number, 0, "OH")
     lo_Em.Name.Last = as_Last
     lo_Em.Name.First = "Pat"

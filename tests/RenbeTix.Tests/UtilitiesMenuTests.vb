@@ -199,4 +199,174 @@ Public Class UtilitiesMenuTests
     Assert.Equal(New List(Of Date) From {FirstPay}, ActivePayDates())
   End Sub
 
+  ''' <summary>The pay dates of the open company's active Form 1099 payments.</summary>
+  Private Shared Function Form1099PayDates() As List(Of Date)
+    Dim lo_List As New List(Of Date)
+    For Each lo_Row As DataRow In Report.Form1099Dates().Tables(0).Rows
+      lo_List.Add(CDate(lo_Row("PayDate")))
+    Next
+    Return lo_List
+  End Function
+
+  ''' <summary>
+  ''' In 1099 mode the Form 1099 equivalents: a payment date is changed, the payments of a date
+  ''' are deleted, and a recipient's payment of a date is deleted.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentsHaveTheirDateChangedAndAreDeletedByDateAndByRecipient()
+    PaidCompany("Cedar Ridge Consulting")
+    Dim lo_Rc As New Recipient(ppxEnum.FormType.MISC)
+    lo_Rc.FirstName = "Lee"
+    lo_Rc.LastName = "Park"
+    lo_Rc.SSAN = "987-65-4321"
+    lo_Rc.Save()
+    For Each ld_Date As Date In {FirstPay, SecondPay}
+      Dim lo_Doc As New Xml.XmlDocument
+      lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Form1099_Record><Recipient_SSAN>987-65-4321</Recipient_SSAN>" & _
+        "<Compensation_Amount><Compensation_Abbreviation>Non Em</Compensation_Abbreviation><Compensation_Amount>500</Compensation_Amount>" & _
+        "</Compensation_Amount></Form1099_Record></Pay>")
+      Assert.True(CBool(Payroll.PayRecipients(lo_Doc, ld_Date, ld_Date.AddDays(-13), ld_Date, _
+        ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Next
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+
+    Dim ld_New As Date = #6/29/2006#
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Change As New RenbeTix.frmUtPaChangePaydate
+      lo_Change.Show()
+      Application.DoEvents()
+      Assert.Equal(SecondPay, CType(lo_Change.lst.SelectedItem, RenbeTix.Support.cListDate).ListDate)
+      lo_Change.cal.SetDate(ld_New)
+      lo_Change.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Form 1099 Payroll Date Change Complete.", String.Join("|", lo_Watch.Messages))
+    End Using
+    Assert.Equal(New List(Of Date) From {FirstPay, ld_New}, Form1099PayDates())
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_ByDate As New RenbeTix.frmUtPaDeleteByDate
+      lo_ByDate.Show()
+      Application.DoEvents()
+      Assert.Equal(2, lo_ByDate.lst.Items.Count)
+      lo_ByDate.chk.Checked = False
+      lo_ByDate.lst.SetSelected(IndexOfDate(lo_ByDate.lst, ld_New), True)
+      lo_ByDate.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was deleted.", String.Join("|", lo_Watch.Messages))
+      lo_ByDate.Close()
+    End Using
+    Assert.Equal(New List(Of Date) From {FirstPay}, Form1099PayDates())
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_ByRc As New RenbeTix.frmUtPaDeleteByRecipient
+      lo_ByRc.Show()
+      Application.DoEvents()
+      lo_ByRc.lstRecipients.SelectedIndex = 0
+      lo_ByRc.chk.Checked = False
+      lo_ByRc.lstDates.SetSelected(IndexOfDate(lo_ByRc.lstDates, FirstPay), True)
+      lo_ByRc.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was deleted.", String.Join("|", lo_Watch.Messages))
+      lo_ByRc.Close()
+    End Using
+    Assert.Empty(Form1099PayDates())
+  End Sub
+
+  ''' <summary>The days of the open company's timesheet entries.</summary>
+  Private Shared Function TimesheetDays() As List(Of Date)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(New OleDbCommand("SELECT PunchIn FROM aTm ORDER BY PunchIn", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    Return lo_Table.Rows.Cast(Of DataRow)().Select(Function(r) CDate(r("PunchIn")).Date).ToList()
+  End Function
+
+  ''' <summary>
+  ''' Timesheet entries on three days: Delete Timesheet Data by Date removes a day's entries, by
+  ''' Employee the employee's entries of a day.
+  ''' </summary>
+  <Fact>
+  Public Sub DeletesTimesheetDataByDateAndByEmployee()
+    PaidCompany("Maple Row Diner")
+    Dim li_IdEm As Integer = CInt(New OleDbCommand("SELECT Id FROM aEm", RenbeTix.modMain.go_Company.Connection).ExecuteScalar())
+    For Each ld_In As Date In {#7/10/2006 8:00:00 AM#, #7/11/2006 8:00:00 AM#, #7/12/2006 8:00:00 AM#}
+      Dim lo_Tm As New RenbeTix.clsTm(li_IdEm, N06S.TGeneral.ppTmMode.A_Mode)
+      lo_Tm.PunchIn = ld_In
+      lo_Tm.Hours = 8D
+      lo_Tm.Save()
+    Next
+
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_ByDate As New RenbeTix.frmTmUtDeleteByDate
+      lo_ByDate.Show()
+      Application.DoEvents()
+      Assert.Equal(3, lo_ByDate.lst.Items.Count)
+      lo_ByDate.lst.SetSelected(IndexOfDate(lo_ByDate.lst, #7/10/2006#), True)
+      lo_ByDate.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(2, lo_ByDate.lst.Items.Count)
+      lo_ByDate.Close()
+
+      Dim lo_ByEm As New RenbeTix.frmTmUtDeleteByEmployee
+      lo_ByEm.Show()
+      Application.DoEvents()
+      lo_ByEm.lstEmployees.SetSelected(0, True)
+      lo_ByEm.lstDates.SetSelected(IndexOfDate(lo_ByEm.lstDates, #7/11/2006#), True)
+      lo_ByEm.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(2, lo_Watch.Messages.Count)
+      lo_ByEm.Close()
+    End Using
+
+    Assert.Equal(New List(Of Date) From {#7/12/2006#}, TimesheetDays())
+  End Sub
+
+  ''' <summary>The federal unemployment taxable wages (pot) of each of the employee's active pays, by pay date.</summary>
+  Private Shared Function FutaPots(ByVal ai_IdEm As Integer, ByVal ai_IdCoDed As Integer) As List(Of Decimal)
+    Dim lo_Cmd As New OleDbCommand("SELECT aPyDed.Pot FROM aPy INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy" & _
+      " WHERE aPy.IdEm = ? AND aPyDed.IdCoDed = ? AND aPy.Status = ? ORDER BY aPy.PayDate", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.Add("@IdEm", OleDbType.Integer).Value = ai_IdEm
+    lo_Cmd.Parameters.Add("@IdCoDed", OleDbType.Integer).Value = ai_IdCoDed
+    lo_Cmd.Parameters.Add("@Status", OleDbType.Integer).Value = CInt(cEnum.Status.Active)
+    Dim lo_Table As New DataTable
+    lo_Table.Load(lo_Cmd.ExecuteReader())
+    Return lo_Table.Rows.Cast(Of DataRow)().Select(Function(r) CDec(r("Pot"))).ToList()
+  End Function
+
+  ''' <summary>
+  ''' A pay entered before an earlier one counts its federal unemployment wages from nothing; Repair
+  ''' Records Entered Out of Order counts them again in pay date order, up to the wage base.
+  ''' </summary>
+  <Fact>
+  Public Sub RepairsTheYearToDateOfAPayEnteredOutOfOrder()
+    PaidCompany("Foxglove Nursery")
+    Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("7", "Reyes", 50D)
+    Dim li_Futa As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.FUTA)
+    lo_Em.DedAL.Add(New N06S.clsEmDed(0, li_Futa))
+    lo_Em.SSAN = "234-56-7890"
+    lo_Em.Save()
+    ' The later pay is entered first.
+    For Each ld_Date As Date In {SecondPay, FirstPay}
+      Dim lo_Doc As New Xml.XmlDocument
+      lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>234-56-7890</Employee_SSAN>" & _
+        "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>100</Income_Hours>" & _
+        "<Income_Rate>50</Income_Rate></Income_Hourly></Payroll_Record></Pay>")
+      Assert.True(CBool(Payroll.PayEmployees(lo_Doc, ld_Date, ld_Date.AddDays(-13), ld_Date, _
+        ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Next
+    Assert.Equal(New List(Of Decimal) From {5000D, 5000D}, FutaPots(lo_Em.Id, li_Futa))
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmUtPyRepairPots
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Payroll records repair complete.", String.Join("|", lo_Watch.Messages))
+    End Using
+
+    ' The wage base is 7,000: the later pay counts the 2,000 left after the earlier pay's 5,000.
+    Assert.Equal(New List(Of Decimal) From {5000D, 2000D}, FutaPots(lo_Em.Id, li_Futa))
+  End Sub
+
 End Class
