@@ -245,6 +245,11 @@ Public Class UtilitiesMenuTests
     End Using
     Assert.Equal(New List(Of Date) From {FirstPay, ld_New}, Form1099PayDates())
 
+    ' The user's one right is entering Form 1099 payments (in every recipient group): enough to delete them.
+    For li_Flag As Integer = 0 To 255
+      RenbeTix.modMain.go_Permissions.Checked(CType(li_Flag, cEnumB.UserPermission)) = _
+        li_Flag >= cEnumB.UserPermission.PaEnterData AndAlso li_Flag < cEnumB.UserPermission.PaEnterData + 8
+    Next
     Using lo_Watch As New DialogWatch
       Dim lo_ByDate As New RenbeTix.frmUtPaDeleteByDate
       lo_ByDate.Show()
@@ -367,6 +372,102 @@ Public Class UtilitiesMenuTests
 
     ' The wage base is 7,000: the later pay counts the 2,000 left after the earlier pay's 5,000.
     Assert.Equal(New List(Of Decimal) From {5000D, 2000D}, FutaPots(lo_Em.Id, li_Futa))
+  End Sub
+
+  ''' <summary>
+  ''' Utilities > Who Am I names the signed-in user. Enable Tech Support Functions turns tech
+  ''' support on (the toolbars turn red) and the company list then offers the tech window: its
+  ''' payroll page lists the employee's pay dates, and its Clean tool removes a deleted pay for
+  ''' good. A second click turns tech support off.
+  ''' </summary>
+  <Fact>
+  Public Sub TechSupportFunctionsOpenTheTechWindowWhoseCleanToolRemovesDeletedPays()
+    PaidCompany("Juniper Hill Farm")
+    Dim lo_Cmd As New OleDbCommand("UPDATE aPy SET Status = ? WHERE PayDate = ?", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.Add("@Status", OleDbType.Integer).Value = CInt(cEnum.Status.Deleted)
+    lo_Cmd.Parameters.Add("@PayDate", OleDbType.Date).Value = SecondPay
+    lo_Cmd.ExecuteNonQuery()
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      lo_Main.mnuUtilWho.PerformClick()
+      Application.DoEvents()
+      Assert.Equal("Current User: The current user is: " & RenbeTix.modMain.go_User.Name.FormattedAs(cEnum.FormatName.Full), lo_Watch.Messages.Single())
+
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      Assert.True(RenbeTix.modMain.go_Program.TechSupport)
+      Assert.True(lo_Main.mnuTech.Checked)
+      Assert.Equal(Drawing.Color.Red, lo_Main.pnlToolbarPayroll.BackColor)
+
+      lo_Main.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      Dim lo_CoSel As RenbeTix.frmCoSel = RenbeTix.frmCoSel.DefInstance
+      Assert.True(lo_CoSel.btnTech.Visible)
+      lo_CoSel.btnTech.PerformClick()
+      Application.DoEvents()
+      Dim lo_Tech As RenbeTix.frmTechSupport = Application.OpenForms.OfType(Of RenbeTix.frmTechSupport)().Single()
+      Dim lo_TabClick As Reflection.MethodInfo = GetType(RenbeTix.frmTechSupport).GetMethod("tbs_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabPayroll
+      lo_TabClick.Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      Assert.Equal(1, lo_Tech.lstPyDates.Items.Count)
+      lo_Tech.chkPyActiveOnly.Checked = False
+      Assert.Equal(2, lo_Tech.lstPyDates.Items.Count)
+
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabAction
+      lo_TabClick.Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      Assert.True(lo_Tech.rpbAction_Clean.Enabled)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("btnRun_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+        .Invoke(lo_Tech.rpbAction_Clean, {Nothing, EventArgs.Empty})
+      Application.DoEvents()
+      Assert.Contains("Clean Payroll Records: Inactive payroll records have been removed!", lo_Watch.Messages)
+      lo_Tech.Close()
+    End Using
+    Assert.Equal(1, CInt(New OleDbCommand("SELECT COUNT(*) FROM aPy", RenbeTix.modMain.go_Company.Connection).ExecuteScalar()))
+
+    lo_Main.mnuTech.PerformClick()
+    Application.DoEvents()
+    Assert.False(RenbeTix.modMain.go_Program.TechSupport)
+    Assert.False(lo_Main.mnuTech.Checked)
+  End Sub
+
+  ''' <summary>
+  ''' Help > Contents, Index, Search and Technical Support ask for N06.chm, which no viewer shows
+  ''' here: each returns with nothing to say. Help > Web Resources finds no browser here: a warning
+  ''' names the page and the main window goes on. Help > About shows the About box.
+  ''' </summary>
+  <Fact>
+  Public Sub HelpItemsAndWebResourcesReturnWithNoViewerOrBrowser()
+    MainProgramTests.StartMain()
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Dim ls_Path As String = Environment.GetEnvironmentVariable("PATH")
+    ' No program on the path can open a web page, so no page is asked for.
+    Environment.SetEnvironmentVariable("PATH", DatabaseTests.NewFolder())
+    Try
+      Using lo_Watch As New DialogWatch
+        For Each lo_Item As MenuItem In {lo_Main.mnuHelp_Contents, lo_Main.mnuHelp_Index, lo_Main.mnuHelp_Search, lo_Main.mnuAboutTechSupport}
+          lo_Item.PerformClick()
+          Application.DoEvents()
+        Next
+        Assert.Empty(lo_Watch.Messages)
+        lo_Main.mnuWeb_IRS.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Web Resources: Unable to open http://www.irs.ustreas.gov.", lo_Watch.Messages.Single())
+      End Using
+    Finally
+      Environment.SetEnvironmentVariable("PATH", ls_Path)
+    End Try
+
+    Dim lo_Failures As New List(Of Exception)
+    Dim lb_Shown As Boolean = False
+    CheckTests.WhenShown(Of RenbeTix.About.frmAbout)(Sub(f)
+                                                       lb_Shown = True
+                                                       f.Close()
+                                                     End Sub, lo_Failures)
+    lo_Main.mnuAbout.PerformClick()
+    Assert.Empty(lo_Failures)
+    Assert.True(lb_Shown)
   End Sub
 
 End Class
