@@ -5,7 +5,10 @@ Public Class PGeneral
     ''' <summary>As winmm's PlaySoundA: plays the sound file asynchronously; 0 when it can't.</summary>
     Private Shared Function PlaySound(ByVal lpszSoundName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
         Try
-            Call New System.Media.SoundPlayer(lpszSoundName).Play()
+            ' Loaded first: a file that can't be read fails here, not later on the playing thread.
+            Dim lo_Player As New System.Media.SoundPlayer(lpszSoundName)
+            lo_Player.Load()
+            lo_Player.Play()
             Return 1
         Catch ex As Exception
             Return 0
