@@ -99,7 +99,11 @@ Public Class frmAbout
          ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) _
          Handles lnk.LinkClicked
 
-        Process.Start("http://www.renbetix.example")
+        Try
+            Process.Start("http://www.renbetix.example")
+        Catch e_Err As Exception
+            MessageBox.Show("Unable to open http://www.renbetix.example.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
 
     End Sub
 

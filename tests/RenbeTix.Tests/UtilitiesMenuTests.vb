@@ -435,7 +435,7 @@ Public Class UtilitiesMenuTests
   ''' <summary>
   ''' Help > Contents, Index, Search and Technical Support ask for N06.chm, which no viewer shows
   ''' here: each returns with nothing to say. Help > Web Resources finds no browser here: a warning
-  ''' names the page and the main window goes on. Help > About shows the About box.
+  ''' names the page and the main window goes on; so does the link of Help > About's box.
   ''' </summary>
   <Fact>
   Public Sub HelpItemsAndWebResourcesReturnWithNoViewerOrBrowser()
@@ -454,20 +454,26 @@ Public Class UtilitiesMenuTests
         lo_Main.mnuWeb_IRS.PerformClick()
         Application.DoEvents()
         Assert.Equal("Web Resources: Unable to open http://www.irs.ustreas.gov.", lo_Watch.Messages.Single())
+        lo_Watch.Messages.Clear()
+
+        ' The About box's web link warns in the same way.
+        Dim lo_Failures As New List(Of Exception)
+        Dim lb_Shown As Boolean = False
+        CheckTests.WhenShown(Of RenbeTix.About.frmAbout)(Sub(f)
+                                                           lb_Shown = True
+                                                           Dim lo_Link As LinkLabel = CType(f.Controls.Find("lnk", True)(0), LinkLabel)
+                                                           GetType(RenbeTix.About.frmAbout).GetMethod("lnk_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                                             .Invoke(f, {lo_Link, New LinkLabelLinkClickedEventArgs(lo_Link.Links(0))})
+                                                           f.Close()
+                                                         End Sub, lo_Failures)
+        lo_Main.mnuAbout.PerformClick()
+        Assert.Empty(lo_Failures)
+        Assert.True(lb_Shown)
+        Assert.Equal("Unable to open http://www.renbetix.example.", lo_Watch.Messages.Single().Split({": "}, 2, StringSplitOptions.None)(1))
       End Using
     Finally
       Environment.SetEnvironmentVariable("PATH", ls_Path)
     End Try
-
-    Dim lo_Failures As New List(Of Exception)
-    Dim lb_Shown As Boolean = False
-    CheckTests.WhenShown(Of RenbeTix.About.frmAbout)(Sub(f)
-                                                       lb_Shown = True
-                                                       f.Close()
-                                                     End Sub, lo_Failures)
-    lo_Main.mnuAbout.PerformClick()
-    Assert.Empty(lo_Failures)
-    Assert.True(lb_Shown)
   End Sub
 
 End Class
