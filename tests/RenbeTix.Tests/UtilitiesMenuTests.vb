@@ -231,6 +231,8 @@ Public Class UtilitiesMenuTests
     RenbeTix.modMain.fMain.mnuMode.PerformClick()
     Application.DoEvents()
     Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.True(RenbeTix.modMain.fMain.mnuUtPaDeleteByRecipient.Visible)
+    Assert.False(RenbeTix.modMain.fMain.mnuUtPyDeleteByEmployee.Visible)
 
     Dim ld_New As Date = #6/29/2006#
     Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
