@@ -2175,7 +2175,7 @@ Public Class cEnumR
 		RpJEarning = 31261
 		RpJEmployee = 31262
 		rpLabels = 31263
-		rpLayout = 31264
+		rpLayout = [Global]
 		rpLV_Summary = LV_SummaryReports
 		RpMC_Ex = 2123
 		rpMiscForm = 31265

@@ -449,6 +449,32 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub GlobalReportLayoutAppliesTheCopiesAndDateStampToEveryReport()
+    CompanyWithTwoPayrolls()
+    Dim lo_Cn As OleDb.OleDbConnection = RenbeTix.modMain.go_Company.Connection
+    Dim li_Reports As Integer = CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController"))
+    Assert.True(li_Reports > 50)
+    Dim lo_Layout As Timer = WhenShown(Of RenbeTix.frmRpLayout)(Sub(f)
+                                                                    Assert.Equal("All Reports", f.txtRpTitle.Text)
+                                                                    f.nudCopies.Value = 2
+                                                                    f.chkDateStamp.Checked = True
+                                                                    f.btnOK.PerformClick()
+                                                                  End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Watch.Answer = DialogResult.Yes
+      RenbeTix.modMain.fMain.mnuUtReportLayout.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(New String() {"Global Report Layout: Are you sure you want to apply these settings to all reports?"}, lo_Watch.Messages.ToArray)
+    End Using
+    lo_Layout.Dispose()
+    Assert.Equal(0, CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController WHERE Copies <> 2")))
+    Assert.True(CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController WHERE Copies = 2")) >= li_Reports)
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.PD_Totals, "**", 0, Nothing)
+    Assert.Equal(2, lo_Rp.Copies)
+    Assert.True(lo_Rp.DateStamp)
+  End Sub
+
+  <Fact>
   Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
     CompanyWithTwoPayrolls()
     Using lo_Watch As New DialogWatch
