@@ -1928,11 +1928,11 @@ Public Class cEnumB
     OkInsufficientAccess = 23
     Open = 24
     Opened = 25
-    OpenedOK = 26
+    OpenedOK = OK
     Opening = 27
     PermissionLevel = 28
     ReOpened = 29
-    ReusingCurrent = 30
+    ReusingCurrent = AlreadyOpen
     SetupIncomplete = 31
     Success = OK
     SuccessCreated = 33

@@ -310,6 +310,49 @@ Public Class ReportsTests
     Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
   End Sub
 
+  <Fact>
+  Public Sub AReportStackSetRunsTheCompanysStackFromTheReportStackSetsMenu()
+    CompanyWithTwoPayrolls()
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    lo_Stack.Name = "Month End"
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_Totals))
+    lo_Stack.Save()
+    Dim lo_Set As New RenbeTix.clsRpStackSet(0)
+    lo_Set.Name = "All Companies"
+    Dim lo_Item As New RenbeTix.clsRpStackSetItem
+    lo_Item.IdCo = RenbeTix.modMain.go_Company.Id
+    lo_Item.IdCoStack = lo_Stack.Id
+    lo_Item.Status = cEnum.Status.Active
+    lo_Set.ItemAL.Add(lo_Item)
+    lo_Set.Save()
+
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/31/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpStackSets.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpStackSetSel = Application.OpenForms.OfType(Of RenbeTix.frmRpStackSetSel)().Single()
+      lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "All Companies")
+      lo_Sel.btnRun.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(New String() {"Print Stack Set: Stack Set All Companies Completed."}, lo_Watch.Messages.ToArray)
+      lo_Sel.Close()
+    End Using
+    lo_Dates.Dispose()
+
+    ' The stack's report was made for the set's company over the dates chosen and printed.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, lo_Rp.Identifier)
+    Assert.Equal(#1/31/2026#, lo_Rp.DateEnd)
+    Assert.True(lo_Rp.PageNumber > 0)
+    Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
 
   ''' <summary>
   ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
