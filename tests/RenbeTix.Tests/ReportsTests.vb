@@ -518,6 +518,24 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub LeaveSummaryAndCertifiedPayrollMenuItemsOpenTheirSelectionWindows()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpLV_Summary.PerformClick()
+      Application.DoEvents()
+      Dim lo_Leave As RenbeTix.frmRpLV_SummarySel = Application.OpenForms.OfType(Of RenbeTix.frmRpLV_SummarySel)().Single()
+      Assert.Equal(cEnumR.RpIdentifier.LV_SummaryReports, RenbeTix.modMain.go_RpController.Identifier)
+      lo_Leave.Close()
+      RenbeTix.modMain.fMain.mnuRpTM_Certified.PerformClick()
+      Application.DoEvents()
+      Dim lo_Projects As RenbeTix.frmRpTM_Certified_ProjSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_ProjSel)().Single()
+      Assert.Equal(cEnumR.RpIdentifier.TM_CertifiedPayroll, RenbeTix.modMain.go_RpController.Identifier)
+      lo_Projects.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
   Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
     CompanyWithTwoPayrolls()
     Using lo_Watch As New DialogWatch
