@@ -356,12 +356,13 @@ Public Class ReportsTests
 
   ''' <summary>
   ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
-  ''' Summary, Combined, Department/Job, Deduction, Leave, Timesheet and Other reports and the
-  ''' management education report, in both modes where the menu has a Form 1099 one.
+  ''' Summary, Combined, Management, Department/Job, Deduction, Leave, Timesheet and Other reports,
+  ''' in both modes where the menu has a Form 1099 one.
   ''' </summary>
   Private Shared ReadOnly MenuReports As Integer() = {100, 101, 102, 103, 104, 106, 107, 108,
       110, 111, 112, 114, 300, 301, 302, 310, 311, 312, 313, 314, 315, 350, 360, 361, 362, 363,
-      400, 401, 402, 410, 411, 412, 413, 414, 415, 450, 460, 461, 462, 463, 505,
+      400, 401, 402, 410, 411, 412, 413, 414, 415, 450, 460, 461, 462, 463,
+      500, 501, 502, 503, 504, 505, 510, 511, 512, 513, 514, 515, 550, 551, 552, 560, 561, 562, 563,
       600, 601, 610, 611, 612, 613, 614, 615, 650, 651, 660, 661, 662, 663, 664,
       1800, 1802, 1804, 1806, 1901, 1902, 1903, 1904, 2301, 2302, 2400, 2401, 2403}
 
