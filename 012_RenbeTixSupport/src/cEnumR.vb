@@ -987,9 +987,6 @@ Public Class cEnumR
 		DepoRx1099ReqrRep = PD_Deposit_1099
 		DepositAccountsAll = TX_LiabilityByTax
 		DepositAccountsPs = TX_LiabilityByDpo
-		DepositPays = 30235
-		DepositAccountsAll = 30233
-		DepositAccountsPs = 30234
 		DepositPays = DN_LiabilityByDpo
 		Dept1099Basic = DP_DepartmentOverview_1099
 		Dept1099UserFive = DP_User4_1099
@@ -2972,11 +2969,8 @@ Public Class cEnumR
 		TXStartS = 31624
 		TXState_RW = 31625
 		TxStatusAccrual = TX_Status_1099
-		TxStatusDeduction = 31627
 		TxStatusTax = TX_Status
-		TxStatusAccrual = 31626
 		TxStatusDeduction = DN_Status
-		TxStatusTax = 31628
 		Under941 = 31629
 		Under941Sum = 31630
 		Universal_Export_Dept_Job = 31631
