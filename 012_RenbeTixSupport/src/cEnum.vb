@@ -2394,7 +2394,7 @@ Public Class cEnum
         GuaranteeFund = 1011
         Holiday = Personal
         Holidays = 1013
-        Hourly = 1014
+        Hourly = RegularWages
         Hours = 1015
         Intern = 1016
         LifeInsOver50000 = 14
@@ -2410,7 +2410,7 @@ Public Class cEnum
         NonTaxTravLodgingOnly = FringeBenefits
         NonTaxTravMealsOnly = ThirdPartySick
         NoPay = 1027
-        OverTime = 1028
+        OverTime = OvertimeWages
         OvertimeHourlyWages = 2
         OwnerPenBonus = Commission
         OwnerRegularIncome = Salary
@@ -3022,7 +3022,7 @@ Public Class cEnum
         InActiveDeleted = 47
         InactiveLocked = 48
         Incomplete = 49
-        InProcess = 50
+        InProcess = Active
         Invalid = 51
         IsActive = 1
         lActiveStatus = 1
@@ -3063,7 +3063,7 @@ Public Class cEnum
         Unchanged = 83
         Update = 84
         Used = 85
-        VALID = 86
+        VALID = Active
         vb_N06_APPROVED = 87
         vb_N06_Authorize = 88
         vb_N06_Authorized = 89

@@ -236,7 +236,7 @@ Public Class frmTmModeG
                     grd.Row(li_Row).Cell(li_Col).Text = "0"
                     grd.Row(li_Row).Cell(li_Col + 1).Text = CStr(Status.StillEqual)
                     grd.Row(li_Row).Cell(li_Col + 2).ForeColor = SystemColors.ControlText
-                    grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.ReadOnly
+                    grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.Off
 
                 Next lo_RpItem
 
@@ -257,7 +257,7 @@ Public Class frmTmModeG
                                 grd.Row(li_Row).Cell(li_Col).Text = CStr(lo_DataReader("Id"))
                                 grd.Row(li_Row).Cell(li_Col + 1).Text = CStr(Status.Modify)
                                 grd.Row(li_Row).Cell(li_Col + 2).ForeColor = SystemColors.ControlText
-                                grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.ReadOnly
+                                grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.Off
                             Else
                                 me_Status(lo_RpItem.Index) = Status.ToDelete
                                 grd.Row(li_Row).Cell(li_Col).Text = CStr(lo_DataReader("Id"))
@@ -278,7 +278,7 @@ Public Class frmTmModeG
                                 grd.Row(li_Row).Cell(li_Col).Text = "0"
                                 grd.Row(li_Row).Cell(li_Col + 1).Text = CStr(Status.StillEqual)
                                 grd.Row(li_Row).Cell(li_Col + 2).ForeColor = SystemColors.ControlText
-                                grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.ReadOnly
+                                grd.Row(li_Row).Cell(li_Col + 2).EditStatus = EditStatus.Off
                             End If
 
                         End If

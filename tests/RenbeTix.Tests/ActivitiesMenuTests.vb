@@ -223,6 +223,63 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Timesheet Data: frmTmSel lists both employees; Enter opens the company's
+  ''' timesheet mode (A, hours by day) where a week of hours is typed in day by day and saved;
+  ''' Process (frmTmProcess) turns the week into a payroll for each, calculated and saved, and marks
+  ''' the timesheet entries processed.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetWeekBecomesAPayroll()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
+      Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
+      Assert.Equal(2, lo_Sel.lst.Items.Count)
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.lst.SetSelected(1, True)
+      lo_Sel.btnEnter.PerformClick()
+      Application.DoEvents()
+
+      ' Monday to Friday, 8 hours a day for the first and 6 for the second.
+      Dim lo_Mode As RenbeTix.frmTmModeA = OpenForm(Of RenbeTix.frmTmModeA)()
+      lo_Mode.dtp.Value = md_PayDate.AddDays(-4)
+      For li_Day As Integer = 1 To 5
+        Assert.Equal(2, lo_Mode.grd.Rows)
+        For li_Row As Integer = 0 To 1
+          lo_Mode.grd.Row(li_Row).Cell(5).Text = If(li_Row = 0, "8", "6")
+          Invoke(lo_Mode, "grd_EditComplete", li_Row, 5)
+        Next
+        If li_Day < 5 Then lo_Mode.btnRight.PerformClick() Else lo_Mode.btnSaveClose.PerformClick()
+        Application.DoEvents()
+      Next
+      Assert.Equal(10, CInt(Scalar("SELECT COUNT(*) FROM aTm")))
+
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.lst.SetSelected(1, True)
+      lo_Sel.btnProcess.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmTmProcess = OpenForm(Of RenbeTix.frmTmProcess)()
+      lo_Process.dtpStart.Value = md_PayDate.AddDays(-4)
+      lo_Process.dtpEnd.Value = md_PayDate
+      lo_Process.dtpPayDate.Value = md_PayDate
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      ' 40 h x 15.00 and 30 h x 20.00, with their taxes, as Enter Payroll Data calculates them.
+      Dim lo_PyA As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_A.Id)), True)
+      Dim lo_PyB As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_B.Id)), True)
+      Assert.Equal(md_PayDate, lo_PyA.PayDate)
+      Assert.Equal(600D, lo_PyA.GrossPay)
+      Assert.Equal(600D, lo_PyB.GrossPay)
+      Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_PyA.NetPay)
+      Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aTm WHERE IdPy = 0 OR IdPy IS NULL OR Status <> ?", CInt(cEnum.Status.Processed))))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
   ''' account with their net pay; Print runs both through the check printer (clsRpCK_Check) onto the
   ''' account's printer, which numbers them from the next check number; a check page is then drawn
