@@ -744,9 +744,9 @@ Public Class cEnumB
   Public Enum DDCoOption As Integer
     One = 1
     Many = 2
-    Current = 3
-    CurrentCompany = 4
-    Multiple = 5
+    Current = One
+    CurrentCompany = One
+    Multiple = Many
   End Enum
 
   Public Enum DDCompanyIdOption As Byte
@@ -1919,7 +1919,7 @@ Public Class cEnumB
     IsOK = 14
     MissingSQLProgFiles = 15
     NewMasterFileOK = 16
-    NoBackup = 17
+    NoBackup = AlreadyOpen
     NoPeriod = 18
     NoPrivileges = 19
     Normal = 20
@@ -1934,7 +1934,7 @@ Public Class cEnumB
     ReOpened = 29
     ReusingCurrent = 30
     SetupIncomplete = 31
-    Success = 32
+    Success = OK
     SuccessCreated = 33
   End Enum
 
@@ -3248,7 +3248,7 @@ Public Class cEnumB
     ACH_Process = 182
     All_Groups = PaViewRecipient
     Allow_Reports_1099 = PaAgReports
-    AP_Invoice = 185
+    AP_Invoice = PaProcessDD
     Backup_Access = BackupData
     CanDelete = PaModifyRecipient
     CanModify = ModifyCompany
@@ -3319,7 +3319,7 @@ Public Class cEnumB
     PaRecipientReportsGroupA = 253
     PaViewRecipientGroupA = 254
     Pay = ViewDeposits
-    Pay_Pay = 256
+    Pay_Pay = PyProcessDD
     PayBillsWizard = 257
     Paychecks = PyListReports
     PayDates = PaAgReports

@@ -115,9 +115,13 @@ Public Class ActivitiesMenuTests
   ''' gross, federal income tax, social security, Medicare and net, Next saves the first and OK the
   ''' second; frmPySel then lists both with records, and opening one shows the saved figures again.
   ''' </summary>
-  Friend Shared Function EnterPayrollForTwo() As Integer()
+  Friend Shared Function EnterPayrollForTwo(Optional ByVal ao_Setup As Action(Of clsEm) = Nothing) As Integer()
     Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
     Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
+    If ao_Setup IsNot Nothing Then
+      ao_Setup(lo_A)
+      ao_Setup(lo_B)
+    End If
 
     ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
     Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
@@ -343,6 +347,78 @@ Public Class ActivitiesMenuTests
       ' The amount in words the check printer writes for the net pay.
       Dim ls_Words As String = CStr(GetType(RenbeTix.clsRpCK_Check).GetMethod("AmountToWords", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Decimal), GetType(Boolean)}, Nothing).Invoke(Nothing, New Object() {488.33D, False}))
       Assert.StartsWith("Four Hundred Eighty-Eight Dollars and Thirty-Three", ls_Words)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
+  ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
+  ''' originator for the current company and frmDDProcess writes the ACH file: a file header, one
+  ''' batch for the pay date whose entry records credit each employee's account with the net pay,
+  ''' and a file control record with the total credit; the deposits are then marked processed.
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositFileHoldsTheTwoNetAmounts()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_DD As New clsEmDD(ao_Em.Id)
+          lo_DD.ListPosition = 1
+          lo_DD.BankACH = "041000124"
+          lo_DD.Account = "7000" & ao_Em.Id
+          lo_DD.Calculation = cEnum.DDCalculation.Amount
+          lo_DD.Rate = -1
+          lo_DD.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_DD.Save()
+        End Sub)
+      Assert.Equal(488.33D, CDec(Scalar("SELECT Amount FROM aPyDD WHERE IdPy = ?", la_Ids(0))))
+
+      Dim lo_Org As New clsDDOrg
+      lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+      lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+      lo_Org.OriginatorACH = "041000124"
+      lo_Org.OriginatorFEIN = "31-1234567"
+      lo_Org.OriginatorOption = cEnumB.DDOriginatorOption.OriginatorACH
+      lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+      lo_Org.DestinationACH = "041000124"
+      lo_Org.DDFileSpec = ls_File
+      lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+      Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+      lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+      Assert.True(lo_Sel.rdoOne.Checked)
+      Assert.True(lo_Sel.btnOK.Enabled)
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+      Assert.Equal(md_PayDate, lo_Process.dtpEnding.Value.Date)
+      lo_Process.btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      Dim la_Lines As String() = File.ReadAllLines(ls_File)
+      Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
+      Assert.Equal(0, la_Lines.Length Mod 10)
+      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("6")).ToArray()
+      Assert.Equal(2, la_Entries.Length)
+      For Each ls_Entry As String In la_Entries
+        Assert.Equal("22", ls_Entry.Substring(1, 2))
+        Assert.Equal("041000124", ls_Entry.Substring(3, 9))
+        Assert.Equal("0000048833", ls_Entry.Substring(29, 10))
+      Next
+      Assert.StartsWith("7000", la_Entries(0).Substring(12, 17))
+      Assert.Contains("ALVAREZ", la_Entries(0).Substring(54, 22))
+      Assert.Contains("BRENNAN", la_Entries(1).Substring(54, 22))
+      Dim ls_Control As String = la_Lines.First(Function(l) l.StartsWith("9"))
+      Assert.Equal("000000097666", ls_Control.Substring(43, 12))
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPyDD WHERE IsProcessed <> 0")))
+      ' Closing saves the originator's choices in the common database this test made.
+      lo_Process.Close()
+      lo_Sel.Close()
+      Assert.Equal(ls_File, New clsDDOrg(RenbeTix.modMain.go_Program.Connection, lo_Org.Id).DDFileSpec)
     End Using
   End Sub
 
