@@ -1771,14 +1771,14 @@ Public Class cEnumB
     ArrowHorizontal = 4
     CalcEndAmount = 5
     CalcEndHours = 6
-    Calculator = 7
+    Calculator = CalculatorTime
     CalculatorTime = 8
     CalculatorUnits = 9
     ColumnDown = 10
-    Enter = 11
+    Enter = CalculatorTime
     KeySkip = 12
     [Stop] = 13
-    T10Key = 14
+    T10Key = CalculatorUnits
     Tab = 15
   End Enum
 

@@ -483,6 +483,18 @@ Public Class ActivitiesMenuTests
         If lo_Mod.grdCmp.Row(li_R).Cell(4).Text <> "" AndAlso li_Row < 0 Then li_Row = li_R
       Next
       Assert.True(li_Row >= 0)
+      ' The grid's calculator keys (F2 time, F3 units) open the calculator on its time or number page.
+      For Each le_Key As cEnumB.KeyAction In {cEnumB.KeyAction.CalculatorTime, cEnumB.KeyAction.CalculatorUnits}
+        Dim li_Page As Integer = -1
+        Dim lo_Failures As New List(Of Exception)
+        CheckTests.WhenShown(Of RenbeTix.frmSpCalculator)(Sub(f)
+                                                            li_Page = f.tbs.SelectedIndex
+                                                            f.Close()
+                                                          End Sub, lo_Failures)
+        Invoke(lo_Mod, "grdCmp_KeyActivated", le_Key, li_Row, 1)
+        Assert.Empty(lo_Failures)
+        Assert.Equal(If(le_Key = cEnumB.KeyAction.CalculatorTime, 0, 1), li_Page)
+      Next
       lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
       lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
       lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
