@@ -2384,7 +2384,7 @@ Public Class cEnum
         ComboMod = 1002
         ComboModTips = 1003
         Data_Entry_Hours = 1004
-        DoubleTime = 1005
+        DoubleTime = DoubletimeWages
         DoubleTimeHourlyWages = 3
         Ee_Bonus = 1006
         Ee_LifeInsurance = 1007

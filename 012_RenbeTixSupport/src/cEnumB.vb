@@ -882,8 +882,8 @@ Public Class cEnumB
     C_004 = 131077
     COMPANY_PAID_PREMIUM = 131078
     E_005 = 131079
-    Fica_Company = 131080
-    Fica_Employee = 131081
+    Fica_Company = FedOtherC
+    Fica_Employee = FedOtherE
     G_007 = 131082
     Gross = 131083
     K_009 = 131084

@@ -200,6 +200,32 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The employer's social security, Medicare and FUTA lines of a pay entered through Enter Payroll
+  ''' Data take their share of the wages (the company's incomes feed the company-paid federal taxes)
+  ''' and leave the net pay alone.
+  ''' </summary>
+  <Fact>
+  Public Sub EmployerTaxesOfAPayAreCalculated()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          For Each le_Anchor As cEnum.DedAnchor In {cEnum.DedAnchor.Employer_Social_Security, cEnum.DedAnchor.Employer_Medicare, cEnum.DedAnchor.Fed_Unemp_Tax}
+            ao_Em.DedAL.Add(New clsEmDed(ao_Em.Id, CoDed(le_Anchor)))
+          Next
+          ao_Em.Save()
+        End Sub)
+      ' 600.00 of wages: 6.2%, 1.45% and 0.8%.
+      Dim lo_Py As New clsPy(la_Ids(0), True)
+      Assert.Equal(37.2D, Ded(lo_Py, cEnum.DedAnchor.Employer_Social_Security))
+      Assert.Equal(8.7D, Ded(lo_Py, cEnum.DedAnchor.Employer_Medicare))
+      Assert.Equal(4.8D, Ded(lo_Py, cEnum.DedAnchor.Fed_Unemp_Tax))
+      Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_Py.NetPay)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Enter Payroll Data with no employee chosen in either list opens no payroll form and says so.
   ''' </summary>
   <Fact>
