@@ -797,7 +797,7 @@ Partial Public Class clsRpCK_Check
                         '* Amount
                         '****************************************************
 
-                    Case cEnumB.CkElement.Amount
+                    Case cEnumB.CkElement.AmountLabel
 
                         Select Case mo_CkItem.Family
 
