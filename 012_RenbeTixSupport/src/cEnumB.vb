@@ -2619,7 +2619,7 @@ Public Class cEnumB
     EarnRate = 372
     Em = 373
     EmCustom = 374
-    EmData = 375
+    EmData = Management
     EmField = 376
     EmFieldRate = 377
     Employee = 378
@@ -2679,8 +2679,8 @@ Public Class cEnumB
     LP1099MISC = 432
     lRpCoCustCust = 433
     lRpCoCustIrs = 434
-    lRpLabelItem = 435
-    lRpManagementItem = 436
+    lRpLabelItem = Label
+    lRpManagementItem = Management
     LvEarned = 437
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
@@ -2692,7 +2692,7 @@ Public Class cEnumB
     MediumCumulative = Compensation
     MediumHoliday = LeaveType
     MediumIncreasing = Income
-    Misc = 448
+    Misc = Label
     MuDedicated = 449
     MuSim = 450
     NewStateTaxes = 451

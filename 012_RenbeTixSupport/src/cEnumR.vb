@@ -847,7 +847,7 @@ Public Class cEnumR
 		CoLabeledSetupRptC = 30122
 		CoLabeledSetupRxRpt = 30123
 		CoLabeledSetupRxRptB = 30124
-		CoLabels = 30125
+		CoLabels = MC_CoLabels
 		CoLabelsRx1099 = 30126
 		CoLeaveTypeList = 30127
 		CoListCompensation = 30128
@@ -1074,7 +1074,7 @@ Public Class cEnumR
 		EmApPayableFederal941 = 30298
 		EmApPayableRemoteFederal941 = 30299
 		EmApPayableRemoteStatus = 30300
-		EmLabels = 30301
+		EmLabels = MC_EmLabels
 		EmLS1 = 30302
 		EmMaster = 30303
 		Emp_for_CheckNumber = 30304
@@ -1101,10 +1101,10 @@ Public Class cEnumR
 		EmplDirectFormF = 30325
 		EmplLabeledReports = 30326
 		EmplLabeledSetupRpt = 30327
-		EmplLabels = 30328
+		EmplLabels = MC_EmLabels
 		Employee_Management_FromTo = 30329
 		Employee_Management_Terminated = 30330
-		Employee_Worksheet = 30331
+		Employee_Worksheet = MC_EmWorksheet
 		EmployeeDetail = 30332
 		EmployeeList = 30333
 		EmployeeNotes = 30334
@@ -1116,7 +1116,7 @@ Public Class cEnumR
 		EmployeeW2 = 30336
 		EmployeeW2c = 30337
 		EmployeeWorkPeriod_503 = 503
-		EmployeeWorksheet = 30338
+		EmployeeWorksheet = MC_EmWorksheet
 		EmployerPa39 = 30339
 		EmployerPa80 = 30340
 		EmploymentNotes = 30341
@@ -1224,9 +1224,9 @@ Public Class cEnumR
 		GA_DOL4N = 30419
 		GA_DOL4NI = 30420
 		GA_DOL4NII = 30421
-		gc_flMcCoLabels = 30422
-		gc_flMcEmLabels = 30423
-		gc_flMcRcLabels = 30424
+		gc_flMcCoLabels = MC_CoLabels
+		gc_flMcEmLabels = MC_EmLabels
+		gc_flMcRcLabels = MC_RcLabels
 		GeneLedeRep_B = PD_GeneralLedger_Dept
 		GeneLederRep = PD_GeneralLedger
 		Georgia_Magnetic_Filing = 30427
@@ -1773,7 +1773,7 @@ Public Class cEnumR
 		Projection_WH = 30903
 		PY_Checks = 30904
 		PyBatch = 30905
-		PYWorksheets = 30906
+		PYWorksheets = MC_EmWorksheet
 		QuarterlyEFiling117 = 30907
 		QuarterlyEFiling1270 = 30908
 		QuarterlyEFiling1295 = 30909
@@ -1852,7 +1852,7 @@ Public Class cEnumR
 		r21425 = 30982
 		R_CmpList = 30983
 		R_TaxList = 30984
-		RcLabels = 30985
+		RcLabels = MC_RcLabels
 		RcpExLog = 30986
 		RcptMsgandSigPref = 505
 		RcReg = 30988
@@ -2091,7 +2091,7 @@ Public Class cEnumR
 		rpCM_User1 = 489
 		rpCM_User2 = 490
 		rpCM_User3 = 491
-		RpCo_LabelS = 31202
+		RpCo_LabelS = MC_CoLabels
 		rpCON_941 = 949
 		rpCON_AuxLiability = 12003
 		RpCON_Form940 = 12004
@@ -2119,7 +2119,7 @@ Public Class cEnumR
 		rpEM_DeductionSummary = 31205
 		rpEM_EmDistrib = 31206
 		rpEM_GroupDetail = 31207
-		RpEm_LabelS = 31208
+		RpEm_LabelS = MC_EmLabels
 		rpEM_labor_distribution = 31209
 		rpEM_labor_distribution_pd = 31210
 		rpEM_Leave = 31211
@@ -2203,7 +2203,7 @@ Public Class cEnumR
 		rpPR_940e = 31267
 		rpPR_941e = 31268
 		rpPR_Quarterly = 31269
-		RpRc_LabelS = 31270
+		RpRc_LabelS = MC_RcLabels
 		rpRC_postTransactional = 31271
 		rpRC_preTransactional = 31272
 		rpSM_ByRecipient0 = 374

@@ -31,12 +31,12 @@ Public Class clsCkReconcile
       loCommand.Connection = go_Company.Connection
 
       'Just one account in process.  Start there.
-      loCommand.CommandText = "SELECT Count(*) AS TheCount FROM aCkAct WHERE Status = " & DocStatus.InProcess & " AND RecordType <> " & RecordType.Default
+      loCommand.CommandText = "SELECT Count(*) AS TheCount FROM aCkAct WHERE Status = " & DocStatus.InProcess & " AND RecordType <> " & RecordType.PermanentHidden
       Dim lnCount As Integer = CInt(loCommand.ExecuteScalar)
       ' A count of zero also falls to the selection list, not just a count above one.
       If lnCount = 1 Then
          ' Uses the same filter as the count, so ExecuteScalar returns that one account's Id.
-         loCommand.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & DocStatus.InProcess & " AND RecordType <> " & RecordType.Default
+         loCommand.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & DocStatus.InProcess & " AND RecordType <> " & RecordType.PermanentHidden
          mo_CkAct = New RenbeTix.Check.cCkAct(go_Company.Connection, CInt(loCommand.ExecuteScalar))
 
          Dim loSetup As New RenbeTix.frmCkReconcileSetup(mo_CkAct, mb_RunReport)

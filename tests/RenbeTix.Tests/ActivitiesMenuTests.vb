@@ -449,6 +449,87 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Reconcile Checking Account for the payroll's account: the statement's ending balance
+  ''' goes in (frmCkReconcileSetup), the two payroll checks are listed (frmCkReconcileClear), the
+  ''' first is marked cleared, and OK stores the cleared mark and the account's new balance.
+  ''' </summary>
+  <Fact>
+  Public Sub ReconcileClearsTheChosenCheck()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+      ClickMenu(RenbeTix.modMain.fMain.mnuActReconcile)
+      Dim lo_Setup As RenbeTix.frmCkReconcileSetup = OpenForm(Of RenbeTix.frmCkReconcileSetup)()
+      lo_Setup.txtNewBalance.Text = "1511.67"
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Clear As RenbeTix.frmCkReconcileClear = OpenForm(Of RenbeTix.frmCkReconcileClear)()
+      Assert.Equal(2, lo_Clear.lsv.Items.Count)
+      Dim lo_First As ListViewItem = lo_Clear.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(7).Text = CStr(la_Ids(0)))
+      Assert.Equal("488.33", lo_First.SubItems(4).Text)
+      lo_First.Checked = True
+      lo_Clear.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.True(CBool(Scalar("SELECT Cleared FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.False(CBool(Scalar("SELECT Cleared FROM aPy WHERE Id = ?", la_Ids(1))))
+      Assert.Equal(1511.67D, New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct).Balance)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Print Labels and Print Worksheets: each lists the employees, and Display lays the
+  ''' chosen employees' labels or worksheets out on pages with ink on them.
+  ''' </summary>
+  <Fact>
+  Public Sub LabelsAndWorksheetsAreLaidOutForTheEmployees()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    NewHourlyEmployee("2", "Brennan", 20D)
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActLabels)
+      Dim lo_Labels As RenbeTix.frmSpLabels = OpenForm(Of RenbeTix.frmSpLabels)()
+      Assert.Equal(2, lo_Labels.lst.Items.Count)
+      ' Setup: the label carries the employee's name and full address.
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmSpLabelsSet)(
+        Sub(f)
+          f.lstItems.SelectedIndex = 0
+          f.btnAdd.PerformClick()
+          f.lstItems.SelectedIndex = f.lstItems.Items.Cast(Of RenbeTix.Support.clsRpItem)().ToList().FindIndex(Function(i) i.Title = "Address (Full)")
+          f.btnAdd.PerformClick()
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Labels.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
+      lo_Labels.lst.SetSelected(0, True)
+      lo_Labels.lst.SetSelected(1, True)
+      lo_Labels.btnDisplay.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(2, RenbeTix.modMain.go_RpController.Items.Count)
+      ' The report window Display opened is put away; the pages are drawn as its preview draws them.
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Pages As List(Of Drawing.Bitmap) = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the label page is blank")
+      SetupMenuTests.CloseWindows()
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActWorksheets)
+      Dim lo_Sheets As RenbeTix.frmEmWorksheetSel = OpenForm(Of RenbeTix.frmEmWorksheetSel)()
+      Assert.Equal(2, lo_Sheets.lst.Items.Count)
+      lo_Sheets.lst.SetSelected(0, True)
+      lo_Sheets.lst.SetSelected(1, True)
+      lo_Sheets.btnDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      lo_Pages = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the worksheet page is blank")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Enter Deposit and Payment Data: frmPmtSel, Add's list of deposit types
   ''' (frmPmtTypeSel), the first type opens frmPmtMod for a new payment; an amount typed into its
   ''' first line makes the payment amount, and OK saves the payment with its lines.
