@@ -884,7 +884,6 @@ Public Class cEnumB
     E_005 = 131079
     Fica_Company = FedOtherC
     Fica_Employee = FedOtherE
-    Fica_Employee = 131081
     G_007 = 131082
     Gross = 131083
     K_009 = 131084
@@ -1919,10 +1918,8 @@ Public Class cEnumB
     IllegalVersion = 13
     IsOK = 14
     MissingSQLProgFiles = 15
-    NewMasterFileOK = 16
-    NoBackup = AlreadyOpen
     NewMasterFileOK = Success
-    NoBackup = 17
+    NoBackup = AlreadyOpen
     NoPeriod = 18
     NoPrivileges = 19
     Normal = 20
