@@ -10,8 +10,18 @@ Imports N06S
 ''' open them, and checked in the company database.
 ''' </summary>
 Public Class ActivitiesMenuTests
+  Implements IDisposable
 
   Private Shared ReadOnly md_PayDate As Date = #1/13/2006#
+
+  Public Sub New()
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>The windows a test leaves are put away while its company is still open.</summary>
+  Public Sub Dispose() Implements IDisposable.Dispose
+    SetupMenuTests.CloseWindows()
+  End Sub
 
   ''' <summary>
   ''' The main program behind the activation check with a new Jet company made by frmCoNew_JET's OK.
@@ -526,6 +536,110 @@ Public Class ActivitiesMenuTests
       lo_Pages = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
       Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the worksheet page is blank")
       Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A mail server on this machine for the e-mailed summaries: answers the SMTP dialog and keeps each
+  ''' message's text as it arrives.
+  ''' </summary>
+  Private NotInheritable Class MailServer
+    Implements IDisposable
+    Private ReadOnly mo_Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+    Public ReadOnly Messages As New Concurrent.ConcurrentQueue(Of String)
+
+    Public Sub New()
+      mo_Listener.Start()
+      Dim lo_Thread As New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+      lo_Thread.Start()
+    End Sub
+
+    Public ReadOnly Property Port As Integer
+      Get
+        Return CType(mo_Listener.LocalEndpoint, Net.IPEndPoint).Port
+      End Get
+    End Property
+
+    Private Sub Serve()
+      Try
+        Do
+          Using lo_Client As Net.Sockets.TcpClient = mo_Listener.AcceptTcpClient()
+            Dim lo_Reader As New StreamReader(lo_Client.GetStream())
+            Dim lo_Writer As New StreamWriter(lo_Client.GetStream()) With {.NewLine = vbCrLf, .AutoFlush = True}
+            Dim lo_Text As Text.StringBuilder = Nothing
+            lo_Writer.WriteLine("220 localhost")
+            Do
+              Dim ls_Line As String = lo_Reader.ReadLine()
+              If ls_Line Is Nothing Then Exit Do
+              If lo_Text IsNot Nothing Then
+                If ls_Line = "." Then
+                  Messages.Enqueue(lo_Text.ToString())
+                  lo_Text = Nothing
+                  lo_Writer.WriteLine("250 OK")
+                Else
+                  lo_Text.AppendLine(ls_Line)
+                End If
+              ElseIf ls_Line.StartsWith("DATA") Then
+                lo_Text = New Text.StringBuilder
+                lo_Writer.WriteLine("354 End with <CRLF>.<CRLF>")
+              ElseIf ls_Line.StartsWith("QUIT") Then
+                lo_Writer.WriteLine("221 Bye")
+                Exit Do
+              Else
+                lo_Writer.WriteLine("250 OK")
+              End If
+            Loop
+          End Using
+        Loop
+      Catch ex As Net.Sockets.SocketException
+      Catch ex As ObjectDisposedException
+      End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+      mo_Listener.Stop()
+    End Sub
+  End Class
+
+  ''' <summary>
+  ''' Print Checks > E-mail Summaries for the payroll: with the sender's address set for the company and
+  ''' the mail server of Email Setup pointed at this machine, each employee gets a payroll summary at
+  ''' the address on file, showing the net pay.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollSummariesAreEmailedToTheEmployees()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch, lo_Server As New MailServer
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          ao_Em.EMailAddress = ao_Em.Name.Last.ToLower() & "@juniper.test"
+          ao_Em.Save()
+        End Sub)
+      RenbeTix.modMain.go_Company.SaveSetting("Settings", "Email From Address", "payroll@juniper.test")
+      RenbeTix.modMain.go_Program.SaveSetting("Email", "SMTP Server", "127.0.0.1")
+      RenbeTix.modMain.go_Program.SaveSetting("Email", "Port", CStr(lo_Server.Port))
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      Assert.Equal(2, lo_Sel.lsv.Items.Count)
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
+      lo_Sel.btnSummaryEmail.PerformClick()
+      Application.DoEvents()
+      For li_Wait As Integer = 1 To 50
+        If lo_Server.Messages.Count >= 2 Then Exit For
+        Threading.Thread.Sleep(100)
+      Next
+      Assert.Empty(lo_Watch.Messages)
+      Dim la_Mail As String() = lo_Server.Messages.ToArray()
+      Assert.Equal(2, la_Mail.Length)
+      For Each ls_Name As String In {"alvarez", "brennan"}
+        Dim ls_Mail As String = la_Mail.Single(Function(m) m.Contains("To: <" & ls_Name & "@juniper.test>"))
+        Assert.Contains("From: <payroll@juniper.test>", ls_Mail)
+        Assert.Contains("Subject: Payroll Summary", ls_Mail)
+        Assert.Contains("488.33", ls_Mail)
+      Next
     End Using
   End Sub
 
