@@ -321,9 +321,10 @@ Public Class ActivitiesMenuTests
 
   ''' <summary>
   ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
-  ''' account with their net pay; Print runs both through the check printer (clsRpCK_Check) onto the
-  ''' account's printer, which numbers them from the next check number; a check page is then drawn
-  ''' as the preview draws it, onto a bitmap, and the amount the printer writes in words is the net.
+  ''' account with their net pay; Display shows them in the report window, whose preview draws a
+  ''' check page and numbers nothing; Print runs both through the check printer (clsRpCK_Check) onto
+  ''' the account's printer, which numbers them from the next check number; the amount the printer
+  ''' writes in words is the net.
   ''' </summary>
   <Fact>
   Public Sub ChecksForThePayrollAreListedNumberedAndDrawn()
@@ -354,6 +355,20 @@ Public Class ActivitiesMenuTests
         Assert.Equal("488.33", lo_Item.SubItems(10).Text)
         lo_Item.Selected = True
       Next
+      ' Display: the checks in the report window's preview, drawn as it draws them; nothing is numbered.
+      Dim li_Unnumbered As Integer = CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0)))
+      lo_Sel.btnCheckDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Pages As List(Of Drawing.Bitmap) = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the check page is blank")
+      Assert.Equal(li_Unnumbered, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
+      SetupMenuTests.CloseWindows()
+      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      lo_Sel = OpenForm(Of RenbeTix.frmCkSel)()
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
       lo_Sel.btnCheckPrint.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
@@ -361,25 +376,6 @@ Public Class ActivitiesMenuTests
       Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
       Assert.Equal(1002, New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct).LastCheckNumber)
       Assert.Equal("1003", lo_Sel.txtNumber.Text)
-
-      ' The preview's page of the last check, drawn onto a bitmap (the controller is marked as
-      ' displaying, so the drawing numbers nothing).
-      Dim lo_Ctl As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
-      lo_Ctl.GetType().GetField("mb_IsDisplayed", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Ctl, True)
-      Using lo_Bitmap As New Drawing.Bitmap(850, 1100)
-        Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bitmap)
-          lo_G.Clear(Drawing.Color.White)
-          RenbeTix.clsRpCK_Check.PrintPage(New Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Printing.PageSettings()))
-        End Using
-        Dim li_Dark As Integer = 0
-        For li_Y As Integer = 0 To lo_Bitmap.Height - 1 Step 4
-          For li_X As Integer = 0 To lo_Bitmap.Width - 1 Step 4
-            If lo_Bitmap.GetPixel(li_X, li_Y).GetBrightness() < 0.5F Then li_Dark += 1
-          Next
-        Next
-        Assert.True(li_Dark > 100, "the check page is blank")
-      End Using
-      Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
       ' The amount in words the check printer writes for the net pay.
       Dim ls_Words As String = CStr(GetType(RenbeTix.clsRpCK_Check).GetMethod("AmountToWords", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Decimal), GetType(Boolean)}, Nothing).Invoke(Nothing, New Object() {488.33D, False}))
       Assert.StartsWith("Four Hundred Eighty-Eight Dollars and Thirty-Three", ls_Words)
