@@ -56,7 +56,7 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>A company with one employee paid twice in January 2026 (40 h and 30 h at 20.00).</summary>
-  Private Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
+  Friend Shared Function CompanyWithTwoPayrolls() As N06S.clsPy()
     NewCompany("Birch Lane Bakery")
     Dim lo_Em As New N06S.clsEm("101", 0, "OH")
     lo_Em.Name.Last = "Okafor"
@@ -67,7 +67,7 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>The report as its menu item makes it, over the dates its setup would give, generated.</summary>
-  Private Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
+  Friend Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
     RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(ae_Id, "**", 0, Nothing)
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
     lo_Rp.DateStart = ad_Start
@@ -118,7 +118,7 @@ Public Class ReportsTests
     Return lo_Rows
   End Function
 
-  Private Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
+  Friend Shared Function Inked(ByVal ao_Bmp As Bitmap) As Boolean
     For li_Y As Integer = 0 To ao_Bmp.Height - 1 Step 4
       For li_X As Integer = 0 To ao_Bmp.Width - 1 Step 2
         If ao_Bmp.GetPixel(li_X, li_Y).R < 128 Then Return True
@@ -212,6 +212,51 @@ Public Class ReportsTests
   End Sub
 
 
+  ''' <summary>The department report's rows (by breakout, totals last) as whether each is the totals row and the amounts of its cells.</summary>
+  Private Shared Function DepartmentRows() As List(Of KeyValuePair(Of Boolean, Decimal()))
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpDP_Department).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Rows As New List(Of KeyValuePair(Of Boolean, Decimal()))
+    For Each lo_Row As Object In lo_List
+      Dim lo_Cells As ArrayList = CType(lo_Row.GetType.GetField("SmItemAL", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(lo_Row), ArrayList)
+      Dim lb_Total As Boolean = CBool(lo_Row.GetType.GetField("IsTotal", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(lo_Row))
+      lo_Rows.Add(New KeyValuePair(Of Boolean, Decimal())(lb_Total, lo_Cells.Cast(Of Object).Select(Function(c) CDec(c.GetType.GetField("Amount", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(c))).ToArray))
+    Next
+    Return lo_Rows
+  End Function
+
+  ''' <summary>
+  ''' The department overview's layout as its setup windows save it: the hourly income (an income of
+  ''' the list) and net pay (one of the other items), broken out by employee.
+  ''' </summary>
+  Private Shared Sub DepartmentLayout(ByVal ao_Py As N06S.clsPy)
+    Dim li_IdCoInc As Integer = ao_Py.IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
+    Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.CoInc, li_IdCoInc},
+           New Integer() {cEnumB.RpItemFamily.OtherDP, cEnumB.IdItem.NetPay})
+    Dim lo_Breakout As New RenbeTix.clsRpBreakout(cEnumB.BreakoutFamily.Independant, cEnumR.RpIdentifier.DP_DepartmentOverview, cEnumB.Breakout.Employee)
+    lo_Breakout.ListPosition = 1
+    lo_Breakout.Save()
+  End Sub
+
+  <Fact>
+  Public Sub DepartmentOverviewReportGivesEachEmployeesHourlyIncomeAndNetPayOverTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    DepartmentLayout(la_Py(0))
+
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
+    Assert.True(lo_Rp.PermissionOK)
+    Assert.Equal("Department Overview Report", lo_Rp.Title)
+    Dim ln_Net As Decimal = la_Py(0).NetPay + la_Py(1).NetPay
+    Dim lo_Rows As List(Of KeyValuePair(Of Boolean, Decimal())) = DepartmentRows()
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows.Single(Function(r) Not r.Key).Value)
+    Assert.Equal(New Decimal() {1400D, ln_Net}, lo_Rows.Last.Value)
+    Assert.True(lo_Rows.Last.Key)
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
+
+    ' Only the second pay falls in the second half of the month.
+    Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/20/2026#, #1/31/2026#)
+    Assert.Equal(New Decimal() {600D, la_Py(1).NetPay}, DepartmentRows().Last.Value)
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
@@ -265,17 +310,71 @@ Public Class ReportsTests
     Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
   End Sub
 
+  <Fact>
+  Public Sub AReportStackSetRunsTheCompanysStackFromTheReportStackSetsMenu()
+    CompanyWithTwoPayrolls()
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    lo_Stack.Name = "Month End"
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_Totals))
+    lo_Stack.Save()
+    Dim lo_Set As New RenbeTix.clsRpStackSet(0)
+    lo_Set.Name = "All Companies"
+    Dim lo_Item As New RenbeTix.clsRpStackSetItem
+    lo_Item.IdCo = RenbeTix.modMain.go_Company.Id
+    lo_Item.IdCoStack = lo_Stack.Id
+    lo_Item.Status = cEnum.Status.Active
+    lo_Set.ItemAL.Add(lo_Item)
+    lo_Set.Save()
+
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/31/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpStackSets.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpStackSetSel = Application.OpenForms.OfType(Of RenbeTix.frmRpStackSetSel)().Single()
+      lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "All Companies")
+      lo_Sel.btnRun.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(New String() {"Print Stack Set: Stack Set All Companies Completed."}, lo_Watch.Messages.ToArray)
+      lo_Sel.Close()
+    End Using
+    lo_Dates.Dispose()
+
+    ' The stack's report was made for the set's company over the dates chosen and printed.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, lo_Rp.Identifier)
+    Assert.Equal(#1/31/2026#, lo_Rp.DateEnd)
+    Assert.True(lo_Rp.PageNumber > 0)
+    Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
+  End Sub
+
 
   ''' <summary>
-  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date reports
-  ''' but the details list (105), and the Summary reports but the two by-employee ones (320, 321).
+  ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
+  ''' Summary, Combined, Management, Department/Job, Deduction, Leave, Timesheet and Other reports,
+  ''' in both modes where the menu has a Form 1099 one.
   ''' </summary>
   Private Shared ReadOnly MenuReports As Integer() = {100, 101, 102, 103, 104, 106, 107, 108,
-      300, 301, 302, 310, 311, 312, 313, 314, 315}
+      110, 111, 112, 114, 300, 301, 302, 310, 311, 312, 313, 314, 315, 350, 360, 361, 362, 363,
+      400, 401, 402, 410, 411, 412, 413, 414, 415, 450, 460, 461, 462, 463,
+      500, 501, 502, 503, 504, 505, 510, 511, 512, 513, 514, 515, 550, 551, 552, 560, 561, 562, 563,
+      600, 601, 610, 611, 612, 613, 614, 615, 650, 651, 660, 661, 662, 663, 664,
+      1800, 1802, 1804, 1806, 1901, 1902, 1903, 1904, 2301, 2302, 2400, 2401, 2403}
+
+  ''' <summary>
+  ''' The reports whose menu item lists the employees first (frmRpEmSel): they run over the
+  ''' employee picked, or for the details report over each pay picked.
+  ''' </summary>
+  Private Shared ReadOnly EmployeeReports As Integer() = {105, 320, 321, 1910, 1911, 2303, 2402}
 
   <Fact>
   Public Sub EachMenuReportGeneratesAndDrawsItsPagesOnTheTwoPayrollCompany()
-    CompanyWithTwoPayrolls()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
     Dim lo_Failures As New List(Of String)
     Dim lo_Modal As New Timer With {.Interval = 200}
     AddHandler lo_Modal.Tick, Sub()
@@ -287,10 +386,24 @@ Public Class ReportsTests
                                 Next
                               End Sub
     lo_Modal.Start()
-    For Each li_Id As Integer In MenuReports
+    For Each li_Id As Integer In MenuReports.Concat(EmployeeReports)
       Try
         CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
-        Dim lo_Rp As RenbeTix.clsRpController = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        Dim lo_Rp As RenbeTix.clsRpController
+        If EmployeeReports.Contains(li_Id) Then
+          ' As frmRpEmSel's Display button leaves it: the rows picked, the first one's employee.
+          lo_Rp = New RenbeTix.clsRpController(CType(li_Id, cEnumR.RpIdentifier), "**", 0, Nothing)
+          RenbeTix.modMain.go_RpController = lo_Rp
+          lo_Rp.DateStart = #1/1/2026#
+          lo_Rp.DateEnd = #1/31/2026#
+          For Each lo_Py As N06S.clsPy In If(li_Id = 105, la_Py, {la_Py(0)})
+            lo_Rp.Items.Add(New cListItem("", lo_Py.IdEm, lo_Py.Id))
+          Next
+          lo_Rp.IdItem = la_Py(0).IdEm
+          lo_Rp.Generate()
+        Else
+          lo_Rp = Generate(CType(li_Id, cEnumR.RpIdentifier), #1/1/2026#, #1/31/2026#)
+        End If
         Dim lo_Pages As List(Of Bitmap) = DrawPages(lo_Rp)
         If Not Inked(lo_Pages(0)) Then lo_Failures.Add(li_Id & ": blank page")
       Catch ex As Exception
@@ -305,6 +418,123 @@ Public Class ReportsTests
     Assert.Empty(lo_Failures)
   End Sub
 
+
+  ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
+  Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
+    CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
+  End Sub
+
+  <Fact>
+  Public Sub ToolbarReportsButtonRunsTheSummaryOverviewFromItsTab()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabSummary
+      Application.DoEvents()
+      ClickRun(lo_Sel.rpbSM_Overview)
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.SM_Overview, lo_Rp.Identifier)
+    Assert.Equal("Summary Report - Overview", lo_Rp.Title)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
+    lo_Window.Close()
+  End Sub
+
+  <Fact>
+  Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRp1099SM_Overview.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.SM_Overview_1099, lo_Rp.Identifier)
+    Assert.Equal("Form 1099 Summary Report - Overview", lo_Rp.Title)
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
+    lo_Window.Close()
+  End Sub
+
+  <Fact>
+  Public Sub ReportWindowsFileButtonSendsTheDepartmentOverviewToACommaDelimitedFile()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    DepartmentLayout(la_Py(0))
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
+    lo_Rp.Display()
+    Application.DoEvents()
+    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+    Assert.True(lo_Window.btnFile.Visible)
+    Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "department.csv")
+    Dim lo_ToFile As Timer = WhenShown(Of RenbeTix.frmRpToFile)(Sub(f)
+                                                                  f.txtFile.Text = ls_File
+                                                                  f.cboDelimiter.SelectedIndex = cEnumB.RpDelimiter.Comma
+                                                                  f.chkHeading.Checked = True
+                                                                  f.chkQuotes.Checked = False
+                                                                  f.btnFile.PerformClick()
+                                                                  f.Close()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Window.btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages, Function(m) m.StartsWith("Report to File: The report file has been created"))
+    End Using
+    lo_ToFile.Dispose()
+    lo_Window.Close()
+    Dim la_Lines As String() = IO.File.ReadAllLines(ls_File)
+    Dim ls_Net As String = (la_Py(0).NetPay + la_Py(1).NetPay).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
+    Assert.Contains(la_Lines, Function(l) l.Contains("Okafor") AndAlso l.Contains("1400.00") AndAlso l.Contains(ls_Net))
+  End Sub
+
+  <Fact>
+  Public Sub GlobalReportLayoutAppliesTheCopiesAndDateStampToEveryReport()
+    CompanyWithTwoPayrolls()
+    Dim lo_Cn As OleDb.OleDbConnection = RenbeTix.modMain.go_Company.Connection
+    Dim li_Reports As Integer = CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController"))
+    Assert.True(li_Reports > 50)
+    Dim lo_Layout As Timer = WhenShown(Of RenbeTix.frmRpLayout)(Sub(f)
+                                                                    Assert.Equal("All Reports", f.txtRpTitle.Text)
+                                                                    f.nudCopies.Value = 2
+                                                                    f.chkDateStamp.Checked = True
+                                                                    f.btnOK.PerformClick()
+                                                                  End Sub)
+    Using lo_Watch As New DialogWatch
+      lo_Watch.Answer = DialogResult.Yes
+      RenbeTix.modMain.fMain.mnuUtReportLayout.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(New String() {"Global Report Layout: Are you sure you want to apply these settings to all reports?"}, lo_Watch.Messages.ToArray)
+    End Using
+    lo_Layout.Dispose()
+    Assert.Equal(0, CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController WHERE Copies <> 2")))
+    Assert.True(CInt(DatabaseTests.Scalar(lo_Cn, "SELECT COUNT(*) FROM aRpController WHERE Copies = 2")) >= li_Reports)
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.PD_Totals, "**", 0, Nothing)
+    Assert.Equal(2, lo_Rp.Copies)
+    Assert.True(lo_Rp.DateStamp)
+  End Sub
+
+  <Fact>
+  Public Sub LeaveSummaryAndCertifiedPayrollMenuItemsOpenTheirSelectionWindows()
+    CompanyWithTwoPayrolls()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpLV_Summary.PerformClick()
+      Application.DoEvents()
+      Dim lo_Leave As RenbeTix.frmRpLV_SummarySel = Application.OpenForms.OfType(Of RenbeTix.frmRpLV_SummarySel)().Single()
+      Assert.Equal(cEnumR.RpIdentifier.LV_SummaryReports, RenbeTix.modMain.go_RpController.Identifier)
+      lo_Leave.Close()
+      RenbeTix.modMain.fMain.mnuRpTM_Certified.PerformClick()
+      Application.DoEvents()
+      Dim lo_Projects As RenbeTix.frmRpTM_Certified_ProjSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_ProjSel)().Single()
+      Assert.Equal(cEnumR.RpIdentifier.TM_CertifiedPayroll, RenbeTix.modMain.go_RpController.Identifier)
+      lo_Projects.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
 
   <Fact>
   Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
