@@ -2681,9 +2681,6 @@ Public Class cEnumB
     lRpCoCustIrs = 434
     lRpLabelItem = Label
     lRpManagementItem = Management
-    LvEarned = 437
-    lRpLabelItem = 435
-    lRpManagementItem = 436
     LvEarned = LeaveEarned
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
