@@ -744,9 +744,9 @@ Public Class cEnumB
   Public Enum DDCoOption As Integer
     One = 1
     Many = 2
-    Current = 3
-    CurrentCompany = 4
-    Multiple = 5
+    Current = One
+    CurrentCompany = One
+    Multiple = Many
   End Enum
 
   Public Enum DDCompanyIdOption As Byte
@@ -883,7 +883,7 @@ Public Class cEnumB
     COMPANY_PAID_PREMIUM = 131078
     E_005 = 131079
     Fica_Company = FedOtherC
-    Fica_Employee = 131081
+    Fica_Employee = FedOtherE
     G_007 = 131082
     Gross = 131083
     K_009 = 131084
@@ -1771,14 +1771,14 @@ Public Class cEnumB
     ArrowHorizontal = 4
     CalcEndAmount = 5
     CalcEndHours = 6
-    Calculator = 7
+    Calculator = CalculatorTime
     CalculatorTime = 8
     CalculatorUnits = 9
     ColumnDown = 10
-    Enter = 11
+    Enter = CalculatorTime
     KeySkip = 12
     [Stop] = 13
-    T10Key = 14
+    T10Key = CalculatorUnits
     Tab = 15
   End Enum
 
@@ -1919,7 +1919,7 @@ Public Class cEnumB
     IsOK = 14
     MissingSQLProgFiles = 15
     NewMasterFileOK = Success
-    NoBackup = 17
+    NoBackup = AlreadyOpen
     NoPeriod = 18
     NoPrivileges = 19
     Normal = 20
@@ -2619,7 +2619,7 @@ Public Class cEnumB
     EarnRate = 372
     Em = 373
     EmCustom = 374
-    EmData = 375
+    EmData = Management
     EmField = 376
     EmFieldRate = 377
     Employee = Management
@@ -2679,8 +2679,8 @@ Public Class cEnumB
     LP1099MISC = 432
     lRpCoCustCust = 433
     lRpCoCustIrs = 434
-    lRpLabelItem = 435
-    lRpManagementItem = 436
+    lRpLabelItem = Label
+    lRpManagementItem = Management
     LvEarned = LeaveEarned
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
@@ -2692,7 +2692,7 @@ Public Class cEnumB
     MediumCumulative = Compensation
     MediumHoliday = LeaveType
     MediumIncreasing = Income
-    Misc = 448
+    Misc = Label
     MuDedicated = 449
     MuSim = 450
     NewStateTaxes = 451
@@ -3248,7 +3248,7 @@ Public Class cEnumB
     ACH_Process = 182
     All_Groups = PaViewRecipient
     Allow_Reports_1099 = PaAgReports
-    AP_Invoice = 185
+    AP_Invoice = PaProcessDD
     Backup_Access = BackupData
     CanDelete = PaModifyRecipient
     CanModify = ModifyCompany
@@ -3319,7 +3319,7 @@ Public Class cEnumB
     PaRecipientReportsGroupA = 253
     PaViewRecipientGroupA = 254
     Pay = ViewDeposits
-    Pay_Pay = 256
+    Pay_Pay = PyProcessDD
     PayBillsWizard = 257
     Paychecks = PyListReports
     PayDates = PaAgReports
