@@ -168,6 +168,8 @@ Public Class TaxReportsTests
     ' follow the pays' FUTA lines, and the tax is 6.2% of the taxable wages less the state credit (none here).
     Assert.Equal(10 * 1200D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
     Assert.Equal(lc_Pot.Sum(), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    ' FUTA's 7,000.00 wage base: all of the second employee's 3,600.00, the first employee's first 7,000.00.
+    Assert.Equal(7000D + 3600D, RenbeTix.clsRpTX_Form940.mc_TaxableWages)
     Assert.Equal(lc_Pot, RenbeTix.clsRpTX_Form940.mc_QuarterPot)
     Assert.Equal(Math.Round(lc_Pot.Sum() * 0.062D, 0, MidpointRounding.AwayFromZero), RenbeTix.clsRpTX_Form940.mc_FUTATax)
     Assert.Equal(RenbeTix.clsRpTX_Form940.mc_FUTATax, RenbeTix.clsRpTX_Form940.mc_QuarterAmount.Sum())
