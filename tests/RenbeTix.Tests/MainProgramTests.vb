@@ -312,9 +312,7 @@ Public Class MainProgramTests
       Assert.NotEqual(-1, lo_Settings.cboPrinter.SelectedIndex)
       lo_Settings.chkAutoCapitals.Checked = Not lb_Capitals
       lo_Settings.chkUseSound.Checked = False
-      ' Mono lists a CUPS printer's trays from its PPD's InputSlot, which the PDF printer here has
-      ' none of; the tray a printer lists is added as FillPaperSource adds it.
-      lo_Settings.cboPaperSource.Items.Add(New RenbeTix.Support.cListItem("Automatically Select", CInt(Drawing.Printing.PaperSourceKind.AutomaticFeed)))
+      ' The PDF printer's one tray (its PPD's InputSlot, as .ci/run sets it up).
       lo_Settings.cboPaperSource.SelectedIndex = lo_Settings.cboPaperSource.Items.Count - 1
       lo_Settings.btnOK.PerformClick()
       Application.DoEvents()
@@ -324,7 +322,7 @@ Public Class MainProgramTests
     Dim lo_User As New cUser(1, RenbeTix.modMain.go_Program.Connection)
     Assert.Equal(Not lb_Capitals, lo_User.Setting_AutoCapitals)
     Assert.False(lo_User.Setting_UseSound)
-    Assert.Equal("Automatically Select", lo_User.PaperSourceName)
+    Assert.Equal("Tray 1", lo_User.PaperSourceName)
 
     ClickMenu(lo_Main.mnuPrinterOptions)
     Dim lo_Printer As RenbeTix.frmMainPrinterOption = RenbeTix.frmMainPrinterOption.DefInstance
