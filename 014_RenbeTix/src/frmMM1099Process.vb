@@ -126,9 +126,7 @@ Public Class frmMM1099Process
         'Get the disk drive, and add the drives, to the drop down combobox.
         ls_DiskDrive = go_Program.GetSetting("Form 1099 Mag Media", "Disk Drive", "A:\")
 
-        ' The loop stops one short of the upper bound, so the last drive returned by
-        ' GetLogicalDrives is not listed.
-        For li_Disk = 0 To Directory.GetLogicalDrives.GetUpperBound(0) - 1
+        For li_Disk = 0 To Directory.GetLogicalDrives.GetUpperBound(0)
             cboDisk.Items.Add(Directory.GetLogicalDrives()(li_Disk))
             If Directory.GetLogicalDrives()(li_Disk) = ls_DiskDrive Then cboDisk.SelectedIndex = li_Disk
         Next li_Disk

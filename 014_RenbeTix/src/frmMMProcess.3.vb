@@ -118,7 +118,7 @@ Partial Public Class frmMMProcess
 
 		' Only a drive whose name matches the saved setting exactly, including the trailing
 		' backslash as in the "A:\" default, is preselected.
-		For X = 0 To System.IO.Directory.GetLogicalDrives.GetUpperBound(0) - 1
+		For X = 0 To System.IO.Directory.GetLogicalDrives.GetUpperBound(0)
 			Me.cboDisk.Items.Add(System.IO.Directory.GetLogicalDrives(X))
 			If System.IO.Directory.GetLogicalDrives(X) = ls_DiskDrive Then Me.cboDisk.SelectedIndex = X
 		Next

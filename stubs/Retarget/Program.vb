@@ -74,9 +74,16 @@ Module Program
 
     ''' <summary>Points the file's System.Data.OleDb references at the stand-in. False: nothing to change.</summary>
     Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference) As Boolean
+        ' The assemblies the resolver opens (the folder's other files) are closed again before the next file is
+        ' written: a file this process holds open can't be copied over.
+        Using lo_Resolver As New DefaultAssemblyResolver()
+            Return Retarget(as_File, ao_StandIn, lo_Resolver)
+        End Using
+    End Function
+
+    Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference, ByVal lo_Resolver As DefaultAssemblyResolver) As Boolean
         Dim ls_Pdb As String = Path.ChangeExtension(as_File, ".pdb")
         Dim lb_Symbols As Boolean = File.Exists(ls_Pdb)
-        Dim lo_Resolver As New DefaultAssemblyResolver()
         lo_Resolver.AddSearchDirectory(Path.GetDirectoryName(as_File))
         Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = lo_Resolver}
         If lb_Symbols Then

@@ -321,6 +321,8 @@ Public Class TaxReportsTests
     lo_MMSel.btnOK.PerformClick()
     Application.DoEvents()
     Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    ' Every drive is offered, the last (here the only one) too.
+    Assert.Equal(Directory.GetLogicalDrives(), lo_Process.cboDisk.Items.Cast(Of String)().ToArray())
     Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
     Directory.CreateDirectory(ls_Folder)
     lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
