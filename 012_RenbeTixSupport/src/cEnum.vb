@@ -1611,14 +1611,14 @@ Public Class cEnum
         CharterNoJobCategory = 533
         CharterNoJobClass = 534
         CharterNoJobCode = 535
-        ChecksCoDed = 536
-        ChecksEeDed = 537
-        ChecksIncome = 538
-        ChecksNet = 539
-        ChecksNonMon = 540
+        ChecksCoDed = CoDeduction
+        ChecksEeDed = Deduction
+        ChecksIncome = Income
+        ChecksNet = NetPay
+        ChecksNonMon = NonMonetary
         Cmp = Compensation
         CoDed = CoDeduction
-        CoDposCheckingDefault = 543
+        CoDposCheckingDefault = DpoAmount
         Company = 544
         CompanyDeduction = 545
         CompanyIncomeAmount = 546
@@ -1734,9 +1734,9 @@ Public Class cEnum
         Payroll_Income_Money = 656
         Payroll_OtherLiabilities = 657
         PayrollData = 658
-        PayrollDed = 659
+        PayrollDed = Deduction
         PayrollExpense = 660
-        PayrollIncome = 661
+        PayrollIncome = Income
         PayrollOffset = 662
         PayrollOffsetCredit = 663
         Pi_Py_Incomes = Income
@@ -1755,8 +1755,8 @@ Public Class cEnum
         PyNetFamily = NetPay
         R1099 = 678
         R1099Tax = 679
-        ReceiptsIncome = 680
-        ReceiptsTaxes = 681
+        ReceiptsIncome = Compensation
+        ReceiptsTaxes = Tax
         REFUND = DpoLineRefund
         Refunds = 683
         ReportableCompensations = 684
@@ -1774,8 +1774,8 @@ Public Class cEnum
         Taxes_Payments = 696
         Taxes_PeriodLines = 697
         Taxes_PeriodLinesRefunds = 698
-        TaxLineDefault = 699
-        TaxLineRefund = 700
+        TaxLineDefault = DpoLine
+        TaxLineRefund = DpoLineRefund
         Total = 701
         TotalCompTax = 702
         WagesDedEmployee = Ded
@@ -2797,14 +2797,14 @@ Public Class cEnum
         CheckPrinted
         DDProcessed
         Exported
-        cExported = 3
+        cExported = Exported
         CkPrt = 4
-        ExportedSwitch = 5
-        ExportOK = 6
-        HasExported = 7
+        ExportedSwitch = Exported
+        ExportOK = Exported
+        HasExported = Exported
         IsDeleted = 8
-        IsVoid = 9
-        NoExport = 10
+        IsVoid = Exported
+        NoExport = Exported
     End Enum
 
     Public Enum RecordType

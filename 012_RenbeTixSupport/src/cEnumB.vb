@@ -1014,7 +1014,7 @@ Public Class cEnumB
     Company = 18
     Customer = 19
     DED_DPO = DeductionPayment
-    DedPayments = 21
+    DedPayments = DeductionPayment
     Deduction = 22
     Deductions = 23
     Deposits = 24
@@ -1049,12 +1049,12 @@ Public Class cEnumB
     PAY1099 = 53
     PAY_DED_PMT = 54
     PAY_TAX_DEP = 55
-    Payables = 56
+    Payables = Form1099
     Payment = 57
-    Payments = 58
+    Payments = TaxDeposit
     PMT_DPO = TaxDeposit
-    PmtDed = 60
-    PmtTax = 61
+    PmtDed = DeductionPayment
+    PmtTax = TaxDeposit
     Py = Payroll
     PY_EMS = Payroll
     PyDeductions = DeductionPayment
