@@ -224,4 +224,46 @@ Public Class ExportImportTests
     Assert.Equal(2, la_Lines.Count(Function(l) l = "$-800.00"))
   End Sub
 
+  ''' <summary>
+  ''' The other file formats frmExFile writes, each run as the menu runs it with all items and no
+  ''' account set up but Money Manager's (which writes nothing while an account is missing).
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToTheOtherFileFormatsWithItsNetPay()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Hazel Row Pottery")
+    Dim lo_MoneyManager As New N06S.clsEx(cEnumB.ExIdentifier.MoneyManager)
+    lo_MoneyManager.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_MoneyManager.PyAL
+      lo_Account.Account = "Payroll:" & lo_Account.Title
+    Next
+    lo_MoneyManager.Save()
+
+    Dim lo_Formats As New Dictionary(Of cEnumB.ExIdentifier, String) From {
+      {cEnumB.ExIdentifier.Peachtree, "06/30/06,Payroll 06/30/06,,2,,Net Pay,-800.00,,,,"},
+      {cEnumB.ExIdentifier.Juris, """"",""06/30/2006"",,,,""0"",""-800.00"",""N"",""N"",""Net Pay"""},
+      {cEnumB.ExIdentifier.P21_Acclaim, "-00000000800.00 06/30/2006"},
+      {cEnumB.ExIdentifier.SoftwareTechnology, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
+      {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""800.00"",""Net Pay"""},
+      {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
+      {cEnumB.ExIdentifier.MoneyManager, "T-800.00"}}
+    Dim lo_Missing As New List(Of String)
+    For Each lo_Format In lo_Formats
+      Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As New RenbeTix.frmExFile(lo_Format.Key)
+        lo_Form.Show()
+        Application.DoEvents()
+        lo_Form.txtFile.Text = ls_File
+        lo_Form.rdoItemsAll.Checked = True
+        lo_Form.dtpStart.Value = #6/1/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      SetupMenuTests.CloseWindows()
+      If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
+    Next
+    Assert.Empty(lo_Missing)
+  End Sub
+
 End Class
