@@ -2757,9 +2757,9 @@ Public Class cEnum
         current = 27
         Development = 28
         EM = Payroll
-        Employee = 30
+        Employee = Payroll
         Employees = 31
-        EmployeeW2 = 32
+        EmployeeW2 = Payroll
         Employer = 33
         ePayRoll = 1
         eRecruit = 34
@@ -2778,8 +2778,8 @@ Public Class cEnum
         prForm1099 = 2
         prPayroll = 1
         Rc = Form1099
-        Recipient = 47
-        RecipientMISC = 48
+        Recipient = Form1099
+        RecipientMISC = Form1099
         Remote = 49
         RpSelect = 50
         Selection = 51

@@ -46,7 +46,7 @@ Public Class frmIm_Form1099
 
 	Private Sub frmIm_Form1099_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		
-		mo_Im = New clsIm(Support.cEnumB.ImIdentifier.Payroll)
+		mo_Im = New clsIm(Support.cEnumB.ImIdentifier.Form1099)
 		
 		' The file path saved on closing is restored here. Form1099.xml beside the executable is
 		' used when nothing is saved yet.

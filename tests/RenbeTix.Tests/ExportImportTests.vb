@@ -266,4 +266,104 @@ Public Class ExportImportTests
     Assert.Empty(lo_Missing)
   End Sub
 
+  ''' <summary>What the last Form 1099 import logged, record by record (clsIm_Form1099's log for its report).</summary>
+  Private Shared Function Form1099ImportLog() As List(Of String)
+    Dim lo_Log = CType(GetType(RenbeTix.clsIm_Form1099).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
+    Dim lo_List As New List(Of String)
+    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
+    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
+      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
+    Next
+    Return lo_List
+  End Function
+
+  ''' <summary>
+  ''' File > Import > Form 1099 Data in 1099 mode: a file made by hand becomes a payment to the
+  ''' recipient its record names; a record naming no recipient is logged.
+  ''' </summary>
+  <Fact>
+  Public Sub ImportsAForm1099FileMadeByHandAndReportsItsBadRecord()
+    MainProgramTests.StartMain()
+    UtilitiesMenuTests.NewCompany("Birch Hollow Studio")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "234-56-7890"
+    lo_Rc.Save()
+    Dim ls_Cmp As String = CStr(New System.Data.OleDb.OleDbCommand("SELECT Abbreviation FROM aCoCmp WHERE Status = 1 ORDER BY ListPosition", RenbeTix.modMain.go_Company.Connection).ExecuteScalar())
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(RenbeTix.modMain.go_Company.Database), "form1099.xml")
+    Dim ld_PayDate As Date = #8/15/2006#
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Form1099><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Form1099_Record><Recipient_SSAN>234-56-7890</Recipient_SSAN><Compensation_Hourly><Compensation_Abbreviation>" & ls_Cmp & _
+      "</Compensation_Abbreviation><Compensation_Hours>32</Compensation_Hours><Compensation_Rate>20</Compensation_Rate></Compensation_Hourly></Form1099_Record>" & _
+      "<Form1099_Record><Recipient_SSAN>345-67-8901</Recipient_SSAN><Compensation_Hourly><Compensation_Abbreviation>" & ls_Cmp & _
+      "</Compensation_Abbreviation><Compensation_Hours>4</Compensation_Hours><Compensation_Rate>20</Compensation_Rate></Compensation_Hourly></Form1099_Record></Form1099>")
+
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuImForm1099.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmIm_Form1099 = RenbeTix.frmIm_Form1099.DefInstance
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpPayDate.Value = ld_PayDate
+      lo_Form.dtpBeginning.Value = ld_PayDate.AddDays(-30)
+      lo_Form.dtpEnding.Value = ld_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim lo_Table As New DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT IdRc, PayDate, NetPay FROM aPa", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    Assert.True(lo_Table.Rows.Count = 1, String.Join("|", Form1099ImportLog()))
+    Assert.Equal(lo_Rc.Id, CInt(lo_Table.Rows(0)("IdRc")))
+    Assert.Equal(ld_PayDate, CDate(lo_Table.Rows(0)("PayDate")))
+    Assert.Equal(640D, CDec(lo_Table.Rows(0)("NetPay")))
+    Assert.Contains("2: Error: No recipient found with this social security number: 345-67-8901", Form1099ImportLog())
+  End Sub
+
+  ''' <summary>
+  ''' File > Export > Legacy Exports > Employee Data - Complete Format writes the employees the list
+  ''' selects; File > Import > Legacy Imports > Employee Data - Complete Format reads that file into
+  ''' a second company.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheEmployeesInTheLegacyCompleteFormatAndImportsThemIntoASecondCompany()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Willow Bend Bakery")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Employee.Dat")
+    ' The file name as the export's setup form saves it.
+    RenbeTix.modMain.go_Company.SaveSetting("LegacyExportEmComp", "File Spec", ls_File)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Export As New RenbeTix.frmEx_LegacyEmData(102)
+      lo_Export.Show()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Export.lst.Items.Count)
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("File has been created successfully."))
+    End Using
+    Assert.Contains("""Okafor"",""Ada""", File.ReadAllText(ls_File))
+
+    UtilitiesMenuTests.NewCompany("Willow Bend Cafe")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Import As New RenbeTix.frmIm_Legacy_EmData(102)
+      lo_Import.Show()
+      Application.DoEvents()
+      lo_Import.txtFile.Text = ls_File
+      lo_Import.btnImport.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("1 added, 0 updated, 0 skipped."))
+    End Using
+
+    Dim lo_Table As New DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT LastName, FirstName, SSAN FROM aEm", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal({"Okafor", "Ada"}, {CStr(lo_Table.Rows(0)("LastName")), CStr(lo_Table.Rows(0)("FirstName"))})
+    Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
+  End Sub
+
 End Class
