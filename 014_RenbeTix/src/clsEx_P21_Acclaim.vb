@@ -1240,7 +1240,7 @@ Public Class clsEx_P21_Acclaim
     ''' This reports on the log from the last DoExport. It does not run an export itself.
     ''' </summary>
     Public Shared Sub ShowReport()
-        go_RpController = New clsRpController(RpIdentifier.Export, "**", 0, Nothing)
+        go_RpController = New clsRpController(RpIdentifier.MC_ExLog, "**", 0, Nothing)
         go_RpController.Generate(mu_Log)
         go_RpController.Display()
     End Sub

@@ -226,7 +226,8 @@ Public Class ExportImportTests
 
   ''' <summary>
   ''' The other file formats frmExFile writes, each run as the menu runs it with all items and no
-  ''' account set up but Money Manager's (which writes nothing while an account is missing).
+  ''' account set up but Money Manager's (which writes nothing while an account is missing); each
+  ''' export's log goes to the log report the preview shows.
   ''' </summary>
   <Fact>
   Public Sub ExportsAPayrollToTheOtherFileFormatsWithItsNetPay()
@@ -260,7 +261,11 @@ Public Class ExportImportTests
         lo_Form.btnCreate.PerformClick()
         Application.DoEvents()
       End Using
+      ' The export log the preview shows is this export's.
+      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+      Dim ls_Logged As String = CStr(lo_Log.GetType().GetField("ExportName").GetValue(lo_Log))
       SetupMenuTests.CloseWindows()
+      If ls_Logged <> "Export to: " & New N06S.clsEx(lo_Format.Key).Title Then lo_Missing.Add(lo_Format.Key.ToString() & " log: " & ls_Logged)
       If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
     Next
     Assert.Empty(lo_Missing)
