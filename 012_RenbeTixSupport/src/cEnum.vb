@@ -2752,7 +2752,7 @@ Public Class cEnum
         Computer = 22
         Contacts = 23
         CoTax = Form1099
-        COW1099 = 25
+        COW1099 = Form1099
         cProgramModeEm = 26
         current = 27
         Development = 28

@@ -371,4 +371,52 @@ Public Class ExportImportTests
     Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
   End Sub
 
+  ''' <summary>
+  ''' In 1099 mode, File > Export > Form 1099 Recipient Data and File > Import > Form 1099
+  ''' Recipient Data carry the recipients into a second company.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheRecipientsAndImportsThemIntoASecondCompanyIn1099Mode()
+    MainProgramTests.StartMain()
+    UtilitiesMenuTests.NewCompany("Aspen Gate Design")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "234-56-7890"
+    lo_Rc.Save()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(RenbeTix.modMain.go_Company.Database), "recipients.xml")
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Recipient).SaveSetting("File Spec", ls_File)
+
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuExRecipients.PerformClick()
+      Application.DoEvents()
+      Dim lo_Export As RenbeTix.frmEx_Employees = RenbeTix.frmEx_Employees.DefInstance
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("<LastName>Castillo</LastName>", File.ReadAllText(ls_File))
+
+    UtilitiesMenuTests.NewCompany("Aspen Gate Print")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuImRecipients.PerformClick()
+      Application.DoEvents()
+      Dim lo_Import As RenbeTix.frmIm_Employees = RenbeTix.frmIm_Employees.DefInstance
+      lo_Import.txtFile.Text = ls_File
+      lo_Import.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim lo_Table As New DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT LastName, FirstName, SSAN FROM aRc", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Assert.Equal({"Castillo", "Rosa", "234-56-7890"}, {CStr(lo_Table.Rows(0)("LastName")), CStr(lo_Table.Rows(0)("FirstName")), CStr(lo_Table.Rows(0)("SSAN"))})
+  End Sub
+
 End Class
