@@ -246,7 +246,8 @@ Public Class ExportImportTests
       {cEnumB.ExIdentifier.SoftwareTechnology, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
       {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""800.00"",""Net Pay"""},
       {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
-      {cEnumB.ExIdentifier.MoneyManager, "T-800.00"}}
+      {cEnumB.ExIdentifier.MoneyManager, "T-800.00"},
+      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "800.00"}}
     Dim lo_Missing As New List(Of String)
     For Each lo_Format In lo_Formats
       Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
@@ -255,6 +256,8 @@ Public Class ExportImportTests
         lo_Form.Show()
         Application.DoEvents()
         lo_Form.txtFile.Text = ls_File
+        lo_Form.txtBusiness_CheckData.Text = ls_File
+        lo_Form.txtBusiness_GLData.Text = ls_File & ".gl"
         lo_Form.rdoItemsAll.Checked = True
         lo_Form.dtpStart.Value = #6/1/2006#
         lo_Form.dtpEnd.Value = #6/30/2006#
