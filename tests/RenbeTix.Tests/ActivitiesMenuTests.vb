@@ -10,8 +10,18 @@ Imports N06S
 ''' open them, and checked in the company database.
 ''' </summary>
 Public Class ActivitiesMenuTests
+  Implements IDisposable
 
   Private Shared ReadOnly md_PayDate As Date = #1/13/2006#
+
+  Public Sub New()
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>The windows a test leaves are put away while its company is still open.</summary>
+  Public Sub Dispose() Implements IDisposable.Dispose
+    SetupMenuTests.CloseWindows()
+  End Sub
 
   ''' <summary>
   ''' The main program behind the activation check with a new Jet company made by frmCoNew_JET's OK.
@@ -115,9 +125,13 @@ Public Class ActivitiesMenuTests
   ''' gross, federal income tax, social security, Medicare and net, Next saves the first and OK the
   ''' second; frmPySel then lists both with records, and opening one shows the saved figures again.
   ''' </summary>
-  Friend Shared Function EnterPayrollForTwo() As Integer()
+  Friend Shared Function EnterPayrollForTwo(Optional ByVal ao_Setup As Action(Of clsEm) = Nothing) As Integer()
     Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
     Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
+    If ao_Setup IsNot Nothing Then
+      ao_Setup(lo_A)
+      ao_Setup(lo_B)
+    End If
 
     ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
     Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
@@ -196,6 +210,32 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The employer's social security, Medicare and FUTA lines of a pay entered through Enter Payroll
+  ''' Data take their share of the wages (the company's incomes feed the company-paid federal taxes)
+  ''' and leave the net pay alone.
+  ''' </summary>
+  <Fact>
+  Public Sub EmployerTaxesOfAPayAreCalculated()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          For Each le_Anchor As cEnum.DedAnchor In {cEnum.DedAnchor.Employer_Social_Security, cEnum.DedAnchor.Employer_Medicare, cEnum.DedAnchor.Fed_Unemp_Tax}
+            ao_Em.DedAL.Add(New clsEmDed(ao_Em.Id, CoDed(le_Anchor)))
+          Next
+          ao_Em.Save()
+        End Sub)
+      ' 600.00 of wages: 6.2%, 1.45% and 0.8%.
+      Dim lo_Py As New clsPy(la_Ids(0), True)
+      Assert.Equal(37.2D, Ded(lo_Py, cEnum.DedAnchor.Employer_Social_Security))
+      Assert.Equal(8.7D, Ded(lo_Py, cEnum.DedAnchor.Employer_Medicare))
+      Assert.Equal(4.8D, Ded(lo_Py, cEnum.DedAnchor.Fed_Unemp_Tax))
+      Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_Py.NetPay)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Enter Payroll Data with no employee chosen in either list opens no payroll form and says so.
   ''' </summary>
   <Fact>
@@ -223,10 +263,68 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Timesheet Data: frmTmSel lists both employees; Enter opens the company's
+  ''' timesheet mode (A, hours by day) where a week of hours is typed in day by day and saved;
+  ''' Process (frmTmProcess) turns the week into a payroll for each, calculated and saved, and marks
+  ''' the timesheet entries processed.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetWeekBecomesAPayroll()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
+      Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
+      Assert.Equal(2, lo_Sel.lst.Items.Count)
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.lst.SetSelected(1, True)
+      lo_Sel.btnEnter.PerformClick()
+      Application.DoEvents()
+
+      ' Monday to Friday, 8 hours a day for the first and 6 for the second.
+      Dim lo_Mode As RenbeTix.frmTmModeA = OpenForm(Of RenbeTix.frmTmModeA)()
+      lo_Mode.dtp.Value = md_PayDate.AddDays(-4)
+      For li_Day As Integer = 1 To 5
+        Assert.Equal(2, lo_Mode.grd.Rows)
+        For li_Row As Integer = 0 To 1
+          lo_Mode.grd.Row(li_Row).Cell(5).Text = If(li_Row = 0, "8", "6")
+          Invoke(lo_Mode, "grd_EditComplete", li_Row, 5)
+        Next
+        If li_Day < 5 Then lo_Mode.btnRight.PerformClick() Else lo_Mode.btnSaveClose.PerformClick()
+        Application.DoEvents()
+      Next
+      Assert.Equal(10, CInt(Scalar("SELECT COUNT(*) FROM aTm")))
+
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.lst.SetSelected(1, True)
+      lo_Sel.btnProcess.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmTmProcess = OpenForm(Of RenbeTix.frmTmProcess)()
+      lo_Process.dtpStart.Value = md_PayDate.AddDays(-4)
+      lo_Process.dtpEnd.Value = md_PayDate
+      lo_Process.dtpPayDate.Value = md_PayDate
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      ' 40 h x 15.00 and 30 h x 20.00, with their taxes, as Enter Payroll Data calculates them.
+      Dim lo_PyA As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_A.Id)), True)
+      Dim lo_PyB As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_B.Id)), True)
+      Assert.Equal(md_PayDate, lo_PyA.PayDate)
+      Assert.Equal(600D, lo_PyA.GrossPay)
+      Assert.Equal(600D, lo_PyB.GrossPay)
+      Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_PyA.NetPay)
+      Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aTm WHERE IdPy = 0 OR IdPy IS NULL OR Status <> ?", CInt(cEnum.Status.Processed))))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
-  ''' account with their net pay; Print runs both through the check printer (clsRpCK_Check) onto the
-  ''' account's printer, which numbers them from the next check number; a check page is then drawn
-  ''' as the preview draws it, onto a bitmap, and the amount the printer writes in words is the net.
+  ''' account with their net pay; Display shows them in the report window, whose preview draws a
+  ''' check page and numbers nothing; Print runs both through the check printer (clsRpCK_Check) onto
+  ''' the account's printer, which numbers them from the next check number; the amount the printer
+  ''' writes in words is the net.
   ''' </summary>
   <Fact>
   Public Sub ChecksForThePayrollAreListedNumberedAndDrawn()
@@ -257,6 +355,20 @@ Public Class ActivitiesMenuTests
         Assert.Equal("488.33", lo_Item.SubItems(10).Text)
         lo_Item.Selected = True
       Next
+      ' Display: the checks in the report window's preview, drawn as it draws them; nothing is numbered.
+      Dim li_Unnumbered As Integer = CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0)))
+      lo_Sel.btnCheckDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Pages As List(Of Drawing.Bitmap) = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the check page is blank")
+      Assert.Equal(li_Unnumbered, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
+      SetupMenuTests.CloseWindows()
+      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      lo_Sel = OpenForm(Of RenbeTix.frmCkSel)()
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
       lo_Sel.btnCheckPrint.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
@@ -264,28 +376,266 @@ Public Class ActivitiesMenuTests
       Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
       Assert.Equal(1002, New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct).LastCheckNumber)
       Assert.Equal("1003", lo_Sel.txtNumber.Text)
-
-      ' The preview's page of the last check, drawn onto a bitmap (the controller is marked as
-      ' displaying, so the drawing numbers nothing).
-      Dim lo_Ctl As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
-      lo_Ctl.GetType().GetField("mb_IsDisplayed", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Ctl, True)
-      Using lo_Bitmap As New Drawing.Bitmap(850, 1100)
-        Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bitmap)
-          lo_G.Clear(Drawing.Color.White)
-          RenbeTix.clsRpCK_Check.PrintPage(New Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Printing.PageSettings()))
-        End Using
-        Dim li_Dark As Integer = 0
-        For li_Y As Integer = 0 To lo_Bitmap.Height - 1 Step 4
-          For li_X As Integer = 0 To lo_Bitmap.Width - 1 Step 4
-            If lo_Bitmap.GetPixel(li_X, li_Y).GetBrightness() < 0.5F Then li_Dark += 1
-          Next
-        Next
-        Assert.True(li_Dark > 100, "the check page is blank")
-      End Using
-      Assert.Equal(1002, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(1))))
       ' The amount in words the check printer writes for the net pay.
       Dim ls_Words As String = CStr(GetType(RenbeTix.clsRpCK_Check).GetMethod("AmountToWords", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Decimal), GetType(Boolean)}, Nothing).Invoke(Nothing, New Object() {488.33D, False}))
       Assert.StartsWith("Four Hundred Eighty-Eight Dollars and Thirty-Three", ls_Words)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
+  ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
+  ''' originator for the current company and frmDDProcess writes the ACH file: a file header, one
+  ''' batch for the pay date whose entry records credit each employee's account with the net pay,
+  ''' and a file control record with the total credit; the deposits are then marked processed.
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositFileHoldsTheTwoNetAmounts()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_DD As New clsEmDD(ao_Em.Id)
+          lo_DD.ListPosition = 1
+          lo_DD.BankACH = "041000124"
+          lo_DD.Account = "7000" & ao_Em.Id
+          lo_DD.Calculation = cEnum.DDCalculation.Amount
+          lo_DD.Rate = -1
+          lo_DD.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_DD.Save()
+        End Sub)
+      Assert.Equal(488.33D, CDec(Scalar("SELECT Amount FROM aPyDD WHERE IdPy = ?", la_Ids(0))))
+
+      Dim lo_Org As New clsDDOrg
+      lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+      lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+      lo_Org.OriginatorACH = "041000124"
+      lo_Org.OriginatorFEIN = "31-1234567"
+      lo_Org.OriginatorOption = cEnumB.DDOriginatorOption.OriginatorACH
+      lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+      lo_Org.DestinationACH = "041000124"
+      lo_Org.DDFileSpec = ls_File
+      lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+      Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+      lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+      Assert.True(lo_Sel.rdoOne.Checked)
+      Assert.True(lo_Sel.btnOK.Enabled)
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+      Assert.Equal(md_PayDate, lo_Process.dtpEnding.Value.Date)
+      lo_Process.btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      Dim la_Lines As String() = File.ReadAllLines(ls_File)
+      Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
+      Assert.Equal(0, la_Lines.Length Mod 10)
+      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("6")).ToArray()
+      Assert.Equal(2, la_Entries.Length)
+      For Each ls_Entry As String In la_Entries
+        Assert.Equal("22", ls_Entry.Substring(1, 2))
+        Assert.Equal("041000124", ls_Entry.Substring(3, 9))
+        Assert.Equal("0000048833", ls_Entry.Substring(29, 10))
+      Next
+      Assert.StartsWith("7000", la_Entries(0).Substring(12, 17))
+      Assert.Contains("ALVAREZ", la_Entries(0).Substring(54, 22))
+      Assert.Contains("BRENNAN", la_Entries(1).Substring(54, 22))
+      Dim ls_Control As String = la_Lines.First(Function(l) l.StartsWith("9"))
+      Assert.Equal("000000097666", ls_Control.Substring(43, 12))
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPyDD WHERE IsProcessed <> 0")))
+      ' Closing saves the originator's choices in the common database this test made.
+      lo_Process.Close()
+      lo_Sel.Close()
+      Assert.Equal(ls_File, New clsDDOrg(RenbeTix.modMain.go_Program.Connection, lo_Org.Id).DDFileSpec)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Reconcile Checking Account for the payroll's account: the statement's ending balance
+  ''' goes in (frmCkReconcileSetup), the two payroll checks are listed (frmCkReconcileClear), the
+  ''' first is marked cleared, and OK stores the cleared mark and the account's new balance.
+  ''' </summary>
+  <Fact>
+  Public Sub ReconcileClearsTheChosenCheck()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+      ClickMenu(RenbeTix.modMain.fMain.mnuActReconcile)
+      Dim lo_Setup As RenbeTix.frmCkReconcileSetup = OpenForm(Of RenbeTix.frmCkReconcileSetup)()
+      lo_Setup.txtNewBalance.Text = "1511.67"
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Clear As RenbeTix.frmCkReconcileClear = OpenForm(Of RenbeTix.frmCkReconcileClear)()
+      Assert.Equal(2, lo_Clear.lsv.Items.Count)
+      Dim lo_First As ListViewItem = lo_Clear.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(7).Text = CStr(la_Ids(0)))
+      Assert.Equal("488.33", lo_First.SubItems(4).Text)
+      lo_First.Checked = True
+      lo_Clear.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.True(CBool(Scalar("SELECT Cleared FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.False(CBool(Scalar("SELECT Cleared FROM aPy WHERE Id = ?", la_Ids(1))))
+      Assert.Equal(1511.67D, New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct).Balance)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Print Labels and Print Worksheets: each lists the employees, and Display lays the
+  ''' chosen employees' labels or worksheets out on pages with ink on them.
+  ''' </summary>
+  <Fact>
+  Public Sub LabelsAndWorksheetsAreLaidOutForTheEmployees()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    NewHourlyEmployee("2", "Brennan", 20D)
+    Using lo_Watch As New DialogWatch
+      ClickMenu(RenbeTix.modMain.fMain.mnuActLabels)
+      Dim lo_Labels As RenbeTix.frmSpLabels = OpenForm(Of RenbeTix.frmSpLabels)()
+      Assert.Equal(2, lo_Labels.lst.Items.Count)
+      ' Setup: the label carries the employee's name and full address.
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmSpLabelsSet)(
+        Sub(f)
+          f.lstItems.SelectedIndex = 0
+          f.btnAdd.PerformClick()
+          f.lstItems.SelectedIndex = f.lstItems.Items.Cast(Of RenbeTix.Support.clsRpItem)().ToList().FindIndex(Function(i) i.Title = "Address (Full)")
+          f.btnAdd.PerformClick()
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Labels.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
+      lo_Labels.lst.SetSelected(0, True)
+      lo_Labels.lst.SetSelected(1, True)
+      lo_Labels.btnDisplay.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(2, RenbeTix.modMain.go_RpController.Items.Count)
+      ' The report window Display opened is put away; the pages are drawn as its preview draws them.
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Pages As List(Of Drawing.Bitmap) = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the label page is blank")
+      SetupMenuTests.CloseWindows()
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActWorksheets)
+      Dim lo_Sheets As RenbeTix.frmEmWorksheetSel = OpenForm(Of RenbeTix.frmEmWorksheetSel)()
+      Assert.Equal(2, lo_Sheets.lst.Items.Count)
+      lo_Sheets.lst.SetSelected(0, True)
+      lo_Sheets.lst.SetSelected(1, True)
+      lo_Sheets.btnDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      lo_Pages = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+      Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the worksheet page is blank")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A mail server on this machine for the e-mailed summaries: answers the SMTP dialog and keeps each
+  ''' message's text as it arrives.
+  ''' </summary>
+  Private NotInheritable Class MailServer
+    Implements IDisposable
+    Private ReadOnly mo_Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+    Public ReadOnly Messages As New Concurrent.ConcurrentQueue(Of String)
+
+    Public Sub New()
+      mo_Listener.Start()
+      Dim lo_Thread As New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+      lo_Thread.Start()
+    End Sub
+
+    Public ReadOnly Property Port As Integer
+      Get
+        Return CType(mo_Listener.LocalEndpoint, Net.IPEndPoint).Port
+      End Get
+    End Property
+
+    Private Sub Serve()
+      Try
+        Do
+          Using lo_Client As Net.Sockets.TcpClient = mo_Listener.AcceptTcpClient()
+            Dim lo_Reader As New StreamReader(lo_Client.GetStream())
+            Dim lo_Writer As New StreamWriter(lo_Client.GetStream()) With {.NewLine = vbCrLf, .AutoFlush = True}
+            Dim lo_Text As Text.StringBuilder = Nothing
+            lo_Writer.WriteLine("220 localhost")
+            Do
+              Dim ls_Line As String = lo_Reader.ReadLine()
+              If ls_Line Is Nothing Then Exit Do
+              If lo_Text IsNot Nothing Then
+                If ls_Line = "." Then
+                  Messages.Enqueue(lo_Text.ToString())
+                  lo_Text = Nothing
+                  lo_Writer.WriteLine("250 OK")
+                Else
+                  lo_Text.AppendLine(ls_Line)
+                End If
+              ElseIf ls_Line.StartsWith("DATA") Then
+                lo_Text = New Text.StringBuilder
+                lo_Writer.WriteLine("354 End with <CRLF>.<CRLF>")
+              ElseIf ls_Line.StartsWith("QUIT") Then
+                lo_Writer.WriteLine("221 Bye")
+                Exit Do
+              Else
+                lo_Writer.WriteLine("250 OK")
+              End If
+            Loop
+          End Using
+        Loop
+      Catch ex As Net.Sockets.SocketException
+      Catch ex As ObjectDisposedException
+      End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+      mo_Listener.Stop()
+    End Sub
+  End Class
+
+  ''' <summary>
+  ''' Print Checks > E-mail Summaries for the payroll: with the sender's address set for the company and
+  ''' the mail server of Email Setup pointed at this machine, each employee gets a payroll summary at
+  ''' the address on file, showing the net pay.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollSummariesAreEmailedToTheEmployees()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch, lo_Server As New MailServer
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          ao_Em.EMailAddress = ao_Em.Name.Last.ToLower() & "@juniper.test"
+          ao_Em.Save()
+        End Sub)
+      RenbeTix.modMain.go_Company.SaveSetting("Settings", "Email From Address", "payroll@juniper.test")
+      RenbeTix.modMain.go_Program.SaveSetting("Email", "SMTP Server", "127.0.0.1")
+      RenbeTix.modMain.go_Program.SaveSetting("Email", "Port", CStr(lo_Server.Port))
+
+      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      Assert.Equal(2, lo_Sel.lsv.Items.Count)
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
+      lo_Sel.btnSummaryEmail.PerformClick()
+      Application.DoEvents()
+      For li_Wait As Integer = 1 To 50
+        If lo_Server.Messages.Count >= 2 Then Exit For
+        Threading.Thread.Sleep(100)
+      Next
+      Assert.Empty(lo_Watch.Messages)
+      Dim la_Mail As String() = lo_Server.Messages.ToArray()
+      Assert.Equal(2, la_Mail.Length)
+      For Each ls_Name As String In {"alvarez", "brennan"}
+        Dim ls_Mail As String = la_Mail.Single(Function(m) m.Contains("To: <" & ls_Name & "@juniper.test>"))
+        Assert.Contains("From: <payroll@juniper.test>", ls_Mail)
+        Assert.Contains("Subject: Payroll Summary", ls_Mail)
+        Assert.Contains("488.33", ls_Mail)
+      Next
     End Using
   End Sub
 
@@ -350,6 +700,18 @@ Public Class ActivitiesMenuTests
         If lo_Mod.grdCmp.Row(li_R).Cell(4).Text <> "" AndAlso li_Row < 0 Then li_Row = li_R
       Next
       Assert.True(li_Row >= 0)
+      ' The grid's calculator keys (F2 time, F3 units) open the calculator on its time or number page.
+      For Each le_Key As cEnumB.KeyAction In {cEnumB.KeyAction.CalculatorTime, cEnumB.KeyAction.CalculatorUnits}
+        Dim li_Page As Integer = -1
+        Dim lo_Failures As New List(Of Exception)
+        CheckTests.WhenShown(Of RenbeTix.frmSpCalculator)(Sub(f)
+                                                            li_Page = f.tbs.SelectedIndex
+                                                            f.Close()
+                                                          End Sub, lo_Failures)
+        Invoke(lo_Mod, "grdCmp_KeyActivated", le_Key, li_Row, 1)
+        Assert.Empty(lo_Failures)
+        Assert.Equal(If(le_Key = cEnumB.KeyAction.CalculatorTime, 0, 1), li_Page)
+      Next
       lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
       lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
       lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
