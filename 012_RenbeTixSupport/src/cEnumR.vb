@@ -1852,10 +1852,8 @@ Public Class cEnumR
 		r21425 = 30982
 		R_CmpList = 30983
 		R_TaxList = 30984
-		RcLabels = 30985
 		RcpExLog = MC_ExLog
 		RcLabels = MC_RcLabels
-		RcpExLog = 30986
 		RcptMsgandSigPref = 505
 		RcReg = 30988
 		ReceiptList = 30989
