@@ -1945,9 +1945,6 @@ Public Class cEnumR
 		rp1109_personal_stamm_1_3_4 = 31071
 		rp1120 = 1120
 		rp1136 = 1136
-		Rp12 = 31074
-		rp1120 = 31072
-		rp1136 = 31073
 		Rp12 = MC_ExLog
 		rp1215_professional_bewerbung = 31075
 		rp1216 = 1216

@@ -280,7 +280,6 @@ Public Class clsPmt
   ''' </summary>
   Public Sub Void()
     me_Status = Support.cEnum.Status.Void
-    ms_Switches = Support.cGen.BitSet(ms_Switches, Support.cEnum.PySwitches.IsVoid)
     Me.Save()
   End Sub
 
