@@ -107,7 +107,8 @@ Public Class DatePicker
         ' value.
         If IsDate(txt.Text) = True Then
             md_Value = CDate(txt.Text)
-            dtp.Value = md_Value
+            ' As in Value, a date outside the picker's bounds is kept and shown, the picker keeps its own.
+            If md_Value >= dtp.MinDate And md_Value <= dtp.MaxDate Then dtp.Value = md_Value
         Else
             md_Value = #1/1/1753#
         End If

@@ -1230,9 +1230,9 @@ Public Class cEnum
         Deduction = 5
         General = 6
         Normal = 7
-        p2 = 8
+        p2 = ByState
         p3 = 9
-        Preferred_Withhold = 10
+        Preferred_Withhold = Always
         TaxAdd = 11
 	End Enum
 
@@ -1623,7 +1623,7 @@ Public Class cEnum
         CompanyDeduction = 545
         CompanyIncomeAmount = 546
         CompanyTax = 547
-        CoTaxEr = 548
+        CoTaxEr = CoDed
         Credit = 549
         Ded = Deduction
         DedPayment = 551
@@ -2081,7 +2081,7 @@ Public Class cEnum
         _R = 16
         C = 17
         DEFERRED = 18
-        DIVIDENDS = 19
+        DIVIDENDS = DIV
         eCO = MISC Or DIV Or INT Or R
         eINT = INT
         eM = DIV Or INT
@@ -2100,23 +2100,23 @@ Public Class cEnum
         Form1099_INT = 35
         Form1099_MISC = 36
         Form1099_R = 37
-        Form1099DIV = 38
+        Form1099DIV = DIV
         Form1099DivINT = 39
-        Form1099INT = 40
+        Form1099INT = INT
         Form1099M = 41
         Form1099MISC = MISC
         Form1099NEC = 43
-        Form1099R = 44
-        INTEREST = 45
+        Form1099R = R
+        INTEREST = INT
         K71 = 46
         K72 = 47
-        Miscellaneous = 48
+        Miscellaneous = MISC
         NEC = 49
         NORMAL = 50
         NoValue = 51
-        Pension = 52
+        Pension = R
         RB_BasicRent = 53
-        RETIREMENT = 54
+        RETIREMENT = R
         Type1099Misc = 55
         TypeMISC = 56
         TypeR = 57
@@ -2986,17 +2986,17 @@ Public Class cEnum
         Archived = 3
         Blank = 18
         cActive = 1
-        Changed = 19
+        Changed = Active
         Clear = 12
         Closed = 20
         cnsOK = 21
         cnsSystemError = 22
         Companion = 23
         Complete = 24
-        Delete = 25
+        Delete = Deleted
         DELETE_A_MODE = 26
         DelLock = 27
-        Display = 28
+        Display = Active
         DV_BAD_HOURS = 29
         Dv_NONE = 30
         e_001_Active = 1
@@ -3408,8 +3408,8 @@ Public Class cEnum
     End Enum
 
     Public Enum DedOrder
-        Fiet = 1
-        Fitwt = 2
+        Fiet = DedPriority.ByState
+        Fitwt = DedPriority.Always
     End Enum
 
     Public Enum DedStatus

@@ -882,8 +882,8 @@ Public Class cEnumB
     C_004 = 131077
     COMPANY_PAID_PREMIUM = 131078
     E_005 = 131079
-    Fica_Company = 131080
-    Fica_Employee = 131081
+    Fica_Company = FedOtherC
+    Fica_Employee = FedOtherE
     G_007 = 131082
     Gross = 131083
     K_009 = 131084
@@ -893,8 +893,8 @@ Public Class cEnumB
     RetirementMatch = 131088
     Standard = 131089
     StateDefined = 131090
-    Tax_Federal = 131091
-    Tax_FixedRate = 131092
+    Tax_Federal = Federal
+    Tax_FixedRate = FedAux
     tpx_Local = 131093
     tpx_State = 131094
   End Enum
@@ -2024,14 +2024,14 @@ Public Class cEnumB
     CoReportRDed = Deduction1099
     CoRp = Tax1099
     CoTax = Tax
-    Deductions = 36
+    Deductions = Deduction
     Hour = 37
     Leave = LeaveType
-    RcCompensationDiv = 39
-    RcCompensationInt = 40
-    RcCompensationMisc = 41
-    RcCompensationR = 42
-    RcTax = 43
+    RcCompensationDiv = AddCompanyCompensation1099DIV
+    RcCompensationInt = AddCompanyCompensation1099INT
+    RcCompensationMisc = AddCompanyCompensation1099MISC
+    RcCompensationR = AddCompanyCompensation1099R
+    RcTax = AddCompanyTax
     TaxDed = 44
     Wage = 45
   End Enum

@@ -59,12 +59,10 @@ Public Class ActivitiesMenuTests
     For Each lo_Inc As clsEmInc In lo_Em.IncAL
       If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
     Next
-    Dim lo_Fed As New clsEmDed(0, CoDed(cEnum.DedAnchor.Fed_Income_Tax))
-    lo_Fed.MaritalStatus = 0
-    lo_Fed.ExemptionsA = 1
-    lo_Em.DedAL.Add(lo_Fed)
-    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Social_Security)))
-    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Medicare)))
+    ' A new employee starts with the company's federal taxes (priority Always).
+    For Each lo_Fed As clsEmDed In lo_Em.DedAL
+      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = 0 : lo_Fed.ExemptionsA = 1
+    Next
     lo_Em.Save()
     Return lo_Em
   End Function

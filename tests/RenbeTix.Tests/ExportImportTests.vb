@@ -45,13 +45,14 @@ Public Class ExportImportTests
 
     Dim la_Lines As String() = File.ReadAllLines(ls_File)
     Assert.Equal("!TRNS" & vbTab & "TRNSTYPE" & vbTab & "DATE" & vbTab & "ACCNT", String.Join(vbTab, la_Lines(0).Split(CChar(vbTab)).Take(4)))
-    ' One check a pay: the bank account credited with the net pay, wages debited to their account.
+    ' One check a pay: the bank account credited with the net pay (the wages less the federal taxes a
+    ' new employee starts with), wages debited to their account.
     Dim la_Checks = la_Lines.Where(Function(l) l.StartsWith("TRNS" & vbTab & "CHECK")).Select(Function(l) l.Split(CChar(vbTab))).ToList()
     Assert.Equal(2, la_Checks.Count)
     Assert.Equal({"06/16/06", "06/30/06"}, la_Checks.Select(Function(a) a(2)).ToArray())
-    Assert.All(la_Checks, Sub(a) Assert.Equal("-800.00", a(5)))
+    Assert.All(la_Checks, Sub(a) Assert.Equal("-615.51", a(5)))
     Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "06/30/06" & vbTab & "Wages Expense" & vbTab & "800.00", la_Lines)
-    Assert.Equal(2, la_Lines.Count(Function(l) l = "ENDTRNS"))
+    Assert.Equal(la_Lines.Count(Function(l) l.StartsWith("TRNS" & vbTab)), la_Lines.Count(Function(l) l = "ENDTRNS"))
   End Sub
 
   ''' <summary>What the last payroll import logged, record by record (clsIm_Payroll's log for its report).</summary>
@@ -92,7 +93,7 @@ Public Class ExportImportTests
     Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
     Assert.True(lo_Records.Rows.Count = 1, String.Join("|", PayrollImportLog()))
     Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
-    Assert.Equal(150D, CDec(lo_Records.Rows(0)("NetPay")))
+    Assert.Equal(128.63D, CDec(lo_Records.Rows(0)("NetPay")))
     Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", PayrollImportLog())
   End Sub
 
@@ -187,7 +188,7 @@ Public Class ExportImportTests
     ' Only the pay of 6/30 is in the range: wages debited, net pay credited to the clearing account.
     Dim la_Lines As String() = File.ReadAllLines(ls_File)
     Assert.Contains(la_Lines, Function(l) l.StartsWith("""5000 Wages"",""06/30/06"",""800.00"","""",""Regular Hourly Wages"",""0"",""Okafor, Ada"))
-    Assert.Contains(la_Lines, Function(l) l.StartsWith("""1010 Payroll Clearing"",""06/30/06"","""",""800.00"",""Net Pay"",""0"",""Okafor, Ada"))
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""1010 Payroll Clearing"",""06/30/06"","""",""615.51"",""Net Pay"",""0"",""Okafor, Ada"))
     Assert.DoesNotContain(la_Lines, Function(l) l.Contains("06/16/06"))
   End Sub
 
@@ -218,8 +219,8 @@ Public Class ExportImportTests
 
     Dim la_Lines As String() = File.ReadAllLines(ls_File)
     Assert.Equal("!Type:Bank", la_Lines(0))
-    ' Two checks of 800.00, each split to the wages account.
-    Assert.Equal(2, la_Lines.Count(Function(l) l = "T-800.00"))
+    ' Two checks of the net pay, each split to the wages account.
+    Assert.Equal(2, la_Lines.Count(Function(l) l = "T-615.51"))
     Assert.Equal(2, la_Lines.Count(Function(l) l = "SPayroll:Wages"))
     Assert.Equal(2, la_Lines.Count(Function(l) l = "$-800.00"))
   End Sub

@@ -54,12 +54,10 @@ Public Class PayrollTests
     For Each lo_Inc As clsEmInc In lo_Em.IncAL
       If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
     Next
-    Dim lo_Fed As New clsEmDed(0, CoDed(cEnum.DedAnchor.Fed_Income_Tax))
-    lo_Fed.MaritalStatus = ai_MaritalStatus
-    lo_Fed.ExemptionsA = ai_Exemptions
-    lo_Em.DedAL.Add(lo_Fed)
-    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Social_Security)))
-    lo_Em.DedAL.Add(New clsEmDed(0, CoDed(cEnum.DedAnchor.Employee_Medicare)))
+    ' A new employee starts with the company's federal taxes (priority Always).
+    For Each lo_Fed As clsEmDed In lo_Em.DedAL
+      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = ai_MaritalStatus : lo_Fed.ExemptionsA = ai_Exemptions
+    Next
     For Each lo_Pair As KeyValuePair(Of Integer, Decimal) In ao_Fixed
       Dim lo_Ded As New clsEmDed(0, lo_Pair.Key)
       lo_Ded.Basis = lo_Pair.Value

@@ -206,18 +206,19 @@ Public Class PrivaDexTests
     Dim lo_Result As DataRow = Payroll.PayEmployees(EmployeeHours("123-45-6789", "40", "20.50"), PayDate, PeriodStart, PayDate, _
       ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)
     Assert.True(CBool(lo_Result("Paid")))
-    Assert.Equal(820D, CDec(lo_Result("Net")))
+    ' The net pay is the wages less the federal taxes a new employee starts with.
+    Assert.Equal(628.98D, CDec(lo_Result("Net")))
     Assert.Equal("None", lo_Result("Problem"))
 
     ' Paid already on this date: Skip leaves it, DoubleUp adds a second pay.
     lo_Result = Payroll.PayEmployees(EmployeeHours("123-45-6789", "8", "20"), PayDate, PeriodStart, PayDate, _
       ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)
     Assert.False(CBool(lo_Result("Paid")))
-    Assert.Equal(New List(Of String) From {"820"}, Column(Report.PayrollRecords(PayDate, PayDate), "NetPay"))
+    Assert.Equal(New List(Of String) From {"628.98"}, Column(Report.PayrollRecords(PayDate, PayDate), "NetPay"))
     lo_Result = Payroll.PayEmployees(EmployeeHours("123-45-6789", "8", "20"), PayDate, PeriodStart, PayDate, _
       ppxEnum.ExistingRecordOption.DoubleUp).Tables("Result").Rows(0)
     Assert.True(CBool(lo_Result("Paid")))
-    Assert.Equal(New List(Of String) From {"820", "160"}, Column(Report.PayrollRecords(PayDate, PayDate), "NetPay"))
+    Assert.Equal(New List(Of String) From {"628.98", "136.86"}, Column(Report.PayrollRecords(PayDate, PayDate), "NetPay"))
   End Sub
 
   <Fact>
@@ -250,7 +251,7 @@ Public Class PrivaDexTests
     Assert.Equal(1, Report.Form1099Dates().Tables("PayDate").Rows.Count)
     Dim lo_Record As DataRow = Report.PayrollRecords(YearStart, #7/1/2006#).Tables("Record").Rows(0)
     Assert.Equal("Okafor", lo_Record("LastName"))
-    Assert.Equal(800D, CDec(lo_Record("NetPay")))
+    Assert.Equal(615.51D, CDec(lo_Record("NetPay")))
     Assert.Equal("Park", Report.Form1099Records(YearStart, YearEnd).Tables("Record").Rows(0)("LastName"))
 
     ' The summary books each income and the net pay of both pays and the 1099 payment.
@@ -262,14 +263,16 @@ Public Class PrivaDexTests
       If lo_Row("Abbreviation").ToString = "Net Pay" Then lc_Net += CDec(lo_Row("Credit"))
     Next
     Assert.Equal(1000D, lc_Wages)
-    Assert.Equal(1500D, lc_Net)
+    Assert.Equal(1284.92D, lc_Net)
     ' Without the 1099 payments only the payroll stays.
     Assert.DoesNotContain("Non Em", Column(Report.Summary(YearStart, YearEnd, True, True, True, False), "Abbreviation"))
 
     Dim lo_Detail As DataTable = Report.Detail(PayDate, PayDate, True, True, True, True).Tables("Detail")
     Assert.Contains("Okafor", Column(Report.Detail(PayDate, PayDate, True, True, True, True), "LastName"))
     Assert.Contains("Non Em", Column(Report.Detail(PayDate, PayDate, True, True, True, True), "Abbreviation"))
-    Assert.Equal(4, lo_Detail.Rows.Count)
+    ' Wages and net pay, the 1099 compensation and its net, and nine rows of the pay's federal
+    ' taxes (the employee's and the company's, which a new employee starts with).
+    Assert.Equal(13, lo_Detail.Rows.Count)
   End Sub
 
   <Fact>

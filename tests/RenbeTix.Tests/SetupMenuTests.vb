@@ -94,6 +94,8 @@ Public Class SetupMenuTests
     Private ReadOnly mo_Action As Action(Of T)
     Public Done As Boolean
     Public Failed As Boolean
+    ''' <summary>What the action threw, kept here: thrown out of the modal loop it would close the main window.</summary>
+    Public [Error] As Exception
     Public Sub New(ByVal ao_Action As Action(Of T))
       mo_Action = ao_Action
       mo_Timer.Start()
@@ -109,6 +111,8 @@ Public Class SetupMenuTests
           lo_Form.BeginInvoke(New MethodInvoker(Sub()
                                                   Try
                                                     mo_Action(lo_Found)
+                                                  Catch ex As Exception
+                                                    [Error] = ex
                                                   Finally
                                                     ' A form its own OK left open is closed, so the test fails instead of waiting.
                                                     If lo_Found.Visible Then
@@ -212,6 +216,195 @@ Public Class SetupMenuTests
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEm WHERE LastName = 'Verhoeven' AND FirstName = 'Odalys'")))
+    End Using
+  End Sub
+
+  ''' <summary>Selects the one item of a pick list (frmEmFacSel, frmRcFacSel...) whose title is given, then OK.</summary>
+  Private Shared Sub PickAndOK(ByVal ao_List As ListBox, ByVal ao_OK As Button, ByVal as_Title As String)
+    ao_List.ClearSelected()
+    For li_Item As Integer = 0 To ao_List.Items.Count - 1
+      If CType(ao_List.Items(li_Item), RenbeTix.Support.cListItem).Display.Trim() = as_Title Then ao_List.SetSelected(li_Item, True)
+    Next
+    Assert.Equal(1, ao_List.SelectedItems.Count)
+    ao_OK.PerformClick()
+  End Sub
+
+  <Fact>
+  Public Sub AnEmployeeWithIncomesTaxesDeductionsAndLeaveIsAddedFoundChangedAndSaved()
+    StartWithCompany("Tamarack Lumber")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmEmSel = RenbeTix.frmEmSel.DefInstance
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Ingrid"
+      lo_Mod.txtLastName.Text = "Sandoval"
+
+      ' A new employee starts with the company's federal taxes (priority Always).
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Dim lo_Taxes = lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()).ToList()
+      Assert.Contains("Federal Income Tax", lo_Taxes)
+      Assert.Contains("Medicare - Employee", lo_Taxes)
+      Assert.DoesNotContain("Federal Income Tax Additional", lo_Taxes)
+
+      ' Incomes: Add picks "Bonus" from the company list, then the income form takes its amount.
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      Using lo_Pick1 As New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Bonus")),
+            lo_Inc As New OnForm(Of RenbeTix.frmEmIncMod)(Sub(f)
+                                                             f.txtRate.Text = "250.00"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        lo_Mod.btnIncAdd.PerformClick()
+        Assert.True(lo_Inc.Done AndAlso Not lo_Inc.Failed, "Inc: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      ' Mono validates every box of a closing form, the hidden second amount of a one-amount
+      ' income too: its "cannot be left blank" box shows, but does not hold the form open.
+      Assert.All(lo_Watch.Messages, Sub(m) Assert.Contains("This entry cannot be left blank.", m))
+      lo_Watch.Messages.Clear()
+      ' Taxes, deductions and leave: each is picked from its company list.
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Using New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Federal Income Tax Additional"))
+        lo_Mod.btnTaxAdd.PerformClick()
+      End Using
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabDeductions
+      Application.DoEvents()
+      Using lo_Pick2 As New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Union Dues")),
+            lo_Ded As New OnForm(Of RenbeTix.frmEmDedMod)(Sub(f) f.btnOK.PerformClick())
+        lo_Mod.btnDedAdd.PerformClick()
+        Assert.True(lo_Ded.Done AndAlso Not lo_Ded.Failed, "Ded: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabLeave
+      Application.DoEvents()
+      Using lo_Pick3 As New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Vacation Leave")),
+            lo_Lv As New OnForm(Of RenbeTix.frmEmLvMod)(Sub(f) f.btnOK.PerformClick())
+        lo_Mod.btnLvAdd.PerformClick()
+        Assert.True(lo_Lv.Done AndAlso Not lo_Lv.Failed, "Lv: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.False(lo_Mod.Visible)
+
+      Dim li_IdEm As Integer = CInt(Scalar("SELECT Id FROM aEm WHERE LastName = 'Sandoval'"))
+      Assert.Equal(250D, CDec(Scalar("SELECT aEmInc.Rate + aEmInc.Basis FROM aEmInc INNER JOIN aCoInc ON aEmInc.IdCoInc = aCoInc.Id WHERE aCoInc.Title = 'Bonus' AND IdEm = " & li_IdEm)))
+      For Each ls_Title As String In {"Federal Income Tax", "Social Security - Employee", "Federal Income Tax Additional", "Union Dues"}
+        Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = '" & ls_Title & "' AND IdEm = " & li_IdEm)))
+      Next
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEmLv INNER JOIN aCoLv ON aEmLv.IdCoLv = aCoLv.Id WHERE aCoLv.Title = 'Vacation Leave' AND IdEm = " & li_IdEm)))
+
+      ' Employee Selection's Find: the search finds her, Modify opens her again; the change is saved.
+      lo_Sel = RenbeTix.frmEmSel.DefInstance
+      lo_Sel.btnFind.PerformClick()
+      Application.DoEvents()
+      Dim lo_Find As RenbeTix.frmEmFind = Application.OpenForms.OfType(Of RenbeTix.frmEmFind)().Single()
+      lo_Find.txtSearch.Text = "Sandoval"
+      lo_Find.btnSearch.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Find.lsv.Items.Count)
+      lo_Find.lsv.Items(0).Selected = True
+      lo_Find.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      Assert.Equal("Ingrid", lo_Mod.txtFirstName.Text)
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabAddress
+      Application.DoEvents()
+      lo_Mod.txtAddressCity.Text = "Bemidji"
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabLeave
+      Application.DoEvents()
+      Assert.Equal(1, lo_Mod.lsvLv.Items.Cast(Of ListViewItem)().Count(Function(i) i.Text.Trim() = "Vacation Leave"))
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Bemidji", CStr(Scalar("SELECT City FROM aEm WHERE Id = " & li_IdEm)))
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEmLv WHERE IdEm = " & li_IdEm)))
+    End Using
+  End Sub
+
+  ''' <summary>A click on the recipient form's tab strip, which fills the page the tab shows (frmRcMod fills on Click).</summary>
+  Private Shared Sub ClickTab(ByVal ao_Tabs As TabControl, ByVal ao_Page As TabPage)
+    ao_Tabs.SelectedTab = ao_Page
+    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ao_Tabs, {EventArgs.Empty})
+    Application.DoEvents()
+  End Sub
+
+  <Fact>
+  Public Sub ARecipientWithACompensationAndATaxIsAddedFoundChangedAndSavedIn1099Mode()
+    StartWithCompany("Heron Bay Consulting")
+    Using lo_Watch As New DialogWatch
+      ' Activities > Switch Mode: the 1099 mode's menus; Setup > Recipients > Recipient Selection.
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(cEnum.ProgramMode.Rc, RenbeTix.modMain.go_Program.ProgramMode)
+      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRcSel = RenbeTix.frmRcSel.DefInstance
+      Assert.True(lo_Sel.Visible)
+      lo_Sel.cboFormType.SelectedIndex = 0
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+
+      ' OK without a last name is refused with the form's message.
+      lo_Mod.txtFirstName.Text = "Wendell"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Threading.Thread.Sleep(300)
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("At a minimum you must enter a last name for the recipient."))
+      lo_Watch.Messages.Clear()
+      lo_Mod.txtLastName.Text = "Achterberg"
+
+      ' Compensations and taxes are picked from the company's lists. A new 1099-MISC recipient
+      ' starts with the company's compensations: picking one of them again adds no second row.
+      ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Rent"))
+        lo_Mod.btnCmpAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Cmp: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Federal Backup Income Tax"))
+        lo_Mod.btnTaxAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.False(lo_Mod.Visible)
+
+      Dim li_IdRc As Integer = CInt(Scalar("SELECT Id FROM aRc WHERE LastName = 'Achterberg' AND FirstName = 'Wendell'"))
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aRcCmp INNER JOIN aCoCmp ON aRcCmp.IdCoCmp = aCoCmp.Id WHERE aCoCmp.Title = 'Rent' AND IdRc = " & li_IdRc)))
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'Federal Backup Income Tax' AND IdRc = " & li_IdRc)))
+
+      Dim li_Cmps As Integer = CInt(Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc))
+
+      ' Recipient Selection's Find opens him again; the changed city is saved.
+      lo_Sel = RenbeTix.frmRcSel.DefInstance
+      lo_Sel.btnFind.PerformClick()
+      Application.DoEvents()
+      Dim lo_Find As RenbeTix.frmRcFind = Application.OpenForms.OfType(Of RenbeTix.frmRcFind)().Single()
+      lo_Find.txtSearch.Text = "Achterberg"
+      lo_Find.btnSearch.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Find.lsv.Items.Count)
+      lo_Find.lsv.Items(0).Selected = True
+      lo_Find.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      Assert.Equal("Wendell", lo_Mod.txtFirstName.Text)
+      ClickTab(lo_Mod.tbs, lo_Mod.tabAddress)
+      lo_Mod.txtAddressCity.Text = "Astoria"
+      ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
+      Assert.Contains("Rent", lo_Mod.lsvCmp.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Astoria", CStr(Scalar("SELECT City FROM aRc WHERE Id = " & li_IdRc)))
+      Assert.Equal(li_Cmps, CInt(Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc)))
     End Using
   End Sub
 

@@ -32,12 +32,8 @@ Public Class TaxReportsTests
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
-    ' Federal income tax, social security and Medicare, the employee's and the company's shares.
-    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C"}
-      Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
-      lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
-      lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
-    Next
+    ' Federal income tax, social security and Medicare, the employee's and the company's shares,
+    ' are the company's taxes a new employee starts with (priority Always).
     lo_Em.Save()
     Dim lo_List As New List(Of N06S.clsPy)
     For Each ld_Date As Date In ad_Dates
