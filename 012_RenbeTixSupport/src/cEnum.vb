@@ -254,17 +254,17 @@ Public Class cEnum
 		Checking_Account_Credit_Prenote = 61
 		Checking_Account_Debit = 62
 		Checking_Account_Debit_Prenote = 63
-		Checking_Credit = 64
+		Checking_Credit = CheckingDeposit
 		Checking_CreditPreNote = 65
 		Checking_CreditRegular = 66
-		Checking_Debit = 67
+		Checking_Debit = CheckingPayment
 		Checking_DebitPreNote = 68
 		Checking_DebitRegular = 69
 		Checking_Deposit = 70
 		Checking_NoPrenoteCreditCheck = CheckingPayment
 		Checking_Pre_Notification = 72
 		Checking_Prenote_Credit = 73
-		Checking_Test = 74
+		Checking_Test = CheckingDepositPrenote
 		CheckingCredit = 75
 		CheckingDebit = 76
 		CheckPrenotification = 77
@@ -280,7 +280,7 @@ Public Class cEnum
 		CKSaving_PC23 = 87
 		CorporateCheckingDebit = CheckingPayment
 		Create = 89
-		Demand_Credit = 90
+		Demand_Credit = CheckingDeposit
 		DemandCredit = 91
 		DemandCreditPrenoteActVerify = 92
 		DemandDebit = 93
@@ -324,16 +324,16 @@ Public Class cEnum
 		Savings_Account_Credit_Prenote = 131
 		Savings_Account_Debit = 132
 		Savings_Account_Debit_Prenote = 133
-		Savings_Credit = 134
+		Savings_Credit = SavingsDeposit
 		Savings_CreditPreNote = 135
 		Savings_CreditRegular = 136
-		Savings_Debit = 137
+		Savings_Debit = SavingsPayment
 		Savings_DebitPreNote = 138
 		Savings_DebitRegular = 139
 		Savings_Deposit = 140
 		Savings_Pre_Notification = 141
 		Savings_Prenote_Credit = 142
-		Savings_Test = 143
+		Savings_Test = SavingsDepositPrenote
 		SavingsAcctCredit = 144
 		SavingsAcctCreditPreNote = 145
 		SavingsAcctDebit = 146
@@ -2841,7 +2841,7 @@ Public Class cEnum
         RecordParent = 30
         Setup = 31
         Standard = 32
-        User = 33
+        User = Normal
         UserGenerated = 34
         System = PermanentHidden
         Block = 36
@@ -3044,7 +3044,7 @@ Public Class cEnum
         Normal = Active
         NotEntered = 65
         [Nothing] = 66
-        NoValue = 67
+        NoValue = Active
         Null = 68
         Pending = 69
         Punching = 70
@@ -3203,7 +3203,7 @@ Public Class cEnum
         CutoffTax = Deduction
         Ded = 2
         Deduct = 2
-        DeductionPayment = 11
+        DeductionPayment = [Deduction]
         Deductions = 2
         eDeduction = 2
         EmployerPaidBenefitsOptionOnly = 12
@@ -3220,7 +3220,7 @@ Public Class cEnum
         PreTaxDeduction = [Deduction]
         sm_Tax = 1
         TAXABLE = [Deduction]
-        TaxDeposit = 23
+        TaxDeposit = [Tax]
         Taxes = 1
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
@@ -3241,7 +3241,7 @@ Public Class cEnum
         AccountNumber
         MICRAccountNumber
         _SocialSecurity = SSAN
-        Account = AccountNumber
+        Account = MICRAccountNumber
         AddressPostalCode = PostalCode
         BankAccount = AccountNumber
         CoRouteNo = ACH
@@ -3266,7 +3266,7 @@ Public Class cEnum
         PhoneNumber = Telephone
         SocSecNum = SSAN
         SSN = SSAN
-        [String] = 36
+        [String] = AccountNumber
         String_EIN = EIN
         String_Phone = Telephone
         String_PostalCode = PostalCode

@@ -114,8 +114,8 @@ Public Class SetupMenuTests
                                                   Catch ex As Exception
                                                     [Error] = ex
                                                   Finally
-                                                    ' A form its own OK left open is closed, so the test fails instead of waiting.
-                                                    If lo_Found.Visible Then
+                                                    ' A form its own OK left open (with no result to close on) is closed, so the test fails instead of waiting.
+                                                    If lo_Found.Visible AndAlso lo_Found.DialogResult = DialogResult.None Then
                                                       Failed = True
                                                       lo_Found.DialogResult = DialogResult.Abort
                                                       lo_Found.Hide()
@@ -149,10 +149,11 @@ Public Class SetupMenuTests
       Using New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
                                                   f.txtTitle.Text = "Harvest Bonus"
                                                   f.txtAbbreviation.Text = "HBON"
-                                                  ' A new income starts subject to both federal withholding and its fixed-rate
-                                                  ' pair, which the form refuses; the user leaves the fixed rate out.
+                                                  ' A new income is subject to federal withholding, not to its fixed-rate pair.
                                                   For li_Item As Integer = 0 To f.lst.Items.Count - 1
-                                                    If f.lst.Items(li_Item).ToString().Contains("Fixed") OrElse CType(f.lst.Items(li_Item), RenbeTix.Support.cListItem).Display.Contains("Fixed") Then f.lst.SetItemChecked(li_Item, False)
+                                                    Dim ls_Tax As String = CType(f.lst.Items(li_Item), RenbeTix.Support.cListItem).Display
+                                                    If ls_Tax = "Federal Income Tax" Then Assert.True(f.lst.GetItemChecked(li_Item))
+                                                    If ls_Tax = "Federal Income Tax Fixed Rate" Then Assert.False(f.lst.GetItemChecked(li_Item))
                                                   Next
                                                   f.btnOK.PerformClick()
                                                 End Sub)
@@ -405,6 +406,122 @@ Public Class SetupMenuTests
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal("Astoria", CStr(Scalar("SELECT City FROM aRc WHERE Id = " & li_IdRc)))
       Assert.Equal(li_Cmps, CInt(Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc)))
+    End Using
+  End Sub
+
+  ''' <summary>A menu item whose handler shows a modal form: the action fills the form and presses its OK.</summary>
+  Private Shared Sub ClickAndFill(Of T As Form)(ByVal ao_Menu As MenuItem, ByVal ao_Action As Action(Of T), ByVal ao_Watch As DialogWatch)
+    Using lo_On As New OnForm(Of T)(ao_Action)
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, GetType(T).Name & ": " & String.Join(" | ", ao_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub DesigneePreparerSystemPasswordAndOriginatorsOpenFromTheSetupMenuAndSave()
+    StartWithCompany("Osprey Point Marina")
+    Dim lo_Program = RenbeTix.modMain.go_Program
+    Using lo_Watch As New DialogWatch
+      ' Setup > Third Party Designee and Tax Form Preparer: the program's settings the tax forms print.
+      ClickAndFill(Of RenbeTix.frmMain3rdPartyDesignee)(RenbeTix.modMain.fMain.mnuSetup3rdParty, Sub(f)
+                                                                                                 f.txtName.Text = "Lucia Ferrante"
+                                                                                                 f.txtPIN.Text = "40417"
+                                                                                                 f.btnOK.PerformClick()
+                                                                                               End Sub, lo_Watch)
+      Assert.Equal("Lucia Ferrante", lo_Program.GetSetting("3rd Party Designee", "Name", ""))
+      Assert.Equal("40417", lo_Program.GetSetting("3rd Party Designee", "PIN", ""))
+      ClickAndFill(Of RenbeTix.frmMainPaidPreparer)(RenbeTix.modMain.fMain.mnuSetupTaxFormPreparer, Sub(f)
+                                                                                                    f.txtName.Text = "Rowan Ekwueme"
+                                                                                                    f.txtFirm.Text = "Ekwueme Tax Service"
+                                                                                                    f.chkSelfEmployed.Checked = True
+                                                                                                    f.btnOK.PerformClick()
+                                                                                                  End Sub, lo_Watch)
+      Assert.Equal("Ekwueme Tax Service", lo_Program.GetSetting("Paid Preparer", "Firm", ""))
+      ClickAndFill(Of RenbeTix.frmMainPaidPreparer)(RenbeTix.modMain.fMain.mnuSetupTaxFormPreparer, Sub(f)
+                                                                                                    Assert.Equal("Rowan Ekwueme", f.txtName.Text)
+                                                                                                    Assert.True(f.chkSelfEmployed.Checked)
+                                                                                                    f.btnCancel.PerformClick()
+                                                                                                  End Sub, lo_Watch)
+
+      ' Setup > Password > System: the first time sets a new password (kept scrambled), after that
+      ' the menu offers the change form.
+      ClickAndFill(Of RenbeTix.frmMainPasswordNew)(RenbeTix.modMain.fMain.mnuPasswordSystem, Sub(f)
+                                                                                             f.txtPassword.Text = "heron"
+                                                                                             f.txtVerify.Text = "HERON"
+                                                                                             f.btnOK.PerformClick()
+                                                                                           End Sub, lo_Watch)
+      Dim ls_Lock As String = lo_Program.GetSetting("Program", "Control", "")
+      Assert.NotEqual("", ls_Lock)
+      Assert.DoesNotContain("HERON", ls_Lock)
+      ClickAndFill(Of RenbeTix.frmMainPasswordChange)(RenbeTix.modMain.fMain.mnuPasswordSystem, Sub(f) f.btnCancel.PerformClick(), lo_Watch)
+
+      ' Setup > Direct Deposit Originators: Add opens the originator form; OK lists it.
+      Using lo_Org As New OnForm(Of RenbeTix.frmDDOrgMod)(Sub(f)
+                                                             f.txtOriginatorName.Text = "Osprey Point Marina"
+                                                             f.txtOriginatorACH.Text = "091000019"
+                                                             f.txtOriginatorFEIN.Text = "41-2345678"
+                                                             f.txtDestinationName.Text = "Lakeside Bank"
+                                                             f.txtDestinationACH.Text = "091000019"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        ClickAndFill(Of RenbeTix.frmDDOrgSel)(RenbeTix.modMain.fMain.mnuSetupDDOrg, Sub(f)
+                                                                                     f.btnAdd.PerformClick()
+                                                                                     Assert.Contains("Osprey Point Marina", f.lst.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(i) i.Display))
+                                                                                     f.btnClose.PerformClick()
+                                                                                   End Sub, lo_Watch)
+        Assert.True(lo_Org.Done AndAlso Not lo_Org.Failed AndAlso lo_Org.Error Is Nothing, "Org: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_Org.Error Is Nothing, "", lo_Org.Error.ToString()))
+      End Using
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub DepositTypeListAndManageUsersAddAnItemEach()
+    StartWithCompany("Kestrel Ridge Orchards")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Deposit Type List: Add on the deduction payments tab.
+      Using lo_Dpo As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                             f.txtTitle.Text = "Orchard Workers Union"
+                                                             Assert.Equal("Payroll Checking Account", f.cboPayFrom.Text)
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                           f.tbs.SelectedIndex = 1
+                                                                           Dim li_Count As Integer = f.lstDed.Items.Count
+                                                                           f.btnAdd.PerformClick()
+                                                                           Assert.Equal(li_Count + 1, f.lstDed.Items.Count)
+                                                                           f.btnOK.PerformClick()
+                                                                         End Sub, lo_Watch)
+        Assert.True(lo_Dpo.Done AndAlso Not lo_Dpo.Failed AndAlso lo_Dpo.Error Is Nothing, "Dpo: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoDpo WHERE Title = 'Orchard Workers Union'")))
+
+      ' Setup > Manage Users: Add; a blank logon name is refused, then the user is saved.
+      lo_Main.mnuSetupUsers.PerformClick()
+      Application.DoEvents()
+      Dim lo_Users As RenbeTix.frmUserSel = RenbeTix.frmUserSel.DefInstance
+      Assert.True(lo_Users.Visible)
+      Dim li_Users As Integer = lo_Users.lst.Items.Count
+      lo_Users.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_User As RenbeTix.frmUserMod = Application.OpenForms.OfType(Of RenbeTix.frmUserMod)().Single()
+      lo_User.txtLast.Text = "Nakagawa"
+      lo_User.txtFirst.Text = "Emi"
+      lo_User.btnOK.PerformClick()
+      Application.DoEvents()
+      Threading.Thread.Sleep(300)
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("Neither the user's last name, nor the logon name, can be blank."))
+      lo_Watch.Messages.Clear()
+      lo_User.txtLogon.Text = "enakagawa"
+      lo_User.txtPassword.Text = "kestrel"
+      lo_User.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.True(lo_Users.Visible)
+      Assert.Equal(li_Users + 1, lo_Users.lst.Items.Count)
     End Using
   End Sub
 
