@@ -525,4 +525,58 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub EmployeeSettingsGroupsAndCustomFieldsAreSavedAndUsed()
+    StartWithCompany("Wren Hollow Creamery")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      ' Setup > Employees > Settings: numbers counted on from 41, padded to four digits.
+      lo_Main.mnuSetupEmSettings.PerformClick()
+      Application.DoEvents()
+      Dim lo_Settings As RenbeTix.frmEmSettings = RenbeTix.frmEmSettings.DefInstance
+      Assert.True(lo_Settings.Visible)
+      lo_Settings.chkAutoIncrement.Checked = True
+      lo_Settings.txtAutoIncrement.Text = "41"
+      lo_Settings.chkAutoPad.Checked = True
+      lo_Settings.nudAutoPad.Value = 4
+      lo_Settings.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      ' Setup > Employees > Groups: the groups are used and the first one is named.
+      lo_Main.mnuSetupEmGroups.PerformClick()
+      Application.DoEvents()
+      Dim lo_Groups As RenbeTix.frmEmGroups = RenbeTix.frmEmGroups.DefInstance
+      Assert.True(lo_Groups.Visible)
+      lo_Groups.chk.Checked = True
+      lo_Groups.txtA.Text = "Milking Shed"
+      lo_Groups.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Milking Shed", RenbeTix.modMain.go_Company.GetSetting("Em Groups", "Group 0", ""))
+
+      ' Setup > Employees > Custom Fields: the first field is named; the list keeps it.
+      lo_Main.mnuSetupEmCustom.PerformClick()
+      Application.DoEvents()
+      Dim lo_Custom As RenbeTix.frmEmCustom = RenbeTix.frmEmCustom.DefInstance(RenbeTix.Support.cEnumB.EmRc.EM)
+      Assert.True(lo_Custom.Visible)
+      lo_Custom.txtTitle0.Text = "Herd Certification"
+      If lo_Custom.cbo0.SelectedIndex < 0 Then lo_Custom.cbo0.SelectedIndex = 0
+      lo_Custom.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Herd Cer", CStr(Scalar("SELECT Abbreviation FROM aCoCustom WHERE Title = 'Herd Certification'")))
+
+      ' A new employee takes the next number, padded, and the named group.
+      lo_Main.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      Assert.Equal("0041", lo_Mod.txtEmNumber.Text)
+      Assert.Equal("Milking Shed", lo_Mod.chkGroupA.Text)
+      lo_Mod.btnCancel.PerformClick()
+    End Using
+  End Sub
+
 End Class
