@@ -744,9 +744,9 @@ Public Class cEnumB
   Public Enum DDCoOption As Integer
     One = 1
     Many = 2
-    Current = 3
-    CurrentCompany = 4
-    Multiple = 5
+    Current = One
+    CurrentCompany = One
+    Multiple = Many
   End Enum
 
   Public Enum DDCompanyIdOption As Byte
@@ -1771,14 +1771,14 @@ Public Class cEnumB
     ArrowHorizontal = 4
     CalcEndAmount = 5
     CalcEndHours = 6
-    Calculator = 7
+    Calculator = CalculatorTime
     CalculatorTime = 8
     CalculatorUnits = 9
     ColumnDown = 10
-    Enter = 11
+    Enter = CalculatorTime
     KeySkip = 12
     [Stop] = 13
-    T10Key = 14
+    T10Key = CalculatorUnits
     Tab = 15
   End Enum
 
@@ -1830,7 +1830,7 @@ Public Class cEnumB
     BadCompanyName = 13
     BadCoName = 14
     BadDatabaseFileSpec = 15
-    BadDataBaseName = 16
+    BadDataBaseName = IllegalCharInName
     BadDataFileSpec = 17
     BadJetFileSpec = 18
     BadName = 19
@@ -1838,14 +1838,14 @@ Public Class cEnumB
     Blank = 21
     DatabaseAlreadyExists = 12
     DatabaseError = 22
-    DataBaseExists = 23
+    DataBaseExists = DatabaseAlreadyExists
     DbDirectorySetupFailure = 6
     ErrorInvalidDBName = 24
     IllegalCharInName = 25
     JetFileCreateFailure = 4
     JetFileExists = 3
-    MissingDataBase = 26
-    MissingName = 27
+    MissingDataBase = BadSqlDatabase
+    MissingName = BadCompanyName
     NoError = 0
     Success = 28
   End Enum
@@ -1918,23 +1918,23 @@ Public Class cEnumB
     IllegalVersion = 13
     IsOK = 14
     MissingSQLProgFiles = 15
-    NewMasterFileOK = 16
-    NoBackup = 17
+    NewMasterFileOK = Success
+    NoBackup = AlreadyOpen
     NoPeriod = 18
     NoPrivileges = 19
     Normal = 20
-    NormalOK = 21
+    NormalOK = Success
     NormalOpen = 22
     OkInsufficientAccess = 23
     Open = 24
     Opened = 25
-    OpenedOK = 26
+    OpenedOK = OK
     Opening = 27
     PermissionLevel = 28
     ReOpened = 29
-    ReusingCurrent = 30
+    ReusingCurrent = AlreadyOpen
     SetupIncomplete = 31
-    Success = 32
+    Success = OK
     SuccessCreated = 33
   End Enum
 
@@ -1970,8 +1970,8 @@ Public Class cEnumB
     None = 1
     Required = 2
     Logon = 3
-    Password = 4
-    UserPassword = 5
+    Password = Required
+    UserPassword = Logon
   End Enum
 
   Public Enum PasswordType As Integer
@@ -1979,13 +1979,13 @@ Public Class cEnumB
     Company = 2
     Administrator = 3
     User = 4
-    AdministratorPassword = 5
-    AppAccess = 6
-    CompanyPassword = 7
-    Logon = 8
-    MainPassword = 9
-    Modify = 10
-    Program = 11
+    AdministratorPassword = User
+    AppAccess = System
+    CompanyPassword = Company
+    Logon = UserPassword
+    MainPassword = System
+    Modify = UserPassword
+    Program = System
     Temporary = 12
     UserPassword = 13
   End Enum
@@ -2570,9 +2570,9 @@ Public Class cEnumB
     CmpHr = 323
     Co = 324
     CoDedicated = 325
-    CoDeduction = 326
-    CoHours = 327
-    CoInc = 328
+    CoDeduction = Deduction
+    CoHours = IncomeHours
+    CoInc = Income
     Com = 329
     Company = 330
     Company_Hours = 331
@@ -2589,7 +2589,7 @@ Public Class cEnumB
     Contact = 342
     ContributionPlan = Predefined
     CoSim = 344
-    CoTax = 345
+    CoTax = Tax
     Cumulative = Compensation
     Custom = 347
     Custom1099 = 348
@@ -2619,10 +2619,10 @@ Public Class cEnumB
     EarnRate = 372
     Em = 373
     EmCustom = 374
-    EmData = 375
+    EmData = Management
     EmField = 376
     EmFieldRate = 377
-    Employee = 378
+    Employee = Management
     Employee_Custom = 379
     EmployeeNonTaxableLv = 380
     EmployeeTaxableLv = 381
@@ -2679,12 +2679,12 @@ Public Class cEnumB
     LP1099MISC = 432
     lRpCoCustCust = 433
     lRpCoCustIrs = 434
-    lRpLabelItem = 435
-    lRpManagementItem = 436
-    LvEarned = 437
+    lRpLabelItem = Label
+    lRpManagementItem = Management
+    LvEarned = LeaveEarned
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
-    LvUsed = 440
+    LvUsed = LeaveUsed
     LvWithdrawAccrual = 441
     LvWithdrawAccrualBalance = 442
     LvWithdrawAdvance = 443
@@ -2692,7 +2692,7 @@ Public Class cEnumB
     MediumCumulative = Compensation
     MediumHoliday = LeaveType
     MediumIncreasing = Income
-    Misc = 448
+    Misc = Label
     MuDedicated = 449
     MuSim = 450
     NewStateTaxes = 451
@@ -2700,7 +2700,7 @@ Public Class cEnumB
     [Nothing] = 453
     Number = 454
     Other = 455
-    OtherDP = 456
+    OtherDP = Predefined
     OtherRate = 457
     Others = 458
     PaBox = 459
@@ -2714,12 +2714,12 @@ Public Class cEnumB
     PayrollSummaryOther = 467
     PayrollSummaryTax = 468
     Pension = 469
-    PyDedEe = 470
-    PyDedEr = 471
-    PyInc = 472
-    PyIncH = 473
-    PyLvEarn = 474
-    PyLvOffset = 475
+    PyDedEe = CoDeduction
+    PyDedEr = CoTax
+    PyInc = CoInc
+    PyIncH = CoHours
+    PyLvEarn = LvEarned
+    PyLvOffset = LvUsed
     QTD = 476
     Quantity = 477
     RateD = 478
@@ -2759,7 +2759,7 @@ Public Class cEnumB
     wks_Total = 512
     wks_Va_Calculation = 513
     wks_Va_Condition = 514
-    Ytd = 515
+    Ytd = OtherDP
   End Enum
 
   Public Enum RpLabelItem As Short
@@ -2917,65 +2917,65 @@ Public Class cEnumB
     EmpFirstOne2 = 180
     EmpFirstTwo = 181
     EmpLast2 = 182
-    Employee_Address = 183
-    Employee_Address_City = 184
-    Employee_Address_Country = 185
-    Employee_Address_PostalCode = 186
-    Employee_Address_State = 187
-    Employee_Address_Street1 = 188
-    Employee_Address_Street2 = 189
-    Employee_Age = 190
-    Employee_Badge = 191
+    Employee_Address = StreetCombined
+    Employee_Address_City = City
+    Employee_Address_Country = Country
+    Employee_Address_PostalCode = PostalCode
+    Employee_Address_State = State
+    Employee_Address_Street1 = Street1
+    Employee_Address_Street2 = Street2
+    Employee_Age = Age
+    Employee_Badge = Badge
     Employee_Custom1 = 192
     Employee_Custom30 = 193
-    Employee_DateHired = 194
-    Employee_DateLastEval = 195
-    Employee_DateLastRaise = 196
-    Employee_DateOfBirth = 197
-    Employee_DateOfBirth_Month = 198
-    Employee_DateOfBirth_MonthDay = 199
-    Employee_DateRehired = 200
-    Employee_DateTerminated = 201
+    Employee_DateHired = DateHired
+    Employee_DateLastEval = DateEval
+    Employee_DateLastRaise = DateRaise
+    Employee_DateOfBirth = DateOfBirth
+    Employee_DateOfBirth_Month = BirthdayReminder
+    Employee_DateOfBirth_MonthDay = BirthDay
+    Employee_DateRehired = DateRehired
+    Employee_DateTerminated = DateTerminated
     Employee_Dept = 202
     Employee_Div = 203
-    Employee_Dp = 204
+    Employee_Dp = DefaultDepartment
     Employee_Dummy = 205
-    Employee_Email = 206
-    Employee_FEIN = 207
-    Employee_ID = 208
-    Employee_J1 = 209
-    Employee_J2 = 210
-    Employee_J3 = 211
-    Employee_JobTitle = 212
+    Employee_Email = EmailAddress
+    Employee_FEIN = FederalEIN
+    Employee_ID = Id
+    Employee_J1 = DefaultJobCode
+    Employee_J2 = DefaultJobClass
+    Employee_J3 = DefaultJobCategory
+    Employee_JobTitle = JobTitle
     Employee_Loc = 213
-    Employee_Name = 214
-    Employee_Name_First = 215
-    Employee_Name_Last = 216
-    Employee_Name_Middle = 217
-    Employee_Name_Prefix = 218
-    Employee_Name_Suffix = 219
-    Employee_NameContact = 220
-    Employee_NameSpouse = 221
-    Employee_Number = 222
-    Employee_PayFrequency = 223
-    Employee_PeriodEval = 224
-    Employee_PeriodHired = 225
-    Employee_PeriodRaise = 226
-    Employee_PhoneEmergency = 227
-    Employee_PhoneHome = 228
-    Employee_PhoneMobile = 229
+    Employee_Name = Name
+    Employee_Name_First = FirstName
+    Employee_Name_Last = LastName
+    Employee_Name_Middle = MIddleName
+    Employee_Name_Prefix = Title
+    Employee_Name_Suffix = Suffix
+    Employee_NameContact = ContactName
+    Employee_NameSpouse = SpouseName
+    Employee_Number = EmNumber
+    Employee_PayFrequency = Frequency
+    Employee_PeriodEval = PeriodSinceEval
+    Employee_PeriodHired = Seniority
+    Employee_PeriodRaise = PeriodSinceRaise
+    Employee_PhoneEmergency = EmergencyPhone
+    Employee_PhoneHome = HomePhone
+    Employee_PhoneMobile = MobilePhone
     Employee_POS = 230
-    Employee_Race = 231
-    Employee_Retirement_Account = 232
-    Employee_Retirement_DateEligible = 233
-    Employee_Retirement_DateEnrollment = 234
-    Employee_Sex = 235
-    Employee_SSAN = 236
-    Employee_StatusCurrent = 237
-    Employee_TerminationReason = 238
+    Employee_Race = Race
+    Employee_Retirement_Account = RetireAccount
+    Employee_Retirement_DateEligible = RetireDateEligible
+    Employee_Retirement_DateEnrollment = RetireDateEnrollment
+    Employee_Sex = Sex
+    Employee_SSAN = SSAN
+    Employee_StatusCurrent = Status
+    Employee_TerminationReason = TerminationReason
     EmployeeCode = 239
     EmployeeDepartment = 240
-    EmployeeName = 241
+    EmployeeName = Name
     EmployeeNumber = 242
     EmpName = 243
     EmpNumber = 244
@@ -3005,11 +3005,11 @@ Public Class cEnumB
     FolderDirection = 268
     FolderLevel = 269
     FolderUnit = 270
-    Form1099_Account = 271
-    Form1099_Codes = 272
-    Form1099_Contract = 273
-    Form1099_DateStart = 274
-    Form1099_FormType = 275
+    Form1099_Account = Account
+    Form1099_Codes = DistributionCodes
+    Form1099_Contract = Contract
+    Form1099_DateStart = DateStart
+    Form1099_FormType = Form1099Type
     FullTime = 276
     Gender = 277
     GrossRate = 278
@@ -3248,7 +3248,7 @@ Public Class cEnumB
     ACH_Process = 182
     All_Groups = PaViewRecipient
     Allow_Reports_1099 = PaAgReports
-    AP_Invoice = 185
+    AP_Invoice = PaProcessDD
     Backup_Access = BackupData
     CanDelete = PaModifyRecipient
     CanModify = ModifyCompany
@@ -3319,7 +3319,7 @@ Public Class cEnumB
     PaRecipientReportsGroupA = 253
     PaViewRecipientGroupA = 254
     Pay = ViewDeposits
-    Pay_Pay = 256
+    Pay_Pay = PyProcessDD
     PayBillsWizard = 257
     Paychecks = PyListReports
     PayDates = PaAgReports
@@ -3777,7 +3777,7 @@ Public Class cEnumB
   Public Enum AuthorizationType
     Department = 1
     AllLogonnames = 3
-    MainPasswordOnly = 4
+    MainPasswordOnly = 2
     AllMainPasswords = 1
   End Enum
 
@@ -3957,21 +3957,21 @@ Public Class cEnumB
   End Enum
 
   Public Enum IdItem
-    CheckNumber = 1
-    NetPay = 2
-    TotalDeductions = 3
-    TotalHours = 4
-    TotalIncome = 5
-    TotalIncomeLessFringe = 6
-    TotalIncomeLessReimb = 7
-    TotalLvEarn = 8
-    TotalLvUsed = 9
-    TotalPieces = 10
-    TotalSales = 11
-    TotalTaxes = 12
-    TotalTaxesAndDeductions = 13
-    TotalTaxesCo = 14
-    TotalTaxesEm = 15
+    CheckNumber = RpPredefinedItem.CheckNumber
+    NetPay = RpPredefinedItem.NetPay
+    TotalDeductions = RpPredefinedItem.TotalDeductions
+    TotalHours = RpPredefinedItem.TotalHours
+    TotalIncome = RpPredefinedItem.TotalIncome
+    TotalIncomeLessFringe = RpPredefinedItem.TotalIncomeLessFringe
+    TotalIncomeLessReimb = RpPredefinedItem.TotalIncomeLessReimbursemnts
+    TotalLvEarn = RpPredefinedItem.TotalLeaveEarned
+    TotalLvUsed = RpPredefinedItem.TotalLeaveUsed
+    TotalPieces = RpPredefinedItem.TotalPieces
+    TotalSales = RpPredefinedItem.TotalSales
+    TotalTaxes = RpPredefinedItem.TotalTaxes
+    TotalTaxesAndDeductions = RpPredefinedItem.TotalTaxesAndDeductions
+    TotalTaxesCo = RpPredefinedItem.TotalTaxes_Company
+    TotalTaxesEm = RpPredefinedItem.TotalTaxes_Employee
   End Enum
 
   Public Enum IncCalculationMethod
@@ -4107,20 +4107,20 @@ Public Class cEnumB
 
   Public Enum YtdItem
     Contractor_Comp = 1
-    DedAft_AlwaysTax = 2
-    DedEr_AlwaysTax = 3
-    Deductions = 4
-    Earnings = 5
-    Federal_Withheld = 6
-    Gross = 7
-    Hrs_Flat = 8
-    Hrs_Piece = 9
-    Hrs_WH = 10
-    LvPaid = 11
-    LvTaken = 12
+    DedAft_AlwaysTax = 20
+    DedEr_AlwaysTax = 21
+    Deductions = IdItem.TotalDeductions
+    Earnings = IdItem.TotalIncome
+    Federal_Withheld = 22
+    Gross = IdItem.TotalIncomeLessFringe
+    Hrs_Flat = 23
+    Hrs_Piece = IdItem.TotalPieces
+    Hrs_WH = IdItem.TotalHours
+    LvPaid = IdItem.TotalLvEarn
+    LvTaken = IdItem.TotalLvUsed
     MedCompSelfEmp = 13
     MedTaxGross = 14
-    NetPay = 15
+    NetPay = IdItem.NetPay
     Nonemployee_Comp = 16
     OtherIncome = 17
     SSTaxGross = 18
