@@ -281,11 +281,6 @@ Public Class cEnum
 		CorporateCheckingDebit = CheckingPayment
 		Create = 89
 		Demand_Credit = CheckingDeposit
-		DemandCredit = 91
-		DemandCreditPrenoteActVerify = 92
-		DemandDebit = 93
-		DemandDebitPrenoteAccVerify = 94
-		Demand_Credit = 90
 		DemandCredit = CheckingDeposit
 		DemandCreditPrenoteActVerify = CheckingDepositPrenote
 		DemandDebit = CheckingPayment
@@ -3276,7 +3271,7 @@ Public Class cEnum
         String_Phone = Telephone
         String_PostalCode = PostalCode
         String_SSAN = SSAN
-        TIN = 41
+        TIN = EIN
         Zip = PostalCode
         ZipCode = PostalCode
         ZipCodeBoth = 44

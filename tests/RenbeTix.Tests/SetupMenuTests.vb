@@ -419,7 +419,7 @@ Public Class SetupMenuTests
   End Sub
 
   <Fact>
-  Public Sub DesigneePreparerSystemPasswordAndOriginatorsOpenFromTheSetupMenuAndSave()
+  Public Sub DesigneePreparerPasswordsSubmitterAndOriginatorsOpenFromTheSetupMenuAndSave()
     StartWithCompany("Osprey Point Marina")
     Dim lo_Program = RenbeTix.modMain.go_Program
     Using lo_Watch As New DialogWatch
@@ -455,6 +455,34 @@ Public Class SetupMenuTests
       Assert.NotEqual("", ls_Lock)
       Assert.DoesNotContain("HERON", ls_Lock)
       ClickAndFill(Of RenbeTix.frmMainPasswordChange)(RenbeTix.modMain.fMain.mnuPasswordSystem, Sub(f) f.btnCancel.PerformClick(), lo_Watch)
+
+      ' Setup > Password > Company: kept in the company's settings.
+      ClickAndFill(Of RenbeTix.frmMainPasswordNew)(RenbeTix.modMain.fMain.mnuPasswordCompany, Sub(f)
+                                                                                              f.txtPassword.Text = "osprey"
+                                                                                              f.txtVerify.Text = "osprey"
+                                                                                              f.btnOK.PerformClick()
+                                                                                            End Sub, lo_Watch)
+      Assert.NotEqual("", RenbeTix.modMain.go_Company.GetSetting("Program", "Control", ""))
+
+      ' Setup > Magnetic Media Submitter: the W-2 submitter in payroll mode, the 1099 transmitter in
+      ' 1099 mode.
+      ClickAndFill(Of RenbeTix.frmMMSubmitter)(RenbeTix.modMain.fMain.mnuSetupMMSubmitter, Sub(f)
+                                                                                          f.txtName.Text = "Osprey Point Marina"
+                                                                                          f.txtFEIN.Text = "41-2345678"
+                                                                                          f.btnOK.PerformClick()
+                                                                                        End Sub, lo_Watch)
+      Assert.Equal("41-2345678", lo_Program.GetSetting("Mag Media Submitter", "FEIN", ""))
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      ClickAndFill(Of RenbeTix.frmMM1099Transmitter)(RenbeTix.modMain.fMain.mnuSetupMMSubmitter, Sub(f)
+                                                                                                f.txtTransmitterName.Text = "Osprey Point Marina"
+                                                                                                f.txtTransmitterCode.Text = "12A34"
+                                                                                                f.txtTransmitterTIN.Text = "41-2345678"
+                                                                                                f.btnOK.PerformClick()
+                                                                                              End Sub, lo_Watch)
+      Assert.Equal("12A34", lo_Program.GetSetting("Form 1099 Mag Media Xmitter", "Control Code", ""))
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
 
       ' Setup > Direct Deposit Originators: Add opens the originator form; OK lists it.
       Using lo_Org As New OnForm(Of RenbeTix.frmDDOrgMod)(Sub(f)

@@ -349,7 +349,7 @@ Public Class UtilitiesMenuTests
     PaidCompany("Foxglove Nursery")
     Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("7", "Reyes", 50D)
     Dim li_Futa As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.FUTA)
-    lo_Em.DedAL.Add(New N06S.clsEmDed(0, li_Futa))
+    ' FUTA is one of the company's federal taxes a new employee starts with.
     lo_Em.SSAN = "234-56-7890"
     lo_Em.Save()
     ' The later pay is entered first.
