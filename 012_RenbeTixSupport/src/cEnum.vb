@@ -470,10 +470,10 @@ Public Class cEnum
         AK = 1009
         AKLaborJob = 1010
         AlEsa = 1011
-        Anchor90_WithholdingTax = 1012
-        Anchor91_WithholdingTaxAdd = 1013
-        Anchor92_WithholdingTaxFix = 1014
-        Anchor93_UnempInsemp = 1015
+        Anchor90_WithholdingTax = State
+        Anchor91_WithholdingTaxAdd = StateAdd
+        Anchor92_WithholdingTaxFix = StateFixed
+        Anchor93_UnempInsemp = StateUI
         Ann_MWP = FedFixed
         Annual_Fed_Unemp_Max = EIC_Dual
         BonusToApply = 1018
@@ -924,8 +924,8 @@ Public Class cEnum
         TX_SUTA = 545
         TX_SUTA_Taxable = 546
         TX_UI = 547
-        TxSt = 1385
-        TxStSupp = 1386
+        TxSt = State
+        TxStSupp = StateAdd
         TXTGC = 1387
         TXXT = 1388
         UC_EE = 1389
@@ -1853,7 +1853,7 @@ Public Class cEnum
         Box1 = 122
         Box10 = 123
         Box11 = 124
-        Box16MISCState = 125
+        Box16MISCState = TAX_State
         Box1GrossProceeds = 126
         Box2 = 127
         Box20 = 128
@@ -1869,7 +1869,7 @@ Public Class cEnum
         Box4 = 138
         Box40 = 139
         Box41 = 140
-        Box4Withholding = 141
+        Box4Withholding = TAX_Federal
         Box5 = 142
         Box50 = 143
         Box6 = 144
@@ -1893,19 +1893,19 @@ Public Class cEnum
         BxDIV5 = 162
         BxDIV6 = 163
         BxDIV7 = 164
-        BxFedTax = 165
+        BxFedTax = TAX_Federal
         BxINT1 = 166
         BxINT3 = 167
-        BxMISC1 = 168
-        BxMISC10 = 169
+        BxMISC1 = MISC_Rents
+        BxMISC10 = MISC_CropInsurance
         BxMISC11 = 170
-        BxMISC13 = 171
-        BxMISC2 = 172
-        BxMISC3 = 173
+        BxMISC13 = MISC_GoldenParachute
+        BxMISC2 = MISC_Royalties
+        BxMISC3 = MISC_OtherIncome
         BxMISC4 = 174
-        BxMISC5 = 175
-        BxMISC6 = 176
-        BxMISC7 = 177
+        BxMISC5 = MISC_FishingBoat
+        BxMISC6 = MISC_MedicalPayments
+        BxMISC7 = MISC_NonEmployeeCompensation
         BxMISC9 = 178
         BxR1 = 179
         C60 = 180
@@ -1963,30 +1963,30 @@ Public Class cEnum
         GrpCrop = 232
         GrpProductServicesBnfPlan = 233
         GrpTermInsurance = 234
-        Income10CropInsurance = 235
-        Income11ExcessGoldenParachute = 236
-        Income14Attorney = 237
-        Income15Section409ADeferrals = 238
-        Income16Section409AIncome = 239
+        Income10CropInsurance = MISC_CropInsurance
+        Income11ExcessGoldenParachute = MISC_GoldenParachute
+        Income14Attorney = MISC_Attorney
+        Income15Section409ADeferrals = MISC_409ADeferral
+        Income16Section409AIncome = MISC_409AIncome
         Income1aTotalOrdinary = 240
         Income1Interest = 241
-        Income1Rents = 242
+        Income1Rents = MISC_Rents
         Income2aTotalCapitalGain = 243
         Income2bSection1250Gain = 244
         Income2cSection1202Gain = 245
         Income2dCollectiblesGain28 = 246
-        Income2Royalties = 247
+        Income2Royalties = MISC_Royalties
         Income3Nontaxable = 248
-        Income3OtherIncome = 249
+        Income3OtherIncome = MISC_OtherIncome
         Income3US = 250
-        Income5FishingBoat = 251
+        Income5FishingBoat = MISC_FishingBoat
         Income5Withholding = 252
         Income6Cash = 253
         Income6Local = 254
-        Income6MedicalPayments = 255
+        Income6MedicalPayments = MISC_MedicalPayments
         Income6NonCash = 256
-        Income7NonEmployeeCompensation = 257
-        Income8Substitute = 258
+        Income7NonEmployeeCompensation = MISC_NonEmployeeCompensation
+        Income8Substitute = MISC_InLieuOfDividend
         INTEarlyWithdrawal = 259
         InterestIncome = 260
         INTFederalTaxWithheld = 261
@@ -2071,14 +2071,14 @@ Public Class cEnum
         DIV = 2
         INT = 4
         R = 8
-        _DIV = 9
-        _Form1099_Div = 10
-        _Form1099_Int = 11
-        _Form1099_Misc = 12
-        _Form1099_R = 13
-        _INT = 14
-        _MISC = 15
-        _R = 16
+        _DIV = DIV
+        _Form1099_Div = DIV
+        _Form1099_Int = INT
+        _Form1099_Misc = MISC
+        _Form1099_R = R
+        _INT = INT
+        _MISC = MISC
+        _R = R
         C = 17
         DEFERRED = 18
         DIVIDENDS = DIV
@@ -2088,14 +2088,14 @@ Public Class cEnum
         eROY = R
         eSTT = MISC Or DIV Or INT Or R
         F1099 = 25
-        F1099INT = 26
-        F1099MISC = 27
+        F1099INT = INT
+        F1099MISC = MISC
         F1099NEC = 28
-        F1099R = 29
-        F_1099_DIV = 30
-        F_1099_INT = 31
-        F_1099_MISC = 32
-        F_1099_R = 33
+        F1099R = R
+        F_1099_DIV = DIV
+        F_1099_INT = INT
+        F_1099_MISC = MISC
+        F_1099_R = R
         Form1099_DIV = 34
         Form1099_INT = 35
         Form1099_MISC = 36
@@ -3077,7 +3077,7 @@ Public Class cEnum
         VoidAndUpdate = 96
         Working = 97
         Zero = 98
-        _Historical = 99
+        _Historical = Active
         Completed = 100
         Current = 1
         PayrollFinalized = 1
@@ -3345,12 +3345,12 @@ Public Class cEnum
     End Enum
 
     Public Enum CoDedAnchor
-        FUI = 1
-        SUI_TX = 2
+        FUI = DedAnchor.FUTA
+        SUI_TX = DedAnchor.StateUI
     End Enum
 
     Public Enum CoDpoAnchor
-        DEPOSITS = 1
+        DEPOSITS = DpoAnchor.FUTA
         EXPENSE = 2
         taxWH = 3
     End Enum
@@ -3726,7 +3726,7 @@ Public Class cEnum
     Public Enum PyStatus
         Calculated = 1
         Closed = 2
-        COMPUTED = 3
+        COMPUTED = 1
         Final = 4
         Paid = 1
         Payroll = 6

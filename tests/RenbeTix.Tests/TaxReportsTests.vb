@@ -26,14 +26,19 @@ Public Class TaxReportsTests
 
   ''' <summary>An employee paid 40 hours at the given rate on each pay date.</summary>
   Friend Shared Function PayEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal as_SSAN As String, _
-                                     ByVal ac_Rate As Decimal, ByVal ad_Dates() As Date) As List(Of N06S.clsPy)
+                                     ByVal ac_Rate As Decimal, ByVal ad_Dates() As Date, ByVal ParamArray as_More() As String) As List(Of N06S.clsPy)
     Dim lo_Em As New N06S.clsEm(as_Number, 0, "OH")
     lo_Em.Name.Last = as_Last
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
-    ' Federal income tax, social security and Medicare, the employee's and the company's shares,
-    ' are the company's taxes a new employee starts with (priority Always).
+    ' Federal income tax, social security and Medicare, the employee's and the company's shares, and
+    ' FUTA are the company's taxes a new employee starts with (priority Always); the others are added.
+    For Each ls_Abbreviation As String In as_More
+      Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
+      lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
+      lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
+    Next
     lo_Em.Save()
     Dim lo_List As New List(Of N06S.clsPy)
     For Each ld_Date As Date In ad_Dates
@@ -136,5 +141,401 @@ Public Class TaxReportsTests
     Assert.Equal(lc_FIT, lu_W2.FedTax)
     Assert.Equal(1600D, lu_W2.SSWages)
   End Sub
+
+  <Fact>
+  Public Sub Form940AgreesWithThePayrolls()
+    StartWithCompany("Millbrook Cooperage")
+    ' 4,800.00 and 3,600.00 in the first quarter; the first employee's pays go on past FUTA's 7,000.00 base in the second.
+    Dim ld_Dates As Date() = New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#, #3/24/2006#, #4/7/2006#, #5/5/2006#, #6/2/2006#}
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 30D, ld_Dates)
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 30D, ld_Dates.Take(3).ToArray()))
+    ' The FUTA taxable wages each pay recorded, by quarter.
+    Dim lc_Pot(3) As Decimal
+    For li_Pay As Integer = 0 To lo_Pys.Count - 1
+      For Each lo_Ded As N06S.clsPyDed In lo_Pys(li_Pay).DedAL
+        If lo_Ded.Abbreviation = "FUTA" Then lc_Pot((ld_Dates(li_Pay Mod 7).Month - 1) \ 3) += lo_Ded.Pot
+      Next
+    Next
+
+    ' Reports > Tax Reports > FUTA Reports > Form 940, through the date prompt.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+
+    ' Line 3, total payments, holds every wage paid; the taxable wages and the quarters' liability
+    ' follow the pays' FUTA lines, and the tax is 6.2% of the taxable wages less the state credit (none here).
+    Assert.Equal(10 * 1200D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
+    Assert.Equal(lc_Pot.Sum(), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    ' FUTA's 7,000.00 wage base: all of the second employee's 3,600.00, the first employee's first 7,000.00.
+    Assert.Equal(7000D + 3600D, RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    Assert.Equal(lc_Pot, RenbeTix.clsRpTX_Form940.mc_QuarterPot)
+    Assert.Equal(Math.Round(lc_Pot.Sum() * 0.062D, 0, MidpointRounding.AwayFromZero), RenbeTix.clsRpTX_Form940.mc_FUTATax)
+    Assert.Equal(RenbeTix.clsRpTX_Form940.mc_FUTATax, RenbeTix.clsRpTX_Form940.mc_QuarterAmount.Sum())
+    Assert.Equal(RenbeTix.clsRpTX_Form940.mc_TotalPayments, RenbeTix.clsRpTX_Form940.mc_TaxableWages + RenbeTix.clsRpTX_Form940.mc_Sum2and3)
+    Assert.True(DrawPages() >= 2)
+  End Sub
+
+  <Fact>
+  Public Sub FormW2sPreviewAndPrintWithTheEmployeesWages()
+    StartWithCompany("Hollins Wheelwrights")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#})
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#1/13/2006#, #2/10/2006#})
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    For li_Item As Integer = 0 To lo_Sel.lst.Items.Count - 1
+      lo_Sel.lst.SetSelected(li_Item, True)
+    Next
+
+    ' Preview: each employee's W-2 on screen, Next steps to the second.
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_FormW2_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Preview)().Single()
+    Dim lo_Shown As New Dictionary(Of String, String)
+    For li_Em As Integer = 1 To 2
+      lo_Shown(lo_Preview.lbl_EmSSAN.Text) = lo_Preview.lbl_FedWages.Text & " " & lo_Preview.lbl_SSWages.Text & " " & (lo_Preview.lbl_FedTax.Text <> "")
+      lo_Preview.btnNext.PerformClick()
+    Next
+    Assert.Equal("800.00 800.00 True", lo_Shown("123-45-6789"))
+    Assert.Equal("1200.00 1200.00 True", lo_Shown("234-56-7890"))
+    lo_Preview.Close()
+
+    ' Print: both W-2s go to the printer, two to a page.
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    Dim lo_Print As RenbeTix.frmRpTX_FormW2_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Print)().Single()
+    Dim li_Pages As Integer = 0
+    AddHandler RenbeTix.modMain.go_RpController.mo_PDoc.PrintPage, Sub(sender, e) li_Pages += 1
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(1, li_Pages)
+    Assert.Equal(2, RenbeTix.modMain.go_RpController.PrintIndex)
+  End Sub
+
+  <Fact>
+  Public Sub TheStateUIReportIsSetUpAndDrawnFromTheStateTaxReports()
+    StartWithCompany("Canal Street Bindery")
+    ' Ohio, as the company's taxation state, with its unemployment tax on the company.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_UI.Title = "Ohio Unemployment"
+    lo_UI.Abbreviation = "OH UI"
+    lo_UI.Anchor = cEnum.DedAnchor.StateUI
+    lo_UI.TaxState = "OH"
+    lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Save()
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")
+
+    ' Reports > Tax Reports > State Tax Reports lists Ohio's reports.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateUI)
+
+    ' Setup: the first quarter, then the setup window keeps the month's employee count on OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   CheckTests.WhenShown(Of RenbeTix.frmRpTX_StateUI_Setup)(Sub(u)
+                                                                                                             u.txtMonth1.Text = "2"
+                                                                                                             u.btnOK.PerformClick()
+                                                                                                           End Sub, lo_Failures)
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("2", RenbeTix.modMain.go_Company.GetSettingYear("Report:TX_OH_StateUI", "Qtr 0 Month 1 Employee Count", ""))
+
+    ' OK runs the report over the first quarter: the quarter's wages, and its page drawn.
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Rows As ArrayList = RenbeTix.clsRpTX_StateUI.mo_RpDataAL
+    Dim lu_Wages As RenbeTix.clsRpTX_StateUI.RpDataType = CType(lo_Rows(0), RenbeTix.clsRpTX_StateUI.RpDataType)
+    Assert.Equal("Total wages paid", lu_Wages.Verbiage)
+    Assert.Equal(3 * 40 * 20D + 3 * 40 * 15D, lu_Wages.Amount)
+    Assert.Equal(1, DrawPages())
+  End Sub
+
+  <Fact>
+  Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
+    StartWithCompany("Tollgate Ropeworks")
+    ' Ohio, with its income tax on the employees.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    Dim lo_OH As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_OH.Title = "Ohio Income Tax"
+    lo_OH.Abbreviation = "OH Tax"
+    lo_OH.Anchor = cEnum.DedAnchor.State
+    lo_OH.TaxState = "OH"
+    lo_OH.Rate0 = 2D
+    lo_OH.Save()
+    Dim lc_FIT As New Dictionary(Of String, Decimal)
+    For Each lo_Em As Object() In New Object() {New Object() {"101", "Okafor", "212-45-6789", 20D, 2}, New Object() {"102", "Lindqvist", "234-56-7890", 15D, 1}}
+      Dim ld_Dates As Date() = New Date() {#1/13/2006#, #2/10/2006#}.Take(CInt(lo_Em(4))).ToArray()
+      lc_FIT(CStr(lo_Em(2)).Replace("-", "")) = 0
+      For Each lo_Py As N06S.clsPy In PayEmployee(CStr(lo_Em(0)), CStr(lo_Em(1)), CStr(lo_Em(2)), CDec(lo_Em(3)), ld_Dates, "OH Tax")
+        For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+          If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT(CStr(lo_Em(2)).Replace("-", "")) += lo_Ded.Amount
+        Next
+      Next
+    Next
+
+    ' Setup > Magnetic Media Submitter.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmMMSubmitter)(Sub(f)
+                                                       f.txtName.Text = "Tollgate Ropeworks"
+                                                       f.txtPIN.Text = "12345678"
+                                                       f.txtFEIN.Text = "31-1234567"
+                                                       f.txtDelivery.Text = "12 Canal Street"
+                                                       f.txtCity.Text = "Dayton"
+                                                       f.txtPostalCode.Text = "45402"
+                                                       f.btnOK.PerformClick()
+                                                     End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    ' Form W-2 > Mag Media (the W-2 list shows that button only with the electronic payroll feature,
+    ' which this edition does not have: the window is opened as the button opens it), this company,
+    ' the file made in the folder chosen.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_W2Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Assert.False(lo_W2Sel.btnMagMedia.Visible)
+    RenbeTix.modMain.go_FormStack.Push(lo_W2Sel)
+    Dim lo_MMSel As New RenbeTix.frmMMSel With {.MdiParent = RenbeTix.modMain.fMain}
+    lo_MMSel.Show()
+    Application.DoEvents()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    lo_Process.txtFile.Text = "W2REPORT"
+    lo_Process.chkState.Checked = True
+    lo_Process.rdoStateAll.Checked = True
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' The submitter (RA) from Setup, the employer (RE), then for each employee the federal record (RW)
+    ' and the Ohio record (RS), the total (RT) and the final record (RF), each 512 characters; amounts in cents.
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "W2REPORT")
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(512, l.Length))
+    Assert.Equal({"RA", "RE", "RW", "RS", "RW", "RS", "RT", "RF"}, ls_Lines.Select(Function(l) l.Substring(0, 2)).ToArray())
+    Assert.StartsWith("RA311234567" & "12345678", ls_Lines(0))
+    Dim lc_Wages As New Dictionary(Of String, Decimal) From {{"212456789", 1600D}, {"234567890", 600D}}
+    For Each ls_RW As String In ls_Lines.Where(Function(l) l.StartsWith("RW"))
+      Dim ls_SSAN As String = ls_RW.Substring(2, 9)
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(187, 11))
+      Assert.Equal(Cents(lc_FIT(ls_SSAN)), ls_RW.Substring(198, 11))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(209, 11))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RW.Substring(231, 11))
+      Dim ls_RS As String = ls_Lines(Array.IndexOf(ls_Lines, ls_RW) + 1)
+      Assert.Equal("39", ls_RS.Substring(2, 2))
+      Assert.Equal(ls_SSAN, ls_RS.Substring(9, 9))
+      Assert.Equal(Cents(lc_Wages(ls_SSAN)), ls_RS.Substring(275, 11))
+    Next
+    Assert.Equal("0000002" & Cents(2200D).PadLeft(15, "0"c), ls_Lines(6).Substring(2, 22))
+  End Sub
+
+  <Fact>
+  Public Sub InForm1099ModeA1099MISCAndThe1096PreviewAndPrint()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+
+    ' Reports > Tax Reports > Form 1099 > Form 1099-MISC: the recipient's form on screen, then printed.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.Equal(1, lo_Sel.lst.Items.Count)
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Contains("Castillo", lo_Preview.lblMISC_RcName.Text)
+    Assert.Equal("3000.00", lo_Preview.lblMISC_NonEmployee.Text)
+    lo_Preview.Close()
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    Dim lo_Print As RenbeTix.frmRpTX_Form1099_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Print)().Single()
+    Dim li_Pages As Integer = 0
+    AddHandler RenbeTix.modMain.go_RpController.mo_PDoc.PrintPage, Sub(sender, e) li_Pages += 1
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(1, li_Pages)
+
+    ' Reports > Tax Reports > Form 1096, for the 1099-MISC forms: one form, its compensation, its page.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+    Application.DoEvents()
+    Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+    lo_1096.rdoMISC.Checked = True
+    lo_1096.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+    Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
+    Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Assert.Equal(1, DrawPages())
+  End Sub
+
+  ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
+  Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
+    Dim lc_Sum As Decimal = 0
+    For Each lo_Row As Object In ReportField(Of Array)(ao_Class, as_Array)
+      lc_Sum += CDec(lo_Row.GetType.GetField(as_Field).GetValue(lo_Row))
+    Next
+    Return lc_Sum
+  End Function
+
+  <Fact>
+  Public Sub TaxStatusAndTaxLiabilityShowThePaysTaxesAndTheLocalAndAuxiliaryListsOpen()
+    StartWithCompany("Harbor Lane Bakery")
+    Dim lc_Taxes As Decimal = 0
+    For Each lo_Py As N06S.clsPy In PayEmployee("101", "Okafor", "212-45-6789", 20D, Quarter1)
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        lc_Taxes += lo_Ded.Amount
+      Next
+    Next
+    Assert.True(lc_Taxes > 0)
+    Dim lo_Failures As New List(Of String)
+    Dim lo_Modal As New Timer With {.Interval = 200}
+    AddHandler lo_Modal.Tick, Sub()
+                                For Each lo_Form As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                  If TypeOf lo_Form Is RenbeTix.frmRpDates Then
+                                    ' The liability reports' dates: the first quarter.
+                                    CType(lo_Form, RenbeTix.frmRpDates).rdo1Q.Checked = True
+                                    CType(lo_Form, RenbeTix.frmRpDates).btnOK.PerformClick()
+                                  Else
+                                    lo_Failures.Add("window " & lo_Form.GetType.Name & " " & lo_Form.Text)
+                                    lo_Form.Close()
+                                  End If
+                                Next
+                              End Sub
+    lo_Modal.Start()
+    Try
+      ' Reports > Tax Reports > Tax Status (the year) and Tax Liability by Deposit Type and by Tax (the first
+      ' quarter; their last row is the total of the others): the pays' taxes, a page each.
+      Dim lo_Reports As New Dictionary(Of MenuItem, Func(Of Decimal)) From {
+        {RenbeTix.modMain.fMain.mnuRpTX_Status, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Status), "mu_Status", "LiabilityTotal")},
+        {RenbeTix.modMain.fMain.mnuRpTX_LiabilityByDeposit, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Liability), "mu_RpData", "Amount") / 2},
+        {RenbeTix.modMain.fMain.mnuRpTX_LiabilityByTax, Function() SumOfRows(GetType(RenbeTix.clsRpTX_Liability), "mu_RpData", "Amount") / 2}}
+      For Each lo_Report As KeyValuePair(Of MenuItem, Func(Of Decimal)) In lo_Reports
+        lo_Report.Key.PerformClick()
+        Application.DoEvents()
+        Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+        Assert.Equal(lc_Taxes, lo_Report.Value.Invoke())
+        Assert.Equal(1, DrawPages())
+      Next
+
+      ' Local and Auxiliary Tax Reports open their lists of reports.
+      RenbeTix.modMain.fMain.mnuRpTX_LocalReports.PerformClick()
+      Application.DoEvents()
+      Assert.Single(Application.OpenForms.OfType(Of RenbeTix.frmRpTX_LocalSel)())
+      RenbeTix.modMain.fMain.mnuRpTX_AuxReports.PerformClick()
+      Application.DoEvents()
+      Assert.Single(Application.OpenForms.OfType(Of RenbeTix.frmRpTX_AuxSel)())
+    Finally
+      lo_Modal.Dispose()
+    End Try
+    Assert.Empty(lo_Failures)
+  End Sub
+
+  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
+  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = as_Last
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = as_SSAN
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+      Next
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+  End Sub
+
+  <Fact>
+  Public Sub The1099ElectronicFileHoldsTheRecipientsCompensation()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+
+    ' Setup > Magnetic Media Submitter is, in 1099 mode, the transmitter.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmMM1099Transmitter)(Sub(f)
+                                                             f.txtTransmitterName.Text = "Juniper Orchards"
+                                                             f.txtTransmitterCode.Text = "12A34"
+                                                             f.txtTransmitterTIN.Text = "31-1234567"
+                                                             f.txtContactName.Text = "Rosa Castillo"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    ' Form 1099-MISC > Mag Media (shown with the magnetic media feature, which this edition does not
+    ' have: the window is opened as the button opens it), this company, the file made in the folder chosen.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.False(lo_Sel.btnMagMedia.Visible)
+    RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+    Dim lo_MMSel As New RenbeTix.frmMM1099Sel With {.MdiParent = RenbeTix.modMain.fMain}
+    lo_MMSel.Show()
+    Application.DoEvents()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMM1099Process = Application.OpenForms.OfType(Of RenbeTix.frmMM1099Process)().Single()
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
+    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "IRSTAX")
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
+    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
+    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
+    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
+  End Sub
+
+  ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
+  Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
+    Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
+  End Function
 
 End Class
