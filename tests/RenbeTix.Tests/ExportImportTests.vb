@@ -240,15 +240,16 @@ Public Class ExportImportTests
     Next
     lo_MoneyManager.Save()
 
+    ' The net pay is the wages less the federal taxes a new employee starts with (eight lines a pay in PeachTree).
     Dim lo_Formats As New Dictionary(Of cEnumB.ExIdentifier, String) From {
-      {cEnumB.ExIdentifier.Peachtree, "06/30/06,Payroll 06/30/06,,2,,Net Pay,-800.00,,,,"},
-      {cEnumB.ExIdentifier.Juris, """"",""06/30/2006"",,,,""0"",""-800.00"",""N"",""N"",""Net Pay"""},
-      {cEnumB.ExIdentifier.P21_Acclaim, "-00000000800.00 06/30/2006"},
-      {cEnumB.ExIdentifier.SoftwareTechnology, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
-      {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""800.00"",""Net Pay"""},
-      {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""800.00"",""Net Pay"""},
-      {cEnumB.ExIdentifier.MoneyManager, "T-800.00"},
-      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "800.00"}}
+      {cEnumB.ExIdentifier.Peachtree, "06/30/06,Payroll 06/30/06,,8,,Net Pay,-615.51,,,,"},
+      {cEnumB.ExIdentifier.Juris, """"",""06/30/2006"",,,,""0"",""-615.51"",""N"",""N"",""Net Pay"""},
+      {cEnumB.ExIdentifier.P21_Acclaim, "-00000000615.51 06/30/2006"},
+      {cEnumB.ExIdentifier.SoftwareTechnology, """"",""06/30/06"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.MoneyManager, "T-615.51"},
+      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"}}
     Dim lo_Missing As New List(Of String)
     For Each lo_Format In lo_Formats
       Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
