@@ -254,17 +254,17 @@ Public Class cEnum
 		Checking_Account_Credit_Prenote = 61
 		Checking_Account_Debit = 62
 		Checking_Account_Debit_Prenote = 63
-		Checking_Credit = 64
+		Checking_Credit = CheckingDeposit
 		Checking_CreditPreNote = 65
 		Checking_CreditRegular = 66
-		Checking_Debit = 67
+		Checking_Debit = CheckingPayment
 		Checking_DebitPreNote = 68
 		Checking_DebitRegular = 69
 		Checking_Deposit = CheckingDeposit
 		Checking_NoPrenoteCreditCheck = CheckingPayment
 		Checking_Pre_Notification = CheckingDepositPrenote
 		Checking_Prenote_Credit = 73
-		Checking_Test = 74
+		Checking_Test = CheckingDepositPrenote
 		CheckingCredit = 75
 		CheckingDebit = 76
 		CheckPrenotification = 77
@@ -280,7 +280,7 @@ Public Class cEnum
 		CKSaving_PC23 = 87
 		CorporateCheckingDebit = CheckingPayment
 		Create = 89
-		Demand_Credit = 90
+		Demand_Credit = CheckingDeposit
 		DemandCredit = CheckingDeposit
 		DemandCreditPrenoteActVerify = CheckingDepositPrenote
 		DemandDebit = CheckingPayment
@@ -324,16 +324,16 @@ Public Class cEnum
 		Savings_Account_Credit_Prenote = 131
 		Savings_Account_Debit = 132
 		Savings_Account_Debit_Prenote = 133
-		Savings_Credit = 134
+		Savings_Credit = SavingsDeposit
 		Savings_CreditPreNote = 135
 		Savings_CreditRegular = 136
-		Savings_Debit = 137
+		Savings_Debit = SavingsPayment
 		Savings_DebitPreNote = 138
 		Savings_DebitRegular = 139
 		Savings_Deposit = SavingsDeposit
 		Savings_Pre_Notification = SavingsDepositPrenote
 		Savings_Prenote_Credit = 142
-		Savings_Test = 143
+		Savings_Test = SavingsDepositPrenote
 		SavingsAcctCredit = 144
 		SavingsAcctCreditPreNote = 145
 		SavingsAcctDebit = 146
@@ -1230,9 +1230,9 @@ Public Class cEnum
         Deduction = 5
         General = 6
         Normal = 7
-        p2 = 8
+        p2 = ByState
         p3 = 9
-        Preferred_Withhold = 10
+        Preferred_Withhold = Always
         TaxAdd = 11
 	End Enum
 
@@ -1623,7 +1623,7 @@ Public Class cEnum
         CompanyDeduction = 545
         CompanyIncomeAmount = 546
         CompanyTax = 547
-        CoTaxEr = 548
+        CoTaxEr = CoDed
         Credit = 549
         Ded = Deduction
         DedPayment = 551
@@ -2081,7 +2081,7 @@ Public Class cEnum
         _R = R
         C = 17
         DEFERRED = 18
-        DIVIDENDS = 19
+        DIVIDENDS = DIV
         eCO = MISC Or DIV Or INT Or R
         eINT = INT
         eM = DIV Or INT
@@ -2100,23 +2100,23 @@ Public Class cEnum
         Form1099_INT = 35
         Form1099_MISC = 36
         Form1099_R = 37
-        Form1099DIV = 38
+        Form1099DIV = DIV
         Form1099DivINT = 39
-        Form1099INT = 40
+        Form1099INT = INT
         Form1099M = 41
         Form1099MISC = MISC
         Form1099NEC = 43
-        Form1099R = 44
-        INTEREST = 45
+        Form1099R = R
+        INTEREST = INT
         K71 = 46
         K72 = 47
-        Miscellaneous = 48
+        Miscellaneous = MISC
         NEC = 49
         NORMAL = 50
         NoValue = 51
-        Pension = 52
+        Pension = R
         RB_BasicRent = 53
-        RETIREMENT = 54
+        RETIREMENT = R
         Type1099Misc = 55
         TypeMISC = 56
         TypeR = 57
@@ -2841,7 +2841,7 @@ Public Class cEnum
         RecordParent = 30
         Setup = 31
         Standard = 32
-        User = 33
+        User = Normal
         UserGenerated = 34
         System = PermanentHidden
         Block = 36
@@ -2986,17 +2986,17 @@ Public Class cEnum
         Archived = 3
         Blank = 18
         cActive = 1
-        Changed = 19
+        Changed = Active
         Clear = 12
         Closed = 20
         cnsOK = 21
         cnsSystemError = 22
         Companion = 23
         Complete = 24
-        Delete = 25
+        Delete = Deleted
         DELETE_A_MODE = 26
         DelLock = 27
-        Display = 28
+        Display = Active
         DV_BAD_HOURS = 29
         Dv_NONE = 30
         e_001_Active = 1
@@ -3044,7 +3044,7 @@ Public Class cEnum
         Normal = Active
         NotEntered = 65
         [Nothing] = 66
-        NoValue = 67
+        NoValue = Active
         Null = 68
         Pending = 69
         Punching = 70
@@ -3203,7 +3203,7 @@ Public Class cEnum
         CutoffTax = Deduction
         Ded = 2
         Deduct = 2
-        DeductionPayment = 11
+        DeductionPayment = [Deduction]
         Deductions = 2
         eDeduction = 2
         EmployerPaidBenefitsOptionOnly = 12
@@ -3220,7 +3220,7 @@ Public Class cEnum
         PreTaxDeduction = [Deduction]
         sm_Tax = 1
         TAXABLE = [Deduction]
-        TaxDeposit = 23
+        TaxDeposit = [Tax]
         Taxes = 1
         Taxes_Withheld_Exempt = 24
         TaxPaid = 25
@@ -3241,7 +3241,7 @@ Public Class cEnum
         AccountNumber
         MICRAccountNumber
         _SocialSecurity = SSAN
-        Account = AccountNumber
+        Account = MICRAccountNumber
         AddressPostalCode = PostalCode
         BankAccount = AccountNumber
         CoRouteNo = ACH
@@ -3266,7 +3266,7 @@ Public Class cEnum
         PhoneNumber = Telephone
         SocSecNum = SSAN
         SSN = SSAN
-        [String] = 36
+        [String] = AccountNumber
         String_EIN = EIN
         String_Phone = Telephone
         String_PostalCode = PostalCode
@@ -3408,8 +3408,8 @@ Public Class cEnum
     End Enum
 
     Public Enum DedOrder
-        Fiet = 1
-        Fitwt = 2
+        Fiet = DedPriority.ByState
+        Fitwt = DedPriority.Always
     End Enum
 
     Public Enum DedStatus

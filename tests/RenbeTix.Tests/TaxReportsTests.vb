@@ -32,8 +32,9 @@ Public Class TaxReportsTests
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.SSAN = as_SSAN
-    ' Federal income tax, social security and Medicare, the employee's and the company's shares, and FUTA.
-    For Each ls_Abbreviation As String In New String() {"Fed Tax", "FICA-E", "Med-E", "FICA-C", "Med-C", "FUTA"}.Concat(as_More)
+    ' Federal income tax, social security and Medicare, the employee's and the company's shares, and
+    ' FUTA are the company's taxes a new employee starts with (priority Always); the others are added.
+    For Each ls_Abbreviation As String In as_More
       Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
       lo_Cmd.Parameters.AddWithValue("@Abbreviation", ls_Abbreviation)
       lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(lo_Cmd.ExecuteScalar())))
