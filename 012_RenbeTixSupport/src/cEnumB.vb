@@ -1108,12 +1108,12 @@ Public Class cEnumB
     LegacyRecipientLtd = 105
     Accrualink = 106
     Acct_Generic = 107
-    Acct_IIF = 108
+    Acct_IIF = QuickBooks
     Acct_List = 109
-    Acct_QB_Desktop = 110
+    Acct_QB_Desktop = QuickBooks
     Acct_QB_Online = 111
     Acct_Rusty = 112
-    Acct_Sage50 = 113
+    Acct_Sage50 = PeachTree
     Acct_Zero = 114
     ADP = 115
     AutoProfitCenter = 116

@@ -32,9 +32,14 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quickbooks)
-      lo_Form.Show()
+      ' File > Export > Payroll Data lists the formats; the QuickBooks item, then OK, opens its export.
+      RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
       Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().First(Function(i) i.Display = "QuickBooks")
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmExFile = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExFile)().Single()
       lo_Form.txtFile.Text = ls_File
       lo_Form.dtpStart.Value = #6/1/2006#
       lo_Form.dtpEnd.Value = #6/30/2006#
