@@ -563,13 +563,13 @@ Public Class cEnum
         DED__STATEWH__RI_JDF = 1100
         DED__STATEWH__SC_OTHER = 1101
         DED__STATEWH__SD_OTHER = 1102
-        DED__STATEWH__STATE = 1103
-        DED__STATEWH__STATE_EXTRA = 1104
-        DED__STATEWH__STATE_LOCAL = 1105
+        DED__STATEWH__STATE = State
+        DED__STATEWH__STATE_EXTRA = StateAdd
+        DED__STATEWH__STATE_LOCAL = StateFixed
         DED__STATEWH__TN_OTHER = 1106
         DED__STATEWH__TX_OTHER = 1107
         DED__STATEWH__TX_WV_WF = 1108
-        DED__STATEWH__UI = 1109
+        DED__STATEWH__UI = StateUI
         DED__STATEWH__WA_EB = 1110
         DED__STATEWH__WA_EB_WF = 1111
         DED__STATEWH__WA_WBF = 1112
