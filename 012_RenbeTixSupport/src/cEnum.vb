@@ -114,7 +114,7 @@ Public Class cEnum
         ALEPercent = 8
         Amount = 9
         AmountPerPeriod = 10
-        AsEntered = 11
+        AsEntered = Simple
         ByAllHrsByAllRate = 12
         ByAllHrsOneRate = 13
         ByAllRateOneHrs = 14
@@ -2002,7 +2002,7 @@ Public Class cEnum
         MedicalHealth = MISC_MedicalPayments
         MedicalPayments = 272
         MedSavings = 273
-        MISC_Other = 274
+        MISC_Other = Other
         MISCAttorney = 275
         MISCCrop = 276
         MISCFederalTaxWithheld = 277
@@ -2650,7 +2650,7 @@ Public Class cEnum
         Hours_to_Dollars = ByHour
         HoursAtRate = None
         HoursWorked = 13
-        HoursWorkedPerPayPeriod = 14
+        HoursWorkedPerPayPeriod = Hours
         OnDate = 15
         PayPeriod = 1
         Percentage = 16
@@ -2669,7 +2669,7 @@ Public Class cEnum
         Classic = 4
         Hours = ByHour
         Hours_to_Dollars = ByHour
-        HoursAvailable = 7
+        HoursAvailable = Classic
         [Long] = 8
         MU_ByHour = 9
         [Short] = 10

@@ -554,6 +554,50 @@ Public Class SetupMenuTests
   End Sub
 
   <Fact>
+  Public Sub LeaveTypeAndForm1099CompensationListsAddAnItemWithTheirDefaultMethods()
+    StartWithCompany("Larkspur Field Surveys")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Leave Type List: a new leave type's default accrual and use methods are
+      ' among those the form lists, so OK saves it untouched.
+      lo_Main.mnuSetupLv.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoLv)
+      Assert.True(lo_List.Visible)
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCoLvMod)(Sub(f)
+                                                          f.txtTitle.Text = "Jury Duty"
+                                                          f.btnOK.PerformClick()
+                                                        End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Lv: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.LvEarnCalculation.Hours), CInt(Scalar("SELECT EarnCalculation FROM aCoLv WHERE Title = 'Jury Duty'")))
+
+      ' 1099 mode, Setup > Company > Form 1099 MISC Compensation List: likewise with the
+      ' compensation's default calculation.
+      lo_Main.mnuMode.PerformClick()
+      Application.DoEvents()
+      lo_Main.mnuSetup1099MISCCmp.PerformClick()
+      Application.DoEvents()
+      lo_List = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.Co1099MISC)
+      Assert.True(lo_List.Visible)
+      li_Count = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCoCmpMod)(Sub(f)
+                                                           f.txtTitle.Text = "Survey Stakes"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Cmp: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.CmpCalculation.Simple), CInt(Scalar("SELECT Calculation FROM aCoCmp WHERE Title = 'Survey Stakes'")))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
   Public Sub EmployeeSettingsGroupsAndCustomFieldsAreSavedAndUsed()
     StartWithCompany("Wren Hollow Creamery")
     Dim lo_Main = RenbeTix.modMain.fMain
