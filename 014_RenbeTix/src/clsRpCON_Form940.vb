@@ -34,7 +34,7 @@ Public Class clsRpCON_Form940
             fMain.ProgressUpdate(col, "")
             key = clsCMain.OpenCompany(RenbeTix.Support.cEnumB.OpenCoCaller.Report, go_RpController.IdCo(col), "")
             If key = RenbeTix.Support.cEnumB.OpenCoResults.Ok Or _
-                key = RenbeTix.Support.cEnumB.OpenCoResults.OkInsufficientAccess Then
+                key = RenbeTix.Support.cEnumB.OpenCoResults.OkInsufficientAccess Or key = RenbeTix.Support.cEnumB.OpenCoResults.AlreadyOpen Then
 
                 rp = New clsRpController(RenbeTix.Support.cEnumR.RpIdentifier.rpTX_940_Worksheet1, "**", 0, Nothing)
                 rp.Generate()

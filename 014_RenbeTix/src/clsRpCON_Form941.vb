@@ -30,7 +30,7 @@ Public Class clsRpCON_Form941
             ' A company that fails to open is skipped and adds nothing. One opened with
             ' insufficient access still counts.
             If key = RenbeTix.Support.cEnumB.OpenCoResults.Ok Or _
-                key = RenbeTix.Support.cEnumB.OpenCoResults.OkInsufficientAccess Then
+                key = RenbeTix.Support.cEnumB.OpenCoResults.OkInsufficientAccess Or key = RenbeTix.Support.cEnumB.OpenCoResults.AlreadyOpen Then
 
                 'Generate line amounts
                 Dim rp As New clsRpController(RenbeTix.Support.cEnumR.RpIdentifier.rpTX_941_Worksheet1, _

@@ -419,6 +419,56 @@ Public Class ReportsTests
   End Sub
 
 
+  <Fact>
+  Public Sub ConsolidatedForm941AddsUpTheQuarterOfBothCompanies()
+    Dim la_Dates As Date() = {#1/13/2006#, #2/10/2006#, #3/10/2006#}
+    Dim lc_Wages As Decimal = 3 * 40 * 20D + 3 * 40 * 15D
+    Dim lc_FIT As Decimal = 0
+    TaxReportsTests.StartWithCompany("Quarry Hill Stoneworks")
+    Dim ls_First As String = RenbeTix.modMain.go_Company.Database
+    Dim lo_Pys As List(Of N06S.clsPy) = TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, la_Dates)
+    ' A second company, listed in the common database, with its own employee and quarter of pays.
+    Dim ls_Second As String = IO.Path.Combine(RenbeTix.modMain.go_Program.Persisted.JETCommonFolder, "Pay2.D06")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet("Ridgeway Joinery", RenbeTix.modMain.go_Program.Version, ls_Second))
+    RenbeTix.Company.cCo.AddToCmn("Ridgeway Joinery", ls_Second, 0, RenbeTix.modMain.go_Program.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_Second))
+    RenbeTix.clsPMain.Init()
+    lo_Pys.AddRange(TaxReportsTests.PayEmployee("201", "Lindqvist", "234-56-7890", 15D, la_Dates))
+    For Each lo_Py As N06S.clsPy In lo_Pys
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT += lo_Ded.Amount
+      Next
+    Next
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_First))
+    RenbeTix.clsPMain.Init()
+    Application.DoEvents()
+
+    ' Reports > Consolidated Reports > Form 941: the first quarter, and the other company checked.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    CheckTests.WhenShown(Of RenbeTix.frmRpCON_CoSel)(Sub(f)
+                                                       Assert.Equal(1, f.lst.Items.Count)
+                                                       f.lst.SetItemChecked(0, True)
+                                                       f.btnOK.PerformClick()
+                                                     End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpConsolidated.PerformClick()
+      Application.DoEvents()
+      ClickRun(Application.OpenForms.OfType(Of RenbeTix.frmRpCON_Sel)().Single().rpbCON_Form941)
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(2, RenbeTix.modMain.go_RpController.IdCo.Length)
+    Assert.Equal(ls_First, RenbeTix.modMain.go_Company.Database)
+    Assert.Equal(lc_Wages, RenbeTix.clsRpTX_Form941.mu_Data.HolderForTotalWages)
+    Assert.Equal(lc_FIT, RenbeTix.clsRpTX_Form941.mu_Data.TotalIncomeTaxWithheld)
+    Assert.True(lc_FIT > 0)
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
