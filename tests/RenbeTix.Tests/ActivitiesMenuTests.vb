@@ -27,25 +27,12 @@ Public Class ActivitiesMenuTests
   ''' The main program behind the activation check with a new Jet company made by frmCoNew_JET's OK.
   ''' </summary>
   Private Shared Sub StartWithCompany(ByVal as_Name As String)
-    MainProgramTests.StartMain()
-    Dim lo_New As New RenbeTix.frmCoNew_JET
-    lo_New.MdiParent = RenbeTix.modMain.fMain
-    RenbeTix.modMain.go_FormStack.Push(lo_New)
-    lo_New.Show()
-    Application.DoEvents()
-    lo_New.txtName.Text = as_Name
-    lo_New.btnOK.PerformClick()
-    Application.DoEvents()
-    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    SetupMenuTests.StartWithCompany(as_Name)
     ' The company setup window that a new company opens (Setup's job) is put away unsaved.
-    For Each lo_Child As Form In RenbeTix.modMain.fMain.MdiChildren
-      lo_Child.Dispose()
-    Next
-    RenbeTix.modMain.go_FormStack.Clear()
-    Application.DoEvents()
+    SetupMenuTests.CloseWindows()
   End Sub
 
-  Private Shared Function Scalar(ByVal as_Sql As String, ByVal ParamArray ao_Values() As Object) As Object
+  Friend Shared Function Scalar(ByVal as_Sql As String, ByVal ParamArray ao_Values() As Object) As Object
     Dim lo_Cmd As New OleDbCommand(as_Sql, RenbeTix.modMain.go_Company.Connection)
     For Each lo_Value As Object In ao_Values
       lo_Cmd.Parameters.AddWithValue("@p" & lo_Cmd.Parameters.Count, lo_Value)
@@ -83,11 +70,6 @@ Public Class ActivitiesMenuTests
 
   Private Shared Sub Invoke(ByVal ao_Object As Object, ByVal as_Name As String, ByVal ParamArray ao_Args() As Object)
     ao_Object.GetType().GetMethod(as_Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(ao_Object, ao_Args)
-  End Sub
-
-  Private Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
-    ao_Item.PerformClick()
-    Application.DoEvents()
   End Sub
 
   ''' <summary>
@@ -131,7 +113,7 @@ Public Class ActivitiesMenuTests
       ao_Setup(lo_B)
     End If
 
-    ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
     Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
     lo_Sel.dtpPayDate.Value = md_PayDate
     lo_Sel.dtpBeginDate.Value = md_PayDate.AddDays(-6)
@@ -241,7 +223,7 @@ Public Class ActivitiesMenuTests
     StartWithCompany("Juniper Landscaping")
     NewHourlyEmployee("1", "Alvarez", 15D)
     Using lo_Watch As New DialogWatch
-      ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
       Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
       lo_Sel.dtpPayDate.Value = md_PayDate
       Invoke(lo_Sel, "Fill")
@@ -272,7 +254,7 @@ Public Class ActivitiesMenuTests
     Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
     Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
     Using lo_Watch As New DialogWatch
-      ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
       Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
       Assert.Equal(2, lo_Sel.lst.Items.Count)
       lo_Sel.lst.SetSelected(0, True)
@@ -345,7 +327,7 @@ Public Class ActivitiesMenuTests
       lo_Act.Save()
       RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
 
-      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
       Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
       Assert.Equal("1001", lo_Sel.txtNumber.Text)
       Assert.Equal(2, lo_Sel.lsv.Items.Count)
@@ -362,7 +344,7 @@ Public Class ActivitiesMenuTests
       Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the check page is blank")
       Assert.Equal(li_Unnumbered, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
       SetupMenuTests.CloseWindows()
-      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
       lo_Sel = OpenForm(Of RenbeTix.frmCkSel)()
       For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
         lo_Item.Selected = True
@@ -416,7 +398,7 @@ Public Class ActivitiesMenuTests
       lo_Org.DDFileSpec = ls_File
       lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
 
-      ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
       Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
       lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
       Assert.True(lo_Sel.rdoOne.Checked)
@@ -463,7 +445,7 @@ Public Class ActivitiesMenuTests
     Using lo_Watch As New DialogWatch
       Dim la_Ids As Integer() = EnterPayrollForTwo()
       Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
-      ClickMenu(RenbeTix.modMain.fMain.mnuActReconcile)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActReconcile)
       Dim lo_Setup As RenbeTix.frmCkReconcileSetup = OpenForm(Of RenbeTix.frmCkReconcileSetup)()
       lo_Setup.txtNewBalance.Text = "1511.67"
       lo_Setup.btnOK.PerformClick()
@@ -492,7 +474,7 @@ Public Class ActivitiesMenuTests
     NewHourlyEmployee("1", "Alvarez", 15D)
     NewHourlyEmployee("2", "Brennan", 20D)
     Using lo_Watch As New DialogWatch
-      ClickMenu(RenbeTix.modMain.fMain.mnuActLabels)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActLabels)
       Dim lo_Labels As RenbeTix.frmSpLabels = OpenForm(Of RenbeTix.frmSpLabels)()
       Assert.Equal(2, lo_Labels.lst.Items.Count)
       ' Setup: the label carries the employee's name and full address.
@@ -519,7 +501,7 @@ Public Class ActivitiesMenuTests
       Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the label page is blank")
       SetupMenuTests.CloseWindows()
 
-      ClickMenu(RenbeTix.modMain.fMain.mnuActWorksheets)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActWorksheets)
       Dim lo_Sheets As RenbeTix.frmEmWorksheetSel = OpenForm(Of RenbeTix.frmEmWorksheetSel)()
       Assert.Equal(2, lo_Sheets.lst.Items.Count)
       lo_Sheets.lst.SetSelected(0, True)
@@ -613,7 +595,7 @@ Public Class ActivitiesMenuTests
       RenbeTix.modMain.go_Program.SaveSetting("Email", "SMTP Server", "127.0.0.1")
       RenbeTix.modMain.go_Program.SaveSetting("Email", "Port", CStr(lo_Server.Port))
 
-      ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
       Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
       Assert.Equal(2, lo_Sel.lsv.Items.Count)
       For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
@@ -646,7 +628,7 @@ Public Class ActivitiesMenuTests
   Public Sub TaxDepositIsEnteredAndSaved()
     StartWithCompany("Juniper Landscaping")
     Using lo_Watch As New DialogWatch
-      ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
       Dim lo_Sel As RenbeTix.frmPmtSel = OpenForm(Of RenbeTix.frmPmtSel)()
       Assert.True(lo_Sel.btnAdd.Enabled)
       Dim lo_Type As New RenbeTix.frmPmtTypeSel(lo_Sel)
@@ -682,9 +664,9 @@ Public Class ActivitiesMenuTests
     lo_Rc.Name.Middle = ""
     lo_Rc.Save()
     Using lo_Watch As New DialogWatch
-      ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
       Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
-      ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
       Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
       lo_Sel.dtpPayDate.Value = md_PayDate
       Invoke(lo_Sel, "Fill")

@@ -86,7 +86,7 @@ Public Class MainProgramTests
   End Sub
 
 
-  Private Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
+  Friend Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
     ao_Item.PerformClick()
     Application.DoEvents()
   End Sub

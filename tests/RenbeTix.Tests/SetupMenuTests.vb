@@ -11,7 +11,7 @@ Public Class SetupMenuTests
   Implements IDisposable
 
   ''' <summary>The main program started as MainProgramTests does, with a new Jet company open.</summary>
-  Private Shared Sub StartWithCompany(ByVal as_Name As String)
+  Friend Shared Sub StartWithCompany(ByVal as_Name As String)
     CloseWindows()
     MainProgramTests.StartMain()
     Dim lo_New As New RenbeTix.frmCoNew_JET
@@ -132,10 +132,6 @@ Public Class SetupMenuTests
     End Sub
   End Class
 
-  Private Shared Function Scalar(ByVal as_Sql As String) As Object
-    Return New System.Data.OleDb.OleDbCommand(as_Sql, RenbeTix.modMain.go_Company.Connection).ExecuteScalar()
-  End Function
-
   <Fact>
   Public Sub IncomeTaxAndDeductionListsAddAnItemEach()
     StartWithCompany("Alder Street Bakery")
@@ -161,7 +157,7 @@ Public Class SetupMenuTests
       End Using
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal("1 income", CInt(Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")) & " income")
+      Assert.Equal("1 income", CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")) & " income")
 
       ' Setup > Company > Tax List and Deduction List: Add opens the tax/deduction form.
       For Each lo_Item In {New With {.Menu = RenbeTix.modMain.fMain.mnuSetupTax, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Tax, .Title = "Township Levy", .Abbr = "TWPL"},
@@ -182,7 +178,7 @@ Public Class SetupMenuTests
           lo_List.btnAdd.PerformClick()
         End Using
         Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-        Assert.Equal("1 " & ls_Title, CInt(Scalar("SELECT COUNT(*) FROM aCoDed WHERE Title = '" & ls_Title & "'")) & " " & ls_Title)
+        Assert.Equal("1 " & ls_Title, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDed WHERE Title = '" & ls_Title & "'")) & " " & ls_Title)
       Next
       Assert.Empty(lo_Watch.Messages)
     End Using
@@ -209,14 +205,14 @@ Public Class SetupMenuTests
       Application.DoEvents()
       Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("You must enter at least a last name for the employee."))
       Assert.True(lo_Mod.Visible)
-      Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aEm WHERE FirstName = 'Odalys'")))
+      Assert.Equal(0, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEm WHERE FirstName = 'Odalys'")))
 
       lo_Mod.txtLastName.Text = "Verhoeven"
       lo_Watch.Messages.Clear()
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEm WHERE LastName = 'Verhoeven' AND FirstName = 'Odalys'")))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEm WHERE LastName = 'Verhoeven' AND FirstName = 'Odalys'")))
     End Using
   End Sub
 
@@ -291,12 +287,12 @@ Public Class SetupMenuTests
       Assert.Empty(lo_Watch.Messages)
       Assert.False(lo_Mod.Visible)
 
-      Dim li_IdEm As Integer = CInt(Scalar("SELECT Id FROM aEm WHERE LastName = 'Sandoval'"))
-      Assert.Equal(250D, CDec(Scalar("SELECT aEmInc.Rate + aEmInc.Basis FROM aEmInc INNER JOIN aCoInc ON aEmInc.IdCoInc = aCoInc.Id WHERE aCoInc.Title = 'Bonus' AND IdEm = " & li_IdEm)))
+      Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Sandoval'"))
+      Assert.Equal(250D, CDec(ActivitiesMenuTests.Scalar("SELECT aEmInc.Rate + aEmInc.Basis FROM aEmInc INNER JOIN aCoInc ON aEmInc.IdCoInc = aCoInc.Id WHERE aCoInc.Title = 'Bonus' AND IdEm = " & li_IdEm)))
       For Each ls_Title As String In {"Federal Income Tax", "Social Security - Employee", "Federal Income Tax Additional", "Union Dues"}
-        Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = '" & ls_Title & "' AND IdEm = " & li_IdEm)))
+        Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = '" & ls_Title & "' AND IdEm = " & li_IdEm)))
       Next
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEmLv INNER JOIN aCoLv ON aEmLv.IdCoLv = aCoLv.Id WHERE aCoLv.Title = 'Vacation Leave' AND IdEm = " & li_IdEm)))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmLv INNER JOIN aCoLv ON aEmLv.IdCoLv = aCoLv.Id WHERE aCoLv.Title = 'Vacation Leave' AND IdEm = " & li_IdEm)))
 
       ' Employee Selection's Find: the search finds her, Modify opens her again; the change is saved.
       lo_Sel = RenbeTix.frmEmSel.DefInstance
@@ -321,8 +317,8 @@ Public Class SetupMenuTests
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
-      Assert.Equal("Bemidji", CStr(Scalar("SELECT City FROM aEm WHERE Id = " & li_IdEm)))
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aEmLv WHERE IdEm = " & li_IdEm)))
+      Assert.Equal("Bemidji", CStr(ActivitiesMenuTests.Scalar("SELECT City FROM aEm WHERE Id = " & li_IdEm)))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmLv WHERE IdEm = " & li_IdEm)))
     End Using
   End Sub
 
@@ -377,11 +373,11 @@ Public Class SetupMenuTests
       Assert.Empty(lo_Watch.Messages)
       Assert.False(lo_Mod.Visible)
 
-      Dim li_IdRc As Integer = CInt(Scalar("SELECT Id FROM aRc WHERE LastName = 'Achterberg' AND FirstName = 'Wendell'"))
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aRcCmp INNER JOIN aCoCmp ON aRcCmp.IdCoCmp = aCoCmp.Id WHERE aCoCmp.Title = 'Rent' AND IdRc = " & li_IdRc)))
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'Federal Backup Income Tax' AND IdRc = " & li_IdRc)))
+      Dim li_IdRc As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aRc WHERE LastName = 'Achterberg' AND FirstName = 'Wendell'"))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcCmp INNER JOIN aCoCmp ON aRcCmp.IdCoCmp = aCoCmp.Id WHERE aCoCmp.Title = 'Rent' AND IdRc = " & li_IdRc)))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'Federal Backup Income Tax' AND IdRc = " & li_IdRc)))
 
-      Dim li_Cmps As Integer = CInt(Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc))
+      Dim li_Cmps As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc))
 
       ' Recipient Selection's Find opens him again; the changed city is saved.
       lo_Sel = RenbeTix.frmRcSel.DefInstance
@@ -404,8 +400,8 @@ Public Class SetupMenuTests
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
-      Assert.Equal("Astoria", CStr(Scalar("SELECT City FROM aRc WHERE Id = " & li_IdRc)))
-      Assert.Equal(li_Cmps, CInt(Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc)))
+      Assert.Equal("Astoria", CStr(ActivitiesMenuTests.Scalar("SELECT City FROM aRc WHERE Id = " & li_IdRc)))
+      Assert.Equal(li_Cmps, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcCmp WHERE IdRc = " & li_IdRc)))
     End Using
   End Sub
 
@@ -524,7 +520,7 @@ Public Class SetupMenuTests
                                                                          End Sub, lo_Watch)
         Assert.True(lo_Dpo.Done AndAlso Not lo_Dpo.Failed AndAlso lo_Dpo.Error Is Nothing, "Dpo: " & String.Join(" | ", lo_Watch.Messages))
       End Using
-      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aCoDpo WHERE Title = 'Orchard Workers Union'")))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpo WHERE Title = 'Orchard Workers Union'")))
 
       ' Setup > Manage Users: Add; a blank logon name is refused, then the user is saved.
       lo_Main.mnuSetupUsers.PerformClick()
@@ -573,7 +569,7 @@ Public Class SetupMenuTests
         Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Lv: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
       End Using
       Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal(CInt(RenbeTix.Support.cEnum.LvEarnCalculation.Hours), CInt(Scalar("SELECT EarnCalculation FROM aCoLv WHERE Title = 'Jury Duty'")))
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.LvEarnCalculation.Hours), CInt(ActivitiesMenuTests.Scalar("SELECT EarnCalculation FROM aCoLv WHERE Title = 'Jury Duty'")))
 
       ' 1099 mode, Setup > Company > Form 1099 MISC Compensation List: likewise with the
       ' compensation's default calculation.
@@ -592,7 +588,7 @@ Public Class SetupMenuTests
         Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Cmp: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
       End Using
       Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal(CInt(RenbeTix.Support.cEnum.CmpCalculation.Simple), CInt(Scalar("SELECT Calculation FROM aCoCmp WHERE Title = 'Survey Stakes'")))
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.CmpCalculation.Simple), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoCmp WHERE Title = 'Survey Stakes'")))
       Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
@@ -637,7 +633,7 @@ Public Class SetupMenuTests
       lo_Custom.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
-      Assert.Equal("Herd Cer", CStr(Scalar("SELECT Abbreviation FROM aCoCustom WHERE Title = 'Herd Certification'")))
+      Assert.Equal("Herd Cer", CStr(ActivitiesMenuTests.Scalar("SELECT Abbreviation FROM aCoCustom WHERE Title = 'Herd Certification'")))
 
       ' A new employee takes the next number, padded, and the named group.
       lo_Main.mnuSetupEmSelection.PerformClick()
