@@ -433,8 +433,8 @@ Public Class frmMM1099Process
                     'Open the next company.
                     le_Return = clsCMain.OpenCompany(cEnumB.OpenCoCaller.MMProcess, li_CoId(li_J), "")
 
-                    ' Only NoPeriod and IsOK open results are processed. Any other result skips
-                    ' the company without a log entry.
+                    ' Only NoPeriod and IsOK open results, and the company already open, are processed.
+                    ' Any other result skips the company without a log entry.
                     If le_Return = cEnumB.OpenCoResults.NoPeriod Or le_Return = cEnumB.OpenCoResults.IsOK Or le_Return = cEnumB.OpenCoResults.AlreadyOpen Then
                         mi_LogIndex += 1
                         ReDim Preserve ms_Log(mi_LogIndex)
