@@ -42,17 +42,6 @@ Public Class Form1099Tests
     Return mo_Copies.Keys.Select(Function(ls_Name) New Object() {ls_Name})
   End Function
 
-  Private Shared Function DarkPixels(ByVal ao_Bitmap As Bitmap, ByVal ao_Area As Rectangle) As Integer
-    Dim li_Count As Integer
-    For li_X As Integer = Math.Max(ao_Area.Left, 0) To Math.Min(ao_Area.Right, ao_Bitmap.Width) - 1
-      For li_Y As Integer = Math.Max(ao_Area.Top, 0) To Math.Min(ao_Area.Bottom, ao_Bitmap.Height) - 1
-        Dim lo_Color As Color = ao_Bitmap.GetPixel(li_X, li_Y)
-        If lo_Color.A > 0 AndAlso lo_Color.GetBrightness() < 0.5 Then li_Count += 1
-      Next
-    Next
-    Return li_Count
-  End Function
-
   ''' <summary>
   ''' Each copy, front or back, puts ink in every slot of its sheet and keeps to its slot: nothing
   ''' in the gap before the next copy's VOID / CORRECTED strip, nothing past the box's right edge
@@ -76,15 +65,15 @@ Public Class Form1099Tests
 
       For li_I As Integer = 0 To la_Slots.Length - 1
         Dim li_Y As Integer = la_Slots(li_I)
-        Assert.True(DarkPixels(lo_Page, New Rectangle(40, li_Y, 750, li_Height)) > 1500, as_Copy & " draws its copy at y " & li_Y)
+        Assert.True(FormsTests.DarkPixels(lo_Page, New Rectangle(40, li_Y, 750, li_Height)) > 1500, as_Copy & " draws its copy at y " & li_Y)
         Dim li_Next As Integer = If(li_I < la_Slots.Length - 1, la_Slots(li_I + 1), 1100 + 17)
-        Assert.True(0 = DarkPixels(lo_Page, New Rectangle(0, li_Y + li_Height + 8, 850, li_Next - 17 - (li_Y + li_Height + 8))),
+        Assert.True(0 = FormsTests.DarkPixels(lo_Page, New Rectangle(0, li_Y + li_Height + 8, 850, li_Next - 17 - (li_Y + li_Height + 8))),
                     as_Copy & " stays above the next slot, from y " & li_Y)
         If Not as_Copy.EndsWith("_Reverse") Then
-          Assert.True(DarkPixels(lo_Page, New Rectangle(45, li_Y, 280, 1)) > 250, as_Copy & " box top at y " & li_Y)
+          Assert.True(FormsTests.DarkPixels(lo_Page, New Rectangle(45, li_Y, 280, 1)) > 250, as_Copy & " box top at y " & li_Y)
         End If
       Next
-      Assert.Equal(0, DarkPixels(lo_Page, New Rectangle(793, 0, 57, 1100)))
+      Assert.Equal(0, FormsTests.DarkPixels(lo_Page, New Rectangle(793, 0, 57, 1100)))
     End Using
   End Sub
 

@@ -12,10 +12,11 @@ Public Class FormsTests
     Return ao_Color.A > 0 AndAlso ao_Color.GetBrightness() < 0.5
   End Function
 
-  Private Shared Function DarkPixels(ByVal ao_Bitmap As Bitmap, ByVal ao_Area As Rectangle) As Integer
+  ''' <summary>The dark pixels of the part of the area that lies on the bitmap.</summary>
+  Friend Shared Function DarkPixels(ByVal ao_Bitmap As Bitmap, ByVal ao_Area As Rectangle) As Integer
     Dim li_Count As Integer
-    For li_X As Integer = ao_Area.Left To ao_Area.Right - 1
-      For li_Y As Integer = ao_Area.Top To ao_Area.Bottom - 1
+    For li_X As Integer = Math.Max(ao_Area.Left, 0) To Math.Min(ao_Area.Right, ao_Bitmap.Width) - 1
+      For li_Y As Integer = Math.Max(ao_Area.Top, 0) To Math.Min(ao_Area.Bottom, ao_Bitmap.Height) - 1
         If IsDark(ao_Bitmap.GetPixel(li_X, li_Y)) Then li_Count += 1
       Next
     Next
