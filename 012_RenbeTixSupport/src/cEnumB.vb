@@ -3771,7 +3771,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum Anchors
-    FUTA = 1
+    FUTA = cEnum.DedAnchor.FUTA
   End Enum
 
   Public Enum AuthorizationType

@@ -2377,7 +2377,7 @@ Public Class cEnumR
 		rpTX_SymForm921Transmittal = 1058
 		rpTX_SymForm925 = 1059
 		rpTX_SymForm940 = TX_US_Form940
-		rpTX_SymForm940Detail = 1061
+		rpTX_SymForm940Detail = TX_US_Form940_ExemptList
 		rpTX_SymForm941 = TX_US_Form941
 		rpTX_SymForm941Detail = 1063
 		rpTX_SymForm941State = 1064
@@ -2424,7 +2424,7 @@ Public Class cEnumR
 		rpTX_SymW2c = 1116
 		rpTX_SymW2cDetail = 1117
 		rpTX_SymW3Detail = 1118
-		rpTX_SymWageHistory = 1119
+		rpTX_SymWageHistory = TX_US_Form940_WageList
 		rpTX_SymWageHistoryDetail = 1122
 		rpTX_SymYTDLiability = TX_LiabilityByDpo
 		rpTX_SymYTDLiability_Pd = TX_LiabilityByTax
@@ -2895,7 +2895,7 @@ Public Class cEnumR
 		TX_Form944_Year = 1181
 		TX_Form945 = 1182
 		TX_Form945_Year = 1183
-		TX_FormW3 = 1184
+		TX_FormW3 = TX_US_FormW2
 		TX_FormW3_Year = 1185
 		TX_GA_UI = 1186
 		TX_HI_UI = 1187

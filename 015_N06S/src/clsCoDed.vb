@@ -20,7 +20,7 @@ Public Class clsCoDed
        ''' <summary>The Anchor values of aCoDed, as callers name them.</summary>
        Public Enum EnumAnchor
            Tax_SWH = cEnum.DedAnchor.State
-           Tax_FUTA = cEnum.DedAnchor.FUTA
+           Tax_FUTA = cEnum.DedAnchor.StateUI
        End Enum
 
        ''' <summary>The Status values of aCoDed, as callers name them.</summary>

@@ -535,6 +535,129 @@ Public Class TaxReportsTests
     Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
   End Sub
 
+  ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
+  Private Shared Function SumOfPays(ByVal ao_Pys As IEnumerable(Of N06S.clsPy), ByVal ab_Pot As Boolean, ByVal ParamArray ae_Anchors() As cEnum.DedAnchor) As Decimal
+    Dim lc_Sum As Decimal = 0
+    For Each lo_Py As N06S.clsPy In ao_Pys
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If ae_Anchors.Contains(lo_Ded.Anchor) Then lc_Sum += If(ab_Pot, lo_Ded.Pot, lo_Ded.Amount)
+      Next
+    Next
+    Return lc_Sum
+  End Function
+
+  ''' <summary>A field of a report's private structure.</summary>
+  Private Shared Function FieldOf(Of T)(ByVal ao_Row As Object, ByVal as_Name As String) As T
+    Return CType(ao_Row.GetType.GetField(as_Name).GetValue(ao_Row), T)
+  End Function
+
+  ''' <summary>A report menu item clicked, its date prompt (where it asks) answered with the year, its window shown and its pages drawn.</summary>
+  Private Shared Function RunYearReport(ByVal ao_Item As MenuItem, Optional ByVal ab_AsksDates As Boolean = False) As Integer
+    Dim lo_Failures As New List(Of Exception)
+    If ab_AsksDates Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                        f.rdoAnnual.Checked = True
+                                                                        f.btnOK.PerformClick()
+                                                                      End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      ao_Item.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+    Return DrawPages()
+  End Function
+
+  <Fact>
+  Public Sub Form943ScheduleHAndForm944FollowTheCompanyTypeAndAgreeWithThePayrolls()
+    StartWithCompany("Larkspur Farms")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#})
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#2/10/2006#}))
+    Dim lc_FIT As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed)
+    Dim lc_SSWages As Decimal = SumOfPays(lo_Pys, True, cEnum.DedAnchor.FICA_C)
+    Dim lc_MedWages As Decimal = SumOfPays(lo_Pys, True, cEnum.DedAnchor.Medicare_C)
+    Dim lc_Liability As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C)
+    Dim lc_January As Decimal = SumOfPays(lo_Pys.Take(1), False, cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C)
+    Assert.True(lc_FIT > 0)
+    Assert.Equal(2 * 800D + 600D, lc_SSWages)
+
+    ' Setup > Company's federal type (1 = Form 943, 2 = Schedule H, 3 = Form 944) picks the form
+    ' Reports > Tax Reports > Form 941 opens.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "1")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Dim lc_943 As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form943), "mc_RpData")
+    Assert.Equal(2, ReportField(Of Integer)(GetType(RenbeTix.clsRpTX_Form943), "mi_EmployeeCount"))
+    Assert.Equal({lc_SSWages, lc_MedWages, lc_FIT}, {lc_943(1), lc_943(3), lc_943(5)})
+    Assert.Equal(Math.Round(lc_SSWages * 0.124D, 2), lc_943(2))
+    ' The monthly liability follows the pays' taxes, to the cent (no fraction-of-cents line).
+    Assert.Equal(lc_January, ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form943), "mc_Monthly")(0))
+    Assert.Equal(lc_Liability, ReportField(Of Decimal)(GetType(RenbeTix.clsRpTX_Form943), "mc_Annual"))
+    Assert.Equal(0D, lc_943(8))
+
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "2")
+    Assert.Equal(2, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941))
+    Dim lc_H As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_ScheduleH), "mc_RpData")
+    Assert.Equal({lc_SSWages, lc_MedWages, lc_FIT}, {lc_H(1), lc_H(3), lc_H(5)})
+    Assert.Equal(lc_H(2) + lc_H(4) + lc_H(5), lc_H(8))
+    ' FUTA's wages and 0.8% of them.
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), lc_H(10))
+    Assert.Equal(Math.Round(lc_H(10) * 0.008D, 2), lc_H(11))
+
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "3")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Assert.Equal(lc_SSWages, RenbeTix.clsRpTX_Form944.mu_Data.TotalWages)
+    Assert.Equal(lc_FIT, RenbeTix.clsRpTX_Form944.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(lc_SSWages, RenbeTix.clsRpTX_Form944.mu_Data.HolderForSSWagesAndTips)
+    Assert.Equal(lc_MedWages, RenbeTix.clsRpTX_Form944.mu_Data.TaxableMedicareWagesTips)
+    Assert.Equal(lc_January, RenbeTix.clsRpTX_Form944.mc_Monthly(0))
+    Assert.Equal(lc_Liability, RenbeTix.clsRpTX_Form944.mc_Annual)
+  End Sub
+
+  <Fact>
+  Public Sub Form940EZShowsTheYearsFUTAWagesAndTax()
+    StartWithCompany("Pinecrest Apiary")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #5/12/2006#})
+    ' Reports > Tax Reports > FUTA Reports > Form 940-EZ.
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_940EZ) >= 1)
+    Assert.Equal(1600D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    Assert.Equal({800D, 800D, 0D, 0D}, RenbeTix.clsRpTX_Form940.mc_QuarterPot)
+    Assert.Equal(Math.Round(1600D * 0.008D, 0, MidpointRounding.AwayFromZero), RenbeTix.clsRpTX_Form940.mc_FUTATax)
+  End Sub
+
+  <Fact>
+  Public Sub FormW3TotalsTheEmployeesW2s()
+    StartWithCompany("Saltmarsh Boatyard")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #6/9/2006#})
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#3/10/2006#}))
+    ' Reports > Tax Reports > Form W-3: one page totalling the W-2s.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FormW3))
+    Dim lo_W3 As RenbeTix.clsRpTX_FormW3.W3Type = ReportField(Of RenbeTix.clsRpTX_FormW3.W3Type)(GetType(RenbeTix.clsRpTX_FormW3), "mu_W3")
+    Assert.Equal(2, lo_W3.TotalW2s)
+    Assert.Equal(2200D, lo_W3.FedWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed), lo_W3.FedTax)
+    Assert.Equal(2200D, lo_W3.SSWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.FICA_E), lo_W3.SSTax)
+    Assert.Equal(2200D, lo_W3.MedWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Medicare_E), lo_W3.MedTax)
+    ' No state tax on these pays: the state box stays empty (FUTA's "**" is not a state).
+    Assert.Equal("", lo_W3.State)
+  End Sub
+
+  <Fact>
+  Public Sub FUTAWageListShowsEachEmployeesWagesForThePeriodChosen()
+    StartWithCompany("Copperbeech Dairy")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 30D, New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#, #4/7/2006#, #5/5/2006#, #6/2/2006#, #7/7/2006#})
+    ' Reports > Tax Reports > FUTA Reports > FUTA Wage List, for the year: 8,400.00 paid, 7,000.00 taxable, the rest excess.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_WageList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_WageList), "mo_RpDataAL")
+    Assert.Equal(2, lo_Rows.Count)
+    Assert.Equal("212-45-6789", FieldOf(Of String)(lo_Rows(0), "SSAN"))
+    Assert.Equal({8400D, 0D, 1400D, 7000D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), FieldOf(Of Decimal)(lo_Rows(1), "Taxable"))
+    Assert.Equal(8400D, FieldOf(Of Decimal)(lo_Rows(1), "Total"))
+  End Sub
+
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
   Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
