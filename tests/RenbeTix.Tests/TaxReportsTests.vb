@@ -463,12 +463,19 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
-  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
+  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ac_FedRate As Decimal = 0)
     Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
     lo_Rc.Name.Last = as_Last
     lo_Rc.Name.First = "Rosa"
     lo_Rc.Name.Middle = ""
     lo_Rc.SSAN = as_SSAN
+    If ac_FedRate <> 0 Then
+      ' The company's federal income tax withheld at a percentage of the compensation.
+      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC)
+      lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+      lo_Tax.Rate = ac_FedRate
+      lo_Rc.TaxAL.Add(lo_Tax)
+    End If
     lo_Rc.Save()
     For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
       Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
@@ -481,6 +488,21 @@ Public Class TaxReportsTests
     RenbeTix.modMain.fMain.mnuMode.PerformClick()
     Application.DoEvents()
     Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+  End Sub
+
+  <Fact>
+  Public Sub InForm1099ModeForm945ShowsTheFederalIncomeTaxWithheld()
+    StartWithCompany("Juniper Orchards")
+    ' 10% of each 1,500.00 payment withheld, at the end of March and of June.
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", 10D)
+
+    ' Reports > Tax Reports > Form 945: line 1 the tax withheld, line 4 the total, the monthly liability.
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRp1099TX_Form945) >= 1)
+    Dim lc_945 As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form945), "mc_RpData")
+    Assert.Equal({300D, 0D, 300D}, {lc_945(1), lc_945(2), lc_945(4)})
+    Dim lc_Monthly As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form945), "mc_Monthly")
+    Assert.Equal({0D, 0D, 150D, 0D, 0D, 150D}, lc_Monthly.Take(6).ToArray())
+    Assert.Equal(300D, ReportField(Of Decimal)(GetType(RenbeTix.clsRpTX_Form945), "mc_Annual"))
   End Sub
 
   <Fact>
@@ -656,6 +678,34 @@ Public Class TaxReportsTests
     Assert.Equal({8400D, 0D, 1400D, 7000D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
     Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), FieldOf(Of Decimal)(lo_Rows(1), "Taxable"))
     Assert.Equal(8400D, FieldOf(Of Decimal)(lo_Rows(1), "Total"))
+  End Sub
+
+  <Fact>
+  Public Sub FUTAExemptListShowsThePreTaxPlanPayments()
+    StartWithCompany("Copperbeech Dairy")
+    ' One pay without, one with 100.00 to the cafeteria plan (before FUTA).
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#}, "Cafe")
+    Dim lo_Py As New N06S.clsPy(#2/10/2006#, #2/4/2006#, #2/10/2006#, lo_Pys(0).IdEm)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then
+        lo_Inc.Hours = 40
+        lo_Inc.Rate = 20D
+      End If
+    Next
+    For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+      If lo_Ded.Abbreviation = "Cafe" Then lo_Ded.Rate = 100D : lo_Ded.Amount = 100D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+
+    ' Reports > Tax Reports > FUTA Reports > FUTA Exempt List, for the year.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_ExemptList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_ExemptList), "mo_RpDataAL")
+    Assert.Equal(2, lo_Rows.Count)
+    Assert.Equal("212-45-6789", FieldOf(Of String)(lo_Rows(0), "SSAN"))
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Rows(0), "Exempt"))
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Rows(1), "Exempt"))
   End Sub
 
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
