@@ -133,7 +133,7 @@ Public Class frmUtPaDeleteByDate
                                 cGen.BitCheck(s_Sql, 1) Or _
                                 cGen.BitCheck(s_Sql, 2) Then
                                 'mark as void
-                                o_Status = cEnum.Status.Closed
+                                o_Status = cEnum.Status.Void
                                 i_Voided += 1
                                 If cGen.BitCheck(s_Sql, 2) Then
                                     s_Sql = cGen.BitReset(s_Sql, 2)
@@ -150,7 +150,7 @@ Public Class frmUtPaDeleteByDate
                             o_Status = cEnum.Status.Deleted
                             i_Deletd += 1
                         End If
-                        ' Rows are never removed. Both Deleted and Closed leave the Saved status,
+                        ' Rows are never removed. Both Deleted and Void leave the Saved status,
                         ' so these rows drop out of the Saved-only queries in Fill.
                         o_Commnd.CommandText = "UPDATE aPa SET Status = " & o_Status & _
                             ", Switches = " & s_Sql & " WHERE Id = " & CStr(o_Row("Id"))

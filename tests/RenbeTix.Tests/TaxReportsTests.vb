@@ -506,6 +506,53 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub Form1099PaymentsWithChecksAreMarkedVoidByDateAsByRecipient()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' Both payments paid by check.
+    Dim lo_Ids As New List(Of Integer)
+    Dim lo_Table As New System.Data.DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT Id FROM aPa ORDER BY PayDate", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    For Each lo_Row As System.Data.DataRow In lo_Table.Rows
+      Dim lo_Pa As New N06S.clsPa(CInt(lo_Row("Id")), False)
+      lo_Pa.CheckNumber = 1001 + lo_Ids.Count
+      lo_Pa.SaveCheckNumber()
+      lo_Ids.Add(lo_Pa.Id)
+    Next
+    Assert.Equal(2, lo_Ids.Count)
+
+    ' Utilities > Delete Form 1099 Data by Date, "mark as void": the March payment is voided.
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_ByDate As New RenbeTix.frmUtPaDeleteByDate
+      lo_ByDate.Show()
+      Application.DoEvents()
+      lo_ByDate.chk.Checked = True
+      lo_ByDate.lst.SetSelected(UtilitiesMenuTests.IndexOfDate(lo_ByDate.lst, #3/31/2006#), True)
+      lo_ByDate.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was marked as void.", String.Join("|", lo_Watch.Messages))
+      lo_ByDate.Close()
+    End Using
+    ' ... by Recipient, "mark as void": the June payment.
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_ByRc As New RenbeTix.frmUtPaDeleteByRecipient
+      lo_ByRc.Show()
+      Application.DoEvents()
+      lo_ByRc.lstRecipients.SelectedIndex = 0
+      lo_ByRc.chk.Checked = True
+      lo_ByRc.lstDates.SetSelected(UtilitiesMenuTests.IndexOfDate(lo_ByRc.lstDates, #6/30/2006#), True)
+      lo_ByRc.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was marked as void.", String.Join("|", lo_Watch.Messages))
+      lo_ByRc.Close()
+    End Using
+    ' Both are void, as a voided payment is stored.
+    For Each li_Id As Integer In lo_Ids
+      Assert.Equal(CInt(cEnum.Status.Void), CInt(ActivitiesMenuTests.Scalar("SELECT Status FROM aPa WHERE Id = ?", li_Id)))
+    Next
+  End Sub
+
+  <Fact>
   Public Sub The1099ElectronicFileHoldsTheRecipientsCompensation()
     StartWithCompany("Juniper Orchards")
     PayRecipientIn1099Mode("Castillo", "212-45-6789")

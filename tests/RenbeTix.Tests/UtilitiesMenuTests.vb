@@ -75,7 +75,7 @@ Public Class UtilitiesMenuTests
     Return If(IsDBNull(lo_Sum), 0D, CDec(lo_Sum))
   End Function
 
-  Private Shared Function IndexOfDate(ByVal ao_List As ListBox, ByVal ad_Date As Date) As Integer
+  Friend Shared Function IndexOfDate(ByVal ao_List As ListBox, ByVal ad_Date As Date) As Integer
     For li_Index As Integer = 0 To ao_List.Items.Count - 1
       If CType(ao_List.Items(li_Index), RenbeTix.Support.cListDate).ListDate = ad_Date Then Return li_Index
     Next
