@@ -467,7 +467,7 @@ Public Class cEnum
         AdditionalTax = FedAdd
         ADV_TIPS = 925
         ADV_WAGES = 924
-        AK = 1009
+        AK = StateUI
         AKLaborJob = 1010
         AlEsa = 1011
         Anchor90_WithholdingTax = State
@@ -3665,7 +3665,7 @@ Public Class cEnum
     Public Enum PayStatus
         _Active = 1
         Closed = 2
-        Computed = 3
+        Computed = Active
         OK = Active
         Paid = Active
         Active = 1

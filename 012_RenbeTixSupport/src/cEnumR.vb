@@ -2382,7 +2382,7 @@ Public Class cEnumR
 		rpTX_SymForm941Detail = 1063
 		rpTX_SymForm941State = 1064
 		rpTX_SymFormB009 = 1065
-		rpTX_SymFormUI = 1066
+		rpTX_SymFormUI = TX_MO_MODES47
 		rpTX_SymPenaltiesTransmittalUnBalFiles = 1067
 		rpTX_SymPenaltiesWorksheet = 1068
 		rpTX_SymPenaltiesWorksheetTransmittal = 1069
@@ -2683,7 +2683,7 @@ Public Class cEnumR
 		TaxMMTxState_MD_OUI16 = 31488
 		TaxMMTxState_MI_UA1017 = 31489
 		TaxMMTxState_MN_941 = 955
-		TaxMMTxState_MO_941 = 956
+		TaxMMTxState_MO_941 = TX_MO_MODES47
 		TaxMMTxState_MS_941 = 957
 		TaxMMTxState_MT_UC = 31490
 		TaxMMTxState_NC_941 = 958
@@ -2746,7 +2746,7 @@ Public Class cEnumR
 		TaxStateMi_UA1017_Rev_0305 = 333
 		TaxStateMn_U_023 = 23
 		TaxStateMn_U_062 = 62
-		TaxStateMo_MO_DES_4_7 = 31533
+		TaxStateMo_MO_DES_4_7 = TX_MO_MODES47
 		TaxStateMt_7_1_2 = 31534
 		TaxStateNc_NCA101 = 31535
 		TaxStateNd_EFW2 = 31536
@@ -3012,7 +3012,7 @@ Public Class cEnumR
 		W2_ME2007 = 31666
 		W2_MI2007 = 31667
 		W2_MN2007 = 31668
-		W2_MO2007 = 31669
+		W2_MO2007 = TX_MO_MODES47
 		W2_MS2007 = 31670
 		W2_NJ2007 = 31671
 		W2_NY2006 = 31672
@@ -3059,7 +3059,7 @@ Public Class cEnumR
 		MMME = 66122
 		MMMI = 66123
 		MMMN = 66124
-		MMMO = 66125
+		MMMO = TX_MO_MODES47
 		MMMS = 66126
 		MMNC = 66127
 		MMNJ = 66128

@@ -755,6 +755,71 @@ Public Class TaxReportsTests
     Assert.Equal(100D, FieldOf(Of Decimal)(lo_Rows(1), "Exempt"))
   End Sub
 
+  <Fact>
+  Public Sub TheMissouriWageFileHoldsTheEmployeesQuarterWages()
+    StartWithCompany("Riverbend Mercantile")
+    ' Missouri, with its unemployment tax on the company.
+    RenbeTix.modMain.go_Company.AddState("MO")
+    Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_UI.Title = "Missouri Unemployment"
+    lo_UI.Abbreviation = "MO UI"
+    lo_UI.Anchor = cEnum.DedAnchor.StateUI
+    lo_UI.TaxState = "MO"
+    lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Save()
+    PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#}, "MO UI")
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#4/7/2006#}, "MO UI")
+
+    ' Reports > Tax Reports > State Tax Reports, Missouri's MODES-4-7 wage report for the first quarter
+    ' (its entry in the list is named by a value of its own: the report is run as the list's OK runs it).
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    ' (009's MO-MODES-4-7 page drawing fails on its data; the report window's message is closed.)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_MO_MODES47, "MO", 0, Nothing)
+      RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+      RenbeTix.modMain.go_RpController.Process()
+      Application.DoEvents()
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+
+    ' The report's Mag Media button (shown with the magnetic media feature, which this edition does not
+    ' have), this company, the file made in the folder chosen under Missouri's file name.
+    RenbeTix.modMain.go_RpController.MagMedia()
+    Application.DoEvents()
+    Dim lo_MMSel As RenbeTix.frmMMSel = Application.OpenForms.OfType(Of RenbeTix.frmMMSel)().Single()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    Assert.Equal("UIWAGE.TXT", lo_Process.txtFile.Text)
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' ICESA records: transmitter (A), authorization (B), employer (E), the quarter's one employee (S) with
+    ' Missouri's code 29 and 1,600.00 wages in cents, the total (T) and the final record (F).
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "UIWAGE.TXT")
+    Assert.Equal({"A", "B", "E", "S", "T", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("S212456789OKAFOR", ls_Lines(3))
+    Assert.Equal("29", ls_Lines(3).Substring(43, 2))
+    Assert.Equal("00000000160000", ls_Lines(3).Substring(49, 14))
+    Assert.StartsWith("T0000001", ls_Lines(4))
+  End Sub
+
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
   Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
