@@ -261,7 +261,7 @@ Public Class clsCMain
       Dim li_idx As Int32
       li_Status = 3
       For li_idx = 0 To 7
-         lb_Flag = go_Permissions.Checked(CType(CInt(ae_UserPermission) + li_idx, cEnumB.UserPermission))
+         lb_Flag = ao_Permissions.Checked(CType(CInt(ae_UserPermission) + li_idx, cEnumB.UserPermission))
          If ai_EmIsInGroup(li_idx) Then
             If Not lb_Flag Then
                li_Status = 2

@@ -647,4 +647,38 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub UserPermissionsGrantARightToEveryEmployeeGroupAndNoOther()
+    StartWithCompany("Larkspur Dairy")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      ' Setup > Manage Users > Add, then Permissions: View Employee Setup unchecked for all
+      ' groups, Enter Payroll Data left as a new user has it (every right).
+      lo_Main.mnuSetupUsers.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmUserSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_User As RenbeTix.frmUserMod = Application.OpenForms.OfType(Of RenbeTix.frmUserMod)().Single()
+      lo_User.txtLast.Text = "Okafor"
+      lo_User.txtLogon.Text = "cokafor"
+      lo_User.txtPassword.Text = "larkspur"
+      lo_User.btnPermissions.PerformClick()
+      Application.DoEvents()
+      Dim lo_Rights As RenbeTix.frmUserPermissions = Application.OpenForms.OfType(Of RenbeTix.frmUserPermissions)().Single()
+      Assert.True(lo_Rights.chkPyEnterData.Checked)
+      lo_Rights.chkPyViewEmployee.Checked = False
+      lo_Rights.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim lo_Cnn = RenbeTix.modMain.go_Program.Connection
+    lo_Cnn.Open()
+    Dim li_IdUser As Integer = CInt(New OleDb.OleDbCommand("SELECT Id FROM aUser WHERE LogonName = 'cokafor'", lo_Cnn).ExecuteScalar())
+    lo_Cnn.Close()
+    Dim lo_Rights2 As New cPermissions(RenbeTix.modMain.go_Program.Connection, RenbeTix.modMain.go_Company.Id, li_IdUser)
+    Dim lb_InGroupC() As Boolean = {False, False, True, False, False, False, False, False}
+    Assert.True(RenbeTix.clsCMain.IsPermissionGranted(lo_Rights2, lb_InGroupC, Support.cEnumB.UserPermission.PY))
+    Assert.False(RenbeTix.clsCMain.IsPermissionGranted(lo_Rights2, lb_InGroupC, Support.cEnumB.UserPermission.PyViewEmployee))
+  End Sub
+
 End Class
