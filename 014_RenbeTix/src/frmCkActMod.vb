@@ -139,12 +139,12 @@ Public Class frmCkActMod
 
     cboDDTransactionCode.Items.Clear()
     cboDDTransactionCode.DisplayMember = "Display"
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Checking_Credit), Support.cEnum.DDTransactionCode.Checking_Credit))
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Checking_Deposit), Support.cEnum.DDTransactionCode.Checking_Deposit))
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Checking_Prenote_Credit), Support.cEnum.DDTransactionCode.Checking_Prenote_Credit))
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Savings_Credit), Support.cEnum.DDTransactionCode.Savings_Credit))
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Savings_Deposit), Support.cEnum.DDTransactionCode.Savings_Deposit))
-    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.Savings_Prenote_Credit), Support.cEnum.DDTransactionCode.Savings_Prenote_Credit))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.CheckingPayment), Support.cEnum.DDTransactionCode.CheckingPayment))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.CheckingPaymentPrenote), Support.cEnum.DDTransactionCode.CheckingPaymentPrenote))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.SavingsPayment), Support.cEnum.DDTransactionCode.SavingsPayment))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.SavingsPaymentPrenote), Support.cEnum.DDTransactionCode.SavingsPaymentPrenote))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.GeneralLedgerPayment), Support.cEnum.DDTransactionCode.GeneralLedgerPayment))
+    cboDDTransactionCode.Items.Add(New cListItem(cGenB.DDTrasactionCodeAsString(Support.cEnum.DDTransactionCode.GeneralLedgerPaymentPrenote), Support.cEnum.DDTransactionCode.GeneralLedgerPaymentPrenote))
 
     For li_Count = 0 To cboDDTransactionCode.Items.Count - 1
       ' The list item Id holds the DDTransactionCode value, so it compares directly with the

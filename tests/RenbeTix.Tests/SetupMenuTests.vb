@@ -647,4 +647,45 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub CheckingAccountListAddsAnAccountThatOpensAgainWithItsOffsetDebitCode()
+    StartWithCompany("Sorrel Creek Grain")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Checking Account List: Add opens the account form; its default direct
+      ' deposit code (the offset debit Process Direct Deposit writes for the account) is among
+      ' those it lists, so OK saves the account.
+      RenbeTix.modMain.fMain.mnuSetupCkAct.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoCkAct)
+      Assert.True(lo_List.Visible)
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCkActMod)(Sub(f)
+                                                           f.txtTitle.Text = "Grain Elevator Account"
+                                                           f.txtNextNumber.Text = "5001"
+                                                           f.txtRoutingNumber.Text = "041000124"
+                                                           f.txtAccountNumber.Text = "55501234"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "CkAct: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(27, CInt(ActivitiesMenuTests.Scalar("SELECT TransactionCode FROM aCkAct WHERE Title = 'Grain Elevator Account'")))
+      Assert.Equal(5000, CInt(ActivitiesMenuTests.Scalar("SELECT LastCheckNumber FROM aCkAct WHERE Title = 'Grain Elevator Account'")))
+
+      ' Modify on the new account shows it again as saved.
+      Assert.Equal("Grain Elevator Account", CType(lo_List.lst.SelectedItem, RenbeTix.Support.cListItem).Display.Trim())
+      Using lo_On As New OnForm(Of RenbeTix.frmCkActMod)(Sub(f)
+                                                           Assert.Equal("5001", f.txtNextNumber.Text)
+                                                           Assert.Equal("55501234", f.txtAccountNumber.Text)
+                                                           Assert.Equal("Checking Payment (27)", f.cboDDTransactionCode.Text)
+                                                           f.btnCancel.PerformClick()
+                                                         End Sub)
+        lo_List.btnModify.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "CkAct: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
