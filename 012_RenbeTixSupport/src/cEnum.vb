@@ -1932,7 +1932,7 @@ Public Class cEnum
         D09 = 201
         DIV1250GainRes = 202
         DIV28RateGain = 203
-        DIV_OrdinaryTotal = 204
+        DIV_OrdinaryTotal = DiviOrdinary
         DIVAmtNotReqFATCA = 205
         DIVFederalTaxWithheld = 206
         DIVForeignTaxPaid = 207
@@ -1993,7 +1993,7 @@ Public Class cEnum
         INTForeignTaxPaid = 262
         INTInterest = 263
         INTInvestmentExpense = 264
-        IntOnNotes = 265
+        IntOnNotes = INT_Interest
         IntPunitive = 266
         INTSavingBonds = 267
         IRA_Plans = 268
@@ -2027,7 +2027,7 @@ Public Class cEnum
         Other = 296
         OtherIncome = MISC_OtherIncome
         P50 = 298
-        R_Distributions = 299
+        R_Distributions = TotalDistribution
         Rents = MISC_Rents
         RGrossDist = 301
         Royalties = MISC_Royalties

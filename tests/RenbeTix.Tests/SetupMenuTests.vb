@@ -688,4 +688,40 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub Form1099DivIntAndRCompensationListsAddACompensationInTheirDefaultBox()
+    StartWithCompany("Thistle Down Holdings")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    lo_Main.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      ' 1099 mode, Setup > Company > Form 1099 DIV / INT / R Compensation List: a new
+      ' compensation's default box is among the boxes its form lists for that form type, so OK
+      ' saves it untouched.
+      For Each lo_Item In {New With {.Menu = lo_Main.mnuSetup1099DIVCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099DIV, .Type = RenbeTix.Support.cEnum.Form1099Type.DIV, .Title = "Fund Dividends"},
+                           New With {.Menu = lo_Main.mnuSetup1099INTCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099INT, .Type = RenbeTix.Support.cEnum.Form1099Type.INT, .Title = "Note Interest"},
+                           New With {.Menu = lo_Main.mnuSetup1099RCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099R, .Type = RenbeTix.Support.cEnum.Form1099Type.R, .Title = "Plan Distribution"}}
+        lo_Item.Menu.PerformClick()
+        Application.DoEvents()
+        Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(lo_Item.Factor)
+        Assert.True(lo_List.Visible)
+        Dim li_Count As Integer = lo_List.lst.Items.Count
+        Dim ls_Title As String = lo_Item.Title, li_Box As Integer = -1
+        Using lo_On As New OnForm(Of RenbeTix.frmCoCmpMod)(Sub(f)
+                                                             f.txtTitle.Text = ls_Title
+                                                             li_Box = CType(f.cboBox.SelectedItem, RenbeTix.Support.cListItem).Id
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+          lo_List.btnAdd.PerformClick()
+          Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, ls_Title & ": " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+        End Using
+        Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+        Assert.Equal(CInt(New N06S.clsCoCmp(lo_Item.Type).Box), li_Box)
+        Assert.Equal(li_Box, CInt(ActivitiesMenuTests.Scalar("SELECT Box FROM aCoCmp WHERE Title = '" & ls_Title & "' AND FormType = " & CInt(lo_Item.Type))))
+        lo_List.Close()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
