@@ -593,7 +593,10 @@ Partial Public Class frmCoMod
             ' This runs when the field is left, not in Save, so whatever AddState does takes
             ' effect even if the dialog is later closed without saving. It also runs whether or
             ' not validation is on.
-            If Not clsCoState.Check(ls_State, go_Company.Connection()) Then go_Company.AddState(ls_State)
+            If Not clsCoState.Check(ls_State, go_Company.Connection()) Then
+                go_Company.AddState(ls_State)
+                Database.cDbCompany.AddStateTaxes(go_Company.Connection, ls_State)
+            End If
         End If
 
     End Sub

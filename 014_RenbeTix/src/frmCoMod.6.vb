@@ -253,6 +253,7 @@ Partial Public Class frmCoMod
     End If
 
     go_Company.AddState(ls_State.Substring(0, 2))
+    Database.cDbCompany.AddStateTaxes(go_Company.Connection, ls_Abbr)
 
     ' load the new state properties
     Call FillStateCombo()

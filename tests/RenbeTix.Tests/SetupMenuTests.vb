@@ -724,4 +724,43 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub CompanySetupAddsAStateWithItsTaxesAndDepositLines()
+    StartWithCompany("Bluestem Prairie Feeds")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Company Setup, state page, Add: the picked state joins the company's
+      ' taxation states with its taxes and its deposit groups and lines, as a converted company's
+      ' states do.
+      RenbeTix.modMain.fMain.mnuSetupCoSetup.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmCoMod = RenbeTix.frmCoMod.DefInstance
+      lo_Form.tbs.SelectedTab = lo_Form.tabState
+      Application.DoEvents()
+      Using lo_On As New OnForm(Of RenbeTix.frmStateSel)(Sub(f)
+                                                           f.lst.SelectedIndex = f.lst.Items.Cast(Of Object)().ToList().FindIndex(Function(i) CStr(i).StartsWith("AL "))
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_Form.btnStateAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso lo_On.Error Is Nothing, "State: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Application.DoEvents()
+      Assert.True(lo_Watch.Messages.Count = 0, String.Join(" | ", lo_Watch.Messages))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoState WHERE Abbreviation = 'AL'")))
+      ' The state page lists the state's taxes.
+      Assert.Equal("Alabama", CType(lo_Form.cboState.SelectedItem, RenbeTix.Support.cListItem).Display.Trim())
+      Assert.True(lo_Form.grdState.Rows > 0)
+      Assert.StartsWith("AL ", lo_Form.grdState.Row(0).Cell(0).Text)
+      Assert.True(CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDed WHERE TaxState = 'AL' AND StateSetup <> 0")) > 0)
+      ' Withholding, unemployment and Form 1099 deposit groups, each with its lines.
+      For Each ls_Title As String In {"AL Income Tax", "AL Unemployment Tax", "AL Form 1099 Taxes"}
+        Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpo WHERE TaxState = 'AL' AND Title = '" & ls_Title & "'")))
+      Next
+      Assert.Equal(5, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Income Tax'")))
+      Assert.Equal(6, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Unemployment Tax'")))
+      Assert.Equal("AL ESA Deposits", CStr(ActivitiesMenuTests.Scalar("SELECT aCoDpoLine.Title FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Unemployment Tax' AND aCoDpoLine.ListPosition = 3 AND aCoDpoLine.Title LIKE 'AL ESA%'")))
+      Assert.Equal(0, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine WHERE IdCoDpo = 0 OR IdCoDpo IS NULL")))
+      lo_Form.btnCancel.PerformClick()
+    End Using
+  End Sub
+
 End Class
