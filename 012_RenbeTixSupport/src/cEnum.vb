@@ -2992,7 +2992,7 @@ Public Class cEnum
         cnsOK = 21
         cnsSystemError = 22
         Companion = 23
-        Complete = 24
+        Complete = Active
         Delete = Deleted
         DELETE_A_MODE = 26
         DelLock = 27
@@ -3030,7 +3030,7 @@ Public Class cEnum
         lDeletedStatus = 5
         Maintained = Active
         Mod_Lock = 54
-        Modify = 55
+        Modify = Active
         Never = 56
         New_ = 57
         NEW_BLANK = 58

@@ -2216,7 +2216,7 @@ Public Class cEnumR
 		RpStackCoverSheet = 31273
 		rpTaxableTips = 31274
 		rpTaxableTipsAutoAllocate = 31275
-		RpTM = 31276
+		RpTM = Timesheet
 		rpTM_Certified_ProjSel = TM_CertifiedPayroll
 		rpTM_CertifiedByEmployee = TM_EmployeeDetail
 		rpTM_CertifiedWorkSummary = 2453

@@ -194,7 +194,7 @@ Public Class frmTmModeB
             End If
             ' The reader is closed before the next employee's command runs on the same connection.
             lo_Dr.Close()
-            grd.Row(li_Row).Cell(0).Text = StatusAsString(la_Status)
+            grd.Row(li_Row).Cell(0).Text = TGeneral.StatusAsString(la_Status)
         Next
 
         grd.Refresh()
@@ -394,7 +394,7 @@ Public Class frmTmModeB
 
         ' Column 4 carries the status to Save, which counts Invalid rows as errors and skips them.
         grd.Row(Row).Cell(4).Text = CStr(la_Status(1))
-        grd.Row(Row).Cell(0).Text = StatusAsString(la_Status)
+        grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(la_Status)
         If grd.Row(Row).Cell(0).Text = "ERROR" Then
             grd.Row(Row).Cell(0).ForeColor = Color.Red
         Else

@@ -91,10 +91,11 @@ Public Class frmTmModeC
             .ColumnCalc()
         End With
 
-        ' If no setting is stored, the clock option is HoursMinutesSeconds and rounding is Exact.
+        ' If no setting is stored, the clock option is the 12-hour clock and rounding two places, as
+        ' Setup (frmTmType1_Setup) shows them.
         ' Both options shape every time parsed, shown and totaled on this form.
-        Me.me_ClockOption = CType(go_Company.GetSetting("Timesheet", "Type-1 Clock Option", CStr(ppTmClockOption.HoursMinutesSeconds)), ppTmClockOption)
-        Me.me_RoundOption = CType(go_Company.GetSetting("Timesheet", "Type-1 Round Option", CStr(ppTmRoundOption.Exact)), ppTmRoundOption)
+        Me.me_ClockOption = CType(go_Company.GetSetting("Timesheet", "Type-1 Clock Option", CStr(ppTmClockOption.Hour12)), ppTmClockOption)
+        Me.me_RoundOption = CType(go_Company.GetSetting("Timesheet", "Type-1 Round Option", CStr(ppTmRoundOption.TwoPlaces)), ppTmRoundOption)
 
         ' Arrow Buttons
         Dim lo_Bm As Bitmap
@@ -289,7 +290,7 @@ Public Class frmTmModeC
 
                 lo_Dr.Close()
 
-                .Row(li_Row).Cell(0).Text = StatusAsString(lo_DrStatus)
+                .Row(li_Row).Cell(0).Text = TGeneral.StatusAsString(lo_DrStatus)
 
             End While
         End With
@@ -624,7 +625,7 @@ Public Class frmTmModeC
         ' for the row.
         Me.grd.Row(Row).Cell(4).Text = CStr(lo_DrStatus(1))
         Me.grd.Row(Row).Cell(9).Text = CStr(lo_DrStatus(2))
-        Me.grd.Row(Row).Cell(0).Text = StatusAsString(lo_DrStatus)
+        Me.grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(lo_DrStatus)
         ' Only the exact text "ERROR" from StatusAsString turns the row status red.
         If Me.grd.Row(Row).Cell(0).Text = "ERROR" Then
             Me.grd.Row(Row).Cell(0).ForeColor = Color.Red

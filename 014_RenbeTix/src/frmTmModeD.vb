@@ -482,7 +482,7 @@ Public Class frmTmModeD
             ldr_Tm.Close()
 
             ' Get the status as a LETTER
-            grd.Row(li_Row).Cell(0).Text = StatusAsString(l_Status)
+            grd.Row(li_Row).Cell(0).Text = TGeneral.StatusAsString(l_Status)
         Next
 
         ' Refresh the grid
@@ -570,7 +570,7 @@ Public Class frmTmModeD
         grd.Row(Row).Cell(3 + (li_Index - 1) * 3 + 1).Text = CStr(me_Status(li_Index))
 
         ' Get the overall status
-        grd.Row(Row).Cell(0).Text = StatusAsString(me_Status)
+        grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(me_Status)
         If grd.Row(Row).Cell(0).Text = "ERROR" Then
             grd.Row(Row).Cell(0).ForeColor = Color.Red
         Else

@@ -291,7 +291,7 @@ Public Class frmTmModeG
 
             lo_DataReader.Close()
 
-            grd.Row(li_Row).Cell(0).Text = StatusAsString(me_Status)
+            grd.Row(li_Row).Cell(0).Text = TGeneral.StatusAsString(me_Status)
 
         Next
 
@@ -614,7 +614,7 @@ Public Class frmTmModeG
 
         ' The hidden status cell stores the numeric enum value, matching what Fill writes.
         grd.Row(Row).Cell(3 + (li_RpItem - 1) * 3 + 1).Text = CStr(CInt(me_Status(li_RpItem)))
-        grd.Row(Row).Cell(0).Text = StatusAsString(me_Status)
+        grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(me_Status)
         ' The summary text "ERROR" turns the status cell red. Any other summary uses the normal
         ' text colour.
         If grd.Row(Row).Cell(0).Text = "ERROR" Then

@@ -300,6 +300,259 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Enter Timesheet Data with the company's timesheet mode chosen in frmTmSel's Mode window
+  ''' (frmTmMode's OK saves it): the first employee is chosen and Enter opens the mode's window.
+  ''' </summary>
+  Private Shared Function OpenTimesheetMode(Of T As Form)(ByVal ae_Mode As TGeneral.ppTmMode, Optional ByVal ab_SetUpIncome As Boolean = False) As T
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
+    Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
+    lo_Sel.btnMode.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mode As RenbeTix.frmTmMode = OpenForm(Of RenbeTix.frmTmMode)()
+    lo_Mode.lst.SelectedIndex = lo_Mode.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = ae_Mode)
+    If ab_SetUpIncome Then
+      ' The mode's Setup (frmTmType2_Setup): the regular wages dragged from the hourly incomes
+      ' onto the first column, as the list's drag and the box's drop hand it on; OK saves it.
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmTmType2_Setup)(
+        Sub(f)
+          Dim lo_Org As RenbeTix.Support.clsRpItem = f.lstHourly.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = RegularWagesId())
+          Dim lo_Item As New RenbeTix.Support.clsRpItem With {.Abbreviation = lo_Org.Abbreviation, .Family = lo_Org.Family, .IdItem = lo_Org.IdItem,
+            .RpIdentifier = RenbeTix.modMain.go_RpController.Identifier, .Index = 101, .Status = cEnum.Status.Deleted}
+          Invoke(f, "DropBox_DragDrop", f.drp0, New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Mode.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
+    End If
+    lo_Mode.btnOK.PerformClick()
+    Application.DoEvents()
+    lo_Sel.lst.ClearSelected()
+    lo_Sel.lst.SetSelected(0, True)
+    lo_Sel.btnEnter.PerformClick()
+    Application.DoEvents()
+    Return OpenForm(Of T)()
+  End Function
+
+  ''' <summary>Types a cell of a timesheet grid as its editor commits it.</summary>
+  Private Shared Sub TypeCell(ByVal ao_Form As Form, ByVal ao_Grid As RenbeTix.Controls.Grid, ByVal ai_Row As Integer, ByVal ai_Column As Integer, ByVal as_Text As String)
+    ao_Grid.Row(ai_Row).Cell(ai_Column).Text = as_Text
+    Invoke(ao_Form, "grd_EditComplete", ai_Row, ai_Column)
+  End Sub
+
+  Private Shared Function RegularWagesId() As Integer
+    Return CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.RegularWages)))
+  End Function
+
+  ''' <summary>The one timesheet entry stored, as a row of aTm.</summary>
+  Private Shared Function TimesheetRow() As DataRow
+    Dim lo_Table As New DataTable
+    Using lo_Adapter As New OleDbDataAdapter("SELECT * FROM aTm", RenbeTix.modMain.go_Company.Connection)
+      lo_Adapter.Fill(lo_Table)
+    End Using
+    Assert.Equal(1, lo_Table.Rows.Count)
+    Return lo_Table.Rows(0)
+  End Function
+
+  ''' <summary>
+  ''' Timesheet mode B (by day, clock times): a punch in and out typed for the employee give the
+  ''' hours between them; Save and Close stores the entry with both times on the day shown, and
+  ''' opening the day again shows it editable.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeBStoresClockTimes()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeB = OpenTimesheetMode(Of RenbeTix.frmTmModeB)(TGeneral.ppTmMode.B_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "7:30")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "11:45")
+      Assert.Equal("4.25", lo_Form.grd.Row(0).Cell(7).Text)
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.B_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(md_PayDate.AddHours(7.5), CDate(lo_Row("PunchIn")))
+      Assert.Equal(md_PayDate.AddHours(11.75), CDate(lo_Row("PunchOut")))
+      Assert.Equal(4.25D, CDec(lo_Row("Hours")))
+
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeB)(TGeneral.ppTmMode.B_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      Assert.Equal("4.25", lo_Form.grd.Row(0).Cell(7).Text)
+      Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.Editable, lo_Form.grd.Row(0).Cell(5).EditStatus)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode C (by day, two pairs of clock times) with the clock options Setup shows when
+  ''' none are saved: a morning and an afternoon pair are stored as two entries.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeCStoresTwoPairsOfClockTimes()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeC = OpenTimesheetMode(Of RenbeTix.frmTmModeC)(TGeneral.ppTmMode.C_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "8:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "12:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 10, "1:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 11, "4:30")
+      Assert.Equal("4.00", lo_Form.grd.Row(0).Cell(7).Text)
+      Assert.Equal("3.50", lo_Form.grd.Row(0).Cell(12).Text)
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aTm WHERE EntryMode = ?", CInt(TGeneral.ppTmMode.C_Mode))))
+      Assert.Equal(7.5D, CDec(Scalar("SELECT SUM(Hours) FROM aTm")))
+      Assert.Equal(md_PayDate.AddHours(8), CDate(Scalar("SELECT PunchIn FROM aTm WHERE Hours = ?", 4D)))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode E (by employee, hours over the days shown): hours typed on the first day are
+  ''' stored for that day, and shown editable when the days are opened again.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeEStoresHoursByEmployee()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeE = OpenTimesheetMode(Of RenbeTix.frmTmModeE)(TGeneral.ppTmMode.E_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      Assert.Contains("Alvarez", lo_Form.txtEmployee.Text)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "7.5")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.E_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(md_PayDate.AddDays(-4), CDate(lo_Row("PunchIn")))
+      Assert.Equal(7.5D, CDec(lo_Row("Hours")))
+
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeE)(TGeneral.ppTmMode.E_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      Assert.Equal("7.50", lo_Form.grd.Row(0).Cell(5).Text)
+      Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.ForceCell, lo_Form.grd.Row(0).Cell(5).EditStatus)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode F (by employee, clock times over the days shown): a punch in and out on the
+  ''' first day are stored with their hours.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeFStoresClockTimesByEmployee()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeF = OpenTimesheetMode(Of RenbeTix.frmTmModeF)(TGeneral.ppTmMode.F_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "9:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "12:15")
+      Assert.Equal("3.25", lo_Form.grd.Row(0).Cell(7).Text)
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.F_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(md_PayDate.AddDays(-4).AddHours(9), CDate(lo_Row("PunchIn")))
+      Assert.Equal(md_PayDate.AddDays(-4).AddHours(12.25), CDate(lo_Row("PunchOut")))
+      Assert.Equal(3.25D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode D (by day, an income's hours in the columns Setup lays out): with the regular
+  ''' wages set up as a column, hours typed for the employee are stored against that income.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeDStoresHoursOfTheSetUpIncome()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeD = OpenTimesheetMode(Of RenbeTix.frmTmModeD)(TGeneral.ppTmMode.DHourly_Mode, True)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "6")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.DHourly_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(RegularWagesId(), CInt(lo_Row("IdCoInc")))
+      Assert.Equal(md_PayDate, CDate(lo_Row("PunchIn")))
+      Assert.Equal(6D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode G (by employee, an income's hours over the days shown): with the regular wages
+  ''' set up as a column, hours typed on the first day are stored against that income, and shown
+  ''' editable when the days are opened again.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeGStoresHoursOfTheSetUpIncomeByEmployee()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeG = OpenTimesheetMode(Of RenbeTix.frmTmModeG)(TGeneral.ppTmMode.GHourly_Mode, True)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "6")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.GHourly_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(RegularWagesId(), CInt(lo_Row("IdCoInc")))
+      Assert.Equal(md_PayDate.AddDays(-4), CDate(lo_Row("PunchIn")))
+      Assert.Equal(6D, CDec(lo_Row("Hours")))
+
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeG)(TGeneral.ppTmMode.GHourly_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      Assert.Equal("6.00", lo_Form.grd.Row(0).Cell(5).Text)
+      Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.Off, lo_Form.grd.Row(0).Cell(5).EditStatus)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet modes H, I and J share the job-entry window (frmTmModeJob); in mode I a clock-in and
+  ''' clock-out typed on the first day's row with the regular wages give the hours, and Save and
+  ''' Close stores the entry with both times.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeIStoresClockTimesByJob()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeI = OpenTimesheetMode(Of RenbeTix.frmTmModeI)(TGeneral.ppTmMode.I_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      Dim lo_Row0 As DataGridViewRow = lo_Form.grd.Rows(0)
+      Assert.Equal(Format(md_PayDate.AddDays(-4), RenbeTix.modMain.go_Company.DateFormat), CStr(lo_Row0.Cells(1).Value))
+      lo_Row0.Cells(6).Value = RegularWagesId()
+      lo_Row0.Cells(7).Value = "08:00"
+      lo_Row0.Cells(8).Value = "16:30"
+      Assert.Equal("8.50", CStr(lo_Row0.Cells(9).Value))
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(CInt(TGeneral.ppTmMode.I_Mode), CInt(lo_Row("EntryMode")))
+      Assert.Equal(RegularWagesId(), CInt(lo_Row("IdCoInc")))
+      Assert.Equal(md_PayDate.AddDays(-4).AddHours(8), CDate(lo_Row("PunchIn")))
+      Assert.Equal(md_PayDate.AddDays(-4).AddHours(16.5), CDate(lo_Row("PunchOut")))
+      Assert.Equal(8.5D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
   ''' account with their net pay; Display shows them in the report window, whose preview draws a
   ''' check page and numbers nothing; Print runs both through the check printer (clsRpCK_Check) onto
