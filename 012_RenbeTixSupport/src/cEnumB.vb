@@ -2551,7 +2551,7 @@ Public Class cEnumB
     _Blank = 304
     _Ded = 305
     _Tax = 306
-    Address = 307
+    Address = Label
     Amount = 308
     Amounts = 309
     bat_Ded_Calculation = 310
@@ -2586,7 +2586,7 @@ Public Class cEnumB
     CompensationRate = 339
     Compensations = 340
     Constants = 341
-    Contact = 342
+    Contact = Management
     ContributionPlan = Predefined
     CoSim = 344
     CoTax = Tax
@@ -2652,8 +2652,8 @@ Public Class cEnumB
     Header = 405
     Holiday = LeaveType
     Hours = 407
-    ID_Address = 408
-    ID_Company = 409
+    ID_Address = Label
+    ID_Company = Management
     ID_Custom = 410
     IdCodeOther = 411
     IdNumber = 412

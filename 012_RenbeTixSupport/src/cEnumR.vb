@@ -1315,12 +1315,12 @@ Public Class cEnumR
 		LA_DOL56 = 30505
 		LA_ES4 = 30506
 		LastRaise = MN_LastRaise
-		lCoLabels = 30508
-		lCust = 30509
+		lCoLabels = CoLabels
+		lCust = EmLabels
 		LedgerAccountFrom1099 = TX_US_Form940_ExemptList
 		LeaveSummary = LV_Balances
 		LedgerAccount = 105
-		lForm1099 = 30513
+		lForm1099 = RcLabels
 		List_of_records_IRIS = 30514
 		List_UnionCode = 30515
 		List_VacationTime = 30516

@@ -553,6 +553,37 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The main window's toolbar opens the Activities jobs as their menu items do: Payroll, Deposits
+  ''' and Checks in payroll mode, and Form 1099 Data, Deposits and Checks in 1099 mode.
+  ''' </summary>
+  <Fact>
+  Public Sub ToolbarButtonsOpenTheActivitiesJobs()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      For Each lo_Case As Tuple(Of Button, Type) In {
+          Tuple.Create(lo_Main.btnToolPayPayroll, GetType(RenbeTix.frmPySel)),
+          Tuple.Create(lo_Main.btnToolPayDeposits, GetType(RenbeTix.frmPmtSel)),
+          Tuple.Create(lo_Main.btnToolPayChecks, GetType(RenbeTix.frmCkSel)),
+          Nothing,
+          Tuple.Create(lo_Main.btnTool1099Data, GetType(RenbeTix.frmPaSel)),
+          Tuple.Create(lo_Main.btnTool1099Deposits, GetType(RenbeTix.frmPmtSel)),
+          Tuple.Create(lo_Main.btnTool1099Checks, GetType(RenbeTix.frmCkSel))}
+        If lo_Case Is Nothing Then
+          MainProgramTests.ClickMenu(lo_Main.mnuMode)
+          Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+          Continue For
+        End If
+        lo_Case.Item1.PerformClick()
+        Application.DoEvents()
+        Assert.True(Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType() Is lo_Case.Item2 AndAlso f.Visible), lo_Case.Item1.Name & " opened no " & lo_Case.Item2.Name)
+        SetupMenuTests.CloseWindows()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Print Checks for the payroll: frmCkSel lists both pays of the payroll's checking
   ''' account with their net pay; Display shows them in the report window, whose preview draws a
   ''' check page and numbers nothing; Print runs both through the check printer (clsRpCK_Check) onto
@@ -765,6 +796,62 @@ Public Class ActivitiesMenuTests
       lo_Pages = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
       Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the worksheet page is blank")
       Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Print Labels for Form 1099 recipients and for companies (the main window's recipient and
+  ''' company label handlers): the list holds the recipient or the open company, Setup offers the
+  ''' kind's own items, and Display lays the chosen label out on a page with ink on it (the
+  ''' company's label holds its name alone).
+  ''' </summary>
+  <Fact>
+  Public Sub RecipientAndCompanyLabelsAreLaidOut()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Address.Street1 = "12 Elm Street"
+    lo_Rc.Address.City = "Dayton"
+    lo_Rc.Address.State = "OH"
+    lo_Rc.Address.PostalCode = "45402"
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      For Each lo_Case As Tuple(Of EventHandler, String, String) In {
+          Tuple.Create(New EventHandler(AddressOf RenbeTix.modMain.fMain.mnuLabelsRc_Click), " Form 1099 Recipient Labels Setup", "Castillo"),
+          Tuple.Create(New EventHandler(AddressOf RenbeTix.modMain.fMain.mnuLabelsCo_Click), " Company Labels Setup", "Juniper Landscaping")}
+        lo_Case.Item1.Invoke(RenbeTix.modMain.fMain, EventArgs.Empty)
+        Application.DoEvents()
+        Dim lo_Labels As RenbeTix.frmSpLabels = OpenForm(Of RenbeTix.frmSpLabels)()
+        Dim li_Index As Integer = lo_Labels.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.Contains(lo_Case.Item3))
+        Assert.True(li_Index >= 0, lo_Case.Item3 & " is not listed")
+        Dim ls_Title As String = ""
+        Dim lo_Failures As New List(Of Exception)
+        CheckTests.WhenShown(Of RenbeTix.frmSpLabelsSet)(
+          Sub(f)
+            ls_Title = f.Text
+            For li_Item As Integer = 0 To f.lstItems.Items.Count - 1
+              f.lstItems.SelectedIndex = li_Item
+              f.btnAdd.PerformClick()
+            Next
+            f.btnOK.PerformClick()
+          End Sub, lo_Failures)
+        lo_Labels.btnSetup.PerformClick()
+        Assert.Empty(lo_Failures)
+        Assert.Equal(lo_Case.Item2, ls_Title)
+        lo_Labels.lst.ClearSelected()
+        lo_Labels.lst.SetSelected(li_Index, True)
+        lo_Labels.btnDisplay.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+        Assert.Equal(1, RenbeTix.modMain.go_RpController.Items.Count)
+        OpenForm(Of RenbeTix.frmReport)().Dispose()
+        Dim lo_Pages As List(Of Drawing.Bitmap) = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+        Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 20, "the label page of " & lo_Case.Item3 & " is blank")
+        SetupMenuTests.CloseWindows()
+      Next
     End Using
   End Sub
 
