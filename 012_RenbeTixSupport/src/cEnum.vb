@@ -1183,7 +1183,7 @@ Public Class cEnum
         Tax_AdvEicMarried = EIC_Married
         Tax_AdvEicSingle = EIC_Single
         Tax_FromTable = Federal
-        TaxScheduleList = 343
+        TaxScheduleList = State
         TaxTable = 344
         TaxWage = PercentDeduction
         Vacation = 346
@@ -1212,7 +1212,7 @@ Public Class cEnum
         ctIsEmployee = 5
         eCompanyEmployee = Employee
         eCompanyOnly = 2
-        Ee = 7
+        Ee = Employee
         EMPLOYER = 8
         EmployerExpense = 9
         EmployerPaid = 10
@@ -1228,7 +1228,7 @@ Public Class cEnum
         Never
         AdditionalTax = 4
         Deduction = 5
-        General = 6
+        General = ByState
         Normal = 7
         p2 = ByState
         p3 = 9

@@ -40,16 +40,24 @@ Public Class ActivitiesMenuTests
     Return lo_Cmd.ExecuteScalar()
   End Function
 
+  ''' <summary>The company deduction that 008 writes with this anchor, or with this title.</summary>
   Friend Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
     Return CInt(Scalar("SELECT Id FROM aCoDed WHERE Anchor = ?", CInt(ae_Anchor)))
   End Function
 
+  Friend Shared Function CoDed(ByVal as_Title As String) As Integer
+    Return CInt(Scalar("SELECT Id FROM aCoDed WHERE Title = ?", as_Title))
+  End Function
+
   ''' <summary>
-  ''' An hourly employee (the company's regular wages at ac_Rate) with federal income tax (single,
-  ''' one exemption), social security and Medicare, saved as the employee screens save one.
+  ''' An hourly employee living in as_State (the company's regular wages at ac_Rate) with federal
+  ''' income tax (single, one exemption unless given), social security and Medicare, and the given
+  ''' deductions at a fixed amount each (IdCoDed, amount), saved as the employee screens save one.
   ''' </summary>
-  Friend Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal ac_Rate As Decimal) As clsEm
-    Dim lo_Em As New clsEm(as_Number, 0, "OH")
+  Friend Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal as_Last As String, ByVal ac_Rate As Decimal, _
+      Optional ByVal ai_MaritalStatus As Integer = 0, Optional ByVal ai_Exemptions As Integer = 1, _
+      Optional ByVal ao_Fixed() As KeyValuePair(Of Integer, Decimal) = Nothing, Optional ByVal as_State As String = "OH") As clsEm
+    Dim lo_Em As New clsEm(as_Number, 0, as_State)
     lo_Em.Name.Last = as_Last
     lo_Em.Name.First = "Pat"
     lo_Em.Name.Middle = ""
@@ -58,7 +66,12 @@ Public Class ActivitiesMenuTests
     Next
     ' A new employee starts with the company's federal taxes (priority Always).
     For Each lo_Fed As clsEmDed In lo_Em.DedAL
-      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = 0 : lo_Fed.ExemptionsA = 1
+      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = ai_MaritalStatus : lo_Fed.ExemptionsA = ai_Exemptions
+    Next
+    For Each lo_Pair As KeyValuePair(Of Integer, Decimal) In If(ao_Fixed, {})
+      Dim lo_Ded As New clsEmDed(0, lo_Pair.Key)
+      lo_Ded.Basis = lo_Pair.Value
+      lo_Em.DedAL.Add(lo_Ded)
     Next
     lo_Em.Save()
     Return lo_Em

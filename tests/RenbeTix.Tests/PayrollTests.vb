@@ -25,49 +25,6 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
-  ''' The company deduction that 008 writes with this anchor, or with this title.
-  ''' </summary>
-  Private Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
-    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Anchor = ?", modMain.go_Company.Connection)
-    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(ae_Anchor))
-    Return CInt(lo_Cmd.ExecuteScalar())
-  End Function
-
-  Private Shared Function CoDed(ByVal as_Title As String) As Integer
-    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Title = ?", modMain.go_Company.Connection)
-    lo_Cmd.Parameters.AddWithValue("@Title", as_Title)
-    Return CInt(lo_Cmd.ExecuteScalar())
-  End Function
-
-  ''' <summary>
-  ''' An employee paid by the hour (the company's Regular Hourly Wages) at ac_Rate, with federal
-  ''' income tax (marital status, exemptions), social security and Medicare, and the given
-  ''' deductions at a fixed amount each (IdCoDed, amount).
-  ''' </summary>
-  Private Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal ac_Rate As Decimal, _
-      ByVal ai_MaritalStatus As Integer, ByVal ai_Exemptions As Integer, _
-      ByVal ParamArray ao_Fixed() As KeyValuePair(Of Integer, Decimal)) As clsEm
-    Dim lo_Em As New clsEm(as_Number, 0, "OH")
-    lo_Em.Name.Last = "Okafor"
-    lo_Em.Name.First = "Ada"
-    lo_Em.Name.Middle = ""
-    For Each lo_Inc As clsEmInc In lo_Em.IncAL
-      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
-    Next
-    ' A new employee starts with the company's federal taxes (priority Always).
-    For Each lo_Fed As clsEmDed In lo_Em.DedAL
-      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = ai_MaritalStatus : lo_Fed.ExemptionsA = ai_Exemptions
-    Next
-    For Each lo_Pair As KeyValuePair(Of Integer, Decimal) In ao_Fixed
-      Dim lo_Ded As New clsEmDed(0, lo_Pair.Key)
-      lo_Ded.Basis = lo_Pair.Value
-      lo_Em.DedAL.Add(lo_Ded)
-    Next
-    lo_Em.Save()
-    Return lo_Em
-  End Function
-
-  ''' <summary>
   ''' A weekly pay for the employee as the program builds one (clsPy from the employee and the
   ''' pay date), with the hours entered on the regular income, calculated and saved. Returns its Id.
   ''' </summary>
@@ -98,11 +55,11 @@ Public Class PayrollTests
   <Fact>
   Public Sub HourlyPayrollIsCalculatedSavedAndReadBackWithYearToDateFigures()
     OpenNewCompany("Harbor Bakery")
-    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim li_Union As Integer = CoDed("Union Dues")
-    Dim lo_Em As clsEm = NewHourlyEmployee("101", 15D, 0, 1, New KeyValuePair(Of Integer, Decimal)(li_Union, 20D))
+    Dim li_Fed As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim li_Union As Integer = ActivitiesMenuTests.CoDed("Union Dues")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("101", "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_Union, 20D)})
 
     Dim li_First As Integer = RunPay(lo_Em.Id, #1/6/2006#, 40D)
 
@@ -170,9 +127,9 @@ Public Class PayrollTests
   <Fact>
   Public Sub SocialSecurityStopsAtItsWageBaseWhileMedicareGoesOn()
     OpenNewCompany("Tidewater Consulting")
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim lo_Em As clsEm = NewHourlyEmployee("7", 2300D, 1, 2)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("7", "Okafor", 2300D, 1, 2)
 
     Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
     Assert.Equal(92000D, lo_First.GrossPay)
@@ -191,10 +148,10 @@ Public Class PayrollTests
   <Fact>
   Public Sub ADeductionStopsAtItsAnnualLimit()
     OpenNewCompany("Baypoint Clinic")
-    Dim li_FSA As Integer = CoDed("Flex Spending Acct (Dep Care)")
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_FSA As Integer = ActivitiesMenuTests.CoDed("Flex Spending Acct (Dep Care)")
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
     ' 3,000 a pay toward the dependent care account, whose 2006 limit (008's default) is 5,000.
-    Dim lo_Em As clsEm = NewHourlyEmployee("21", 100D, 1, 2, New KeyValuePair(Of Integer, Decimal)(li_FSA, 3000D))
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("21", "Okafor", 100D, 1, 2, {New KeyValuePair(Of Integer, Decimal)(li_FSA, 3000D)})
 
     Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
     Assert.Equal(3000D, Ded(lo_First, li_FSA).Amount)
@@ -211,12 +168,12 @@ Public Class PayrollTests
   <Fact>
   Public Sub CafeteriaPlanIsTakenBeforeTaxesAndUnionDuesAfter()
     OpenNewCompany("Lakeside Foods")
-    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim lo_Em As clsEm = NewHourlyEmployee("12", 15D, 0, 1, _
-        New KeyValuePair(Of Integer, Decimal)(CoDed("Cafeteria Plan"), 100D), _
-        New KeyValuePair(Of Integer, Decimal)(CoDed("Union Dues"), 20D))
+    Dim li_Fed As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("12", "Okafor", 15D, 0, 1, {
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Cafeteria Plan"), 100D),
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Union Dues"), 20D)})
 
     Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #2/3/2006#, 40D), True)
     Assert.Equal(600D, lo_Py.GrossPay)
@@ -229,18 +186,55 @@ Public Class PayrollTests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' Each state that State Setup offers the company, with its income tax withholding set up as the
+  ''' state's taxes are written (anchor 90, the state's tax schedule, given to the employees of that
+  ''' state): a new employee living there, single with one allowance and paid 1,000.00 a week, has
+  ''' the state's tax withheld through clsPy.Calculate. Only the codes the tax schedules hold nothing
+  ''' for come to 0: no tax on wages (AK, FL, NH, NV, SD, TN, TX, WA, WY), the military post codes
+  ''' (AE, AP) and the Virgin Islands.
+  ''' </summary>
+  <Fact>
+  Public Sub EachStateOfTheCompanySetupWithholdsItsIncomeTax()
+    OpenNewCompany("Fifty States Freight")
+    Dim lo_Zero As New List(Of String)
+    Dim la_States As String() = cGenB.StateNames(cEnumB.StateSet.Company_Level)
+    For li_State As Integer = 1 To la_States.GetUpperBound(0)
+      Dim ls_State As String = la_States(li_State).Substring(0, 2)
+      Dim lo_Tax As New clsCoDed(cEnum.TaxDed.Tax)
+      lo_Tax.Title = ls_State & " Income Tax"
+      lo_Tax.Abbreviation = ls_State & " Tax"
+      lo_Tax.Anchor = cEnum.DedAnchor.Anchor90_WithholdingTax
+      lo_Tax.TaxState = ls_State
+      lo_Tax.Calculation = cEnum.DedCalculation.TaxScheduleList
+      lo_Tax.Priority = cEnum.DedPriority.General
+      lo_Tax.Save()
+      Dim li_IdTax As Integer = ActivitiesMenuTests.CoDed(lo_Tax.Title)
+      Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(li_State), "Okafor", 25D, as_State:=ls_State)
+      Dim lo_EmTax As clsEmDed = lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_IdTax)
+      lo_EmTax.ExemptionsA = 1
+      lo_Em.Save()
+
+      Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+      Assert.Equal(1000D, lo_Py.GrossPay)
+      If Ded(lo_Py, li_IdTax).Amount = 0D Then lo_Zero.Add(ls_State)
+    Next
+    Assert.Equal({"AE", "AK", "AP", "FL", "NH", "NV", "SD", "TN", "TX", "VI", "WA", "WY"}, lo_Zero.ToArray())
+    modMain.go_Company.Close()
+  End Sub
+
   <Fact>
   Public Sub TaxesRoundHalfUpToTheCent()
     OpenNewCompany("Quayside Tools")
-    Dim lo_Em As clsEm = NewHourlyEmployee("3", 15.325D, 0, 1)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("3", "Okafor", 15.325D)
 
     Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #3/3/2006#, 40D), True)
     Assert.Equal(613D, lo_Py.GrossPay)
     ' 38.006 and 8.8885 go to 38.01 and 8.89.
-    Assert.Equal(38.01D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Social_Security)).Amount)
-    Assert.Equal(8.89D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Medicare)).Amount)
+    Assert.Equal(38.01D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)).Amount)
+    Assert.Equal(8.89D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)).Amount)
     ' 613 x 52 - 3,300 = 28,576: 735.00 + 15% of 18,576 = 3,521.40 / 52 = 67.7192 -> 67.72.
-    Assert.Equal(67.72D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Fed_Income_Tax)).Amount)
+    Assert.Equal(67.72D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)).Amount)
     modMain.go_Company.Close()
   End Sub
 
@@ -263,7 +257,7 @@ Public Class PayrollTests
   <Fact>
   Public Sub ASalaryIsPaidAsItsAnnualBasisOverThePayPeriodsOfAYear()
     OpenNewCompany("Salaried")
-    Dim lo_Em As clsEm = NewHourlyEmployee("200", 0D, 1, 0)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("200", "Okafor", 0D, 1, 0)
     Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoInc WHERE Anchor = ?", modMain.go_Company.Connection)
     lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(cEnum.IncAnchor.Salary))
     Dim lo_Salary As New clsEmInc(lo_Em.Id, CInt(lo_Cmd.ExecuteScalar()))
