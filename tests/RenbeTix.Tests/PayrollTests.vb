@@ -279,4 +279,24 @@ Public Class PayrollTests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' A garnishment (008's default, a percent of the pay after deductions) is taken from what is left
+  ''' once the employee's other deductions are out: 25% of 600.00 less 20.00 of union dues.
+  ''' </summary>
+  <Fact>
+  Public Sub AGarnishmentIsTakenFromThePayLeftAfterTheOtherDeductions()
+    OpenNewCompany("Millbrook Joinery")
+    Dim li_Garnishment As Integer = ActivitiesMenuTests.CoDed("Garnishment")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("5", "Okafor", 15D, 0, 1, {
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Union Dues"), 20D),
+        New KeyValuePair(Of Integer, Decimal)(li_Garnishment, 0D)})
+    lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_Garnishment).Rate = 25D
+    lo_Em.Save()
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(145D, Ded(lo_Py, li_Garnishment).Amount)
+    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 20D - 145D, lo_Py.NetPay)
+    modMain.go_Company.Close()
+  End Sub
+
 End Class
