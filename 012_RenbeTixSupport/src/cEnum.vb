@@ -1172,10 +1172,10 @@ Public Class cEnum
         StandardTax = Percent
         StateDefined = State
         StateFormula = 2
-        StateTax2003 = 332
-        StateTax2005_2010_Custom = 333
-        StateTax2011_2012_Revised = 334
-        StateTax_Flat = 335
+        StateTax2003 = NY_NewYorkResident
+        StateTax2005_2010_Custom = NY_YonkersResident
+        StateTax2011_2012_Revised = NY_YonkersNonResident
+        StateTax_Flat = OH_School
         SUTA = 336
         SUTADC = 337
         SUTAIL = 338

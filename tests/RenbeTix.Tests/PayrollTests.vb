@@ -223,6 +223,35 @@ Public Class PayrollTests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' Each local tax formula the calculation carries (Indiana county, Ohio school district, New York
+  ''' City, Yonkers resident and non-resident), given to an employee paid 600.00 a week with one
+  ''' exemption, withholds through clsPy.Calculate. The Ohio school district at 1.5%:
+  ''' (600 x 52 - 650) x 1.5% / 52 = 8.8125, which local taxes round to the dime.
+  ''' </summary>
+  <Fact>
+  Public Sub EachLocalTaxFormulaWithholdsFromTheWage()
+    OpenNewCompany("Riverbend Mills")
+    Dim lo_Amounts As New Dictionary(Of cEnum.DedCalculation, Decimal)
+    For Each le_Calc As cEnum.DedCalculation In {cEnum.DedCalculation.IN_County, cEnum.DedCalculation.OH_School, _
+        cEnum.DedCalculation.NY_NewYorkResident, cEnum.DedCalculation.NY_YonkersResident, cEnum.DedCalculation.NY_YonkersNonResident}
+      Dim lo_Tax As New clsCoDed(cEnum.TaxDed.LocalTax)
+      lo_Tax.Title = "Local " & le_Calc.ToString()
+      lo_Tax.Abbreviation = "Loc " & CInt(le_Calc)
+      lo_Tax.Calculation = le_Calc
+      lo_Tax.Rate0 = 1.5D
+      lo_Tax.Save()
+      Dim li_IdTax As Integer = ActivitiesMenuTests.CoDed(lo_Tax.Title)
+      Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(CInt(le_Calc)), "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_IdTax, 0D)})
+      lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_IdTax).ExemptionsA = 1
+      lo_Em.Save()
+      lo_Amounts(le_Calc) = Ded(New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True), li_IdTax).Amount
+    Next
+    Assert.Equal(8.8D, lo_Amounts(cEnum.DedCalculation.OH_School))
+    Assert.Empty(lo_Amounts.Where(Function(p) p.Value <= 0D).Select(Function(p) p.Key))
+    modMain.go_Company.Close()
+  End Sub
+
   <Fact>
   Public Sub TaxesRoundHalfUpToTheCent()
     OpenNewCompany("Quayside Tools")
