@@ -1028,7 +1028,7 @@ Public Class cEnum
         AdjustGross = 217
         AfterTax = 218
         AggregatePercentage = 15
-        AllowPercent = 219
+        AllowPercent = Percent
         Amount = 220
         Amount_Manual = Fixed
         AmountByEmployee = 222

@@ -224,6 +224,30 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
+  ''' A state's income tax at a fixed rate (the kind the state's taxes carry besides the schedule,
+  ''' 5% as they are written) withholds that share of the wage: 5% of 600.00.
+  ''' </summary>
+  <Fact>
+  Public Sub AStateIncomeTaxAtAFixedRateWithholdsThatShareOfTheWage()
+    OpenNewCompany("Cuyahoga Printing")
+    Dim lo_Fix As New clsCoDed(cEnum.TaxDed.Tax)
+    lo_Fix.Title = "OH Income Tax Fixed Rate"
+    lo_Fix.Abbreviation = "OH TxFix"
+    lo_Fix.Anchor = cEnum.DedAnchor.Anchor92_WithholdingTaxFix
+    lo_Fix.TaxState = "OH"
+    lo_Fix.Calculation = cEnum.DedCalculation.AllowPercent
+    lo_Fix.Rate0 = 5D
+    lo_Fix.Save()
+    Dim li_IdFix As Integer = ActivitiesMenuTests.CoDed(lo_Fix.Title)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("8", "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_IdFix, 0D)})
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(30D, Ded(lo_Py, li_IdFix).Amount)
+    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 30D, lo_Py.NetPay)
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
   ''' Each local tax formula the calculation carries (Indiana county, Ohio school district, New York
   ''' City, Yonkers resident and non-resident), given to an employee paid 600.00 a week with one
   ''' exemption, withholds through clsPy.Calculate. The Ohio school district at 1.5%:
