@@ -1028,7 +1028,7 @@ Public Class cEnum
         AdjustGross = 217
         AfterTax = 218
         AggregatePercentage = 15
-        AllowPercent = 219
+        AllowPercent = Percent
         Amount = 220
         Amount_Manual = Fixed
         AmountByEmployee = 222
@@ -1172,10 +1172,10 @@ Public Class cEnum
         StandardTax = Percent
         StateDefined = State
         StateFormula = 2
-        StateTax2003 = 332
-        StateTax2005_2010_Custom = 333
-        StateTax2011_2012_Revised = 334
-        StateTax_Flat = 335
+        StateTax2003 = NY_NewYorkResident
+        StateTax2005_2010_Custom = NY_YonkersResident
+        StateTax2011_2012_Revised = NY_YonkersNonResident
+        StateTax_Flat = OH_School
         SUTA = 336
         SUTADC = 337
         SUTAIL = 338
@@ -1183,7 +1183,7 @@ Public Class cEnum
         Tax_AdvEicMarried = EIC_Married
         Tax_AdvEicSingle = EIC_Single
         Tax_FromTable = Federal
-        TaxScheduleList = 343
+        TaxScheduleList = State
         TaxTable = 344
         TaxWage = PercentDeduction
         Vacation = 346
@@ -1212,7 +1212,7 @@ Public Class cEnum
         ctIsEmployee = 5
         eCompanyEmployee = Employee
         eCompanyOnly = 2
-        Ee = 7
+        Ee = Employee
         EMPLOYER = 8
         EmployerExpense = 9
         EmployerPaid = 10
@@ -1228,7 +1228,7 @@ Public Class cEnum
         Never
         AdditionalTax = 4
         Deduction = 5
-        General = 6
+        General = ByState
         Normal = 7
         p2 = ByState
         p3 = 9
