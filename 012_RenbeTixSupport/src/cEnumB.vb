@@ -1924,7 +1924,7 @@ Public Class cEnumB
     NoPrivileges = 19
     Normal = 20
     NormalOK = Success
-    NormalOpen = 22
+    NormalOpen = Success
     OkInsufficientAccess = 23
     Open = 24
     Opened = 25

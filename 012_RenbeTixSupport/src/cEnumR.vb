@@ -2558,14 +2558,14 @@ Public Class cEnumR
 		ST_V_UnemReport = 31366
 		ST_V_UnemWageLst = 31367
 		StackSet = 31368
-		State_UI = 31369
+		State_UI = TX_StateUI
 		State_UI_Hawaii = 31370
 		State_UI_Indiana = 31371
 		State_UI_Louisiana = 31372
 		State_UI_NewJersey = 31373
 		State_UI_Texas = 31374
-		State_WageListLW = 31375
-		State_WH = 31376
+		State_WageListLW = TX_StateWageList
+		State_WH = TX_StateWH
 		StateQuartReturn = 31377
 		StateTaxes_AR4E = 31378
 		StateTaxes_ARW2 = 31379

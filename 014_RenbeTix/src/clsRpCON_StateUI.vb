@@ -35,7 +35,7 @@ Public Class clsRpCON_StateUI
       'Open Company
       le_OpenCoResult = clsCMain.OpenCompany(cEnumB.OpenCoCaller.Report, go_RpController.IdCo(li_Row), "")
       If le_OpenCoResult = cEnumB.OpenCoResults.NormalOpen Or _
-         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Then
+         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Or le_OpenCoResult = cEnumB.OpenCoResults.AlreadyOpen Then
 
         'Generate Report for current company
         lo_RpController = New clsRpController(cEnumR.RpIdentifier.State_UI, as_State, 0, Nothing)

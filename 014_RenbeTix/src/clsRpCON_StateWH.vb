@@ -41,7 +41,7 @@ Public Class clsRpCON_StateWH
       le_OpenCoResult = clsCMain.OpenCompany(cEnumB.OpenCoCaller.Report, go_RpController.IdCo(li_Row), "")
       ' Companies that open with any other result are skipped and add nothing to the totals.
       If le_OpenCoResult = cEnumB.OpenCoResults.NormalOpen Or _
-         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Then
+         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Or le_OpenCoResult = cEnumB.OpenCoResults.AlreadyOpen Then
 
         'Generate Report for current company
         lo_RpController = New clsRpController(cEnumR.RpIdentifier.State_WH, as_State, 0, Nothing)

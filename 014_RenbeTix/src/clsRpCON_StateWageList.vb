@@ -32,7 +32,7 @@ Public Class clsRpCON_StateWageList
       le_OpenCoResult = clsCMain.OpenCompany(cEnumB.OpenCoCaller.Report, go_RpController.IdCo(li_Row), "")
       ' Companies that fail to open are skipped and add no rows.
       If le_OpenCoResult = cEnumB.OpenCoResults.NormalOpen Or _
-         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Then
+         le_OpenCoResult = cEnumB.OpenCoResults.SetupIncomplete Or le_OpenCoResult = cEnumB.OpenCoResults.AlreadyOpen Then
 
         'Generate Report for current company
         lo_RpController = New clsRpController(cEnumR.RpIdentifier.State_WageListLW, as_State, 0, Nothing)

@@ -419,6 +419,23 @@ Public Class ReportsTests
   End Sub
 
 
+  ''' <summary>
+  ''' A second company, listed in the common database, opened while ao_Fill gives it its own
+  ''' employees and pays; then the first company is opened again.
+  ''' </summary>
+  Private Shared Sub SecondCompany(ByVal ao_Fill As Action)
+    Dim ls_First As String = RenbeTix.modMain.go_Company.Database
+    Dim ls_Second As String = IO.Path.Combine(RenbeTix.modMain.go_Program.Persisted.JETCommonFolder, "Pay2.D06")
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet("Ridgeway Joinery", RenbeTix.modMain.go_Program.Version, ls_Second))
+    RenbeTix.Company.cCo.AddToCmn("Ridgeway Joinery", ls_Second, 0, RenbeTix.modMain.go_Program.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_Second))
+    RenbeTix.clsPMain.Init()
+    ao_Fill()
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_First))
+    RenbeTix.clsPMain.Init()
+    Application.DoEvents()
+  End Sub
+
   <Fact>
   Public Sub ConsolidatedForm941AddsUpTheQuarterOfBothCompanies()
     Dim la_Dates As Date() = {#1/13/2006#, #2/10/2006#, #3/10/2006#}
@@ -427,21 +444,12 @@ Public Class ReportsTests
     TaxReportsTests.StartWithCompany("Quarry Hill Stoneworks")
     Dim ls_First As String = RenbeTix.modMain.go_Company.Database
     Dim lo_Pys As List(Of N06S.clsPy) = TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, la_Dates)
-    ' A second company, listed in the common database, with its own employee and quarter of pays.
-    Dim ls_Second As String = IO.Path.Combine(RenbeTix.modMain.go_Program.Persisted.JETCommonFolder, "Pay2.D06")
-    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet("Ridgeway Joinery", RenbeTix.modMain.go_Program.Version, ls_Second))
-    RenbeTix.Company.cCo.AddToCmn("Ridgeway Joinery", ls_Second, 0, RenbeTix.modMain.go_Program.Connection)
-    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_Second))
-    RenbeTix.clsPMain.Init()
-    lo_Pys.AddRange(TaxReportsTests.PayEmployee("201", "Lindqvist", "234-56-7890", 15D, la_Dates))
+    SecondCompany(Sub() lo_Pys.AddRange(TaxReportsTests.PayEmployee("201", "Lindqvist", "234-56-7890", 15D, la_Dates)))
     For Each lo_Py As N06S.clsPy In lo_Pys
       For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
         If lo_Ded.Abbreviation = "Fed Tax" Then lc_FIT += lo_Ded.Amount
       Next
     Next
-    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_First))
-    RenbeTix.clsPMain.Init()
-    Application.DoEvents()
 
     ' Reports > Consolidated Reports > Form 941: the first quarter, and the other company checked.
     Dim lo_Failures As New List(Of Exception)
@@ -467,6 +475,47 @@ Public Class ReportsTests
     Assert.Equal(lc_Wages, RenbeTix.clsRpTX_Form941.mu_Data.HolderForTotalWages)
     Assert.Equal(lc_FIT, RenbeTix.clsRpTX_Form941.mu_Data.TotalIncomeTaxWithheld)
     Assert.True(lc_FIT > 0)
+  End Sub
+
+  <Fact>
+  Public Sub ConsolidatedStateUIReportAddsUpTheQuarterOfBothCompanies()
+    Dim la_Dates As Date() = {#1/13/2006#, #2/10/2006#, #3/10/2006#}
+    TaxReportsTests.StartWithCompany("Quarry Hill Stoneworks")
+    Dim ls_First As String = RenbeTix.modMain.go_Company.Database
+    TaxReportsTests.AddOhioUI()
+    TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, la_Dates, "OH UI")
+    SecondCompany(Sub()
+                    TaxReportsTests.AddOhioUI()
+                    TaxReportsTests.PayEmployee("201", "Lindqvist", "234-56-7890", 15D, la_Dates, "OH UI")
+                  End Sub)
+
+    ' Reports > Consolidated Reports > State Tax Reports: Ohio's unemployment report over the first
+    ' quarter, the other company checked.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    CheckTests.WhenShown(Of RenbeTix.frmRpCON_CoSel)(Sub(f)
+                                                       f.lst.SetItemChecked(0, True)
+                                                       f.btnOK.PerformClick()
+                                                     End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpConsolidated.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpCON_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpCON_Sel)().Single()
+      lo_Sel.TabControl1.SelectedTab = lo_Sel.tabState
+      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.RpCON_StateUI)
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(2, RenbeTix.modMain.go_RpController.IdCo.Length)
+    Assert.Equal(ls_First, RenbeTix.modMain.go_Company.Database)
+    Dim lu_Wages As RenbeTix.clsRpTX_StateUI.RpDataType = CType(RenbeTix.clsRpTX_StateUI.mo_RpDataAL(0), RenbeTix.clsRpTX_StateUI.RpDataType)
+    Assert.Equal("Total wages paid", lu_Wages.Verbiage)
+    Assert.Equal(3 * 40 * 20D + 3 * 40 * 15D, lu_Wages.Amount)
   End Sub
 
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>

@@ -219,10 +219,8 @@ Public Class TaxReportsTests
     Assert.Equal(2, RenbeTix.modMain.go_RpController.PrintIndex)
   End Sub
 
-  <Fact>
-  Public Sub TheStateUIReportIsSetUpAndDrawnFromTheStateTaxReports()
-    StartWithCompany("Canal Street Bindery")
-    ' Ohio, as the company's taxation state, with its unemployment tax on the company.
+  ''' <summary>Ohio, as the open company's taxation state, with its unemployment tax ("OH UI") on the company.</summary>
+  Friend Shared Sub AddOhioUI()
     RenbeTix.modMain.go_Company.AddState("OH")
     Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
     lo_UI.Title = "Ohio Unemployment"
@@ -232,6 +230,12 @@ Public Class TaxReportsTests
     lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
     lo_UI.Rate0 = 2.7D
     lo_UI.Save()
+  End Sub
+
+  <Fact>
+  Public Sub TheStateUIReportIsSetUpAndDrawnFromTheStateTaxReports()
+    StartWithCompany("Canal Street Bindery")
+    AddOhioUI()
     PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
     PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")
 
