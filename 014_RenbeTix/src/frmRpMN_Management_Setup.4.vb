@@ -10,7 +10,7 @@ Partial Public Class frmRpMN_Management_Setup
 #Region "Declarations"
 
     Private mi_MaxIndex As Integer
-    Private RpItemFormat As DataFormats.Format
+    Private RpItemFormat As DataFormats.Format = DataFormats.GetFormat("RpItemFormat")
 
 #End Region
 

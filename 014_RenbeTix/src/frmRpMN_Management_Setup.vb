@@ -9,6 +9,13 @@ Partial Public Class frmRpMN_Management_Setup
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As ResourceManager = New ResourceManager(GetType(frmRpMN_Management_Setup))
         Me.btnClear = New System.Windows.Forms.Button

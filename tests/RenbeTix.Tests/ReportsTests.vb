@@ -518,6 +518,42 @@ Public Class ReportsTests
     Assert.Equal(3 * 40 * 20D + 3 * 40 * 15D, lu_Wages.Amount)
   End Sub
 
+  <Fact>
+  Public Sub AColumnChosenInAUserDefinedManagementReportsSetupShowsInTheReport()
+    CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of Exception)
+    ' Reports > Management Reports, the first user-defined report's Setup: active employees, and
+    ' the last name dropped on the first column.
+    CheckTests.WhenShown(Of RenbeTix.frmRpMN_Management_Setup)(Sub(f)
+                                                                  f.chkActive.Checked = True
+                                                                  Dim lo_Last As clsRpItem = f.lstMan.Items.Cast(Of clsRpItem)().First(Function(i) i.IdItem = cEnumB.RpManagementItem.NameLast)
+                                                                  Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Last), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                                                                  GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.drp00, {lo_Args})
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabManagement
+      Application.DoEvents()
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbMN_User0, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_Sel.Close()
+      ' The report from its menu item: the last name's column holds the employee's.
+      RenbeTix.modMain.fMain.mnuRpMN_User0.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(cEnumR.RpIdentifier.MN_User0, RenbeTix.modMain.go_RpController.Identifier)
+    Dim lo_Headings As ArrayList = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_HeadingAL")
+    Dim li_Col As Integer = lo_Headings.Cast(Of Object)().ToList().FindIndex(Function(h) CStr(h.GetType.GetField("Text").GetValue(h)) = "Last Name")
+    Assert.True(li_Col >= 0)
+    Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_RowAL").Cast(Of Object)().Single()
+    Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
