@@ -18,6 +18,22 @@ Public Class ExportImportTests
   End Sub
 
 
+  ''' <summary>
+  ''' File > Export > Payroll Data lists each format once by its name; the format's item, then OK,
+  ''' opens its export.
+  ''' </summary>
+  Friend Shared Function OpenExport(ByVal as_Title As String) As RenbeTix.frmExFile
+    RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+    Dim la_Titles As String() = lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display).ToArray()
+    Assert.True(la_Titles.All(Function(t) t <> "") AndAlso la_Titles.Distinct().Count() = la_Titles.Length, String.Join("|", la_Titles))
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = as_Title)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Return RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExFile)().Single()
+  End Function
+
   <Fact>
   Public Sub ExportsAPayrollToQuickBooksWithItsAccountsAndAmounts()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Juniper Print Shop")
@@ -32,14 +48,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      ' File > Export > Payroll Data lists the formats; the QuickBooks item, then OK, opens its export.
-      RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
-      Application.DoEvents()
-      Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
-      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().First(Function(i) i.Display = "QuickBooks")
-      lo_Sel.btnOK.PerformClick()
-      Application.DoEvents()
-      Dim lo_Form As RenbeTix.frmExFile = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExFile)().Single()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("QuickBooks")
       lo_Form.txtFile.Text = ls_File
       lo_Form.dtpStart.Value = #6/1/2006#
       lo_Form.dtpEnd.Value = #6/30/2006#
@@ -180,9 +189,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.GenericGLS_Detail)
-      lo_Form.Show()
-      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Generic GLS - Detail")
       lo_Form.txtFile.Text = ls_File
       lo_Form.dtpStart.Value = #6/20/2006#
       lo_Form.dtpEnd.Value = #6/30/2006#
@@ -210,9 +217,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quicken)
-      lo_Form.Show()
-      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Quicken")
       ' The payroll checking account the pays were written on is the one offered.
       Assert.Equal("Payroll Checking Account", CType(lo_Form.cboCkAct.SelectedItem, RenbeTix.Support.cListItem).Display)
       lo_Form.txtFile.Text = ls_File
