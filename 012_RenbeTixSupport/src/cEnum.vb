@@ -1213,7 +1213,7 @@ Public Class cEnum
         eCompanyEmployee = Employee
         eCompanyOnly = 2
         Ee = 7
-        EMPLOYER = 8
+        EMPLOYER = Company
         EmployerExpense = 9
         EmployerPaid = 10
         Individual = 11
@@ -1592,7 +1592,7 @@ Public Class cEnum
         Auto = 514
         Balance = 515
         Bank = 516
-        BankAccount = 517
+        BankAccount = NetPay
         Bonus = 518
         Cash = 519
         CategoryTip = DpoAmount
@@ -1655,7 +1655,7 @@ Public Class cEnum
         Employee_Payroll_Deductions = 577
         EmployeeDeduction = 578
         EmployeeDefault = 579
-        EMPLOYER_DED = 580
+        EMPLOYER_DED = CoDeduction
         EMPLOYER_DEDUCTION = CoDeduction
         Employer_Payroll_Deductions = 582
         EmployerTaxDeduction = 583
@@ -1673,7 +1673,7 @@ Public Class cEnum
         enuTaxesSupplemental = 595
         EX_DEDU_CODE = 596
         EX_INCIDENCE = 597
-        Expense = 598
+        Expense = Income
         Expense_Rounding = 599
         Family_01 = Income
         Family_02 = CoDeduction
@@ -1727,7 +1727,7 @@ Public Class cEnum
         Pa_Pay_Comp = Compensation
         PaCmp = Compensation
         PaTax = Tax
-        Payroll = 652
+        Payroll = Income
         Payroll_Deductions_EmployerWithheld = CoDeduction
         Payroll_Deductions_ProviderRemitted = Deduction
         Payroll_Expenses_EmployerPaid = NonMonetary
@@ -1737,8 +1737,8 @@ Public Class cEnum
         PayrollDed = Deduction
         PayrollExpense = 660
         PayrollIncome = Income
-        PayrollOffset = 662
-        PayrollOffsetCredit = 663
+        PayrollOffset = AdjustmentDebit
+        PayrollOffsetCredit = AdjustmentCredit
         Pi_Py_Incomes = Income
         PmtDeposit = DpoAmount
         PmtExp = DpoLine
@@ -1786,11 +1786,11 @@ Public Class cEnum
         Withholding = 708
         Resource = 709
         Self_balancing = 710
-        EmployerDeduction = 581
-        PaymentExpense = 666
-        PaymentRefund = 711
-        PaymentLiability = 712
-        CompensationExpense = 713
+        EmployerDeduction = CoDeduction
+        PaymentExpense = DpoLine
+        PaymentRefund = DpoLineRefund
+        PaymentLiability = DpoTaxDed
+        CompensationExpense = Compensation
     End Enum
 
     Public Enum Form1099Box
@@ -2992,7 +2992,7 @@ Public Class cEnum
         cnsOK = 21
         cnsSystemError = 22
         Companion = 23
-        Complete = 24
+        Complete = Active
         Delete = Deleted
         DELETE_A_MODE = 26
         DelLock = 27

@@ -1167,7 +1167,7 @@ Public Class cEnumB
     Pd = 164
     PD_GeneralLedger1099 = 165
     PD_GeneralLedgerByDept1099 = 166
-    Penpay = 167
+    Penpay = CMiSolutions
     ProfitPro = 168
     ProfitStar = 169
     Prophet21 = 170

@@ -259,7 +259,9 @@ Public Class ExportImportTests
       {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""615.51"",""Net Pay"""},
       {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""615.51"",""Net Pay"""},
       {cEnumB.ExIdentifier.MoneyManager, "T-615.51"},
-      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"}}
+      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"},
+      {cEnumB.ExIdentifier.CMiSolutions, """06/30/2006"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.CompUFloor, "06/30/2006" & Space(15) & "0000615.51"}}
     Dim lo_Missing As New List(Of String)
     For Each lo_Format In lo_Formats
       Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
@@ -284,6 +286,48 @@ Public Class ExportImportTests
       If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
     Next
     Assert.Empty(lo_Missing)
+  End Sub
+
+  ''' <summary>
+  ''' Charter writes nothing while an account is missing and logs the missing ones; once each is
+  ''' set up, the export writes the pay's journal with the net pay credited to the cash account.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToCharterOnceItsMissingAccountsAreSetUp()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Linden Yard Supply")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "charter.txt")
+    For li_Run As Integer = 1 To 2
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
+        lo_Form.txtFile.Text = ls_File
+        lo_Form.dtpStart.Value = #6/20/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+      Dim lo_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList)
+      SetupMenuTests.CloseWindows()
+      If li_Run = 1 Then
+        Assert.False(File.Exists(ls_File))
+        Assert.NotEmpty(lo_Missing)
+        Dim li_Account As Integer = 0
+        For Each lo_Item As N06S.clsExMissingAccount In lo_Missing
+          li_Account += 1
+          Dim lo_Account As New N06S.clsExAccount(cEnumB.ExIdentifier.Charter, lo_Item.Category, lo_Item.Family, lo_Item.IdItem)
+          lo_Account.Account = "GL" & li_Account
+          lo_Account.Save()
+        Next
+      End If
+    Next
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal({"PCPGL", "Payroll for 06-30-2006", "06-30-06"}, la_Lines.Take(3).ToArray())
+    ' Account and amount pairs: wages debited, net pay credited, and they balance.
+    Dim la_Amounts As Decimal() = Enumerable.Range(0, CInt(la_Lines(3))).Select(Function(i) CDec(la_Lines(5 + 2 * i))).ToArray()
+    Assert.Contains(800D, la_Amounts)
+    Assert.Contains(-615.51D, la_Amounts)
+    Assert.Equal(0D, la_Amounts.Sum())
   End Sub
 
   ''' <summary>What the last Form 1099 import logged, record by record (clsIm_Form1099's log for its report).</summary>
