@@ -2646,7 +2646,7 @@ Public Class cEnum
         Elapsed = 7
         Flat_Rate_Per_Period = 8
         Hour_for_Hour = 9
-        Hours = 10
+        Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAtRate = None
         HoursWorked = 13
@@ -2666,7 +2666,7 @@ Public Class cEnum
         ByHour
         ByAmount
         Added
-        Classic = 4
+        Classic = ByHour
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAvailable = Classic

@@ -763,4 +763,31 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub LeaveTypeListModifiesADefaultLeaveTypeWithItsUseMethod()
+    StartWithCompany("Quillwort Garden Supply")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Leave Type List, Modify on a new company's Vacation Leave: its use
+      ' method (by hours, as a new leave type's too) is one the form lists, so OK saves the change.
+      RenbeTix.modMain.fMain.mnuSetupLv.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoLv)
+      Assert.True(lo_List.Visible)
+      lo_List.lst.SelectedIndex = lo_List.lst.Items.Cast(Of RenbeTix.Support.cListItem)().ToList().FindIndex(Function(i) i.Display.Trim() = "Vacation Leave")
+      Dim ls_Use As String = ""
+      Using lo_On As New OnForm(Of RenbeTix.frmCoLvMod)(Sub(f)
+                                                          ls_Use = f.cboUse.Text
+                                                          f.txtShortTitle.Text = "Holiday"
+                                                          f.btnOK.PerformClick()
+                                                        End Sub)
+        lo_List.btnModify.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Lv: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal("By Hours Entered", ls_Use)
+      Assert.Equal("Holiday", CStr(ActivitiesMenuTests.Scalar("SELECT ShortTitle FROM aCoLv WHERE Title = 'Vacation Leave'")))
+      Assert.Equal(CInt(New N06S.clsCoLv().UseCalculation), CInt(ActivitiesMenuTests.Scalar("SELECT UseCalculation FROM aCoLv WHERE Title = 'Vacation Leave'")))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
