@@ -1213,8 +1213,6 @@ Public Class cEnum
         eCompanyEmployee = Employee
         eCompanyOnly = 2
         Ee = Employee
-        EMPLOYER = 8
-        Ee = 7
         EMPLOYER = Company
         EmployerExpense = 9
         EmployerPaid = 10
