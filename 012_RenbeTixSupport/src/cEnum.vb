@@ -1028,7 +1028,7 @@ Public Class cEnum
         AdjustGross = 217
         AfterTax = 218
         AggregatePercentage = 15
-        AllowPercent = 219
+        AllowPercent = Percent
         Amount = 220
         Amount_Manual = Fixed
         AmountByEmployee = 222
@@ -1172,10 +1172,10 @@ Public Class cEnum
         StandardTax = Percent
         StateDefined = State
         StateFormula = 2
-        StateTax2003 = 332
-        StateTax2005_2010_Custom = 333
-        StateTax2011_2012_Revised = 334
-        StateTax_Flat = 335
+        StateTax2003 = NY_NewYorkResident
+        StateTax2005_2010_Custom = NY_YonkersResident
+        StateTax2011_2012_Revised = NY_YonkersNonResident
+        StateTax_Flat = OH_School
         SUTA = 336
         SUTADC = 337
         SUTAIL = 338
@@ -1183,7 +1183,7 @@ Public Class cEnum
         Tax_AdvEicMarried = EIC_Married
         Tax_AdvEicSingle = EIC_Single
         Tax_FromTable = Federal
-        TaxScheduleList = 343
+        TaxScheduleList = State
         TaxTable = 344
         TaxWage = PercentDeduction
         Vacation = 346
@@ -1212,8 +1212,8 @@ Public Class cEnum
         ctIsEmployee = 5
         eCompanyEmployee = Employee
         eCompanyOnly = 2
-        Ee = 7
-        EMPLOYER = 8
+        Ee = Employee
+        EMPLOYER = Company
         EmployerExpense = 9
         EmployerPaid = 10
         Individual = 11
@@ -1228,7 +1228,7 @@ Public Class cEnum
         Never
         AdditionalTax = 4
         Deduction = 5
-        General = 6
+        General = ByState
         Normal = 7
         p2 = ByState
         p3 = 9
@@ -1592,7 +1592,7 @@ Public Class cEnum
         Auto = 514
         Balance = 515
         Bank = 516
-        BankAccount = 517
+        BankAccount = NetPay
         Bonus = 518
         Cash = 519
         CategoryTip = DpoAmount
@@ -1655,7 +1655,7 @@ Public Class cEnum
         Employee_Payroll_Deductions = 577
         EmployeeDeduction = 578
         EmployeeDefault = 579
-        EMPLOYER_DED = 580
+        EMPLOYER_DED = CoDeduction
         EMPLOYER_DEDUCTION = CoDeduction
         Employer_Payroll_Deductions = 582
         EmployerTaxDeduction = 583
@@ -1673,7 +1673,7 @@ Public Class cEnum
         enuTaxesSupplemental = 595
         EX_DEDU_CODE = 596
         EX_INCIDENCE = 597
-        Expense = 598
+        Expense = Income
         Expense_Rounding = 599
         Family_01 = Income
         Family_02 = CoDeduction
@@ -1727,7 +1727,7 @@ Public Class cEnum
         Pa_Pay_Comp = Compensation
         PaCmp = Compensation
         PaTax = Tax
-        Payroll = 652
+        Payroll = Income
         Payroll_Deductions_EmployerWithheld = CoDeduction
         Payroll_Deductions_ProviderRemitted = Deduction
         Payroll_Expenses_EmployerPaid = NonMonetary
@@ -1737,8 +1737,8 @@ Public Class cEnum
         PayrollDed = Deduction
         PayrollExpense = 660
         PayrollIncome = Income
-        PayrollOffset = 662
-        PayrollOffsetCredit = 663
+        PayrollOffset = AdjustmentDebit
+        PayrollOffsetCredit = AdjustmentCredit
         Pi_Py_Incomes = Income
         PmtDeposit = DpoAmount
         PmtExp = DpoLine
@@ -1786,11 +1786,11 @@ Public Class cEnum
         Withholding = 708
         Resource = 709
         Self_balancing = 710
-        EmployerDeduction = 581
-        PaymentExpense = 666
-        PaymentRefund = 711
-        PaymentLiability = 712
-        CompensationExpense = 713
+        EmployerDeduction = CoDeduction
+        PaymentExpense = DpoLine
+        PaymentRefund = DpoLineRefund
+        PaymentLiability = DpoTaxDed
+        CompensationExpense = Compensation
     End Enum
 
     Public Enum Form1099Box
@@ -2992,7 +2992,7 @@ Public Class cEnum
         cnsOK = 21
         cnsSystemError = 22
         Companion = 23
-        Complete = 24
+        Complete = Active
         Delete = Deleted
         DELETE_A_MODE = 26
         DelLock = 27
@@ -3030,7 +3030,7 @@ Public Class cEnum
         lDeletedStatus = 5
         Maintained = Active
         Mod_Lock = 54
-        Modify = 55
+        Modify = Active
         Never = 56
         New_ = 57
         NEW_BLANK = 58

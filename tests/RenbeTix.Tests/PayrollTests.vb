@@ -25,49 +25,6 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
-  ''' The company deduction that 008 writes with this anchor, or with this title.
-  ''' </summary>
-  Private Shared Function CoDed(ByVal ae_Anchor As cEnum.DedAnchor) As Integer
-    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Anchor = ?", modMain.go_Company.Connection)
-    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(ae_Anchor))
-    Return CInt(lo_Cmd.ExecuteScalar())
-  End Function
-
-  Private Shared Function CoDed(ByVal as_Title As String) As Integer
-    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoDed WHERE Title = ?", modMain.go_Company.Connection)
-    lo_Cmd.Parameters.AddWithValue("@Title", as_Title)
-    Return CInt(lo_Cmd.ExecuteScalar())
-  End Function
-
-  ''' <summary>
-  ''' An employee paid by the hour (the company's Regular Hourly Wages) at ac_Rate, with federal
-  ''' income tax (marital status, exemptions), social security and Medicare, and the given
-  ''' deductions at a fixed amount each (IdCoDed, amount).
-  ''' </summary>
-  Private Shared Function NewHourlyEmployee(ByVal as_Number As String, ByVal ac_Rate As Decimal, _
-      ByVal ai_MaritalStatus As Integer, ByVal ai_Exemptions As Integer, _
-      ByVal ParamArray ao_Fixed() As KeyValuePair(Of Integer, Decimal)) As clsEm
-    Dim lo_Em As New clsEm(as_Number, 0, "OH")
-    lo_Em.Name.Last = "Okafor"
-    lo_Em.Name.First = "Ada"
-    lo_Em.Name.Middle = ""
-    For Each lo_Inc As clsEmInc In lo_Em.IncAL
-      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Rate = ac_Rate
-    Next
-    ' A new employee starts with the company's federal taxes (priority Always).
-    For Each lo_Fed As clsEmDed In lo_Em.DedAL
-      If lo_Fed.IdCoDed = CoDed(cEnum.DedAnchor.Fed_Income_Tax) Then lo_Fed.MaritalStatus = ai_MaritalStatus : lo_Fed.ExemptionsA = ai_Exemptions
-    Next
-    For Each lo_Pair As KeyValuePair(Of Integer, Decimal) In ao_Fixed
-      Dim lo_Ded As New clsEmDed(0, lo_Pair.Key)
-      lo_Ded.Basis = lo_Pair.Value
-      lo_Em.DedAL.Add(lo_Ded)
-    Next
-    lo_Em.Save()
-    Return lo_Em
-  End Function
-
-  ''' <summary>
   ''' A weekly pay for the employee as the program builds one (clsPy from the employee and the
   ''' pay date), with the hours entered on the regular income, calculated and saved. Returns its Id.
   ''' </summary>
@@ -98,11 +55,11 @@ Public Class PayrollTests
   <Fact>
   Public Sub HourlyPayrollIsCalculatedSavedAndReadBackWithYearToDateFigures()
     OpenNewCompany("Harbor Bakery")
-    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim li_Union As Integer = CoDed("Union Dues")
-    Dim lo_Em As clsEm = NewHourlyEmployee("101", 15D, 0, 1, New KeyValuePair(Of Integer, Decimal)(li_Union, 20D))
+    Dim li_Fed As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim li_Union As Integer = ActivitiesMenuTests.CoDed("Union Dues")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("101", "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_Union, 20D)})
 
     Dim li_First As Integer = RunPay(lo_Em.Id, #1/6/2006#, 40D)
 
@@ -170,9 +127,9 @@ Public Class PayrollTests
   <Fact>
   Public Sub SocialSecurityStopsAtItsWageBaseWhileMedicareGoesOn()
     OpenNewCompany("Tidewater Consulting")
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim lo_Em As clsEm = NewHourlyEmployee("7", 2300D, 1, 2)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("7", "Okafor", 2300D, 1, 2)
 
     Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
     Assert.Equal(92000D, lo_First.GrossPay)
@@ -191,10 +148,10 @@ Public Class PayrollTests
   <Fact>
   Public Sub ADeductionStopsAtItsAnnualLimit()
     OpenNewCompany("Baypoint Clinic")
-    Dim li_FSA As Integer = CoDed("Flex Spending Acct (Dep Care)")
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_FSA As Integer = ActivitiesMenuTests.CoDed("Flex Spending Acct (Dep Care)")
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
     ' 3,000 a pay toward the dependent care account, whose 2006 limit (008's default) is 5,000.
-    Dim lo_Em As clsEm = NewHourlyEmployee("21", 100D, 1, 2, New KeyValuePair(Of Integer, Decimal)(li_FSA, 3000D))
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("21", "Okafor", 100D, 1, 2, {New KeyValuePair(Of Integer, Decimal)(li_FSA, 3000D)})
 
     Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
     Assert.Equal(3000D, Ded(lo_First, li_FSA).Amount)
@@ -211,12 +168,12 @@ Public Class PayrollTests
   <Fact>
   Public Sub CafeteriaPlanIsTakenBeforeTaxesAndUnionDuesAfter()
     OpenNewCompany("Lakeside Foods")
-    Dim li_Fed As Integer = CoDed(cEnum.DedAnchor.Fed_Income_Tax)
-    Dim li_FICA As Integer = CoDed(cEnum.DedAnchor.Employee_Social_Security)
-    Dim li_Med As Integer = CoDed(cEnum.DedAnchor.Employee_Medicare)
-    Dim lo_Em As clsEm = NewHourlyEmployee("12", 15D, 0, 1, _
-        New KeyValuePair(Of Integer, Decimal)(CoDed("Cafeteria Plan"), 100D), _
-        New KeyValuePair(Of Integer, Decimal)(CoDed("Union Dues"), 20D))
+    Dim li_Fed As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)
+    Dim li_FICA As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)
+    Dim li_Med As Integer = ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("12", "Okafor", 15D, 0, 1, {
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Cafeteria Plan"), 100D),
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Union Dues"), 20D)})
 
     Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #2/3/2006#, 40D), True)
     Assert.Equal(600D, lo_Py.GrossPay)
@@ -229,18 +186,108 @@ Public Class PayrollTests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' Each state that State Setup offers the company, with its income tax withholding set up as the
+  ''' state's taxes are written (anchor 90, the state's tax schedule, given to the employees of that
+  ''' state): a new employee living there, single with one allowance and paid 1,000.00 a week, has
+  ''' the state's tax withheld through clsPy.Calculate. Only the codes the tax schedules hold nothing
+  ''' for come to 0: no tax on wages (AK, FL, NH, NV, SD, TN, TX, WA, WY), the military post codes
+  ''' (AE, AP) and the Virgin Islands.
+  ''' </summary>
+  <Fact>
+  Public Sub EachStateOfTheCompanySetupWithholdsItsIncomeTax()
+    OpenNewCompany("Fifty States Freight")
+    Dim lo_Zero As New List(Of String)
+    Dim la_States As String() = cGenB.StateNames(cEnumB.StateSet.Company_Level)
+    For li_State As Integer = 1 To la_States.GetUpperBound(0)
+      Dim ls_State As String = la_States(li_State).Substring(0, 2)
+      Dim lo_Tax As New clsCoDed(cEnum.TaxDed.Tax)
+      lo_Tax.Title = ls_State & " Income Tax"
+      lo_Tax.Abbreviation = ls_State & " Tax"
+      lo_Tax.Anchor = cEnum.DedAnchor.Anchor90_WithholdingTax
+      lo_Tax.TaxState = ls_State
+      lo_Tax.Calculation = cEnum.DedCalculation.TaxScheduleList
+      lo_Tax.Priority = cEnum.DedPriority.General
+      lo_Tax.Save()
+      Dim li_IdTax As Integer = ActivitiesMenuTests.CoDed(lo_Tax.Title)
+      Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(li_State), "Okafor", 25D, as_State:=ls_State)
+      Dim lo_EmTax As clsEmDed = lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_IdTax)
+      lo_EmTax.ExemptionsA = 1
+      lo_Em.Save()
+
+      Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+      Assert.Equal(1000D, lo_Py.GrossPay)
+      If Ded(lo_Py, li_IdTax).Amount = 0D Then lo_Zero.Add(ls_State)
+    Next
+    Assert.Equal({"AE", "AK", "AP", "FL", "NH", "NV", "SD", "TN", "TX", "VI", "WA", "WY"}, lo_Zero.ToArray())
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
+  ''' A state's income tax at a fixed rate (the kind the state's taxes carry besides the schedule,
+  ''' 5% as they are written) withholds that share of the wage: 5% of 600.00.
+  ''' </summary>
+  <Fact>
+  Public Sub AStateIncomeTaxAtAFixedRateWithholdsThatShareOfTheWage()
+    OpenNewCompany("Cuyahoga Printing")
+    Dim lo_Fix As New clsCoDed(cEnum.TaxDed.Tax)
+    lo_Fix.Title = "OH Income Tax Fixed Rate"
+    lo_Fix.Abbreviation = "OH TxFix"
+    lo_Fix.Anchor = cEnum.DedAnchor.Anchor92_WithholdingTaxFix
+    lo_Fix.TaxState = "OH"
+    lo_Fix.Calculation = cEnum.DedCalculation.AllowPercent
+    lo_Fix.Rate0 = 5D
+    lo_Fix.Save()
+    Dim li_IdFix As Integer = ActivitiesMenuTests.CoDed(lo_Fix.Title)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("8", "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_IdFix, 0D)})
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(30D, Ded(lo_Py, li_IdFix).Amount)
+    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 30D, lo_Py.NetPay)
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
+  ''' Each local tax formula the calculation carries (Indiana county, Ohio school district, New York
+  ''' City, Yonkers resident and non-resident), given to an employee paid 600.00 a week with one
+  ''' exemption, withholds through clsPy.Calculate. The Ohio school district at 1.5%:
+  ''' (600 x 52 - 650) x 1.5% / 52 = 8.8125, which local taxes round to the dime.
+  ''' </summary>
+  <Fact>
+  Public Sub EachLocalTaxFormulaWithholdsFromTheWage()
+    OpenNewCompany("Riverbend Mills")
+    Dim lo_Amounts As New Dictionary(Of cEnum.DedCalculation, Decimal)
+    For Each le_Calc As cEnum.DedCalculation In {cEnum.DedCalculation.IN_County, cEnum.DedCalculation.OH_School, _
+        cEnum.DedCalculation.NY_NewYorkResident, cEnum.DedCalculation.NY_YonkersResident, cEnum.DedCalculation.NY_YonkersNonResident}
+      Dim lo_Tax As New clsCoDed(cEnum.TaxDed.LocalTax)
+      lo_Tax.Title = "Local " & le_Calc.ToString()
+      lo_Tax.Abbreviation = "Loc " & CInt(le_Calc)
+      lo_Tax.Calculation = le_Calc
+      lo_Tax.Rate0 = 1.5D
+      lo_Tax.Save()
+      Dim li_IdTax As Integer = ActivitiesMenuTests.CoDed(lo_Tax.Title)
+      Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(CInt(le_Calc)), "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_IdTax, 0D)})
+      lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_IdTax).ExemptionsA = 1
+      lo_Em.Save()
+      lo_Amounts(le_Calc) = Ded(New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True), li_IdTax).Amount
+    Next
+    Assert.Equal(8.8D, lo_Amounts(cEnum.DedCalculation.OH_School))
+    Assert.Empty(lo_Amounts.Where(Function(p) p.Value <= 0D).Select(Function(p) p.Key))
+    modMain.go_Company.Close()
+  End Sub
+
   <Fact>
   Public Sub TaxesRoundHalfUpToTheCent()
     OpenNewCompany("Quayside Tools")
-    Dim lo_Em As clsEm = NewHourlyEmployee("3", 15.325D, 0, 1)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("3", "Okafor", 15.325D)
 
     Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #3/3/2006#, 40D), True)
     Assert.Equal(613D, lo_Py.GrossPay)
     ' 38.006 and 8.8885 go to 38.01 and 8.89.
-    Assert.Equal(38.01D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Social_Security)).Amount)
-    Assert.Equal(8.89D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Employee_Medicare)).Amount)
+    Assert.Equal(38.01D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Social_Security)).Amount)
+    Assert.Equal(8.89D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Employee_Medicare)).Amount)
     ' 613 x 52 - 3,300 = 28,576: 735.00 + 15% of 18,576 = 3,521.40 / 52 = 67.7192 -> 67.72.
-    Assert.Equal(67.72D, Ded(lo_Py, CoDed(cEnum.DedAnchor.Fed_Income_Tax)).Amount)
+    Assert.Equal(67.72D, Ded(lo_Py, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.Fed_Income_Tax)).Amount)
     modMain.go_Company.Close()
   End Sub
 
@@ -263,7 +310,7 @@ Public Class PayrollTests
   <Fact>
   Public Sub ASalaryIsPaidAsItsAnnualBasisOverThePayPeriodsOfAYear()
     OpenNewCompany("Salaried")
-    Dim lo_Em As clsEm = NewHourlyEmployee("200", 0D, 1, 0)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("200", "Okafor", 0D, 1, 0)
     Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoInc WHERE Anchor = ?", modMain.go_Company.Connection)
     lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(cEnum.IncAnchor.Salary))
     Dim lo_Salary As New clsEmInc(lo_Em.Id, CInt(lo_Cmd.ExecuteScalar()))
@@ -282,6 +329,26 @@ Public Class PayrollTests
     Assert.ThrowsAny(Of Exception)(Function() New clsPy(#1/6/2006#, #12/31/2005#, #1/6/2006#, 999))
     modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aPy"
     Assert.Equal(0, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
+  ''' A garnishment (008's default, a percent of the pay after deductions) is taken from what is left
+  ''' once the employee's other deductions are out: 25% of 600.00 less 20.00 of union dues.
+  ''' </summary>
+  <Fact>
+  Public Sub AGarnishmentIsTakenFromThePayLeftAfterTheOtherDeductions()
+    OpenNewCompany("Millbrook Joinery")
+    Dim li_Garnishment As Integer = ActivitiesMenuTests.CoDed("Garnishment")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("5", "Okafor", 15D, 0, 1, {
+        New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Union Dues"), 20D),
+        New KeyValuePair(Of Integer, Decimal)(li_Garnishment, 0D)})
+    lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_Garnishment).Rate = 25D
+    lo_Em.Save()
+
+    Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(145D, Ded(lo_Py, li_Garnishment).Amount)
+    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 20D - 145D, lo_Py.NetPay)
     modMain.go_Company.Close()
   End Sub
 
