@@ -187,6 +187,7 @@ Public Class clsIm_Legacy_PyStandard
               ma_Em(ln_Em).IsValid = True
               ma_Em(ln_Em).IsPayByJob = lo_Em.PayByJob
               ma_Em(ln_Em).Frequency = lo_Em.Frequency
+              ma_Em(ln_Em).IdDp = lo_Em.IdDp
               ma_Em(ln_Em).Problem = ppEmProblem.None
               ' Two slots: 0 for regular pay, 1 for overtime.
               ReDim ma_Em(ln_Em).Income(1)

@@ -330,6 +330,84 @@ Public Class ExportImportTests
     Assert.Equal(0D, la_Amounts.Sum())
   End Sub
 
+  ''' <summary>What the last legacy payroll import of the given class logged, record by record.</summary>
+  Private Shared Function LegacyPayrollImportLog(ByVal at_Import As Type) As List(Of String)
+    Dim lo_Log = CType(at_Import.GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
+    Dim lo_List As New List(Of String)
+    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
+    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
+      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
+    Next
+    Return lo_List
+  End Function
+
+  ''' <summary>
+  ''' File > Import > Legacy Imports > Payroll Data (Standard or Advanced) with a file of fixed
+  ''' records made by hand; the pay date, period and file are typed in and Import is clicked.
+  ''' </summary>
+  Private Shared Sub ImportLegacyPayroll(ByVal ao_Menu As MenuItem, ByVal as_File As String, ByVal ad_PayDate As Date)
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmIm_Legacy_Payroll = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmIm_Legacy_Payroll)().Single()
+      lo_Form.txtFile.Text = as_File
+      lo_Form.dtpPayDate.Value = ad_PayDate
+      lo_Form.dtpBeginning.Value = ad_PayDate.AddDays(-13)
+      lo_Form.dtpEnding.Value = ad_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub ImportsALegacyStandardPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Cedar Point Marina")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Payroll.dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    ' 96-byte records: status, SSN, regular hours and rate, overtime hours and rate, department,
+    ' job, padding, CR LF.
+    File.WriteAllText(ls_File, _
+      "A" & "123-45-6789" & "10".PadRight(10) & "15".PadRight(10) & "2".PadRight(10) & "22.5".PadRight(10) & Space(8) & Space(8) & Space(26) & vbCrLf & _
+      "A" & "555-12-3456" & "8".PadRight(10) & "15".PadRight(10) & Space(10) & Space(10) & Space(8) & Space(8) & Space(26) & vbCrLf)
+
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyStandard, ls_File, ld_PayDate)
+
+    ' The good record is a pay on the date (10 regular hours at 15 and 2 overtime hours at 22.50);
+    ' the second names no employee and is logged, not paid.
+    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyStandard))
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(195D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+    Assert.Contains("2: No employee found with social security number 555-12-3456", lo_Log)
+    ' The record imported is marked processed in the file.
+    Assert.StartsWith("P123-45-6789", File.ReadAllText(ls_File))
+  End Sub
+
+  <Fact>
+  Public Sub ImportsALegacyAdvancedPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Heron Bay Kennels")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Payroll.dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    ' 256-byte records: status, SSN, eight income slots of abbreviation, hours and rate,
+    ' department, job, padding, CR LF.
+    Dim ls_Empty As String = Space(8 + 10 + 10)
+    File.WriteAllText(ls_File, _
+      "A" & "123-45-6789" & "Rg Wages" & "12".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf & _
+      "A" & "555-12-3456" & "Rg Wages" & "8".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf)
+
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyAdvanced, ls_File, ld_PayDate)
+
+    ' The good record is a pay on the date (12 hours of the income it names at 15); the second
+    ' names no employee and is logged, not paid.
+    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyAdvanced))
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(180D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+    Assert.Contains("2: No employee found with social security number 555-12-3456", lo_Log)
+  End Sub
+
   ''' <summary>What the last Form 1099 import logged, record by record (clsIm_Form1099's log for its report).</summary>
   Private Shared Function Form1099ImportLog() As List(Of String)
     Dim lo_Log = CType(GetType(RenbeTix.clsIm_Form1099).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
