@@ -307,6 +307,10 @@ Public Class ExportImportTests
       End Using
       Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
       Dim lo_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList)
+      If li_Run = 1 Then
+        ' The log the preview shows lists the missing accounts on its page.
+        Assert.True(ReportsTests.Inked(ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)(0)))
+      End If
       SetupMenuTests.CloseWindows()
       If li_Run = 1 Then
         Assert.False(File.Exists(ls_File))
