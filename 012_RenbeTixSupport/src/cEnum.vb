@@ -1143,7 +1143,7 @@ Public Class cEnum
         PercentOfEF = 305
         PercentofEmployerPays = 306
         PercentOfEPIF = 307
-        PercentOfGross = 308
+        PercentOfGross = Percent
         PercentOfIncome = 3
         PercentOfNet = 17
         PercentOfOtherDeduction = 16

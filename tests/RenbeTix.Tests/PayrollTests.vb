@@ -224,11 +224,12 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
-  ''' A state's income tax at a fixed rate (the kind the state's taxes carry besides the schedule,
-  ''' 5% as they are written) withholds that share of the wage: 5% of 600.00.
+  ''' A state's income tax at a rate withholds that share of the wage: the fixed-rate kind the
+  ''' state's taxes carry besides the schedule (5% as they are written) and a tax added to the
+  ''' company as a new tax starts (percent of gross) at 2%, on 600.00.
   ''' </summary>
   <Fact>
-  Public Sub AStateIncomeTaxAtAFixedRateWithholdsThatShareOfTheWage()
+  Public Sub AStateIncomeTaxAtARateWithholdsThatShareOfTheWage()
     OpenNewCompany("Cuyahoga Printing")
     Dim lo_Fix As New clsCoDed(cEnum.TaxDed.Tax)
     lo_Fix.Title = "OH Income Tax Fixed Rate"
@@ -238,12 +239,21 @@ Public Class PayrollTests
     lo_Fix.Calculation = cEnum.DedCalculation.AllowPercent
     lo_Fix.Rate0 = 5D
     lo_Fix.Save()
+    Dim lo_New As New clsCoDed(cEnum.TaxDed.Tax)
+    lo_New.Title = "Ohio Income Tax"
+    lo_New.Abbreviation = "OH Tax"
+    lo_New.TaxState = "OH"
+    lo_New.Rate0 = 2D
+    lo_New.Save()
     Dim li_IdFix As Integer = ActivitiesMenuTests.CoDed(lo_Fix.Title)
-    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("8", "Okafor", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_IdFix, 0D)})
+    Dim li_IdNew As Integer = ActivitiesMenuTests.CoDed(lo_New.Title)
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("8", "Okafor", 15D, 0, 1, _
+        {New KeyValuePair(Of Integer, Decimal)(li_IdFix, 0D), New KeyValuePair(Of Integer, Decimal)(li_IdNew, 0D)})
 
     Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
     Assert.Equal(30D, Ded(lo_Py, li_IdFix).Amount)
-    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 30D, lo_Py.NetPay)
+    Assert.Equal(12D, Ded(lo_Py, li_IdNew).Amount)
+    Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 30D - 12D, lo_Py.NetPay)
     modMain.go_Company.Close()
   End Sub
 
