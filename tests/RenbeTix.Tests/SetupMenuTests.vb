@@ -681,4 +681,120 @@ Public Class SetupMenuTests
     Assert.False(RenbeTix.clsCMain.IsPermissionGranted(lo_Rights2, lb_InGroupC, Support.cEnumB.UserPermission.PyViewEmployee))
   End Sub
 
+  <Fact>
+  Public Sub CheckingAccountListAddsAnAccountThatOpensAgainWithItsOffsetDebitCode()
+    StartWithCompany("Sorrel Creek Grain")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Checking Account List: Add opens the account form; its default direct
+      ' deposit code (the offset debit Process Direct Deposit writes for the account) is among
+      ' those it lists, so OK saves the account.
+      RenbeTix.modMain.fMain.mnuSetupCkAct.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoCkAct)
+      Assert.True(lo_List.Visible)
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCkActMod)(Sub(f)
+                                                           f.txtTitle.Text = "Grain Elevator Account"
+                                                           f.txtNextNumber.Text = "5001"
+                                                           f.txtRoutingNumber.Text = "041000124"
+                                                           f.txtAccountNumber.Text = "55501234"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "CkAct: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(27, CInt(ActivitiesMenuTests.Scalar("SELECT TransactionCode FROM aCkAct WHERE Title = 'Grain Elevator Account'")))
+      Assert.Equal(5000, CInt(ActivitiesMenuTests.Scalar("SELECT LastCheckNumber FROM aCkAct WHERE Title = 'Grain Elevator Account'")))
+
+      ' Modify on the new account shows it again as saved.
+      Assert.Equal("Grain Elevator Account", CType(lo_List.lst.SelectedItem, RenbeTix.Support.cListItem).Display.Trim())
+      Using lo_On As New OnForm(Of RenbeTix.frmCkActMod)(Sub(f)
+                                                           Assert.Equal("5001", f.txtNextNumber.Text)
+                                                           Assert.Equal("55501234", f.txtAccountNumber.Text)
+                                                           Assert.Equal("Checking Payment (27)", f.cboDDTransactionCode.Text)
+                                                           f.btnCancel.PerformClick()
+                                                         End Sub)
+        lo_List.btnModify.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "CkAct: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub Form1099DivIntAndRCompensationListsAddACompensationInTheirDefaultBox()
+    StartWithCompany("Thistle Down Holdings")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    lo_Main.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      ' 1099 mode, Setup > Company > Form 1099 DIV / INT / R Compensation List: a new
+      ' compensation's default box is among the boxes its form lists for that form type, so OK
+      ' saves it untouched.
+      For Each lo_Item In {New With {.Menu = lo_Main.mnuSetup1099DIVCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099DIV, .Type = RenbeTix.Support.cEnum.Form1099Type.DIV, .Title = "Fund Dividends"},
+                           New With {.Menu = lo_Main.mnuSetup1099INTCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099INT, .Type = RenbeTix.Support.cEnum.Form1099Type.INT, .Title = "Note Interest"},
+                           New With {.Menu = lo_Main.mnuSetup1099RCmp, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Co1099R, .Type = RenbeTix.Support.cEnum.Form1099Type.R, .Title = "Plan Distribution"}}
+        lo_Item.Menu.PerformClick()
+        Application.DoEvents()
+        Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(lo_Item.Factor)
+        Assert.True(lo_List.Visible)
+        Dim li_Count As Integer = lo_List.lst.Items.Count
+        Dim ls_Title As String = lo_Item.Title, li_Box As Integer = -1
+        Using lo_On As New OnForm(Of RenbeTix.frmCoCmpMod)(Sub(f)
+                                                             f.txtTitle.Text = ls_Title
+                                                             li_Box = CType(f.cboBox.SelectedItem, RenbeTix.Support.cListItem).Id
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+          lo_List.btnAdd.PerformClick()
+          Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, ls_Title & ": " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+        End Using
+        Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+        Assert.Equal(CInt(New N06S.clsCoCmp(lo_Item.Type).Box), li_Box)
+        Assert.Equal(li_Box, CInt(ActivitiesMenuTests.Scalar("SELECT Box FROM aCoCmp WHERE Title = '" & ls_Title & "' AND FormType = " & CInt(lo_Item.Type))))
+        lo_List.Close()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub CompanySetupAddsAStateWithItsTaxesAndDepositLines()
+    StartWithCompany("Bluestem Prairie Feeds")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Company Setup, state page, Add: the picked state joins the company's
+      ' taxation states with its taxes and its deposit groups and lines, as a converted company's
+      ' states do.
+      RenbeTix.modMain.fMain.mnuSetupCoSetup.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmCoMod = RenbeTix.frmCoMod.DefInstance
+      lo_Form.tbs.SelectedTab = lo_Form.tabState
+      Application.DoEvents()
+      Using lo_On As New OnForm(Of RenbeTix.frmStateSel)(Sub(f)
+                                                           f.lst.SelectedIndex = f.lst.Items.Cast(Of Object)().ToList().FindIndex(Function(i) CStr(i).StartsWith("AL "))
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_Form.btnStateAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso lo_On.Error Is Nothing, "State: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Application.DoEvents()
+      Assert.True(lo_Watch.Messages.Count = 0, String.Join(" | ", lo_Watch.Messages))
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoState WHERE Abbreviation = 'AL'")))
+      ' The state page lists the state's taxes.
+      Assert.Equal("Alabama", CType(lo_Form.cboState.SelectedItem, RenbeTix.Support.cListItem).Display.Trim())
+      Assert.True(lo_Form.grdState.Rows > 0)
+      Assert.StartsWith("AL ", lo_Form.grdState.Row(0).Cell(0).Text)
+      Assert.True(CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDed WHERE TaxState = 'AL' AND StateSetup <> 0")) > 0)
+      ' Withholding, unemployment and Form 1099 deposit groups, each with its lines.
+      For Each ls_Title As String In {"AL Income Tax", "AL Unemployment Tax", "AL Form 1099 Taxes"}
+        Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpo WHERE TaxState = 'AL' AND Title = '" & ls_Title & "'")))
+      Next
+      Assert.Equal(5, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Income Tax'")))
+      Assert.Equal(6, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Unemployment Tax'")))
+      Assert.Equal("AL ESA Deposits", CStr(ActivitiesMenuTests.Scalar("SELECT aCoDpoLine.Title FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'AL Unemployment Tax' AND aCoDpoLine.ListPosition = 3 AND aCoDpoLine.Title LIKE 'AL ESA%'")))
+      Assert.Equal(0, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine WHERE IdCoDpo = 0 OR IdCoDpo IS NULL")))
+      lo_Form.btnCancel.PerformClick()
+    End Using
+  End Sub
+
 End Class
