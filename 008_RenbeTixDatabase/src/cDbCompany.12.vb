@@ -103,7 +103,7 @@ Partial Public Class cDbCompany
                     ldr_Row("ListPosition") = StatePosition(as_State) * 10 + DedAnchor.Anchor90_WithholdingTax
 
                     ldr_Row("TaxDed") = TaxDed.Tax
-                    ldr_Row("Payer") = DedPayer.Employer
+                    ldr_Row("Payer") = DedPayer.Employee
                     ldr_Row("Anchor") = DedAnchor.Anchor90_WithholdingTax
                     ldr_Row("SAnchor") = ppDedAnchor.STax_
                     ' The base withholding record is its own hook. The additional and fixed-rate
@@ -145,7 +145,7 @@ Partial Public Class cDbCompany
                     ldr_Row("ListPosition") = StatePosition(as_State) * 10 + DedAnchor.Anchor91_WithholdingTaxAdd
 
                     ldr_Row("TaxDed") = TaxDed.Tax
-                    ldr_Row("Payer") = DedPayer.Employer
+                    ldr_Row("Payer") = DedPayer.Employee
                     ldr_Row("Anchor") = DedAnchor.Anchor91_WithholdingTaxAdd
                     ldr_Row("SAnchor") = ppDedAnchor.STaxA
                     ' Looks up the state's Anchor90 record so this record hangs off it. That
@@ -186,7 +186,7 @@ Partial Public Class cDbCompany
                     ldr_Row("ListPosition") = StatePosition(as_State) * 10 + DedAnchor.Anchor92_WithholdingTaxFix
 
                     ldr_Row("TaxDed") = TaxDed.Tax
-                    ldr_Row("Payer") = DedPayer.Employer
+                    ldr_Row("Payer") = DedPayer.Employee
                     ldr_Row("Anchor") = DedAnchor.Anchor92_WithholdingTaxFix
                     ldr_Row("SAnchor") = ppDedAnchor.STaxF
                     ' Hooks to the base withholding record like the additional record, but this
@@ -243,7 +243,7 @@ Partial Public Class cDbCompany
 
                     ldr_Row("TaxDed") = TaxDed.Tax
                     ' Only the unemployment record is paid by the company. The withholding records
-                    ' are all Employer.
+                    ' are all the employee's, withheld from the pay.
                     ldr_Row("Payer") = DedPayer.Company
                     ldr_Row("Anchor") = DedAnchor.Anchor93_UnempInsemp
                     ldr_Row("SAnchor") = ppDedAnchor.SUiem

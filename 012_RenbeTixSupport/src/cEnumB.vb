@@ -888,7 +888,7 @@ Public Class cEnumB
     Gross = 131083
     K_009 = 131084
     MONADIC = 131085
-    NoType = 131086
+    NoType = None
     PAY_FIRST_0 = 131087
     RetirementMatch = 131088
     Standard = 131089

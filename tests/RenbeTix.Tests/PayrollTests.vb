@@ -187,38 +187,41 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
-  ''' Each state that State Setup offers the company, with its income tax withholding set up as the
-  ''' state's taxes are written (anchor 90, the state's tax schedule, given to the employees of that
-  ''' state): a new employee living there, single with one allowance and paid 1,000.00 a week, has
-  ''' the state's tax withheld through clsPy.Calculate. Only the codes the tax schedules hold nothing
-  ''' for come to 0: no tax on wages (AK, FL, NH, NV, SD, TN, TX, WA, WY), the military post codes
-  ''' (AE, AP) and the Virgin Islands.
+  ''' Each state that Company Setup's state page offers, added to the company as its Add does (the
+  ''' state, then its taxes): a new employee living there, single with one allowance (Arizona: 10%) and paid
+  ''' 1,000.00 a week, has the state's income tax withheld from the pay through clsPy.Calculate. Only the codes
+  ''' the tax schedules hold nothing for come to 0: no tax on wages (AK, FL, NH, NV, SD, TN, TX, WA,
+  ''' WY), the military post codes (AE, AP) and the Virgin Islands.
   ''' </summary>
   <Fact>
   Public Sub EachStateOfTheCompanySetupWithholdsItsIncomeTax()
     OpenNewCompany("Fifty States Freight")
     Dim lo_Zero As New List(Of String)
-    Dim la_States As String() = cGenB.StateNames(cEnumB.StateSet.Company_Level)
-    For li_State As Integer = 1 To la_States.GetUpperBound(0)
-      Dim ls_State As String = la_States(li_State).Substring(0, 2)
-      Dim lo_Tax As New clsCoDed(cEnum.TaxDed.Tax)
-      lo_Tax.Title = ls_State & " Income Tax"
-      lo_Tax.Abbreviation = ls_State & " Tax"
-      lo_Tax.Anchor = cEnum.DedAnchor.Anchor90_WithholdingTax
-      lo_Tax.TaxState = ls_State
-      lo_Tax.Calculation = cEnum.DedCalculation.TaxScheduleList
-      lo_Tax.Priority = cEnum.DedPriority.General
-      lo_Tax.Save()
-      Dim li_IdTax As Integer = ActivitiesMenuTests.CoDed(lo_Tax.Title)
-      Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(li_State), "Okafor", 25D, as_State:=ls_State)
-      Dim lo_EmTax As clsEmDed = lo_Em.DedAL.Cast(Of clsEmDed)().Single(Function(d) d.IdCoDed = li_IdTax)
-      lo_EmTax.ExemptionsA = 1
-      lo_Em.Save()
+    Using lo_Watch As New DialogWatch
+      Dim la_States As String() = cGenB.StateNames(cEnumB.StateSet.Company_Level)
+      For li_State As Integer = 1 To la_States.GetUpperBound(0)
+        Dim ls_State As String = la_States(li_State).Substring(0, 2)
+        modMain.go_Company.AddState(ls_State)
+        RenbeTix.Database.cDbCompany.AddStateTaxes(modMain.go_Company.Connection, ls_State)
+        Dim li_IdTax As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoDed WHERE Anchor = ? AND TaxState = ?", _
+                                                                   CInt(cEnum.DedAnchor.Anchor90_WithholdingTax), ls_State))
+        Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee(CStr(li_State), "Okafor", 25D, as_State:=ls_State)
+        For Each lo_EmTax As clsEmDed In lo_Em.DedAL
+          ' Arizona's share of the federal tax is kept where the allowances are, in ten-thousandths.
+          If lo_EmTax.IdCoDed = li_IdTax Then lo_EmTax.ExemptionsA = If(ls_State = "AZ", 1000, 1)
+        Next
+        lo_Em.Save()
 
-      Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
-      Assert.Equal(1000D, lo_Py.GrossPay)
-      If Ded(lo_Py, li_IdTax).Amount = 0D Then lo_Zero.Add(ls_State)
-    Next
+        Dim lo_Py As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+        Assert.Equal(1000D, lo_Py.GrossPay)
+        If li_IdTax = 0 OrElse Ded(lo_Py, li_IdTax).Amount = 0D Then lo_Zero.Add(ls_State)
+        ' Arizona's is 10% of the federal tax, worked out before it: 157.42 x 10%, cut to the cent.
+        If ls_State = "AZ" Then Assert.Equal(15.74D, Ded(lo_Py, li_IdTax).Amount)
+        ' Ohio's comes off the pay with the federal taxes (1,000 x 52 - 3,300: 157.42 a week).
+        If ls_State = "OH" Then Assert.Equal(1000D - 157.42D - 62D - 14.5D - Ded(lo_Py, li_IdTax).Amount, lo_Py.NetPay)
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
     Assert.Equal({"AE", "AK", "AP", "FL", "NH", "NV", "SD", "TN", "TX", "VI", "WA", "WY"}, lo_Zero.ToArray())
     modMain.go_Company.Close()
   End Sub
