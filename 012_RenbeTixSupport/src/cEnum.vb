@@ -1199,7 +1199,7 @@ Public Class cEnum
         XRate = 355
         Yonkers = 103
         YonkersNonResident = 104
-        YtdAmounts = 356
+        YtdAmounts = CoPercent
 
     End Enum
 

@@ -227,6 +227,31 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
+  ''' Ohio added as Company Setup's state page adds it, its unemployment rate typed into the page's
+  ''' grid (2.7%): each new Ohio employee's wages bear it up to Ohio's 9,000 wage base.
+  ''' </summary>
+  <Fact>
+  Public Sub AStatesUnemploymentTaxIsTakenUpToItsWageBase()
+    OpenNewCompany("Lorain Castings")
+    modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(modMain.go_Company.Connection, "OH")
+    Dim lo_UI As New clsCoDed(clsCoDed.GetId(cEnum.DedAnchor.Anchor93_UnempInsemp, "OH"))
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Rate1 = 2.7D
+    lo_UI.Rate2 = 2.7D
+    lo_UI.Rate3 = 2.7D
+    lo_UI.Save()
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("9", "Okafor", 150D)
+
+    Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(162D, Ded(lo_First, lo_UI.Id).Amount)
+    ' Only 9,000 - 6,000 of the second 6,000 is under the base.
+    Dim lo_Second As New clsPy(RunPay(lo_Em.Id, #1/13/2006#, 40D), True)
+    Assert.Equal(81D, Ded(lo_Second, lo_UI.Id).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
   ''' A state's income tax at a rate withholds that share of the wage: the fixed-rate kind the
   ''' state's taxes carry besides the schedule (5% as they are written) and a tax added to the
   ''' company as a new tax starts (percent of gross) at 2%, on 600.00.
