@@ -156,7 +156,7 @@ Public Class clsRpOT_RcSetup
             RowY += I_Title.GetHeight(PArgs.Graphics)
             StrX = "Status:"
             PArgs.Graphics.DrawString(StrX, I_Text, O_Brush, I_ColMargin(0), RowY)
-            StrX = StatusAsString(mo_Rc.Status)
+            StrX = TGeneral.StatusAsString(mo_Rc.Status)
             PArgs.Graphics.DrawString(StrX, I_Text, O_Brush, I_ColMargin(2), RowY)
 
             RowY += I_Text.GetHeight(PArgs.Graphics) * 2
