@@ -1783,7 +1783,7 @@ Public Class cEnum
         WagesNonMonetary = 705
         WagesPayrollClear = Net
         WagesWages = Inc
-        Withholding = 708
+        Withholding = Tax
         Resource = 709
         Self_balancing = 710
         EmployerDeduction = CoDeduction
