@@ -1539,7 +1539,7 @@ End Function
 ''' <returns>Name as a string.</returns>
 ''' <remarks></remarks>
 Public Shared Function Form1099BoxAsString(ByVal ae_Box As Form1099Box) As String
-    ' DIV_GainTotal and any value not listed fall to "Unknown". NONE has its own text.
+    ' Any value not listed falls to "Unknown". NONE has its own text.
     Select Case ae_Box
         Case Form1099Box.NONE : Return "Not in Any Box"
         Case Form1099Box.MISC_Rents : Return "Box 1 - Rents"
@@ -1555,6 +1555,7 @@ Public Shared Function Form1099BoxAsString(ByVal ae_Box As Form1099Box) As Strin
         Case Form1099Box.MISC_409ADeferral : Return "Box 15a - 409A Deferrals"
         Case Form1099Box.MISC_409AIncome : Return "Box 15b - 409A Income"
         Case Form1099Box.DIV_OrdinaryDividends : Return "Box 1 - Ordinary Dividends"
+        Case Form1099Box.DIV_GainTotal : Return "Box 2a - Total Capital Gain"
         Case Form1099Box.DIV_Gain5Year : Return "Box 2c - Qualified 5-Year Gains"
         Case Form1099Box.DIV_Gain1250 : Return "Box 2d - Section 1250 Gains"
         Case Form1099Box.DIV_Gain1202 : Return "Box 2e - Section 1202 Gains"
