@@ -2223,10 +2223,10 @@ Public Class cEnumR
 		rpTM_PrevailingRateSummary = 2454
 		RpTs = 31277
 		rpTX_1096 = TX_US_Form1096
-		rpTX_1099DIV = 1605
-		rpTX_1099INT = 1606
+		rpTX_1099DIV = TX_US_Form1099DIV
+		rpTX_1099INT = TX_US_Form1099INT
 		rpTX_1099MISC = TX_US_Form1099MISC
-		rpTX_1099R = 1608
+		rpTX_1099R = TX_US_Form1099R
 		rpTX_940_Worksheet1 = TX_US_Form940
 		RpTX_941_RecapEmployment = 1610
 		rpTX_941_Worksheet1 = TX_US_Form941
@@ -2252,10 +2252,10 @@ Public Class cEnumR
 		RpTX_FL_UCT6 = 1628
 		RpTX_Form1096 = TX_US_Form1096
 		rpTX_Form1096_Sel = TX_US_Form1096
-		rpTX_Form1099INT_Sel = 1631
+		rpTX_Form1099INT_Sel = TX_US_Form1099INT
 		rpTX_Form1099MISC_Sel = TX_US_Form1099MISC
 		rpTX_Form1099NEC_Sel = 1633
-		rpTX_Form1099R_Sel = 1634
+		rpTX_Form1099R_Sel = TX_US_Form1099R
 		rpTX_FormW2_Sel = TX_US_FormW2
 		rpTX_FUTA = 1636
 		RpTX_GA_DOL4NII = 1637

@@ -225,6 +225,11 @@ Partial Friend Class clsRpController
                 f.MdiParent = fMain
                 f.Show()
 
+            Case RenbeTix.Support.cEnumR.RpIdentifier.rpTX_1099DIV
+                Dim f As New frmRpTX_Form1099_Sel(RenbeTix.Support.cEnum.Form1099Type.DIV)
+                f.MdiParent = fMain
+                f.Show()
+
             Case RenbeTix.Support.cEnumR.RpIdentifier.rpTX_Form1099INT_Sel
                 Dim f As New frmRpTX_Form1099_Sel(RenbeTix.Support.cEnum.Form1099Type.F1099INT)
                 f.MdiParent = fMain

@@ -404,6 +404,36 @@ Public Class TaxReportsTests
     Assert.Equal(1, DrawPages())
   End Sub
 
+  <Fact>
+  Public Sub InForm1099ModeA1099DIVPaymentIsPrintedInBox1aAndAddedUpOnThe1096()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV)
+
+    ' Form 1099-DIV: the dividends paid in the compensation's default box are box 1a, total ordinary dividends.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.Equal(1, lo_Sel.lst.Items.Count)
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Contains("Castillo", lo_Preview.lblDIV_RcName.Text)
+    Assert.Equal("3000.00", lo_Preview.lblDIV_Ordinary.Text)
+    Assert.Equal("", lo_Preview.lblDIV_GainTotal.Text)
+    lo_Preview.Close()
+
+    ' Form 1096 for the 1099-DIV forms: one form and its dividends.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+    Application.DoEvents()
+    Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+    lo_1096.rdoDIV.Checked = True
+    lo_1096.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+    Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
+    Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+  End Sub
+
   ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
   Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
     Dim lc_Sum As Decimal = 0
@@ -466,9 +496,18 @@ Public Class TaxReportsTests
     Assert.Empty(lo_Failures)
   End Sub
 
-  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
-  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
-    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
+  ''' For another form type, the company first gets a compensation of that form in its default box (as its Setup compensation list adds one) and the recipient is paid that.</summary>
+  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC)
+    Dim ls_Title As String = "Nonemployee Compensation"
+    If ae_FormType <> cEnum.Form1099Type.MISC Then
+      Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
+      ls_Title = "Investor Payment"
+      lo_CoCmp.Title = ls_Title
+      lo_CoCmp.Abbreviation = "Investor"
+      lo_CoCmp.Save()
+    End If
+    Dim lo_Rc As New N06S.clsRc(ae_FormType, 0, "OH")
     lo_Rc.Name.Last = as_Last
     lo_Rc.Name.First = "Rosa"
     lo_Rc.Name.Middle = ""
@@ -477,7 +516,7 @@ Public Class TaxReportsTests
     For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
       Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
       For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
-        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+        If lo_Cmp.Title = ls_Title Then lo_Cmp.Amount = 1500D
       Next
       lo_Pa.Calculate(True)
       lo_Pa.Save()
@@ -492,6 +531,21 @@ Public Class TaxReportsTests
     StartWithCompany("Juniper Orchards")
     PayRecipientIn1099Mode("Castillo", "212-45-6789")
 
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
+    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
+    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
+    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
+    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
+  End Sub
+
+  ''' <summary>Setup > Magnetic Media Submitter (in 1099 mode the transmitter), then the 1099 electronic file of this company written from a Form 1099 window's Mag Media: its lines.</summary>
+  Private Shared Function Write1099File(ByVal ao_FormMenu As MenuItem) As String()
     ' Setup > Magnetic Media Submitter is, in 1099 mode, the transmitter.
     Dim lo_Failures As New List(Of Exception)
     CheckTests.WhenShown(Of RenbeTix.frmMM1099Transmitter)(Sub(f)
@@ -504,9 +558,9 @@ Public Class TaxReportsTests
     RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
     Assert.Empty(lo_Failures)
 
-    ' Form 1099-MISC > Mag Media (shown with the magnetic media feature, which this edition does not
+    ' The form's Mag Media (shown with the magnetic media feature, which this edition does not
     ' have: the window is opened as the button opens it), this company, the file made in the folder chosen.
-    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    ao_FormMenu.PerformClick()
     Application.DoEvents()
     Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
     Assert.False(lo_Sel.btnMagMedia.Visible)
@@ -527,16 +581,24 @@ Public Class TaxReportsTests
       Assert.Empty(lo_Watch.Messages)
     End Using
 
-    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
-    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
-    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "IRSTAX")
-    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Return File.ReadAllLines(ls_Folder & "IRSTAX")
+  End Function
+
+  <Fact>
+  Public Sub The1099ElectronicFileHoldsTheRecipientsDIVDividends()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV)
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV)
+
+    ' The payer (A) lists the amount codes of the DIV boxes its pays have lines in (the company's DIV
+    ' compensations: 1 ordinary dividends, 3 with 6/7/8 the gains, 9 nondividend, D/E liquidations);
+    ' the recipient's 1099-DIV (B) holds the dividends as amount 1 (total ordinary dividends), the
+    ' payer's control totals (C) as line 1.
     Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
-    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.Equal("136789DE", ls_Lines(1).Substring(27, 14).Trim())
     Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
-    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
-    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
-    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
+    Assert.Equal("000000300000", ls_Lines(2).Substring(54, 12))
+    Assert.Equal("000000000000300000", ls_Lines(3).Substring(15, 18))
   End Sub
 
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
