@@ -3547,9 +3547,9 @@ Public Class cEnum
     End Enum
 
     Public Enum Form1099Code
-        DIVQualified = 1
-        DIVReportOnPa = 2
-        RIRA = 3
+        DIVQualified = 4096
+        DIVReportOnPa = 8192
+        RIRA = 16384
     End Enum
 
     Public Enum Forms

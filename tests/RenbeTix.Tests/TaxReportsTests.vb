@@ -407,9 +407,11 @@ Public Class TaxReportsTests
   <Fact>
   Public Sub InForm1099ModeA1099DIVPaymentIsPrintedInBox1aAndAddedUpOnThe1096()
     StartWithCompany("Juniper Orchards")
-    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV)
+    ' The compensation's Qualified dividend check (report code 4096) is on.
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV, 4096)
 
-    ' Form 1099-DIV: the dividends paid in the compensation's default box are box 1a, total ordinary dividends.
+    ' Form 1099-DIV: the dividends paid in the compensation's default box are box 1a, total ordinary
+    ' dividends, and, qualified, box 1b.
     RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV.PerformClick()
     Application.DoEvents()
     Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
@@ -419,6 +421,7 @@ Public Class TaxReportsTests
     Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
     Assert.Contains("Castillo", lo_Preview.lblDIV_RcName.Text)
     Assert.Equal("3000.00", lo_Preview.lblDIV_Ordinary.Text)
+    Assert.Equal("3000.00", lo_Preview.lblDIV_Qualified.Text)
     Assert.Equal("", lo_Preview.lblDIV_GainTotal.Text)
     lo_Preview.Close()
 
@@ -497,14 +500,15 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
-  ''' For another form type, the company first gets a compensation of that form in its default box (as its Setup compensation list adds one) and the recipient is paid that.</summary>
-  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC)
+  ''' For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient is paid that.</summary>
+  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0)
     Dim ls_Title As String = "Nonemployee Compensation"
     If ae_FormType <> cEnum.Form1099Type.MISC Then
       Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
       ls_Title = "Investor Payment"
       lo_CoCmp.Title = ls_Title
       lo_CoCmp.Abbreviation = "Investor"
+      lo_CoCmp.ReportCode = ai_ReportCode
       lo_CoCmp.Save()
     End If
     Dim lo_Rc As New N06S.clsRc(ae_FormType, 0, "OH")
@@ -587,18 +591,18 @@ Public Class TaxReportsTests
   <Fact>
   Public Sub The1099ElectronicFileHoldsTheRecipientsDIVDividends()
     StartWithCompany("Juniper Orchards")
-    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV)
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV, 4096)
     Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV)
 
     ' The payer (A) lists the amount codes of the DIV boxes its pays have lines in (the company's DIV
-    ' compensations: 1 ordinary dividends, 3 with 6/7/8 the gains, 9 nondividend, D/E liquidations);
-    ' the recipient's 1099-DIV (B) holds the dividends as amount 1 (total ordinary dividends), the
-    ' payer's control totals (C) as line 1.
+    ' compensations: 1 ordinary dividends, 2 qualified by the check, 3 with 6/7/8 the gains, 9
+    ' nondividend, D/E liquidations); the recipient's 1099-DIV (B) holds the dividends as amounts 1
+    ' (total ordinary dividends) and 2 (qualified), the payer's control totals (C) as lines 1 and 2.
     Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
-    Assert.Equal("136789DE", ls_Lines(1).Substring(27, 14).Trim())
+    Assert.Equal("1236789DE", ls_Lines(1).Substring(27, 14).Trim())
     Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
-    Assert.Equal("000000300000", ls_Lines(2).Substring(54, 12))
-    Assert.Equal("000000000000300000", ls_Lines(3).Substring(15, 18))
+    Assert.Equal("000000300000" & "000000300000", ls_Lines(2).Substring(54, 24))
+    Assert.Equal("000000000000300000" & "000000000000300000", ls_Lines(3).Substring(15, 36))
   End Sub
 
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
