@@ -18,6 +18,22 @@ Public Class ExportImportTests
   End Sub
 
 
+  ''' <summary>
+  ''' File > Export > Payroll Data lists each format once by its name; the format's item, then OK,
+  ''' opens its export.
+  ''' </summary>
+  Friend Shared Function OpenExport(ByVal as_Title As String) As RenbeTix.frmExFile
+    RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+    Dim la_Titles As String() = lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display).ToArray()
+    Assert.True(la_Titles.All(Function(t) t <> "") AndAlso la_Titles.Distinct().Count() = la_Titles.Length, String.Join("|", la_Titles))
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = as_Title)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Return RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExFile)().Single()
+  End Function
+
   <Fact>
   Public Sub ExportsAPayrollToQuickBooksWithItsAccountsAndAmounts()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Juniper Print Shop")
@@ -32,14 +48,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      ' File > Export > Payroll Data lists the formats; the QuickBooks item, then OK, opens its export.
-      RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
-      Application.DoEvents()
-      Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
-      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().First(Function(i) i.Display = "QuickBooks")
-      lo_Sel.btnOK.PerformClick()
-      Application.DoEvents()
-      Dim lo_Form As RenbeTix.frmExFile = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExFile)().Single()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("QuickBooks")
       lo_Form.txtFile.Text = ls_File
       lo_Form.dtpStart.Value = #6/1/2006#
       lo_Form.dtpEnd.Value = #6/30/2006#
@@ -180,9 +189,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.GenericGLS_Detail)
-      lo_Form.Show()
-      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Generic GLS - Detail")
       lo_Form.txtFile.Text = ls_File
       lo_Form.dtpStart.Value = #6/20/2006#
       lo_Form.dtpEnd.Value = #6/30/2006#
@@ -210,9 +217,7 @@ Public Class ExportImportTests
     lo_Ex.Save()
 
     Using lo_Watch As New DialogWatch
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Quicken)
-      lo_Form.Show()
-      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Quicken")
       ' The payroll checking account the pays were written on is the one offered.
       Assert.Equal("Payroll Checking Account", CType(lo_Form.cboCkAct.SelectedItem, RenbeTix.Support.cListItem).Display)
       lo_Form.txtFile.Text = ls_File
@@ -254,7 +259,9 @@ Public Class ExportImportTests
       {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""615.51"",""Net Pay"""},
       {cEnumB.ExIdentifier.GenericGLS_Summary, """"",""06/30/06"","""",""615.51"",""Net Pay"""},
       {cEnumB.ExIdentifier.MoneyManager, "T-615.51"},
-      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"}}
+      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"},
+      {cEnumB.ExIdentifier.CMiSolutions, """06/30/2006"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.CompUFloor, "06/30/2006" & Space(15) & "0000615.51"}}
     Dim lo_Missing As New List(Of String)
     For Each lo_Format In lo_Formats
       Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
@@ -279,6 +286,130 @@ Public Class ExportImportTests
       If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
     Next
     Assert.Empty(lo_Missing)
+  End Sub
+
+  ''' <summary>
+  ''' Charter writes nothing while an account is missing and logs the missing ones; once each is
+  ''' set up, the export writes the pay's journal with the net pay credited to the cash account.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToCharterOnceItsMissingAccountsAreSetUp()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Linden Yard Supply")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "charter.txt")
+    For li_Run As Integer = 1 To 2
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
+        lo_Form.txtFile.Text = ls_File
+        lo_Form.dtpStart.Value = #6/20/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+      Dim lo_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList)
+      If li_Run = 1 Then
+        ' The log the preview shows lists the missing accounts on its page.
+        Assert.True(ReportsTests.Inked(ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)(0)))
+      End If
+      SetupMenuTests.CloseWindows()
+      If li_Run = 1 Then
+        Assert.False(File.Exists(ls_File))
+        Assert.NotEmpty(lo_Missing)
+        Dim li_Account As Integer = 0
+        For Each lo_Item As N06S.clsExMissingAccount In lo_Missing
+          li_Account += 1
+          Dim lo_Account As New N06S.clsExAccount(cEnumB.ExIdentifier.Charter, lo_Item.Category, lo_Item.Family, lo_Item.IdItem)
+          lo_Account.Account = "GL" & li_Account
+          lo_Account.Save()
+        Next
+      End If
+    Next
+
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Equal({"PCPGL", "Payroll for 06-30-2006", "06-30-06"}, la_Lines.Take(3).ToArray())
+    ' Account and amount pairs: wages debited, net pay credited, and they balance.
+    Dim la_Amounts As Decimal() = Enumerable.Range(0, CInt(la_Lines(3))).Select(Function(i) CDec(la_Lines(5 + 2 * i))).ToArray()
+    Assert.Contains(800D, la_Amounts)
+    Assert.Contains(-615.51D, la_Amounts)
+    Assert.Equal(0D, la_Amounts.Sum())
+  End Sub
+
+  ''' <summary>What the last legacy payroll import of the given class logged, record by record.</summary>
+  Private Shared Function LegacyPayrollImportLog(ByVal at_Import As Type) As List(Of String)
+    Dim lo_Log = CType(at_Import.GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
+    Dim lo_List As New List(Of String)
+    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
+    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
+      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
+    Next
+    Return lo_List
+  End Function
+
+  ''' <summary>
+  ''' File > Import > Legacy Imports > Payroll Data (Standard or Advanced) with a file of fixed
+  ''' records made by hand; the pay date, period and file are typed in and Import is clicked.
+  ''' </summary>
+  Private Shared Sub ImportLegacyPayroll(ByVal ao_Menu As MenuItem, ByVal as_File As String, ByVal ad_PayDate As Date)
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmIm_Legacy_Payroll = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmIm_Legacy_Payroll)().Single()
+      lo_Form.txtFile.Text = as_File
+      lo_Form.dtpPayDate.Value = ad_PayDate
+      lo_Form.dtpBeginning.Value = ad_PayDate.AddDays(-13)
+      lo_Form.dtpEnding.Value = ad_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub ImportsALegacyStandardPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Cedar Point Marina")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Payroll.dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    ' 96-byte records: status, SSN, regular hours and rate, overtime hours and rate, department,
+    ' job, padding, CR LF.
+    File.WriteAllText(ls_File, _
+      "A" & "123-45-6789" & "10".PadRight(10) & "15".PadRight(10) & "2".PadRight(10) & "22.5".PadRight(10) & Space(8) & Space(8) & Space(26) & vbCrLf & _
+      "A" & "555-12-3456" & "8".PadRight(10) & "15".PadRight(10) & Space(10) & Space(10) & Space(8) & Space(8) & Space(26) & vbCrLf)
+
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyStandard, ls_File, ld_PayDate)
+
+    ' The good record is a pay on the date (10 regular hours at 15 and 2 overtime hours at 22.50);
+    ' the second names no employee and is logged, not paid.
+    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyStandard))
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(195D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+    Assert.Contains("2: No employee found with social security number 555-12-3456", lo_Log)
+    ' The record imported is marked processed in the file.
+    Assert.StartsWith("P123-45-6789", File.ReadAllText(ls_File))
+  End Sub
+
+  <Fact>
+  Public Sub ImportsALegacyAdvancedPayrollFileMadeByHandAndReportsItsBadRecord()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Heron Bay Kennels")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Payroll.dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    ' 256-byte records: status, SSN, eight income slots of abbreviation, hours and rate,
+    ' department, job, padding, CR LF.
+    Dim ls_Empty As String = Space(8 + 10 + 10)
+    File.WriteAllText(ls_File, _
+      "A" & "123-45-6789" & "Rg Wages" & "12".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf & _
+      "A" & "555-12-3456" & "Rg Wages" & "8".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf)
+
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyAdvanced, ls_File, ld_PayDate)
+
+    ' The good record is a pay on the date (12 hours of the income it names at 15); the second
+    ' names no employee and is logged, not paid.
+    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyAdvanced))
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
+    Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
+    Assert.Equal(180D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+    Assert.Contains("2: No employee found with social security number 555-12-3456", lo_Log)
   End Sub
 
   ''' <summary>What the last Form 1099 import logged, record by record (clsIm_Form1099's log for its report).</summary>
