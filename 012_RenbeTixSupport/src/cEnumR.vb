@@ -2382,7 +2382,7 @@ Public Class cEnumR
 		rpTX_SymForm941Detail = 1063
 		rpTX_SymForm941State = 1064
 		rpTX_SymFormB009 = 1065
-		rpTX_SymFormUI = TX_MO_MODES47
+		rpTX_SymFormUI = 1066
 		rpTX_SymPenaltiesTransmittalUnBalFiles = 1067
 		rpTX_SymPenaltiesWorksheet = 1068
 		rpTX_SymPenaltiesWorksheetTransmittal = 1069
@@ -2409,7 +2409,7 @@ Public Class cEnumR
 		rpTX_SymStateTransmittal = 1090
 		rpTX_SymStateUIContrib = 1091
 		rpTX_SymStateUIExcess = 1092
-		rpTX_SymStateUIWages = 1093
+		rpTX_SymStateUIWages = TX_MO_MODES47
 		rpTX_SymStateUIWagesDetail = 1094
 		rpTX_SymStateW2Detail = 1095
 		rpTX_SymStateW2Summary = 1097

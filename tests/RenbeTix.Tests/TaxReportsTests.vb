@@ -851,12 +851,12 @@ Public Class TaxReportsTests
                                                    f.rdo1Q.Checked = True
                                                    f.btnOK.PerformClick()
                                                  End Sub, lo_Failures)
-    ' (009's MO-MODES-4-7 page drawing fails on its data; the report window's message is closed.)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_MO_MODES47, "MO", 0, Nothing)
       RenbeTix.modMain.go_FormStack.Push(lo_Sel)
       RenbeTix.modMain.go_RpController.Process()
       Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
     End Using
     Assert.Empty(lo_Failures)
     Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
