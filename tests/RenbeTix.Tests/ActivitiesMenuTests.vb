@@ -732,6 +732,144 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' An originator for the current company writing to as_File, and Activities > Process Direct
+  ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
+  ''' </summary>
+  Private Shared Function ProcessDirectDeposit(ByVal as_File As String) As String()
+    Dim lo_Org As New clsDDOrg
+    lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+    lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+    lo_Org.OriginatorACH = "041000124"
+    lo_Org.OriginatorFEIN = "31-1234567"
+    lo_Org.OriginatorOption = cEnumB.DDOriginatorOption.OriginatorACH
+    lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+    lo_Org.DestinationACH = "041000124"
+    lo_Org.DDFileSpec = as_File
+    lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+    Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+    lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+    lo_Process.btnFile.PerformClick()
+    Application.DoEvents()
+    Dim la_Lines As String() = File.ReadAllLines(as_File)
+    Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
+    Return la_Lines
+  End Function
+
+  ''' <summary>
+  ''' A tax deposit paid by direct deposit: the deposit type's direct deposit tab (frmCoDpoMod)
+  ''' takes the payee's bank, account and "Checking Deposit (22)", Activities > Enter Deposit and
+  ''' Payment Data enters a payment of that type, and Process Direct Deposit writes it in a tax
+  ''' deposit batch as a checking credit (22) of the payment amount to the payee, marked processed.
+  ''' </summary>
+  <Fact>
+  Public Sub TaxDepositPaidByDirectDepositIsCreditedInTheACHFile()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_PmtSel As RenbeTix.frmPmtSel = OpenForm(Of RenbeTix.frmPmtSel)()
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(lo_PmtSel)
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedIndex = lo_Type.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Form 941 Taxes")
+      Dim li_IdCoDpo As Integer = CType(lo_Type.lst.SelectedItem, cListItem).Id
+      Dim lo_CoDpo As New clsCoDpo(li_IdCoDpo)
+      Assert.Equal(cEnum.TaxDed.Tax, lo_CoDpo.TaxDed)
+
+      Dim lo_DpoMod As New RenbeTix.frmCoDpoMod(lo_CoDpo)
+      lo_DpoMod.Show()
+      Application.DoEvents()
+      Assert.Equal({"Checking Deposit (22)", "Savings Deposit (32)", "General Ledger Deposit (42)", "Checking Deposit Prenote (23)", "Savings Deposit Prenote (33)", "General Ledger Deposit Prenote (43)"},
+                   lo_DpoMod.cboTransactionCode.Items.Cast(Of cListItem)().Select(Function(i) i.Display & "").ToArray())
+      Assert.Equal({22, 32, 42, 23, 33, 43}, lo_DpoMod.cboTransactionCode.Items.Cast(Of cListItem)().Select(Function(i) CInt(i.Id)).ToArray())
+      lo_DpoMod.chkInclude.Checked = True
+      lo_DpoMod.cboBankACH.Text = "044000037"
+      lo_DpoMod.txtAccount.Text = "99001122"
+      lo_DpoMod.txtIdNumber.Text = "31-1234567"
+      lo_DpoMod.cboTransactionCode.SelectedIndex = 0
+      lo_DpoMod.btnOK.PerformClick()
+      Application.DoEvents()
+      lo_DpoMod.Close()
+      Assert.Equal(22, CInt(Scalar("SELECT DDTransactionCode FROM aCoDpo WHERE Id = ?", li_IdCoDpo)))
+
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = OpenForm(Of RenbeTix.frmPmtMod)()
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      Invoke(lo_Mod, "grd_EditComplete", 0, 1)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
+      Assert.Empty(lo_Watch.Messages)
+      Dim ls_Batch As String = la_Lines.Single(Function(l) l.StartsWith("5"))
+      Assert.Equal("DEPOSIT", ls_Batch.Substring(53, 10).Trim())
+      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("6"))
+      Assert.Equal("22", ls_Entry.Substring(1, 2))
+      Assert.Equal("044000037", ls_Entry.Substring(3, 9))
+      Assert.Equal("99001122", ls_Entry.Substring(12, 17).Trim())
+      Assert.Equal("0000025075", ls_Entry.Substring(29, 10))
+      Assert.Equal("000000025075", la_Lines.First(Function(l) l.StartsWith("9")).Substring(43, 12))
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aPmt WHERE DDIsProcessed <> 0")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Net pay split between a savings and a checking account (the employee's direct deposit list:
+  ''' $100 to savings first, the rest to checking): clsPy.Calculate gives each split its share, and
+  ''' Process Direct Deposit writes a savings credit (32) of 100.00 and a checking credit (22) of
+  ''' the rest for each employee.
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositSplitsNetPayBetweenSavingsAndChecking()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_Savings As New clsEmDD(ao_Em.Id)
+          lo_Savings.ListPosition = 1
+          lo_Savings.BankACH = "041000124"
+          lo_Savings.Account = "5100" & ao_Em.Id
+          lo_Savings.Calculation = cEnum.DDCalculation.Amount
+          lo_Savings.Rate = 100D
+          lo_Savings.TransactionCode = cEnum.DDTransactionCode.Savings_Deposit
+          lo_Savings.Save()
+          Dim lo_Checking As New clsEmDD(ao_Em.Id)
+          lo_Checking.ListPosition = 2
+          lo_Checking.BankACH = "041000124"
+          lo_Checking.Account = "7000" & ao_Em.Id
+          lo_Checking.Calculation = cEnum.DDCalculation.Amount
+          lo_Checking.Rate = -1
+          lo_Checking.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_Checking.Save()
+        End Sub)
+
+      Dim la_Entries = ProcessDirectDeposit(ls_File).Where(Function(l) l.StartsWith("6")).ToArray()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(4, la_Entries.Length)
+      Dim la_Savings = la_Entries.Where(Function(l) l.Substring(1, 2) = "32").ToArray()
+      Assert.Equal(2, la_Savings.Length)
+      Assert.All(la_Savings, Sub(l)
+                               Assert.StartsWith("5100", l.Substring(12, 17))
+                               Assert.Equal("0000010000", l.Substring(29, 10))
+                             End Sub)
+      Dim la_Checking = la_Entries.Where(Function(l) l.Substring(1, 2) = "22").ToArray()
+      Assert.Equal(2, la_Checking.Length)
+      Assert.All(la_Checking, Sub(l)
+                                Assert.StartsWith("7000", l.Substring(12, 17))
+                                Assert.Equal("0000038833", l.Substring(29, 10))
+                              End Sub)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Reconcile Checking Account for the payroll's account: the statement's ending balance
   ''' goes in (frmCkReconcileSetup), the two payroll checks are listed (frmCkReconcileClear), the
   ''' first is marked cleared, and OK stores the cleared mark and the account's new balance.
