@@ -202,20 +202,22 @@ Public Class cEnum
         Balanced = 1
         CompanyZero = 2
         OmitCompany = 3
-        ACH = 4
-        AssignedGL = 5
-        Balance = 6
-        BalancedByCheckAct = 7
-        BalancedByCheckActOffset = 8
-        BalanceFile = 9
-        CreditColumnOnly = 10
-        CrOnly = 11
-        DrAndCr = 12
-        FileBalances = 13
-        Manual = 14
-        Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit = 15
-        TriControlColumns = 16
-        Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement = 17
+        ' The frmDDProcess parts name the three options of Setup's direct deposit tab each their own way: the
+        ' one with service class 200 and offset debits of the amounts, the one with zero offsets, and none.
+        ACH = Balanced
+        AssignedGL = CompanyZero
+        Balance = Balanced
+        BalancedByCheckAct = Balanced
+        BalancedByCheckActOffset = CompanyZero
+        BalanceFile = Balanced
+        CreditColumnOnly = CompanyZero
+        CrOnly = CompanyZero
+        DrAndCr = Balanced
+        FileBalances = Balanced
+        Manual = CompanyZero
+        Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit = Balanced
+        TriControlColumns = Balanced
+        Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement = CompanyZero
         BankOfAmerica = 18
         ChaseManhattanBankNYC = 19
         NationsBank = 20

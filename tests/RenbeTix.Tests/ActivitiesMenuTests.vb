@@ -711,8 +711,10 @@ Public Class ActivitiesMenuTests
       Dim la_Lines As String() = File.ReadAllLines(ls_File)
       Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
       Assert.Equal(0, la_Lines.Length Mod 10)
-      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("6")).ToArray()
+      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("622")).ToArray()
       Assert.Equal(2, la_Entries.Length)
+      ' The company's default balanced file offsets the credits with one debit (27) of the payroll account.
+      Assert.Equal("0000097666", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
       For Each ls_Entry As String In la_Entries
         Assert.Equal("22", ls_Entry.Substring(1, 2))
         Assert.Equal("041000124", ls_Entry.Substring(3, 9))
@@ -810,11 +812,11 @@ Public Class ActivitiesMenuTests
       Assert.Empty(lo_Watch.Messages)
       Dim ls_Batch As String = la_Lines.Single(Function(l) l.StartsWith("5"))
       Assert.Equal("DEPOSIT", ls_Batch.Substring(53, 10).Trim())
-      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("6"))
-      Assert.Equal("22", ls_Entry.Substring(1, 2))
+      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("622"))
       Assert.Equal("044000037", ls_Entry.Substring(3, 9))
       Assert.Equal("99001122", ls_Entry.Substring(12, 17).Trim())
       Assert.Equal("0000025075", ls_Entry.Substring(29, 10))
+      Assert.Equal("0000025075", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
       Assert.Equal("000000025075", la_Lines.First(Function(l) l.StartsWith("9")).Substring(43, 12))
       Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aPmt WHERE DDIsProcessed <> 0")))
     End Using
@@ -851,7 +853,7 @@ Public Class ActivitiesMenuTests
           lo_Checking.Save()
         End Sub)
 
-      Dim la_Entries = ProcessDirectDeposit(ls_File).Where(Function(l) l.StartsWith("6")).ToArray()
+      Dim la_Entries = ProcessDirectDeposit(ls_File).Where(Function(l) l.StartsWith("6") AndAlso l.Substring(1, 2) <> "27").ToArray()
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal(4, la_Entries.Length)
       Dim la_Savings = la_Entries.Where(Function(l) l.Substring(1, 2) = "32").ToArray()
