@@ -247,7 +247,7 @@ Public Class cEnum
 		ACHGLZeroCredit = GeneralLedgerDepositPrenote
 		ACHSavingCredit = SavingsDeposit
 		ACHSavingZeroCredit = SavingsDepositPrenote
-		Bonds = 55
+		Bonds = GeneralLedgerDeposit	' clsPy pays net pay into Checking, Savings and Bonds, the three live credits frmEmDDMod offers
 		Check = CheckingDeposit
 		CheckDebit = CheckingPayment
 		CheckDebitPrenotification = CheckingPaymentPrenote
@@ -287,8 +287,8 @@ Public Class cEnum
 		DemandCreditPrenoteActVerify = CheckingDepositPrenote
 		DemandDebit = CheckingPayment
 		DemandDebitPrenoteAccVerify = CheckingPaymentPrenote
-		Earned = 95
-		Expense = 96
+		Earned = CheckingDeposit	' clsPa pays into Earned, Expense and IRA, the three live credits frmRcDDMod offers
+		Expense = SavingsDeposit
 		General_Ledger_Credit = GeneralLedgerDeposit
 		General_Ledger_Credit_Prenote = GeneralLedgerDepositPrenote
 		General_Ledger_Debit = GeneralLedgerPayment
@@ -303,7 +303,7 @@ Public Class cEnum
 		GLDebit = GeneralLedgerPayment
 		GLDebitPrenotification = GeneralLedgerPaymentPrenote
 		GLPrenotification = GeneralLedgerDepositPrenote
-		IRA = 111
+		IRA = GeneralLedgerDeposit
 		LoanAcctCredit = GeneralLedgerDeposit
 		LoanAcctCreditPreNote = GeneralLedgerDepositPrenote
 		LoanAcctDebit = GeneralLedgerPayment
@@ -3612,7 +3612,7 @@ Public Class cEnum
     Public Enum PaStatus
         Active = 1
         Complete = 2
-        Loggged = 3
+        Loggged = Active
     End Enum
 
     Public Enum PaTaxCalculation
@@ -3649,7 +3649,7 @@ Public Class cEnum
     End Enum
 
     Public Enum PayrollFormType
-        F1099INT = 1
+        F1099INT = Form1099Type.INT
     End Enum
 
     Public Enum PayrollStatus
@@ -3671,7 +3671,7 @@ Public Class cEnum
         OK = Active
         Paid = Active
         Active = 1
-        Verified = 24
+        Verified = Active
     End Enum
 
     Public Enum PmtLineAnchor
