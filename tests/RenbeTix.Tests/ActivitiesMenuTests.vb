@@ -872,6 +872,63 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
+  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
+  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
+  ''' checking credit (22) of the net.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
+  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
+  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
+  <InlineData(cEnum.Form1099Type.R, "PENSION")>
+  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Dim lo_Rc As New clsRc(ae_Type)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Dim lo_DD As New clsRcDD(lo_Rc.Id)
+    lo_DD.ListPosition = 1
+    lo_DD.BankACH = "041000124"
+    lo_DD.Account = "88001"
+    lo_DD.Calculation = cEnum.DDCalculation.Amount
+    lo_DD.Rate = -1
+    lo_DD.TransactionCode = cEnum.DDTransactionCode.ACHCheckingCredit
+    lo_DD.Save()
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+      lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+      lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+      lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
+      Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
+      SetupMenuTests.CloseWindows()
+
+      Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(as_Batch, la_Lines.Single(Function(l) l.StartsWith("5")).Substring(53, 10).Trim())
+      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("622"))
+      Assert.Equal("88001", ls_Entry.Substring(12, 17).Trim())
+      Assert.Equal("0000050000", ls_Entry.Substring(29, 10))
+      Assert.Contains("CASTILLO", ls_Entry.Substring(54, 22))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Reconcile Checking Account for the payroll's account: the statement's ending balance
   ''' goes in (frmCkReconcileSetup), the two payroll checks are listed (frmCkReconcileClear), the
   ''' first is marked cleared, and OK stores the cleared mark and the account's new balance.
