@@ -1145,7 +1145,7 @@ Public Class cEnum
         PercentOfEF = 305
         PercentofEmployerPays = 306
         PercentOfEPIF = 307
-        PercentOfGross = 308
+        PercentOfGross = Percent
         PercentOfIncome = 3
         PercentOfNet = 17
         PercentOfOtherDeduction = 16
@@ -1201,7 +1201,7 @@ Public Class cEnum
         XRate = 355
         Yonkers = 103
         YonkersNonResident = 104
-        YtdAmounts = 356
+        YtdAmounts = CoPercent
 
     End Enum
 
@@ -2648,7 +2648,7 @@ Public Class cEnum
         Elapsed = 7
         Flat_Rate_Per_Period = 8
         Hour_for_Hour = 9
-        Hours = 10
+        Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAtRate = None
         HoursWorked = 13
@@ -2668,7 +2668,7 @@ Public Class cEnum
         ByHour
         ByAmount
         Added
-        Classic = 4
+        Classic = ByHour
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAvailable = Classic
