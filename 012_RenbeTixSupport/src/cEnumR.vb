@@ -2223,10 +2223,10 @@ Public Class cEnumR
 		rpTM_PrevailingRateSummary = 2454
 		RpTs = 31277
 		rpTX_1096 = TX_US_Form1096
-		rpTX_1099DIV = 1605
-		rpTX_1099INT = 1606
+		rpTX_1099DIV = TX_US_Form1099DIV
+		rpTX_1099INT = TX_US_Form1099INT
 		rpTX_1099MISC = TX_US_Form1099MISC
-		rpTX_1099R = 1608
+		rpTX_1099R = TX_US_Form1099R
 		rpTX_940_Worksheet1 = TX_US_Form940
 		RpTX_941_RecapEmployment = 1610
 		rpTX_941_Worksheet1 = TX_US_Form941
@@ -2252,10 +2252,10 @@ Public Class cEnumR
 		RpTX_FL_UCT6 = 1628
 		RpTX_Form1096 = TX_US_Form1096
 		rpTX_Form1096_Sel = TX_US_Form1096
-		rpTX_Form1099INT_Sel = 1631
+		rpTX_Form1099INT_Sel = TX_US_Form1099INT
 		rpTX_Form1099MISC_Sel = TX_US_Form1099MISC
 		rpTX_Form1099NEC_Sel = 1633
-		rpTX_Form1099R_Sel = 1634
+		rpTX_Form1099R_Sel = TX_US_Form1099R
 		rpTX_FormW2_Sel = TX_US_FormW2
 		rpTX_FUTA = 1636
 		RpTX_GA_DOL4NII = 1637
@@ -2377,12 +2377,12 @@ Public Class cEnumR
 		rpTX_SymForm921Transmittal = 1058
 		rpTX_SymForm925 = 1059
 		rpTX_SymForm940 = TX_US_Form940
-		rpTX_SymForm940Detail = 1061
+		rpTX_SymForm940Detail = TX_US_Form940_ExemptList
 		rpTX_SymForm941 = TX_US_Form941
 		rpTX_SymForm941Detail = 1063
 		rpTX_SymForm941State = 1064
 		rpTX_SymFormB009 = 1065
-		rpTX_SymFormUI = 1066
+		rpTX_SymFormUI = TX_MO_MODES47
 		rpTX_SymPenaltiesTransmittalUnBalFiles = 1067
 		rpTX_SymPenaltiesWorksheet = 1068
 		rpTX_SymPenaltiesWorksheetTransmittal = 1069
@@ -2424,7 +2424,7 @@ Public Class cEnumR
 		rpTX_SymW2c = 1116
 		rpTX_SymW2cDetail = 1117
 		rpTX_SymW3Detail = 1118
-		rpTX_SymWageHistory = 1119
+		rpTX_SymWageHistory = TX_US_Form940_WageList
 		rpTX_SymWageHistoryDetail = 1122
 		rpTX_SymYTDLiability = TX_LiabilityByDpo
 		rpTX_SymYTDLiability_Pd = TX_LiabilityByTax
@@ -2683,7 +2683,7 @@ Public Class cEnumR
 		TaxMMTxState_MD_OUI16 = 31488
 		TaxMMTxState_MI_UA1017 = 31489
 		TaxMMTxState_MN_941 = 955
-		TaxMMTxState_MO_941 = 956
+		TaxMMTxState_MO_941 = TX_MO_MODES47
 		TaxMMTxState_MS_941 = 957
 		TaxMMTxState_MT_UC = 31490
 		TaxMMTxState_NC_941 = 958
@@ -2746,7 +2746,7 @@ Public Class cEnumR
 		TaxStateMi_UA1017_Rev_0305 = 333
 		TaxStateMn_U_023 = 23
 		TaxStateMn_U_062 = 62
-		TaxStateMo_MO_DES_4_7 = 31533
+		TaxStateMo_MO_DES_4_7 = TX_MO_MODES47
 		TaxStateMt_7_1_2 = 31534
 		TaxStateNc_NCA101 = 31535
 		TaxStateNd_EFW2 = 31536
@@ -2895,7 +2895,7 @@ Public Class cEnumR
 		TX_Form944_Year = 1181
 		TX_Form945 = 1182
 		TX_Form945_Year = 1183
-		TX_FormW3 = 1184
+		TX_FormW3 = TX_US_FormW2
 		TX_FormW3_Year = 1185
 		TX_GA_UI = 1186
 		TX_HI_UI = 1187
@@ -3012,7 +3012,7 @@ Public Class cEnumR
 		W2_ME2007 = 31666
 		W2_MI2007 = 31667
 		W2_MN2007 = 31668
-		W2_MO2007 = 31669
+		W2_MO2007 = TX_MO_MODES47
 		W2_MS2007 = 31670
 		W2_NJ2007 = 31671
 		W2_NY2006 = 31672
@@ -3059,7 +3059,7 @@ Public Class cEnumR
 		MMME = 66122
 		MMMI = 66123
 		MMMN = 66124
-		MMMO = 66125
+		MMMO = TX_MO_MODES47
 		MMMS = 66126
 		MMNC = 66127
 		MMNJ = 66128
