@@ -202,20 +202,22 @@ Public Class cEnum
         Balanced = 1
         CompanyZero = 2
         OmitCompany = 3
-        ACH = 4
-        AssignedGL = 5
-        Balance = 6
-        BalancedByCheckAct = 7
-        BalancedByCheckActOffset = 8
-        BalanceFile = 9
-        CreditColumnOnly = 10
-        CrOnly = 11
-        DrAndCr = 12
-        FileBalances = 13
-        Manual = 14
-        Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit = 15
-        TriControlColumns = 16
-        Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement = 17
+        ' The frmDDProcess parts name the three options of Setup's direct deposit tab each their own way: the
+        ' one with service class 200 and offset debits of the amounts, the one with zero offsets, and none.
+        ACH = Balanced
+        AssignedGL = CompanyZero
+        Balance = Balanced
+        BalancedByCheckAct = Balanced
+        BalancedByCheckActOffset = CompanyZero
+        BalanceFile = Balanced
+        CreditColumnOnly = CompanyZero
+        CrOnly = CompanyZero
+        DrAndCr = Balanced
+        FileBalances = Balanced
+        Manual = CompanyZero
+        Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit = Balanced
+        TriControlColumns = Balanced
+        Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement = CompanyZero
         BankOfAmerica = 18
         ChaseManhattanBankNYC = 19
         NationsBank = 20
@@ -239,45 +241,45 @@ Public Class cEnum
 		SavingsPaymentPrenote = 38	' prenote for savings account withdrawal
 		GeneralLedgerPayment = 47	' general ledger withdrawal
 		GeneralLedgerPaymentPrenote = 48	' prenote for general ledger withdrawal
-		ACHCheckingCredit = 49
-		ACHCheckingZeroCredit = 50
-		ACHGLCredit = 51
-		ACHGLZeroCredit = 52
-		ACHSavingCredit = 53
-		ACHSavingZeroCredit = 54
-		Bonds = 55
-		Check = 56
-		CheckDebit = 57
-		CheckDebitPrenotification = 58
+		ACHCheckingCredit = CheckingDeposit
+		ACHCheckingZeroCredit = CheckingDepositPrenote
+		ACHGLCredit = GeneralLedgerDeposit
+		ACHGLZeroCredit = GeneralLedgerDepositPrenote
+		ACHSavingCredit = SavingsDeposit
+		ACHSavingZeroCredit = SavingsDepositPrenote
+		Bonds = GeneralLedgerDeposit	' clsPy pays net pay into Checking, Savings and Bonds, the three live credits frmEmDDMod offers
+		Check = CheckingDeposit
+		CheckDebit = CheckingPayment
+		CheckDebitPrenotification = CheckingPaymentPrenote
 		Checking = CheckingDeposit
-		Checking_Account_Credit = 60
-		Checking_Account_Credit_Prenote = 61
-		Checking_Account_Debit = 62
-		Checking_Account_Debit_Prenote = 63
+		Checking_Account_Credit = CheckingDeposit
+		Checking_Account_Credit_Prenote = CheckingDepositPrenote
+		Checking_Account_Debit = CheckingPayment
+		Checking_Account_Debit_Prenote = CheckingPaymentPrenote
 		Checking_Credit = CheckingDeposit
-		Checking_CreditPreNote = 65
-		Checking_CreditRegular = 66
-		Checking_Debit = CheckingPayment
-		Checking_DebitPreNote = 68
-		Checking_DebitRegular = 69
+		Checking_CreditPreNote = SavingsDepositPrenote	' frmDDProcess.9 writes 32/33/37/38 for Checking_*, 22/23/27/28 for Savings_*
+		Checking_CreditRegular = SavingsDeposit
+		Checking_Debit = SavingsDeposit	' frmCoDpoMod lists Checking_Credit/Debit/Test as 22/32/42, Savings_Credit/Debit/Test as 23/33/43
+		Checking_DebitPreNote = SavingsPaymentPrenote
+		Checking_DebitRegular = SavingsPayment
 		Checking_Deposit = CheckingDeposit
 		Checking_NoPrenoteCreditCheck = CheckingPayment
 		Checking_Pre_Notification = CheckingDepositPrenote
 		Checking_Prenote_Credit = 73
-		Checking_Test = CheckingDepositPrenote
-		CheckingCredit = 75
-		CheckingDebit = 76
-		CheckPrenotification = 77
-		ChkAcctCredit = 78
-		ChkAcctCreditPreNote = 79
-		ChkAcctDebit = 80
-		ChkAcctDebitPreNote = 81
-		ChkACH = 82
-		ChkDebit = 83
-		ChkDebitPrenote = 84
-		ChkPrenote = 85
-		CKSaving_PC22 = 86
-		CKSaving_PC23 = 87
+		Checking_Test = GeneralLedgerDeposit
+		CheckingCredit = CheckingDeposit
+		CheckingDebit = CheckingPayment
+		CheckPrenotification = CheckingDepositPrenote
+		ChkAcctCredit = CheckingDeposit
+		ChkAcctCreditPreNote = CheckingDepositPrenote
+		ChkAcctDebit = CheckingPayment
+		ChkAcctDebitPreNote = CheckingPaymentPrenote
+		ChkACH = CheckingDeposit
+		ChkDebit = CheckingPayment
+		ChkDebitPrenote = CheckingPaymentPrenote
+		ChkPrenote = CheckingDepositPrenote
+		CKSaving_PC22 = CheckingDeposit
+		CKSaving_PC23 = CheckingDepositPrenote
 		CorporateCheckingDebit = CheckingPayment
 		Create = 89
 		Demand_Credit = CheckingDeposit
@@ -285,68 +287,68 @@ Public Class cEnum
 		DemandCreditPrenoteActVerify = CheckingDepositPrenote
 		DemandDebit = CheckingPayment
 		DemandDebitPrenoteAccVerify = CheckingPaymentPrenote
-		Earned = 95
-		Expense = 96
-		General_Ledger_Credit = 97
-		General_Ledger_Credit_Prenote = 98
-		General_Ledger_Debit = 99
-		General_Ledger_Debit_Prenote = 100
+		Earned = CheckingDeposit	' clsPa pays into Earned, Expense and IRA, the three live credits frmRcDDMod offers
+		Expense = SavingsDeposit
+		General_Ledger_Credit = GeneralLedgerDeposit
+		General_Ledger_Credit_Prenote = GeneralLedgerDepositPrenote
+		General_Ledger_Debit = GeneralLedgerPayment
+		General_Ledger_Debit_Prenote = GeneralLedgerPaymentPrenote
 		General_Ledger_Deposit = GeneralLedgerDeposit
 		General_Ledger_Pre_Notification = GeneralLedgerDepositPrenote
-		GL = 103
-		GL_CreditPreNote = 104
-		GL_CreditRegular = 105
-		GL_DebitPreNote = 106
-		GL_DebitRegular = 107
-		GLDebit = 108
-		GLDebitPrenotification = 109
-		GLPrenotification = 110
-		IRA = 111
-		LoanAcctCredit = 112
-		LoanAcctCreditPreNote = 113
-		LoanAcctDebit = 114
-		LoanAcctDebitPreNote = 115
+		GL = GeneralLedgerDeposit
+		GL_CreditPreNote = GeneralLedgerDepositPrenote
+		GL_CreditRegular = GeneralLedgerDeposit
+		GL_DebitPreNote = GeneralLedgerPaymentPrenote
+		GL_DebitRegular = GeneralLedgerPayment
+		GLDebit = GeneralLedgerPayment
+		GLDebitPrenotification = GeneralLedgerPaymentPrenote
+		GLPrenotification = GeneralLedgerDepositPrenote
+		IRA = GeneralLedgerDeposit
+		LoanAcctCredit = GeneralLedgerDeposit
+		LoanAcctCreditPreNote = GeneralLedgerDepositPrenote
+		LoanAcctDebit = GeneralLedgerPayment
+		LoanAcctDebitPreNote = GeneralLedgerPaymentPrenote
 		LoanCredit = GeneralLedgerDeposit
 		LoanCreditPrenoteAccVerify = GeneralLedgerDepositPrenote
 		LoanDebit = GeneralLedgerPayment
 		LoanDebitPrenoteAccVerify = GeneralLedgerPaymentPrenote
-		MMktACH = 120
-		MMktDebit = 121
-		MMktDebitPrenote = 122
-		MMktPrenote = 123
-		SavACH = 124
-		SavDebit = 125
-		SavDebitPrenote = 126
+		MMktACH = GeneralLedgerDeposit
+		MMktDebit = GeneralLedgerPayment
+		MMktDebitPrenote = GeneralLedgerPaymentPrenote
+		MMktPrenote = GeneralLedgerDepositPrenote
+		SavACH = SavingsDeposit
+		SavDebit = SavingsPayment
+		SavDebitPrenote = SavingsPaymentPrenote
 		Saving_Credit = 127
 		Saving_Debit = 128
 		Savings = SavingsDeposit
-		Savings_Account_Credit = 130
-		Savings_Account_Credit_Prenote = 131
-		Savings_Account_Debit = 132
-		Savings_Account_Debit_Prenote = 133
-		Savings_Credit = SavingsDeposit
-		Savings_CreditPreNote = 135
-		Savings_CreditRegular = 136
-		Savings_Debit = SavingsPayment
-		Savings_DebitPreNote = 138
-		Savings_DebitRegular = 139
+		Savings_Account_Credit = SavingsDeposit
+		Savings_Account_Credit_Prenote = SavingsDepositPrenote
+		Savings_Account_Debit = SavingsPayment
+		Savings_Account_Debit_Prenote = SavingsPaymentPrenote
+		Savings_Credit = CheckingDepositPrenote
+		Savings_CreditPreNote = CheckingDepositPrenote
+		Savings_CreditRegular = CheckingDeposit
+		Savings_Debit = SavingsDepositPrenote
+		Savings_DebitPreNote = CheckingPaymentPrenote
+		Savings_DebitRegular = CheckingPayment
 		Savings_Deposit = SavingsDeposit
 		Savings_Pre_Notification = SavingsDepositPrenote
 		Savings_Prenote_Credit = 142
-		Savings_Test = SavingsDepositPrenote
-		SavingsAcctCredit = 144
-		SavingsAcctCreditPreNote = 145
-		SavingsAcctDebit = 146
-		SavingsAcctDebitPreNote = 147
+		Savings_Test = GeneralLedgerDepositPrenote
+		SavingsAcctCredit = SavingsDeposit
+		SavingsAcctCreditPreNote = SavingsDepositPrenote
+		SavingsAcctDebit = SavingsPayment
+		SavingsAcctDebitPreNote = SavingsPaymentPrenote
 		SavingsCredit = SavingsDeposit
 		SavingsCreditPrenoteAccVerify = SavingsDepositPrenote
 		SavingsDebit = SavingsPayment
 		SavingsDebitPrenoteAccVerify = SavingsPaymentPrenote
-		SavingsDebitPrenotification = 152
-		SavingsDeposit_PC32 = 153
-		SavingsDeposit_PC33 = 154
-		SavingsPrenotification = 155
-		SavPrenote = 156
+		SavingsDebitPrenotification = SavingsPaymentPrenote
+		SavingsDeposit_PC32 = SavingsDeposit
+		SavingsDeposit_PC33 = SavingsDepositPrenote
+		SavingsPrenotification = SavingsDepositPrenote
+		SavPrenote = SavingsDepositPrenote
 	End Enum
 
 	Public Enum DedAnchor
@@ -3610,7 +3612,7 @@ Public Class cEnum
     Public Enum PaStatus
         Active = 1
         Complete = 2
-        Loggged = 3
+        Loggged = Active
     End Enum
 
     Public Enum PaTaxCalculation
@@ -3642,12 +3644,12 @@ Public Class cEnum
 
     Public Enum PaymentStatus
         Active = 1
-        ChkActPmt = 2
+        ChkActPmt = Active
         Final = 1
     End Enum
 
     Public Enum PayrollFormType
-        F1099INT = 1
+        F1099INT = Form1099Type.INT
     End Enum
 
     Public Enum PayrollStatus
@@ -3669,7 +3671,7 @@ Public Class cEnum
         OK = Active
         Paid = Active
         Active = 1
-        Verified = 24
+        Verified = Active
     End Enum
 
     Public Enum PmtLineAnchor

@@ -711,8 +711,10 @@ Public Class ActivitiesMenuTests
       Dim la_Lines As String() = File.ReadAllLines(ls_File)
       Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
       Assert.Equal(0, la_Lines.Length Mod 10)
-      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("6")).ToArray()
+      Dim la_Entries = la_Lines.Where(Function(l) l.StartsWith("622")).ToArray()
       Assert.Equal(2, la_Entries.Length)
+      ' The company's default balanced file offsets the credits with one debit (27) of the payroll account.
+      Assert.Equal("0000097666", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
       For Each ls_Entry As String In la_Entries
         Assert.Equal("22", ls_Entry.Substring(1, 2))
         Assert.Equal("041000124", ls_Entry.Substring(3, 9))
@@ -728,6 +730,201 @@ Public Class ActivitiesMenuTests
       lo_Process.Close()
       lo_Sel.Close()
       Assert.Equal(ls_File, New clsDDOrg(RenbeTix.modMain.go_Program.Connection, lo_Org.Id).DDFileSpec)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' An originator for the current company writing to as_File, and Activities > Process Direct
+  ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
+  ''' </summary>
+  Private Shared Function ProcessDirectDeposit(ByVal as_File As String) As String()
+    Dim lo_Org As New clsDDOrg
+    lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+    lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+    lo_Org.OriginatorACH = "041000124"
+    lo_Org.OriginatorFEIN = "31-1234567"
+    lo_Org.OriginatorOption = cEnumB.DDOriginatorOption.OriginatorACH
+    lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+    lo_Org.DestinationACH = "041000124"
+    lo_Org.DDFileSpec = as_File
+    lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+    Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+    lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+    lo_Process.btnFile.PerformClick()
+    Application.DoEvents()
+    Dim la_Lines As String() = File.ReadAllLines(as_File)
+    Assert.All(la_Lines, Sub(l) Assert.Equal(94, l.Length))
+    Return la_Lines
+  End Function
+
+  ''' <summary>
+  ''' A tax deposit paid by direct deposit: the deposit type's direct deposit tab (frmCoDpoMod)
+  ''' takes the payee's bank, account and "Checking Deposit (22)", Activities > Enter Deposit and
+  ''' Payment Data enters a payment of that type, and Process Direct Deposit writes it in a tax
+  ''' deposit batch as a checking credit (22) of the payment amount to the payee, marked processed.
+  ''' </summary>
+  <Fact>
+  Public Sub TaxDepositPaidByDirectDepositIsCreditedInTheACHFile()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_PmtSel As RenbeTix.frmPmtSel = OpenForm(Of RenbeTix.frmPmtSel)()
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(lo_PmtSel)
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedIndex = lo_Type.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Form 941 Taxes")
+      Dim li_IdCoDpo As Integer = CType(lo_Type.lst.SelectedItem, cListItem).Id
+      Dim lo_CoDpo As New clsCoDpo(li_IdCoDpo)
+      Assert.Equal(cEnum.TaxDed.Tax, lo_CoDpo.TaxDed)
+
+      Dim lo_DpoMod As New RenbeTix.frmCoDpoMod(lo_CoDpo)
+      lo_DpoMod.Show()
+      Application.DoEvents()
+      Assert.Equal({"Checking Deposit (22)", "Savings Deposit (32)", "General Ledger Deposit (42)", "Checking Deposit Prenote (23)", "Savings Deposit Prenote (33)", "General Ledger Deposit Prenote (43)"},
+                   lo_DpoMod.cboTransactionCode.Items.Cast(Of cListItem)().Select(Function(i) i.Display & "").ToArray())
+      Assert.Equal({22, 32, 42, 23, 33, 43}, lo_DpoMod.cboTransactionCode.Items.Cast(Of cListItem)().Select(Function(i) CInt(i.Id)).ToArray())
+      lo_DpoMod.chkInclude.Checked = True
+      lo_DpoMod.cboBankACH.Text = "044000037"
+      lo_DpoMod.txtAccount.Text = "99001122"
+      lo_DpoMod.txtIdNumber.Text = "31-1234567"
+      lo_DpoMod.cboTransactionCode.SelectedIndex = 0
+      lo_DpoMod.btnOK.PerformClick()
+      Application.DoEvents()
+      lo_DpoMod.Close()
+      Assert.Equal(22, CInt(Scalar("SELECT DDTransactionCode FROM aCoDpo WHERE Id = ?", li_IdCoDpo)))
+
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = OpenForm(Of RenbeTix.frmPmtMod)()
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      Invoke(lo_Mod, "grd_EditComplete", 0, 1)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
+      Assert.Empty(lo_Watch.Messages)
+      Dim ls_Batch As String = la_Lines.Single(Function(l) l.StartsWith("5"))
+      Assert.Equal("DEPOSIT", ls_Batch.Substring(53, 10).Trim())
+      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("622"))
+      Assert.Equal("044000037", ls_Entry.Substring(3, 9))
+      Assert.Equal("99001122", ls_Entry.Substring(12, 17).Trim())
+      Assert.Equal("0000025075", ls_Entry.Substring(29, 10))
+      Assert.Equal("0000025075", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
+      Assert.Equal("000000025075", la_Lines.First(Function(l) l.StartsWith("9")).Substring(43, 12))
+      Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM aPmt WHERE DDIsProcessed <> 0")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Net pay split between a savings and a checking account (the employee's direct deposit list:
+  ''' $100 to savings first, the rest to checking): clsPy.Calculate gives each split its share, and
+  ''' Process Direct Deposit writes a savings credit (32) of 100.00 and a checking credit (22) of
+  ''' the rest for each employee.
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositSplitsNetPayBetweenSavingsAndChecking()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_Savings As New clsEmDD(ao_Em.Id)
+          lo_Savings.ListPosition = 1
+          lo_Savings.BankACH = "041000124"
+          lo_Savings.Account = "5100" & ao_Em.Id
+          lo_Savings.Calculation = cEnum.DDCalculation.Amount
+          lo_Savings.Rate = 100D
+          lo_Savings.TransactionCode = cEnum.DDTransactionCode.Savings_Deposit
+          lo_Savings.Save()
+          Dim lo_Checking As New clsEmDD(ao_Em.Id)
+          lo_Checking.ListPosition = 2
+          lo_Checking.BankACH = "041000124"
+          lo_Checking.Account = "7000" & ao_Em.Id
+          lo_Checking.Calculation = cEnum.DDCalculation.Amount
+          lo_Checking.Rate = -1
+          lo_Checking.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_Checking.Save()
+        End Sub)
+
+      Dim la_Entries = ProcessDirectDeposit(ls_File).Where(Function(l) l.StartsWith("6") AndAlso l.Substring(1, 2) <> "27").ToArray()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(4, la_Entries.Length)
+      Dim la_Savings = la_Entries.Where(Function(l) l.Substring(1, 2) = "32").ToArray()
+      Assert.Equal(2, la_Savings.Length)
+      Assert.All(la_Savings, Sub(l)
+                               Assert.StartsWith("5100", l.Substring(12, 17))
+                               Assert.Equal("0000010000", l.Substring(29, 10))
+                             End Sub)
+      Dim la_Checking = la_Entries.Where(Function(l) l.Substring(1, 2) = "22").ToArray()
+      Assert.Equal(2, la_Checking.Length)
+      Assert.All(la_Checking, Sub(l)
+                                Assert.StartsWith("7000", l.Substring(12, 17))
+                                Assert.Equal("0000038833", l.Substring(29, 10))
+                              End Sub)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
+  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
+  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
+  ''' checking credit (22) of the net.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
+  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
+  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
+  <InlineData(cEnum.Form1099Type.R, "PENSION")>
+  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Dim lo_Rc As New clsRc(ae_Type)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Dim lo_DD As New clsRcDD(lo_Rc.Id)
+    lo_DD.ListPosition = 1
+    lo_DD.BankACH = "041000124"
+    lo_DD.Account = "88001"
+    lo_DD.Calculation = cEnum.DDCalculation.Amount
+    lo_DD.Rate = -1
+    lo_DD.TransactionCode = cEnum.DDTransactionCode.ACHCheckingCredit
+    lo_DD.Save()
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+      lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+      lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+      lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
+      Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
+      SetupMenuTests.CloseWindows()
+
+      Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(as_Batch, la_Lines.Single(Function(l) l.StartsWith("5")).Substring(53, 10).Trim())
+      Dim ls_Entry As String = la_Lines.Single(Function(l) l.StartsWith("622"))
+      Assert.Equal("88001", ls_Entry.Substring(12, 17).Trim())
+      Assert.Equal("0000050000", ls_Entry.Substring(29, 10))
+      Assert.Contains("CASTILLO", ls_Entry.Substring(54, 22))
     End Using
   End Sub
 
