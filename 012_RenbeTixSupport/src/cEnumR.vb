@@ -1858,7 +1858,7 @@ Public Class cEnumR
 		RcReg = 30988
 		ReceiptList = 30989
 		ReceiptRegister = 30990
-		Recipients = 30991
+		Recipients = RcLabels
 		RegisterBillPayment = 108
 		RegisterCheck = 2200
 		RegisterDeposit = 102
@@ -2548,7 +2548,7 @@ Public Class cEnumR
 		SM_Weeks = SM_User0
 		SocialSecBase_ChinginDaysByFirmPersonGroup_2302 = 2302
 		South_Carolina_W2_Magnetic_Media_Report = 31358
-		Sp_Labels = 31359
+		Sp_Labels = CoLabels
 		SpLS1 = 31360
 		SS18 = 31361
 		ST_TaxWithRep = 31362

@@ -1010,8 +1010,9 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' Print Labels for Form 1099 recipients and for companies (the main window's recipient and
-  ''' company label handlers): the list holds the recipient or the open company, Setup offers the
+  ''' Labels for Form 1099 recipients (Setup > Recipients' Labels button) and for companies (the main
+  ''' window's company label handler; the company list's Labels button is hidden in this edition by
+  ''' cProgram.Feature): the list holds the recipient or the open company, Setup offers the
   ''' kind's own items, and Display lays the chosen label out on a page with ink on it (the
   ''' company's label holds its name alone).
   ''' </summary>
@@ -1029,10 +1030,13 @@ Public Class ActivitiesMenuTests
     lo_Rc.Save()
     Using lo_Watch As New DialogWatch
       MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
-      For Each lo_Case As Tuple(Of EventHandler, String, String) In {
-          Tuple.Create(New EventHandler(AddressOf RenbeTix.modMain.fMain.mnuLabelsRc_Click), " Form 1099 Recipient Labels Setup", "Castillo"),
-          Tuple.Create(New EventHandler(AddressOf RenbeTix.modMain.fMain.mnuLabelsCo_Click), " Company Labels Setup", "Juniper Landscaping")}
-        lo_Case.Item1.Invoke(RenbeTix.modMain.fMain, EventArgs.Empty)
+      For Each lo_Case As Tuple(Of Action, String, String) In {
+          Tuple.Create(New Action(Sub()
+                                    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuSetupRcSelection)
+                                    RenbeTix.frmRcSel.DefInstance.btnLabels.PerformClick()
+                                  End Sub), " Form 1099 Recipient Labels Setup", "Castillo"),
+          Tuple.Create(New Action(Sub() RenbeTix.modMain.fMain.mnuLabelsCo_Click(Nothing, EventArgs.Empty)), " Company Labels Setup", "Juniper Landscaping")}
+        lo_Case.Item1.Invoke()
         Application.DoEvents()
         Dim lo_Labels As RenbeTix.frmSpLabels = OpenForm(Of RenbeTix.frmSpLabels)()
         Dim li_Index As Integer = lo_Labels.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.Contains(lo_Case.Item3))
