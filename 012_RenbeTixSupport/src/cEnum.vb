@@ -2414,7 +2414,7 @@ Public Class cEnum
         OvertimeHourlyWages = 2
         OwnerPenBonus = Commission
         OwnerRegularIncome = Salary
-        Pay = 1031
+        Pay = RegularWages
         PenBonus = Bonus
         PersonalPay = 17
         Regular = RegularWages
@@ -3382,11 +3382,11 @@ Public Class cEnum
     End Enum
 
     Public Enum DataSourceFamily
-        ctCustom = 1
-        ctCustom1099 = 2
-        ctNone = 3
-        ctPayrollData = 4
-        ctSpecial = 5
+        ctCustom = 2
+        ctCustom1099 = 10
+        ctNone = 0
+        ctPayrollData = 14
+        ctSpecial = 12
     End Enum
 
     Public Enum DateFormat

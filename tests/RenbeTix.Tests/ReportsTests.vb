@@ -554,6 +554,19 @@ Public Class ReportsTests
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
   End Sub
 
+  <Fact>
+  Public Sub ANewCompanysDefaultSummaryOverviewNamesEachEmployee()
+    CompanyWithTwoPayrolls()
+    ' The layout the new company was made with: the employee's name heads each row.
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.SM_Overview, #1/1/2026#, #1/31/2026#)
+    Dim lo_Name As clsRpItem = lo_Rp.RpItemAL.Cast(Of clsRpItem)().Single(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 0)
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Cells As ArrayList = CType(lo_List(0).GetType.GetField("SmItemAL").GetValue(lo_List(0)), ArrayList)
+    Dim lo_Cell As Object = lo_Cells(lo_Rp.RpItemAL.IndexOf(lo_Name))
+    Assert.Contains("Okafor", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
