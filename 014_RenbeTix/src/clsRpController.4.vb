@@ -572,6 +572,8 @@ Partial Friend Class clsRpController
                 clsRpDP_Department.Generate_1099()
             Case Support.cEnumR.RpIdentifier.DepartmentCoCheck1099ByEmployee
                 clsRpDP_Department.Generate_1099()
+            Case Support.cEnumR.RpIdentifier.DP_User5_1099
+                clsRpDP_Department.Generate_1099()
 #End Region
 
             Case Support.cEnumR.RpIdentifier.DepartmentList

@@ -567,6 +567,64 @@ Public Class ReportsTests
     Assert.True(Inked(DrawPages(lo_Rp)(0)))
   End Sub
 
+  ''' <summary>Runs a Form 1099 report from its menu item, over 2006 where it asks for dates, showing the first recipient (or payment) its recipient list offers.</summary>
+  Private Shared Sub Run1099Report(ByVal ao_Menu As MenuItem, ByVal ab_Dates As Boolean)
+    Dim lo_Failures As New List(Of Exception)
+    If ab_Dates Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #12/31/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      For Each lo_Sel As RenbeTix.frmRpRcSel In Application.OpenForms.OfType(Of RenbeTix.frmRpRcSel)().ToList()
+        lo_Sel.btnDisplay.PerformClick()
+        Application.DoEvents()
+        lo_Sel.Close()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(1, TaxReportsTests.DrawPages())
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
+  <Fact>
+  Public Sub Form1099DetailsByRecipientAndUserDepartmentReportsRunFromTheirMenuItems()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoCmp WHERE Title = 'Nonemployee Compensation'", RenbeTix.modMain.go_Company.Connection)
+    Dim li_IdCoCmp As Integer = CInt(lo_Cmd.ExecuteScalar())
+    ' The by-recipient summary and the sixth user-defined department report, each with the
+    ' nonemployee compensation as their setup windows save it; the department one by recipient.
+    Layout(cEnumR.RpIdentifier.SM_ByRecipient0, New Integer() {cEnumB.RpItemFamily.Compensation, li_IdCoCmp})
+    Layout(cEnumR.RpIdentifier.DP_User5_1099, New Integer() {cEnumB.RpItemFamily.PayrollSummaryCmp, li_IdCoCmp})
+    Dim lo_Breakout As New RenbeTix.clsRpBreakout(cEnumB.BreakoutFamily.Independant, cEnumR.RpIdentifier.DP_User5_1099, cEnumB.Breakout.Recipient)
+    lo_Breakout.ListPosition = 1
+    lo_Breakout.Save()
+
+    ' Reports > Form 1099 Pay Date Reports > Details: the first payment.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Details, True)
+    Dim lo_Pa As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Details_1099), "mo_RpDataAL").Cast(Of Object)().Single()
+    Assert.Equal(1500D, CDec(lo_Pa.GetType.GetField("mc_GrossPay", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lo_Pa)))
+
+    ' Summary by recipient: the two quarters' compensation, and their total.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_ByRecipient0, True)
+    Dim lo_Rows As List(Of Decimal()) = SummaryRows()
+    Assert.Equal(1500D, lo_Rows.Where(Function(r) r(0) <> 0).First()(0))
+    Assert.Equal(3000D, lo_Rows.Last()(0))
+
+    ' Department report 665 runs over its default dates (this year's months, no dates window): its
+    ' totals row, of its one column.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, False)
+    Assert.Equal(cEnumR.RpIdentifier.DP_User5_1099, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Single(DepartmentRows().Single(Function(r) r.Key).Value)
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()

@@ -467,7 +467,7 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
-  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
+  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
     Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
     lo_Rc.Name.Last = as_Last
     lo_Rc.Name.First = "Rosa"
