@@ -625,6 +625,45 @@ Public Class ReportsTests
     Assert.Single(DepartmentRows().Single(Function(r) r.Key).Value)
   End Sub
 
+  <Fact>
+  Public Sub CertifiedPayrollRunsThroughItsProjectLeadInAndEmployeeWindowsToTheLastPay()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      ' Reports > Timesheet Reports > Certified Payroll: a new project, then OK.
+      RenbeTix.modMain.fMain.mnuRpTM_Certified.PerformClick()
+      Application.DoEvents()
+      Dim lo_Projects As RenbeTix.frmRpTM_Certified_ProjSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_ProjSel)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpTM_Certified_ProjSetup)(Sub(f)
+                                                                       f.txtTitle.Text = "Harbor Bridge"
+                                                                       f.btnOK.PerformClick()
+                                                                     End Sub, lo_Failures)
+      lo_Projects.btnAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Projects.lst.Items)
+      lo_Projects.btnOK.PerformClick()
+      Application.DoEvents()
+      ' The lead-in offers the two pay dates, the last one chosen; then the employees paid on it.
+      Dim lo_Lead As RenbeTix.frmRpTM_Certified_Leadin = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_Leadin)().Single()
+      Assert.Equal(2, lo_Lead.cboPayDate.Items.Count)
+      lo_Lead.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Employees As RenbeTix.frmRpTM_Certified_RecSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_RecSel)().Single()
+      Assert.Single(lo_Employees.lst.Items)
+      lo_Employees.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(1, TaxReportsTests.DrawPages())
+    ' The employee's row: the last pay's gross, social security and net (no timesheets, so no project hours).
+    Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTM_Certified), "mo_RpDataAL").Cast(Of Object)().Single()
+    Dim lo_T As Type = lo_Row.GetType
+    Assert.Equal(600D, CDec(lo_T.GetField("GrossPayroll").GetValue(lo_Row)))
+    Assert.Equal(la_Py(1).NetPay, CDec(lo_T.GetField("NetPay").GetValue(lo_Row)))
+    Assert.Equal(la_Py(1).GrossPay - la_Py(1).NetPay, CDec(lo_T.GetField("TotalDed").GetValue(lo_Row)))
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
