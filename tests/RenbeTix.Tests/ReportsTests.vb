@@ -555,7 +555,7 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
-  Public Sub ANewCompanysDefaultSummaryOverviewNamesEachEmployee()
+  Public Sub ANewCompanysDefaultSummaryLayoutsNameEachEmployeeAndGiveTheRegularWages()
     CompanyWithTwoPayrolls()
     ' The layout the new company was made with: the employee's name heads each row.
     Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.SM_Overview, #1/1/2026#, #1/31/2026#)
@@ -565,6 +565,10 @@ Public Class ReportsTests
     Dim lo_Cell As Object = lo_Cells(lo_Rp.RpItemAL.IndexOf(lo_Name))
     Assert.Contains("Okafor", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
     Assert.True(Inked(DrawPages(lo_Rp)(0)))
+
+    ' The income summary's first income column is the regular wages of the two pays.
+    Generate(cEnumR.RpIdentifier.SM_Income, #1/1/2026#, #1/31/2026#)
+    Assert.Contains(1400D, SummaryRows()(0))
   End Sub
 
   ''' <summary>Runs a Form 1099 report from its menu item, over 2006 where it asks for dates, showing the first recipient (or payment) its recipient list offers.</summary>
