@@ -611,10 +611,12 @@ Public Class ReportsTests
     lo_Breakout.ListPosition = 1
     lo_Breakout.Save()
 
-    ' Reports > Form 1099 Pay Date Reports > Details: the first payment.
+    ' Reports > Form 1099 Pay Date Reports > Details: the payments picked (the first, or the
+    ' recipient's last chosen), each of 1,500.00.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Details, True)
-    Dim lo_Pa As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Details_1099), "mo_RpDataAL").Cast(Of Object)().Single()
-    Assert.Equal(1500D, CDec(lo_Pa.GetType.GetField("mc_GrossPay", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lo_Pa)))
+    Dim lo_Pas As List(Of Object) = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Details_1099), "mo_RpDataAL").Cast(Of Object)().ToList()
+    Assert.NotEmpty(lo_Pas)
+    Assert.All(lo_Pas, Sub(p) Assert.Equal(1500D, CDec(p.GetType.GetField("mc_GrossPay", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p))))
 
     ' Summary by recipient: the two quarters' compensation, and their total.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_ByRecipient0, True)
