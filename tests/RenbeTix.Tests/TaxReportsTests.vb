@@ -404,6 +404,39 @@ Public Class TaxReportsTests
     Assert.Equal(1, DrawPages())
   End Sub
 
+  <Fact>
+  Public Sub InForm1099ModeA1099DIVPaymentIsPrintedInBox1aAndAddedUpOnThe1096()
+    StartWithCompany("Juniper Orchards")
+    ' The compensation's Qualified dividend check (report code 4096) is on.
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV, 4096)
+
+    ' Form 1099-DIV: the dividends paid in the compensation's default box are box 1a, total ordinary
+    ' dividends, and, qualified, box 1b.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    Assert.Equal(1, lo_Sel.lst.Items.Count)
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Contains("Castillo", lo_Preview.lblDIV_RcName.Text)
+    Assert.Equal("3000.00", lo_Preview.lblDIV_Ordinary.Text)
+    Assert.Equal("3000.00", lo_Preview.lblDIV_Qualified.Text)
+    Assert.Equal("", lo_Preview.lblDIV_GainTotal.Text)
+    lo_Preview.Close()
+
+    ' Form 1096 for the 1099-DIV forms: one form and its dividends.
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+    Application.DoEvents()
+    Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+    lo_1096.rdoDIV.Checked = True
+    lo_1096.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+    Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
+    Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+  End Sub
+
   ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
   Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
     Dim lc_Sum As Decimal = 0
@@ -466,18 +499,35 @@ Public Class TaxReportsTests
     Assert.Empty(lo_Failures)
   End Sub
 
-  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.</summary>
-  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String)
-    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+  ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
+  ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient is paid that.</summary>
+  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
+    Dim ls_Title As String = "Nonemployee Compensation"
+    If ae_FormType <> cEnum.Form1099Type.MISC Then
+      Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
+      ls_Title = "Investor Payment"
+      lo_CoCmp.Title = ls_Title
+      lo_CoCmp.Abbreviation = "Investor"
+      lo_CoCmp.ReportCode = ai_ReportCode
+      lo_CoCmp.Save()
+    End If
+    Dim lo_Rc As New N06S.clsRc(ae_FormType, 0, "OH")
     lo_Rc.Name.Last = as_Last
     lo_Rc.Name.First = "Rosa"
     lo_Rc.Name.Middle = ""
     lo_Rc.SSAN = as_SSAN
+    If ac_FedRate <> 0 Then
+      ' The company's federal income tax withheld at a percentage of the compensation.
+      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), ae_FormType)
+      lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+      lo_Tax.Rate = ac_FedRate
+      lo_Rc.TaxAL.Add(lo_Tax)
+    End If
     lo_Rc.Save()
     For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
       Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
       For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
-        If lo_Cmp.Title = "Nonemployee Compensation" Then lo_Cmp.Amount = 1500D
+        If lo_Cmp.Title = ls_Title Then lo_Cmp.Amount = 1500D
       Next
       lo_Pa.Calculate(True)
       lo_Pa.Save()
@@ -488,10 +538,87 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub InForm1099ModeForm945ShowsTheFederalIncomeTaxWithheld()
+    StartWithCompany("Juniper Orchards")
+    ' 10% of each 1,500.00 payment withheld, at the end of March and of June.
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
+
+    ' Reports > Tax Reports > Form 945: line 1 the tax withheld, line 4 the total, the monthly liability.
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRp1099TX_Form945) >= 1)
+    Dim lc_945 As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form945), "mc_RpData")
+    Assert.Equal({300D, 0D, 300D}, {lc_945(1), lc_945(2), lc_945(4)})
+    Dim lc_Monthly As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form945), "mc_Monthly")
+    Assert.Equal({0D, 0D, 150D, 0D, 0D, 150D}, lc_Monthly.Take(6).ToArray())
+    Assert.Equal(300D, ReportField(Of Decimal)(GetType(RenbeTix.clsRpTX_Form945), "mc_Annual"))
+  End Sub
+
+  <Fact>
+  Public Sub Form1099PaymentsWithChecksAreMarkedVoidByDateAsByRecipient()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' Both payments paid by check.
+    Dim lo_Ids As New List(Of Integer)
+    Dim lo_Table As New System.Data.DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT Id FROM aPa ORDER BY PayDate", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    For Each lo_Row As System.Data.DataRow In lo_Table.Rows
+      Dim lo_Pa As New N06S.clsPa(CInt(lo_Row("Id")), False)
+      lo_Pa.CheckNumber = 1001 + lo_Ids.Count
+      lo_Pa.SaveCheckNumber()
+      lo_Ids.Add(lo_Pa.Id)
+    Next
+    Assert.Equal(2, lo_Ids.Count)
+
+    ' Utilities > Delete Form 1099 Data by Date, "mark as void": the March payment is voided.
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_ByDate As New RenbeTix.frmUtPaDeleteByDate
+      lo_ByDate.Show()
+      Application.DoEvents()
+      lo_ByDate.chk.Checked = True
+      lo_ByDate.lst.SetSelected(UtilitiesMenuTests.IndexOfDate(lo_ByDate.lst, #3/31/2006#), True)
+      lo_ByDate.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was marked as void.", String.Join("|", lo_Watch.Messages))
+      lo_ByDate.Close()
+    End Using
+    ' ... by Recipient, "mark as void": the June payment.
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_ByRc As New RenbeTix.frmUtPaDeleteByRecipient
+      lo_ByRc.Show()
+      Application.DoEvents()
+      lo_ByRc.lstRecipients.SelectedIndex = 0
+      lo_ByRc.chk.Checked = True
+      lo_ByRc.lstDates.SetSelected(UtilitiesMenuTests.IndexOfDate(lo_ByRc.lstDates, #6/30/2006#), True)
+      lo_ByRc.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("One record was marked as void.", String.Join("|", lo_Watch.Messages))
+      lo_ByRc.Close()
+    End Using
+    ' Both are void, as a voided payment is stored.
+    For Each li_Id As Integer In lo_Ids
+      Assert.Equal(CInt(cEnum.Status.Void), CInt(ActivitiesMenuTests.Scalar("SELECT Status FROM aPa WHERE Id = ?", li_Id)))
+    Next
+  End Sub
+
+  <Fact>
   Public Sub The1099ElectronicFileHoldsTheRecipientsCompensation()
     StartWithCompany("Juniper Orchards")
     PayRecipientIn1099Mode("Castillo", "212-45-6789")
 
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
+    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
+    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
+    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
+    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
+    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
+  End Sub
+
+  ''' <summary>Setup > Magnetic Media Submitter (in 1099 mode the transmitter), then the 1099 electronic file of this company written from a Form 1099 window's Mag Media: its lines.</summary>
+  Private Shared Function Write1099File(ByVal ao_FormMenu As MenuItem) As String()
     ' Setup > Magnetic Media Submitter is, in 1099 mode, the transmitter.
     Dim lo_Failures As New List(Of Exception)
     CheckTests.WhenShown(Of RenbeTix.frmMM1099Transmitter)(Sub(f)
@@ -504,9 +631,9 @@ Public Class TaxReportsTests
     RenbeTix.modMain.fMain.mnuSetupMMSubmitter.PerformClick()
     Assert.Empty(lo_Failures)
 
-    ' Form 1099-MISC > Mag Media (shown with the magnetic media feature, which this edition does not
+    ' The form's Mag Media (shown with the magnetic media feature, which this edition does not
     ' have: the window is opened as the button opens it), this company, the file made in the folder chosen.
-    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    ao_FormMenu.PerformClick()
     Application.DoEvents()
     Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
     Assert.False(lo_Sel.btnMagMedia.Visible)
@@ -527,16 +654,240 @@ Public Class TaxReportsTests
       Assert.Empty(lo_Watch.Messages)
     End Using
 
-    ' The transmitter (T) from Setup, the payer (A), the recipient's 1099-MISC (B) with the
-    ' nonemployee compensation as amount 7, the payer's control totals (C) and the end (F), each 748 characters.
-    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "IRSTAX")
-    Assert.All(ls_Lines, Sub(l) Assert.Equal(748, l.Length))
+    Return File.ReadAllLines(ls_Folder & "IRSTAX")
+  End Function
+
+  <Fact>
+  Public Sub The1099ElectronicFileHoldsTheRecipientsDIVDividends()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV, 4096)
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV)
+
+    ' The payer (A) lists the amount codes of the DIV boxes its pays have lines in (the company's DIV
+    ' compensations: 1 ordinary dividends, 2 qualified by the check, 3 with 6/7/8 the gains, 9
+    ' nondividend, D/E liquidations); the recipient's 1099-DIV (B) holds the dividends as amounts 1
+    ' (total ordinary dividends) and 2 (qualified), the payer's control totals (C) as lines 1 and 2.
     Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
-    Assert.StartsWith("T2006 311234567" & "12A34", ls_Lines(0))
+    Assert.Equal("1236789DE", ls_Lines(1).Substring(27, 14).Trim())
     Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
-    Assert.Equal("000000300000", ls_Lines(2).Substring(126, 12))
-    Assert.Equal("C00000001", ls_Lines(3).Substring(0, 9))
-    Assert.Equal("000000000000300000", ls_Lines(3).Substring(123, 18))
+    Assert.Equal("000000300000" & "000000300000", ls_Lines(2).Substring(54, 24))
+    Assert.Equal("000000000000300000" & "000000000000300000", ls_Lines(3).Substring(15, 36))
+  End Sub
+
+  ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
+  Private Shared Function SumOfPays(ByVal ao_Pys As IEnumerable(Of N06S.clsPy), ByVal ab_Pot As Boolean, ByVal ParamArray ae_Anchors() As cEnum.DedAnchor) As Decimal
+    Dim lc_Sum As Decimal = 0
+    For Each lo_Py As N06S.clsPy In ao_Pys
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If ae_Anchors.Contains(lo_Ded.Anchor) Then lc_Sum += If(ab_Pot, lo_Ded.Pot, lo_Ded.Amount)
+      Next
+    Next
+    Return lc_Sum
+  End Function
+
+  ''' <summary>A field of a report's private structure.</summary>
+  Private Shared Function FieldOf(Of T)(ByVal ao_Row As Object, ByVal as_Name As String) As T
+    Return CType(ao_Row.GetType.GetField(as_Name).GetValue(ao_Row), T)
+  End Function
+
+  ''' <summary>A report menu item clicked, its date prompt (where it asks) answered with the year, its window shown and its pages drawn.</summary>
+  Private Shared Function RunYearReport(ByVal ao_Item As MenuItem, Optional ByVal ab_AsksDates As Boolean = False) As Integer
+    Dim lo_Failures As New List(Of Exception)
+    If ab_AsksDates Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                        f.rdoAnnual.Checked = True
+                                                                        f.btnOK.PerformClick()
+                                                                      End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      ao_Item.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+    Return DrawPages()
+  End Function
+
+  <Fact>
+  Public Sub Form943ScheduleHAndForm944FollowTheCompanyTypeAndAgreeWithThePayrolls()
+    StartWithCompany("Larkspur Farms")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#})
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#2/10/2006#}))
+    Dim lc_FIT As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed)
+    Dim lc_SSWages As Decimal = SumOfPays(lo_Pys, True, cEnum.DedAnchor.FICA_C)
+    Dim lc_MedWages As Decimal = SumOfPays(lo_Pys, True, cEnum.DedAnchor.Medicare_C)
+    Dim lc_Liability As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C)
+    Dim lc_January As Decimal = SumOfPays(lo_Pys.Take(1), False, cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C)
+    Assert.True(lc_FIT > 0)
+    Assert.Equal(2 * 800D + 600D, lc_SSWages)
+
+    ' Setup > Company's federal type (1 = Form 943, 2 = Schedule H, 3 = Form 944) picks the form
+    ' Reports > Tax Reports > Form 941 opens.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "1")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Dim lc_943 As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form943), "mc_RpData")
+    Assert.Equal(2, ReportField(Of Integer)(GetType(RenbeTix.clsRpTX_Form943), "mi_EmployeeCount"))
+    Assert.Equal({lc_SSWages, lc_MedWages, lc_FIT}, {lc_943(1), lc_943(3), lc_943(5)})
+    Assert.Equal(Math.Round(lc_SSWages * 0.124D, 2), lc_943(2))
+    ' The monthly liability follows the pays' taxes, to the cent (no fraction-of-cents line).
+    Assert.Equal(lc_January, ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_Form943), "mc_Monthly")(0))
+    Assert.Equal(lc_Liability, ReportField(Of Decimal)(GetType(RenbeTix.clsRpTX_Form943), "mc_Annual"))
+    Assert.Equal(0D, lc_943(8))
+
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "2")
+    Assert.Equal(2, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941))
+    Dim lc_H As Decimal() = ReportField(Of Decimal())(GetType(RenbeTix.clsRpTX_ScheduleH), "mc_RpData")
+    Assert.Equal({lc_SSWages, lc_MedWages, lc_FIT}, {lc_H(1), lc_H(3), lc_H(5)})
+    Assert.Equal(lc_H(2) + lc_H(4) + lc_H(5), lc_H(8))
+    ' FUTA's wages and 0.8% of them.
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), lc_H(10))
+    Assert.Equal(Math.Round(lc_H(10) * 0.008D, 2), lc_H(11))
+
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "3")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Assert.Equal(lc_SSWages, RenbeTix.clsRpTX_Form944.mu_Data.TotalWages)
+    Assert.Equal(lc_FIT, RenbeTix.clsRpTX_Form944.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(lc_SSWages, RenbeTix.clsRpTX_Form944.mu_Data.HolderForSSWagesAndTips)
+    Assert.Equal(lc_MedWages, RenbeTix.clsRpTX_Form944.mu_Data.TaxableMedicareWagesTips)
+    Assert.Equal(lc_January, RenbeTix.clsRpTX_Form944.mc_Monthly(0))
+    Assert.Equal(lc_Liability, RenbeTix.clsRpTX_Form944.mc_Annual)
+  End Sub
+
+  <Fact>
+  Public Sub Form940EZShowsTheYearsFUTAWagesAndTax()
+    StartWithCompany("Pinecrest Apiary")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #5/12/2006#})
+    ' Reports > Tax Reports > FUTA Reports > Form 940-EZ.
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_940EZ) >= 1)
+    Assert.Equal(1600D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    Assert.Equal({800D, 800D, 0D, 0D}, RenbeTix.clsRpTX_Form940.mc_QuarterPot)
+    Assert.Equal(Math.Round(1600D * 0.008D, 0, MidpointRounding.AwayFromZero), RenbeTix.clsRpTX_Form940.mc_FUTATax)
+  End Sub
+
+  <Fact>
+  Public Sub FormW3TotalsTheEmployeesW2s()
+    StartWithCompany("Saltmarsh Boatyard")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #6/9/2006#})
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#3/10/2006#}))
+    ' Reports > Tax Reports > Form W-3: one page totalling the W-2s.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FormW3))
+    Dim lo_W3 As RenbeTix.clsRpTX_FormW3.W3Type = ReportField(Of RenbeTix.clsRpTX_FormW3.W3Type)(GetType(RenbeTix.clsRpTX_FormW3), "mu_W3")
+    Assert.Equal(2, lo_W3.TotalW2s)
+    Assert.Equal(2200D, lo_W3.FedWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed), lo_W3.FedTax)
+    Assert.Equal(2200D, lo_W3.SSWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.FICA_E), lo_W3.SSTax)
+    Assert.Equal(2200D, lo_W3.MedWages)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Medicare_E), lo_W3.MedTax)
+    ' No state tax on these pays: the state box stays empty (FUTA's "**" is not a state).
+    Assert.Equal("", lo_W3.State)
+  End Sub
+
+  <Fact>
+  Public Sub FUTAWageListShowsEachEmployeesWagesForThePeriodChosen()
+    StartWithCompany("Copperbeech Dairy")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 30D, New Date() {#1/13/2006#, #2/10/2006#, #3/10/2006#, #4/7/2006#, #5/5/2006#, #6/2/2006#, #7/7/2006#})
+    ' Reports > Tax Reports > FUTA Reports > FUTA Wage List, for the year: 8,400.00 paid, 7,000.00 taxable, the rest excess.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_WageList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_WageList), "mo_RpDataAL")
+    Assert.Equal(2, lo_Rows.Count)
+    Assert.Equal("212-45-6789", FieldOf(Of String)(lo_Rows(0), "SSAN"))
+    Assert.Equal({8400D, 0D, 1400D, 7000D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), FieldOf(Of Decimal)(lo_Rows(1), "Taxable"))
+    Assert.Equal(8400D, FieldOf(Of Decimal)(lo_Rows(1), "Total"))
+  End Sub
+
+  <Fact>
+  Public Sub FUTAExemptListShowsThePreTaxPlanPayments()
+    StartWithCompany("Copperbeech Dairy")
+    ' One pay without, one with 100.00 to the cafeteria plan (before FUTA).
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#}, "Cafe")
+    Dim lo_Py As New N06S.clsPy(#2/10/2006#, #2/4/2006#, #2/10/2006#, lo_Pys(0).IdEm)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then
+        lo_Inc.Hours = 40
+        lo_Inc.Rate = 20D
+      End If
+    Next
+    For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+      If lo_Ded.Abbreviation = "Cafe" Then lo_Ded.Rate = 100D : lo_Ded.Amount = 100D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+
+    ' Reports > Tax Reports > FUTA Reports > FUTA Exempt List, for the year.
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_ExemptList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_ExemptList), "mo_RpDataAL")
+    Assert.Equal(2, lo_Rows.Count)
+    Assert.Equal("212-45-6789", FieldOf(Of String)(lo_Rows(0), "SSAN"))
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Rows(0), "Exempt"))
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Rows(1), "Exempt"))
+  End Sub
+
+  <Fact>
+  Public Sub TheMissouriWageFileHoldsTheEmployeesQuarterWages()
+    StartWithCompany("Riverbend Mercantile")
+    ' Missouri, with its unemployment tax on the company.
+    RenbeTix.modMain.go_Company.AddState("MO")
+    Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_UI.Title = "Missouri Unemployment"
+    lo_UI.Abbreviation = "MO UI"
+    lo_UI.Anchor = cEnum.DedAnchor.StateUI
+    lo_UI.TaxState = "MO"
+    lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Save()
+    PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#}, "MO UI")
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#4/7/2006#}, "MO UI")
+
+    ' Reports > Tax Reports > State Tax Reports, Missouri's MODES-4-7 wage report for the first quarter
+    ' (its entry in the list is named by a value of its own: the report is run as the list's OK runs it).
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    ' (009's MO-MODES-4-7 page drawing fails on its data; the report window's message is closed.)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_MO_MODES47, "MO", 0, Nothing)
+      RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+      RenbeTix.modMain.go_RpController.Process()
+      Application.DoEvents()
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+
+    ' The report's Mag Media button (shown with the magnetic media feature, which this edition does not
+    ' have), this company, the file made in the folder chosen under Missouri's file name.
+    RenbeTix.modMain.go_RpController.MagMedia()
+    Application.DoEvents()
+    Dim lo_MMSel As RenbeTix.frmMMSel = Application.OpenForms.OfType(Of RenbeTix.frmMMSel)().Single()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    Assert.Equal("UIWAGE.TXT", lo_Process.txtFile.Text)
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' ICESA records: transmitter (A), authorization (B), employer (E), the quarter's one employee (S) with
+    ' Missouri's code 29 and 1,600.00 wages in cents, the total (T) and the final record (F).
+    Dim ls_Lines As String() = File.ReadAllLines(ls_Folder & "UIWAGE.TXT")
+    Assert.Equal({"A", "B", "E", "S", "T", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
+    Assert.StartsWith("S212456789OKAFOR", ls_Lines(3))
+    Assert.Equal("29", ls_Lines(3).Substring(43, 2))
+    Assert.Equal("00000000160000", ls_Lines(3).Substring(49, 14))
+    Assert.StartsWith("T0000001", ls_Lines(4))
   End Sub
 
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
