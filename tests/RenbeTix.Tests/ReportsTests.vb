@@ -554,6 +554,122 @@ Public Class ReportsTests
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
   End Sub
 
+  <Fact>
+  Public Sub ANewCompanysDefaultSummaryLayoutsNameEachEmployeeAndGiveTheRegularWages()
+    CompanyWithTwoPayrolls()
+    ' The layout the new company was made with: the employee's name heads each row.
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.SM_Overview, #1/1/2026#, #1/31/2026#)
+    Dim lo_Name As clsRpItem = lo_Rp.RpItemAL.Cast(Of clsRpItem)().Single(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 0)
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Cells As ArrayList = CType(lo_List(0).GetType.GetField("SmItemAL").GetValue(lo_List(0)), ArrayList)
+    Dim lo_Cell As Object = lo_Cells(lo_Rp.RpItemAL.IndexOf(lo_Name))
+    Assert.Contains("Okafor", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
+    Assert.True(Inked(DrawPages(lo_Rp)(0)))
+
+    ' The income summary's first income column is the regular wages of the two pays.
+    Generate(cEnumR.RpIdentifier.SM_Income, #1/1/2026#, #1/31/2026#)
+    Assert.Contains(1400D, SummaryRows()(0))
+  End Sub
+
+  ''' <summary>Runs a Form 1099 report from its menu item, over 2006 where it asks for dates, showing the first recipient (or payment) its recipient list offers.</summary>
+  Private Shared Sub Run1099Report(ByVal ao_Menu As MenuItem, ByVal ab_Dates As Boolean)
+    Dim lo_Failures As New List(Of Exception)
+    If ab_Dates Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #12/31/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      For Each lo_Sel As RenbeTix.frmRpRcSel In Application.OpenForms.OfType(Of RenbeTix.frmRpRcSel)().ToList()
+        lo_Sel.btnDisplay.PerformClick()
+        Application.DoEvents()
+        lo_Sel.Close()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(1, TaxReportsTests.DrawPages())
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
+  <Fact>
+  Public Sub Form1099DetailsByRecipientAndUserDepartmentReportsRunFromTheirMenuItems()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoCmp WHERE Title = 'Nonemployee Compensation'", RenbeTix.modMain.go_Company.Connection)
+    Dim li_IdCoCmp As Integer = CInt(lo_Cmd.ExecuteScalar())
+    ' The by-recipient summary and the sixth user-defined department report, each with the
+    ' nonemployee compensation as their setup windows save it; the department one by recipient.
+    Layout(cEnumR.RpIdentifier.SM_ByRecipient0, New Integer() {cEnumB.RpItemFamily.Compensation, li_IdCoCmp})
+    Layout(cEnumR.RpIdentifier.DP_User5_1099, New Integer() {cEnumB.RpItemFamily.PayrollSummaryCmp, li_IdCoCmp})
+    Dim lo_Breakout As New RenbeTix.clsRpBreakout(cEnumB.BreakoutFamily.Independant, cEnumR.RpIdentifier.DP_User5_1099, cEnumB.Breakout.Recipient)
+    lo_Breakout.ListPosition = 1
+    lo_Breakout.Save()
+
+    ' Reports > Form 1099 Pay Date Reports > Details: the payments picked (the first, or the
+    ' recipient's last chosen), each of 1,500.00.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Details, True)
+    Dim lo_Pas As List(Of Object) = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Details_1099), "mo_RpDataAL").Cast(Of Object)().ToList()
+    Assert.NotEmpty(lo_Pas)
+    Assert.All(lo_Pas, Sub(p) Assert.Equal(1500D, CDec(p.GetType.GetField("mc_GrossPay", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p))))
+
+    ' Summary by recipient: the two quarters' compensation, and their total.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_ByRecipient0, True)
+    Dim lo_Rows As List(Of Decimal()) = SummaryRows()
+    Assert.Equal(1500D, lo_Rows.Where(Function(r) r(0) <> 0).First()(0))
+    Assert.Equal(3000D, lo_Rows.Last()(0))
+
+    ' Department report 665 runs over its default dates (this year's months, no dates window): its
+    ' totals row, of its one column.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, False)
+    Assert.Equal(cEnumR.RpIdentifier.DP_User5_1099, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Single(DepartmentRows().Single(Function(r) r.Key).Value)
+  End Sub
+
+  <Fact>
+  Public Sub CertifiedPayrollRunsThroughItsProjectLeadInAndEmployeeWindowsToTheLastPay()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      ' Reports > Timesheet Reports > Certified Payroll: a new project, then OK.
+      RenbeTix.modMain.fMain.mnuRpTM_Certified.PerformClick()
+      Application.DoEvents()
+      Dim lo_Projects As RenbeTix.frmRpTM_Certified_ProjSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_ProjSel)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpTM_Certified_ProjSetup)(Sub(f)
+                                                                       f.txtTitle.Text = "Harbor Bridge"
+                                                                       f.btnOK.PerformClick()
+                                                                     End Sub, lo_Failures)
+      lo_Projects.btnAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Projects.lst.Items)
+      lo_Projects.btnOK.PerformClick()
+      Application.DoEvents()
+      ' The lead-in offers the two pay dates, the last one chosen; then the employees paid on it.
+      Dim lo_Lead As RenbeTix.frmRpTM_Certified_Leadin = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_Leadin)().Single()
+      Assert.Equal(2, lo_Lead.cboPayDate.Items.Count)
+      lo_Lead.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Employees As RenbeTix.frmRpTM_Certified_RecSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_RecSel)().Single()
+      Assert.Single(lo_Employees.lst.Items)
+      lo_Employees.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(1, TaxReportsTests.DrawPages())
+    ' The employee's row: the last pay's gross, social security and net (no timesheets, so no project hours).
+    Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTM_Certified), "mo_RpDataAL").Cast(Of Object)().Single()
+    Dim lo_T As Type = lo_Row.GetType
+    Assert.Equal(600D, CDec(lo_T.GetField("GrossPayroll").GetValue(lo_Row)))
+    Assert.Equal(la_Py(1).NetPay, CDec(lo_T.GetField("NetPay").GetValue(lo_Row)))
+    Assert.Equal(la_Py(1).GrossPay - la_Py(1).NetPay, CDec(lo_T.GetField("TotalDed").GetValue(lo_Row)))
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()

@@ -501,7 +501,7 @@ Public Class TaxReportsTests
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
   ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient is paid that.</summary>
-  Private Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
+  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
     Dim ls_Title As String = "Nonemployee Compensation"
     If ae_FormType <> cEnum.Form1099Type.MISC Then
       Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
