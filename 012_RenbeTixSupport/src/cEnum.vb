@@ -91,7 +91,7 @@ Public Class cEnum
         Overtime = 1011
         OvertimeComp = 2
         ParachutePayments = 13
-        Pay = 1012
+        Pay = RegularWages
         QualifiedInvestment = Section1202Gain
         Regular = 1014
         RegularComp = 1
@@ -791,7 +791,7 @@ Public Class cEnum
         SIMPLE_IRA = Plan401k_C
         SocialS_tax_e = FICA_E
         SocialSecAdj = 1308
-        SocialSecurity = 1309
+        SocialSecurity = FICA_E
         SocialSecurityEmployee = Fica_Employee
         SocialSecurityEmployer = Fica_Company
         SOCSEC_EE = 1312

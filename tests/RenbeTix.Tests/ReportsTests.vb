@@ -564,6 +564,10 @@ Public Class ReportsTests
     Dim lo_Cells As ArrayList = CType(lo_List(0).GetType.GetField("SmItemAL").GetValue(lo_List(0)), ArrayList)
     Dim lo_Cell As Object = lo_Cells(lo_Rp.RpItemAL.IndexOf(lo_Name))
     Assert.Contains("Okafor", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
+    ' Its social security column (line 0, column 4) is the employee's social security tax of the two pays.
+    Dim lo_Soc As clsRpItem = lo_Rp.RpItemAL.Cast(Of clsRpItem)().Single(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 3)
+    lo_Cell = lo_Cells(lo_Rp.RpItemAL.IndexOf(lo_Soc))
+    Assert.Equal(86.8D, CDec(lo_Cell.GetType.GetField("Amount").GetValue(lo_Cell)))
     Assert.True(Inked(DrawPages(lo_Rp)(0)))
 
     ' The income summary's first income column is the regular wages of the two pays.
