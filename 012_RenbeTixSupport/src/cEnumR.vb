@@ -2147,7 +2147,7 @@ Public Class cEnumR
 		rpGL_ContribDetail = 31233
 		rpGL_ContribSummary = 31234
 		rpGL_DeptDetail = 31235
-		rpGL_DeptSummary = 31236
+		rpGL_DeptSummary = DP_DepartmentOverview
 		rpGL_LaborDetail = 31237
 		rpGL_LaborSummary = 31238
 		rpGL_PostedJournalEntries = 31239

@@ -257,6 +257,35 @@ Public Class ReportsTests
     Assert.Equal(New Decimal() {600D, la_Py(1).NetPay}, DepartmentRows().Last.Value)
   End Sub
 
+  <Fact>
+  Public Sub TheDepartmentReportRunFromItsMenuItemAsksForDatesAndCoversOnlyThePaysInsideThem()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    DepartmentLayout(la_Py(0))
+    ' Reports > Department / Job Reports > Department, over the second half of the month.
+    Dim lb_Asked As Boolean = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  lb_Asked = True
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/20/2026#
+                                                                  f.dtpEnd.Value = #1/31/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpDP_Department.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    lo_Dates.Dispose()
+    Assert.True(lb_Asked)
+    Assert.Equal(cEnumR.RpIdentifier.DP_DepartmentOverview, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Equal(#1/20/2026#, RenbeTix.modMain.go_RpController.DateStart)
+    ' Only the second pay.
+    Assert.Equal(New Decimal() {600D, la_Py(1).NetPay}, DepartmentRows().Last.Value)
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
