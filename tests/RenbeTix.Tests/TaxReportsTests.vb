@@ -437,6 +437,42 @@ Public Class TaxReportsTests
     Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
   End Sub
 
+  <Fact>
+  Public Sub InForm1099ModeA1099INTOrRPaymentIsPrintedInItsBox1AndAddedUpOnThe1096()
+    ' Form 1099-INT's box 1 is the interest, 1099-R's box 1 the gross distribution.
+    For Each ls_Form As String In New String() {"INT", "R"}
+      StartWithCompany("Juniper Orchards")
+      Dim le_Type As cEnum.Form1099Type = If(ls_Form = "INT", cEnum.Form1099Type.INT, cEnum.Form1099Type.R)
+      PayRecipientIn1099Mode("Castillo", "212-45-6789", le_Type)
+
+      If ls_Form = "INT" Then RenbeTix.modMain.fMain.mnuRp1099TX_Form1099INT.PerformClick() Else RenbeTix.modMain.fMain.mnuRp1099TX_Form1099R.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+      Assert.Equal(1, lo_Sel.lst.Items.Count)
+      lo_Sel.btnPreview.PerformClick()
+      Application.DoEvents()
+      Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+      If ls_Form = "INT" Then
+        Assert.Contains("Castillo", lo_Preview.lblINT_RcName.Text)
+        Assert.Equal("3000.00", lo_Preview.lblINT_Interest.Text)
+      Else
+        Assert.Contains("Castillo", lo_Preview.lblR_RcName.Text)
+        Assert.Equal("3000.00", lo_Preview.lblR_GrossDistribution.Text)
+      End If
+      lo_Preview.Close()
+
+      RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+      Application.DoEvents()
+      Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+      If ls_Form = "INT" Then lo_1096.rdoINT.Checked = True Else lo_1096.rdoR.Checked = True
+      lo_1096.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+      Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
+      Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Next
+  End Sub
+
   ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
   Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
     Dim lc_Sum As Decimal = 0
