@@ -69,17 +69,6 @@ Public Class ExportImportTests
     Assert.Equal(la_Lines.Count(Function(l) l.StartsWith("TRNS" & vbTab)), la_Lines.Count(Function(l) l = "ENDTRNS"))
   End Sub
 
-  ''' <summary>What the last payroll import logged, record by record (clsIm_Payroll's log for its report).</summary>
-  Private Shared Function PayrollImportLog() As List(Of String)
-    Dim lo_Log = CType(GetType(RenbeTix.clsIm_Payroll).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
-    Dim lo_List As New List(Of String)
-    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
-    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
-      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
-    Next
-    Return lo_List
-  End Function
-
   <Fact>
   Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
@@ -105,10 +94,10 @@ Public Class ExportImportTests
 
     ' The good record is a pay on the date; the second names no employee and is logged, not paid.
     Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
-    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", PayrollImportLog()))
+    Assert.True(lo_Records.Rows.Count = 1, String.Join("|", ImportLog(GetType(RenbeTix.clsIm_Payroll))))
     Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
     Assert.Equal(128.63D, CDec(lo_Records.Rows(0)("NetPay")))
-    Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", PayrollImportLog())
+    Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", ImportLog(GetType(RenbeTix.clsIm_Payroll)))
   End Sub
 
   <Fact>
@@ -334,8 +323,8 @@ Public Class ExportImportTests
     Assert.Equal(0D, la_Amounts.Sum())
   End Sub
 
-  ''' <summary>What the last legacy payroll import of the given class logged, record by record.</summary>
-  Private Shared Function LegacyPayrollImportLog(ByVal at_Import As Type) As List(Of String)
+  ''' <summary>What the last import of the given class logged, record by record (its log for its report).</summary>
+  Private Shared Function ImportLog(ByVal at_Import As Type) As List(Of String)
     Dim lo_Log = CType(at_Import.GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
     Dim lo_List As New List(Of String)
     If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
@@ -378,7 +367,7 @@ Public Class ExportImportTests
 
     ' The good record is a pay on the date (10 regular hours at 15 and 2 overtime hours at 22.50);
     ' the second names no employee and is logged, not paid.
-    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyStandard))
+    Dim lo_Log As List(Of String) = ImportLog(GetType(RenbeTix.clsIm_Legacy_PyStandard))
     Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
     Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
     Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
@@ -404,24 +393,13 @@ Public Class ExportImportTests
 
     ' The good record is a pay on the date (12 hours of the income it names at 15); the second
     ' names no employee and is logged, not paid.
-    Dim lo_Log As List(Of String) = LegacyPayrollImportLog(GetType(RenbeTix.clsIm_Legacy_PyAdvanced))
+    Dim lo_Log As List(Of String) = ImportLog(GetType(RenbeTix.clsIm_Legacy_PyAdvanced))
     Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
     Assert.True(lo_Records.Rows.Count = 1, String.Join("|", lo_Log))
     Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
     Assert.Equal(180D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
     Assert.Contains("2: No employee found with social security number 555-12-3456", lo_Log)
   End Sub
-
-  ''' <summary>What the last Form 1099 import logged, record by record (clsIm_Form1099's log for its report).</summary>
-  Private Shared Function Form1099ImportLog() As List(Of String)
-    Dim lo_Log = CType(GetType(RenbeTix.clsIm_Form1099).GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
-    Dim lo_List As New List(Of String)
-    If lo_Log.SimpleMsgOnly Then lo_List.Add(lo_Log.SimpleMsg)
-    For Each lo_Entry As RenbeTix.clsRpMC_ImLog.ImLogMsgType In lo_Log.MsgAL
-      lo_List.Add(lo_Entry.RecNum & ": " & lo_Entry.Verbiage)
-    Next
-    Return lo_List
-  End Function
 
   ''' <summary>
   ''' File > Import > Form 1099 Data in 1099 mode: a file made by hand becomes a payment to the
@@ -463,11 +441,11 @@ Public Class ExportImportTests
 
     Dim lo_Table As New DataTable
     lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT IdRc, PayDate, NetPay FROM aPa", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
-    Assert.True(lo_Table.Rows.Count = 1, String.Join("|", Form1099ImportLog()))
+    Assert.True(lo_Table.Rows.Count = 1, String.Join("|", ImportLog(GetType(RenbeTix.clsIm_Form1099))))
     Assert.Equal(lo_Rc.Id, CInt(lo_Table.Rows(0)("IdRc")))
     Assert.Equal(ld_PayDate, CDate(lo_Table.Rows(0)("PayDate")))
     Assert.Equal(640D, CDec(lo_Table.Rows(0)("NetPay")))
-    Assert.Contains("2: Error: No recipient found with this social security number: 345-67-8901", Form1099ImportLog())
+    Assert.Contains("2: Error: No recipient found with this social security number: 345-67-8901", ImportLog(GetType(RenbeTix.clsIm_Form1099)))
   End Sub
 
   ''' <summary>

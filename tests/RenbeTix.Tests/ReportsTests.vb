@@ -511,10 +511,10 @@ Public Class ReportsTests
     Dim la_Dates As Date() = {#1/13/2006#, #2/10/2006#, #3/10/2006#}
     TaxReportsTests.StartWithCompany("Quarry Hill Stoneworks")
     Dim ls_First As String = RenbeTix.modMain.go_Company.Database
-    TaxReportsTests.AddOhioUI()
+    TaxReportsTests.AddStateUI("OH", "Ohio")
     TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, la_Dates, "OH UI")
     SecondCompany(Sub()
-                    TaxReportsTests.AddOhioUI()
+                    TaxReportsTests.AddStateUI("OH", "Ohio")
                     TaxReportsTests.PayEmployee("201", "Lindqvist", "234-56-7890", 15D, la_Dates, "OH UI")
                   End Sub)
 

@@ -219,14 +219,17 @@ Public Class TaxReportsTests
     Assert.Equal(2, RenbeTix.modMain.go_RpController.PrintIndex)
   End Sub
 
-  ''' <summary>Ohio, as the open company's taxation state, with its unemployment tax ("OH UI") on the company.</summary>
-  Friend Shared Sub AddOhioUI()
-    RenbeTix.modMain.go_Company.AddState("OH")
+  ''' <summary>
+  ''' A state (e.g. "OH", "Ohio") added to the open company, with its unemployment tax on the company at 2.7%,
+  ''' abbreviated "OH UI".
+  ''' </summary>
+  Friend Shared Sub AddStateUI(ByVal as_State As String, ByVal as_Name As String)
+    RenbeTix.modMain.go_Company.AddState(as_State)
     Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
-    lo_UI.Title = "Ohio Unemployment"
-    lo_UI.Abbreviation = "OH UI"
+    lo_UI.Title = as_Name & " Unemployment"
+    lo_UI.Abbreviation = as_State & " UI"
     lo_UI.Anchor = cEnum.DedAnchor.StateUI
-    lo_UI.TaxState = "OH"
+    lo_UI.TaxState = as_State
     lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
     lo_UI.Rate0 = 2.7D
     lo_UI.Save()
@@ -235,7 +238,7 @@ Public Class TaxReportsTests
   <Fact>
   Public Sub TheStateUIReportIsSetUpAndDrawnFromTheStateTaxReports()
     StartWithCompany("Canal Street Bindery")
-    AddOhioUI()
+    AddStateUI("OH", "Ohio")
     PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
     PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")
 
@@ -864,16 +867,7 @@ Public Class TaxReportsTests
   <Fact>
   Public Sub TheMissouriWageFileHoldsTheEmployeesQuarterWages()
     StartWithCompany("Riverbend Mercantile")
-    ' Missouri, with its unemployment tax on the company.
-    RenbeTix.modMain.go_Company.AddState("MO")
-    Dim lo_UI As New N06S.clsCoDed(cEnum.TaxDed.Tax)
-    lo_UI.Title = "Missouri Unemployment"
-    lo_UI.Abbreviation = "MO UI"
-    lo_UI.Anchor = cEnum.DedAnchor.StateUI
-    lo_UI.TaxState = "MO"
-    lo_UI.Payer = cEnum.DedPayer.eCompanyOnly
-    lo_UI.Rate0 = 2.7D
-    lo_UI.Save()
+    AddStateUI("MO", "Missouri")
     PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#}, "MO UI")
     PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#4/7/2006#}, "MO UI")
 
