@@ -81,11 +81,11 @@ Module Program
         End Using
     End Function
 
-    Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference, ByVal lo_Resolver As DefaultAssemblyResolver) As Boolean
+    Private Function Retarget(ByVal as_File As String, ByVal ao_StandIn As AssemblyNameReference, ByVal ao_Resolver As DefaultAssemblyResolver) As Boolean
         Dim ls_Pdb As String = Path.ChangeExtension(as_File, ".pdb")
         Dim lb_Symbols As Boolean = File.Exists(ls_Pdb)
-        lo_Resolver.AddSearchDirectory(Path.GetDirectoryName(as_File))
-        Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = lo_Resolver}
+        ao_Resolver.AddSearchDirectory(Path.GetDirectoryName(as_File))
+        Dim lo_Params As New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = ao_Resolver}
         If lb_Symbols Then
             lo_Params.ReadSymbols = True
             lo_Params.SymbolStream = New MemoryStream(File.ReadAllBytes(ls_Pdb))
@@ -96,7 +96,7 @@ Module Program
         Catch ex As Exception When lb_Symbols AndAlso Not TypeOf ex Is BadImageFormatException
             ' symbols that can't be read: go on without them
             lb_Symbols = False
-            lo_Module = ModuleDefinition.ReadModule(as_File, New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = lo_Resolver})
+            lo_Module = ModuleDefinition.ReadModule(as_File, New ReaderParameters With {.InMemory = True, .ReadingMode = ReadingMode.Immediate, .AssemblyResolver = ao_Resolver})
         End Try
         Using lo_Module
             Dim lo_Refs As New List(Of TypeReference)
