@@ -2749,7 +2749,7 @@ Public Class cEnum
         Checking = 17
         CkAdd = 18
         CkSel = 19
-        Common = 20
+        Common = Payroll
         Company = 21
         Computer = 22
         Contacts = 23
@@ -2771,7 +2771,7 @@ Public Class cEnum
         Manual = 37
         Merge = 38
         Modify = 39
-        NoCompany = 40
+        NoCompany = Payroll
         Normal = 41
         Payables = 42
         Payroll1099 = 43

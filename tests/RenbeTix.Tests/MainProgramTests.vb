@@ -253,6 +253,41 @@ Public Class MainProgramTests
   End Sub
 
   ''' <summary>
+  ''' File > New Company, then Cancel: the open company stays in payroll mode, with its payroll menus,
+  ''' and File > Export > Employee Data lists and exports its two employees.
+  ''' </summary>
+  <Fact>
+  Public Sub NewCompanyCancelledLeavesTheOpenCompanyInPayrollMode()
+    SetupMenuTests.CloseWindows()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Spruce Hill Bakery")), "employees.xml")
+    Dim lo_Em As New PrivaDex.Employee With {.FirstName = "Ben", .LastName = "Moreau", .SSAN = "234567890"}
+    lo_Em.Save()
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+
+    ClickMenu(lo_Main.mnuFileNew)
+    lo_Main.MdiChildren.OfType(Of RenbeTix.frmCoNew_JET)().Single().btnCancel.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Payroll, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.Equal("Payroll Mode", lo_Main.lblMode.Text)
+    Assert.True(lo_Main.mnuReports.Visible)
+    Assert.True(lo_Main.mnuExEmployees.Visible)
+
+    Using lo_Watch As New DialogWatch
+      ClickMenu(lo_Main.mnuExEmployees)
+      Dim lo_Export As RenbeTix.frmEx_Employees = RenbeTix.frmEx_Employees.DefInstance
+      Assert.Equal(2, lo_Export.lst.Items.Count)
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.lst.SetSelected(1, True)
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+    Assert.Contains("Moreau", File.ReadAllText(ls_File))
+  End Sub
+
+  ''' <summary>
   ''' Activities > Switch Mode turns payroll mode into Form 1099 mode and back: the toolbar, the
   ''' mode label, the menu item's text and the mode's menus change with it, and the company opens
   ''' again in the mode it was closed in.
