@@ -245,6 +245,11 @@ Partial Public Class clsPMain
         fMain.mnuActivities.Enabled = lb_Open
         fMain.mnuReports.Enabled = lb_Open
         fMain.mnuReports1099.Enabled = lb_Open
+        For Each lo_Item As MenuItem In New MenuItem() {fMain.mnuUtilBackup, fMain.mnuUtPyDeleteByDate, fMain.mnuUtPyDeleteByEmployee, _
+                fMain.mnuUtPyChangePayDate, fMain.mnuUtPyRepairPots, fMain.mnuUtPaDeleteByDate, fMain.mnuUtPaDeleteByRecipient, _
+                fMain.mnuUtPaChangePayDate, fMain.mnuUtReportLayout, fMain.mnuUtTmDeleteByDate, fMain.mnuUtTmDeleteByEmployee}
+            lo_Item.Enabled = lb_Open
+        Next
         fMain.pnlToolbarPayroll.Enabled = lb_Open
         fMain.pnlToolBar1099.Enabled = lb_Open
         fMain.mnuTest.Visible = go_Program.TechSupport

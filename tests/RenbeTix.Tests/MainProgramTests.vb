@@ -104,9 +104,9 @@ Public Class MainProgramTests
 
   ''' <summary>
   ''' Answers the file dialog shown next (Mono's FileDialog form) with this file, as a user types
-  ''' its name and clicks Open.
+  ''' its name and clicks Open; with Nothing, as a user clicks Cancel.
   ''' </summary>
-  Private Shared Sub WhenFileDialogShown(ByVal as_FileSpec As String)
+  Friend Shared Sub WhenFileDialogShown(ByVal as_FileSpec As String)
     Dim lo_Timer As New Timer With {.Interval = 50}
     AddHandler lo_Timer.Tick,
       Sub()
@@ -119,6 +119,10 @@ Public Class MainProgramTests
         For Each lo_Field As Reflection.FieldInfo In lo_Form.GetType().GetFields(lo_Flags)
           If GetType(CommonDialog).IsAssignableFrom(lo_Field.FieldType) Then lo_Owner = lo_Field.GetValue(lo_Form)
         Next
+        If as_FileSpec Is Nothing Then
+          CType(GetType(FileDialog).GetField("cancelButton", lo_Flags).GetValue(lo_Owner), Button).PerformClick()
+          Return
+        End If
         CType(GetType(FileDialog).GetField("fileNameComboBox", lo_Flags).GetValue(lo_Owner), ComboBox).Text = as_FileSpec
         CType(GetType(FileDialog).GetField("openSaveButton", lo_Flags).GetValue(lo_Owner), Button).PerformClick()
       End Sub

@@ -180,6 +180,31 @@ Public Class UtilitiesMenuTests
     Assert.Equal(New List(Of Date) From {FirstPay, SecondPay}, ActivePayDates())
   End Sub
 
+  ''' <summary>
+  ''' Utilities > Restore Company Data closes the company before its file dialog; Cancel there
+  ''' leaves no company open, so the Utilities items that need one are off. Restore and Who Am I
+  ''' stay on, and Who Am I answers.
+  ''' </summary>
+  <Fact>
+  Public Sub RestoreCancelledInItsFileDialogTurnsOffTheUtilitiesThatNeedACompany()
+    PaidCompany("Aspen Court Florist")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Assert.True(lo_Main.mnuUtilBackup.Enabled)
+    MainProgramTests.WhenFileDialogShown(Nothing)
+    MainProgramTests.ClickMenu(lo_Main.mnuUtilRestore)
+    Assert.False(RenbeTix.modMain.go_Company.IsOpen)
+    For Each lo_Item As MenuItem In {lo_Main.mnuUtilBackup, lo_Main.mnuUtPyDeleteByDate, lo_Main.mnuUtPyDeleteByEmployee, lo_Main.mnuUtPyChangePayDate, _
+        lo_Main.mnuUtPyRepairPots, lo_Main.mnuUtPaDeleteByDate, lo_Main.mnuUtPaDeleteByRecipient, lo_Main.mnuUtPaChangePayDate, _
+        lo_Main.mnuUtReportLayout, lo_Main.mnuUtTmDeleteByDate, lo_Main.mnuUtTmDeleteByEmployee}
+      Assert.False(lo_Item.Enabled, lo_Item.Text)
+    Next
+    Assert.True(lo_Main.mnuUtilRestore.Enabled)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(lo_Main.mnuUtilWho)
+      Assert.Equal("Current User: The current user is: " & RenbeTix.modMain.go_User.Name.FormattedAs(cEnum.FormatName.Full), lo_Watch.Messages.Single())
+    End Using
+  End Sub
+
   <Fact>
   Public Sub DeletesAnEmployeesPayrollOfADate()
     PaidCompany("Willow Lane Kennels")
