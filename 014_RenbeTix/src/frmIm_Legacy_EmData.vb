@@ -212,7 +212,8 @@ Public Class frmIm_Legacy_EmData
         Dim i As Integer = 2
         Dim lb_Complete As Boolean = (mi_Identifier = 102)
 
-        If lb_Exists Then lo_Em = New clsEm(li_Id, True) Else lo_Em = New clsEm()
+        ' A new employee is made from the company's default employee and state, as File > Import > Employee Data makes one.
+        If lb_Exists Then lo_Em = New clsEm(li_Id, True) Else lo_Em = New clsEm("", go_Company.GetSetting("Employees", "Id Default", "0"), go_Company.GetSetting("Address", "State", ""))
         lo_Em.Status = StatusOf(as_F(1))
         lo_Em.Name.Last = as_F(i) : i += 1
         lo_Em.Name.First = as_F(i) : i += 1

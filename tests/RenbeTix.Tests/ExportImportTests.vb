@@ -402,6 +402,45 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' File > Import > Legacy Imports > Employee Data - Limited Format adds two employees made from
+  ''' the company's defaults, with its incomes and taxes: a legacy standard payroll file then pays
+  ''' them both, their taxes withheld.
+  ''' </summary>
+  <Fact>
+  Public Sub ImportsTwoLegacyEmployeesThatALegacyPayrollThenPays()
+    MainProgramTests.StartMain()
+    UtilitiesMenuTests.NewCompany("Poplar Ridge Hardware")
+    Dim ls_Folder As String = Path.GetDirectoryName(RenbeTix.modMain.go_Company.Database)
+    Dim ls_File As String = Path.Combine(ls_Folder, "Employee.Dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    ' Limited Format: record number, status, last, first, middle, SSN, number, street, city, state,
+    ' postal code, two phones, sex, spouse, birth, badge, job title, hired, raise, terminated.
+    File.WriteAllText(ls_File, _
+      """1"",""A"",""Okafor"",""Ada"","""",""123-45-6789"",""1"",""1 Elm St"",""Dayton"",""OH"",""45402"","""","""",""F"","""",""3/1/1970"","""",""Clerk"",""1/2/2006"","""",""""" & vbCrLf & _
+      """2"",""A"",""Moreau"",""Ben"","""",""234-56-7890"",""2"",""2 Oak St"",""Dayton"",""OH"",""45402"","""","""",""M"","""",""4/1/1975"","""",""Clerk"",""1/2/2006"","""",""""" & vbCrLf)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuImLegacyEmLimited)
+      Dim lo_Import As RenbeTix.frmIm_Legacy_EmData = Application.OpenForms.OfType(Of RenbeTix.frmIm_Legacy_EmData)().Single()
+      lo_Import.txtFile.Text = ls_File
+      lo_Import.btnImport.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("2 added, 0 updated, 0 skipped."))
+      lo_Import.Close()
+    End Using
+
+    ls_File = Path.Combine(ls_Folder, "Payroll.dat")
+    File.WriteAllText(ls_File, _
+      "A" & "123-45-6789" & "10".PadRight(10) & "15".PadRight(10) & Space(10) & Space(10) & Space(8) & Space(8) & Space(26) & vbCrLf & _
+      "A" & "234-56-7890" & "10".PadRight(10) & "15".PadRight(10) & Space(10) & Space(10) & Space(8) & Space(8) & Space(26) & vbCrLf)
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyStandard, ls_File, ld_PayDate)
+
+    Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
+    Assert.True(lo_Records.Rows.Count = 2, String.Join("|", ImportLog(GetType(RenbeTix.clsIm_Legacy_PyStandard))))
+    Assert.Equal(300D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+    Assert.All(lo_Records.Rows.Cast(Of DataRow)(), Sub(r) Assert.InRange(CDec(r("NetPay")), 1D, 149.99D))
+  End Sub
+
+  ''' <summary>
   ''' File > Import > Form 1099 Data in 1099 mode: a file made by hand becomes a payment to the
   ''' recipient its record names; a record naming no recipient is logged.
   ''' </summary>
