@@ -104,9 +104,9 @@ Public Class MainProgramTests
 
   ''' <summary>
   ''' Answers the file dialog shown next (Mono's FileDialog form) with this file, as a user types
-  ''' its name and clicks Open.
+  ''' its name and clicks Open; with Nothing, as a user clicks Cancel.
   ''' </summary>
-  Private Shared Sub WhenFileDialogShown(ByVal as_FileSpec As String)
+  Friend Shared Sub WhenFileDialogShown(ByVal as_FileSpec As String)
     Dim lo_Timer As New Timer With {.Interval = 50}
     AddHandler lo_Timer.Tick,
       Sub()
@@ -119,6 +119,10 @@ Public Class MainProgramTests
         For Each lo_Field As Reflection.FieldInfo In lo_Form.GetType().GetFields(lo_Flags)
           If GetType(CommonDialog).IsAssignableFrom(lo_Field.FieldType) Then lo_Owner = lo_Field.GetValue(lo_Form)
         Next
+        If as_FileSpec Is Nothing Then
+          CType(GetType(FileDialog).GetField("cancelButton", lo_Flags).GetValue(lo_Owner), Button).PerformClick()
+          Return
+        End If
         CType(GetType(FileDialog).GetField("fileNameComboBox", lo_Flags).GetValue(lo_Owner), ComboBox).Text = as_FileSpec
         CType(GetType(FileDialog).GetField("openSaveButton", lo_Flags).GetValue(lo_Owner), Button).PerformClick()
       End Sub
@@ -250,6 +254,41 @@ Public Class MainProgramTests
     Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
     Assert.Equal("&1 Cedar Ridge Roofing", lo_Main.mnuLastFour1.Text)
     Assert.False(lo_Main.mnuLastFour0.Visible)
+  End Sub
+
+  ''' <summary>
+  ''' File > New Company, then Cancel: the open company stays in payroll mode, with its payroll menus,
+  ''' and File > Export > Employee Data lists and exports its two employees.
+  ''' </summary>
+  <Fact>
+  Public Sub NewCompanyCancelledLeavesTheOpenCompanyInPayrollMode()
+    SetupMenuTests.CloseWindows()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Spruce Hill Bakery")), "employees.xml")
+    Dim lo_Em As New PrivaDex.Employee With {.FirstName = "Ben", .LastName = "Moreau", .SSAN = "234567890"}
+    lo_Em.Save()
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+
+    ClickMenu(lo_Main.mnuFileNew)
+    lo_Main.MdiChildren.OfType(Of RenbeTix.frmCoNew_JET)().Single().btnCancel.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnum.ProgramMode.Payroll, RenbeTix.modMain.go_Program.ProgramMode)
+    Assert.Equal("Payroll Mode", lo_Main.lblMode.Text)
+    Assert.True(lo_Main.mnuReports.Visible)
+    Assert.True(lo_Main.mnuExEmployees.Visible)
+
+    Using lo_Watch As New DialogWatch
+      ClickMenu(lo_Main.mnuExEmployees)
+      Dim lo_Export As RenbeTix.frmEx_Employees = RenbeTix.frmEx_Employees.DefInstance
+      Assert.Equal(2, lo_Export.lst.Items.Count)
+      lo_Export.lst.SetSelected(0, True)
+      lo_Export.lst.SetSelected(1, True)
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+    Assert.Contains("Moreau", File.ReadAllText(ls_File))
   End Sub
 
   ''' <summary>
