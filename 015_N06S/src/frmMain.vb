@@ -10,6 +10,8 @@ Public Class frmMain
 		InitializeComponent()
 
 		'Add any initialization after the InitializeComponent() call
+		' Under Mono the designer's MdiClient1 is not taken as the form's MDI client; behind it, the real one (holding fMenu) shows.
+		MdiClient1.SendToBack()
 
 	End Sub
 
