@@ -52,12 +52,13 @@ Partial Public Class clsPMain
 
         ' *****************************************************************************************************
         ' Set-up and load objects
-        go_Program = New RenbeTix.Common.cProgram
-        go_Program.GetPersistedData()
+        ' The globals live in N06S.exe: the first touch loads it, so they are set once setup is known complete.
+        Dim lo_Program As New RenbeTix.Common.cProgram
+        lo_Program.GetPersistedData()
 
         ' *****************************************************************************************************
         ' First time run of a new edition type: Start the Setup Program
-        If Not go_Program.SetupComplete Then
+        If Not lo_Program.SetupComplete Then
             Try
                 lo_Prev.StartInfo.FileName = "N06S.exe"
                 lo_Prev.StartInfo.WindowStyle = ProcessWindowStyle.Normal
@@ -73,6 +74,7 @@ Partial Public Class clsPMain
                 End
             End Try
         End If
+        go_Program = lo_Program
 
         ' *****************************************************************************************************
         ' Persisted settings to constructor
