@@ -2720,7 +2720,8 @@ Public Class cEnum
         Body = 10
         Demo_SinglePayroll = 11
         Enterprise_SQL = 12
-        Invalid = 13
+        ''' <summary>An activation code the program does not know (ValidateActivation sets None).</summary>
+        Invalid = None
         None = 0
         Personal = 14
         Personal_Plus = 15

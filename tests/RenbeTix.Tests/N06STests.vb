@@ -14,9 +14,9 @@ Imports N06S
 Public Class N06STests
 
   ''' <summary>
-  ''' A control of the form by its field name (the designer's Friend WithEvents field).
+  ''' A control or menu item of the form by its field name (the designer's Friend WithEvents field).
   ''' </summary>
-  Private Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
+  Private Shared Function Ctl(Of T)(ByVal ao_Form As Form, ByVal as_Name As String) As T
     Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
     Dim lo_Property As Reflection.PropertyInfo = ao_Form.GetType().GetProperty(as_Name, le_Any)
     If lo_Property IsNot Nothing Then Return CType(lo_Property.GetValue(ao_Form, Nothing), T)
@@ -269,6 +269,43 @@ Public Class N06STests
       Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
     Finally
       If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' Action > Enter Activation Code with a made-up code (one the program refuses): frmActivation
+  ''' says "Invalid Activation Code" and stays on its code page, and the code is not kept.
+  ''' </summary>
+  <Fact>
+  Public Sub AMadeUpActivationCodeIsRefusedAndNotKept()
+    ' The setup program's own start (clsMain.Main), behind the activation check.
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    N06S.modMain.fMain = New N06S.frmMain
+    N06S.modMain.fMenu = New frmMenu
+    N06S.modMain.fMenu.MdiParent = N06S.modMain.fMain
+    N06S.modMain.fMenu.Show()
+    N06S.modMain.fMain.Show()
+    Dim lo_Failures As New List(Of Exception)
+    Try
+      Using lo_Watch As New DialogWatch
+        CheckTests.WhenShown(Of frmActivation)(
+          Sub(f)
+            Ctl(Of TextBox)(f, "txtAct").Text = "ZZ-ZZ"
+            Ctl(Of Button)(f, "btnNext").PerformClick()
+            Assert.True(Ctl(Of Panel)(f, "pnlAct").Visible)
+            f.Close()
+          End Sub, lo_Failures)
+        Ctl(Of MenuItem)(N06S.modMain.fMain, "mnuActivation").PerformClick()
+        Assert.Empty(lo_Failures)
+        Assert.Equal(1, lo_Watch.Messages.Count)
+        Assert.StartsWith("Invalid Activation Code: ", lo_Watch.Messages(0))
+      End Using
+      Assert.Equal("", modMain.go_Program.Persisted.Authentication.Activation)
+    Finally
+      N06S.modMain.fMain.Dispose()
+      N06S.modMain.fMain = Nothing
+      N06S.modMain.fMenu = Nothing
     End Try
   End Sub
 
