@@ -15,9 +15,12 @@ Partial Public Class frmMainStartWizard
   ''' <summary>
   ''' WithEvents lets SysProgressMeter receive its WayPoint events.
   ''' </summary>
-  WithEvents mo_DBCommon As Database.cDbCommon
+  WithEvents mo_DBCommon As New Database.cDbCommon
 
   Private Sub frmMainStartWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    ' Every page takes the place and size the designer gives the database page.
+    mo_Location = pnlJETMakeDatabase.Location
+    mo_Size = pnlJETMakeDatabase.Size
     ' Without SQL the provider page is never shown, and Previous stays disabled on the folder
     ' page.
     If go_Program.SQLIsAvailable Then

@@ -85,6 +85,36 @@ Public Class MainProgramTests
                  RenbeTix.modMain.go_Company.GetSetting("Identification", "Lock Option", ""))
   End Sub
 
+  ''' <summary>
+  ''' The first start after setup (clsPMain.Main with no provider chosen yet) runs the Start Wizard
+  ''' (clsPMain.TryStartWizard): on Jet a blank folder is refused, a chosen folder gets N06.cmn, and
+  ''' the main window opens on it.
+  ''' </summary>
+  <Fact>
+  Public Sub StartWizardMakesTheJetCommonDatabaseInTheChosenFolderAndTheMainWindowOpensOnIt()
+    RenbeTix.modMain.go_Program = New cProgram
+    Dim ls_Folder As String = DatabaseTests.NewFolder()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmMainStartWizard)(
+        Sub(f)
+          f.txtJETCommonFolder.Text = " "
+          f.btnNext.PerformClick()                             ' JETCommonFolder: refused
+          f.txtJETCommonFolder.Text = ls_Folder
+          f.btnNext.PerformClick()                             ' JETCommonFolder: makes the common database
+          Assert.Equal("Finish", f.btnNext.Text)
+          f.btnNext.PerformClick()                             ' JETMakeDatabase: Finish
+        End Sub, lo_Failures)
+      Dim lo_Try As Reflection.MethodInfo = GetType(RenbeTix.clsPMain).GetMethod("TryStartWizard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+      Dim lb_Done As Boolean = CBool(lo_Try.Invoke(Nothing, Nothing))
+      Assert.Empty(lo_Failures)
+      Assert.True(lb_Done)
+      Assert.Equal({"Invalid Folder: The folder for common data cannot be blank."}, lo_Watch.Messages)
+    End Using
+    Assert.True(File.Exists(Path.Combine(ls_Folder, "N06.cmn")))
+    ShowMain()
+    Assert.Equal(0, RenbeTix.modMain.go_Program.GetCompanyCount())
+  End Sub
 
   Friend Shared Sub ClickMenu(ByVal ao_Item As MenuItem)
     ao_Item.PerformClick()
