@@ -1461,7 +1461,7 @@ Public Class cEnumB
     EmployeeHoursZeroAmount = 101 'zero amounts
     EmployeeTitleOnly = 102 'title with no em number
     Individual = 99999
-    Add_Crdt = 100000
+    Add_Crdt = Variable
     Addendum = 100001
     AdjustedBbf = PreBalRemainder
     Amount = 100003
@@ -1507,11 +1507,11 @@ Public Class cEnumB
     EndingDate = PeriodEndDate
     Eqp = 100044
     Expert = 100045
-    ExpReimbursement = 100046
+    ExpReimbursement = Fixed
     FeeAmount = 100047
     Fix = FixedCount
     FixAmt = 100049
-    Fixed_Amount = Fixed
+    Fixed_Amount = FixedCount
     FixedAmount = Fixed
     FixedAmt = Fixed
     Form1099Check = AmtPer1099ChkPnt

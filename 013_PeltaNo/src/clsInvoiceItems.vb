@@ -400,7 +400,7 @@ Public Class clsInvoiceItems
                         cEnumB.InvCalc.NoCalc
                     ' These kinds carry a rate or amount only, so their quantity is zero.
                     md_QtyCount = 0 'Rates there are not Quantity
-                Case Is = cEnumB.InvCalc.Fixed
+                Case Is = cEnumB.InvCalc.FixedCount
                     md_QtyCount = md_FixedCount
                 Case Is = cEnumB.InvCalc.PyCount
                     ' --------------------------------------------

@@ -16,7 +16,7 @@ Public Class N06STests
   ''' <summary>
   ''' A control of the form by its field name (the designer's Friend WithEvents field).
   ''' </summary>
-  Private Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
+  Friend Shared Function Ctl(Of T As Control)(ByVal ao_Form As Form, ByVal as_Name As String) As T
     Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
     Dim lo_Property As Reflection.PropertyInfo = ao_Form.GetType().GetProperty(as_Name, le_Any)
     If lo_Property IsNot Nothing Then Return CType(lo_Property.GetValue(ao_Form, Nothing), T)

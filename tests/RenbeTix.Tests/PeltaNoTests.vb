@@ -59,9 +59,9 @@ Public Class PeltaNoTests
   ''' A master billing item written to the common database, then put on the company's invoice item list
   ''' (frmMastItmAdd, then frmCoItmAdd's Add).
   ''' </summary>
-  Private Shared Sub AddItem(ByVal as_Title As String, ByVal ae_Calc As cEnumB.InvCalc, ByVal ad_Rate As Decimal,
+  Private Shared Function AddItem(ByVal as_Title As String, ByVal ae_Calc As cEnumB.InvCalc, ByVal ad_Rate As Decimal,
       Optional ByVal ad_FixedCount As Decimal = 0, Optional ByVal ab_ApplyNeg As Boolean = False,
-      Optional ByVal ab_NoEffectTtl As Boolean = False)
+      Optional ByVal ab_NoEffectTtl As Boolean = False) As Integer
     Dim lo_Mas As New N06S.clsMasInvItm
     lo_Mas.Title = as_Title
     lo_Mas.KeyWord = as_Title
@@ -79,7 +79,8 @@ Public Class PeltaNoTests
     Dim lo_Co As New N06S.clsCoInvItm(New N06S.clsMasInvItm(N06S.modMain.go_Program.Connection, lo_Mas.Id))
     lo_Co.ListPosition = lo_Mas.Id
     lo_Co.Save(N06S.modMain.go_Company.Connection)
-  End Sub
+    Return lo_Co.Id
+  End Function
 
   ''' <summary>
   ''' The invoice report controller as the invoice list makes it (its constructor is the module's own).
@@ -112,7 +113,7 @@ Public Class PeltaNoTests
     Using New DialogWatch()
       Dim lo_Co As cCo = OpenCompany()
       Try
-        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 25D, 1D)
+        AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 25D, 1D)
         AddItem("Payroll Records Processed", cEnumB.InvCalc.PayrollRecordsProcessed, 2.5D)
         AddItem("Payroll Checks Printed", cEnumB.InvCalc.PayrollChecksPrinted, 0.4D)
 
@@ -151,9 +152,9 @@ Public Class PeltaNoTests
     Using New DialogWatch()
       Dim lo_Co As cCo = OpenCompany()
       Try
-        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 40D, 1D)
-        AddItem("Loyalty Credit", cEnumB.InvCalc.BasicService, 7.5D, 1D, ab_ApplyNeg:=True)
-        AddItem("Courtesy Review", cEnumB.InvCalc.BasicService, 12D, 1D, ab_NoEffectTtl:=True)
+        AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 40D, 1D)
+        AddItem("Loyalty Credit", cEnumB.InvCalc.FixedCount, 7.5D, 1D, ab_ApplyNeg:=True)
+        AddItem("Courtesy Review", cEnumB.InvCalc.FixedCount, 12D, 1D, ab_NoEffectTtl:=True)
 
         Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
         Assert.Equal(40D, lo_Inv.InvSubTotal)
@@ -165,6 +166,46 @@ Public Class PeltaNoTests
         Dim lo_Total As PeltaNo.clsRpInv.ItemLine = CType(lo_Lines(lo_Lines.Count - 1), PeltaNo.clsRpInv.ItemLine)
         Assert.Equal("32.50", lo_Total.Total)
       Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A fixed amount typed in the item's window (frmCoItmMod) keeps its price on the invoice, a fixed
+  ''' quantity item bills its rate times its count and a per-record item its rate times the records; the
+  ''' invoice window shows and saves their sum.
+  ''' </summary>
+  <Fact>
+  Public Sub FixedItemsKeepTheirPriceInTheInvoiceWindowAndItsSave()
+    Using New DialogWatch()
+      MainProgramTests.StartMain()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim li_Basic As Integer = AddItem("Basic Service", cEnumB.InvCalc.BasicService, 0D)
+        AddItem("Setup Hours", cEnumB.InvCalc.FixedCount, 45D, 2D)
+        AddItem("Payroll Records Processed", cEnumB.InvCalc.PayrollRecordsProcessed, 3.75D)
+
+        ' Invoice Setup > Modify: the fixed amount's price.
+        Dim lo_Mod As New PeltaNo.frmCoItmMod(New N06S.clsCoInvItm(lo_Co.Connection, li_Basic))
+        lo_Mod.Show()
+        N06STests.Ctl(Of TextBox)(lo_Mod, "txtAmount").Text = "45.00"
+        N06STests.Ctl(Of Button)(lo_Mod, "btnOK").PerformClick()
+        Application.DoEvents()
+
+        Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
+        Dim lo_Form As New PeltaNo.frmCoInvoice(lo_Inv, 0)
+        lo_Form.Show()
+        Application.DoEvents()
+        Dim lo_Rows = N06STests.Ctl(Of ListView)(lo_Form, "Lsv").Items.Cast(Of ListViewItem)().ToDictionary(Function(r) r.Text, Function(r) r.SubItems(3).Text)
+        Assert.Equal("45.00", lo_Rows("Basic Service"))
+        Assert.Equal("90.00", lo_Rows("Setup Hours"))
+        Assert.Equal("7.50", lo_Rows("Payroll Records Processed"))
+        Assert.Equal("Total: 142.50", N06STests.Ctl(Of Label)(lo_Form, "lblTotal").Text)
+        N06STests.Ctl(Of Button)(lo_Form, "btnSave").PerformClick()
+        Assert.Equal(142.5D, New PeltaNo.clsInv(lo_Co.Connection, lo_Inv.Id).InvTotal)
+      Finally
+        SetupMenuTests.CloseWindows()
         lo_Co.Close()
       End Try
     End Using
@@ -241,7 +282,7 @@ Public Class PeltaNoTests
     Using New DialogWatch()
       Dim lo_Co As cCo = OpenCompany()
       Try
-        AddItem("Basic Service", cEnumB.InvCalc.BasicService, 10D, 1D)
+        AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 10D, 1D)
         For Each ls_Num As String In New String() {"12", "9"}
           Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
           lo_Inv.InvoiceNumber = ls_Num
