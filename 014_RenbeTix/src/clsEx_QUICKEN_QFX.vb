@@ -77,7 +77,6 @@ Public Class clsEx_Quicken_QFX
             'General
 
             'General ISO codes: USD (US Dollar)
-            'U.S. Bank ABA id: 256078446
 
             'MAIN DATA BLOCK
             Writer.WriteLine("<OFX>")
@@ -119,32 +118,58 @@ Public Class clsEx_Quicken_QFX
 
             'BANKACCTFROM BLOCK 
 
+            Dim lo_CkAct As New RenbeTix.Check.cCkAct(go_Company.Connection, li_IdCkAct)
             Writer.WriteLine("<BANKACCTFROM>")
-            Writer.WriteLine("<BANKID>256078446")
-            Writer.WriteLine("<ACCTID>715906-02-0")
+            Writer.WriteLine("<BANKID>" & lo_CkAct.BankACH)
+            Writer.WriteLine("<ACCTID>" & lo_CkAct.Account)
             Writer.WriteLine("<ACCTTYPE>CHECKING")
             Writer.WriteLine("</BANKACCTFROM>")
 
             Writer.WriteLine("<BANKTRANLIST>")
-            Writer.WriteLine("<DTSTART>20050101120000")
-            Writer.WriteLine("<DTEND>20050131120000")
+            Writer.WriteLine("<DTSTART>" & Format(ad_DateStart, "yyyyMMdd") & "120000")
+            Writer.WriteLine("<DTEND>" & Format(ad_DateEnd, "yyyyMMdd") & "120000")
 
-            'STMTTRN BLOCK
-            Writer.WriteLine("<STMTTRN>")
+            ' The period's pays written on the checking account, in employee list order, as the
+            ' Quicken export reads them.
+            lo_cmd.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
+              "WHERE PayDate BETWEEN ? AND ? AND aPy.IdCkAct = ? AND aPy.Status = ? ORDER BY aEm.ListPosition"
+            lo_cmd.Parameters.AddWithValue("@DateStart", ad_DateStart)
+            lo_cmd.Parameters.AddWithValue("@DateEnd", ad_DateEnd)
+            lo_cmd.Parameters.AddWithValue("@IdCkAct", li_IdCkAct)
+            lo_cmd.Parameters.AddWithValue("@Status", CInt(cEnum.Status.Active))
+            Dim lo_DT As New DataTable
+            Dim lo_DA As New OleDb.OleDbDataAdapter(lo_cmd)
+            lo_DA.Fill(lo_DT)
+            mu_Log.IsPyActive = True
 
-            'Add transaction
-            Writer.WriteLine("<TRNTYPE>CHECK")
+            For Each lo_Row As DataRow In lo_DT.Rows
+                Dim lo_Py As New clsPy(CInt(lo_Row.Item("Id")), False)
+                If lb_IncludeAll Or Not cGen.BitCheck(lo_Py.Switches, cEnum.PySwitches.HasExported) Then
+                    mu_Log.PyCount += 1
+                    Dim lo_Em As New clsEm(lo_Py.IdEm, False)
 
-            '<DTPOSTED>YYYYMMDD120000
-            Writer.WriteLine("<DTPOSTED>20050101120000")
+                    'STMTTRN BLOCK
+                    Writer.WriteLine("<STMTTRN>")
 
-            '<TRNAMT>-123.45
-            Writer.WriteLine("<TRNAMT>-123.45")
+                    'Add transaction
+                    Writer.WriteLine("<TRNTYPE>CHECK")
 
-            Writer.WriteLine("<CHECKNUM>5000")
+                    '<DTPOSTED>YYYYMMDD120000
+                    Writer.WriteLine("<DTPOSTED>" & Format(lo_Py.PayDate, "yyyyMMdd") & "120000")
 
-            Writer.WriteLine("<NAME>JOHN SMITH")
-            Writer.WriteLine("</STMTTRN>")
+                    '<TRNAMT>-123.45
+                    Writer.WriteLine("<TRNAMT>-" & Format(lo_Py.NetPay, "0.00"))
+
+                    Writer.WriteLine("<FITID>" & lo_Py.Id)
+                    If lo_Py.CheckNumber >= 0 Then Writer.WriteLine("<CHECKNUM>" & lo_Py.CheckNumber)
+
+                    Writer.WriteLine("<NAME>" & lo_Em.Name.FormattedAs(li_NameFormat))
+                    Writer.WriteLine("</STMTTRN>")
+                    lo_Py.ThrowSwitch(cEnum.PySwitches.HasExported, True)
+                Else
+                    mu_Log.PySkipped += 1
+                End If
+            Next
             Writer.WriteLine("</BANKTRANLIST>")
             Writer.WriteLine("</STMTRS>")
             Writer.WriteLine("</STMTTRNRS>")
@@ -155,6 +180,14 @@ Public Class clsEx_Quicken_QFX
 
             ' Close flushes the buffered text to disk.
             Writer.Close()
+
+            If mu_Log.PyCount = 0 Then
+                mu_Log.Result = cEnumB.ExResult.[Nothing]
+                mu_Log.Reason = "There was nothing found to export."
+            Else
+                mu_Log.Result = cEnumB.ExResult.Successful
+                mu_Log.Reason = ""
+            End If
 
         Catch ex As System.IO.IOException
 

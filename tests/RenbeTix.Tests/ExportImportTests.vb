@@ -225,6 +225,39 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Quicken QFX writes one bank transaction a pay of the period: its date, net pay and employee.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTwoPaysToQuickenQFXWithEachEmployeesNetPayAndDate()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Larch Street Bakery")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.qfx")
+    ' A second employee paid on the second pay date.
+    Dim lo_Em As New PrivaDex.Employee()
+    lo_Em.FirstName = "Ben"
+    lo_Em.LastName = "Ito"
+    lo_Em.SSAN = "987654321"
+    lo_Em.Save()
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(PrivaDexTests.EmployeeHours("987-65-4321", "30", "20"), #6/30/2006#, #6/17/2006#, #6/30/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Quicken QFX")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/17/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim ls_Text As String = File.ReadAllText(ls_File)
+    Dim la_Pays As String() = ls_Text.Split({"<STMTTRN>"}, StringSplitOptions.None).Skip(1).ToArray()
+    Assert.Equal(2, la_Pays.Length)
+    Assert.All(la_Pays, Sub(p) Assert.Contains("<DTPOSTED>20060630120000", p))
+    Assert.Contains(la_Pays, Function(p) p.Contains("<TRNAMT>-615.51") And p.Contains("<NAME>Ada Okafor"))
+    Assert.Contains(la_Pays, Function(p) p.Contains("<TRNAMT>-478.81") And p.Contains("<NAME>Ben Ito"))
+  End Sub
+
+  ''' <summary>
   ''' The other file formats frmExFile writes, each run as the menu runs it with all items and no
   ''' account set up but Money Manager's (which writes nothing while an account is missing); each
   ''' export's log goes to the log report the preview shows.

@@ -69,7 +69,7 @@ Public Class PrivaDexTests
     Return lo_Doc
   End Function
 
-  Private Shared Function EmployeeHours(ByVal as_SSAN As String, ByVal as_Hours As String, ByVal as_Rate As String) As XmlDocument
+  Friend Shared Function EmployeeHours(ByVal as_SSAN As String, ByVal as_Hours As String, ByVal as_Rate As String) As XmlDocument
     Return PayDoc("<Payroll_Record><Employee_SSAN>" & as_SSAN & "</Employee_SSAN><Income_Hourly>" & _
       "<Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>" & as_Hours & "</Income_Hours>" & _
       "<Income_Rate>" & as_Rate & "</Income_Rate></Income_Hourly></Payroll_Record>")
