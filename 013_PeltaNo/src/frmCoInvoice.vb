@@ -5,7 +5,7 @@ Imports System.Data.OleDb
 Imports RenbeTix.Support
 
 ''' <summary>
-''' One invoice of the open company: its number, date and billed period, its items with their counts,
+''' One invoice of the open company: its number, date and billed period, its note, its items with their counts,
 ''' rates and amounts, and its totals. A new invoice (Id 0) takes the company's memo, terms and address
 ''' choices and the next number of the numbering system the company uses (company or global); Save writes
 ''' it, Print shows it in the invoice preview through go_RpController. Closing returns to the invoice list
@@ -37,6 +37,8 @@ Public Class frmCoInvoice
     Friend WithEvents lblSubTotal As System.Windows.Forms.Label
     Friend WithEvents lblCredit As System.Windows.Forms.Label
     Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents lblNote As System.Windows.Forms.Label
+    Friend WithEvents txtNote As System.Windows.Forms.TextBox
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnPrint As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
@@ -77,6 +79,8 @@ Public Class frmCoInvoice
         Me.lblSubTotal = New System.Windows.Forms.Label
         Me.lblCredit = New System.Windows.Forms.Label
         Me.lblTotal = New System.Windows.Forms.Label
+        Me.lblNote = New System.Windows.Forms.Label
+        Me.txtNote = New System.Windows.Forms.TextBox
         Me.btnSave = New System.Windows.Forms.Button
         Me.btnPrint = New System.Windows.Forms.Button
         Me.btnClose = New System.Windows.Forms.Button
@@ -131,6 +135,12 @@ Public Class frmCoInvoice
         Me.lblTotal.Location = New System.Drawing.Point(272, 370)
         Me.lblTotal.Size = New System.Drawing.Size(200, 18)
         Me.lblTotal.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.lblNote.Location = New System.Drawing.Point(12, 330)
+        Me.lblNote.Size = New System.Drawing.Size(40, 20)
+        Me.lblNote.Text = "Note:"
+        Me.txtNote.Location = New System.Drawing.Point(55, 327)
+        Me.txtNote.Multiline = True
+        Me.txtNote.Size = New System.Drawing.Size(205, 60)
         Me.btnSave.Location = New System.Drawing.Point(12, 400)
         Me.btnSave.Size = New System.Drawing.Size(90, 25)
         Me.btnSave.Text = "&Save"
@@ -143,7 +153,7 @@ Public Class frmCoInvoice
         Me.ClientSize = New System.Drawing.Size(484, 437)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblInvNum, Me.txtInvNum, Me.lblInvDate, Me.dtpInvDate, _
             Me.lblPeriod, Me.Lsv, Me.lblQty, Me.txtQty, Me.lblRate, Me.txtRate, Me.lblAmount, Me.txtAmount, Me.btnApply, _
-            Me.lblSubTotal, Me.lblCredit, Me.lblTotal, Me.btnSave, Me.btnPrint, Me.btnClose})
+            Me.lblSubTotal, Me.lblCredit, Me.lblTotal, Me.lblNote, Me.txtNote, Me.btnSave, Me.btnPrint, Me.btnClose})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Text = "Invoice"
@@ -195,6 +205,7 @@ Public Class frmCoInvoice
         If go_Company.IsOpen Then Text = go_Company.Name & " Invoice"
         txtInvNum.Text = mo_Inv.InvoiceNumber
         dtpInvDate.Value = mo_Inv.InvoiceDate
+        txtNote.Text = mo_Inv.NoNoteInv
         lblPeriod.Text = "Period: " & Format(mo_Inv.InvBeginDate, go_Company.DateFormat) & " - " & _
             Format(mo_Inv.InvEndDate, go_Company.DateFormat)
         ' The company's read-only choices for a modified (saved) invoice.
@@ -270,6 +281,7 @@ Public Class frmCoInvoice
         Cursor.Current = Cursors.WaitCursor
         mo_Inv.InvoiceNumber = txtInvNum.Text.Trim
         mo_Inv.InvoiceDate = dtpInvDate.Value.Date
+        mo_Inv.NoNoteInv = txtNote.Text.Trim
         mo_Inv.InvSysDate = Date.Now
         mo_Inv.Calculate()
         mo_Inv.Save(go_Company.Connection)
