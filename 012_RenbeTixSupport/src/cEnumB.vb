@@ -1709,7 +1709,7 @@ Public Class cEnumB
     AmountDesc = AmtDec
     CoRevSeq = ActualOrderDec
     CoSeq = ActualOrderAsc
-    Current = 38
+    Current = AlphaNumAsc
     DateInvIdAlphaAsc = DateAlphaNumAsc
     DateInvIdAlphaDesc = DateAlphaNumDec
     DateInvIdNumericAsc = DateNumAsc

@@ -33,6 +33,8 @@ Partial Class frmCoInvSetup
         Me.rptDown = New RenbeTix.Controls.RepeatButton()
         Me.rptUp = New RenbeTix.Controls.RepeatButton()
         Me.btnUseMaster = New System.Windows.Forms.Button()
+        Me.btnMaster = New System.Windows.Forms.Button()
+        Me.btnDefault = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'btnOK
@@ -169,11 +171,33 @@ Partial Class frmCoInvSetup
         Me.btnUseMaster.TabIndex = 11
         Me.btnUseMaster.Text = "Use Master Setup"
         '
+        'btnMaster
+        '
+        Me.btnMaster.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnMaster.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnMaster.Location = New System.Drawing.Point(392, 248)
+        Me.btnMaster.Name = "btnMaster"
+        Me.btnMaster.Size = New System.Drawing.Size(96, 24)
+        Me.btnMaster.TabIndex = 12
+        Me.btnMaster.Text = "Master Items..."
+        '
+        'btnDefault
+        '
+        Me.btnDefault.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnDefault.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnDefault.Location = New System.Drawing.Point(392, 280)
+        Me.btnDefault.Name = "btnDefault"
+        Me.btnDefault.Size = New System.Drawing.Size(96, 24)
+        Me.btnDefault.TabIndex = 13
+        Me.btnDefault.Text = "Default Setup..."
+        '
         'frmCoInvSetup
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(506, 360)
+        Me.Controls.Add(Me.btnDefault)
+        Me.Controls.Add(Me.btnMaster)
         Me.Controls.Add(Me.btnUseMaster)
         Me.Controls.Add(Me.rptUp)
         Me.Controls.Add(Me.rptDown)
@@ -210,4 +234,6 @@ Partial Class frmCoInvSetup
     Friend WithEvents rptDown As RenbeTix.Controls.RepeatButton
     Friend WithEvents rptUp As RenbeTix.Controls.RepeatButton
     Friend WithEvents btnUseMaster As System.Windows.Forms.Button
+    Friend WithEvents btnMaster As System.Windows.Forms.Button
+    Friend WithEvents btnDefault As System.Windows.Forms.Button
 End Class

@@ -320,6 +320,24 @@ Public Class frmCoInvSetup
         Loop
         go_Program.Connection.Close()
     End Sub
+    ''' <summary>
+    ''' The program-wide lists the company's items come from: the master billing items and the default
+    ''' invoice setup (its items and options), which Use Master Setup and Use Default List read.
+    ''' </summary>
+    Private Sub btnMaster_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMaster.Click
+        If clsCMain.ClearAllForms() Then
+            Dim lo_frmMastBillItmSetup As New frmMastBillItmSetup()
+            go_FormStack.Push(Me)
+            lo_frmMastBillItmSetup.Show()
+        End If
+    End Sub
+    Private Sub btnDefault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDefault.Click
+        If clsCMain.ClearAllForms() Then
+            Dim lo_frmDefaultInvSetup As New frmDefaultInvSetup()
+            go_FormStack.Push(Me)
+            lo_frmDefaultInvSetup.Show()
+        End If
+    End Sub
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         If clsCMain.ClearAllForms() Then
             Dim lo_frmCoItmAdd As New frmCoItmAdd()

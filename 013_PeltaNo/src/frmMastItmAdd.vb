@@ -116,6 +116,8 @@ Public Class frmMastItmAdd
 
     Private Sub frmMastItmAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With cmbCalc
+            .DisplayMember = "Display"
+            .ValueMember = "Id"
             .Items.Add(New cListItem("Invoice Period:", InvCalc.InvPeriod))
             .Items.Add(New cListItem("Period Beginning Date: ", InvCalc.PeriodBegDate))
             .Items.Add(New cListItem("Period Ending Date: ", InvCalc.PeriodEndDate))
