@@ -1836,7 +1836,7 @@ Public Class cEnumB
     BadName = 19
     BadSqlDatabase = 20
     Blank = 21
-    DatabaseAlreadyExists = 12
+    DatabaseAlreadyExists = JetFileExists
     DatabaseError = 22
     DataBaseExists = DatabaseAlreadyExists
     DbDirectorySetupFailure = 6
@@ -1847,7 +1847,7 @@ Public Class cEnumB
     MissingDataBase = BadSqlDatabase
     MissingName = BadCompanyName
     NoError = 0
-    Success = 28
+    Success = NoError
   End Enum
 
   Public Enum OpenCoCaller As Integer

@@ -15,12 +15,12 @@ Public Class MainProgramTests
   ''' <summary>
   ''' What clsPMain.Main builds once the program may run: go_Program on the common database,
   ''' go_User (user 1, as access level 1 signs in), the main window shown in payroll mode and
-  ''' brought up to date with no company, and gu_Core.
+  ''' brought up to date with no company, and gu_Core; on a new common folder unless one is given.
   ''' </summary>
-  Friend Shared Sub StartMain()
+  Friend Shared Sub StartMain(Optional ByVal as_CommonFolder As String = Nothing)
     RenbeTix.modMain.go_Program = New cProgram
     RenbeTix.modMain.go_Program.Persisted.Provider = cEnumB.Provider.JET
-    RenbeTix.modMain.go_Program.Persisted.JETCommonFolder = CommonTests.NewCommonFolder()
+    RenbeTix.modMain.go_Program.Persisted.JETCommonFolder = If(as_CommonFolder, CommonTests.NewCommonFolder())
     ShowMain()
   End Sub
 

@@ -205,6 +205,62 @@ Public Class N06STests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' The older product's company data file (.05D, a Jet database) with the tables the conversion
+  ''' reads, and the rows given.
+  ''' </summary>
+  Private Shared Sub OlderProductData(ByVal as_File As String, ByVal ParamArray aa_Rows() As String)
+    RenbeTix.Database.cDbCommon.CreateEmptyDB(as_File)
+    Using lo_CNN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & as_File)
+      lo_CNN.Open()
+      For Each ls_Sql As String In New String() { _
+          "CREATE TABLE Em (Id INT, [Order] INT, Number VARCHAR(10), LastName VARCHAR(30), FirstName VARCHAR(30), " & _
+          "MiddleInitial VARCHAR(1) DEFAULT '', Status INT, SSAN VARCHAR(11) DEFAULT '', Address1 VARCHAR(30) DEFAULT '', " & _
+          "Address2 VARCHAR(30) DEFAULT '', City VARCHAR(30) DEFAULT '', State VARCHAR(2) DEFAULT 'ME', ZipCode VARCHAR(10) DEFAULT '', " & _
+          "Country VARCHAR(30) DEFAULT '', CountryCode VARCHAR(2) DEFAULT '', [Foreign] INT DEFAULT 0, Telephone VARCHAR(20) DEFAULT '', " & _
+          "Spouse VARCHAR(30) DEFAULT '', Emergency VARCHAR(20) DEFAULT '', Contact VARCHAR(30) DEFAULT '', EMail VARCHAR(50) DEFAULT '', " & _
+          "BirthDate DATETIME DEFAULT '1899-12-30', Race VARCHAR(1) DEFAULT '', Sex VARCHAR(1) DEFAULT 'F', JobTitle VARCHAR(30) DEFAULT '', " & _
+          "Badge VARCHAR(10) DEFAULT '', HireDate DATETIME DEFAULT '1899-12-30', RaiseDate DATETIME DEFAULT '1899-12-30', " & _
+          "EvalDate DATETIME DEFAULT '1899-12-30', TermDate DATETIME DEFAULT '1899-12-30', TermReason VARCHAR(30) DEFAULT '', " & _
+          "Frequency INT DEFAULT 26, Groups VARCHAR(1) DEFAULT '0', IdDp INT DEFAULT 1, PayByJob INT DEFAULT 0, IdJ1 INT DEFAULT 1, " & _
+          "IdJ2 INT DEFAULT 1, IdJ3 INT DEFAULT 1, Notes TEXT DEFAULT '', Markers VARCHAR(1) DEFAULT '0', W2Box15 VARCHAR(1) DEFAULT '0', " & _
+          "LV1BeginningBalance DECIMAL DEFAULT 0, LV1EarnPerPeriod DECIMAL DEFAULT 0, LV1MaxBalance DECIMAL DEFAULT -1, LV1MaxCarryOver DECIMAL DEFAULT -1, " & _
+          "LV2BeginningBalance DECIMAL DEFAULT 0, LV2EarnPerPeriod DECIMAL DEFAULT 0, LV2MaxBalance DECIMAL DEFAULT -1, LV2MaxCarryOver DECIMAL DEFAULT -1, " & _
+          "LV3BeginningBalance DECIMAL DEFAULT 0, LV3EarnPerPeriod DECIMAL DEFAULT 0, LV3MaxBalance DECIMAL DEFAULT -1, LV3MaxCarryOver DECIMAL DEFAULT -1, " & _
+          "FedMarital VARCHAR(1) DEFAULT 'S', FedExempt INT DEFAULT 1, StateMarital VARCHAR(1) DEFAULT 'A', StateExempt1 INT DEFAULT 1, " & _
+          "StateExempt2 INT DEFAULT 0, Education VARCHAR(30) DEFAULT '')", _
+          "CREATE TABLE CoInc (Id INT, Anchor INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), Method INT, Rate DECIMAL, Basis DECIMAL, " & _
+          "[Order] INT, W2Code VARCHAR(2), Flags VARCHAR(8), ReportCode INT)", _
+          "INSERT INTO CoInc VALUES (1, 1, 'Regular', 'REG', 9, 0, 0, 1, '', '00000000', 1)", _
+          "INSERT INTO CoInc VALUES (2, 2, 'Overtime', 'OVT', 9, 0, 1.5, 2, '', '00000000', 1)", _
+          "CREATE TABLE EmInc (IdEm INT, IdCoInc INT, Rate DECIMAL, Basis DECIMAL DEFAULT 0, Method INT DEFAULT 2, IdBinding INT DEFAULT 0, " & _
+          "BindingMethod INT DEFAULT 0, BindingRate DECIMAL DEFAULT 0, Flags VARCHAR(8) DEFAULT '00000000')", _
+          "CREATE TABLE CoDed (Id INT, Anchor INT, TaxDed INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), State VARCHAR(2), ReportCode INT, " & _
+          "IdTt INT, W2Code VARCHAR(2), EmCo INT, TaxEntityCode VARCHAR(10), TaxTypeCode VARCHAR(10), [Order] INT, Method INT, " & _
+          "Rate1 DECIMAL, Rate2 DECIMAL, Rate3 DECIMAL, Rate4 DECIMAL, Basis DECIMAL, Wagebase DECIMAL, Flags VARCHAR(8))", _
+          "CREATE TABLE EmDed (IdEm INT, IdCoDed INT, Rate DECIMAL, Basis DECIMAL, Method INT, Flags VARCHAR(8), UseCutoff INT, Cutoff DECIMAL)", _
+          "CREATE TABLE Tt (Id INT, Anchor INT, TaxState VARCHAR(2), TaxDed INT, Mode INT, Title0 VARCHAR(30), IdCkAct INT, Payee VARCHAR(30), " & _
+          "Address1 VARCHAR(30), Address2 VARCHAR(30), City VARCHAR(30), State VARCHAR(2), ZipCode VARCHAR(10), Country VARCHAR(30), " & _
+          "Memo VARCHAR(30), [Order] INT)", _
+          "CREATE TABLE CkAct (Id INT, Title0 VARCHAR(30), [Order] INT DEFAULT 1, MICR_ACH VARCHAR(9) DEFAULT '', MICR_Account VARCHAR(17) DEFAULT '', " & _
+          "Include BIT DEFAULT 1, LastNumber INT DEFAULT 0, Style VARCHAR(30) DEFAULT '', PrinterName VARCHAR(50) DEFAULT '', " & _
+          "FontName VARCHAR(30) DEFAULT '', FontSize INT DEFAULT 0, FontBold BIT DEFAULT 0, FontItalic BIT DEFAULT 0, UpDown INT DEFAULT 0, " & _
+          "LeftRight INT DEFAULT 0, SignatureFile VARCHAR(50) DEFAULT '', PrintCompany BIT DEFAULT 1, MICR_FullCheck BIT DEFAULT 0, " & _
+          "MICR_PrintAddress BIT DEFAULT 0, MICR_BankName VARCHAR(30) DEFAULT '', MICR_Address1 VARCHAR(30) DEFAULT '', " & _
+          "MICR_Address2 VARCHAR(30) DEFAULT '', MICR_City VARCHAR(30) DEFAULT '', MICR_State VARCHAR(2) DEFAULT '', " & _
+          "MICR_ZipCode VARCHAR(10) DEFAULT '', MICR_Country VARCHAR(30) DEFAULT '', MICR_NonACH VARCHAR(10) DEFAULT '', " & _
+          "MICR_Lines INT DEFAULT 1, MICR_CkNumberInOnUs INT DEFAULT 0, MICR_OnUsStart INT DEFAULT 0, " & _
+          "MICR_CoNm_FontName VARCHAR(30) DEFAULT 'Arial', MICR_CoNm_FontSize INT DEFAULT 10, MICR_CoNm_FontBold BIT DEFAULT 0, MICR_CoNm_FontItalic BIT DEFAULT 0, " & _
+          "MICR_CoAd_FontName VARCHAR(30) DEFAULT 'Arial', MICR_CoAd_FontSize INT DEFAULT 10, MICR_CoAd_FontBold BIT DEFAULT 0, MICR_CoAd_FontItalic BIT DEFAULT 0, " & _
+          "MICR_BkAd_FontName VARCHAR(30) DEFAULT 'Arial', MICR_BkAd_FontSize INT DEFAULT 10, MICR_BkAd_FontBold BIT DEFAULT 0, MICR_BkAd_FontItalic BIT DEFAULT 0, " & _
+          "MICR_CkLb_FontName VARCHAR(30) DEFAULT 'Arial', MICR_CkLb_FontSize INT DEFAULT 10, MICR_CkLb_FontBold BIT DEFAULT 0, MICR_CkLb_FontItalic BIT DEFAULT 0)", _
+          "INSERT INTO CkAct (Id, Title0) VALUES (1, 'Payroll')"}.Concat(aa_Rows)
+        Dim lo_Cmd As New OleDb.OleDbCommand(ls_Sql, lo_CNN)
+        lo_Cmd.ExecuteNonQuery()
+      Next
+    End Using
+  End Sub
+
   <Fact>
   Public Sub TransferWizardFromTheOlderProductReadsItsSettingsFilesIntoANewCommonDatabase()
     ' The older product's common folder: the company list S05.SYS (128-character records: sort
@@ -216,6 +272,13 @@ Public Class N06STests
     Directory.CreateDirectory(ls_NewFolder)
     Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
     File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), _
+        "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status, Notes) VALUES (1, 1, '101', 'Okafor', 'Ada', 0, 'Forklift certified')", _
+        "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status) VALUES (2, 2, '102', 'Lindqvist', 'Rune', 1)", _
+        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (1, 1, 18.5)", _
+        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (1, 2, 27.75)", _
+        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 1, 16)", _
+        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 2, 24)")
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
         "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
@@ -267,9 +330,39 @@ Public Class N06STests
       Dim lo_List As ListBox = Ctl(Of ListBox)(lo_Wizard, "lstCoList")
       Assert.Equal(1, lo_List.Items.Count)
       Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
+      lo_Next.PerformClick()                                   ' CoList
+      Assert.EndsWith("HARBOR.D06", Ctl(Of TextBox)(lo_Wizard, "txtJETCoSetup_NewFile").Text)
+      Using lo_Watch As New DialogWatch
+        lo_Next.PerformClick()                                 ' JETCoSetup: makes the company and converts it
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      Assert.Contains("Company Data Transfer Complete.", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+      lo_Next.PerformClick()                                   ' CoConvert
+      lo_Next.PerformClick()                                   ' Done
+      Assert.True(lo_Wizard.IsDisposed OrElse Not lo_Wizard.Visible)
     Finally
       If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
     End Try
+
+    ' The main program on the new common folder lists the company among the user's last ones and
+    ' opens it with its employees, their status, incomes and notes.
+    SetupMenuTests.CloseWindows()
+    MainProgramTests.StartMain(ls_NewFolder)
+    Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Assert.Equal("&1 Harbor Bakery", RenbeTix.modMain.fMain.mnuLastFour0.Text)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuLastFour0)
+    Assert.True(RenbeTix.modMain.go_Company.IsOpen)
+    Assert.Equal("Harbor Bakery", RenbeTix.modMain.go_Company.Name)
+    Const ls_Em As String = "SELECT {0} FROM aEm WHERE EmNumber = ? AND LastName = ? AND FirstName = ?"
+    Assert.Equal(CInt(cEnum.Status.Active), CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Em, "Status"), "101", "Okafor", "Ada")))
+    Assert.Equal(CInt(cEnum.Status.Inactive), CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Em, "Status"), "102", "Lindqvist", "Rune")))
+    Assert.Equal("Forklift certified", CStr(ActivitiesMenuTests.Scalar(String.Format(ls_Em, "Notes"), "101", "Okafor", "Ada")).Trim)
+    Const ls_Rate As String = "SELECT i.Rate FROM aEmInc i, aEm e, aCoInc c WHERE i.IdEm = e.Id AND i.IdCoInc = c.Id AND e.EmNumber = ? AND c.Title = ?"
+    Assert.Equal(18.5D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "101", "Regular Hourly Wages")))
+    Assert.Equal(27.75D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "101", "Overtime Hourly Wages")))
+    Assert.Equal(16D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Regular Hourly Wages")))
+    Assert.Equal(24D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Overtime Hourly Wages")))
+    SetupMenuTests.CloseWindows()
   End Sub
 
 End Class
