@@ -108,6 +108,7 @@ Partial Public Class frmWizard
                 Convert_Common_Solvino()
 
                 btnNext.Enabled = True
+                go_User = New cUser(1, go_Program.Connection)
 
             Case cDbCommon.CommonDataReturnCode.AlreadyExists
                 Me.lblSQLMakeDatabase_Verbiage.Text = "An existing common database for RenbeTix Payroll 2006 was found and will be used."
