@@ -3067,7 +3067,7 @@ Public Class cEnum
         Used = 85
         VALID = Active
         vb_N06_APPROVED = 87
-        vb_N06_Authorize = 88
+        vb_N06_Authorize = Active
         vb_N06_Authorized = 89
         vb_N06_Backups = 90
         vb_N06_Checks = 91
