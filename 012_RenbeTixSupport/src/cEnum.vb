@@ -2127,9 +2127,9 @@ Public Class cEnum
         v1099MISC = 60
         vR = 61
         WITHHOLDING = 62
-        A_Federal = 63
-        B_State_Local = 64
-        C_City = 65
+        A_Federal = MISC
+        B_State_Local = DIV
+        C_City = INT
 	End Enum
 
 	Public Enum FormatName

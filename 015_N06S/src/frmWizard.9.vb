@@ -201,8 +201,8 @@ Partial Public Class frmWizard
 					' ------------------------------------
 					Select Case CInt(lo_row("FormType"))
 
-						' Old form types 1 to 3 map to Federal, State/Local and City. Any other
-						' code becomes Federal.
+						' Old form types 1 to 3 are Forms 1099-MISC, DIV and INT. Any other code
+						' becomes MISC.
 						Case 1
 							lo_Rc.FormType = cGenEnums.Form1099Type.A_Federal
 						Case 2
