@@ -231,9 +231,9 @@ Public Class N06STests
           "StateExempt2 INT DEFAULT 0, Education VARCHAR(30) DEFAULT '')", _
           "CREATE TABLE CoInc (Id INT, Anchor INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), Method INT, Rate DECIMAL, Basis DECIMAL, " & _
           "[Order] INT, W2Code VARCHAR(2), Flags VARCHAR(8), ReportCode INT)", _
-          "INSERT INTO CoInc VALUES (1, 1, 'Regular', 'REG', 9, 0, 0, 1, '', '00000000', 1)", _
-          "INSERT INTO CoInc VALUES (2, 2, 'Overtime', 'OVT', 9, 0, 1.5, 2, '', '00000000', 1)", _
-          "CREATE TABLE EmInc (IdEm INT, IdCoInc INT, Rate DECIMAL, Basis DECIMAL DEFAULT 0, Method INT DEFAULT 2, IdBinding INT DEFAULT 0, " & _
+          "INSERT INTO CoInc VALUES (1, 1, 'Regular', 'REG', 1, 0, 0, 1, '', '00000000', 1)", _
+          "INSERT INTO CoInc VALUES (2, 2, 'Overtime', 'OVT', 1, 0, 1.5, 2, '', '00000000', 1)", _
+          "CREATE TABLE EmInc (IdEm INT, IdCoInc INT, Rate DECIMAL, Basis DECIMAL DEFAULT 0, Method INT DEFAULT 1, IdBinding INT DEFAULT 0, " & _
           "BindingMethod INT DEFAULT 0, BindingRate DECIMAL DEFAULT 0, Flags VARCHAR(8) DEFAULT '00000000')", _
           "CREATE TABLE CoDed (Id INT, Anchor INT, TaxDed INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), State VARCHAR(2), ReportCode INT, " & _
           "IdTt INT, W2Code VARCHAR(2), EmCo INT, TaxEntityCode VARCHAR(10), TaxTypeCode VARCHAR(10), [Order] INT, Method INT, " & _
@@ -262,14 +262,16 @@ Public Class N06STests
   End Sub
 
   <Fact>
-  Public Sub TransferWizardFromTheOlderProductReadsItsSettingsFilesIntoANewCommonDatabase()
+  Public Sub TransferWizardFromTheOlderProductMakesTheCommonDatabaseAndConvertsTheCompany()
     ' The older product's common folder: the company list S05.SYS (128-character records: sort
     ' key, then the company's settings file), the common settings file S05.cmn and one company
-    ' settings file, both INI style.
+    ' settings file, both INI style, beside the company's data file (.05D) with two employees.
     Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
     Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
     Directory.CreateDirectory(ls_OldFolder)
     Directory.CreateDirectory(ls_NewFolder)
+    ' An earlier attempt left the new company's file behind.
+    File.WriteAllText(Path.Combine(ls_NewFolder, "HARBOR.D06"), "")
     Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
     File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
     OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), _
@@ -332,9 +334,9 @@ Public Class N06STests
       Assert.Equal("Harbor Bakery", lo_List.GetItemText(lo_List.Items(0)))
       lo_Next.PerformClick()                                   ' CoList
       Assert.EndsWith("HARBOR.D06", Ctl(Of TextBox)(lo_Wizard, "txtJETCoSetup_NewFile").Text)
-      Using lo_Watch As New DialogWatch
+      Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
         lo_Next.PerformClick()                                 ' JETCoSetup: makes the company and converts it
-        Assert.Empty(lo_Watch.Messages)
+        Assert.StartsWith("Database Already Exists: A database with the file name", Assert.Single(lo_Watch.Messages))
       End Using
       Assert.Contains("Company Data Transfer Complete.", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
       lo_Next.PerformClick()                                   ' CoConvert
