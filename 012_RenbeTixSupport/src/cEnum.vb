@@ -2127,9 +2127,9 @@ Public Class cEnum
         v1099MISC = 60
         vR = 61
         WITHHOLDING = 62
-        A_Federal = 63
-        B_State_Local = 64
-        C_City = 65
+        A_Federal = MISC
+        B_State_Local = DIV
+        C_City = INT
 	End Enum
 
 	Public Enum FormatName
@@ -3068,7 +3068,7 @@ Public Class cEnum
         Used = 85
         VALID = Active
         vb_N06_APPROVED = 87
-        vb_N06_Authorize = 88
+        vb_N06_Authorize = Active
         vb_N06_Authorized = 89
         vb_N06_Backups = 90
         vb_N06_Checks = 91
