@@ -711,6 +711,7 @@ Public Class ReportsTests
   <Fact>
   Public Sub ToolbarReportsButtonRunsTheSummaryOverviewFromItsTab()
     CompanyWithTwoPayrolls()
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick())
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
       Application.DoEvents()
@@ -722,6 +723,7 @@ Public Class ReportsTests
       Assert.Empty(lo_Watch.Messages)
       lo_Sel.Close()
     End Using
+    lo_Dates.Dispose()
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
     Assert.Equal(cEnumR.RpIdentifier.SM_Overview, lo_Rp.Identifier)
     Assert.Equal("Summary Report - Overview", lo_Rp.Title)
@@ -821,14 +823,26 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
-  Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
-    CompanyWithTwoPayrolls()
+  Public Sub PayrollTotalsMenuItemAsksForDatesAndTotalsThePaysInsideThem()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' Reports > Pay Date Reports > Payroll Totals Report..., over the first half of the month.
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/20/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuRpPD_Totals.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
     End Using
+    lo_Dates.Dispose()
     Assert.Equal(cEnumR.RpIdentifier.PD_Totals, RenbeTix.modMain.go_RpController.Identifier)
+    ' Only the first pay.
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.Equal(800D, lo_Rows("1:Total Income:"))
+    Assert.Equal(la_Py(0).NetPay, lo_Rows("5:Total Net Pay:"))
     Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
     Assert.Same(RenbeTix.modMain.go_RpController.mo_PDoc, lo_Window.ppv.Document)
     Assert.Same(RenbeTix.modMain.fMain, lo_Window.MdiParent)
