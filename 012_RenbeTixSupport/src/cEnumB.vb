@@ -2867,7 +2867,7 @@ Public Class cEnumB
     BatchId = 130
     CoCode = 131
     Company = 132
-    CompanyName = 133
+    CompanyName = TerminationReason
     ContactEmail = 134
     ContactFax = 135
     ContactFirstName = 136
@@ -2891,7 +2891,7 @@ Public Class cEnumB
     DateOfHire = 154
     DateOfTerm = 155
     DateTermination = DateTerminated
-    DegreeMeticulousness = 157
+    DegreeMeticulousness = DateRaise
     Department = DefaultDepartment
     Disability = 159
     EeDepartment = 160
@@ -2979,7 +2979,7 @@ Public Class cEnumB
     EmployeeNumber = 242
     EmpName = Name
     EmpNumber = EmNumber
-    EndWorkReason = 245
+    EndWorkReason = DateHired
     Ethnicity = Race
     Exempt = 247
     ExemptFica = 248
@@ -2999,12 +2999,12 @@ Public Class cEnumB
     FfiTotalNumber = 262
     FfiType = 263
     FileEquipment = 264
-    FirmCode_2 = 265
-    FirmName = 266
+    FirmCode_2 = DateTerminated
+    FirmName = SSAN
     First_Name = 267
-    FolderDirection = 268
-    FolderLevel = 269
-    FolderUnit = 270
+    FolderDirection = State
+    FolderLevel = PostalCode
+    FolderUnit = City
     Form1099_Account = Account
     Form1099_Codes = DistributionCodes
     Form1099_Contract = Contract
@@ -3014,7 +3014,7 @@ Public Class cEnumB
     Gender = Sex
     GrossRate = 278
     HireDate = 279
-    JDQ = 280
+    JDQ = DateOfBirth
     JobCode = DefaultJobCode
     Last_Name = 282
     Location = 283
@@ -3047,11 +3047,11 @@ Public Class cEnumB
     PeriodId = 310
     Phone = 311
     PhoneNumber = 312
-    Position = 313
+    Position = Age
     PS = 314
-    Qualification = 315
+    Qualification = BirthDay
     Quarter = 316
-    RatingGroup1 = 317
+    RatingGroup1 = PeriodSinceRaise
     ReceiverDescriptor = 318
     ReceiverFax = 319
     ReceiverName = 320
@@ -3073,7 +3073,7 @@ Public Class cEnumB
     TwoDed = 336
     TwoDedNonTax = 337
     TwoDedTax = 338
-    Unit = 339
+    Unit = StreetCombined
     VeteranStatus = 340
     WorkCompCode = 341
     Year = 342

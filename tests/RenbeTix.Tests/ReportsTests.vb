@@ -583,6 +583,44 @@ Public Class ReportsTests
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
   End Sub
 
+  ''' <summary>A management report run from its menu item: its headings and its one row's cells.</summary>
+  Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem) As String()()
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+    Dim lo_Headings As String() = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_HeadingAL").Cast(Of Object)().Select(Function(h) CStr(h.GetType.GetField("Text").GetValue(h))).ToArray
+    Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_RowAL").Cast(Of Object)().Single()
+    Return {lo_Headings, CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())}
+  End Function
+
+  <Fact>
+  Public Sub ANewCompanysAddressBirthdayAndNewHireListsShowTheEmployeesAddressAndDates()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Em As New N06S.clsEm(la_Py(0).IdEm)
+    lo_Em.Address.Street1 = "14 Mill Road"
+    lo_Em.Address.City = "Dayton"
+    lo_Em.Address.State = "OH"
+    lo_Em.Address.PostalCode = "45402"
+    lo_Em.DateOfBirth = #3/5/1980#
+    lo_Em.DateHired = #1/5/2026#
+    lo_Em.Save()
+    Dim ls_Format As String = RenbeTix.modMain.go_Company.DateFormat
+
+    ' Reports > Management Reports > Address List, Birthday List and New Hire, as a new company lays them out.
+    Dim la_Address As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_AddressList)
+    Assert.Equal(New String() {"Address", "City", "State", "Postal Code"}, la_Address(0).Skip(1).ToArray)
+    Assert.Equal(New String() {"14 Mill Road", "Dayton", "OH", "45402"}, la_Address(1).Skip(1).ToArray)
+    Dim la_Birthday As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_BirthdayList)
+    Assert.Equal(Format(#3/5/1980#, ls_Format), la_Birthday(1)(Array.IndexOf(la_Birthday(0), "Date of Birth")))
+    Dim la_NewHire As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_NewHire)
+    Assert.Equal(Format(#1/5/2026#, ls_Format), la_NewHire(1)(Array.IndexOf(la_NewHire(0), "Date Hired")))
+  End Sub
+
   <Fact>
   Public Sub ANewCompanysDefaultSummaryLayoutsNameEachEmployeeAndGiveTheRegularWages()
     CompanyWithTwoPayrolls()
