@@ -2199,7 +2199,7 @@ Public Class cEnumR
 		rpOT_CoNotes = OT_CoNotes
 		rpOT_RcNotes = OT_RcNotes
 		rpOT_RcSetup = OT_RcSetup
-		RpPM_PayrollAccrualDetail = 31266
+		RpPM_PayrollAccrualDetail = PD_PayDates_1099
 		rpPR_940e = 31267
 		rpPR_941e = 31268
 		rpPR_Quarterly = 31269

@@ -40,8 +40,8 @@ Public Class clsRpPD_PayDates
         Dim lcCmd As String
 
         If ae_Identifier = cEnumR.RpIdentifier.RpPM_PayrollAccrualDetail Then
-            ' Accrual detail reads aPa and all other reports read aPy. Only closed payrolls are
-            ' read, each date once, oldest first.
+            ' The Form 1099 pay-date list reads the 1099 payments (aPa) and the payroll one the
+            ' pays (aPy). Only closed records are read, each date once, oldest first.
             lcCmd = "SELECT DISTINCT PayDate FROM aPa WHERE Status = " & CInt(cEnumB.PayrollStatus.Closed) & " ORDER BY PayDate"
         Else
             lcCmd = "SELECT DISTINCT PayDate FROM aPy WHERE Status = " & CInt(cEnumB.PayrollStatus.Closed) & " ORDER BY PayDate"
