@@ -2551,9 +2551,9 @@ Public Class cEnumR
 		Sp_Labels = CoLabels
 		SpLS1 = 31360
 		SS18 = 31361
-		ST_TaxWithRep = 31362
-		ST_UnemReport = 31363
-		ST_UnemWageLst = 31364
+		ST_TaxWithRep = CON_StateWH
+		ST_UnemReport = CON_StateUI
+		ST_UnemWageLst = CON_StateWageList
 		ST_V_TaxWithRep = 31365
 		ST_V_UnemReport = 31366
 		ST_V_UnemWageLst = 31367

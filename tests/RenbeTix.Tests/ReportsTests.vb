@@ -535,6 +535,7 @@ Public Class ReportsTests
       Dim lo_Sel As RenbeTix.frmRpCON_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpCON_Sel)().Single()
       lo_Sel.TabControl1.SelectedTab = lo_Sel.tabState
       lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.RpCON_StateUI)
+      Assert.Equal("OH Unemployment Insurance Report (Generic)", CType(lo_Sel.lst.SelectedItem, cListItem).Display)
       lo_Sel.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
