@@ -535,6 +535,7 @@ Public Class ReportsTests
       Dim lo_Sel As RenbeTix.frmRpCON_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpCON_Sel)().Single()
       lo_Sel.TabControl1.SelectedTab = lo_Sel.tabState
       lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.RpCON_StateUI)
+      Assert.Equal("OH Unemployment Insurance Report (Generic)", CType(lo_Sel.lst.SelectedItem, cListItem).Display)
       lo_Sel.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
@@ -581,6 +582,44 @@ Public Class ReportsTests
     Assert.True(li_Col >= 0)
     Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_RowAL").Cast(Of Object)().Single()
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
+  End Sub
+
+  ''' <summary>A management report run from its menu item: its headings and its one row's cells.</summary>
+  Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem) As String()()
+    Using lo_Watch As New DialogWatch
+      ao_Menu.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+    Dim lo_Headings As String() = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_HeadingAL").Cast(Of Object)().Select(Function(h) CStr(h.GetType.GetField("Text").GetValue(h))).ToArray
+    Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpMN_Management), "mo_RowAL").Cast(Of Object)().Single()
+    Return {lo_Headings, CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())}
+  End Function
+
+  <Fact>
+  Public Sub ANewCompanysAddressBirthdayAndNewHireListsShowTheEmployeesAddressAndDates()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim lo_Em As New N06S.clsEm(la_Py(0).IdEm)
+    lo_Em.Address.Street1 = "14 Mill Road"
+    lo_Em.Address.City = "Dayton"
+    lo_Em.Address.State = "OH"
+    lo_Em.Address.PostalCode = "45402"
+    lo_Em.DateOfBirth = #3/5/1980#
+    lo_Em.DateHired = #1/5/2026#
+    lo_Em.Save()
+    Dim ls_Format As String = RenbeTix.modMain.go_Company.DateFormat
+
+    ' Reports > Management Reports > Address List, Birthday List and New Hire, as a new company lays them out.
+    Dim la_Address As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_AddressList)
+    Assert.Equal(New String() {"Address", "City", "State", "Postal Code"}, la_Address(0).Skip(1).ToArray)
+    Assert.Equal(New String() {"14 Mill Road", "Dayton", "OH", "45402"}, la_Address(1).Skip(1).ToArray)
+    Dim la_Birthday As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_BirthdayList)
+    Assert.Equal(Format(#3/5/1980#, ls_Format), la_Birthday(1)(Array.IndexOf(la_Birthday(0), "Date of Birth")))
+    Dim la_NewHire As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_NewHire)
+    Assert.Equal(Format(#1/5/2026#, ls_Format), la_NewHire(1)(Array.IndexOf(la_NewHire(0), "Date Hired")))
   End Sub
 
   <Fact>
@@ -711,6 +750,7 @@ Public Class ReportsTests
   <Fact>
   Public Sub ToolbarReportsButtonRunsTheSummaryOverviewFromItsTab()
     CompanyWithTwoPayrolls()
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick())
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
       Application.DoEvents()
@@ -722,6 +762,7 @@ Public Class ReportsTests
       Assert.Empty(lo_Watch.Messages)
       lo_Sel.Close()
     End Using
+    lo_Dates.Dispose()
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
     Assert.Equal(cEnumR.RpIdentifier.SM_Overview, lo_Rp.Identifier)
     Assert.Equal("Summary Report - Overview", lo_Rp.Title)
@@ -821,14 +862,26 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
-  Public Sub PayrollTotalsMenuItemOpensTheReportWindow()
-    CompanyWithTwoPayrolls()
+  Public Sub PayrollTotalsMenuItemAsksForDatesAndTotalsThePaysInsideThem()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' Reports > Pay Date Reports > Payroll Totals Report..., over the first half of the month.
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                  f.rdoRange.Checked = True
+                                                                  f.dtpStart.Value = #1/1/2026#
+                                                                  f.dtpEnd.Value = #1/20/2026#
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuRpPD_Totals.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
     End Using
+    lo_Dates.Dispose()
     Assert.Equal(cEnumR.RpIdentifier.PD_Totals, RenbeTix.modMain.go_RpController.Identifier)
+    ' Only the first pay.
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")
+    Assert.Equal(800D, lo_Rows("1:Total Income:"))
+    Assert.Equal(la_Py(0).NetPay, lo_Rows("5:Total Net Pay:"))
     Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
     Assert.Same(RenbeTix.modMain.go_RpController.mo_PDoc, lo_Window.ppv.Document)
     Assert.Same(RenbeTix.modMain.fMain, lo_Window.MdiParent)
