@@ -1039,7 +1039,7 @@ Public Class cEnum
         AnnualAmount = 13
         AvgWeight = 225
         BasisRate = 226
-        BasisWage = 227
+        BasisWage = Percent
         CARES = 228
         CompanyRate = 4
         Cumulative = 229

@@ -399,7 +399,7 @@ Public Class cEnum_Solvino
         Percent = ppDM_Percent
         Percent_of_Net = 59
         Percentage_of_Wages = 60
-        PercentGross = 61
+        PercentGross = ppDM_Percent
         PercentNet = 62
         PercentnetByEmployee = 63
         ScheduleD = 64

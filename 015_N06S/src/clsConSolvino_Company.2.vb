@@ -568,9 +568,10 @@ Partial Friend Class clsConSolvino_Company
                 'keeping as a cares even though is not designed as one (request from company).
                 liNewMethod = cEnum.DedCalculation.CARES
 
-            ' Unknown old methods fall back to BasisWage.
+            ' Other old methods keep their number, the new calculation's where old and new agree
+            ' (federal, state, variable, fixed, match tips, hourly, annual, no calculation).
             Case Else
-                liNewMethod = cEnum.DedCalculation.BasisWage
+                liNewMethod = CType(ae_Method, cEnum.DedCalculation)
 
         End Select
 
@@ -732,7 +733,8 @@ Partial Friend Class clsConSolvino_Company
     End Function
 
     ''' <summary>
-    ''' Maps an old income method to a new calculation; unknown methods become PercentBasis.
+    ''' Maps an old income method to a new calculation; the older product's methods keep their
+    ''' number, which is the new calculation's (hourly 1 to hourly not counted 7).
     ''' </summary>
     Private Shared Function IncMethod(ByVal ae_Method As ppIncMethod) As cEnum.IncCalculation
 
@@ -760,7 +762,7 @@ Partial Friend Class clsConSolvino_Company
                 IncMethod = cEnum.IncCalculation.AmountByAcct
 
             Case Else
-                IncMethod = cEnum.IncCalculation.PercentBasis
+                IncMethod = CType(ae_Method, cEnum.IncCalculation)
         End Select
 
     End Function

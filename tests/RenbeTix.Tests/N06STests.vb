@@ -364,6 +364,11 @@ Public Class N06STests
     Assert.Equal(27.75D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "101", "Overtime Hourly Wages")))
     Assert.Equal(16D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Regular Hourly Wages")))
     Assert.Equal(24D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Overtime Hourly Wages")))
+    ' The older product's hourly income is the new hourly calculation, and a week's pay of the
+    ' converted employee is hours x rate.
+    Assert.Equal(CInt(cEnum.IncCalculation.Hourly), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoInc WHERE Title = ?", "Regular Hourly Wages")))
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE EmNumber = ?", "101"))
+    Assert.Equal(40D * 18.5D, New clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True).GrossPay)
     SetupMenuTests.CloseWindows()
   End Sub
 

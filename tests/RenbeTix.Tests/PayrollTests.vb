@@ -28,7 +28,7 @@ Public Class PayrollTests
   ''' A weekly pay for the employee as the program builds one (clsPy from the employee and the
   ''' pay date), with the hours entered on the regular income, calculated and saved. Returns its Id.
   ''' </summary>
-  Private Shared Function RunPay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal ac_Hours As Decimal) As Integer
+  Friend Shared Function RunPay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal ac_Hours As Decimal) As Integer
     Dim lo_Py As New clsPy(ad_PayDate, ad_PayDate.AddDays(-6), ad_PayDate, ai_IdEm)
     For Each lo_Inc As clsPyInc In lo_Py.IncAL
       If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = ac_Hours
