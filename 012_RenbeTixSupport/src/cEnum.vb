@@ -2692,15 +2692,15 @@ Public Class cEnum
         Accum = 7
         Advance = 8
         Amount = 9
-        Earned = 10
+        Earned = Earn
         EarnedAccrued = 11
         EarnHours = 12
-        Earnings = 13
+        Earnings = Earn
         eEarn = 14
         Paid = 15
         Taken = 16
-        Used = 17
-        UseLeave = 18
+        Used = Use
+        UseLeave = Use
         YearAmount = 19
     End Enum
 
@@ -3666,7 +3666,7 @@ Public Class cEnum
 
     Public Enum PayStatus
         _Active = 1
-        Closed = 2
+        Closed = Active
         Computed = Active
         OK = Active
         Paid = Active

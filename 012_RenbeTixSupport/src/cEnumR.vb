@@ -1156,7 +1156,7 @@ Public Class cEnumR
 		F1395_Itakukakuteisinsatokkenyuuin = 30375
 		F1397_Genkasyoukyakuitaihogokosoku = 30376
 		FedNachaACH = 2303
-		FF2302RpLvBalances = 30378
+		FF2302RpLvBalances = LV_Balances
 		FicaMed = 30379
 		FileConversion = 2011
 		FinancialDetail = 115

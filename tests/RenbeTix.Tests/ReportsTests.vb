@@ -35,8 +35,9 @@ Public Class ReportsTests
     Assert.True(RenbeTix.modMain.fMain.mnuReports.Enabled)
   End Sub
 
-  ''' <summary>One pay of an employee's hourly income, computed and saved as the payroll screen saves it.</summary>
-  Private Shared Function Pay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal an_Hours As Decimal, ByVal an_Rate As Decimal) As N06S.clsPy
+  ''' <summary>One pay of an employee's hourly income, with any leave earned and used typed in, computed and saved as the payroll screen saves it.</summary>
+  Private Shared Function Pay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal an_Hours As Decimal, ByVal an_Rate As Decimal,
+                             Optional ByVal an_LvEarned As Decimal = 0, Optional ByVal an_LvUsed As Decimal = 0) As N06S.clsPy
     Dim lo_Py As New N06S.clsPy(ad_PayDate, ad_PayDate.AddDays(-13), ad_PayDate, ai_IdEm)
     Dim lb_Found As Boolean = False
     lo_Py.PayByJob = False
@@ -51,6 +52,9 @@ Public Class ReportsTests
     Assert.True(lb_Found)
     lo_Py.Calculate(True)
     lo_Py.Calculate(False)
+    For Each lo_Lv As N06S.clsPyLv In lo_Py.LvAL
+      lo_Lv.Amount = If(lo_Lv.UseEarn = cEnum.LvUseEarn.Earn, an_LvEarned, an_LvUsed)
+    Next
     lo_Py.Save()
     Return lo_Py
   End Function
@@ -818,6 +822,42 @@ Public Class ReportsTests
       lo_Projects.Close()
       Assert.Empty(lo_Watch.Messages)
     End Using
+  End Sub
+
+  <Fact>
+  Public Sub LeaveSummaryFromItsMenuItemGivesTheLeaveEarnedAndUsedInThePaysAndTheBalance()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    Dim li_IdCoLv As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'"))
+    Dim lo_Lv As New N06S.clsEmLv(0, li_IdCoLv)
+    lo_Lv.BeginningBalance = 10D
+    lo_Em.LvAL.Add(lo_Lv)
+    lo_Em.Save()
+    ' 4 h earned each pay, 6 h used in the second.
+    Pay(lo_Em.Id, PayDate1, 40D, 20D, 4D, 0D)
+    Pay(lo_Em.Id, PayDate2, 30D, 20D, 4D, 6D)
+
+    ' Reports > Leave Reports > Leave Summary, its Vacation Leave report.
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpLV_Summary.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpLV_SummarySel = Application.OpenForms.OfType(Of RenbeTix.frmRpLV_SummarySel)().Single()
+      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display.EndsWith("Vacation Leave"))
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Equal(PayDate2, RenbeTix.modMain.go_RpController.DateEnd)
+    Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpLV_Summary).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Row As Object = lo_List(0)
+    Assert.Equal(New Decimal() {10D, 8D, 6D, 12D}, {"Beginning", "Earned", "Used", "Balance"}.Select(Function(f) CDec(lo_Row.GetType.GetField(f).GetValue(lo_Row))).ToArray)
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
   End Sub
 
   <Fact>
