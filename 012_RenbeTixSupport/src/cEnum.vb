@@ -766,8 +766,8 @@ Public Class cEnum
         Plan_401a = 900
         Plan_403b = 903
         Plan_457b = 904
-        PlanMatch = 1289
-        PlanRetire = 1290
+        PlanMatch = K401_CoMatch
+        PlanRetire = K401_EmplyDfrd
         PR_SUTA_Taxable = EIC_Married
         Quarterly_SS = FedAdd
         Sarsep_CoMatch = 908
@@ -918,8 +918,8 @@ Public Class cEnum
         TaxWithholding1_3 = 1380
         TaxWithholdingConstruc = 1381
         TNXT = 1382
-        TSP = 1383
-        TSPMatch = 1384
+        TSP = PlanRetire
+        TSPMatch = PlanMatch
         TX_AdminSUTA = 542
         TX_AltSUTA = 543
         TX_Hawaii = 544
@@ -2903,8 +2903,8 @@ Public Class cEnum
         OVouts = 16408
         PensionByEmp = 16409
         PensionLiability = 16410
-        RpBase = 16411
-        RpMatch = 16412
+        RpBase = RetirementPlanE
+        RpMatch = RetirementPlanC
         SpouseWages = 16413
         Statutory_ThirdPartySickPay = SickPay
         SUIBase = 16415
