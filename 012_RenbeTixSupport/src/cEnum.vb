@@ -3041,7 +3041,7 @@ Public Class cEnum
         NewRec = Active
         NO_CHANGE = 60
         NoData = 61
-        NonDeleted = 62
+        NonDeleted = Active
         NonSelCheck = 63
         Normal = Active
         NotEntered = 65

@@ -290,6 +290,55 @@ Public Class ReportsTests
     Next
   End Sub
 
+  <Fact>
+  Public Sub ADepartmentBreakoutAddedInTheDepartmentSetupGivesTheReportARowForEachDepartment()
+    NewCompany("Birch Lane Bakery")
+    Dim li_IdCoInc As Integer
+    For Each ls_Dp As String In {"Shipping", "Office"}
+      Dim lo_Dp As New N06S.clsCoJob(cEnum.JobType.Department)
+      lo_Dp.Title = ls_Dp
+      lo_Dp.Abbreviation = ls_Dp
+      lo_Dp.Save()
+      Dim lo_Em As New N06S.clsEm(ls_Dp, 0, "OH")
+      lo_Em.Name.Last = ls_Dp & "son"
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.IdDp = lo_Dp.Id
+      lo_Em.Save()
+      li_IdCoInc = Pay(lo_Em.Id, PayDate1, If(ls_Dp = "Shipping", 80D, 40D), 20D).IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
+    Next
+    Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.CoInc, li_IdCoInc})
+
+    ' Reports window, Department tab, the Department report's Setup: its breakout window adds Department.
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDepartment
+      CheckTests.WhenShown(Of RenbeTix.frmRpDP_Department_Setup)(
+        Sub(f)
+          CheckTests.WhenShown(Of RenbeTix.frmRpDP_Breakout_Setup)(Sub(b)
+                                                                     Assert.Equal("Department", CType(b.lstAvailable.SelectedItem, cListItem).Display)
+                                                                     b.btnAdd.PerformClick()
+                                                                     b.btnOK.PerformClick()
+                                                                   End Sub, lo_Failures)
+          f.GetType.GetMethod("LinkLabel1_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, Nothing})
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDP_DepartmentOverview, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+
+    Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, PayDate1, PayDate1)
+    Dim lo_Rows As List(Of KeyValuePair(Of Boolean, Decimal())) = DepartmentRows()
+    Assert.Equal({1600D, 800D, 2400D}, lo_Rows.Select(Function(r) r.Value(0)).ToArray)
+    Assert.True(lo_Rows.Last.Key)
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
