@@ -101,6 +101,7 @@ Namespace System.Data.OleDb
                             lo_Set.Types(li) = Store.TypeOfDeclared(lo_Set.Declared(li))
                             lo_Set.Widths(li) = Store.FixedWidth(lo_Set.Declared(li))
                         Next
+                        If ao_Conn.Kind = ProviderKind.Jet Then NameByTable(lo_R, lo_Set.Names)
                         Dim lo_MonoSchema As DataTable = Nothing
                         If ab_WantSchema Then lo_MonoSchema = lo_R.GetSchemaTable()
                         If Not ab_SchemaOnly Then
@@ -120,6 +121,31 @@ Namespace System.Data.OleDb
                 End Using
             End Using
         End Function
+
+        ''' <summary>
+        ''' Jet names a column that shares its name with a column of another table in the result by its table
+        ''' ("aCoInc.Abbreviation", "aDp.Abbreviation").
+        ''' </summary>
+        Private Sub NameByTable(ByVal ao_R As SqliteDataReader, ByVal ao_Names() As String)
+            Dim n As Integer = ao_Names.Length
+            If New HashSet(Of String)(ao_Names, StringComparer.OrdinalIgnoreCase).Count = n Then Exit Sub
+            Dim lo_Schema As DataTable = ao_R.GetSchemaTable()
+            Dim lo_Table(n - 1) As String
+            For li As Integer = 0 To n - 1
+                lo_Table(li) = If(TryCast(lo_Schema.Rows(li)(SchemaTableColumn.BaseTableName), String), "")
+            Next
+            Dim lo_Qualified(n - 1) As String
+            For li As Integer = 0 To n - 1
+                lo_Qualified(li) = ao_Names(li)
+                For lj As Integer = 0 To n - 1
+                    If lo_Table(li) <> "" AndAlso String.Equals(ao_Names(li), ao_Names(lj), StringComparison.OrdinalIgnoreCase) AndAlso
+                       Not String.Equals(lo_Table(li), lo_Table(lj), StringComparison.OrdinalIgnoreCase) Then
+                        lo_Qualified(li) = lo_Table(li) & "." & ao_Names(li)
+                    End If
+                Next
+            Next
+            Array.Copy(lo_Qualified, ao_Names, n)
+        End Sub
 
         Private Function ReadRaw(ByVal ao_R As SqliteDataReader, ByVal ai As Integer) As Object
             Try
