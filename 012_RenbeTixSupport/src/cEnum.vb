@@ -163,12 +163,12 @@ Public Class cEnum
         PerUnit = Piece
         PieceRate = 2
         Pieces = 55
-        PieceWork = 56
+        PieceWork = Piece
         Quantity = 57
         Rate = 58
         RatexHours = 59
         ReductionMultiplication = 60
-        Salaried = 61
+        Salaried = Variable
         Sales = 62
         Simple = 63
         Time = 64

@@ -1210,6 +1210,62 @@ Public Class ActivitiesMenuTests
   ''' recipient in frmPaMod's compensation grid is calculated and saved.
   ''' </summary>
   <Fact>
+  Public Sub Form1099DivIntAndRPaymentsTypedInThePaymentWindowAreSavedAndShowOnTheirForms()
+    StartWithCompany("Juniper Orchards")
+    Dim la_Types As cEnum.Form1099Type() = {cEnum.Form1099Type.DIV, cEnum.Form1099Type.INT, cEnum.Form1099Type.R}
+    Dim la_Titles As String() = {"Ordinary Dividend", "Interest", "Distribution"}
+    Dim la_Amounts As Decimal() = {1500D, 320D, 4000D}
+    Dim la_Names As String() = {"Castillo", "Okafor", "Brennan"}
+    For li As Integer = 0 To 2
+      Dim lo_Rc As New clsRc(la_Types(li), 0, "OH")
+      lo_Rc.Name.Last = la_Names(li)
+      lo_Rc.Name.First = "Rosa"
+      lo_Rc.Name.Middle = ""
+      lo_Rc.SSAN = "212-45-678" & CStr(li)
+      lo_Rc.Save()
+    Next
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      For li As Integer = 0 To 2
+        lo_Sel.lstToBePaid.SetSelected(li, True)
+      Next
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      ' Each recipient's amount typed in its compensation's amount column (the dividend, interest or distribution).
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      For li As Integer = 0 To 2
+        Dim li_Rc As Integer = Array.FindIndex(la_Names, Function(n) lo_Mod.txtRecipient.Text.Contains(n))
+        Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).Single(Function(r) lo_Mod.grdCmp.Row(r).Cell(0).Text = la_Titles(li_Rc))
+        lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = CStr(la_Amounts(li_Rc))
+        Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+        If li < 2 Then lo_Mod.btnNext.PerformClick() Else lo_Mod.btnOK.PerformClick()
+        Application.DoEvents()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    ' Form 1099-DIV box 1a, 1099-INT box 1 and 1099-R box 1.
+    Dim la_Menus As MenuItem() = {RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV, RenbeTix.modMain.fMain.mnuRp1099TX_Form1099INT, RenbeTix.modMain.fMain.mnuRp1099TX_Form1099R}
+    For li As Integer = 0 To 2
+      Assert.Equal(la_Amounts(li), CDec(Scalar("SELECT SUM(aPaCmp.Amount) FROM aPaCmp INNER JOIN aCoCmp ON aCoCmp.Id = aPaCmp.IdCoCmp WHERE aCoCmp.Title = ?", la_Titles(li))))
+      la_Menus(li).PerformClick()
+      Application.DoEvents()
+      Dim lo_FormSel As RenbeTix.frmRpTX_Form1099_Sel = OpenForm(Of RenbeTix.frmRpTX_Form1099_Sel)()
+      lo_FormSel.btnPreview.PerformClick()
+      Application.DoEvents()
+      Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = OpenForm(Of RenbeTix.frmRpTX_Form1099_Preview)()
+      Dim lo_Box As Label = {lo_Preview.lblDIV_Ordinary, lo_Preview.lblINT_Interest, lo_Preview.lblR_GrossDistribution}(li)
+      Assert.Equal(la_Amounts(li).ToString("0.00"), lo_Box.Text)
+      lo_Preview.Close()
+      lo_FormSel.Close()
+    Next
+  End Sub
+
+  <Fact>
   Public Sub Form1099PaymentIsEnteredInForm1099Mode()
     StartWithCompany("Juniper Landscaping")
     Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
