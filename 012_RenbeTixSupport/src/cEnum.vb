@@ -163,12 +163,12 @@ Public Class cEnum
         PerUnit = Piece
         PieceRate = 2
         Pieces = 55
-        PieceWork = 56
+        PieceWork = Piece
         Quantity = 57
         Rate = 58
         RatexHours = 59
         ReductionMultiplication = 60
-        Salaried = 61
+        Salaried = Variable
         Sales = 62
         Simple = 63
         Time = 64
@@ -766,8 +766,8 @@ Public Class cEnum
         Plan_401a = 900
         Plan_403b = 903
         Plan_457b = 904
-        PlanMatch = 1289
-        PlanRetire = 1290
+        PlanMatch = K401_CoMatch
+        PlanRetire = K401_EmplyDfrd
         PR_SUTA_Taxable = EIC_Married
         Quarterly_SS = FedAdd
         Sarsep_CoMatch = 908
@@ -918,8 +918,8 @@ Public Class cEnum
         TaxWithholding1_3 = 1380
         TaxWithholdingConstruc = 1381
         TNXT = 1382
-        TSP = 1383
-        TSPMatch = 1384
+        TSP = PlanRetire
+        TSPMatch = PlanMatch
         TX_AdminSUTA = 542
         TX_AltSUTA = 543
         TX_Hawaii = 544
@@ -2692,15 +2692,15 @@ Public Class cEnum
         Accum = 7
         Advance = 8
         Amount = 9
-        Earned = 10
+        Earned = Earn
         EarnedAccrued = 11
         EarnHours = 12
-        Earnings = 13
+        Earnings = Earn
         eEarn = 14
         Paid = 15
         Taken = 16
-        Used = 17
-        UseLeave = 18
+        Used = Use
+        UseLeave = Use
         YearAmount = 19
     End Enum
 
@@ -2904,8 +2904,8 @@ Public Class cEnum
         OVouts = 16408
         PensionByEmp = 16409
         PensionLiability = 16410
-        RpBase = 16411
-        RpMatch = 16412
+        RpBase = RetirementPlanE
+        RpMatch = RetirementPlanC
         SpouseWages = 16413
         Statutory_ThirdPartySickPay = SickPay
         SUIBase = 16415
@@ -3042,7 +3042,7 @@ Public Class cEnum
         NewRec = Active
         NO_CHANGE = 60
         NoData = 61
-        NonDeleted = 62
+        NonDeleted = Active
         NonSelCheck = 63
         Normal = Active
         NotEntered = 65
@@ -3667,7 +3667,7 @@ Public Class cEnum
 
     Public Enum PayStatus
         _Active = 1
-        Closed = 2
+        Closed = Active
         Computed = Active
         OK = Active
         Paid = Active
