@@ -2311,22 +2311,22 @@ Public Class cEnumB
     MatchYTD = 8
     CombinedContribution = 9
     CombinedContributionYTD = 10
-    BeginBal = 11
-    CNC_Accident = 12
-    CNC_Recovered = 13
-    CNC_To_Recover = 14
-    Earnings = 15
-    EmerContrib = 16
-    EmerInterest = 17
-    EmerWithdraw = 18
-    EndBal = 19
-    ItdContrib = 20
-    ItdEarnings = 21
-    ItdInterest = 22
-    ItdWithdraw = 23
-    ULO_Accident = 24
-    ULO_Recovered = 25
-    ULO_To_Recover = 26
+    BeginBal = Income
+    CNC_Accident = Contribution
+    CNC_Recovered = ContributionYTD
+    CNC_To_Recover = Income
+    Earnings = IncomeYTD
+    EmerContrib = Hours
+    EmerInterest = HoursYTD
+    EmerWithdraw = Contribution
+    EndBal = ContributionYTD
+    ItdContrib = Match
+    ItdEarnings = MatchYTD
+    ItdInterest = CombinedContribution
+    ItdWithdraw = CombinedContributionYTD
+    ULO_Accident = Match
+    ULO_Recovered = MatchYTD
+    ULO_To_Recover = IncomeYTD
   End Enum
 
   Public Enum RpDefaultDates As Integer
@@ -2617,7 +2617,7 @@ Public Class cEnumB
     Earn = 370
     EarnHours = 371
     EarnRate = 372
-    Em = 373
+    Em = Management
     EmCustom = 374
     EmData = Management
     EmField = 376
@@ -2632,7 +2632,7 @@ Public Class cEnumB
     EmployerHoursCoInc = IncomeHours
     EmployerPaidCoDed = Deduction
     EmployerPaidCoInc = Income
-    EmReportChecksFrDN = 388
+    EmReportChecksFrDN = Contribution
     eRcCmp = 389
     eRcCmpRate = 390
     eRcCustom = 391
@@ -2973,7 +2973,7 @@ Public Class cEnumB
     Employee_SSAN = SSAN
     Employee_StatusCurrent = Status
     Employee_TerminationReason = TerminationReason
-    EmployeeCode = 239
+    EmployeeCode = EmNumber
     EmployeeDepartment = 240
     EmployeeName = Name
     EmployeeNumber = 242

@@ -2059,7 +2059,7 @@ Public Class cEnumR
 		rpCD_ByEmployeeDetail = SM_ByEmployee1
 		rpCD_ByRecipient = SM_ByRecipient0
 		rpCD_ByRecipientDetail = SM_ByRecipient1
-		rpCD_CreditDebitPrev = 31188
+		rpCD_CreditDebitPrev = DN_Retirement
 		rpCD_CreditDebits = DN_LiabilityByDed
 		rpCD_CreditDebitsPD = PD_Deposit
 		rpCD_Garnish = 31191

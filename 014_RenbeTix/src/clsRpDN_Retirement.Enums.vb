@@ -1,20 +1,20 @@
 Partial Public Class clsRpDN_Retirement
 
     ''' <summary>
-    ''' IdItem of the check items of family EmReportChecksFrDN the retirement report sums.
+    ''' IdItem of the contribution items (cEnumB.RpContributionItem) of family EmReportChecksFrDN the retirement report sums.
     ''' </summary>
     Private Class clsCheck
         Public Enum ReportableItems
-            EmployeeSubjectWages = 1
-            EmployeeSubjectPayInterval = 2
-            EmployeeMandatoryMatchPaybackAmount = 3
-            EmployeeMatchPreTaxExcludingDN = 4
-            EmployeeMatchPreTaxDN = 5
-            CompanySubjectWages = 6
-            CompanySubjectPayInterval = 7
-            EmployeeMandatoryMatchMatchAmount = 8
-            CompanyMatchPreTaxExcludingDN = 9
-            CompanyMatchPreTaxDN = 10
+            EmployeeSubjectWages = cEnumB.RpContributionItem.Income
+            EmployeeSubjectPayInterval = cEnumB.RpContributionItem.Hours
+            EmployeeMandatoryMatchPaybackAmount = cEnumB.RpContributionItem.Contribution
+            EmployeeMatchPreTaxExcludingDN = cEnumB.RpContributionItem.Match
+            EmployeeMatchPreTaxDN = cEnumB.RpContributionItem.CombinedContribution
+            CompanySubjectWages = cEnumB.RpContributionItem.IncomeYTD
+            CompanySubjectPayInterval = cEnumB.RpContributionItem.HoursYTD
+            EmployeeMandatoryMatchMatchAmount = cEnumB.RpContributionItem.ContributionYTD
+            CompanyMatchPreTaxExcludingDN = cEnumB.RpContributionItem.MatchYTD
+            CompanyMatchPreTaxDN = cEnumB.RpContributionItem.CombinedContributionYTD
         End Enum
     End Class
 
