@@ -398,9 +398,9 @@ Public Class clsRpSM_Summary
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
         lo_SmTTItem = lo_Totals.SmItemAL.Item(C)
-        ' Family 7 takes leave accrued and family 8 leave earned, each matched on the company
+        ' Family 7 takes leave earned and family 8 leave used, each matched on the company
         ' leave id. Family 1 items 11 and 12 below sum the same two kinds across all leave types.
-        If lo_SmItem.Family = 7 AndAlso (lo_SmItem.IdItem = CInt(loReader("IdCoLv")) And CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Accrual) Then
+        If lo_SmItem.Family = 7 AndAlso (lo_SmItem.IdItem = CInt(loReader("IdCoLv")) And CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Earn) Then
           lo_SmItem.IsInUse = True
           lo_SmItem.Amount += CDec(loReader("Amount"))
           lo_Row.SmItemAL.Item(C) = lo_SmItem
@@ -408,7 +408,7 @@ Public Class clsRpSM_Summary
           lo_SmTTItem.Amount += CDec(loReader("Amount"))
           lo_Totals.SmItemAL.Item(C) = lo_SmTTItem
         End If
-        If lo_SmItem.Family = 8 AndAlso (lo_SmItem.IdItem = CInt(loReader("IdCoLv")) And CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Earn) Then
+        If lo_SmItem.Family = 8 AndAlso (lo_SmItem.IdItem = CInt(loReader("IdCoLv")) And CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Use) Then
           lo_SmItem.IsInUse = True
           lo_SmItem.Amount += CDec(loReader("Amount"))
           lo_Row.SmItemAL.Item(C) = lo_SmItem
@@ -417,7 +417,7 @@ Public Class clsRpSM_Summary
           lo_Totals.SmItemAL.Item(C) = lo_SmTTItem
         End If
         If lo_SmItem.Family = 1 Then
-          If lo_SmItem.IdItem = 11 AndAlso CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Accrual Then
+          If lo_SmItem.IdItem = 11 AndAlso CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Earn Then
             lo_SmItem.IsInUse = True
             lo_SmItem.Amount += CDec(loReader("Amount"))
             lo_Row.SmItemAL.Item(C) = lo_SmItem
@@ -425,7 +425,7 @@ Public Class clsRpSM_Summary
             lo_SmTTItem.Amount += CDec(loReader("Amount"))
             lo_Totals.SmItemAL.Item(C) = lo_SmTTItem
           End If
-          If lo_SmItem.IdItem = 12 AndAlso CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Earn Then
+          If lo_SmItem.IdItem = 12 AndAlso CByte(loReader("UseEarn")) = cEnum.LvUseEarn.Use Then
             lo_SmItem.IsInUse = True
             lo_SmItem.Amount += CDec(loReader("Amount"))
             lo_Row.SmItemAL.Item(C) = lo_SmItem
@@ -861,7 +861,7 @@ ExitSub:
           Next
 
           For Each lo_PyLv In lpy_PayDate.LvAL
-            If lo_SmItem.Family = 7 AndAlso (lo_SmItem.IdItem = lo_PyLv.IdCoLv And lo_PyLv.UseEarn = cEnum.LvUseEarn.Accrual) Then
+            If lo_SmItem.Family = 7 AndAlso (lo_SmItem.IdItem = lo_PyLv.IdCoLv And lo_PyLv.UseEarn = cEnum.LvUseEarn.Earn) Then
               lo_SmItem.IsInUse = True
               lo_SmItem.Amount += lo_PyLv.Amount
               lo_Row.SmItemAL.Item(Q) = lo_SmItem
@@ -872,7 +872,7 @@ ExitSub:
               lo_SmTTItem.Amount += lo_PyLv.Amount
               lo_Totals.SmItemAL.Item(Q) = lo_SmTTItem
             End If
-            If lo_SmItem.Family = 8 AndAlso (lo_SmItem.IdItem = lo_PyLv.IdCoLv And lo_PyLv.UseEarn = cEnum.LvUseEarn.Earn) Then
+            If lo_SmItem.Family = 8 AndAlso (lo_SmItem.IdItem = lo_PyLv.IdCoLv And lo_PyLv.UseEarn = cEnum.LvUseEarn.Use) Then
               lo_SmItem.IsInUse = True
               lo_SmItem.Amount += lo_PyLv.Amount
               lo_Row.SmItemAL.Item(Q) = lo_SmItem
@@ -884,7 +884,7 @@ ExitSub:
               lo_Totals.SmItemAL.Item(Q) = lo_SmTTItem
             End If
             If lo_SmItem.Family = 1 Then
-              If lo_SmItem.IdItem = 11 AndAlso lo_PyLv.UseEarn = cEnum.LvUseEarn.Accrual Then
+              If lo_SmItem.IdItem = 11 AndAlso lo_PyLv.UseEarn = cEnum.LvUseEarn.Earn Then
                 lo_SmItem.IsInUse = True
                 lo_SmItem.Amount += lo_PyLv.Amount
                 lo_Row.SmItemAL.Item(Q) = lo_SmItem
@@ -895,7 +895,7 @@ ExitSub:
                 lo_SmTTItem.Amount += lo_PyLv.Amount
                 lo_Totals.SmItemAL.Item(Q) = lo_SmTTItem
               End If
-              If lo_SmItem.IdItem = 12 AndAlso lo_PyLv.UseEarn = cEnum.LvUseEarn.Earn Then
+              If lo_SmItem.IdItem = 12 AndAlso lo_PyLv.UseEarn = cEnum.LvUseEarn.Use Then
                 lo_SmItem.IsInUse = True
                 lo_SmItem.Amount += lo_PyLv.Amount
                 lo_Row.SmItemAL.Item(Q) = lo_SmItem
