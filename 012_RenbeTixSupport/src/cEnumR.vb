@@ -1102,8 +1102,8 @@ Public Class cEnumR
 		EmplLabeledReports = SM_User5
 		EmplLabeledSetupRpt = SM_ByEmployee0
 		EmplLabels = MC_EmLabels
-		Employee_Management_FromTo = 30329
-		Employee_Management_Terminated = 30330
+		Employee_Management_FromTo = MN_NewHire
+		Employee_Management_Terminated = MN_Terminated
 		Employee_Worksheet = MC_EmWorksheet
 		EmployeeDetail = 30332
 		EmployeeList = 30333
@@ -1182,7 +1182,7 @@ Public Class cEnumR
 		ForfeitContribs_By_FiscalCode_2000_562 = 562
 		Form1099_FromTo = 30386
 		Form1099_List = 30387
-		Form1099_Terminated = 30388
+		Form1099_Terminated = MN_Terminated_1099
 		Form940 = 30389
 		Form940_Under100 = 30390
 		Form940_Under50 = 30391
@@ -2400,7 +2400,7 @@ Public Class cEnumR
 		rpTX_SymStateEFTSummary = 1081
 		rpTX_SymStateLiability = 1082
 		rpTX_SymStateLiabilityPeriodic = 1083
-		rpTX_SymStateNewHires = 1084
+		rpTX_SymStateNewHires = MN_NewHire
 		rpTX_SymStatePenalties = 1085
 		rpTX_SymStateQtrReturn = 1086
 		rpTX_SymStateQtrReturn_Api = 1087

@@ -637,13 +637,22 @@ Public Class ReportsTests
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
   End Sub
 
-  ''' <summary>A management report run from its menu item: its headings and its one row's cells.</summary>
-  Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem) As String()()
+  ''' <summary>A management report run from its menu item (over the dates given, where it asks for them): its headings and its one row's cells.</summary>
+  Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem, Optional ByVal ad_Start As Date = Nothing, Optional ByVal ad_End As Date = Nothing) As String()()
+    Dim lo_Failures As New List(Of Exception)
+    If ad_Start <> Nothing Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                              f.rdoRange.Checked = True
+                                                                              f.dtpStart.Value = ad_Start
+                                                                              f.dtpEnd.Value = ad_End
+                                                                              f.btnOK.PerformClick()
+                                                                            End Sub, lo_Failures)
     Using lo_Watch As New DialogWatch
       ao_Menu.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
     End Using
+    Assert.Empty(lo_Failures)
+    If ad_Start <> Nothing Then Assert.Equal(ad_Start, RenbeTix.modMain.go_RpController.DateStart)
     For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
       lo_F.Close()
     Next
@@ -671,7 +680,14 @@ Public Class ReportsTests
     Assert.Equal(New String() {"14 Mill Road", "Dayton", "OH", "45402"}, la_Address(1).Skip(1).ToArray)
     Dim la_Birthday As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_BirthdayList)
     Assert.Equal(Format(#3/5/1980#, ls_Format), la_Birthday(1)(Array.IndexOf(la_Birthday(0), "Date of Birth")))
-    Dim la_NewHire As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_NewHire)
+    ' New Hire lists those hired in the period it asks for, not an employee hired before it.
+    Dim lo_Earlier As New N06S.clsEm("102", 0, "OH")
+    lo_Earlier.Name.Last = "Lindqvist"
+    lo_Earlier.Name.First = "Bo"
+    lo_Earlier.Name.Middle = ""
+    lo_Earlier.DateHired = #12/1/2025#
+    lo_Earlier.Save()
+    Dim la_NewHire As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_NewHire, #1/1/2026#, #1/31/2026#)
     Assert.Equal(Format(#1/5/2026#, ls_Format), la_NewHire(1)(Array.IndexOf(la_NewHire(0), "Date Hired")))
   End Sub
 
