@@ -2932,8 +2932,8 @@ Public Class cEnumB
     Employee_DateLastEval = DateEval
     Employee_DateLastRaise = DateRaise
     Employee_DateOfBirth = DateOfBirth
-    Employee_DateOfBirth_Month = BirthdayReminder
-    Employee_DateOfBirth_MonthDay = BirthDay
+    Employee_DateOfBirth_Month = BirthDay
+    Employee_DateOfBirth_MonthDay = BirthdayReminder
     Employee_DateRehired = DateRehired
     Employee_DateTerminated = DateTerminated
     Employee_Dept = 202

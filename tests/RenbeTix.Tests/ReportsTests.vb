@@ -680,6 +680,7 @@ Public Class ReportsTests
     Assert.Equal(New String() {"14 Mill Road", "Dayton", "OH", "45402"}, la_Address(1).Skip(1).ToArray)
     Dim la_Birthday As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_BirthdayList)
     Assert.Equal(Format(#3/5/1980#, ls_Format), la_Birthday(1)(Array.IndexOf(la_Birthday(0), "Date of Birth")))
+    Assert.Equal(Format(#3/5/1980#, "MMM dd"), la_Birthday(1)(Array.IndexOf(la_Birthday(0), "Birthday")))
     ' New Hire lists those hired in the period it asks for, not an employee hired before it.
     Dim lo_Earlier As New N06S.clsEm("102", 0, "OH")
     lo_Earlier.Name.Last = "Lindqvist"
