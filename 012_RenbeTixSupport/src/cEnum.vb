@@ -1165,7 +1165,7 @@ Public Class cEnum
         PurchaseRateMultiply = 321
         PurchaseRateSubtract = 322
         PurchaseRateSubtractDivide = 323
-        RateOfGross = 324
+        RateOfGross = Percent
         RateTimesGrossSubtractPurchaseRate = 325
         Reported = 326
         ScheduleD = 327
@@ -1187,7 +1187,7 @@ Public Class cEnum
         Tax_FromTable = Federal
         TaxScheduleList = State
         TaxTable = 344
-        TaxWage = PercentDeduction
+        TaxWage = Percent
         Vacation = 346
         VacationHours = 347
         VariableAmount = 5
@@ -2688,7 +2688,7 @@ Public Class cEnum
         _Earned = 3
         _Used = 4
         Accrual = 5
-        Accrue = 6
+        Accrue = Earn
         Accum = 7
         Advance = 8
         Amount = 9
@@ -3578,12 +3578,12 @@ Public Class cEnum
 
     Public Enum LvCalculation
         None = 0
-        _ManualAdjustment = 1
-        CustomAnnually = 2
-        CustomByPay = 3
-        Dollar = 4
-        Hours = 5
-        Hours60 = 6
+        _ManualAdjustment = None
+        CustomAnnually = LvEarnCalculation.OnAnniversary
+        CustomByPay = LvEarnCalculation.ByPercentageOfIncome
+        Dollar = LvUseCalculation.ByAmount
+        Hours = LvEarnCalculation.ByPeriod
+        Hours60 = LvEarnCalculation.ByHour
     End Enum
 
     Public Enum MethodOfCalc

@@ -229,6 +229,38 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' A pay entered through Enter Payroll Data earns the leave its type earns each pay period (4 h)
+  ''' and takes the employee's 401(k) at its percent of the wages (5% of 600.00).
+  ''' </summary>
+  <Fact>
+  Public Sub APayEarnsItsLeaveAndTakesThe401kAtItsPercent()
+    StartWithCompany("Juniper Landscaping")
+    ' Setup > Company > Leave Types: Vacation Leave earned by pay period.
+    Dim lo_CoLv As New clsCoLv(CInt(Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'")))
+    lo_CoLv.EarnCalculation = cEnum.LvEarnCalculation.PayPeriod
+    lo_CoLv.Save()
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_Lv As New clsEmLv(ao_Em.Id, lo_CoLv.Id)
+          lo_Lv.Rate = 4D
+          ao_Em.LvAL.Add(lo_Lv)
+          Dim lo_401k As New clsEmDed(ao_Em.Id, CoDed(cEnum.DedAnchor.K401_EmplyDfrd))
+          lo_401k.Rate = 5D
+          ao_Em.DedAL.Add(lo_401k)
+          ao_Em.Save()
+        End Sub)
+      Dim lo_Py As New clsPy(la_Ids(0), True)
+      Assert.Equal(30D, Ded(lo_Py, cEnum.DedAnchor.K401_EmplyDfrd))
+      Assert.Equal(4D, lo_Py.LvAL.Cast(Of clsPyLv)().Single(Function(o) o.IdCoLv = lo_CoLv.Id AndAlso o.UseEarn = cEnum.LvUseEarn.Earn).Amount)
+      ' Federal income tax sees 600 - 30 = 570: (570 x 52 - 3,300) = 26,340 a year, 735.00 + 15% of
+      ' 16,340 = 3,186.00 / 52 = 61.27; social security and Medicare see the 600.00.
+      Assert.Equal(600D - 30D - 37.2D - 8.7D - 61.27D, lo_Py.NetPay)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Enter Payroll Data with no employee chosen in either list opens no payroll form and says so.
   ''' </summary>
   <Fact>
