@@ -2469,12 +2469,12 @@ Public Class cEnum
         BWAR = 27
         ByAllHrsByRate = 28
         ByAmount = 29
-        ByHours = 30
+        ByHours = Hourly
         ByMultiRateMultiHrs = 31
         ByOneRateAllHrs = 32
         ByPercent = 33
-        ByPieces = 34
-        BySales = 35
+        ByPieces = Piece
+        BySales = PercentOfSales
         Calculation_Hourly = 1
         Calculation_Piece = 2
         Calculation_PieceDay = 36
@@ -2499,7 +2499,7 @@ Public Class cEnum
         FederalWages = 55
         Fixed_Amount = 5
         FixedHr = 56
-        Flat = 57
+        Flat = Fixed
         FlatRate = 58
         FutaWages1 = 59
         FutaWages2 = 60
@@ -2557,7 +2557,7 @@ Public Class cEnum
         Rate_FHr = 105
         Reported = 106
         Responsibility = 107
-        SalaryHours = 108
+        SalaryHours = Salary
         SalaryPerLastRateInPayrollPeriod = Salary
         SDIWages = 110
         SickHours = 111
