@@ -1165,7 +1165,7 @@ Public Class cEnum
         PurchaseRateMultiply = 321
         PurchaseRateSubtract = 322
         PurchaseRateSubtractDivide = 323
-        RateOfGross = 324
+        RateOfGross = Percent
         RateTimesGrossSubtractPurchaseRate = 325
         Reported = 326
         ScheduleD = 327
@@ -1187,7 +1187,7 @@ Public Class cEnum
         Tax_FromTable = Federal
         TaxScheduleList = State
         TaxTable = 344
-        TaxWage = PercentDeduction
+        TaxWage = Percent
         Vacation = 346
         VacationHours = 347
         VariableAmount = 5
@@ -2469,12 +2469,12 @@ Public Class cEnum
         BWAR = 27
         ByAllHrsByRate = 28
         ByAmount = 29
-        ByHours = 30
+        ByHours = Hourly
         ByMultiRateMultiHrs = 31
         ByOneRateAllHrs = 32
         ByPercent = 33
-        ByPieces = 34
-        BySales = 35
+        ByPieces = Piece
+        BySales = PercentOfSales
         Calculation_Hourly = 1
         Calculation_Piece = 2
         Calculation_PieceDay = 36
@@ -2499,7 +2499,7 @@ Public Class cEnum
         FederalWages = 55
         Fixed_Amount = 5
         FixedHr = 56
-        Flat = 57
+        Flat = Fixed
         FlatRate = 58
         FutaWages1 = 59
         FutaWages2 = 60
@@ -2557,7 +2557,7 @@ Public Class cEnum
         Rate_FHr = 105
         Reported = 106
         Responsibility = 107
-        SalaryHours = 108
+        SalaryHours = Salary
         SalaryPerLastRateInPayrollPeriod = Salary
         SDIWages = 110
         SickHours = 111
@@ -2688,7 +2688,7 @@ Public Class cEnum
         _Earned = 3
         _Used = 4
         Accrual = 5
-        Accrue = 6
+        Accrue = Earn
         Accum = 7
         Advance = 8
         Amount = 9
@@ -3578,12 +3578,12 @@ Public Class cEnum
 
     Public Enum LvCalculation
         None = 0
-        _ManualAdjustment = 1
-        CustomAnnually = 2
-        CustomByPay = 3
-        Dollar = 4
-        Hours = 5
-        Hours60 = 6
+        _ManualAdjustment = None
+        CustomAnnually = LvEarnCalculation.OnAnniversary
+        CustomByPay = LvEarnCalculation.ByPercentageOfIncome
+        Dollar = LvUseCalculation.ByAmount
+        Hours = LvEarnCalculation.ByPeriod
+        Hours60 = LvEarnCalculation.ByHour
     End Enum
 
     Public Enum MethodOfCalc
