@@ -732,13 +732,13 @@ Public Class cEnumB
     Agricultural = 1
     Household = 2
     Annual = 3
-    Agent = 4
-    Company = 5
-    Farm = 6
-    ScheduleH = 7
-    Type941 = 8
-    Type943 = 9
-    Type944 = 10
+    Agent = Annual
+    Company = Regular
+    Farm = Agricultural
+    ScheduleH = Household
+    Type941 = Regular
+    Type943 = Agricultural
+    Type944 = Annual
   End Enum
 
   Public Enum DDCoOption As Integer
