@@ -3639,7 +3639,9 @@ Public Class cEnum
     Public Enum Payer
         Employee = 1
         Employer = 2
-        Company = 2
+        ' The Payroll Totals report lists under this name the taxes and deductions withheld from
+        ' the employees.
+        Company = Employee
     End Enum
 
     Public Enum PaymentStatus

@@ -18,8 +18,8 @@ Partial Public Class frmCoMod
     If c = cEnumB.CoType.ScheduleH Then
       grpFederal.Visible = True
     Else
-      ' Types other than Schedule H hide the payer choice and force employer pays. SaveFederal
-      ' then sets both SST and MED to the employer payer.
+      ' Types other than Schedule H hide the payer choice: the employee's SST and MED are
+      ' withheld from the employee, and SaveFederal sets the employee as their payer.
       grpFederal.Visible = False
       rdoFederalEmPays.Checked = True
     End If
@@ -97,23 +97,24 @@ Partial Public Class frmCoMod
     End Select
     lo_CoDpo.Save()
 
-    ' Household Payer is stored as 1 for employer pays and 2 for employee pays. The SST and MED
-    ' deductions always receive the matching payer.
+    ' Household Payer is stored as 1 when the employee's SST and MED are withheld from the
+    ' employee and 2 when the company pays them. The SST and MED deductions receive the matching
+    ' payer.
     If rdoFederalEmPays.Checked Then
       go_Company.SaveSetting("Federal", "Household Payer", CStr(1))
       lo_CoDed = New clsCoDed(clsCoDed.GetId(cEnum.DedAnchor.EE_SST, "**"))
-      lo_CoDed.Payer = cEnum.DedPayer.Employer
+      lo_CoDed.Payer = cEnum.DedPayer.Employee
       lo_CoDed.Save()
       lo_CoDed = New clsCoDed(clsCoDed.GetId(cEnum.DedAnchor.EE_MED, "**"))
-      lo_CoDed.Payer = cEnum.DedPayer.Employer
+      lo_CoDed.Payer = cEnum.DedPayer.Employee
       lo_CoDed.Save()
     Else
       go_Company.SaveSetting("Federal", "Household Payer", CStr(2))
       lo_CoDed = New clsCoDed(clsCoDed.GetId(cEnum.DedAnchor.EE_SST, "**"))
-      lo_CoDed.Payer = cEnum.DedPayer.Employee
+      lo_CoDed.Payer = cEnum.DedPayer.Employer
       lo_CoDed.Save()
       lo_CoDed = New clsCoDed(clsCoDed.GetId(cEnum.DedAnchor.EE_MED, "**"))
-      lo_CoDed.Payer = cEnum.DedPayer.Employee
+      lo_CoDed.Payer = cEnum.DedPayer.Employer
       lo_CoDed.Save()
     End If
 

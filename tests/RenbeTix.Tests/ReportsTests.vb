@@ -108,7 +108,7 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>The rows a report class keeps for its pages (a Private Shared list of Structures), as title and amount.</summary>
-  Private Shared Function Rows(ByVal ao_Class As Type, ByVal as_Field As String) As Dictionary(Of String, Decimal)
+  Friend Shared Function Rows(ByVal ao_Class As Type, ByVal as_Field As String) As Dictionary(Of String, Decimal)
     Dim lo_List As ArrayList = CType(ao_Class.GetField(as_Field, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
     Dim lo_Rows As New Dictionary(Of String, Decimal)
     For Each lo_Row As Object In lo_List

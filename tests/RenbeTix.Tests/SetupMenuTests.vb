@@ -797,6 +797,51 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Company Setup as a new company opens it (address in Ohio, Ohio added on the state page, OK) on a
+  ''' regular company withholds the employees' social security and Medicare: Enter Payroll Data for
+  ''' two takes them off the net pay with the federal and Ohio income tax, and Payroll Totals lists
+  ''' those four as the taxes withheld.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanySetupsOKWithholdsTheEmployeesSocialSecurityAndMedicareFromTheNetPay()
+    StartWithCompany("Mahoning Valley Tool")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmCoMod = RenbeTix.frmCoMod.DefInstance
+      lo_Form.tbs.SelectedTab = lo_Form.tabAddress
+      Application.DoEvents()
+      lo_Form.txtAddressCity.Text = "Youngstown"
+      lo_Form.usrAddressState.Text = "OH"
+      lo_Form.tbs.SelectedTab = lo_Form.tabState
+      Application.DoEvents()
+      Using lo_On As New OnForm(Of RenbeTix.frmStateSel)(Sub(f)
+                                                           f.lst.SelectedIndex = f.lst.Items.Cast(Of Object)().ToList().FindIndex(Function(i) CStr(i).StartsWith("OH "))
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_Form.btnStateAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso lo_On.Error Is Nothing, "State: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Form.tbs.SelectedTab = lo_Form.tabFederal
+      Application.DoEvents()
+      Assert.Equal("Regular (Form 941)", lo_Form.cboFederalType.Text)
+      lo_Form.txtFederalEIN.Text = "34-1234567"
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.False(lo_Form.Visible)
+      Assert.Equal("0", RenbeTix.modMain.go_Company.GetSetting("Federal", "Company Type", ""))
+      CloseWindows()
+
+      ' 600.00 each (40 h x 15.00, 30 h x 20.00): federal 65.77, social security 37.20, Medicare
+      ' 8.70 and Ohio 18.92.
+      For Each li_Id As Integer In ActivitiesMenuTests.EnterPayrollForTwo()
+        Assert.Equal(600D - 65.77D - 37.2D - 8.7D - 18.92D, New N06S.clsPy(li_Id, True).NetPay)
+      Next
+      ReportsTests.Generate(cEnumR.RpIdentifier.PD_Totals, #1/1/2006#, #1/31/2006#)
+      Assert.Equal(2D * (65.77D + 37.2D + 8.7D + 18.92D), ReportsTests.Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("2:Total Taxes Withheld:"))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
   <Fact>
   Public Sub LeaveTypeListModifiesADefaultLeaveTypeWithItsUseMethod()
     StartWithCompany("Quillwort Garden Supply")
