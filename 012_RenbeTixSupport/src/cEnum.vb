@@ -623,7 +623,7 @@ Public Class cEnum
         FedBase = Fed
         FedEIC = 1159
         Federal = 1160
-        Federal_And_State_Filing_Status = 1161
+        Federal_And_State_Filing_Status = Fed
         FEDERAL_TAX_LEVY_N = 1162
         FEDERALUnitedStatesFederal = 1163
         FederalWH = 1164
@@ -908,11 +908,11 @@ Public Class cEnum
         Taxable_wks_SS_e = FICA_C
         Taxable_wks_state_wh = 1371
         TaxES = 1372
-        TaxFed = 1373
+        TaxFed = Fed
         TaxJDF = 1374
         TaxRE = 1375
-        TaxState = 1376
-        TaxStateBase = 1377
+        TaxState = State
+        TaxStateBase = State
         TaxTDI = 1378
         TaxWithholding1_2 = 1379
         TaxWithholding1_3 = 1380

@@ -842,6 +842,45 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The employee window's Status page, on a company with Ohio added: a new employee's federal filing
+  ''' status and exemptions and her Ohio exemptions are entered there and saved on her federal and
+  ''' Ohio income taxes.
+  ''' </summary>
+  <Fact>
+  Public Sub TheStatusPageSavesTheEmployeesFilingStatusAndExemptions()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Marisol"
+      lo_Mod.txtLastName.Text = "Quintero"
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabStatus
+      Application.DoEvents()
+      Assert.True(lo_Mod.grpStatusFederal.Enabled)
+      Assert.True(lo_Mod.grpStatusState.Enabled)
+      Assert.Equal("OH", lo_Mod.lblStatusCurrentState.Text)
+      lo_Mod.cboStatusFedFiling.SelectedIndex = 1
+      lo_Mod.txtStatusFedExemptions.Text = "2"
+      lo_Mod.txtStatusExemptionsA.Text = "2"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.False(lo_Mod.Visible)
+    End Using
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Quintero'"))
+    Dim ls_From As String = " FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = ? AND IdEm = ?"
+    Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.MaritalStatus" & ls_From, "Federal Income Tax", li_IdEm)))
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.ExemptionsA" & ls_From, "Federal Income Tax", li_IdEm)))
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.ExemptionsA" & ls_From, "OH Income Tax", li_IdEm)))
+  End Sub
+
   <Fact>
   Public Sub LeaveTypeListModifiesADefaultLeaveTypeWithItsUseMethod()
     StartWithCompany("Quillwort Garden Supply")
