@@ -517,7 +517,7 @@ Partial Public Class cDbCompany
       Ol_Da.Fill(Ol_Dt)
 
       ' The placeholder sets fewer columns than the payroll account row. Its signature, MICR and
-      ' heading font fields keep the table's column defaults.
+      ' heading font fields are copied from the payroll account row below.
       Ol_Dr = Ol_Dt.NewRow
       Ol_Dr("Status") = cEnum.Status.Active
       Ol_Dr("SId") = 0
@@ -604,6 +604,10 @@ Partial Public Class cDbCompany
       Ol_Dr("LblsFontStyle") = 0
       Ol_Dr("PaperSourceKind") = 15
       Ol_Dr("PaperSourceName") = ""
+      ' cCkAct reads these columns of any account as non-null.
+      For Each Ol_Col As DataColumn In Ol_Dt.Columns
+        If IsDBNull(Ol_Dt.Rows(Ol_Dt.Rows.Count - 1)(Ol_Col)) Then Ol_Dt.Rows(Ol_Dt.Rows.Count - 1)(Ol_Col) = Ol_Dr(Ol_Col)
+      Next
       Ol_Dt.Rows.Add(Ol_Dr)
 
       ' Both rows are inserted by this one call, placeholder first.
