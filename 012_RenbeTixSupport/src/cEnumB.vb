@@ -732,13 +732,13 @@ Public Class cEnumB
     Agricultural = 1
     Household = 2
     Annual = 3
-    Agent = 4
-    Company = 5
-    Farm = 6
-    ScheduleH = 7
-    Type941 = 8
-    Type943 = 9
-    Type944 = 10
+    Agent = Annual
+    Company = Regular
+    Farm = Agricultural
+    ScheduleH = Household
+    Type941 = Regular
+    Type943 = Agricultural
+    Type944 = Annual
   End Enum
 
   Public Enum DDCoOption As Integer
@@ -875,18 +875,18 @@ Public Class cEnumB
     StateNoRetire = 32768
     StateNJ = 65536
     StateNJAux = 131072
-    Alternative_005 = 131073
-    Alternative_006 = 131074
+    Alternative_005 = StateNJ
+    Alternative_006 = StateNJAux
     Anchor = 131075
     Base = 131076
-    C_004 = 131077
+    C_004 = State
     COMPANY_PAID_PREMIUM = 131078
-    E_005 = 131079
+    E_005 = StateTaxExemptC
     Fica_Company = FedOtherC
     Fica_Employee = FedOtherE
-    G_007 = 131082
+    G_007 = StateTaxNotExemptC
     Gross = 131083
-    K_009 = 131084
+    K_009 = StateAux
     MONADIC = 131085
     NoType = None
     PAY_FIRST_0 = 131087
