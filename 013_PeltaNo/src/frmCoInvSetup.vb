@@ -228,8 +228,8 @@ Public Class frmCoInvSetup
                 Else : lo_LvItem.SubItems.Item(0).Text = "[" & lo_CoInvItm.Title & "]"
                 End If
             End If
-            ' The Rate/Amount column depends on Calc. Per-service calculations show a blank,
-            ' fixed kinds show Amount as "0.00", and rates show 2 to 6 decimals, for example
+            ' The Rate/Amount column depends on Calc. Period, title, blank and previous-balance kinds
+            ' show a blank, amount kinds show Amount as "0.00", and rates show 2 to 6 decimals, for example
             ' 0.125 as "0.125" and 3 as "3.00".
             Select Case lo_CoInvItm.Calc
                 Case cEnumB.InvCalc.Service, cEnumB.InvCalc.Burial, cEnumB.InvCalc.MortFor, _

@@ -261,7 +261,7 @@ Public Class frmDefaultInvSetup
                     lo_Itm.SubItems.Add(Format(lo_DefInv.Amount, "0.00"))
 
                 Case InvCalc.ClSqFt
-                    ' Square-foot items show Amount only when a fixed amount is set; otherwise
+                    ' Fixed quantity items show Amount only when a fixed amount is set; otherwise
                     ' they show Rate.
                     If lo_DefInv.UseFixedAmt Then ' Fixed Amount
                         lo_Itm.SubItems.Add(Format(lo_DefInv.Amount, "0.00"))

@@ -174,7 +174,8 @@ Public Class PeltaNoTests
   ''' <summary>
   ''' A fixed amount typed in the item's window (frmCoItmMod) keeps its price on the invoice, a fixed
   ''' quantity item bills its rate times its count and a per-record item its rate times the records; the
-  ''' invoice window shows and saves their sum.
+  ''' invoice window shows and saves their sum. Master items priced in Invoice Setup > Master Items... are
+  ''' listed at their price, and a fixed quantity item billed at its fixed amount prints no rate.
   ''' </summary>
   <Fact>
   Public Sub FixedItemsKeepTheirPriceInTheInvoiceWindowAndItsSave()
@@ -193,6 +194,28 @@ Public Class PeltaNoTests
         N06STests.Ctl(Of Button)(lo_Mod, "btnOK").PerformClick()
         Application.DoEvents()
 
+        ' Invoice Setup > Master Items... > Add: a fixed amount and a fixed quantity at its fixed amount.
+        N06STests.Ctl(Of Button)(Application.OpenForms.OfType(Of PeltaNo.frmCoInvSetup)().Last(), "btnMaster").PerformClick()
+        For Each lo_New In {Tuple.Create("Filing Fee", cEnumB.InvCalc.Fixed, "20.00"), Tuple.Create("Review Hours", cEnumB.InvCalc.FixedCount, "30.00")}
+          N06STests.Ctl(Of Button)(Application.OpenForms.OfType(Of PeltaNo.frmMastBillItmSetup)().Last(), "btnAdd").PerformClick()
+          Dim lo_Mast As PeltaNo.frmMastItmAdd = Application.OpenForms.OfType(Of PeltaNo.frmMastItmAdd)().Last()
+          N06STests.Ctl(Of TextBox)(lo_Mast, "txtTitle").Text = lo_New.Item1
+          Dim lo_Calc As ComboBox = N06STests.Ctl(Of ComboBox)(lo_Mast, "cmbCalc")
+          lo_Calc.SelectedItem = lo_Calc.Items.Cast(Of Object)().Single(Function(i) i.Id = lo_New.Item2)
+          N06STests.Ctl(Of TextBox)(lo_Mast, "txtAmount").Text = lo_New.Item3
+          N06STests.Ctl(Of TextBox)(lo_Mast, "txtFixedCount").Text = "1"
+          N06STests.Ctl(Of CheckBox)(lo_Mast, "chkUseFixedAmt").Checked = (lo_New.Item2 = cEnumB.InvCalc.FixedCount)
+          N06STests.Ctl(Of CheckBox)(lo_Mast, "chkPrintRate").Checked = True
+          N06STests.Ctl(Of Button)(lo_Mast, "btnOK").PerformClick()
+          Application.DoEvents()
+        Next
+        Dim lo_Master = N06STests.Ctl(Of ListView)(Application.OpenForms.OfType(Of PeltaNo.frmMastBillItmSetup)().Last(), "LvMst").Items.Cast(Of ListViewItem)().ToLookup(Function(r) r.Text, Function(r) r.SubItems)
+        Assert.Equal("20.00", lo_Master("Filing Fee").Single()(1).Text)
+        Assert.Equal("30.00", lo_Master("Review Hours").Single()(1).Text)
+        Dim lo_Review As New N06S.clsCoInvItm(New N06S.clsMasInvItm(N06S.modMain.go_Program.Connection, CInt(lo_Master("Review Hours").Single()(2).Text)))
+        lo_Review.ListPosition = 99
+        lo_Review.Save(lo_Co.Connection)
+
         Dim lo_Inv As PeltaNo.clsInv = NewInvoice()
         Dim lo_Form As New PeltaNo.frmCoInvoice(lo_Inv, 0)
         lo_Form.Show()
@@ -201,9 +224,16 @@ Public Class PeltaNoTests
         Assert.Equal("45.00", lo_Rows("Basic Service"))
         Assert.Equal("90.00", lo_Rows("Setup Hours"))
         Assert.Equal("7.50", lo_Rows("Payroll Records Processed"))
-        Assert.Equal("Total: 142.50", N06STests.Ctl(Of Label)(lo_Form, "lblTotal").Text)
+        Assert.Equal("30.00", lo_Rows("Review Hours"))
+        Assert.Equal("Total: 172.50", N06STests.Ctl(Of Label)(lo_Form, "lblTotal").Text)
         N06STests.Ctl(Of Button)(lo_Form, "btnSave").PerformClick()
-        Assert.Equal(142.5D, New PeltaNo.clsInv(lo_Co.Connection, lo_Inv.Id).InvTotal)
+        Assert.Equal(172.5D, New PeltaNo.clsInv(lo_Co.Connection, lo_Inv.Id).InvTotal)
+
+        ' Print: the fixed amount's line has no rate.
+        N06STests.Ctl(Of Button)(lo_Form, "btnPrint").PerformClick()
+        Dim lo_Printed = CType(GetType(PeltaNo.clsRpInv_Paper).GetField("mo_RpDataAL", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), ArrayList).Cast(Of PeltaNo.clsRpInv.ItemLine)().Single(Function(l) l.Title = "Review Hours")
+        Assert.Equal("", lo_Printed.Rate)
+        Assert.Equal("30.00", lo_Printed.Amount)
       Finally
         SetupMenuTests.CloseWindows()
         lo_Co.Close()
