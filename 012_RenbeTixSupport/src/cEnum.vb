@@ -113,7 +113,7 @@ Public Class cEnum
         ALEPer1000Units = 7
         ALEPercent = 8
         Amount = 9
-        AmountPerPeriod = 10
+        AmountPerPeriod = Fixed
         AsEntered = Simple
         ByAllHrsByAllRate = 12
         ByAllHrsOneRate = 13
@@ -132,7 +132,7 @@ Public Class cEnum
         FixedRate = Hourly
         Flat = 26
         Flat_Amount = 27
-        FlatAmount = 28
+        FlatAmount = PercentOfSales
         FlatRate = 29
         FutaTax1 = 30
         FutaTax2 = 31
@@ -143,7 +143,7 @@ Public Class cEnum
         HourlyRate = 1
         Hours = 36
         Hours_Times_Rate = 37
-        IncreaseByPercent = 38
+        IncreaseByPercent = Hourly
         MarginalYield = 39
         MedCompSelfEmp = 40
         Mileage = 41
@@ -167,10 +167,10 @@ Public Class cEnum
         Quantity = 57
         Rate = 58
         RatexHours = 59
-        ReductionMultiplication = 60
+        ReductionMultiplication = Piece
         Salaried = Variable
         Sales = 62
-        Simple = 63
+        Simple = Variable
         Time = 64
         TimeCard = 65
         Tips = 66

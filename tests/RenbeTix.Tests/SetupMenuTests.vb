@@ -572,7 +572,8 @@ Public Class SetupMenuTests
       Assert.Equal(CInt(RenbeTix.Support.cEnum.LvEarnCalculation.Hours), CInt(ActivitiesMenuTests.Scalar("SELECT EarnCalculation FROM aCoLv WHERE Title = 'Jury Duty'")))
 
       ' 1099 mode, Setup > Company > Form 1099 MISC Compensation List: likewise with the
-      ' compensation's default calculation.
+      ' compensation's default calculation, the variable amount the payment window takes, its
+      ' methods listed by name.
       lo_Main.mnuMode.PerformClick()
       Application.DoEvents()
       lo_Main.mnuSetup1099MISCCmp.PerformClick()
@@ -580,7 +581,9 @@ Public Class SetupMenuTests
       lo_List = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.Co1099MISC)
       Assert.True(lo_List.Visible)
       li_Count = lo_List.lst.Items.Count
+      Dim ls_Methods As String = ""
       Using lo_On As New OnForm(Of RenbeTix.frmCoCmpMod)(Sub(f)
+                                                           ls_Methods = f.cboCalculation.Text & ": " & String.Join(", ", f.cboCalculation.Items.Cast(Of Object)().Select(Function(i) f.cboCalculation.GetItemText(i)))
                                                            f.txtTitle.Text = "Survey Stakes"
                                                            f.btnOK.PerformClick()
                                                          End Sub)
@@ -588,7 +591,8 @@ Public Class SetupMenuTests
         Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Cmp: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
       End Using
       Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal(CInt(RenbeTix.Support.cEnum.CmpCalculation.Simple), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoCmp WHERE Title = 'Survey Stakes'")))
+      Assert.Equal("Variable Amount: Hourly Rate, Piece Rate, Variable Amount, Percent of Sales, Fixed Amount", ls_Methods)
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.CmpCalculation.Variable), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoCmp WHERE Title = 'Survey Stakes'")))
       Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
