@@ -2081,7 +2081,7 @@ Public Class cEnum
         _INT = INT
         _MISC = MISC
         _R = R
-        C = 17
+        C = DIV
         DEFERRED = 18
         DIVIDENDS = DIV
         eCO = MISC Or DIV Or INT Or R
@@ -2110,10 +2110,10 @@ Public Class cEnum
         Form1099NEC = 43
         Form1099R = R
         INTEREST = INT
-        K71 = 46
-        K72 = 47
+        K71 = INT
+        K72 = R
         Miscellaneous = MISC
-        NEC = 49
+        NEC = MISC
         NORMAL = 50
         NoValue = 51
         Pension = R
@@ -3340,11 +3340,11 @@ Public Class cEnum
     End Enum
 
     Public Enum CoCmpAnchor
-        Federal1042 = 1
-        FederalNEC = 2
-        FederalOIC = 3
-        FederalOID = 4
-        StateNEC = 5
+        Federal1042 = CmpAnchor.OrdinaryDividend
+        FederalNEC = CmpAnchor.NonEmployee
+        FederalOIC = CmpAnchor.Distribution
+        FederalOID = CmpAnchor.InterestIncome
+        StateNEC = CmpAnchor.RegularWages
     End Enum
 
     Public Enum CoDedAnchor

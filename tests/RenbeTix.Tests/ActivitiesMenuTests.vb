@@ -1235,10 +1235,12 @@ Public Class ActivitiesMenuTests
       Next
       lo_Sel.btnEnterData.PerformClick()
       Application.DoEvents()
-      ' Each recipient's amount typed in its compensation's amount column (the dividend, interest or distribution).
+      ' Each recipient's amount typed in its compensation's amount column (the dividend, interest or distribution), the
+      ' one compensation a new recipient of its form starts with.
       Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
       For li As Integer = 0 To 2
         Dim li_Rc As Integer = Array.FindIndex(la_Names, Function(n) lo_Mod.txtRecipient.Text.Contains(n))
+        Assert.Equal(1, lo_Mod.grdCmp.Rows)
         Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).Single(Function(r) lo_Mod.grdCmp.Row(r).Cell(0).Text = la_Titles(li_Rc))
         lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = CStr(la_Amounts(li_Rc))
         Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)

@@ -357,7 +357,7 @@ Public Class SetupMenuTests
       lo_Mod.txtLastName.Text = "Achterberg"
 
       ' Compensations and taxes are picked from the company's lists. A new 1099-MISC recipient
-      ' starts with the company's compensations: picking one of them again adds no second row.
+      ' starts with the company's regular and nonemployee compensations; Rent is added.
       ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
       Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Rent"))
         lo_Mod.btnCmpAdd.PerformClick()

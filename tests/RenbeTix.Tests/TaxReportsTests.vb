@@ -539,11 +539,11 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
-  ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient is paid that.</summary>
+  ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
   Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
     Dim ls_Title As String = "Nonemployee Compensation"
+    Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
     If ae_FormType <> cEnum.Form1099Type.MISC Then
-      Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
       ls_Title = "Investor Payment"
       lo_CoCmp.Title = ls_Title
       lo_CoCmp.Abbreviation = "Investor"
@@ -555,6 +555,7 @@ Public Class TaxReportsTests
     lo_Rc.Name.First = "Rosa"
     lo_Rc.Name.Middle = ""
     lo_Rc.SSAN = as_SSAN
+    If ae_FormType <> cEnum.Form1099Type.MISC Then lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_CoCmp.Id))
     If ac_FedRate <> 0 Then
       ' The company's federal income tax withheld at a percentage of the compensation.
       Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), ae_FormType)
@@ -702,12 +703,12 @@ Public Class TaxReportsTests
     PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.DIV, 4096)
     Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099DIV)
 
-    ' The payer (A) lists the amount codes of the DIV boxes its pays have lines in (the company's DIV
-    ' compensations: 1 ordinary dividends, 2 qualified by the check, 3 with 6/7/8 the gains, 9
-    ' nondividend, D/E liquidations); the recipient's 1099-DIV (B) holds the dividends as amounts 1
+    ' The payer (A) lists the amount codes of the DIV boxes its pays have lines in (the recipient's
+    ' ordinary dividend and investor payment: 1 ordinary dividends, 2 qualified by the check); the
+    ' recipient's 1099-DIV (B) holds the dividends as amounts 1
     ' (total ordinary dividends) and 2 (qualified), the payer's control totals (C) as lines 1 and 2.
     Assert.Equal({"T", "A", "B", "C", "F"}, ls_Lines.Select(Function(l) l.Substring(0, 1)).ToArray())
-    Assert.Equal("1236789DE", ls_Lines(1).Substring(27, 14).Trim())
+    Assert.Equal("12", ls_Lines(1).Substring(27, 14).Trim())
     Assert.StartsWith("B2006 CAST2212456789", ls_Lines(2))
     Assert.Equal("000000300000" & "000000300000", ls_Lines(2).Substring(54, 24))
     Assert.Equal("000000000000300000" & "000000000000300000", ls_Lines(3).Substring(15, 36))
