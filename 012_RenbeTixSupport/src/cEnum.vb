@@ -113,7 +113,7 @@ Public Class cEnum
         ALEPer1000Units = 7
         ALEPercent = 8
         Amount = 9
-        AmountPerPeriod = 10
+        AmountPerPeriod = Fixed
         AsEntered = Simple
         ByAllHrsByAllRate = 12
         ByAllHrsOneRate = 13
@@ -132,7 +132,7 @@ Public Class cEnum
         FixedRate = Hourly
         Flat = 26
         Flat_Amount = 27
-        FlatAmount = 28
+        FlatAmount = PercentOfSales
         FlatRate = 29
         FutaTax1 = 30
         FutaTax2 = 31
@@ -143,7 +143,7 @@ Public Class cEnum
         HourlyRate = 1
         Hours = 36
         Hours_Times_Rate = 37
-        IncreaseByPercent = 38
+        IncreaseByPercent = Hourly
         MarginalYield = 39
         MedCompSelfEmp = 40
         Mileage = 41
@@ -167,10 +167,10 @@ Public Class cEnum
         Quantity = 57
         Rate = 58
         RatexHours = 59
-        ReductionMultiplication = 60
+        ReductionMultiplication = Piece
         Salaried = Variable
         Sales = 62
-        Simple = 63
+        Simple = Variable
         Time = 64
         TimeCard = 65
         Tips = 66
@@ -2081,7 +2081,7 @@ Public Class cEnum
         _INT = INT
         _MISC = MISC
         _R = R
-        C = 17
+        C = DIV
         DEFERRED = 18
         DIVIDENDS = DIV
         eCO = MISC Or DIV Or INT Or R
@@ -2110,10 +2110,10 @@ Public Class cEnum
         Form1099NEC = 43
         Form1099R = R
         INTEREST = INT
-        K71 = 46
-        K72 = 47
+        K71 = INT
+        K72 = R
         Miscellaneous = MISC
-        NEC = 49
+        NEC = MISC
         NORMAL = 50
         NoValue = 51
         Pension = R
@@ -3340,11 +3340,11 @@ Public Class cEnum
     End Enum
 
     Public Enum CoCmpAnchor
-        Federal1042 = 1
-        FederalNEC = 2
-        FederalOIC = 3
-        FederalOID = 4
-        StateNEC = 5
+        Federal1042 = CmpAnchor.OrdinaryDividend
+        FederalNEC = CmpAnchor.NonEmployee
+        FederalOIC = CmpAnchor.Distribution
+        FederalOID = CmpAnchor.InterestIncome
+        StateNEC = CmpAnchor.RegularWages
     End Enum
 
     Public Enum CoDedAnchor
