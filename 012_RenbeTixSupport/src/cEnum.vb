@@ -1129,7 +1129,7 @@ Public Class cEnum
         ODCounty = 105
         OhioSchool = 101
         OR_LocalMultnomahCounty = 105
-        PctOfOther = 296
+        PctOfOther = PercentDeduction
         PctOfQTD = 297
         PctOfTax = 298
         PctOfYTD = 299
@@ -2460,7 +2460,7 @@ Public Class cEnum
         AlwaysManual = Variable
         Amount = Fixed
         AmountByAcct = 22
-        Annual = 23
+        Annual = HourlyNoCount
         Annual_ProgrammedAmount = 24
         Annual_Salary = 3
         AnnualSalary = 3
@@ -2486,7 +2486,7 @@ Public Class cEnum
         ctFromGrossPerHour = 42
         ctLastPay = 43
         ctPerHour = 44
-        Custom = 45
+        Custom = HourlyNoCount
         CustomByHour = 46
         Days = 47
         [Decimal] = 48
@@ -2555,7 +2555,7 @@ Public Class cEnum
         PYINC_STOCK = 103
         Rate = Hourly
         Rate_FHr = 105
-        Reported = 106
+        Reported = Variable
         Responsibility = 107
         SalaryHours = Salary
         SalaryPerLastRateInPayrollPeriod = Salary

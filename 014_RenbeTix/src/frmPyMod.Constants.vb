@@ -19,7 +19,7 @@ Friend Module modPyMod
     Friend Const IncCalcHoursRateAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.HourlyNoCount
     Friend Const IncCalcRateHours As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Piece
     Friend Const IncCalcSalaryPeriod As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Salary
-    Friend Const IncCalcAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Amount
+    Friend Const IncCalcAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Variable
     Friend Const IncCalcPercentAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Percent
     Friend Const IncCalcPercentNet As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.PercentOfSales
     Friend Const IncCalcHoursAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.HoursAmount

@@ -86,23 +86,26 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' Types the hours into the regular wages row of frmPyMod's income grid, as the grid's editor
-  ''' commits a cell (the cell takes the text, then the form's EditComplete handler runs).
+  ''' Types the hours into the regular wages row of frmPyMod's income grid (or a figure into another
+  ''' income's cell), as the grid's editor commits a cell (the cell takes the text, then the form's
+  ''' EditComplete handler runs). The cell must be one the grid lets the user edit.
   ''' </summary>
-  Private Shared Sub EnterHours(ByVal ao_Form As RenbeTix.frmPyMod, ByVal ac_Hours As Decimal)
+  Private Shared Sub EnterHours(ByVal ao_Form As RenbeTix.frmPyMod, ByVal ac_Hours As Decimal, _
+      Optional ByVal ae_Anchor As cEnum.IncAnchor = cEnum.IncAnchor.RegularWages, Optional ByVal ai_Column As Integer = 1)
     Dim lo_Py As clsPy = DirectCast(Field(ao_Form, "mo_Py"), clsPy)
     Dim li_Index As Integer = -1
     For Each lo_Inc As clsPyInc In lo_Py.IncAL
-      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then li_Index = lo_Inc.Index
+      If lo_Inc.Anchor = ae_Anchor Then li_Index = lo_Inc.Index
     Next
     For li_Row As Integer = 0 To ao_Form.grdInc.Rows - 1
       If ao_Form.grdInc.Row(li_Row).Cell(4).Text = CStr(li_Index) Then
-        ao_Form.grdInc.Row(li_Row).Cell(1).Text = CStr(ac_Hours)
-        Invoke(ao_Form, "grdInc_EditComplete", li_Row, 1)
+        Assert.Equal(cEnumB.EditStatus.Normal, ao_Form.grdInc.Row(li_Row).Cell(ai_Column).EditStatus)
+        ao_Form.grdInc.Row(li_Row).Cell(ai_Column).Text = CStr(ac_Hours)
+        Invoke(ao_Form, "grdInc_EditComplete", li_Row, ai_Column)
         Return
       End If
     Next
-    Throw New Xunit.Sdk.XunitException("no regular wages row in the income grid")
+    Throw New Xunit.Sdk.XunitException("no " & ae_Anchor.ToString() & " row in the income grid")
   End Sub
 
   Private Shared Function OpenForm(Of T As Form)() As T
@@ -118,7 +121,8 @@ Public Class ActivitiesMenuTests
   ''' gross, federal income tax, social security, Medicare and net, Next saves the first and OK the
   ''' second; frmPySel then lists both with records, and opening one shows the saved figures again.
   ''' </summary>
-  Friend Shared Function EnterPayrollForTwo(Optional ByVal ao_Setup As Action(Of clsEm) = Nothing) As Integer()
+  Friend Shared Function EnterPayrollForTwo(Optional ByVal ao_Setup As Action(Of clsEm) = Nothing, _
+      Optional ByVal ao_Typed As Action(Of RenbeTix.frmPyMod) = Nothing) As Integer()
     Dim lo_A As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
     Dim lo_B As clsEm = NewHourlyEmployee("2", "Brennan", 20D)
     If ao_Setup IsNot Nothing Then
@@ -143,10 +147,12 @@ Public Class ActivitiesMenuTests
     EnterHours(lo_Mod, 40D)
     Dim lo_Py As clsPy = DirectCast(Field(lo_Mod, "mo_Py"), clsPy)
     Assert.Equal(600D, lo_Py.GrossPay)
+    If ao_Typed IsNot Nothing Then ao_Typed(lo_Mod)
     lo_Mod.btnNext.PerformClick()
     Application.DoEvents()
     Assert.Contains("Brennan", lo_Mod.txtEmployee.Text)
     EnterHours(lo_Mod, 30D)
+    If ao_Typed IsNot Nothing Then ao_Typed(lo_Mod)
     lo_Mod.btnOK.PerformClick()
     Application.DoEvents()
     Assert.True(lo_Mod.IsDisposed OrElse Not lo_Mod.Visible)
@@ -256,6 +262,43 @@ Public Class ActivitiesMenuTests
       ' Federal income tax sees 600 - 30 = 570: (570 x 52 - 3,300) = 26,340 a year, 735.00 + 15% of
       ' 16,340 = 3,186.00 / 52 = 61.27; social security and Medicare see the 600.00.
       Assert.Equal(600D - 30D - 37.2D - 8.7D - 61.27D, lo_Py.NetPay)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A bonus typed into its amount cell in Enter Payroll Data is paid and taxed with the wages (the
+  ''' grid lets the amount be typed and shows it), and the company's 401(k) match, set in the
+  ''' employee's deduction window as 50% of another deduction, the employee's 401(k), is half of it.
+  ''' </summary>
+  <Fact>
+  Public Sub ABonusTypedInThePayIsPaidAndTaxedAndThe401kMatchIsHalfThe401k()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          ao_Em.IncAL.Add(New clsEmInc(ao_Em.Id, CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.Bonus)))))
+          Dim lo_401k As New clsEmDed(ao_Em.Id, CoDed(cEnum.DedAnchor.K401_EmplyDfrd))
+          lo_401k.Rate = 5D
+          ao_Em.DedAL.Add(lo_401k)
+          Dim lo_Match As New clsEmDed(ao_Em.Id, CoDed(cEnum.DedAnchor.K401_CoMatch))
+          lo_Match.Calculation = cEnum.DedCalculation.PctOfOther
+          lo_Match.Basis = CoDed(cEnum.DedAnchor.K401_EmplyDfrd)
+          lo_Match.Rate = 50D
+          ao_Em.DedAL.Add(lo_Match)
+          ao_Em.Save()
+        End Sub,
+        Sub(ao_Form As RenbeTix.frmPyMod)
+          EnterHours(ao_Form, 100D, cEnum.IncAnchor.Bonus, 3)
+          Assert.Equal(700D, DirectCast(Field(ao_Form, "mo_Py"), clsPy).GrossPay)
+        End Sub)
+      Dim lo_Py As New clsPy(la_Ids(0), True)
+      Assert.Equal(700D, lo_Py.GrossPay)
+      Assert.Equal(35D, Ded(lo_Py, cEnum.DedAnchor.K401_EmplyDfrd))
+      Assert.Equal(17.5D, Ded(lo_Py, cEnum.DedAnchor.K401_CoMatch))
+      ' Social security and Medicare see the 700.00; federal income tax 700 - 35 = 665: (665 x 52 -
+      ' 3,300) = 31,280 a year, 735.00 + 15% of 21,280 = 3,927.00 / 52 = 75.52.
+      Assert.Equal(700D - 35D - 43.4D - 10.15D - 75.52D, lo_Py.NetPay)
       Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
