@@ -52,7 +52,6 @@ Public Class frmEmDedMod
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.AfterTax), cEnum.DedCalculation.AfterTax))
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.PctOfOther), cEnum.DedCalculation.PctOfOther))
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.Amount), cEnum.DedCalculation.Amount))
-      .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.Percent), cEnum.DedCalculation.Percent))
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.Factor), cEnum.DedCalculation.Factor))
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.Match), cEnum.DedCalculation.Match))
       .Items.Add(New cListItem(cGenB.DedCalculationAsString(cEnum.DedCalculation.LocalResearch), cEnum.DedCalculation.LocalResearch))
