@@ -2645,21 +2645,21 @@ Public Class cEnum
         Accrued = 5
         AnniversaryDate = 4
         eAnnual = 6
-        Elapsed = 7
+        Elapsed = OnAnniversary
         Flat_Rate_Per_Period = 8
         Hour_for_Hour = 9
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAtRate = None
-        HoursWorked = 13
+        HoursWorked = ByHour
         HoursWorkedPerPayPeriod = Hours
-        OnDate = 15
+        OnDate = OnAnniversary
         PayPeriod = 1
-        Percentage = 16
+        Percentage = ByPercentageOfIncome
         PerHour = 2
         PerPeriod = 1
-        Shifts = 17
-        Tasks = 18
+        Shifts = None
+        Tasks = ByPercentageOfIncome
     End Enum
 
     Public Enum LvUseCalculation As Short
