@@ -2685,8 +2685,8 @@ Public Class cEnum
         ' LvUseEarn
         Earn = 1
         Use
-        _Earned = 3
-        _Used = 4
+        _Earned = Earn
+        _Used = Use
         Accrual = 5
         Accrue = Earn
         Accum = 7
