@@ -1129,7 +1129,7 @@ Public Class cEnum
         ODCounty = 105
         OhioSchool = 101
         OR_LocalMultnomahCounty = 105
-        PctOfOther = 296
+        PctOfOther = PercentDeduction
         PctOfQTD = 297
         PctOfTax = 298
         PctOfYTD = 299
@@ -2460,7 +2460,7 @@ Public Class cEnum
         AlwaysManual = Variable
         Amount = Fixed
         AmountByAcct = 22
-        Annual = 23
+        Annual = HourlyNoCount
         Annual_ProgrammedAmount = 24
         Annual_Salary = 3
         AnnualSalary = 3
@@ -2486,7 +2486,7 @@ Public Class cEnum
         ctFromGrossPerHour = 42
         ctLastPay = 43
         ctPerHour = 44
-        Custom = 45
+        Custom = HourlyNoCount
         CustomByHour = 46
         Days = 47
         [Decimal] = 48
@@ -2555,7 +2555,7 @@ Public Class cEnum
         PYINC_STOCK = 103
         Rate = Hourly
         Rate_FHr = 105
-        Reported = 106
+        Reported = Variable
         Responsibility = 107
         SalaryHours = Salary
         SalaryPerLastRateInPayrollPeriod = Salary
@@ -2645,21 +2645,21 @@ Public Class cEnum
         Accrued = 5
         AnniversaryDate = 4
         eAnnual = 6
-        Elapsed = 7
+        Elapsed = OnAnniversary
         Flat_Rate_Per_Period = 8
         Hour_for_Hour = 9
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAtRate = None
-        HoursWorked = 13
+        HoursWorked = ByHour
         HoursWorkedPerPayPeriod = Hours
-        OnDate = 15
+        OnDate = OnAnniversary
         PayPeriod = 1
-        Percentage = 16
+        Percentage = ByPercentageOfIncome
         PerHour = 2
         PerPeriod = 1
-        Shifts = 17
-        Tasks = 18
+        Shifts = None
+        Tasks = ByPercentageOfIncome
     End Enum
 
     Public Enum LvUseCalculation As Short
@@ -2685,8 +2685,8 @@ Public Class cEnum
         ' LvUseEarn
         Earn = 1
         Use
-        _Earned = 3
-        _Used = 4
+        _Earned = Earn
+        _Used = Use
         Accrual = 5
         Accrue = Earn
         Accum = 7
