@@ -339,6 +339,32 @@ Public Class ReportsTests
     Assert.True(lo_Rows.Last.Key)
   End Sub
 
+  <Fact>
+  Public Sub TheRetirementPlanSummarySetupOffersTheCompanysNameFormatAndSavesItOnOK()
+    NewCompany("Birch Lane Bakery")
+    ' Reports window, Deduction tab, the Retirement Plan Summary's Setup, OK as it opens.
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Format As String = ""
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDeduction
+      CheckTests.WhenShown(Of RenbeTix.frmRpDN_Retirement_Setup)(Sub(f)
+                                                                    ls_Format = CType(f.cboEmFormat.SelectedItem, cListItem).Display
+                                                                    f.btnOK.PerformClick()
+                                                                  End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDN_Retirement, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    ' A new company's name format, chosen in the setup and saved for the report.
+    Assert.Equal("First Middle Last", ls_Format)
+    Assert.Equal(CStr(CInt(cEnum.FormatName.FirstMiddleLast)), RenbeTix.modMain.go_Company.GetSetting("Report: DN Retirement", "Name Format", ""))
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
