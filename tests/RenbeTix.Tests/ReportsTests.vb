@@ -792,11 +792,10 @@ Public Class ReportsTests
     Assert.Equal(1500D, lo_Rows.Where(Function(r) r(0) <> 0).First()(0))
     Assert.Equal(3000D, lo_Rows.Last()(0))
 
-    ' Department report 665 runs over its default dates (this year's months, no dates window): its
-    ' totals row, of its one column.
-    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, False)
+    ' Department report 665 over the 2006 it asks for: its totals row, of its one column, the two payments.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, True)
     Assert.Equal(cEnumR.RpIdentifier.DP_User5_1099, RenbeTix.modMain.go_RpController.Identifier)
-    Assert.Single(DepartmentRows().Single(Function(r) r.Key).Value)
+    Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
   <Fact>
@@ -870,6 +869,7 @@ Public Class ReportsTests
   <Fact>
   Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
     CompanyWithTwoPayrolls()
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), New List(Of Exception))
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuRp1099SM_Overview.PerformClick()
       Application.DoEvents()
