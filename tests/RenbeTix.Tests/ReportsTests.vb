@@ -339,6 +339,32 @@ Public Class ReportsTests
     Assert.True(lo_Rows.Last.Key)
   End Sub
 
+  <Fact>
+  Public Sub TheRetirementPlanSummarySetupOffersTheCompanysNameFormatAndSavesItOnOK()
+    NewCompany("Birch Lane Bakery")
+    ' Reports window, Deduction tab, the Retirement Plan Summary's Setup, OK as it opens.
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Format As String = ""
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDeduction
+      CheckTests.WhenShown(Of RenbeTix.frmRpDN_Retirement_Setup)(Sub(f)
+                                                                    ls_Format = CType(f.cboEmFormat.SelectedItem, cListItem).Display
+                                                                    f.btnOK.PerformClick()
+                                                                  End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDN_Retirement, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    ' A new company's name format, chosen in the setup and saved for the report.
+    Assert.Equal("First Middle Last", ls_Format)
+    Assert.Equal(CStr(CInt(cEnum.FormatName.FirstMiddleLast)), RenbeTix.modMain.go_Company.GetSetting("Report: DN Retirement", "Name Format", ""))
+  End Sub
+
   ''' <summary>Answers the next modal window of type T once it is shown (on the UI thread, by a timer).</summary>
   Private Shared Function WhenShown(Of T As Form)(ByVal ao_Action As Action(Of T)) As Timer
     Dim lo_Timer As New Timer With {.Interval = 100}
@@ -766,11 +792,10 @@ Public Class ReportsTests
     Assert.Equal(1500D, lo_Rows.Where(Function(r) r(0) <> 0).First()(0))
     Assert.Equal(3000D, lo_Rows.Last()(0))
 
-    ' Department report 665 runs over its default dates (this year's months, no dates window): its
-    ' totals row, of its one column.
-    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, False)
+    ' Department report 665 over the 2006 it asks for: its totals row, of its one column, the two payments.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099DP_User5, True)
     Assert.Equal(cEnumR.RpIdentifier.DP_User5_1099, RenbeTix.modMain.go_RpController.Identifier)
-    Assert.Single(DepartmentRows().Single(Function(r) r.Key).Value)
+    Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
   <Fact>
@@ -844,6 +869,7 @@ Public Class ReportsTests
   <Fact>
   Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
     CompanyWithTwoPayrolls()
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), New List(Of Exception))
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuRp1099SM_Overview.PerformClick()
       Application.DoEvents()
