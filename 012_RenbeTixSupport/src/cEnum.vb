@@ -2098,10 +2098,10 @@ Public Class cEnum
         F_1099_INT = INT
         F_1099_MISC = MISC
         F_1099_R = R
-        Form1099_DIV = 34
-        Form1099_INT = 35
-        Form1099_MISC = 36
-        Form1099_R = 37
+        Form1099_DIV = DIV
+        Form1099_INT = INT
+        Form1099_MISC = MISC
+        Form1099_R = R
         Form1099DIV = DIV
         Form1099DivINT = 39
         Form1099INT = INT
@@ -2162,12 +2162,12 @@ Public Class cEnum
         LastFirstM_NoPunc = 101
         LastFM_NoPunc = 102
         LastFirst_NoPunc = 103
-        _Default = 104
+        _Default = FirstMLast
         _Standard = 105
         Abbreviation = 106
         All_First_Space_All_Last = PrefixFirstMiddleLastSuffix
-        Business = 108
-        BusinessDBA = 109
+        Business = FLast
+        BusinessDBA = FMLast
         ByFirstItialMiddleInitialLast = 110
         C1 = 111
         C2 = 112
@@ -2175,8 +2175,8 @@ Public Class cEnum
         C4 = 114
         cListAs = 115
         Current_Setting = LastSuffixFirstM
-        CustomerContractor = 117
-        CustomerContractorForm1099 = 118
+        CustomerContractor = LastF
+        CustomerContractorForm1099 = LastFM
         Display = 119
         eFirstLastM = 120
         EmployeeOfficial = 121
@@ -2258,7 +2258,7 @@ Public Class cEnum
         LastCommaFirstMiddleMix = 197
         LastFirstInitial = LastF
         LastFirstMI = LastFirstM
-        LastFirstMid = 200
+        LastFirstMid = LastFirstM
         LastFirstMiddle2 = 201
         LastFirstMiddleInit = LastSuffixFirstM
         LastFirstMiddleName = LastSuffixFirstMiddle
@@ -2283,13 +2283,13 @@ Public Class cEnum
         LongName = 222
         MICL = 223
         MN = 224
-        Name = 225
-        NameExtra = 226
-        NameMidLast = 227
-        NameOtherCompanyExtra = 228
-        NameOtherExtra = 229
-        OwnerEmployee = 230
-        OwnerEmployeeAlpha = 231
+        Name = FirstLast
+        NameExtra = FirstMiddleLast
+        NameMidLast = FirstMLast
+        NameOtherCompanyExtra = PrefixFirstMiddleLastSuffix
+        NameOtherExtra = PrefixFirstMLastSuffix
+        OwnerEmployee = LastSuffixFirstM
+        OwnerEmployeeAlpha = LastSuffixFirstMiddle
         ProperCase = FirstMiddleLast
         ReverseWithPrefix = 233
         SickHrs = 234
@@ -2297,7 +2297,7 @@ Public Class cEnum
         SNL = 236
         SSN = 237
         Status = 238
-        SubContractorForm1099 = 239
+        SubContractorForm1099 = LastFirstMiddle
         Title = 240
     End Enum
 

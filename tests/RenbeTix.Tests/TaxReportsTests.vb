@@ -369,6 +369,23 @@ Public Class TaxReportsTests
     StartWithCompany("Juniper Orchards")
     PayRecipientIn1099Mode("Castillo", "212-45-6789")
 
+    ' The Reports window's Form 1099-MISC Setup opens on its default name format, and OK saves it.
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Format As String = ""
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form1099_Setup)(Sub(f)
+                                                              ls_Format = CType(f.cboNameFormat.SelectedItem, cListItem).Display
+                                                              f.btnOK.PerformClick()
+                                                            End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+    Application.DoEvents()
+    Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+    GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_RpSel.rpbTX_Form1099MISC, {Nothing, Nothing})
+    Application.DoEvents()
+    lo_RpSel.Close()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("First M. Last", ls_Format)
+    Assert.Equal("4", RenbeTix.modMain.go_Company.GetSetting("Report:TX_Form1099_MISC", "Name Format", ""))
+
     ' Reports > Tax Reports > Form 1099 > Form 1099-MISC: the recipient's form on screen, then printed.
     RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
     Application.DoEvents()
@@ -377,7 +394,7 @@ Public Class TaxReportsTests
     lo_Sel.btnPreview.PerformClick()
     Application.DoEvents()
     Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
-    Assert.Contains("Castillo", lo_Preview.lblMISC_RcName.Text)
+    Assert.Equal("Rosa Castillo", lo_Preview.lblMISC_RcName.Text)
     Assert.Equal("3000.00", lo_Preview.lblMISC_NonEmployee.Text)
     lo_Preview.Close()
     RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
