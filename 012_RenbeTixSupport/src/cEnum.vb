@@ -87,7 +87,7 @@ Public Class cEnum
         NoncashLiquidation = 1008
         NondividendCap = NonDividendDistribution
         NonemployeeComp = 12
-        NoPay = 1010
+        NoPay = NonEmployee
         Overtime = 1011
         OvertimeComp = 2
         ParachutePayments = 13

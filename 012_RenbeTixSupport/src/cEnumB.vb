@@ -3116,7 +3116,7 @@ Public Class cEnumB
     DividendCompensation = 17
     EmployeeTaxes = 20
     FirmCode = 106
-    Fiscal_Monthly = 107
+    Fiscal_Monthly = TotalCompensation
     InterestCompensation = 18
     LeaveEarned = 11
     LeaveUsed = 12

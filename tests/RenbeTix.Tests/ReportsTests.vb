@@ -868,19 +868,14 @@ Public Class ReportsTests
 
   <Fact>
   Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
-    CompanyWithTwoPayrolls()
-    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), New List(Of Exception))
-    Using lo_Watch As New DialogWatch
-      RenbeTix.modMain.fMain.mnuRp1099SM_Overview.PerformClick()
-      Application.DoEvents()
-      Assert.Empty(lo_Watch.Messages)
-    End Using
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_Overview, True)
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    ' The new company's layout: the recipient's total compensation (line 0, column 1), the two payments.
+    Assert.Equal(3000D, SummaryRows()(0)(1))
     Assert.Equal(cEnumR.RpIdentifier.SM_Overview_1099, lo_Rp.Identifier)
     Assert.Equal("Form 1099 Summary Report - Overview", lo_Rp.Title)
-    Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
-    Assert.Same(lo_Rp.mo_PDoc, lo_Window.ppv.Document)
-    lo_Window.Close()
   End Sub
 
   <Fact>
