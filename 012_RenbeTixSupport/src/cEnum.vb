@@ -2197,7 +2197,7 @@ Public Class cEnum
         First = FirstMiddleLast
         First10LastFirstMiddleInit = FirstMLast
         First4Chars4Last8Chars = FLast
-        First8Chars4Last8Chars = FirstLast
+        First8Chars4Last8Chars = LastFirstNoComma
         First_L = FMLast
         First_Last = FirstLast
         First_Last_Jr_Sr = LastFirstM
@@ -2238,7 +2238,7 @@ Public Class cEnum
         L_First = LastFM
         lAddress = 178
         Last = LastFirstNoComma
-        Last1aCharFirst10FirstMiddle = LastFirstNoComma
+        Last1aCharFirst10FirstMiddle = FirstLast
         Last4Chars_First3amiddle = FMLast
         Last4CharsFirstAMibbleFirstName = PrefixFirstMiddleLastSuffix
         Last_Comma_First = LastFirst
@@ -2252,7 +2252,7 @@ Public Class cEnum
         Last_First_Middle_Jr_Sr = LastSuffixFirstMiddle
         Last_First_Minimal_Comma = LastFirstNoComma
         Last_Space_First = LastFirstNoComma
-        LastCFirst = 194
+        LastCFirst = FirstMiddleLast
         LastCommaAndFML = 195
         LastCommaFirstMiddle = 196
         LastCommaFirstMiddleMix = 197
