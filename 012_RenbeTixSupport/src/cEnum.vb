@@ -2694,7 +2694,7 @@ Public Class cEnum
         Amount = 9
         Earned = Earn
         EarnedAccrued = 11
-        EarnHours = 12
+        EarnHours = Use
         Earnings = Earn
         eEarn = 14
         Paid = 15

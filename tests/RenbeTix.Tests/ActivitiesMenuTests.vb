@@ -267,6 +267,43 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The leave grid's Add row in Enter Payroll Data offers the employee's vacation leave and adds a
+  ''' used line for it; 8 h typed in that line's Edit window are the pay's leave used, and are saved.
+  ''' </summary>
+  <Fact>
+  Public Sub ALeaveUseAddedInThePayIsItsLeaveUsed()
+    StartWithCompany("Juniper Landscaping")
+    Dim li_IdCoLv As Integer = CInt(Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'"))
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          ao_Em.LvAL.Add(New clsEmLv(ao_Em.Id, li_IdCoLv))
+          ao_Em.Save()
+        End Sub,
+        Sub(ao_Form As RenbeTix.frmPyMod)
+          Dim li_Row As Integer = DirectCast(Field(ao_Form, "mo_Py"), clsPy).LvAL.Count
+          CheckTests.WhenShown(Of RenbeTix.frmPyModNewLv)(
+            Sub(f)
+              Assert.Equal("Vacation Leave", CType(f.lst.SelectedItem, cListItem).Display)
+              f.btnOK.PerformClick()
+            End Sub, lo_Failures)
+          Invoke(ao_Form, "grdLv_ButtonClicked", li_Row)
+          Assert.Empty(lo_Failures)
+          CheckTests.WhenShown(Of RenbeTix.frmPyLvMod)(
+            Sub(f)
+              f.txtAmount.Text = "8"
+              f.btnOK.PerformClick()
+            End Sub, lo_Failures)
+          Invoke(ao_Form, "grdLv_ButtonClicked", li_Row)
+          Assert.Equal("8.00", ao_Form.lblSumLvUsedRec.Text)
+        End Sub)
+      Assert.Equal(8D, CDec(Scalar("SELECT SUM(Amount) FROM aPyLv WHERE IdPy = ? AND UseEarn = ?", la_Ids(0), CInt(cEnum.LvUseEarn.Use))))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' A bonus typed into its amount cell in Enter Payroll Data is paid and taxed with the wages (the
   ''' grid lets the amount be typed and shows it), and the company's 401(k) match, set in the
   ''' employee's deduction window as 50% of another deduction, the employee's 401(k), is half of it.
