@@ -2481,7 +2481,7 @@ Public Class cEnum
         Calculation_PieceWeek = 37
         Commission = 38
         CommissionHours = 39
-        Cost = 40
+        Cost = HoursAndAmount
         ctFixed = 41
         ctFromGrossPerHour = 42
         ctLastPay = 43
@@ -2526,11 +2526,11 @@ Public Class cEnum
         kAsSetupToPayFrequency = 78
         kPercentageOfAmount = 79
         kPercentageOfPayBasis = 80
-        Lv = 81
+        Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
         LvMgmt = 83
         MilesProrated = 84
-        None = 0
+        None = Piece
         OneRateByMultiHrs = 85
         OvertimeHours = 86
         PartialMonth = 87
@@ -2565,7 +2565,7 @@ Public Class cEnum
         TotalWagesCapped = 113
         TotalWagesNotCapped = 114
         TTDWages = 115
-        Unit = 116
+        Unit = PercentOfSales
         Units = 117
         UnpdLv = 118
         UserDefinedProgramming = 119

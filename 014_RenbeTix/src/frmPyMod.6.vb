@@ -233,7 +233,7 @@ Partial Public Class frmPyMod
                             loInc.Rate = 0
                         End If
 
-                    Case IncCalcRateHours, IncCalcSalaryPeriod
+                    Case IncCalcRateHours
                         If IsNumeric(grdInc.Row(Row).Cell(1).Text) And grdInc.Row(Row).Cell(1).Text.Length < 15 Then
                             loInc.Hours = CDec(grdInc.Row(Row).Cell(1).Text)
                         Else
@@ -253,7 +253,7 @@ Partial Public Class frmPyMod
                             loInc.Amount = 0
                         End If
 
-                    Case IncCalcHoursAmount, IncCalcHoursAmountLv
+                    Case IncCalcHoursAmount, IncCalcHoursAmountLv, IncCalcSalaryPeriod
                         If IsNumeric(grdInc.Row(Row).Cell(1).Text) And grdInc.Row(Row).Cell(1).Text.Length < 15 Then
                             loInc.Hours = CDec(grdInc.Row(Row).Cell(1).Text)
                         Else

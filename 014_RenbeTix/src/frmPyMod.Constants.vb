@@ -20,8 +20,8 @@ Friend Module modPyMod
     Friend Const IncCalcRateHours As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Piece
     Friend Const IncCalcSalaryPeriod As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Salary
     Friend Const IncCalcAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Variable
-    Friend Const IncCalcPercentAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Percent
-    Friend Const IncCalcPercentNet As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.PercentOfSales
+    Friend Const IncCalcPercentAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Variable
+    Friend Const IncCalcPercentNet As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Variable
     Friend Const IncCalcHoursAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.HoursAmount
     Friend Const IncCalcHoursAmountLv As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Lv
 

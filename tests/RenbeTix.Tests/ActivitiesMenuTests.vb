@@ -304,17 +304,23 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' A bonus typed into its amount cell in Enter Payroll Data is paid and taxed with the wages (the
-  ''' grid lets the amount be typed and shows it), and the company's 401(k) match, set in the
+  ''' A bonus and a salary typed into their amount cells, pieces of the company's Piece Work and
+  ''' sales of a commission at 10% of sales typed in Enter Payroll Data are paid and taxed with the
+  ''' wages (the grid lets them be typed and shows them), and the company's 401(k) match, set in the
   ''' employee's deduction window as 50% of another deduction, the employee's 401(k), is half of it.
   ''' </summary>
   <Fact>
-  Public Sub ABonusTypedInThePayIsPaidAndTaxedAndThe401kMatchIsHalfThe401k()
+  Public Sub IncomesTypedInThePayArePaidAndTaxedAndThe401kMatchIsHalfThe401k()
     StartWithCompany("Juniper Landscaping")
     Using lo_Watch As New DialogWatch
       Dim la_Ids As Integer() = EnterPayrollForTwo(
         Sub(ao_Em As clsEm)
-          ao_Em.IncAL.Add(New clsEmInc(ao_Em.Id, CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.Bonus)))))
+          For Each le_Anchor As cEnum.IncAnchor In {cEnum.IncAnchor.Bonus, cEnum.IncAnchor.Salary, cEnum.IncAnchor.PieceWork, cEnum.IncAnchor.Commission}
+            Dim lo_Inc As New clsEmInc(ao_Em.Id, CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(le_Anchor))))
+            If le_Anchor = cEnum.IncAnchor.PieceWork Then lo_Inc.Rate = 0.5D
+            If le_Anchor = cEnum.IncAnchor.Commission Then lo_Inc.Calculation = cEnum.IncCalculation.PercentOfSales : lo_Inc.Rate = 10D
+            ao_Em.IncAL.Add(lo_Inc)
+          Next
           Dim lo_401k As New clsEmDed(ao_Em.Id, CoDed(cEnum.DedAnchor.K401_EmplyDfrd))
           lo_401k.Rate = 5D
           ao_Em.DedAL.Add(lo_401k)
@@ -326,7 +332,11 @@ Public Class ActivitiesMenuTests
           ao_Em.Save()
         End Sub,
         Sub(ao_Form As RenbeTix.frmPyMod)
-          EnterHours(ao_Form, 100D, cEnum.IncAnchor.Bonus, 3)
+          ' 25.00 each: the bonus, the salary, 50 pieces at 0.50 and 10% of 250.00 of sales.
+          EnterHours(ao_Form, 25D, cEnum.IncAnchor.Bonus, 3)
+          EnterHours(ao_Form, 25D, cEnum.IncAnchor.Salary, 3)
+          EnterHours(ao_Form, 50D, cEnum.IncAnchor.PieceWork)
+          EnterHours(ao_Form, 250D, cEnum.IncAnchor.Commission)
           Assert.Equal(700D, DirectCast(Field(ao_Form, "mo_Py"), clsPy).GrossPay)
         End Sub)
       Dim lo_Py As New clsPy(la_Ids(0), True)
