@@ -1028,10 +1028,10 @@ Public Class cEnum
         AdditionalTax = 215
         AdjustBase = 216
         AdjustGross = 217
-        AfterTax = 218
+        AfterTax = PercentAfterTax
         AggregatePercentage = 15
         AllowPercent = Percent
-        Amount = 220
+        Amount = Fixed
         Amount_Manual = Fixed
         AmountByEmployee = 222
         AmountPerHour = 223
@@ -1087,7 +1087,7 @@ Public Class cEnum
         JobRate = 259
         LegacyCredit = 260
         LocalCivilTaxes = IN_County
-        LocalResearch = 262
+        LocalResearch = Variable
         Match = 263
         MU_AggregatePercentage = 264
         MU_AnnualAmount = 265

@@ -271,7 +271,12 @@ Public Class SetupMenuTests
       lo_Mod.tbs.SelectedTab = lo_Mod.tabDeductions
       Application.DoEvents()
       Using lo_Pick2 As New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Union Dues")),
-            lo_Ded As New OnForm(Of RenbeTix.frmEmDedMod)(Sub(f) f.btnOK.PerformClick())
+            lo_Ded As New OnForm(Of RenbeTix.frmEmDedMod)(Sub(f)
+                                                             ' The deduction window names its methods: Percent After Taxes takes a rate.
+                                                             f.cboCalculation.SelectedItem = f.cboCalculation.Items.Cast(Of RenbeTix.Support.cListItem)().Single(Function(i) i.Display = "Percent After Taxes")
+                                                             f.txtRate.Text = "2"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
         lo_Mod.btnDedAdd.PerformClick()
         Assert.True(lo_Ded.Done AndAlso Not lo_Ded.Failed, "Ded: " & String.Join(" | ", lo_Watch.Messages))
       End Using
@@ -293,6 +298,7 @@ Public Class SetupMenuTests
         Assert.Equal(ls_Title & " 1", ls_Title & " " & CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = '" & ls_Title & "' AND IdEm = " & li_IdEm)))
       Next
       Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmLv INNER JOIN aCoLv ON aEmLv.IdCoLv = aCoLv.Id WHERE aCoLv.Title = 'Vacation Leave' AND IdEm = " & li_IdEm)))
+      Assert.Equal(2D, CDec(ActivitiesMenuTests.Scalar("SELECT aEmDed.Rate FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Union Dues' AND aEmDed.Calculation = ? AND IdEm = " & li_IdEm, CInt(cEnum.DedCalculation.PercentAfterTax))))
 
       ' Employee Selection's Find: the search finds her, Modify opens her again; the change is saved.
       lo_Sel = RenbeTix.frmEmSel.DefInstance
