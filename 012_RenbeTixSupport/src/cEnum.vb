@@ -1051,7 +1051,7 @@ Public Class cEnum
         EICDualFormula = 12
         EICMarriedFormula = 11
         EICSingleFormula = 10
-        EmployerMatch = 235
+        EmployerMatch = CoHourly
         Factor = 236
         FederalFormula = 1
         FITW = 237

@@ -568,6 +568,19 @@ Partial Friend Class clsConSolvino_Company
                 'keeping as a cares even though is not designed as one (request from company).
                 liNewMethod = cEnum.DedCalculation.CARES
 
+            ' The older product's EIC, piece, aggregate percent, Indiana county and Ohio school
+            ' methods have other numbers in the new calculations, as its employees' deductions are
+            ' converted; its Canadian methods have none.
+            Case ppDedMethod.ppDM_US_EIC_Single : liNewMethod = cEnum.DedCalculation.EIC_Single
+            Case ppDedMethod.ppDM_US_EIC_Married : liNewMethod = cEnum.DedCalculation.EIC_Married
+            Case ppDedMethod.ppDM_US_EIC_Dual : liNewMethod = cEnum.DedCalculation.EIC_Dual
+            Case ppDedMethod.ppDM_Piece : liNewMethod = cEnum.DedCalculation.Piece
+            Case ppDedMethod.ppDM_AgPercent : liNewMethod = cEnum.DedCalculation.AgPercent
+            Case ppDedMethod.ppDM_US_INCounty : liNewMethod = cEnum.DedCalculation.IN_County
+            Case ppDedMethod.ppDM_US_OHSchool : liNewMethod = cEnum.DedCalculation.OH_School
+            Case ppDedMethod.ppDM_CN_Fed, ppDedMethod.ppDM_CN_QC, ppDedMethod.ppDM_CN_CPP, ppDedMethod.ppDM_CN_QPP
+                liNewMethod = cEnum.DedCalculation.NoCalc
+
             ' Other old methods keep their number, the new calculation's where old and new agree
             ' (federal, state, variable, fixed, match tips, hourly, annual, no calculation).
             Case Else

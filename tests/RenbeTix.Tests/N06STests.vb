@@ -280,7 +280,8 @@ Public Class N06STests
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (1, 1, 18.5)", _
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (1, 2, 27.75)", _
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 1, 16)", _
-        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 2, 24)")
+        "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 2, 24)", _
+        "INSERT INTO CoDed VALUES (1, 1000, 3, 'Uniform Rental', 'UNIF', 'ME', 0, 0, '', 1, '', '', 1, 17, 1.5, 1.5, 1.5, 1.5, 0, -1, '00000000')")
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
         "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
@@ -367,6 +368,8 @@ Public Class N06STests
     ' The older product's hourly income is the new hourly calculation, and a week's pay of the
     ' converted employee is hours x rate.
     Assert.Equal(CInt(cEnum.IncCalculation.Hourly), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoInc WHERE Title = ?", "Regular Hourly Wages")))
+    ' Its aggregate percent deduction (method 17) is the new Aggregate Percentage (15), not 17.
+    Assert.Equal(CInt(cEnum.DedCalculation.AgPercent), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoDed WHERE Title = ?", "Uniform Rental")))
     Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE EmNumber = ?", "101"))
     Assert.Equal(40D * 18.5D, New clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True).GrossPay)
     SetupMenuTests.CloseWindows()
