@@ -1028,10 +1028,10 @@ Public Class cEnum
         AdditionalTax = 215
         AdjustBase = 216
         AdjustGross = 217
-        AfterTax = 218
+        AfterTax = PercentAfterTax
         AggregatePercentage = 15
         AllowPercent = Percent
-        Amount = 220
+        Amount = Fixed
         Amount_Manual = Fixed
         AmountByEmployee = 222
         AmountPerHour = 223
@@ -1051,7 +1051,7 @@ Public Class cEnum
         EICDualFormula = 12
         EICMarriedFormula = 11
         EICSingleFormula = 10
-        EmployerMatch = 235
+        EmployerMatch = CoHourly
         Factor = 236
         FederalFormula = 1
         FITW = 237
@@ -1087,7 +1087,7 @@ Public Class cEnum
         JobRate = 259
         LegacyCredit = 260
         LocalCivilTaxes = IN_County
-        LocalResearch = 262
+        LocalResearch = Variable
         Match = 263
         MU_AggregatePercentage = 264
         MU_AnnualAmount = 265
@@ -2481,7 +2481,7 @@ Public Class cEnum
         Calculation_PieceWeek = 37
         Commission = 38
         CommissionHours = 39
-        Cost = 40
+        Cost = HoursAndAmount
         ctFixed = 41
         ctFromGrossPerHour = 42
         ctLastPay = 43
@@ -2526,11 +2526,11 @@ Public Class cEnum
         kAsSetupToPayFrequency = 78
         kPercentageOfAmount = 79
         kPercentageOfPayBasis = 80
-        Lv = 81
+        Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
         LvMgmt = 83
         MilesProrated = 84
-        None = 0
+        None = Piece
         OneRateByMultiHrs = 85
         OvertimeHours = 86
         PartialMonth = 87
@@ -2565,7 +2565,7 @@ Public Class cEnum
         TotalWagesCapped = 113
         TotalWagesNotCapped = 114
         TTDWages = 115
-        Unit = 116
+        Unit = PercentOfSales
         Units = 117
         UnpdLv = 118
         UserDefinedProgramming = 119
@@ -2694,7 +2694,7 @@ Public Class cEnum
         Amount = 9
         Earned = Earn
         EarnedAccrued = 11
-        EarnHours = 12
+        EarnHours = Use
         Earnings = Earn
         eEarn = 14
         Paid = 15
