@@ -119,7 +119,7 @@ Public Class cEnum
         ByAllHrsOneRate = 13
         ByAllRateOneHrs = 14
         ByAmount = 15
-        Commissions = 16
+        Commissions = PercentOfSales
         Contractor = 17
         ctFixed = 18
         ctLastPay = 19
@@ -144,7 +144,7 @@ Public Class cEnum
         Hours = 36
         Hours_Times_Rate = 37
         IncreaseByPercent = Hourly
-        MarginalYield = 39
+        MarginalYield = Fixed
         MedCompSelfEmp = 40
         Mileage = 41
         Miles = 42
@@ -153,7 +153,7 @@ Public Class cEnum
         NonemployeeComp = 45
         NonHourlySalary = 46
         Once = 47
-        OptionalSecondFreeAmount1 = 48
+        OptionalSecondFreeAmount1 = PercentOfSales
         OptionalSecondFreeAmount2 = 49
         OT = 50
         Percent_Current_Amount = 51
@@ -173,7 +173,7 @@ Public Class cEnum
         Simple = Variable
         Time = 64
         TimeCard = 65
-        Tips = 66
+        Tips = PercentOfSales
         Units = 67
         Units_Times_Rate = 68
         UseOfCarAllWorkingMiles = 69

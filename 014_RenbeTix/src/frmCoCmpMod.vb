@@ -104,7 +104,7 @@ Partial Public Class frmCoCmpMod
         ' Percent-type methods show Rate with two to six decimals, so 0.0765 stays "0.0765". The
         ' other methods show Basis with two decimals, so 12.5 shows "12.50".
         Select Case mo_CoCmp.Calculation
-            Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication
+            Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication, CmpCalculation.FlatAmount
                 txtRate.Text = Format(mo_CoCmp.Rate, "0.00####")
             Case Else
                 txtRate.Text = Format(mo_CoCmp.Basis, "0.00")
@@ -235,7 +235,7 @@ Partial Public Class frmCoCmpMod
         mo_CoCmp.Calculation = CType(CType(cboCalculation.SelectedItem, cListItem).Id, CmpCalculation)
         ' Only one of Rate and Basis is written; the other keeps its previous value.
         Select Case mo_CoCmp.Calculation
-            Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication
+            Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication, CmpCalculation.FlatAmount
                 mo_CoCmp.Rate = CType(txtRate.Text, Decimal)
             Case Else
                 mo_CoCmp.Basis = CType(txtRate.Text, Decimal)

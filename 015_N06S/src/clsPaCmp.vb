@@ -60,11 +60,11 @@ Public Class clsPaCmp
 		mc_Hours = 0
 		mc_Rate = CDec(lo_Dr("Rate"))
 		mc_Basis = CDec(lo_Dr("Basis"))
-		' Rate and Amount components start with Amount equal to Basis, and all other calculations
+		' Variable and Fixed components start with Amount equal to Basis, and all other calculations
 		' start at 0. For example, a Basis of 12.50 gives an Amount of 12.50.
 		Select Case me_Calculation
-			Case cEnum.CmpCalculation.Rate, _
-				cEnum.CmpCalculation.Amount
+			Case cEnum.CmpCalculation.Variable, _
+				cEnum.CmpCalculation.Fixed
 				mc_Amount = mc_Basis
 			Case Else
 				mc_Amount = 0
@@ -157,8 +157,8 @@ Public Class clsPaCmp
 		mc_Rate = CDec(lo_Dr("Rate"))
 		mc_Basis = CDec(lo_Dr("Basis"))
         Select Case me_Calculation
-            Case cEnum.CmpCalculation.Rate, _
-                cEnum.CmpCalculation.Amount
+            Case cEnum.CmpCalculation.Variable, _
+                cEnum.CmpCalculation.Fixed
                 mc_Amount = mc_Basis
             Case Else
                 mc_Amount = 0

@@ -1299,17 +1299,40 @@ Public Class ActivitiesMenuTests
     Next
   End Sub
 
+  ''' <summary>
+  ''' In 1099 mode, a MISC recipient given a Fixed Amount of 200.00 and a Percent of Sales at 10
+  ''' (added in Setup's MISC compensation list) is paid 10 hours at 50.00, the 200.00 and 10% of
+  ''' 1,000.00 sales in the payment window.
+  ''' </summary>
   <Fact>
   Public Sub Form1099PaymentIsEnteredInForm1099Mode()
     StartWithCompany("Juniper Landscaping")
-    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
-    lo_Rc.Name.Last = "Castillo"
-    lo_Rc.Name.First = "Rosa"
-    lo_Rc.Name.Middle = ""
-    lo_Rc.Save()
     Using lo_Watch As New DialogWatch
       MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
       Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuSetup1099MISCCmp)
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(cEnumB.PayrollFactor.Co1099MISC)
+      For Each la_New As String() In {New String() {"Stipend", "Fixed Amount", "200.00"}, New String() {"Commission", "Percent of Sales", "10.00"}}
+        Using lo_On As New SetupMenuTests.OnForm(Of RenbeTix.frmCoCmpMod)(Sub(f)
+                                                                            f.txtTitle.Text = la_New(0)
+                                                                            f.cboCalculation.SelectedIndex = f.cboCalculation.FindStringExact(la_New(1))
+                                                                            f.txtRate.Text = la_New(2)
+                                                                            f.btnOK.PerformClick()
+                                                                          End Sub)
+          lo_List.btnAdd.PerformClick()
+          Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, la_New(0) & ": " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+        End Using
+      Next
+      lo_List.Close()
+      Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+      lo_Rc.Name.Last = "Castillo"
+      lo_Rc.Name.First = "Rosa"
+      lo_Rc.Name.Middle = ""
+      ' As the recipient's Compensations Add gives it a company compensation.
+      For Each ls_Title As String In {"Stipend", "Commission"}
+        lo_Rc.CmpAL.Add(New clsRcCmp(0, CInt(Scalar("SELECT Id FROM aCoCmp WHERE Title = ?", ls_Title))))
+      Next
+      lo_Rc.Save()
       MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
       Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
       lo_Sel.dtpPayDate.Value = md_PayDate
@@ -1319,11 +1342,8 @@ Public Class ActivitiesMenuTests
       lo_Sel.btnEnterData.PerformClick()
       Application.DoEvents()
       Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
-      Dim li_Row As Integer = -1
-      For li_R As Integer = 0 To lo_Mod.grdCmp.Rows - 1
-        If lo_Mod.grdCmp.Row(li_R).Cell(4).Text <> "" AndAlso li_Row < 0 Then li_Row = li_R
-      Next
-      Assert.True(li_Row >= 0)
+      Dim lf_Row As Func(Of String, Integer) = Function(t) Enumerable.Range(0, lo_Mod.grdCmp.Rows).Single(Function(r) lo_Mod.grdCmp.Row(r).Cell(0).Text = t)
+      Dim li_Row As Integer = lf_Row("Regular Compensation")
       ' The grid's calculator keys (F2 time, F3 units) open the calculator on its time or number page.
       For Each le_Key As cEnumB.KeyAction In {cEnumB.KeyAction.CalculatorTime, cEnumB.KeyAction.CalculatorUnits}
         Dim li_Page As Integer = -1
@@ -1340,11 +1360,16 @@ Public Class ActivitiesMenuTests
       lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
       lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
       Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+      ' The fixed amount stands in its row; the sales are typed in the percent of sales row.
+      Assert.Equal("200.00", lo_Mod.grdCmp.Row(lf_Row("Stipend")).Cell(3).Text)
+      lo_Mod.grdCmp.Row(lf_Row("Commission")).Cell(1).Text = "1000"
+      Invoke(lo_Mod, "grdCmp_EditComplete", lf_Row("Commission"), 1)
+      Assert.Equal("100.00", lo_Mod.grdCmp.Row(lf_Row("Commission")).Cell(3).Text)
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal(lo_Rc.Id, CInt(Scalar("SELECT IdRc FROM aPa")))
-      Assert.Equal(500D, CDec(Scalar("SELECT NetPay FROM aPa")))
+      Assert.Equal(800D, CDec(Scalar("SELECT NetPay FROM aPa")))
     End Using
   End Sub
 

@@ -88,7 +88,7 @@ Public Class SetupMenuTests
   ''' Waits (on the window's timer, so also inside a modal loop) for a form of type T to be shown, then
   ''' runs the action on it once: how a test fills the modal forms the lists open.
   ''' </summary>
-  Private NotInheritable Class OnForm(Of T As Form)
+  Friend NotInheritable Class OnForm(Of T As Form)
     Implements IDisposable
     Private WithEvents mo_Timer As New Timer With {.Interval = 100}
     Private ReadOnly mo_Action As Action(Of T)
