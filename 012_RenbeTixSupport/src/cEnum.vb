@@ -165,7 +165,7 @@ Public Class cEnum
         Pieces = 55
         PieceWork = Piece
         Quantity = 57
-        Rate = 58
+        Rate = Hourly
         RatexHours = 59
         ReductionMultiplication = Piece
         Salaried = Variable
@@ -174,9 +174,9 @@ Public Class cEnum
         Time = 64
         TimeCard = 65
         Tips = PercentOfSales
-        Units = 67
+        Units = Piece
         Units_Times_Rate = 68
-        UseOfCarAllWorkingMiles = 69
+        UseOfCarAllWorkingMiles = PercentOfSales
         vb_N06_AmtRate = 70
         vb_N06_HrsRate = 71
         vb_N06_HrsRatePctBasis = 72

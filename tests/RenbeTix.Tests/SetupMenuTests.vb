@@ -397,6 +397,8 @@ Public Class SetupMenuTests
       lo_Mod.txtAddressCity.Text = "Astoria"
       ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
       Assert.Contains("Rent", lo_Mod.lsvCmp.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      ' The Rate/Amount column shows the hourly regular compensation's rate.
+      Assert.Equal("5.15", lo_Mod.lsvCmp.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Regular Compensation").SubItems(1).Text)
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
