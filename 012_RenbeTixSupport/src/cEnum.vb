@@ -119,7 +119,7 @@ Public Class cEnum
         ByAllHrsOneRate = 13
         ByAllRateOneHrs = 14
         ByAmount = 15
-        Commissions = 16
+        Commissions = PercentOfSales
         Contractor = 17
         ctFixed = 18
         ctLastPay = 19
@@ -144,7 +144,7 @@ Public Class cEnum
         Hours = 36
         Hours_Times_Rate = 37
         IncreaseByPercent = Hourly
-        MarginalYield = 39
+        MarginalYield = Fixed
         MedCompSelfEmp = 40
         Mileage = 41
         Miles = 42
@@ -153,7 +153,7 @@ Public Class cEnum
         NonemployeeComp = 45
         NonHourlySalary = 46
         Once = 47
-        OptionalSecondFreeAmount1 = 48
+        OptionalSecondFreeAmount1 = PercentOfSales
         OptionalSecondFreeAmount2 = 49
         OT = 50
         Percent_Current_Amount = 51
@@ -165,7 +165,7 @@ Public Class cEnum
         Pieces = 55
         PieceWork = Piece
         Quantity = 57
-        Rate = 58
+        Rate = Hourly
         RatexHours = 59
         ReductionMultiplication = Piece
         Salaried = Variable
@@ -173,10 +173,10 @@ Public Class cEnum
         Simple = Variable
         Time = 64
         TimeCard = 65
-        Tips = 66
-        Units = 67
+        Tips = PercentOfSales
+        Units = Piece
         Units_Times_Rate = 68
-        UseOfCarAllWorkingMiles = 69
+        UseOfCarAllWorkingMiles = PercentOfSales
         vb_N06_AmtRate = 70
         vb_N06_HrsRate = 71
         vb_N06_HrsRatePctBasis = 72

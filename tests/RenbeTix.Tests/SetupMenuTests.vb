@@ -88,7 +88,7 @@ Public Class SetupMenuTests
   ''' Waits (on the window's timer, so also inside a modal loop) for a form of type T to be shown, then
   ''' runs the action on it once: how a test fills the modal forms the lists open.
   ''' </summary>
-  Private NotInheritable Class OnForm(Of T As Form)
+  Friend NotInheritable Class OnForm(Of T As Form)
     Implements IDisposable
     Private WithEvents mo_Timer As New Timer With {.Interval = 100}
     Private ReadOnly mo_Action As Action(Of T)
@@ -403,6 +403,8 @@ Public Class SetupMenuTests
       lo_Mod.txtAddressCity.Text = "Astoria"
       ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
       Assert.Contains("Rent", lo_Mod.lsvCmp.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      ' The Rate/Amount column shows the hourly regular compensation's rate.
+      Assert.Equal("5.15", lo_Mod.lsvCmp.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Regular Compensation").SubItems(1).Text)
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
