@@ -1043,7 +1043,7 @@ Public Class cEnum
         CARES = 228
         CompanyRate = 4
         Cumulative = 229
-        Custom = 230
+        Custom = Hourly
         [Decimal] = 231
         DeptProjRate = 232
         DeptRate = 233
@@ -1132,7 +1132,7 @@ Public Class cEnum
         PctOfOther = PercentDeduction
         PctOfQTD = 297
         PctOfTax = 298
-        PctOfYTD = 299
+        PctOfYTD = Hourly
         Percentage = Percent
         PercentageGross = 301
         PercentageTax = 302
