@@ -1167,7 +1167,7 @@ Public Class cEnum
         PurchaseRateSubtractDivide = 323
         RateOfGross = Percent
         RateTimesGrossSubtractPurchaseRate = 325
-        Reported = 326
+        Reported = Variable
         ScheduleD = 327
         SickHours = 328
         SimpleTax = 329

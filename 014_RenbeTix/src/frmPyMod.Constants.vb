@@ -25,8 +25,8 @@ Friend Module modPyMod
     Friend Const IncCalcHoursAmount As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.HoursAmount
     Friend Const IncCalcHoursAmountLv As Support.cEnum.IncCalculation = Support.cEnum.IncCalculation.Lv
 
-    ' Third-party deduction calculation: no deduction calculation of the Support list holds it
-    Friend Const DedCalculationTP As Integer = 357
+    ' The deduction calculation typed in the pay (the grid's editable Reported rows): not marked as changed
+    Friend Const DedCalculationTP As Integer = Support.cEnum.DedCalculation.Reported
 
     ' Leave earned and used
     Friend Const LvEarn As Support.cEnum.LvUseEarn = Support.cEnum.LvUseEarn.Earn

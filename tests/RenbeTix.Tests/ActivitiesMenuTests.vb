@@ -307,7 +307,8 @@ Public Class ActivitiesMenuTests
   ''' A bonus and a salary typed into their amount cells, pieces of the company's Piece Work and
   ''' sales of a commission at 10% of sales typed in Enter Payroll Data are paid and taxed with the
   ''' wages (the grid lets them be typed and shows them), and the company's 401(k) match, set in the
-  ''' employee's deduction window as 50% of another deduction, the employee's 401(k), is half of it.
+  ''' employee's deduction window as 50% of another deduction, the employee's 401(k), is half of it;
+  ''' union dues at a variable amount are typed in the pay's deduction grid.
   ''' </summary>
   <Fact>
   Public Sub IncomesTypedInThePayArePaidAndTaxedAndThe401kMatchIsHalfThe401k()
@@ -329,9 +330,16 @@ Public Class ActivitiesMenuTests
           lo_Match.Basis = CoDed(cEnum.DedAnchor.K401_EmplyDfrd)
           lo_Match.Rate = 50D
           ao_Em.DedAL.Add(lo_Match)
+          Dim lo_Dues As New clsEmDed(ao_Em.Id, CoDed("Union Dues"))
+          lo_Dues.Calculation = cEnum.DedCalculation.Variable
+          ao_Em.DedAL.Add(lo_Dues)
           ao_Em.Save()
         End Sub,
         Sub(ao_Form As RenbeTix.frmPyMod)
+          Dim li_Row As Integer = Enumerable.Range(0, ao_Form.grdDed.Rows).Single(Function(r) ao_Form.grdDed.Row(r).Cell(0).Text = "Union Dues")
+          Assert.Equal(cEnumB.EditStatus.Normal, ao_Form.grdDed.Row(li_Row).Cell(1).EditStatus)
+          ao_Form.grdDed.Row(li_Row).Cell(1).Text = "12"
+          Invoke(ao_Form, "grdDed_EditComplete", li_Row, 1)
           ' 25.00 each: the bonus, the salary, 50 pieces at 0.50 and 10% of 250.00 of sales.
           EnterHours(ao_Form, 25D, cEnum.IncAnchor.Bonus, 3)
           EnterHours(ao_Form, 25D, cEnum.IncAnchor.Salary, 3)
@@ -345,7 +353,8 @@ Public Class ActivitiesMenuTests
       Assert.Equal(17.5D, Ded(lo_Py, cEnum.DedAnchor.K401_CoMatch))
       ' Social security and Medicare see the 700.00; federal income tax 700 - 35 = 665: (665 x 52 -
       ' 3,300) = 31,280 a year, 735.00 + 15% of 21,280 = 3,927.00 / 52 = 75.52.
-      Assert.Equal(700D - 35D - 43.4D - 10.15D - 75.52D, lo_Py.NetPay)
+      Assert.Equal(12D, lo_Py.DedAL.Cast(Of clsPyDed)().Single(Function(d) d.IdCoDed = CoDed("Union Dues")).Amount)
+      Assert.Equal(700D - 35D - 43.4D - 10.15D - 75.52D - 12D, lo_Py.NetPay)
       Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
