@@ -2487,7 +2487,7 @@ Public Class cEnum
         ctLastPay = 43
         ctPerHour = 44
         Custom = HourlyNoCount
-        CustomByHour = 46
+        CustomByHour = HoursAndAmount
         Days = 47
         [Decimal] = 48
         DeptProjects = 49
