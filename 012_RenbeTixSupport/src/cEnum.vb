@@ -2672,9 +2672,9 @@ Public Class cEnum
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAvailable = Classic
-        [Long] = 8
+        [Long] = None
         MU_ByHour = 9
-        [Short] = 10
+        [Short] = ByAmount
     End Enum
 
     ''' <summary>
