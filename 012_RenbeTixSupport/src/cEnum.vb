@@ -1043,7 +1043,7 @@ Public Class cEnum
         CARES = 228
         CompanyRate = 4
         Cumulative = 229
-        Custom = 230
+        Custom = Hourly
         [Decimal] = 231
         DeptProjRate = 232
         DeptRate = 233
@@ -1132,7 +1132,7 @@ Public Class cEnum
         PctOfOther = PercentDeduction
         PctOfQTD = 297
         PctOfTax = 298
-        PctOfYTD = 299
+        PctOfYTD = Hourly
         Percentage = Percent
         PercentageGross = 301
         PercentageTax = 302
@@ -1167,7 +1167,7 @@ Public Class cEnum
         PurchaseRateSubtractDivide = 323
         RateOfGross = Percent
         RateTimesGrossSubtractPurchaseRate = 325
-        Reported = 326
+        Reported = Variable
         ScheduleD = 327
         SickHours = 328
         SimpleTax = 329
@@ -2487,7 +2487,7 @@ Public Class cEnum
         ctLastPay = 43
         ctPerHour = 44
         Custom = HourlyNoCount
-        CustomByHour = 46
+        CustomByHour = HoursAndAmount
         Days = 47
         [Decimal] = 48
         DeptProjects = 49
@@ -2672,9 +2672,9 @@ Public Class cEnum
         Hours = ByHour
         Hours_to_Dollars = ByHour
         HoursAvailable = Classic
-        [Long] = 8
+        [Long] = None
         MU_ByHour = 9
-        [Short] = 10
+        [Short] = ByAmount
     End Enum
 
     ''' <summary>
