@@ -130,7 +130,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.PayrollExpense, 1)
                 End If
                 lo_File.WriteLine("^")
-              Case cEnumB.ExModifier.ByDepartment
+              Case cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Department, _
                                                             lo_Py.IdDp)
@@ -287,7 +287,7 @@ Public Class clsEx_Quicken
             Select Case liExportData
               ' In both of these modes a deposit maps to one liability account, keyed by its
               ' deposit setup rather than by employee or department.
-              Case cEnumB.ExModifier.Byemployee, cEnumB.ExModifier.ByDepartment
+              Case cEnumB.ExModifier.Byemployee, cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.LiabilityAccount, cEnum.ExFamily.TaxDeposit, _
                                                             lo_Pmt.IdCoDpo)
@@ -387,7 +387,7 @@ Public Class clsEx_Quicken
               lo_File.WriteLine("A" & lo_CoDpo.Address.Lines(liLine))
             Next
             Select Case liExportData
-              Case cEnumB.ExModifier.Byemployee, cEnumB.ExModifier.ByDepartment
+              Case cEnumB.ExModifier.Byemployee, cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.ExpenseAccount, cEnum.ExFamily.TaxDeposit, _
                                                             lo_Pmt.IdCoDpo)
@@ -496,7 +496,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.OtherAccount, cEnum.ExFamily.PayrollExpense, 1)
                 End If
                 lo_File.WriteLine("^")
-              Case cEnumB.ExModifier.ByDepartment
+              Case cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.OtherAccount, cEnum.ExFamily.Department, _
                                                             lo_Pa.IdDp)

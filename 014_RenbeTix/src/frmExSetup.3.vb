@@ -560,6 +560,7 @@ Partial Public Class frmExSetup
         Me.grpCustom.TabIndex = 14
         Me.grpCustom.TabStop = False
         Me.grpCustom.Text = "Custom Export Settings"
+        Me.grpCustom.Visible = False
         '
         'chkCustom_Reversing
         '
@@ -669,6 +670,7 @@ Partial Public Class frmExSetup
         Me.grpGeneralLedger_Dept.TabIndex = 19
         Me.grpGeneralLedger_Dept.TabStop = False
         Me.grpGeneralLedger_Dept.Text = "General Ledger by Dept/Job Breakout"
+        Me.grpGeneralLedger_Dept.Visible = False
         '
         'btnRemove
         '
@@ -753,6 +755,7 @@ Partial Public Class frmExSetup
         Me.grpCMiSolutions.TabIndex = 20
         Me.grpCMiSolutions.TabStop = False
         Me.grpCMiSolutions.Text = "C-Store Books GL Export Settings"
+        Me.grpCMiSolutions.Visible = False
         '
         'txtCMi_NoJob
         '
@@ -878,6 +881,7 @@ Partial Public Class frmExSetup
         Me.grpExpand.TabIndex = 21
         Me.grpExpand.TabStop = False
         Me.grpExpand.Text = "Universal Export Settings"
+        Me.grpExpand.Visible = False
         '
         'chkExpand_IncludeHeader
         '

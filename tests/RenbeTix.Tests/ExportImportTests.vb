@@ -356,6 +356,39 @@ Public Class ExportImportTests
     Assert.Equal(0D, la_Amounts.Sum())
   End Sub
 
+  ''' <summary>
+  ''' C-Store Books' Setup, from File > Export > Payroll Data, opens on its own settings; the name
+  ''' format chosen there is the one its export writes.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToCStoreBooksWithTheNameFormatItsSetupSaves()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Birch Lane Market")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "glexport.txt")
+    RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "C-Store Books")
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmExSetup)(Sub(f)
+                                                   Assert.True(f.grpCMiSolutions.Visible And Not f.grpExpand.Visible)
+                                                   f.cboCMi_Name.SelectedItem = f.cboCMi_Name.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnum.FormatName.FLast)
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("C-Store Books")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.rdoItemsAll.Checked = True
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.Contains("""615.51"",""Net Pay""") And l.EndsWith(",""A. Okafor"""))
+  End Sub
+
   ''' <summary>What the last import of the given class logged, record by record (its log for its report).</summary>
   Private Shared Function ImportLog(ByVal at_Import As Type) As List(Of String)
     Dim lo_Log = CType(at_Import.GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
