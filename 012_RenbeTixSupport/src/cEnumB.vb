@@ -998,7 +998,7 @@ Public Class cEnumB
     TaxDeposit = 2
     DeductionPayment = 3
     Form1099 = 4
-    _Pay = 5
+    _Pay = Payroll
     Accounts = Payroll
     AP_UserDef = 7
     cebExDeductions = 8
@@ -1119,7 +1119,7 @@ Public Class cEnumB
     AutoProfitCenter = 116
     AX_Basic = Expand
     C_StoreBooks_GL = 118
-    Charter2000 = 119
+    Charter2000 = Charter
     CharterGL = Charter
     CheckPeachtree = Business
     CMi = CMiSolutions
@@ -1136,7 +1136,7 @@ Public Class cEnumB
     Cust_PenLobb = Juris
     Cust_PenPage = CompUFloor
     Cust_TaxoStor = Charter
-    CustomFormat = 136
+    CustomFormat = Custom
     Department = 137
     Et_Employee = 138
     Et_Recipient = 139
@@ -1146,7 +1146,7 @@ Public Class cEnumB
     GA = 143
     General = 144
     GeneralLedgerDepartmental = 145
-    GenericGLSDetail = 146
+    GenericGLSDetail = GenericGLS_Detail
     GL_Department = 147
     GL_Peachtree = 148
     GL_Report_Dept = 149
@@ -1158,7 +1158,7 @@ Public Class cEnumB
     iQuickBooks = 155
     JobBalanceFile = 156
     Milestone = 157
-    Money = 158
+    Money = MicrosoftMoney
     MS_IIF = 159
     OpenPayroll = 160
     OpenProduction = 161
@@ -1170,7 +1170,7 @@ Public Class cEnumB
     Penpay = CMiSolutions
     ProfitPro = P21_Acclaim
     ProfitStar = CMiSolutions
-    Prophet21 = 170
+    Prophet21 = P21_Acclaim
     Prophet21Acclaim = P21_Acclaim
     Pyroll = 172
     QB_Desktop_Direct = QBDirect
@@ -1187,14 +1187,14 @@ Public Class cEnumB
     SelfJobBalance = 184
     SelfJobBalanceFile = 185
     SelfJobPaBalanceFile = 186
-    STIDetail = 187
-    STISummary = 188
+    STIDetail = SoftwareTechnology
+    STISummary = GenericGLS_Summary
     TotalClient_Charter = Charter
     Universal_Export = Expand
     Vend_CSV = SoftwareTechnology
     Vend_IBank = CompUFloor_Orders
     XP = 193
-    YesICanDetail = 194
+    YesICanDetail = YesICan
     PayCodeNonTaxable = 3
   End Enum
 
