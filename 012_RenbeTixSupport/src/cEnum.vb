@@ -2606,9 +2606,9 @@ Public Class cEnum
         Job1 = 22
         Job2 = 23
         Job3 = 24
-        JobCHJ1 = 25
-        JobCHJ2 = 26
-        JobCHJ3 = 27
+        JobCHJ1 = JobCode
+        JobCHJ2 = JobClass
+        JobCHJ3 = JobCategory
         JobCtg = 28
         JODepartment = 29
         JOJobCategory = 30
