@@ -605,8 +605,9 @@ Partial Public Class cDbCompany
       Ol_Dr("PaperSourceKind") = 15
       Ol_Dr("PaperSourceName") = ""
       ' cCkAct reads these columns of any account as non-null.
+      Dim Ol_None As DataRow = Ol_Dt.Rows(Ol_Dt.Rows.Count - 1)
       For Each Ol_Col As DataColumn In Ol_Dt.Columns
-        If IsDBNull(Ol_Dt.Rows(Ol_Dt.Rows.Count - 1)(Ol_Col)) Then Ol_Dt.Rows(Ol_Dt.Rows.Count - 1)(Ol_Col) = Ol_Dr(Ol_Col)
+        If IsDBNull(Ol_None(Ol_Col)) Then Ol_None(Ol_Col) = Ol_Dr(Ol_Col)
       Next
       Ol_Dt.Rows.Add(Ol_Dr)
 

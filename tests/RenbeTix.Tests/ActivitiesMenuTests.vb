@@ -1337,8 +1337,8 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' In 1099 mode (Switch Mode), Enter Payroll Data opens frmPaSel; a payment entered for a
-  ''' recipient in frmPaMod's compensation grid is calculated and saved.
+  ''' In 1099 mode, a 1099-DIV, INT and R recipient's amount typed in frmPaMod's compensation grid
+  ''' is saved and shows in box 1a / 1 / 1 of its form's preview.
   ''' </summary>
   <Fact>
   Public Sub Form1099DivIntAndRPaymentsTypedInThePaymentWindowAreSavedAndShowOnTheirForms()
