@@ -252,7 +252,7 @@ Public Class cEnumB
     SETUP_StateExemptionsA = 1073
     SETUP_StateExemptionsB = 1074
     Account = 1075
-    AdditionalInfo = 1076
+    AdditionalInfo = CHECK_SignatureBlock
     Addr1 = 1077
     Addr2 = 1078
     AddressIDX = CHECK_PayeeNameAndAddress
@@ -280,7 +280,7 @@ Public Class cEnumB
     AmountUs = CHECK_AmountWithDollarSign
     AmountWords = CHECK_AmountInWords
     AmountWrd = CHECK_AmountInWords
-    BankName = 1104
+    BankName = CHECKMICR_BankNameAndAddress
     BankNameAddress = CHECKMICR_BankNameAndAddress
     BkNmAd = CHECKMICR_BankNameAndAddress
     BkNmAd300 = ZFOLD_CompanyNameAndAddress
@@ -403,7 +403,7 @@ Public Class cEnumB
     FederalYearString = 1224
     FinAcctNum = 1225
     Form = 1226
-    IfString = 1227
+    IfString = CHECK_CheckNumber
     IncomeLeaveCompensationList = STUB_IncList
     InfoPayee = SETUP_Payee
     InfoPayeeNameAddress = SETUP_PayeeNameAndAddress
@@ -525,7 +525,7 @@ Public Class cEnumB
     MULTISSLOT9 = 1346
     Name = 1347
     NameSSANCmRc201 = STUB_Payee
-    Offer = 1349
+    Offer = CHECK_PayeeNameAndAddress
     PaidTo = CHECKMICR_PayTo2Lines
     Payee = CHECK_Payee
     Payee2 = 1352
@@ -1012,7 +1012,7 @@ Public Class cEnumB
     CHK = 16
     CmpRecord = 17
     Company = 18
-    Customer = 19
+    Customer = Payroll
     DED_DPO = DeductionPayment
     DedPayments = DeductionPayment
     Deduction = 22

@@ -116,8 +116,9 @@ Partial Public Class frmExSetup
     ' to close.
     Save()
 
-    ' CompUFloor cannot be closed with OK until at least one breakout exists.
-    If mo_Ex.Identifier = cEnumB.ExIdentifier.CompUFloor Then
+    ' The job code ledger report, whose setup shows the breakout list, cannot be closed with OK
+    ' until at least one breakout exists.
+    If mo_Ex.Identifier = cEnumB.ExIdentifier.GL_Report_JobCode Then
       If go_RpController.BreakoutAL.Count = 0 Then
         MessageBox.Show("You must add at least one item to the breakout list", "No Breakout", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Exit Sub

@@ -181,16 +181,20 @@ Public Class CheckTests
         Dim lo_BlockLabels As List(Of Label) = Labels(lo_Panel, "BlockLabel")
         Assert.Equal({"Check Block", "Stub Block"}, lo_BlockLabels.Select(Function(l) l.Text))
 
-        ' Edit the check block: drop the payee and the amount on it, place the payee, take the
-        ' amount off again.
+        ' Edit the check block, whose list offers each element by its title: drop the payee and
+        ' the bank name on it (which shows as its sample), place the payee, take the bank name off
+        ' again.
         ClickLabel(lo_BlockLabels(0))
         WhenShown(Of frmCkEdit_BlockEdit)(
           Sub(f)
-            Assert.Contains(cCkElement.TitleAsString(cEnumB.CkElement.Payee), Ctl(Of ListBox)(f, "lstPrime").Items.Cast(Of cListItem).Select(Function(i) i.Display))
+            Dim lo_Offered As List(Of cListItem) = Ctl(Of ListBox)(f, "lstPrime").Items.Cast(Of cListItem).ToList()
+            Assert.Contains(cCkElement.TitleAsString(cEnumB.CkElement.Payee), lo_Offered.Select(Function(i) i.Display))
+            Assert.DoesNotContain("", lo_Offered.Select(Function(i) i.Display))
             DropElement(f, cEnumB.CkElement.Payee, 100, 40)
-            DropElement(f, cEnumB.CkElement.Amount, 300, 40)
+            DropElement(f, CType(lo_Offered.Single(Function(i) i.Display = "Bank Name and Address").Id, cEnumB.CkElement), 300, 40)
             Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
             Assert.Equal(2, lo_Elements.Count)
+            Assert.NotEqual("", lo_Elements(1).Text)
             ClickLabel(lo_Elements(0))
             Ctl(Of NumericUpDown)(f, "nudX").Value = 120
             Ctl(Of NumericUpDown)(f, "nudY").Value = 60

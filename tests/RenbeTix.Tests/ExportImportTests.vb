@@ -389,6 +389,48 @@ Public Class ExportImportTests
     Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.Contains("""615.51"",""Net Pay""") And l.EndsWith(",""A. Okafor"""))
   End Sub
 
+  ''' <summary>
+  ''' Comp-U-Floor's and Juris's Setup, from File > Export > Payroll Data: Comp-U-Floor's closes on
+  ''' OK with the company and store numbers typed in it, Juris's opens on its payroll accounts; each
+  ''' shows what was typed in it when it opens again.
+  ''' </summary>
+  <Fact>
+  Public Sub CompUFloorAndJurisSetupsSaveWhatIsTypedInThem()
+    UtilitiesMenuTests.PaidCompany("Spruce Floor Center")
+    RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Shown As New List(Of String)
+    Using lo_Watch As New DialogWatch
+      For Each ls_Typed As String In {"7", "8"}
+        lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Comp-U-Floor")
+        CheckTests.WhenShown(Of RenbeTix.frmExSetup)(Sub(f)
+                                                       Dim lb_Closed As Boolean
+                                                       AddHandler f.Closing, Sub() lb_Closed = True
+                                                       lo_Shown.Add(f.txtCompUFloor_CompanyNumber.Text & "/" & f.txtCompUFloor_StoreNumber.Text)
+                                                       f.txtCompUFloor_CompanyNumber.Text = ls_Typed
+                                                       f.txtCompUFloor_StoreNumber.Text = ls_Typed & "0"
+                                                       f.btnOK.PerformClick()
+                                                       Assert.True(lb_Closed, "OK left the setup open")
+                                                     End Sub, lo_Failures)
+        lo_Sel.btnSetup.PerformClick()
+        lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Juris")
+        CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(Sub(f)
+                                                          Dim li_Row As Integer = Enumerable.Range(0, f.grd.Rows).Single(Function(r) f.grd.Row(r).Cell(1).Text = "Regular Hourly Wages")
+                                                          lo_Shown.Add(f.grd.Row(li_Row).Cell(3).Text)
+                                                          f.grd.Row(li_Row).Cell(3).Text = "Wages " & ls_Typed
+                                                          f.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {li_Row, 3})
+                                                          f.btnOK.PerformClick()
+                                                        End Sub, lo_Failures)
+        lo_Sel.btnSetup.PerformClick()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal({"1/1", "", "7/70", "Wages 7"}, lo_Shown)
+  End Sub
+
   ''' <summary>What the last import of the given class logged, record by record (its log for its report).</summary>
   Private Shared Function ImportLog(ByVal at_Import As Type) As List(Of String)
     Dim lo_Log = CType(at_Import.GetField("mu_Log", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), RenbeTix.clsRpMC_ImLog.ImLogType)
