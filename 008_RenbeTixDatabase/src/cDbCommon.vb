@@ -59,12 +59,12 @@ Public Class cDbCommon
         InvalidSQLUserName = BadLogin
     End Enum
     ''' <summary>
-    ''' Status values searched for in the company tables: dbeTrue an active record, dbeStatus an
-    ''' inactive one.
+    ''' Status values searched for in the company tables: dbeTrue an active record, dbeStatus one
+    ''' the transfer wizard was told not to bring forward (saved as Blank).
     ''' </summary>
     Public Enum cSearchType
         dbeTrue = cEnum.Status.Active
-        dbeStatus = cEnum.Status.Inactive
+        dbeStatus = cEnum.Status.Blank
     End Enum
     ''' <summary>
     ''' Shared by InitializeCommonDatabase and FillCkStyles. That is why FillCkStyles is an instance

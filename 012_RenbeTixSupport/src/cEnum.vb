@@ -131,7 +131,7 @@ Public Class cEnum
         FixedAmount = 4
         FixedRate = Hourly
         Flat = 26
-        Flat_Amount = 27
+        Flat_Amount = Fixed
         FlatAmount = PercentOfSales
         FlatRate = 29
         FutaTax1 = 30
@@ -142,7 +142,7 @@ Public Class cEnum
         HourlyPlusSalary = 35
         HourlyRate = 1
         Hours = 36
-        Hours_Times_Rate = 37
+        Hours_Times_Rate = Hourly
         IncreaseByPercent = Hourly
         MarginalYield = Fixed
         MedCompSelfEmp = 40
@@ -156,7 +156,7 @@ Public Class cEnum
         OptionalSecondFreeAmount1 = PercentOfSales
         OptionalSecondFreeAmount2 = 49
         OT = 50
-        Percent_Current_Amount = 51
+        Percent_Current_Amount = PercentOfSales
         Percent_Year_To_Date = 52
         PercentageOfSales = 5
         PerPay = 53
@@ -175,7 +175,7 @@ Public Class cEnum
         TimeCard = 65
         Tips = PercentOfSales
         Units = Piece
-        Units_Times_Rate = 68
+        Units_Times_Rate = Piece
         UseOfCarAllWorkingMiles = PercentOfSales
         vb_N06_AmtRate = 70
         vb_N06_HrsRate = 71
@@ -3022,7 +3022,7 @@ Public Class cEnum
         Historical = 45
         Holidays = 46
         Inac = 2
-        InActiveDeleted = 47
+        InActiveDeleted = Blank
         InactiveLocked = 48
         Incomplete = 49
         InProcess = Active

@@ -1840,7 +1840,7 @@ Public Class cEnumB
     DatabaseError = 22
     DataBaseExists = DatabaseAlreadyExists
     DbDirectorySetupFailure = 6
-    ErrorInvalidDBName = 24
+    ErrorInvalidDBName = IllegalCharInName
     IllegalCharInName = 25
     JetFileCreateFailure = 4
     JetFileExists = 3

@@ -120,13 +120,13 @@ Public Class cEnum_Solvino
         cPercent = 13
         Daily = 14
         Flat = 15
-        Flat_Amount = 16
+        Flat_Amount = ppIM_Fixed
         GrossMultiple = 17
         Hourly = ppIM_Hourly
-        Hrs_Piece_X_Rate = 18
-        Hrs_TUAW_X_Rate = 19
+        Hrs_Piece_X_Rate = ppIM_Piece
+        Hrs_TUAW_X_Rate = ppIM_Hourly
         Monthly = 20
-        Percent_Current = 21
+        Percent_Current = ppIM_PercentOfSales
         Percent_YTD = 22
         PercentBasePay = 23
         PercentbyClass = 24

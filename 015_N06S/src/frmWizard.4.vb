@@ -226,6 +226,7 @@ Partial Public Class frmWizard
                     go_Program.Persisted.ProviderSelected = True
                     go_Program.SavePersistedData()
                     go_Program.SetCmnConnection()
+                    go_User = New RenbeTix.Common.cUser(1, go_Program.Connection)
                     ' Records which page led to the company list so that Previous on CoList can
                     ' return there. The text must match the Case names tested in
                     ' btnPrevious_Click.
@@ -257,6 +258,7 @@ Partial Public Class frmWizard
                     go_Program.Persisted.ProviderSelected = True
                     go_Program.SavePersistedData()
                     go_Program.SetCmnConnection()
+                    go_User = New RenbeTix.Common.cUser(1, go_Program.Connection)
                     Me.lblCoList_Return.Text = "JETCopyDatabase"
                     Show_CoList()
                 End If
@@ -272,6 +274,7 @@ Partial Public Class frmWizard
             Case "SQLMakeDatabase"
                 Save_SQLMakeDatabase()
                 go_Program.SetCmnConnection()
+                go_User = New RenbeTix.Common.cUser(1, go_Program.Connection)
                 Me.lblCoList_Return.Text = "SQLMakeDatabase"
                 Show_CoList()
                 '
@@ -311,6 +314,7 @@ Partial Public Class frmWizard
                     go_Program.Persisted.ProviderSelected = True
                     go_Program.SavePersistedData()
                     go_Program.SetCmnConnection()
+                    go_User = New RenbeTix.Common.cUser(1, go_Program.Connection)
                     Me.lblCoList_Return.Text = "SQLCopyDatabase"
                     Show_CoList()
                 End If

@@ -52,6 +52,9 @@ Partial Public Class frmWizard
                     iStatus = Status.Active
                 Case 1
                     Select Case mo_Converter.Inactive
+                        Case SEnums.ppInactive.CopyActive
+                            bTransfer = True
+                            iStatus = Status.Active
                         Case SEnums.ppInactive.CopyArchive
                             bTransfer = True
                             iStatus = Status.Archive

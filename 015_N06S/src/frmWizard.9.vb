@@ -106,6 +106,10 @@ Partial Public Class frmWizard
 					Case 1	' inactive
 						Select Case Me.mo_Converter.Inactive
 
+							Case SEnums.ppInactive.CopyActive
+								lb_CopyIt = True
+								le_Status = cGenEnums.Status.Active
+
 							Case SEnums.ppInactive.CopyArchive
 								lb_CopyIt = True
 								le_Status = cGenEnums.Status.Archive

@@ -27,7 +27,8 @@ Public Class N06STests
 
   ''' <summary>
   ''' Last year's data: a common database with a designee setting in its old place, and one company
-  ''' with an employee (015's clsEm) and an old-style company setting. Returns the common database.
+  ''' with an active, an inactive and an archived employee (015's clsEm), an archived recipient and
+  ''' an old-style company setting. Returns the common database.
   ''' </summary>
   Private Shared Function LastYear(ByRef as_CoFile As String) As String
     Dim lo_Old As cProgram = Nothing
@@ -45,6 +46,20 @@ Public Class N06STests
     lo_Em.Name.First = "Ada"
     lo_Em.Name.Middle = ""
     lo_Em.Save()
+    For Each lo_Row As String() In {New String() {"202", "Lindqvist", "2"}, New String() {"303", "Marsh", "3"}}
+      lo_Em = New clsEm(lo_Row(0), 0, "OH")
+      lo_Em.Name.Last = lo_Row(1)
+      lo_Em.Name.First = "Rune"
+      lo_Em.Name.Middle = ""
+      lo_Em.Status = CType(CInt(lo_Row(2)), cEnum.Status)
+      lo_Em.Save()
+    Next
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.NORMAL, 0, "OH")
+    lo_Rc.Name.Last = "Marsh"
+    lo_Rc.Name.First = "Ida"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Status = cEnum.Status.Archive
+    lo_Rc.Save()
     modMain.go_Company.Close()
     modMain.go_Company = Nothing
 
@@ -83,9 +98,9 @@ Public Class N06STests
       lo_Next.PerformClick()                                   ' CoNotes
       Ctl(Of RadioButton)(lo_Wizard, "rdoEmNotes_Copy").Checked = True
       lo_Next.PerformClick()                                   ' EmNotes
-      Ctl(Of RadioButton)(lo_Wizard, "rdoInactive_Active").Checked = True
+      Ctl(Of RadioButton)(lo_Wizard, "rdoInactive_Inactive").Checked = True
       lo_Next.PerformClick()                                   ' Inactive
-      Ctl(Of RadioButton)(lo_Wizard, "rdoArchive_Active").Checked = True
+      Ctl(Of RadioButton)(lo_Wizard, "rdoArchive_Remove").Checked = True
       lo_Next.PerformClick()                                   ' Archive
       ' The page offers last year's common database that the registry names.
       Assert.True(Ctl(Of RadioButton)(lo_Wizard, "rdoOldCommonDatabase_JET").Checked)
@@ -123,12 +138,18 @@ Public Class N06STests
       lo_New.Connection.Close()
       Assert.True(File.Exists(ls_NewCoFile))
 
-      ' The company came over with its employee, and its settings in the new places.
+      ' The company came over with its settings in the new places and its employees: the active
+      ' one, the inactive one still inactive (brought forward and left inactive), and not the
+      ' archived employee and recipient (removed).
       Dim lo_Co As New cCo(lo_New.Connection, lo_New.Persisted.Provider)
       Assert.True(lo_Co.Open(ls_NewCoFile))
       Assert.Equal("Harbor Bakery", lo_Co.GetSetting("Identification", "DBA Name", ""))
       lo_Co.Command.CommandText = "SELECT LastName FROM aEm WHERE EmNumber = '101'"
       Assert.Equal("Okafor", CStr(lo_Co.Command.ExecuteScalar()))
+      lo_Co.Command.CommandText = "SELECT Status FROM aEm WHERE EmNumber = '202' AND LastName = 'Lindqvist'"
+      Assert.Equal(CInt(cEnum.Status.Inactive), CInt(lo_Co.Command.ExecuteScalar()))
+      lo_Co.Command.CommandText = "SELECT (SELECT COUNT(*) FROM aEm) + (SELECT COUNT(*) FROM aRc)"
+      Assert.Equal(2, CInt(lo_Co.Command.ExecuteScalar()))
       lo_Co.Close()
       ' Last year's company file is left as it was.
       Assert.True(File.Exists(ls_OldCoFile))
@@ -373,6 +394,79 @@ Public Class N06STests
     Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE EmNumber = ?", "101"))
     Assert.Equal(40D * 18.5D, New clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True).GrossPay)
     SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>
+  ''' The older product's transfer with "make inactive employees active": inactive employees and
+  ''' 1099 recipients, the first rows among them, come over active, each with its own name.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferFromTheOlderProductMakingInactiveEmployeesActiveBringsThemAllOverActive()
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    Const ls_Em As String = "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status) VALUES "
+    Const ls_Re As String = "INSERT INTO Re (Id, [Order], LastName, FirstName, Status) VALUES "
+    OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), _
+        ls_Em & "(1, 1, '101', 'Okafor', 'Ada', 1)", _
+        ls_Em & "(2, 2, '102', 'Lindqvist', 'Rune', 0)", _
+        ls_Em & "(3, 3, '103', 'Marsh', 'Ida', 1)", _
+        "CREATE TABLE Re (Id INT, [Order] INT, FormType INT DEFAULT 1, LastName VARCHAR(30), FirstName VARCHAR(30), " & _
+        "MiddleInitial VARCHAR(1) DEFAULT '', Status INT, SSAN VARCHAR(11) DEFAULT '', FedEIN VARCHAR(10) DEFAULT '', " & _
+        "Address1 VARCHAR(30) DEFAULT '', Address2 VARCHAR(30) DEFAULT '', City VARCHAR(30) DEFAULT '', State VARCHAR(2) DEFAULT 'ME', " & _
+        "ZipCode VARCHAR(10) DEFAULT '', Country VARCHAR(30) DEFAULT '', Telephone VARCHAR(20) DEFAULT '', Spouse VARCHAR(30) DEFAULT '', " & _
+        "Emergency VARCHAR(20) DEFAULT '', Contact VARCHAR(30) DEFAULT '', BirthDate DATETIME DEFAULT '1899-12-30', Race VARCHAR(1) DEFAULT '', " & _
+        "Sex VARCHAR(1) DEFAULT 'F', Account VARCHAR(20) DEFAULT '', StartDate DATETIME DEFAULT '1899-12-30', " & _
+        "TermDate DATETIME DEFAULT '1899-12-30', TermReason VARCHAR(30) DEFAULT '', Groups VARCHAR(1) DEFAULT '0', IdDp INT DEFAULT 1, " & _
+        "PayByJob INT DEFAULT 0, IdJ1 INT DEFAULT 1, IdJ2 INT DEFAULT 1, IdJ3 INT DEFAULT 1, Notes TEXT DEFAULT '')", _
+        "CREATE TABLE CoTax (Id INT, Anchor INT)", _
+        "CREATE TABLE ReTax (IdRe INT, IdCoTax INT, Rate DECIMAL, Basis DECIMAL, Method INT, Cutoff DECIMAL)", _
+        ls_Re & "(1, 1, 'Quay Rentals', 'Ole', 1)", _
+        ls_Re & "(2, 2, 'Nakamura', 'Ken', 0)", _
+        ls_Re & "(3, 3, 'Fenwick', 'Bo', 1)")
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      Ctl(Of RadioButton)(lo_Wizard, "rdoInactive_Active").Checked = True
+      lo_Next.PerformClick()                                   ' Inactive
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      lo_Next.PerformClick()                                   ' CoList
+      lo_Next.PerformClick()                                   ' JETCoSetup: makes the company and converts it
+      Assert.Contains("Company Data Transfer Complete.", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+    Finally
+      lo_Wizard.Dispose()
+    End Try
+
+    Dim lo_Co As New cCo(modMain.go_Program.Connection, modMain.go_Program.Persisted.Provider)
+    Assert.True(lo_Co.Open(Path.Combine(ls_NewFolder, "HARBOR.D06")))
+    For Each ls_Row As String In {"aEm WHERE EmNumber = '101' AND LastName = 'Okafor'", "aEm WHERE EmNumber = '102' AND LastName = 'Lindqvist'", _
+                                  "aEm WHERE EmNumber = '103' AND LastName = 'Marsh'", "aRc WHERE LastName = 'Quay Rentals'", _
+                                  "aRc WHERE LastName = 'Nakamura'", "aRc WHERE LastName = 'Fenwick'"}
+      lo_Co.Command.CommandText = "SELECT Status FROM " & ls_Row
+      Assert.Equal(CInt(cEnum.Status.Active), CInt(lo_Co.Command.ExecuteScalar()))
+    Next
+    lo_Co.Close()
   End Sub
 
   ''' <summary>
