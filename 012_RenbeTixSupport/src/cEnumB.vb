@@ -1009,7 +1009,7 @@ Public Class cEnumB
     cExCatDedPay = DeductionPayment
     cExCatEm = Payroll
     cExCatRc = Form1099
-    CHK = 16
+    CHK = Payroll
     CmpRecord = 17
     Company = 18
     Customer = 19
@@ -1035,7 +1035,7 @@ Public Class cEnumB
     FileFormatD = 39
     FormBox = 40
     Income = 41
-    Invoice = 42
+    Invoice = Form1099
     kCategory1 = Payroll
     kCategory2 = TaxDeposit
     kCategory3 = DeductionPayment
@@ -3917,10 +3917,16 @@ Public Class cEnumB
     Sales = 5
   End Enum
 
+  ''' <summary>
+  ''' aCoDed.Payer as cEnum.DedPayer (Employee 1, Company 2): CoDed picks the company-paid
+  ''' deductions for the export account lists, Ded the deductions Money Manager's list and export
+  ''' take (its export reads DedPayer.Employer), TheCompany the company-paid deductions whose old
+  ''' accounts the conversion carries over.
+  ''' </summary>
   Public Enum ePayer
-    CoDed = 1
-    Ded = 2
-    TheCompany = 3
+    CoDed = DedPayer.Company
+    Ded = DedPayer.Company
+    TheCompany = DedPayer.Company
   End Enum
 
   Public Enum ExDelim

@@ -321,11 +321,11 @@ Public Class clsEx_Charter
 
 
                   'GET CASH ACCT ON TOTAL NET
-                  ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.DEDUCTION, cEnum.DedType.PAYCHECK)
+                  ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.Net, 1)
 
                   'If Account is missing, update Missing Account List and skip
                   If IsNothing(ls_Fx) OrElse ls_Fx.Length = 0 Then
-                     ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.DEDUCTION, cEnum.DedType.PAYCHECK)
+                     ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.Net, 1)
                      lb_MissingAccount = True
                   End If
 
@@ -356,11 +356,11 @@ Public Class clsEx_Charter
                      End If
 
                      'GET ACCOUNT: Get DR/CR Ded Liability Account from Company Account Deduction Liabilities
-                     ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.LIABILITY, lx_I)
+                     ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.Ded, lx_I)
 
                      'If Account is missing, update Missing Account List and skip
                      If IsNothing(ls_Fx) OrElse ls_Fx.Length = 0 Then
-                        ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.LIABILITY, lx_I)
+                        ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAYROLL, cEnum.ExFamily.Ded, lx_I)
                         lb_MissingAccount = True
                      End If
 

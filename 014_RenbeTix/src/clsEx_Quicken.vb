@@ -175,18 +175,18 @@ Public Class clsEx_Quicken
                       ld_Amount = lo_Ded.Amount
                     End If
                     Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
-                                                                cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Deduction, _
+                                                                cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.CoDeduction, _
                                                                 lo_Ded.IdCoDed)
                     If Not IsNothing(ls_Account) AndAlso ls_Account.Length > 0 Then
                       lo_File.WriteLine("S" & ls_Account)
                       lo_File.WriteLine("E" & lo_Ded.Title)
                       lo_File.WriteLine("$" & Format(-(ld_Amount), "0.00"))
                     Else
-                      ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Deduction, lo_Ded.IdCoDed)
+                      ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.CoDeduction, lo_Ded.IdCoDed)
                     End If
                   End If
                 Next
-                ' Every deduction, whoever pays it, is written positive under the CoDeduction
+                ' Every deduction, whoever pays it, is written positive under the Deduction
                 ' family.
                 For Each lo_Ded As clsPyDed In lo_Py.DedAL
                   Dim ld_Amount As Decimal
@@ -196,14 +196,14 @@ Public Class clsEx_Quicken
                     ld_Amount = lo_Ded.Amount
                   End If
                   Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
-                                                              cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.CoDeduction, _
+                                                              cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Deduction, _
                                                               lo_Ded.IdCoDed)
                   If Not IsNothing(ls_Account) AndAlso ls_Account.Length > 0 Then
                     lo_File.WriteLine("S" & ls_Account)
                     lo_File.WriteLine("E" & lo_Ded.Title)
                     lo_File.WriteLine("$" & Format(ld_Amount, "0.00"))
                   Else
-                    ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.CoDeduction, lo_Ded.IdCoDed)
+                    ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Deduction, lo_Ded.IdCoDed)
                   End If
                 Next
                 ' Non-monetary income was already written negative in the first income loop.

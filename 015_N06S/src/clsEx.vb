@@ -874,8 +874,8 @@ Public Class clsEx
             mo_PyAL.Add(lo_ExAccount)
         Next
 
-        ' Only deductions with Payer = Ded are listed. Money Manager gets no company-paid
-        ' deductions, no Net Pay and no liability entries.
+        ' Only deductions with Payer = Ded, the company-paid ones its export reads, are listed,
+        ' under Ded. Money Manager gets no CoDed, Net Pay or liability entries.
         lo_Cmd.CommandText = "SELECT Id, Title " & _
                                         "FROM aCoDed " & _
                                         "WHERE Status = " & CStr(cUtilB.TriState.On_Renamed) & " " & _

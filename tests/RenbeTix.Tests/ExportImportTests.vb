@@ -311,13 +311,15 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
-  ''' Charter writes nothing while an account is missing and logs the missing ones; once each is
-  ''' set up, the export writes the pay's journal with the net pay credited to the cash account.
+  ''' Charter writes nothing while an account is missing and logs the missing ones; once every row
+  ''' its Setup Accounts lists (File > Export > Payroll Data > Setup) is filled, the export writes
+  ''' the pay's journal with the wages, the employer's taxes and the net pay.
   ''' </summary>
   <Fact>
-  Public Sub ExportsAPayrollToCharterOnceItsMissingAccountsAreSetUp()
+  Public Sub ExportsAPayrollToCharterOnceItsSetupAccountsAreFilled()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Linden Yard Supply")
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "charter.txt")
+    Dim lo_Titles As New List(Of String)
     For li_Run As Integer = 1 To 2
       Using lo_Watch As New DialogWatch
         Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
@@ -327,33 +329,79 @@ Public Class ExportImportTests
         lo_Form.btnCreate.PerformClick()
         Application.DoEvents()
       End Using
-      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-      Dim lo_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList)
       If li_Run = 1 Then
+        Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Assert.NotEmpty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
         ' The log the preview shows lists the missing accounts on its page.
         Assert.True(ReportsTests.Inked(ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)(0)))
       End If
       SetupMenuTests.CloseWindows()
       If li_Run = 1 Then
         Assert.False(File.Exists(ls_File))
-        Assert.NotEmpty(lo_Missing)
-        Dim li_Account As Integer = 0
-        For Each lo_Item As N06S.clsExMissingAccount In lo_Missing
-          li_Account += 1
-          Dim lo_Account As New N06S.clsExAccount(cEnumB.ExIdentifier.Charter, lo_Item.Category, lo_Item.Family, lo_Item.IdItem)
-          lo_Account.Account = "GL" & li_Account
-          lo_Account.Save()
-        Next
+        RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+        Application.DoEvents()
+        Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+        lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Charter Software")
+        Dim lo_Failures As New List(Of Exception)
+        CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
+          Sub(f)
+            CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(
+              Sub(a)
+                For li_Row As Integer = 0 To a.grd.Rows - 1
+                  lo_Titles.Add(a.grd.Row(li_Row).Cell(1).Text)
+                  a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
+                Next
+                a.btnOK.PerformClick()
+              End Sub, lo_Failures)
+            f.btnPy.PerformClick()
+            f.btnOK.PerformClick()
+          End Sub, lo_Failures)
+        lo_Sel.btnSetup.PerformClick()
+        Assert.Empty(lo_Failures)
+        SetupMenuTests.CloseWindows()
       End If
     Next
-
+    ' The company-paid rows, before Net Pay, are the employer's expenses.
+    Assert.Superset(New HashSet(Of String) From {"Social Security - Company", "Medicare - Company", "Federal Unemployment Insurance"},
+                    New HashSet(Of String)(lo_Titles.TakeWhile(Function(t) t <> "Net Pay")))
     Dim la_Lines As String() = File.ReadAllLines(ls_File)
     Assert.Equal({"PCPGL", "Payroll for 06-30-2006", "06-30-06"}, la_Lines.Take(3).ToArray())
-    ' Account and amount pairs: wages debited, net pay credited, and they balance.
+    ' Account and amount pairs: wages and the employer's social security, Medicare and FUTA
+    ' debited; net pay, the taxes withheld and the employer's taxes credited.
     Dim la_Amounts As Decimal() = Enumerable.Range(0, CInt(la_Lines(3))).Select(Function(i) CDec(la_Lines(5 + 2 * i))).ToArray()
-    Assert.Contains(800D, la_Amounts)
-    Assert.Contains(-615.51D, la_Amounts)
-    Assert.Equal(0D, la_Amounts.Sum())
+    Assert.Equal({800D, 49.6D, 11.6D, 6.4D, -615.51D, -49.6D, -11.6D, -123.29D, -49.6D, -11.6D, -6.4D}, la_Amounts)
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export, from File > Export > Payroll Data with its default layout, writes a row for
+  ''' each item of each pay with its amount in the Debit or Credit column.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToUniversalExportWithEachItemsAmount()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Aspen Court Bakery")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.dat")
+    Using lo_Watch As New DialogWatch
+      ' File > Export > Payroll Data lists it in the Body and Enterprise editions.
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    ' Columns: job code, account, pay date, debit, credit, payroll item, check number, name.
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
+    For Each ls_Date As String In {"06/16/06", "06/30/06"}
+      Dim la_Pay = la_Rows.Where(Function(r) r(2) = ls_Date).ToList()
+      Assert.Contains(la_Pay, Function(r) r(3) = "800.00" And r(5) = "Regular Hourly Wages")
+      Assert.Contains(la_Pay, Function(r) r(3) = "49.60" And r(5) = "Social Security - Company")
+      Assert.Contains(la_Pay, Function(r) r(4) = "123.29" And r(5) = "Federal Income Tax")
+      Assert.Contains(la_Pay, Function(r) r(4) = "615.51" And r(5) = "Net Pay")
+      Assert.Equal(la_Pay.Sum(Function(r) Val(r(3))), la_Pay.Sum(Function(r) Val(r(4))), 2)
+    Next
   End Sub
 
   ''' <summary>
