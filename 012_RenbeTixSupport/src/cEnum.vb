@@ -3290,7 +3290,7 @@ Public Class cEnum
     Public Enum Anchor
         HourlyRate = 1
         WhpRate = 2
-        TaxState = 3
+        TaxState = DedAnchor.StateUI
     End Enum
 
     Public Enum AtBoxKey
@@ -3488,14 +3488,14 @@ Public Class cEnum
     End Enum
 
     Public Enum enumRpTotalItem
-        Compensation = 1
-        Deductions = 2
-        Hours = 3
+        Compensation = 15
+        Deductions = 9
+        Hours = 5
         Net_Pay = 4
-        Pieces = 5
-        Sales = 6
-        Taxes = 7
-        Taxes_Deductions = 8
+        Pieces = 6
+        Sales = 7
+        Taxes = 8
+        Taxes_Deductions = 10
     End Enum
 
     Public Enum enumStatus

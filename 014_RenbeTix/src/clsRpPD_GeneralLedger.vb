@@ -161,14 +161,15 @@ Public Class clsRpPD_GeneralLedger
       '         Employee Deductions, debits
       ' *************************************
       ' Go through the employee deduction monetary categories. If
-      '  the amount is are not zero and the Payer is Employee, get
+      '  the amount is are not zero and the Payer is Employer, get
       '  the Deduction title, the debit account and debit amount
       '  and add the information to the ArrayList.
       For li_Ctr = 1 To lo_Py.DedData.GetUpperBound(0)
-        ' Only deductions whose Payer is Employee are debited. The deduction credit loop below
-        ' takes every payer, so an Employee deduction of 40 adds 40 to both sides, while one with
-        ' another payer adds 40 only to credits.
-        If lo_Py.DedData(li_Ctr).HasDedData And lo_Py.DedData(li_Ctr).Amount <> 0 AndAlso lo_Py.DedData(li_Ctr).Payer = cEnum.DedPayer.Employee Then
+        ' Only deductions the company pays (Payer Employer, e.g. its social security, Medicare and
+        ' FUTA) are debited, as expense. The deduction credit loop below takes every payer, so a
+        ' company deduction of 40 adds 40 to both sides, while one withheld from the employee adds
+        ' 40 only to credits (it is part of the wages debited above).
+        If lo_Py.DedData(li_Ctr).HasDedData And lo_Py.DedData(li_Ctr).Amount <> 0 AndAlso lo_Py.DedData(li_Ctr).Payer = cEnum.DedPayer.Employer Then
           lo_GL = New GLType
           With lo_GL
             .Category = cEnumB.ExCategory.Employee

@@ -1,10 +1,10 @@
 Partial Public Class clsRpTX_StateWH
 
     ''' <summary>
-    ''' Index of the year's total in mu_RpQuarter; 1-4 hold the quarters.
+    ''' Index of the year's total in mu_RpQuarter; 0-3 hold the quarters (cGen.Quarter).
     ''' </summary>
     Private Enum enumQuarter
-        Total0 = 0
+        Total0 = 4
     End Enum
 
     ''' <summary>

@@ -798,6 +798,90 @@ Public Class ReportsTests
     Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
+  ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it.</summary>
+  Private Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
+    Dim lo_Item As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
+    Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+    GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Box, {lo_Args})
+  End Sub
+
+  <Fact>
+  Public Sub Form1099SummaryAndCombinedUser4ReportsSetUpWithACompensationAskTheirDatesAndGiveTheRecipientsPayments()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' The Reports window's Summary and Combined User 4 setups: the nonemployee compensation dropped on the
+    ' second column, and OK.
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup_1099)(Sub(f)
+                                                                    DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                    f.btnOK.PerformClick()
+                                                                  End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbSM_User3, {Nothing, Nothing})
+      Application.DoEvents()
+      CheckTests.WhenShown(Of RenbeTix.frmRpCM_Combined_Setup_1099)(Sub(f)
+                                                                     DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                     f.btnOK.PerformClick()
+                                                                   End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbCM_User3, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_RpSel.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+
+    ' Reports > Form 1099 > Summary > User 4, over the 2006 it asks for: the recipient's two payments.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_User3, True)
+    Assert.Equal(cEnumR.RpIdentifier.SM_User3_1099, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Equal(#1/1/2006#, RenbeTix.modMain.go_RpController.DateStart)
+    Dim li_Col As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
+    Assert.Equal(cEnumB.RpItemFamily.Compensation, CType(RenbeTix.modMain.go_RpController.RpItemAL(li_Col), clsRpItem).Family)
+    Assert.Equal({3000D, 3000D}, SummaryRows().Select(Function(r) r(li_Col)).ToArray())
+
+    ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment in its quarter column.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099CM_User3, True)
+    Assert.Equal(cEnumR.RpIdentifier.CM_User3_1099, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Equal(#1/1/2006#, RenbeTix.modMain.go_RpController.DateStart)
+    li_Col = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Cell As Object = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Col)
+    Assert.Equal(1500D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+  End Sub
+
+  <Fact>
+  Public Sub GeneralLedgerDebitsTheWagesAndTheCompanysTaxesAndBalances()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' The company's own social security, Medicare and FUTA of the two pays.
+    Dim lc_CoTaxes As Decimal = la_Py.SelectMany(Function(p) p.DedAL.Cast(Of N06S.clsPyDed)()) _
+      .Where(Function(d) {cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_C, cEnum.DedAnchor.FUTA}.Contains(d.Anchor)).Sum(Function(d) d.Amount)
+    Assert.True(lc_CoTaxes > 0)
+    ' Reports > Pay Date Reports > General Ledger, over January.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2026#
+                                                   f.dtpEnd.Value = #1/31/2026#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpPD_GeneralLedger.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    ' The payroll section's totals: the wages and the company's taxes debited, as much as is credited.
+    Dim lo_Total As Object = CType(GetType(RenbeTix.clsRpPD_GeneralLedger).GetField("mo_DataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList) _
+      .Cast(Of Object)().First(Function(r) CInt(r.GetType.GetField("Family").GetValue(r)) = CInt(cEnum.ExFamily.Total))
+    Assert.Equal(1400D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("DebitAmount").GetValue(lo_Total)))
+    Assert.Equal(1400D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("CreditAmount").GetValue(lo_Total)))
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
   <Fact>
   Public Sub CertifiedPayrollRunsThroughItsProjectLeadInAndEmployeeWindowsToTheLastPay()
     Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()

@@ -278,6 +278,64 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub TheStateWageListAndWithholdingReportsAskTheirDatesAndGiveTheQuartersWagesAndTax()
+    StartWithCompany("Lockkeeper Mills")
+    AddStateUI("OH", "Ohio")
+    Dim lo_OH As New N06S.clsCoDed(cEnum.TaxDed.Tax)
+    lo_OH.Title = "Ohio Income Tax"
+    lo_OH.Abbreviation = "OH Tax"
+    lo_OH.Anchor = cEnum.DedAnchor.State
+    lo_OH.TaxState = "OH"
+    lo_OH.Rate0 = 2D
+    lo_OH.Save()
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI", "OH Tax")
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI", "OH Tax"))
+
+    ' Reports > Tax Reports > State Tax Reports: Ohio's generic reports, titled by the state.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Assert.Equal({"OH Income Tax Withholding Report (Generic)", "OH Unemployment Insurance Wage List (Generic)", "OH Unemployment Insurance Report (Generic)"},
+                 lo_Sel.lst.Items.Cast(Of cListItem)().Take(3).Select(Function(i) i.Display).ToArray())
+
+    ' Each report run over the first quarter it asks for.
+    Dim lo_Failures As New List(Of Exception)
+    For Each le_Id As cEnumR.RpIdentifier In {cEnumR.RpIdentifier.TX_StateWageList, cEnumR.RpIdentifier.TX_StateWH}
+      lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = le_Id)
+      CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                     f.rdo1Q.Checked = True
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      Using lo_Watch As New DialogWatch
+        lo_Sel.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      Assert.Empty(lo_Failures)
+      Assert.Equal(le_Id, RenbeTix.modMain.go_RpController.Identifier)
+      Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+      Assert.Equal(1, DrawPages())
+      ' Closing the report window brings the list back.
+      Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+      Application.DoEvents()
+    Next
+
+    ' The wage list, by last name: each employee's quarter wages, the two of them in the totals row.
+    Dim lo_Rows As List(Of RenbeTix.clsRpTX_StateWageList.RpDataType) = RenbeTix.clsRpTX_StateWageList.mo_RpDataAL.Cast(Of RenbeTix.clsRpTX_StateWageList.RpDataType)().ToList()
+    Assert.Equal({"234-56-7890", "123-45-6789", "Totals:"}, lo_Rows.Select(Function(r) r.SSAN).ToArray())
+    Assert.Equal({1800D, 2400D, 4200D}, lo_Rows.Select(Function(r) r.TotalWages).ToArray())
+    Assert.Equal("2", lo_Rows(2).FormattedName)
+    ' The withholding report: the first quarter's (slot 0) and the year's (slot 4) wages and tax are the pays'.
+    Dim lc_Pot As Decimal = SumOfPays(lo_Pys, True, cEnum.DedAnchor.State)
+    Dim lc_Tax As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.State)
+    Assert.True(lc_Tax > 0)
+    Assert.Equal({lc_Pot, lc_Tax, lc_Pot, lc_Tax}, {RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Pot, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Amount,
+                                                    RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Pot, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Amount})
+    Assert.Equal("1st Quarter", RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Name)
+    lo_Sel.Close()
+  End Sub
+
+  <Fact>
   Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
     StartWithCompany("Tollgate Ropeworks")
     ' Ohio, with its income tax on the employees.
