@@ -2630,9 +2630,9 @@ Public Class cEnum
         Sick
         Personal
         UserDefined = 1000
-        Date_2 = 1001
-        Date_3 = 1002
-        Holidays = 1003
+        Date_2 = Sick
+        Date_3 = Personal
+        Holidays = Vacation
     End Enum
 
     Public Enum LvEarnCalculation As Short

@@ -45,8 +45,8 @@ Public Class cEnumB
     D = 11
     Departments = 12
     Detail3 = 13
-    DeviceBank = 14
-    DeviceLot = 15
+    DeviceBank = Employee
+    DeviceLot = Recipient
     Dp = 16
     EmployeesOrRecipients = 17
     Entity = 18
@@ -72,7 +72,7 @@ Public Class cEnumB
     Export = 2
     Group = 3
     Independant = 4
-    Payable = 5
+    Payable = Independant
   End Enum
 
   ''' <summary>
@@ -2863,10 +2863,10 @@ Public Class cEnumB
     AddressState = State
     AddressTwo = Street2
     AddressZip = PostalCode
-    BaseDays = 129
-    BatchId = 130
+    BaseDays = SSAN
+    BatchId = RetireDateEnrollment
     CoCode = 131
-    Company = 132
+    Company = SSAN
     CompanyName = TerminationReason
     ContactEmail = 134
     ContactFax = 135
@@ -2878,41 +2878,41 @@ Public Class cEnumB
     CountyCodeOne = 141
     CountyCodeThree = 142
     CountyCodeTwo = 143
-    CurrentDate = 144
-    CurrentPositionItem = 145
-    CurrentSalary = 146
-    CurrentTime = 147
-    CurrentUnionRate = 148
-    CurrentWage = 149
+    CurrentDate = EmNumber
+    CurrentPositionItem = Frequency
+    CurrentSalary = RetireAccount
+    CurrentTime = Status
+    CurrentUnionRate = RetireDateEnrollment
+    CurrentWage = RetireDateEligible
     CustomBit = 150
     CustomField = 151
     DateBirth = DateOfBirth
     DateHire = DateHired
-    DateOfHire = 154
-    DateOfTerm = 155
+    DateOfHire = DateHired
+    DateOfTerm = DateTerminated
     DateTermination = DateTerminated
     DegreeMeticulousness = DateRaise
     Department = DefaultDepartment
-    Disability = 159
-    EeDepartment = 160
-    EeDeptReportsTo = 161
-    EeDeptTitle = 162
-    EeDivision = 163
-    EeJob = 164
-    EeLocation = 165
-    EePosition = 166
-    EePositions = 167
-    EePosReportsTo = 168
-    EePosTitle = 169
-    EePosUnion = 170
-    EeReportsTo = 171
-    EeSupervisor = 172
-    EeTitle = 173
-    EeUnion = 174
-    EeUserDefinedA = 175
-    EeUserDefinedB = 176
-    EeUserDefinedC = 177
-    EicCertification = 178
+    Disability = Name
+    EeDepartment = Name
+    EeDeptReportsTo = Race
+    EeDeptTitle = Sex
+    EeDivision = SSAN
+    EeJob = EmNumber
+    EeLocation = Status
+    EePosition = Badge
+    EePositions = DateEval
+    EePosReportsTo = DateHired
+    EePosTitle = DateRehired
+    EePosUnion = DateRaise
+    EeReportsTo = DateOfBirth
+    EeSupervisor = DateTerminated
+    EeTitle = HomePhone
+    EeUnion = EmergencyPhone
+    EeUserDefinedA = SpouseName
+    EeUserDefinedB = ContactName
+    EeUserDefinedC = MobilePhone
+    EicCertification = Badge
     Ein = 179
     EmpFirstOne2 = 180
     EmpFirstTwo = 181
@@ -2982,18 +2982,18 @@ Public Class cEnumB
     EndWorkReason = DateHired
     Ethnicity = Race
     Exempt = 247
-    ExemptFica = 248
-    ExemptFwt = 249
-    ExemptIndexA = 250
-    ExemptIndexB = 251
-    ExemptIndexC = 252
-    ExemptIndexD = 253
-    ExemptIndexE = 254
-    ExemptIndexF = 255
-    ExemptLifeInsurance = 256
-    ExemptMedical = 257
-    ExemptState = 258
-    ExemptWC = 259
+    ExemptFica = EmNumber
+    ExemptFwt = Status
+    ExemptIndexA = DateRehired
+    ExemptIndexB = DateRaise
+    ExemptIndexC = DateEval
+    ExemptIndexD = Frequency
+    ExemptIndexE = RetireAccount
+    ExemptIndexF = RetireDateEligible
+    ExemptLifeInsurance = EmergencyPhone
+    ExemptMedical = ContactName
+    ExemptState = HomePhone
+    ExemptWC = MobilePhone
     FfiName = 260
     FfiNumber = 261
     FfiTotalNumber = 262
@@ -3018,9 +3018,9 @@ Public Class cEnumB
     JobCode = DefaultJobCode
     Last_Name = 282
     Location = 283
-    MaritalStatus = 284
+    MaritalStatus = SpouseName
     MiddleInitial = 285
-    Month = 286
+    Month = RetireDateEligible
     NameFirst = FirstName
     NameFullCo = 288
     NameLast = LastName
@@ -3036,21 +3036,21 @@ Public Class cEnumB
     OtherEmployerChequeNumber = 299
     OtherEmployerCurrentDueAmount = 300
     OtherEmployerDueChequeNumber = 301
-    PayDate = 302
+    PayDate = DateOfBirth
     PayerId = 303
     Payfrequency = 304
     PayPeriods = 305
     PayrollCategory = 306
     PayType = 307
-    PeriodBeginDate = 308
-    PeriodEndDate = 309
-    PeriodId = 310
+    PeriodBeginDate = HomePhone
+    PeriodEndDate = DateHired
+    PeriodId = DateRehired
     Phone = 311
     PhoneNumber = 312
     Position = Age
     PS = 314
     Qualification = BirthDay
-    Quarter = 316
+    Quarter = RetireAccount
     RatingGroup1 = PeriodSinceRaise
     ReceiverDescriptor = 318
     ReceiverFax = 319
@@ -3058,7 +3058,7 @@ Public Class cEnumB
     ReceiverPhone = 321
     ReleaseDate = 322
     RemainingHours = 323
-    ReportGroup = 324
+    ReportGroup = RetireDateEnrollment
     Soc = 325
     SS = 326
     SSeq = 327
@@ -3074,9 +3074,9 @@ Public Class cEnumB
     TwoDedNonTax = 337
     TwoDedTax = 338
     Unit = StreetCombined
-    VeteranStatus = 340
+    VeteranStatus = SSAN
     WorkCompCode = 341
-    Year = 342
+    Year = DateTerminated
     Zip = 343
     ZipExt = 344
   End Enum
@@ -3974,12 +3974,15 @@ Public Class cEnumB
     TotalTaxesEm = RpPredefinedItem.TotalTaxes_Employee
   End Enum
 
+  ''' <summary>
+  ''' Compared with aCoInc.Calculation: the hour, piece and sales kinds of cEnum.IncCalculation.
+  ''' </summary>
   Public Enum IncCalculationMethod
-    Calculated = 1
-    IntegralHours = 2
-    Piecework = 3
-    SalesCommission = 4
-    WalshHealeyPublicContracts = 5
+    Calculated = cEnum.IncCalculation.Hourly
+    IntegralHours = cEnum.IncCalculation.Salary
+    Piecework = cEnum.IncCalculation.Piece
+    SalesCommission = cEnum.IncCalculation.PercentOfSales
+    WalshHealeyPublicContracts = cEnum.IncCalculation.HoursAndAmount
   End Enum
 
   Public Enum Income

@@ -1070,10 +1070,10 @@ Public Class cEnumR
 		EEO6C = 30294
 		EEO7 = 30295
 		EIC941 = 1121
-		EmApPayable = 30297
-		EmApPayableFederal941 = 30298
-		EmApPayableRemoteFederal941 = 30299
-		EmApPayableRemoteStatus = 30300
+		EmApPayable = DP_DepartmentOverview
+		EmApPayableFederal941 = DP_JobCodeOverview
+		EmApPayableRemoteFederal941 = DP_JobCodeOverview_1099
+		EmApPayableRemoteStatus = DP_DepartmentOverview_1099
 		EmLabels = MC_EmLabels
 		EmLS1 = 30302
 		EmMaster = 30303

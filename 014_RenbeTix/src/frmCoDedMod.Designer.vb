@@ -29,6 +29,8 @@ Partial Class frmCoDedMod
   Friend WithEvents txtWagebase As System.Windows.Forms.TextBox
   Friend WithEvents lblW2Code As System.Windows.Forms.Label
   Friend WithEvents txtW2Code As System.Windows.Forms.TextBox
+  Friend WithEvents lblDeposit As System.Windows.Forms.Label
+  Friend WithEvents cboDeposit As System.Windows.Forms.ComboBox
   Friend WithEvents btnOK As System.Windows.Forms.Button
   Friend WithEvents btnCancel As System.Windows.Forms.Button
   Friend WithEvents btnHelp As System.Windows.Forms.Button
@@ -57,6 +59,8 @@ Partial Class frmCoDedMod
     Me.txtWagebase = New System.Windows.Forms.TextBox
     Me.lblW2Code = New System.Windows.Forms.Label
     Me.txtW2Code = New System.Windows.Forms.TextBox
+    Me.lblDeposit = New System.Windows.Forms.Label
+    Me.cboDeposit = New System.Windows.Forms.ComboBox
     Me.btnOK = New System.Windows.Forms.Button
     Me.btnCancel = New System.Windows.Forms.Button
     Me.btnHelp = New System.Windows.Forms.Button
@@ -189,6 +193,22 @@ Partial Class frmCoDedMod
     Me.txtW2Code.Text = ""
     Me.txtW2Code.MaxLength = 4
     '
+    'lblDeposit
+    '
+    Me.lblDeposit.Location = New System.Drawing.Point(8, 188)
+    Me.lblDeposit.Name = "lblDeposit"
+    Me.lblDeposit.Size = New System.Drawing.Size(100, 16)
+    Me.lblDeposit.TabIndex = 26
+    Me.lblDeposit.Text = "Payment type"
+    '
+    'cboDeposit
+    '
+    Me.cboDeposit.Location = New System.Drawing.Point(112, 186)
+    Me.cboDeposit.Name = "cboDeposit"
+    Me.cboDeposit.Size = New System.Drawing.Size(200, 21)
+    Me.cboDeposit.TabIndex = 27
+    Me.cboDeposit.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+    '
     'btnOK
     '
     Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
@@ -219,7 +239,7 @@ Partial Class frmCoDedMod
     '
     'grpTech
     '
-    Me.grpTech.Location = New System.Drawing.Point(8, 188)
+    Me.grpTech.Location = New System.Drawing.Point(8, 212)
     Me.grpTech.Name = "grpTech"
     Me.grpTech.Size = New System.Drawing.Size(412, 40)
     Me.grpTech.TabIndex = 17
@@ -302,7 +322,7 @@ Partial Class frmCoDedMod
     'frmCoDedMod
     '
     Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-    Me.ClientSize = New System.Drawing.Size(428, 236)
+    Me.ClientSize = New System.Drawing.Size(428, 260)
     Me.Controls.Add(Me.lblTitle)
     Me.Controls.Add(Me.txtTitle)
     Me.Controls.Add(Me.lblAbbreviation)
@@ -317,6 +337,8 @@ Partial Class frmCoDedMod
     Me.Controls.Add(Me.txtWagebase)
     Me.Controls.Add(Me.lblW2Code)
     Me.Controls.Add(Me.txtW2Code)
+    Me.Controls.Add(Me.lblDeposit)
+    Me.Controls.Add(Me.cboDeposit)
     Me.Controls.Add(Me.btnOK)
     Me.Controls.Add(Me.btnCancel)
     Me.Controls.Add(Me.btnHelp)

@@ -41,7 +41,7 @@ Public Class frmCoDedMod
   Public Function Display() As Integer
     Dim ls_Kind As String
 
-    Me.Size = New Size(448, 264)
+    Me.Size = New Size(448, 288)
     If mo_CoDed.TaxDed = cEnum.TaxDed.Tax Then
       ls_Kind = "Tax"
     Else
@@ -96,6 +96,7 @@ Public Class frmCoDedMod
     txtRate.Text = Format(mo_CoDed.Rate0, "0.00####")
     txtWagebase.Text = Format(mo_CoDed.Wagebase, "0.00")
     txtW2Code.Text = mo_CoDed.W2Code
+    FillDepositCombo()
 
     txtId.Text = CStr(mo_CoDed.Id)
     txtStatus.Text = CStr(CInt(mo_CoDed.Status))
@@ -116,6 +117,7 @@ Public Class frmCoDedMod
     txtRate.Enabled = mb_CanModify
     txtWagebase.Enabled = mb_CanModify
     txtW2Code.Enabled = mb_CanModify
+    cboDeposit.Enabled = mb_CanModify
     txtStatus.Enabled = mb_CanModify
     txtAnchor.Enabled = mb_CanModify
     txtRecType.Enabled = mb_CanModify
@@ -168,7 +170,7 @@ Public Class frmCoDedMod
   Private Sub myChanged(ByVal sender As Object, ByVal e As EventArgs) _
       Handles txtTitle.TextChanged, txtAbbreviation.TextChanged, txtRate.TextChanged, txtWagebase.TextChanged, _
       txtW2Code.TextChanged, txtStatus.TextChanged, txtAnchor.TextChanged, txtRecType.TextChanged, _
-      cboCalculation.SelectedIndexChanged, cboPayer.SelectedIndexChanged
+      cboCalculation.SelectedIndexChanged, cboPayer.SelectedIndexChanged, cboDeposit.SelectedIndexChanged
     mb_DirtyForm = True
   End Sub
 
@@ -181,7 +183,7 @@ Public Class frmCoDedMod
   Private Sub myKeyPress(ByVal sender As Object, _
                          ByVal e As System.Windows.Forms.KeyPressEventArgs) _
       Handles txtTitle.KeyPress, txtAbbreviation.KeyPress, txtRate.KeyPress, txtWagebase.KeyPress, txtW2Code.KeyPress, _
-      cboCalculation.KeyPress, cboPayer.KeyPress
+      cboCalculation.KeyPress, cboPayer.KeyPress, cboDeposit.KeyPress
     ' Character 13 is Enter. When the user setting is on, it moves to the next control.
     If Convert.ToInt32(e.KeyChar) = 13 And go_User.Setting_TabOnEnter Then
       SendKeys.Send("{TAB}")
@@ -235,6 +237,9 @@ Public Class frmCoDedMod
     mo_CoDed.Rate0 = CDec(txtRate.Text)
     mo_CoDed.Wagebase = CDec(txtWagebase.Text)
     mo_CoDed.W2Code = txtW2Code.Text.Trim
+    If Not cboDeposit.SelectedItem Is Nothing Then
+      mo_CoDed.IdCoDpoLine = CType(cboDeposit.SelectedItem, cListItem).Id
+    End If
     If IsNumeric(txtStatus.Text) Then mo_CoDed.Status = CType(CInt(txtStatus.Text), cEnum.Status)
     If IsNumeric(txtAnchor.Text) Then mo_CoDed.Anchor = CType(CInt(txtAnchor.Text), cEnum.DedAnchor)
     If IsNumeric(txtRecType.Text) Then mo_CoDed.RecordType = CType(CInt(txtRecType.Text), cEnum.RecordType)
@@ -246,6 +251,38 @@ Public Class frmCoDedMod
     mb_DirtyForm = False
     Return True
   End Function
+
+  ''' <summary>
+  ''' Lists the payment lines a tax or deduction can be paid under, as frmCoTaxMod lists them:
+  ''' the &lt;None&gt; line and the active lines of this kind's payment types (Setup > Company >
+  ''' Deposit Type List) for the program's mode, and selects the one the record carries.
+  ''' </summary>
+  Private Sub FillDepositCombo()
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand( _
+        "SELECT aCoDpoLine.Id, aCoDpoLine.Title " _
+      & "FROM aCoDpo INNER JOIN aCoDpoLine ON aCoDpo.Id = aCoDpoLine.IdCoDpo " _
+      & "WHERE aCoDpoLine.Status = ? AND (aCoDpo.ProgramMode = ? OR aCoDpo.ProgramMode = ?) " _
+      & "AND (aCoDpoLine.Anchor = ? OR aCoDpo.TaxDed = ?) " _
+      & "ORDER BY aCoDpo.ListPosition, aCoDpoLine.ListPosition", go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Status", CInt(cEnum.Status.Active))
+    lo_Cmd.Parameters.AddWithValue("@Mode", CInt(go_Program.ProgramMode))
+    lo_Cmd.Parameters.AddWithValue("@Any", CInt(cEnum.ProgramMode.Any))
+    lo_Cmd.Parameters.AddWithValue("@Anchor", CInt(cEnum.DpoLineAnchor.NoAnchor))
+    lo_Cmd.Parameters.AddWithValue("@TaxDed", CInt(mo_CoDed.TaxDed))
+    cboDeposit.DisplayMember = "Display"
+    cboDeposit.Items.Clear()
+    Using lo_Reader As System.Data.OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
+      Do While lo_Reader.Read()
+        cboDeposit.Items.Add(New cListItem(CStr(lo_Reader.Item("Title")), CInt(lo_Reader.Item("Id"))))
+      Loop
+    End Using
+    For i As Integer = 0 To cboDeposit.Items.Count - 1
+      If CType(cboDeposit.Items(i), cListItem).Id = mo_CoDed.IdCoDpoLine Then
+        cboDeposit.SelectedIndex = i
+        Exit For
+      End If
+    Next
+  End Sub
 
   Public ReadOnly Property Id() As Integer
     Get

@@ -1015,4 +1015,116 @@ Public Class ReportsTests
     lo_Window.Close()
   End Sub
 
+  ''' <summary>
+  ''' A new company's default layouts, untouched by their setups: Management Reports > User One
+  ''' gives each employee's name and social security number, and Leave Balances its leave types'
+  ''' balances (the vacation's beginning 10 h and 8 h earned in the pays).
+  ''' </summary>
+  <Fact>
+  Public Sub ANewCompanysUserManagementReportAndLeaveBalancesPrintTheirDefaultColumns()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "212-45-6789"
+    Dim lo_Lv As New N06S.clsEmLv(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'")))
+    lo_Lv.BeginningBalance = 10D
+    lo_Em.LvAL.Add(lo_Lv)
+    lo_Em.Save()
+    ' Leave Balances gives the balance at the end of the program's year, 2006.
+    Pay(lo_Em.Id, #1/13/2006#, 40D, 20D, 4D, 0D)
+    Pay(lo_Em.Id, #1/27/2006#, 30D, 20D, 4D, 0D)
+
+    Dim la_User As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_User0)
+    Assert.Equal({"Ada Okafor", "212-45-6789"}, la_User(1))
+    Assert.DoesNotContain("", la_User(0))
+
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpLV_Balances.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim lo_Rows As ArrayList = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpLV_Balances), "mo_RowDataAL")
+    Dim lo_Cells As ArrayList = CType(lo_Rows(0).GetType.GetField("LvItemAL").GetValue(lo_Rows(0)), ArrayList)
+    Assert.Equal(3, lo_Cells.Count)
+    Assert.Equal(18D, CDec(lo_Cells(0).GetType.GetField("Amount").GetValue(lo_Cells(0))))
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
+  ''' <summary>
+  ''' Reports > Deductions > Deduction Status and Liability by Deposit Type: the 401(k) and the
+  ''' cafeteria plan, given a deduction payment type (Setup > Company > Deposit Type List) in their
+  ''' deduction windows (Setup > Company > Deduction List), show what two pays took under it.
+  ''' </summary>
+  <Fact>
+  Public Sub DeductionStatusAndLiabilityByDepositTypeShowTheDeductionsPaid()
+    TaxReportsTests.StartWithCompany("Harbor Lane Bakery")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmCoDpoSel)(Sub(f)
+                                                      f.tbs.SelectedIndex = 1
+                                                      CheckTests.WhenShown(Of RenbeTix.frmCoDpoMod)(Sub(m)
+                                                                                                      m.txtTitle.Text = "Benefits Trust"
+                                                                                                      m.btnOK.PerformClick()
+                                                                                                    End Sub, lo_Failures)
+                                                      f.btnAdd.PerformClick()
+                                                      f.btnOK.PerformClick()
+                                                    End Sub, lo_Failures)
+      RenbeTix.modMain.fMain.mnuSetupCoDpoList.PerformClick()
+      Application.DoEvents()
+      RenbeTix.modMain.fMain.mnuSetupDed.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(cEnumB.PayrollFactor.Deduction)
+      For Each ls_Ded As String In {"401k Plan - Employee", "Cafeteria Plan"}
+        lo_List.lst.SelectedItem = lo_List.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = ls_Ded)
+        Using lo_Mod As New SetupMenuTests.OnForm(Of RenbeTix.frmCoDedMod)(Sub(f)
+                                                                              f.cboDeposit.SelectedItem = f.cboDeposit.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Benefits Trust")
+                                                                              f.btnOK.PerformClick()
+                                                                            End Sub)
+          lo_List.btnModify.PerformClick()
+          Assert.True(lo_Mod.Done AndAlso Not lo_Mod.Failed AndAlso lo_Mod.Error Is Nothing, ls_Ded)
+        End Using
+      Next
+      lo_List.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+
+    ' An employee with the 401(k) at 5% and 25.00 of cafeteria plan, paid 800.00 twice in the first quarter.
+    Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("101", "Okafor", 20D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(ActivitiesMenuTests.CoDed("Cafeteria Plan"), 25D)})
+    Dim lo_401k As New N06S.clsEmDed(lo_Em.Id, ActivitiesMenuTests.CoDed(cEnum.DedAnchor.K401_EmplyDfrd))
+    lo_401k.Rate = 5D
+    lo_Em.DedAL.Add(lo_401k)
+    lo_Em.Save()
+    PayrollTests.RunPay(lo_Em.Id, #1/13/2006#, 40D)
+    PayrollTests.RunPay(lo_Em.Id, #2/10/2006#, 40D)
+    Dim lc_Taken As Decimal = 2 * (40D + 25D)
+
+    ' Deduction Status (the year) and Liability by Deposit Type (the first quarter, asked for).
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpDN_Status.PerformClick()
+      Application.DoEvents()
+      Dim lo_Status As Object = TaxReportsTests.ReportField(Of Array)(GetType(RenbeTix.clsRpTX_Status), "mu_Status").Cast(Of Object)().Single()
+      Assert.Equal("Benefits Trust", CStr(lo_Status.GetType.GetField("Title").GetValue(lo_Status)))
+      Assert.Equal(lc_Taken, CDec(lo_Status.GetType.GetField("LiabilityTotal").GetValue(lo_Status)))
+      RenbeTix.modMain.fMain.mnuRpDN_LiabilityByDeposit.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim la_Rows As Object() = TaxReportsTests.ReportField(Of Array)(GetType(RenbeTix.clsRpTX_Liability), "mu_RpData").Cast(Of Object)().ToArray
+    Assert.Equal({"Benefits Trust", "Total:"}, la_Rows.Select(Function(r) CStr(r.GetType.GetField("Title").GetValue(r))).ToArray)
+    Assert.Equal({lc_Taken, lc_Taken}, la_Rows.Select(Function(r) CDec(r.GetType.GetField("Amount").GetValue(r))).ToArray)
+    For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
+      lo_F.Close()
+    Next
+  End Sub
+
 End Class
