@@ -2650,7 +2650,7 @@ Public Class cEnumB
     Form1099Withholding = 403
     General = 404
     Header = 405
-    Holiday = LeaveType
+    Holiday = LeaveEarned
     Hours = IncomeHours
     ID_Address = Label
     ID_Company = Management
@@ -2690,7 +2690,7 @@ Public Class cEnumB
     LvWithdrawAdvance = 443
     Management_Custom = 444
     MediumCumulative = Compensation
-    MediumHoliday = LeaveType
+    MediumHoliday = LeaveUsed
     MediumIncreasing = Income
     Misc = Label
     MuDedicated = 449
