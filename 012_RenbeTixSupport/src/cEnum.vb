@@ -882,7 +882,7 @@ Public Class cEnum
         StateWH3 = 1344
         StdDedIN = 1345
         STTAX = 1346
-        SUI = 1347
+        SUI = StateUI
         Sui2 = 1348
         SUI_ER = 1349
         SUI_ER_M = 1350
@@ -936,7 +936,7 @@ Public Class cEnum
         UIFHI = 1392
         UITax = 1393
         UITGA = 1394
-        UnemployInsurance = 1395
+        UnemployInsurance = StateUI
         UNEMPLOYMENT_EE_MA = 1396
         UNEMPLOYMENT_EE_N = 1397
         UNEMPLOYMENT_EE_NJ = 1398

@@ -1528,8 +1528,8 @@ Public Class cEnumR
 		NY_UI_40F = 30674
 		NY_UI_45 = 30675
 		NY_UI_45R = 30676
-		OH_JFS66111 = 30677
-		OH_JFS66113 = 30678
+		OH_JFS66111 = TX_OH_JFS66111
+		OH_JFS66113 = TX_OH_JFS66113
 		OH_UI = 30679
 		OH_UI_SR = 30680
 		OH_XT = 30681
@@ -2327,7 +2327,7 @@ Public Class cEnumR
 		RpTX_StateNewEmployer = 1008
 		RpTX_StateQuarlyContributionReport = 1009
 		RpTX_StateQuarterlyReportOfContribPayable = 1010
-		RpTX_StateQuarterlyTaxReturnOh = 1011
+		RpTX_StateQuarterlyTaxReturnOh = TX_OH_JFS66111
 		RpTX_StateQuarterlyWageDetailReport = 1012
 		RpTX_StateReconcilationOfWithholdings = 1013
 		RpTX_StateReconciliationReportOfIncomeTaxWithheld = 1014
@@ -2355,7 +2355,7 @@ Public Class cEnumR
 		RpTX_StateVoucherMultipleEr = 1036
 		RpTX_StateVoucherMultipleErsTnudc = 1037
 		RpTX_StateWageDetailOr = 1038
-		RpTX_StateWageDetailReportOh = 1039
+		RpTX_StateWageDetailReportOh = TX_OH_JFS66113
 		RpTX_StateWageListing = 1040
 		RpTX_StateWageReportOk = 1041
 		RpTX_StateWageReportPa = 1042
@@ -2402,7 +2402,7 @@ Public Class cEnumR
 		rpTX_SymStateLiabilityPeriodic = 1083
 		rpTX_SymStateNewHires = MN_NewHire
 		rpTX_SymStatePenalties = 1085
-		rpTX_SymStateQtrReturn = 1086
+		rpTX_SymStateQtrReturn = TX_OH_JFS66111
 		rpTX_SymStateQtrReturn_Api = 1087
 		rpTX_SymStateReconciliation = 1088
 		rpTX_SymStateSUI = TX_StateUI
@@ -2410,7 +2410,7 @@ Public Class cEnumR
 		rpTX_SymStateUIContrib = 1091
 		rpTX_SymStateUIExcess = 1092
 		rpTX_SymStateUIWages = TX_MO_MODES47
-		rpTX_SymStateUIWagesDetail = 1094
+		rpTX_SymStateUIWagesDetail = TX_OH_JFS66113
 		rpTX_SymStateW2Detail = 1095
 		rpTX_SymStateW2Summary = 1097
 		rpTX_SymStateW2Transmittal = 1098
@@ -2691,7 +2691,7 @@ Public Class cEnumR
 		TaxMMTxState_NJ_NJ92 = 31491
 		TaxMMTxState_NJ_WR30 = 31492
 		TaxMMTxState_NY_NYS45 = 31493
-		TaxMMTxState_OH_JFS66111 = 31494
+		TaxMMTxState_OH_JFS66111 = TX_OH_JFS66111
 		TaxMMTxState_OK_OES3 = 31495
 		TaxMMTxState_OR_FormOQ = 31496
 		TaxMMTxState_PA_W3 = 31497
@@ -2752,10 +2752,10 @@ Public Class cEnumR
 		TaxStateNd_EFW2 = 31536
 		TaxStateNj_NJ927 = 31537
 		TaxStateNj_WR30 = 31538
-		TaxStateNv_NUCSRA_061 = 61
+		TaxStateNv_NUCSRA_061 = TX_OH_JFS66113   ' the Generate-only clsRpTX_State_XX case between NV (1380) and OH JFS-66111 (1386): 1385, whose final step runs inside Generate
 		TaxStateNv_UI_Contr_Rep = 31539
 		TaxStateNy_NYS45 = 31540
-		TaxStateOh_JFS_66111 = 66111
+		TaxStateOh_JFS_66111 = TX_OH_JFS66111
 		TaxStateOk_OES_3 = 31541
 		TaxStateOr_FormOQ = 31542
 		TaxStateOr_ScheduleA = 31543

@@ -291,16 +291,17 @@ Public Class TaxReportsTests
     Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI", "OH Tax")
     lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI", "OH Tax"))
 
-    ' Reports > Tax Reports > State Tax Reports: Ohio's generic reports, titled by the state.
+    ' Reports > Tax Reports > State Tax Reports: Ohio's generic reports, titled by the state, then its two forms.
     RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
     Application.DoEvents()
     Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
-    Assert.Equal({"OH Income Tax Withholding Report (Generic)", "OH Unemployment Insurance Wage List (Generic)", "OH Unemployment Insurance Report (Generic)"},
-                 lo_Sel.lst.Items.Cast(Of cListItem)().Take(3).Select(Function(i) i.Display).ToArray())
+    Assert.Equal({"OH Income Tax Withholding Report (Generic)", "OH Unemployment Insurance Wage List (Generic)", "OH Unemployment Insurance Report (Generic)",
+                  "OH JFS-66113 Employer's Report of Wages", "OH JFS-66111 Employer's Contribution Report"},
+                 lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display).ToArray())
 
     ' Each report run over the first quarter it asks for.
     Dim lo_Failures As New List(Of Exception)
-    For Each le_Id As cEnumR.RpIdentifier In {cEnumR.RpIdentifier.TX_StateWageList, cEnumR.RpIdentifier.TX_StateWH}
+    For Each le_Id As cEnumR.RpIdentifier In {cEnumR.RpIdentifier.TX_StateWageList, cEnumR.RpIdentifier.TX_StateWH, cEnumR.RpIdentifier.TX_OH_JFS66113, cEnumR.RpIdentifier.TX_OH_JFS66111}
       lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = le_Id)
       CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
                                                      f.rdo1Q.Checked = True
@@ -332,6 +333,13 @@ Public Class TaxReportsTests
     Assert.Equal({lc_Pot, lc_Tax, lc_Pot, lc_Tax}, {RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Pot, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Amount,
                                                     RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Pot, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Amount})
     Assert.Equal("1st Quarter", RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Name)
+    ' JFS-66113 lists each employee's quarter wages and the total; JFS-66111 gives the quarter's wages and unemployment tax.
+    Dim lo_Wages As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL")
+    Assert.Equal({"123-45-6789", "234-56-7890", ""}, lo_Wages.Cast(Of Object)().Select(Function(r) FieldOf(Of String)(r, "SSAN")).ToArray())
+    Assert.Equal({2400D, 1800D, 4200D}, lo_Wages.Cast(Of Object)().Select(Function(r) FieldOf(Of Decimal)(r, "SubjectWages")).ToArray())
+    Dim lo_UI As Xml.XmlNode = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_OH_JFS66111), "doc").SelectSingleNode("//UIData")
+    Assert.Equal(4200D, CDec(lo_UI.SelectSingleNode("SubjectWages").InnerText))
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.StateUI), CDec(lo_UI.SelectSingleNode("TaxDue").InnerText))
     lo_Sel.Close()
   End Sub
 
