@@ -2382,23 +2382,25 @@ Public Class cEnum
         'New Deduction BEGIN
         'New Deduction END
         UserDefined = 1000
-        AdHoc = 1001
-        ComboMod = 1002
-        ComboModTips = 1003
-        Data_Entry_Hours = 1004
+        ' The income window's 17 pre-defined incomes: each name is one of the anchors 1-17, so a user's
+        ' income (anchor 1000 up) is never taken for one.
+        AdHoc = Personal
+        ComboMod = Meals
+        ComboModTips = ThirdPartySick
+        Data_Entry_Hours = PieceWork
         DoubleTime = DoubletimeWages
         DoubleTimeHourlyWages = 3
-        Ee_Bonus = 1006
-        Ee_LifeInsurance = 1007
-        Er_Bonus = 1008
-        Er_LifeInsurance = 1009
-        Fringe = 1010
+        Ee_Bonus = Bonus
+        Ee_LifeInsurance = LifeInsurance50000
+        Er_Bonus = Commission
+        Er_LifeInsurance = ThirdPartySickNoTax
+        Fringe = FringeBenefits
         GuaranteeFund = 1011
         Holiday = Personal
         Holidays = 1013
         Hourly = RegularWages
-        Hours = 1015
-        Intern = 1016
+        Hours = RegularWages
+        Intern = Vacation
         LifeInsOver50000 = 14
         MealsFurnished = 11
         MealsSubjectTo50 = Meals
@@ -2422,11 +2424,11 @@ Public Class cEnum
         Regular = RegularWages
         RegularHourlyWages = 1
         Reimbursements = 9
-        Sick_Leave = 1034
+        Sick_Leave = Sick
         SickCNC = 1035
         SickLeave = Sick
         SickPay = 16
-        STMod = 1037
+        STMod = DoubletimeWages
         ThirdPartySickPay = 12
         ThirdPartySickPayNoTax = 13
         VacationPay = 15
@@ -2825,7 +2827,8 @@ Public Class cEnum
         [Default] = 11
         Detail = 12
         eUserGroup = 13
-        Free_Form = 14
+        ' A user's own income: clsCoInc.New writes Other, the income window reads Free_Form.
+        Free_Form = Other
         Income = 15
         Information = 16
         Intermediate = 17
@@ -3260,7 +3263,7 @@ Public Class cEnum
         edUSTelephone = Telephone
         FederalTaxID = EIN
         FEIN = EIN
-        IsDecimal = 27
+        IsDecimal = NumericOnly
         IsNumeric = NumericOnly
         IsRoutingNumber = ACH
         Numeric = NumericOnly
@@ -3278,7 +3281,7 @@ Public Class cEnum
         Zip = PostalCode
         ZipCode = PostalCode
         ZipCodeBoth = 44
-        Decimal_P = 27
+        Decimal_P = NumericOnly
 	End Enum
 
     Public Enum AccessControl

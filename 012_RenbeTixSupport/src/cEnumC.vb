@@ -35,9 +35,9 @@ Public Class cEnumC
     MammoGrant = 1
   End Enum
 
-  '--- aPa.Status, as cEnum.Status
+  '--- aPa.Status, as cEnum.Status: a saved payment is Active (clsPa's Complete)
   Public Enum PDStatus As Integer
-    Processed = 11
+    Processed = cEnum.Status.Active
   End Enum
 
   '--- bits of cEnum.HoursMap

@@ -399,6 +399,8 @@ Public Class frmEmIncMod
     Private Sub txtAmount_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtAmount.Validating
         'check to see if the entered value is valid number
         If mb_ValidationOn = False Then Exit Sub
+        ' Only Hours and Amount shows this box; a closing form also validates its hidden boxes.
+        If Not Me.txtAmount.Visible Then Exit Sub
 
         If Not cGen.IsValid(Me.txtAmount.Text, ValidateDataType.Decimal_P, False) Then
             e.Cancel = True

@@ -867,6 +867,17 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub Form1099TotalsReportAddsUpTheRecipientsPayments()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' Reports > Form 1099 Pay Date Reports > Form 1099 Totals Report over 2006: the two 1,500.00 payments.
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Totals, True)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals_1099), "mo_RpDataAL")
+    Assert.Equal(3000D, lo_Rows("1:Total Compensation:"))
+    Assert.Equal(2D, lo_Rows("5:Total Form 1099 Payroll Records:"))
+  End Sub
+
+  <Fact>
   Public Sub Form1099SummaryOverviewMenuItemRunsTheForm1099Report()
     TaxReportsTests.StartWithCompany("Juniper Orchards")
     TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")

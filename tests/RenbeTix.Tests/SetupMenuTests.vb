@@ -136,28 +136,54 @@ Public Class SetupMenuTests
   Public Sub IncomeTaxAndDeductionListsAddAnItemEach()
     StartWithCompany("Alder Street Bakery")
     Using lo_Watch As New DialogWatch
-      ' Setup > Company > Income List: Add opens the income form; OK saves it into the list.
+      ' Setup > Company > Income List: Add opens the income form with its title and calculation open
+      ' to the user; OK saves it into the list. A second new income is added the same way.
       RenbeTix.modMain.fMain.mnuSetupInc.PerformClick()
       Application.DoEvents()
       Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.Income)
       Assert.True(lo_List.Visible)
       Dim li_Count As Integer = lo_List.lst.Items.Count
-      Using New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
-                                                  f.txtTitle.Text = "Harvest Bonus"
-                                                  f.txtAbbreviation.Text = "HBON"
-                                                  ' A new income is subject to federal withholding, not to its fixed-rate pair.
-                                                  For li_Item As Integer = 0 To f.lst.Items.Count - 1
-                                                    Dim ls_Tax As String = CType(f.lst.Items(li_Item), RenbeTix.Support.cListItem).Display
-                                                    If ls_Tax = "Federal Income Tax" Then Assert.True(f.lst.GetItemChecked(li_Item))
-                                                    If ls_Tax = "Federal Income Tax Fixed Rate" Then Assert.False(f.lst.GetItemChecked(li_Item))
-                                                  Next
-                                                  f.btnOK.PerformClick()
-                                                End Sub)
-        lo_List.btnAdd.PerformClick()
-      End Using
+      For Each lo_Inc In {New With {.Title = "Harvest Bonus", .Calc = "Fixed Amount"}, New With {.Title = "Night Premium", .Calc = "Hourly Rate"}}
+        Dim ls_Calc As String = lo_Inc.Calc, ls_Inc As String = lo_Inc.Title
+        Using lo_Form As New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
+                                                               Assert.True(f.txtTitle.Enabled AndAlso f.cboCalculation.Enabled)
+                                                               f.txtTitle.Text = ls_Inc
+                                                               f.cboCalculation.SelectedItem = f.cboCalculation.Items.Cast(Of RenbeTix.Support.cListItem)().Single(Function(i) i.Display = ls_Calc)
+                                                               ' A new income is subject to federal withholding, not to its fixed-rate pair.
+                                                               For li_Item As Integer = 0 To f.lst.Items.Count - 1
+                                                                 Dim ls_Tax As String = CType(f.lst.Items(li_Item), RenbeTix.Support.cListItem).Display
+                                                                 If ls_Tax = "Federal Income Tax" Then Assert.True(f.lst.GetItemChecked(li_Item))
+                                                                 If ls_Tax = "Federal Income Tax Fixed Rate" Then Assert.False(f.lst.GetItemChecked(li_Item))
+                                                               Next
+                                                               f.btnOK.PerformClick()
+                                                             End Sub)
+          lo_List.btnAdd.PerformClick()
+          Assert.True(lo_Form.Done AndAlso Not lo_Form.Failed AndAlso lo_Form.Error Is Nothing, ls_Inc & ": " & String.Join(" | ", lo_Watch.Messages) & " " & CStr(lo_Form.Error?.Message))
+        End Using
+      Next
       Assert.Empty(lo_Watch.Messages)
-      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
-      Assert.Equal("1 income", CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoInc WHERE Title = 'Harvest Bonus'")) & " income")
+      Assert.Equal(li_Count + 2, lo_List.lst.Items.Count)
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.IncCalculation.Fixed_Amount), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoInc WHERE Title = 'Harvest Bonus'")))
+      Assert.Equal(CInt(RenbeTix.Support.cEnum.IncCalculation.Hourly_Rate), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoInc WHERE Title = 'Night Premium'")))
+      ' An employee's income Add offers both.
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Em As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Em.tbs.SelectedTab = lo_Em.tabIncomes
+      Application.DoEvents()
+      Dim lo_Offered As New List(Of String)
+      Using New OnForm(Of RenbeTix.frmEmFacSel)(Sub(f)
+                                                  lo_Offered.AddRange(f.lst.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(i) i.Display.Trim()))
+                                                  f.btnCancel.PerformClick()
+                                                End Sub)
+        lo_Em.btnIncAdd.PerformClick()
+      End Using
+      Assert.Contains("Harvest Bonus", lo_Offered)
+      Assert.Contains("Night Premium", lo_Offered)
+      lo_Em.btnCancel.PerformClick()
+      Application.DoEvents()
 
       ' Setup > Company > Tax List and Deduction List: Add opens the tax/deduction form.
       For Each lo_Item In {New With {.Menu = RenbeTix.modMain.fMain.mnuSetupTax, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Tax, .Title = "Township Levy", .Abbr = "TWPL"},
@@ -258,10 +284,8 @@ Public Class SetupMenuTests
         lo_Mod.btnIncAdd.PerformClick()
         Assert.True(lo_Inc.Done AndAlso Not lo_Inc.Failed, "Inc: " & String.Join(" | ", lo_Watch.Messages))
       End Using
-      ' Mono validates every box of a closing form, the hidden second amount of a one-amount
-      ' income too: its "cannot be left blank" box shows, but does not hold the form open.
-      Assert.All(lo_Watch.Messages, Sub(m) Assert.Contains("This entry cannot be left blank.", m))
-      lo_Watch.Messages.Clear()
+      ' Mono validates every box of a closing form; the hidden second amount of a one-amount income is not checked.
+      Assert.Empty(lo_Watch.Messages)
       ' Taxes, deductions and leave: each is picked from its company list.
       lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
       Application.DoEvents()
