@@ -141,14 +141,14 @@ Public Class cEnum
         Hour = 34
         HourlyPlusSalary = 35
         HourlyRate = 1
-        Hours = 36
+        Hours = Hourly
         Hours_Times_Rate = 37
         IncreaseByPercent = Hourly
         MarginalYield = Fixed
         MedCompSelfEmp = 40
         Mileage = 41
         Miles = 42
-        MinimumAdditional = 43
+        MinimumAdditional = Variable
         Monthly = 44
         NonemployeeComp = 45
         NonHourlySalary = 46
@@ -162,14 +162,14 @@ Public Class cEnum
         PerPay = 53
         PerUnit = Piece
         PieceRate = 2
-        Pieces = 55
+        Pieces = Piece
         PieceWork = Piece
         Quantity = 57
         Rate = Hourly
         RatexHours = 59
         ReductionMultiplication = Piece
         Salaried = Variable
-        Sales = 62
+        Sales = PercentOfSales
         Simple = Variable
         Time = 64
         TimeCard = 65
@@ -1063,7 +1063,8 @@ Public Class cEnum
         Fraction = 242
         FromLinkedAmount = CoPercent
         GarnishRule = 244
-        HourlyAssessment = Hourly
+        ' The Oregon and Washington hourly assessments take the company's quarterly rates (008 writes them there).
+        HourlyAssessment = CoHourly
         HourlyDept = 200
         HourlyJobCategory = 203
         HourlyJobClass = 202
@@ -1154,7 +1155,8 @@ Public Class cEnum
         PercentTotal2_1 = 311
         PercentTotal2_95 = 312
         PercentTotal3_95 = 313
-        PerStepBase = 314
+        ' The hours-based kinds the pay's pot counts hours for: Hourly (Custom) and Hourly, Company Setup Rate.
+        PerStepBase = CoHourly
         PerStepOT = 315
         PieceRate = 14
         PositiveGross = 316

@@ -73,10 +73,12 @@ Public Class clsPaJb
             lo_JbCmp.Hours = 0
             lo_JbCmp.Rate = lo_Read("Rate")
             lo_JbCmp.Calculation = lo_Read("Calculation")
-            ' Amount and MinimumAdditional start from the stored Basis. Hours, Pieces and Sales
-            ' start at 0 and get their amount from Calculate. Other kinds get no Amount here.
+            ' Fixed and MinimumAdditional (Variable) start from the stored Basis, as in clsPaCmp;
+            ' CmpCalculation.Amount is a quantity kind to the check stub and batch entry. Hours,
+            ' Pieces and Sales start at 0 and get their amount from Calculate. Other kinds get no
+            ' Amount here.
             Select Case lo_JbCmp.Calculation
-                Case cEnum.CmpCalculation.Amount, cEnum.CmpCalculation.MinimumAdditional
+                Case cEnum.CmpCalculation.Fixed, cEnum.CmpCalculation.MinimumAdditional
                     lo_JbCmp.Amount = lo_Read("Basis")
                 Case cEnum.CmpCalculation.Hours, cEnum.CmpCalculation.Pieces, cEnum.CmpCalculation.Sales
                     lo_JbCmp.Amount = 0
@@ -202,8 +204,8 @@ Public Class clsPaJb
     ''' <summary>
     ''' Recomputes every component amount and both totals from zero, so it can be called repeatedly.
     ''' Each amount is rounded to the cent before it is summed, so TotalAmount equals the sum of the
-    ''' stored amounts. Amount and MinimumAdditional components keep their amount and are only
-    ''' rounded and summed.
+    ''' stored amounts. Other components (Fixed, Variable) keep their amount and are only rounded
+    ''' and summed.
     ''' </summary>
     Public Sub Calculate()
 
