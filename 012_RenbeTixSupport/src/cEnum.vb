@@ -141,14 +141,14 @@ Public Class cEnum
         Hour = 34
         HourlyPlusSalary = 35
         HourlyRate = 1
-        Hours = 36
+        Hours = Hourly
         Hours_Times_Rate = Hourly
         IncreaseByPercent = Hourly
         MarginalYield = Fixed
         MedCompSelfEmp = 40
         Mileage = 41
         Miles = 42
-        MinimumAdditional = 43
+        MinimumAdditional = Variable
         Monthly = 44
         NonemployeeComp = 45
         NonHourlySalary = 46
@@ -162,14 +162,14 @@ Public Class cEnum
         PerPay = 53
         PerUnit = Piece
         PieceRate = 2
-        Pieces = 55
+        Pieces = Piece
         PieceWork = Piece
         Quantity = 57
         Rate = Hourly
         RatexHours = 59
         ReductionMultiplication = Piece
         Salaried = Variable
-        Sales = 62
+        Sales = PercentOfSales
         Simple = Variable
         Time = 64
         TimeCard = 65
@@ -1063,7 +1063,8 @@ Public Class cEnum
         Fraction = 242
         FromLinkedAmount = CoPercent
         GarnishRule = 244
-        HourlyAssessment = Hourly
+        ' The Oregon and Washington hourly assessments take the company's quarterly rates (008 writes them there).
+        HourlyAssessment = CoHourly
         HourlyDept = 200
         HourlyJobCategory = 203
         HourlyJobClass = 202
@@ -1154,7 +1155,8 @@ Public Class cEnum
         PercentTotal2_1 = 311
         PercentTotal2_95 = 312
         PercentTotal3_95 = 313
-        PerStepBase = 314
+        ' The hours-based kinds the pay's pot counts hours for: Hourly (Custom) and Hourly, Company Setup Rate.
+        PerStepBase = CoHourly
         PerStepOT = 315
         PieceRate = 14
         PositiveGross = 316
@@ -2382,23 +2384,25 @@ Public Class cEnum
         'New Deduction BEGIN
         'New Deduction END
         UserDefined = 1000
-        AdHoc = 1001
-        ComboMod = 1002
-        ComboModTips = 1003
-        Data_Entry_Hours = 1004
+        ' The income window's 17 pre-defined incomes: each name is one of the anchors 1-17, so a user's
+        ' income (anchor 1000 up) is never taken for one.
+        AdHoc = Personal
+        ComboMod = Meals
+        ComboModTips = ThirdPartySick
+        Data_Entry_Hours = PieceWork
         DoubleTime = DoubletimeWages
         DoubleTimeHourlyWages = 3
-        Ee_Bonus = 1006
-        Ee_LifeInsurance = 1007
-        Er_Bonus = 1008
-        Er_LifeInsurance = 1009
-        Fringe = 1010
+        Ee_Bonus = Bonus
+        Ee_LifeInsurance = LifeInsurance50000
+        Er_Bonus = Commission
+        Er_LifeInsurance = ThirdPartySickNoTax
+        Fringe = FringeBenefits
         GuaranteeFund = 1011
         Holiday = Personal
         Holidays = 1013
         Hourly = RegularWages
-        Hours = 1015
-        Intern = 1016
+        Hours = RegularWages
+        Intern = Vacation
         LifeInsOver50000 = 14
         MealsFurnished = 11
         MealsSubjectTo50 = Meals
@@ -2422,11 +2426,11 @@ Public Class cEnum
         Regular = RegularWages
         RegularHourlyWages = 1
         Reimbursements = 9
-        Sick_Leave = 1034
+        Sick_Leave = Sick
         SickCNC = 1035
         SickLeave = Sick
         SickPay = 16
-        STMod = 1037
+        STMod = DoubletimeWages
         ThirdPartySickPay = 12
         ThirdPartySickPayNoTax = 13
         VacationPay = 15
@@ -2825,7 +2829,8 @@ Public Class cEnum
         [Default] = 11
         Detail = 12
         eUserGroup = 13
-        Free_Form = 14
+        ' A user's own income: clsCoInc.New writes Other, the income window reads Free_Form.
+        Free_Form = Other
         Income = 15
         Information = 16
         Intermediate = 17
@@ -3260,7 +3265,7 @@ Public Class cEnum
         edUSTelephone = Telephone
         FederalTaxID = EIN
         FEIN = EIN
-        IsDecimal = 27
+        IsDecimal = NumericOnly
         IsNumeric = NumericOnly
         IsRoutingNumber = ACH
         Numeric = NumericOnly
@@ -3278,7 +3283,7 @@ Public Class cEnum
         Zip = PostalCode
         ZipCode = PostalCode
         ZipCodeBoth = 44
-        Decimal_P = 27
+        Decimal_P = NumericOnly
 	End Enum
 
     Public Enum AccessControl
