@@ -663,6 +663,40 @@ Public Class ReportsTests
     Assert.Equal("Okafor", CType(lo_Row.GetType.GetField("Text").GetValue(lo_Row), String())(li_Col))
   End Sub
 
+  ''' <summary>
+  ''' Reports > Management Reports, the first user-defined report's Setup: every employee item and
+  ''' sort entry has a title, and Pay Frequency, dropped on the first column and chosen as the sort,
+  ''' prints the employee's.
+  ''' </summary>
+  <Fact>
+  Public Sub TheUserDefinedManagementReportsSetupTitlesEveryItemAndAPickedOnePrints()
+    CompanyWithTwoPayrolls()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpMN_Management_Setup)(Sub(f)
+                                                                  Assert.DoesNotContain("<>", f.lstMan.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
+                                                                  Assert.DoesNotContain("<>", f.cboSort.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+                                                                  Dim lo_Item As clsRpItem = f.lstMan.Items.Cast(Of clsRpItem)().Single(Function(i) i.Title = "Pay Frequency")
+                                                                  Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                                                                  GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.drp00, {lo_Args})
+                                                                  f.cboSort.SelectedItem = f.cboSort.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Pay Frequency")
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabManagement
+      Application.DoEvents()
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbMN_User0, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_Sel.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim la_User As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRpMN_User0)
+    Assert.Equal("Weekly", la_User(1)(Array.IndexOf(la_User(0), "Frequency")))
+  End Sub
+
   ''' <summary>A management report run from its menu item (over the dates given, where it asks for them): its headings and its one row's cells.</summary>
   Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem, Optional ByVal ad_Start As Date = Nothing, Optional ByVal ad_End As Date = Nothing) As String()()
     Dim lo_Failures As New List(Of Exception)
