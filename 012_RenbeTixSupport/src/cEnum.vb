@@ -2603,9 +2603,9 @@ Public Class cEnum
         J2 = 19
         J3 = 20
         Job = 21
-        Job1 = 22
-        Job2 = 23
-        Job3 = 24
+        Job1 = JobCode
+        Job2 = JobClass
+        Job3 = JobCategory
         JobCHJ1 = JobCode
         JobCHJ2 = JobClass
         JobCHJ3 = JobCategory
