@@ -112,7 +112,9 @@ Public Class cEnum
         ALEPer1000Hours = 6
         ALEPer1000Units = 7
         ALEPercent = 8
-        Amount = 9
+        ' Hour, Amount and RatexHours: the kinds whose batch cell is a quantity (hours, sales
+        ' amount, pieces) times the rate; the check stub prints Amount's sales with two decimals.
+        Amount = PercentOfSales
         AmountPerPeriod = Fixed
         AsEntered = Simple
         ByAllHrsByAllRate = 12
@@ -138,7 +140,7 @@ Public Class cEnum
         FutaTax2 = 31
         GC = 32
         GP = 33
-        Hour = 34
+        Hour = Hourly
         HourlyPlusSalary = 35
         HourlyRate = 1
         Hours = Hourly
@@ -166,7 +168,7 @@ Public Class cEnum
         PieceWork = Piece
         Quantity = 57
         Rate = Hourly
-        RatexHours = 59
+        RatexHours = Piece
         ReductionMultiplication = Piece
         Salaried = Variable
         Sales = PercentOfSales

@@ -2553,7 +2553,7 @@ Public Class cEnumB
     _Tax = 306
     Address = Label
     Amount = 308
-    Amounts = 309
+    Amounts = BatchCompensationAmount
     bat_Ded_Calculation = 310
     bat_Ded_Condition = 311
     bat_Va_Condition = 312
@@ -2567,13 +2567,13 @@ Public Class cEnumB
     CheckDate = 320
     CheckNumber = 321
     Closing_Accounts = 322
-    CmpHr = 323
+    CmpHr = BatchCompensationHours
     Co = 324
     CoDedicated = 325
     CoDeduction = Deduction
     CoHours = IncomeHours
     CoInc = Income
-    Com = 329
+    Com = BatchCompensationAmount
     Company = Compensation
     Company_Hours = CompensationHours
     CompanyCopy = 332
@@ -2599,7 +2599,7 @@ Public Class cEnumB
     CustomField = 352
     CustomPy = 353
     CustomQuestionnaire = 354
-    Cux = 355
+    Cux = BatchCompensationRate
     DateRange = LeaveType
     Ded = Deduction
     DedAfterTax = 358
@@ -2724,7 +2724,7 @@ Public Class cEnumB
     Quantity = 477
     RateD = 478
     RateI = 479
-    Rates = 480
+    Rates = BatchCompensationRate
     RateT = 481
     Rc = 482
     RecipientCustom = 483
@@ -2734,7 +2734,7 @@ Public Class cEnumB
     RpManagementItem = Management
     RpMngr = Management
     RpOther = PredefinedText
-    sections = 490
+    sections = BatchCompensationHours
     StateTaxes = 491
     Summary = Predefined
     Taxes = 493

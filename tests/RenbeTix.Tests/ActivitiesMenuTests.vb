@@ -1472,4 +1472,56 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' In 1099 mode, Batch Entry from the payment list: Setup puts the recipient's hourly Regular
+  ''' Compensation's hours and rate columns in the window (frmPaBatchSet's list drag and box drop);
+  ''' 12 hours at 40.00 typed there and processed save a payment of 12 hours, 40.00 and 480.00.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099HourlyCompensationEnteredInTheBatchWindowSavesHoursTimesRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnBatch.PerformClick()
+      Application.DoEvents()
+      Dim lo_Batch As RenbeTix.frmPaBatch = OpenForm(Of RenbeTix.frmPaBatch)()
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPaBatchSet)(
+        Sub(f)
+          f.nudColumns.Value = 2
+          For Each lo_Drop As Tuple(Of ListBox, RenbeTix.Controls.DropBox) In {Tuple.Create(f.lstCmp, f.drp0), Tuple.Create(f.lstCmpRate, f.drp1)}
+            Dim lo_Org As RenbeTix.Support.clsRpItem = lo_Drop.Item1.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.Title = "Regular Compensation")
+            Dim lo_Item As New RenbeTix.Support.clsRpItem With {.Abbreviation = lo_Org.Abbreviation, .Family = lo_Org.Family, .IdItem = lo_Org.IdItem,
+              .RpIdentifier = RenbeTix.modMain.go_RpController.Identifier, .Index = 101 + lo_Drop.Item2.ColNumber, .Status = cEnum.Status.Deleted}
+            Invoke(f, "DropBox_DragDrop", lo_Drop.Item2, New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+          Next
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Batch.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
+      For Each la_Cell As String() In {New String() {"2", "12"}, New String() {"3", "40"}}
+        lo_Batch.grd.Row(0).Cell(CInt(la_Cell(0))).Text = la_Cell(1)
+        Invoke(lo_Batch, "grd_EditComplete", 0, CInt(la_Cell(0)))
+      Next
+      lo_Batch.btnProcess.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("One new payroll record was created."))
+      Dim lo_Table As New DataTable
+      Using lo_Adapter As New OleDbDataAdapter("SELECT aPaCmp.Hours, aPaCmp.Rate, aPaCmp.Amount FROM aPaCmp INNER JOIN aCoCmp ON aCoCmp.Id = aPaCmp.IdCoCmp WHERE aCoCmp.Title = 'Regular Compensation'", RenbeTix.modMain.go_Company.Connection)
+        lo_Adapter.Fill(lo_Table)
+      End Using
+      Assert.Equal({12D, 40D, 480D}, {CDec(lo_Table.Rows(0)("Hours")), CDec(lo_Table.Rows(0)("Rate")), CDec(lo_Table.Rows(0)("Amount"))})
+    End Using
+  End Sub
+
 End Class
