@@ -343,6 +343,58 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
+  ''' <summary>
+  ''' Another state's forms in Reports > Tax Reports > State: titled, each asks its quarter and draws its page, and the
+  ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A through the shared state class, Michigan's
+  ''' UIA 1017 through its own).
+  ''' </summary>
+  <Theory>
+  <InlineData("PA", "Pennsylvania", "PA Form UC-2 Employer's Report of Unemployment Compensation|PA Form UC-2A Employer's Quarterly Report of Wages Paid to Each Employee")>
+  <InlineData("MI", "Michigan", "MI UIA 1017 Wage Detail Report")>
+  Public Sub AStatesFormsInTheStateListAreTitledAskTheirDatesAndListThePaysWages(ByVal as_State As String, ByVal as_Name As String, ByVal as_Titles As String)
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI(as_State, as_Name)
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, as_State & " UI")
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, as_State & " UI"))
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Dim lo_Forms As List(Of cListItem) = lo_Sel.lst.Items.Cast(Of cListItem)().Skip(3).ToList()
+    Assert.Equal(as_Titles.Split("|"c), lo_Forms.Select(Function(i) i.Display).ToArray())
+
+    Dim lo_Failures As New List(Of Exception)
+    For Each lo_Item As cListItem In lo_Forms
+      lo_Sel.lst.SelectedItem = lo_Item
+      CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                     f.rdo1Q.Checked = True
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      Using lo_Watch As New DialogWatch
+        lo_Sel.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      Assert.Empty(lo_Failures)
+      Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+      Assert.Equal(1, DrawPages())
+      Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+      Application.DoEvents()
+    Next
+
+    ' The last form's list of employees: each one's quarter wages.
+    Dim lo_Wages As New List(Of Decimal)
+    If as_State = "PA" Then
+      lo_Wages.AddRange(ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL").Cast(Of Object)().Take(2).Select(Function(r) FieldOf(Of Decimal)(r, "SubjectWages")))
+    Else
+      For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_MI_UA1017), "doc").SelectNodes("//Employee/UIWages")
+        lo_Wages.Add(CDec(lo_Em.InnerText))
+      Next
+    End If
+    Assert.Equal({2400D, 1800D}, lo_Wages.ToArray())
+    lo_Sel.Close()
+  End Sub
+
   <Fact>
   Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
     StartWithCompany("Tollgate Ropeworks")
@@ -956,7 +1008,7 @@ Public Class TaxReportsTests
     PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#4/7/2006#}, "MO UI")
 
     ' Reports > Tax Reports > State Tax Reports, Missouri's MODES-4-7 wage report for the first quarter
-    ' (its entry in the list is named by a value of its own: the report is run as the list's OK runs it).
+    ' (run as the list's OK runs it).
     RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
     Application.DoEvents()
     Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
