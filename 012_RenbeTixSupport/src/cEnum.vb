@@ -1211,7 +1211,7 @@ Public Class cEnum
         None
         Employee
         Company
-        cCompany = 3
+        cCompany = Company
         Combination = 4
         ctIsEmployee = 5
         eCompanyEmployee = Employee
@@ -1219,10 +1219,10 @@ Public Class cEnum
         Ee = Employee
         EMPLOYER = Company
         EmployerExpense = Company
-        EmployerPaid = 10
+        EmployerPaid = Company
         Individual = 11
-        kTaxDeptDED2 = 12
-        ThisCompany = 13
+        kTaxDeptDED2 = Company
+        ThisCompany = Employee
     End Enum
 
 	Public Enum DedPriority
@@ -1590,7 +1590,7 @@ Public Class cEnum
         Adjustments = 508
         Advance = 509
         AGENCY_LIABILITY = DpoAmount
-        Amount = 511
+        Amount = CoDeduction    ' frmExAccounts types it Debit; Universal Export's deposit Amount row (enuTaxesSupplemental) is its only other use
         Amounts_Paid_Non_Employees = 512
         APPROP = 513
         Auto = 514
@@ -1696,9 +1696,9 @@ Public Class cEnum
         FormBoxTax = 614
         GarnDed = 615
         GarnYear = 616
-        Gross = 617
+        Gross = Income
         Heading = 618
-        Hours = 619
+        Hours = Compensation
         Human = 620
         Inc = Income
         Income_EE = 622
@@ -3409,7 +3409,7 @@ Public Class cEnum
     End Enum
 
     Public Enum DedCalc
-        cWhenCalled = 1
+        cWhenCalled = DedCalculation.CoPercent
         StdDedIN = 2
         Accrual = 3
         Arrears = 4

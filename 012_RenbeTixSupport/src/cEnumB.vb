@@ -1125,7 +1125,7 @@ Public Class cEnumB
     CMi = CMiSolutions
     CMi_MultiJob = Expand
     CMI_Solutions = CMiSolutions
-    Company = 125
+    Company = QuickBooks
     CompUFloor_Batches = CompUFloor
     CompUFloor_Payroll_Accounting = CompUFloor_Orders
     CompUFloor_Store = CompUFloor_Orders

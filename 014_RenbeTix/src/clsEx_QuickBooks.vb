@@ -268,8 +268,8 @@ Public Class clsEx_QuickBooks
 
                      For Each lo_PyDed In lo_Py.DedAL
                         If lo_PyDed.Amount <> 0 Then
-                           ' Deductions paid by this company are posted on the check itself as
-                           ' negative splits.
+                           ' Deductions withheld from the employee (payer ThisCompany) are posted
+                           ' on the check itself as negative splits.
                            If lo_PyDed.Payer = cEnum.DedPayer.ThisCompany Then
                               ls_Tmp = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.Receivable, cEnum.ExFamily.PyDed, lo_PyDed.IdCoDed)
                               If IsNothing(ls_Tmp) OrElse ls_Tmp.Length = 0 Then
@@ -278,8 +278,8 @@ Public Class clsEx_QuickBooks
                               lo_StreamWriter.Write(ls_StreamText & ls_Tmp & vbTab)
                               lo_StreamWriter.WriteLine(Format(-lo_PyDed.Amount * li_MulPayroll, "0.00"))
                            Else
-                              ' Deductions not paid through this company are totalled per IdCoDed
-                              ' and later written as one journal pair per pay date. IdCoDed must
+                              ' The company-paid deductions are totalled per IdCoDed and later
+                              ' written as one journal pair per pay date. IdCoDed must
                               ' fall in 0..280, and index 0 is never written by PyExportCompany.
                               lac_CoTaxes(lo_PyDed.IdCoDed) = lac_CoTaxes(lo_PyDed.IdCoDed) + (lo_PyDed.Amount * li_MulPayroll)
                            End If

@@ -75,7 +75,7 @@ Partial Public Class frmExSetup
         Else
           MessageBox.Show("You must add at least one item to the breakout list.", "No Breakout", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
-      Case cEnumB.ExIdentifier.CompUFloor
+      Case cEnumB.ExIdentifier.GL_Report_JobCode
         Save()
         If go_RpController.BreakoutAL.Count > 0 Then
           Dim lo_Form As New frmRpPD_GLDept_Setup(mo_Ex, cEnumB.ExCategory.Pa)
@@ -131,7 +131,7 @@ Partial Public Class frmExSetup
   Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
     Save()
     Select Case mo_Ex.Identifier
-      Case cEnumB.ExIdentifier.CompUFloor
+      Case cEnumB.ExIdentifier.GL_Report_JobCode
         ' A local controller prints report P021, so the global breakout controller used by this
         ' dialog is not replaced.
         Dim lo_RpController As New clsRpController(cEnumR.RpIdentifier.P021, "**", 0, Nothing)

@@ -39,11 +39,13 @@ Public Class ExportImportTests
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Juniper Print Shop")
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "payroll.iif")
 
-    ' The account setup as frmExAccounts saves it: the payroll list of the format, one account typed in.
+    ' The account setup as frmExAccounts saves it: the payroll list of the format, the wages' and the
+    ' employer social security's expense accounts typed in.
     Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quickbooks)
     lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
     For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
       If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "Wages Expense"
+      If lo_Account.Title = "Social Security - Company" AndAlso lo_Account.Family = cEnum.ExFamily.CoDed Then lo_Account.Account = "Payroll Tax Expense"
     Next
     lo_Ex.Save()
 
@@ -66,6 +68,11 @@ Public Class ExportImportTests
     Assert.Equal({"06/16/06", "06/30/06"}, la_Checks.Select(Function(a) a(2)).ToArray())
     Assert.All(la_Checks, Sub(a) Assert.Equal("-615.51", a(5)))
     Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "06/30/06" & vbTab & "Wages Expense" & vbTab & "800.00", la_Lines)
+    ' The check's splits, the wages less the taxes withheld, add up to its net pay; the employer's social
+    ' security, Medicare and FUTA are journal entries of their own, debited to their expense accounts.
+    Assert.Equal(615.51, la_Lines.SkipWhile(Function(l) Not l.StartsWith("TRNS" & vbTab & "CHECK")).Skip(1).TakeWhile(Function(l) l <> "ENDTRNS").Sum(Function(l) Val(l.Split(CChar(vbTab)).Last())), 2)
+    Assert.Equal({"49.60", "11.60", "6.40", "49.60", "11.60", "6.40"}, la_Lines.Where(Function(l) l.StartsWith("TRNS" & vbTab & "GENERAL JOURNAL")).Select(Function(l) l.Split(CChar(vbTab)).Last()).ToArray())
+    Assert.Contains("TRNS" & vbTab & "GENERAL JOURNAL" & vbTab & "06/30/06" & vbTab & "Payroll Tax Expense" & vbTab & " " & vbTab & "49.60", la_Lines)
     Assert.Equal(la_Lines.Count(Function(l) l.StartsWith("TRNS" & vbTab)), la_Lines.Count(Function(l) l = "ENDTRNS"))
   End Sub
 
@@ -272,9 +279,10 @@ Public Class ExportImportTests
     Next
     lo_MoneyManager.Save()
 
-    ' The net pay is the wages less the federal taxes a new employee starts with (eight lines a pay in PeachTree).
+    ' The net pay is the wages less the federal taxes a new employee starts with (in PeachTree eleven lines a
+    ' pay: the wages, the employer's three taxes, the net pay and the six deductions).
     Dim lo_Formats As New Dictionary(Of cEnumB.ExIdentifier, String) From {
-      {cEnumB.ExIdentifier.Peachtree, "06/30/06,Payroll 06/30/06,,8,,Net Pay,-615.51,,,,"},
+      {cEnumB.ExIdentifier.Peachtree, "06/30/06,Payroll 06/30/06,,11,,Net Pay,-615.51,,,,"},
       {cEnumB.ExIdentifier.Juris, """"",""06/30/2006"",,,,""0"",""-615.51"",""N"",""N"",""Net Pay"""},
       {cEnumB.ExIdentifier.P21_Acclaim, "-00000000615.51 06/30/2006"},
       {cEnumB.ExIdentifier.SoftwareTechnology, """"",""06/30/06"","""",""615.51"",""Net Pay"""},
@@ -308,6 +316,13 @@ Public Class ExportImportTests
       If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
     Next
     Assert.Empty(lo_Missing)
+    ' GLS Summary debits each pay date the employer's social security, Medicare and FUTA beside the
+    ' wages, so its debits (third field) equal its credits (fourth).
+    Dim la_Gls = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(ls_Company), cEnumB.ExIdentifier.GenericGLS_Summary.ToString() & ".txt")) _
+      .Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).Where(Function(r) r(1) = "06/30/06").ToList()
+    Assert.Equal({"800.00", "49.60", "11.60", "6.40"}, la_Gls.Where(Function(r) r(2) <> "").Select(Function(r) r(2)).ToArray())
+    Assert.Equal({"Regular Hourly Wages", "Social Security - Company", "Medicare - Company", "Federal Unemployment Insurance"}, la_Gls.Where(Function(r) r(2) <> "").Select(Function(r) r(4)).ToArray())
+    Assert.Equal(la_Gls.Sum(Function(r) Val(r(2))), la_Gls.Sum(Function(r) Val(r(3))), 2)
   End Sub
 
   ''' <summary>
@@ -320,6 +335,7 @@ Public Class ExportImportTests
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Linden Yard Supply")
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "charter.txt")
     Dim lo_Titles As New List(Of String)
+    Dim lo_Types As New List(Of String)
     For li_Run As Integer = 1 To 2
       Using lo_Watch As New DialogWatch
         Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
@@ -349,6 +365,7 @@ Public Class ExportImportTests
               Sub(a)
                 For li_Row As Integer = 0 To a.grd.Rows - 1
                   lo_Titles.Add(a.grd.Row(li_Row).Cell(1).Text)
+                  lo_Types.Add(a.grd.Row(li_Row).Cell(2).Text)
                   a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
                 Next
                 a.btnOK.PerformClick()
@@ -364,6 +381,9 @@ Public Class ExportImportTests
     ' The company-paid rows, before Net Pay, are the employer's expenses.
     Assert.Superset(New HashSet(Of String) From {"Social Security - Company", "Medicare - Company", "Federal Unemployment Insurance"},
                     New HashSet(Of String)(lo_Titles.TakeWhile(Function(t) t <> "Net Pay")))
+    ' The list types the incomes and those expenses Debit, the net pay and the deductions Credit.
+    Dim li_Net As Integer = lo_Titles.IndexOf("Net Pay")
+    Assert.Equal(lo_Titles.Select(Function(t, i) If(i < li_Net, "Debit", "Credit")), lo_Types)
     Dim la_Lines As String() = File.ReadAllLines(ls_File)
     Assert.Equal({"PCPGL", "Payroll for 06-30-2006", "06-30-06"}, la_Lines.Take(3).ToArray())
     ' Account and amount pairs: wages and the employer's social security, Medicare and FUTA
