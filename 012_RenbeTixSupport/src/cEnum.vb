@@ -3201,8 +3201,8 @@ Public Class cEnum
         ByEmployee = 6
         ByEmployer = 7
         Company = 8
-        ctAbsorption = 9
-        ctDeduction = 2
+        ctAbsorption = [Deduction]
+        ctDeduction = [Tax]
         CutoffTax = Deduction
         Ded = 2
         Deduct = 2
@@ -3226,8 +3226,8 @@ Public Class cEnum
         TaxDeposit = [Tax]
         Taxes = 1
         Taxes_Withheld_Exempt = 24
-        TaxPaid = 25
-        TaxWithheld = 26
+        TaxPaid = [Deduction]
+        TaxWithheld = [Tax]
         WageTax = [Tax]
         Deposit = 28
         NonTaxPay = 29

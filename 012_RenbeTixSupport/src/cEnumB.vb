@@ -938,7 +938,7 @@ Public Class cEnumB
     Recipient = 2
     Accounts = 3
     cCustom = 4
-    cmMan = 5
+    cmMan = Recipient
     Custom_Tab_Item = 6
     CustomComment = 7
     CustomField = 8
@@ -2562,7 +2562,7 @@ Public Class cEnumB
     [Boolean] = 315
     Boxes = Box1099
     CanDed = Deduction
-    Check = 318
+    Check = PredefinedText
     Check_Totals = Predefined
     CheckDate = 320
     CheckNumber = 321
@@ -2608,7 +2608,7 @@ Public Class cEnumB
     DedBeforeTaxRate = 361
     DedConCan = Deduction
     DedRates = 363
-    Deductions = 364
+    Deductions = Deduction1099
     DeductionsRate = 365
     DHourly = Incomes_Hourly
     DPiece = Incomes_Piecework
@@ -2737,7 +2737,7 @@ Public Class cEnumB
     sections = 490
     StateTaxes = 491
     Summary = Predefined
-    Taxes = 493
+    Taxes = Tax1099
     TaxesAndDeductions = Tax
     TaxRates = 495
     Tm_Hourly = Incomes_Hourly
@@ -3837,14 +3837,14 @@ Public Class cEnumB
   End Enum
 
   Public Enum CoCustomId
-    Custom_Field_0 = 1
-    Custom_Field_1 = 2
-    Custom_Field_2 = 3
-    Custom_Field_3 = 4
-    Custom_Field_4 = 5
-    Custom_Field_5 = 6
-    Custom_Field_6 = 7
-    Custom_Field_7 = 8
+    Custom_Field_0 = 0
+    Custom_Field_1 = 1
+    Custom_Field_2 = 2
+    Custom_Field_3 = 3
+    Custom_Field_4 = 4
+    Custom_Field_5 = 5
+    Custom_Field_6 = 6
+    Custom_Field_7 = 7
   End Enum
 
   Public Enum CoLaborCustom

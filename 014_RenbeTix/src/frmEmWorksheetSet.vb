@@ -129,7 +129,7 @@ Public Class frmEmWorksheetSet
             ' #### Abbreviation ####
             lo_RpItem.Abbreviation = CStr(lo_Rdr("Abbreviation"))
             ' #### Family ####
-            lo_RpItem.Family = RpItemFamily.Deductions
+            lo_RpItem.Family = RpItemFamily.Deduction
             ' #### Index ####
             lo_RpItem.IdItem = CInt(lo_Rdr("Id"))
             ' #### Add this to the listbox ####

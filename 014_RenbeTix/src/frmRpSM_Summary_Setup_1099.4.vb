@@ -134,7 +134,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 			lo_RecordItem.Title = l_DataReader.Item("Title")
 			lo_RecordItem.Abbreviation = l_DataReader.Item("Abbreviation")
-			lo_RecordItem.Family = cEnumB.RpItemFamily.Tax
+			lo_RecordItem.Family = cEnumB.RpItemFamily.Tax1099
 			lo_RecordItem.IdItem = CShort(l_DataReader.Item("Id"))
 
 			lstTax.Items.Add(lo_RecordItem)
@@ -154,7 +154,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 			lo_RecordItem.Title = l_DataReader.Item("Title")
 			lo_RecordItem.Abbreviation = l_DataReader.Item("Abbreviation")
-			lo_RecordItem.Family = cEnumB.RpItemFamily.Deduction
+			lo_RecordItem.Family = cEnumB.RpItemFamily.Deduction1099
 			lo_RecordItem.IdItem = CShort(l_DataReader.Item("Id"))
 
 			lstTax.Items.Add(lo_RecordItem)

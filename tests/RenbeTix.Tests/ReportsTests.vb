@@ -798,9 +798,14 @@ Public Class ReportsTests
     Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
-  ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it.</summary>
+  Private Shared mi_DropIndex As Integer = 1000
+
+  ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it:
+  ''' the copy a press on the entry drags, under an index of its own.</summary>
   Private Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
-    Dim lo_Item As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
+    Dim lo_Entry As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
+    mi_DropIndex += 1
+    Dim lo_Item As New clsRpItem With {.Title = lo_Entry.Title, .Abbreviation = lo_Entry.Abbreviation, .Family = lo_Entry.Family, .IdItem = lo_Entry.IdItem, .Index = mi_DropIndex}
     Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
     GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Box, {lo_Args})
   End Sub
@@ -808,9 +813,11 @@ Public Class ReportsTests
   <Fact>
   Public Sub Form1099SummaryAndCombinedUser4ReportsSetUpWithACompensationAskTheirDatesAndGiveTheRecipientsPayments()
     TaxReportsTests.StartWithCompany("Juniper Orchards")
-    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' 10% of each 1,500.00 payment withheld as federal income tax.
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
+    Dim ls_Tax As String = CStr(ActivitiesMenuTests.Scalar("SELECT Title FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed)))
     ' The Reports window's Summary and Combined User 4 setups: the nonemployee compensation dropped on the
-    ' second column, and OK.
+    ' second column, the federal tax on the third and the total taxes on the fourth, and OK.
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
@@ -818,12 +825,16 @@ Public Class ReportsTests
       Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
       CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup_1099)(Sub(f)
                                                                     DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                    DropOn(f.lstTax, ls_Tax, f.drp02)
+                                                                    DropOn(f.lstOther, "Total Taxes", f.drp03)
                                                                     f.btnOK.PerformClick()
                                                                   End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbSM_User3, {Nothing, Nothing})
       Application.DoEvents()
       CheckTests.WhenShown(Of RenbeTix.frmRpCM_Combined_Setup_1099)(Sub(f)
                                                                      DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                     DropOn(f.lstTax, ls_Tax, f.drp02)
+                                                                     DropOn(f.lstOther, "Total Taxes", f.drp03)
                                                                      f.btnOK.PerformClick()
                                                                    End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbCM_User3, {Nothing, Nothing})
@@ -833,15 +844,21 @@ Public Class ReportsTests
     End Using
     Assert.Empty(lo_Failures)
 
-    ' Reports > Form 1099 > Summary > User 4, over the 2006 it asks for: the recipient's two payments.
+    ' Reports > Form 1099 > Summary > User 4, over the 2006 it asks for: the recipient's two payments and
+    ' the tax withheld from them, in the tax's column and the total taxes.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_User3, True)
     Assert.Equal(cEnumR.RpIdentifier.SM_User3_1099, RenbeTix.modMain.go_RpController.Identifier)
     Assert.Equal(#1/1/2006#, RenbeTix.modMain.go_RpController.DateStart)
     Dim li_Col As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
     Assert.Equal(cEnumB.RpItemFamily.Compensation, CType(RenbeTix.modMain.go_RpController.RpItemAL(li_Col), clsRpItem).Family)
     Assert.Equal({3000D, 3000D}, SummaryRows().Select(Function(r) r(li_Col)).ToArray())
+    For li_TaxCol As Integer = 2 To 3
+      Dim li_Tax As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = li_TaxCol)
+      Assert.Equal({300D, 300D}, SummaryRows().Select(Function(r) r(li_Tax)).ToArray())
+    Next
 
-    ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment in its quarter column.
+    ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment, tax and total taxes in their
+    ' quarter columns.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099CM_User3, True)
     Assert.Equal(cEnumR.RpIdentifier.CM_User3_1099, RenbeTix.modMain.go_RpController.Identifier)
     Assert.Equal(#1/1/2006#, RenbeTix.modMain.go_RpController.DateStart)
@@ -849,6 +866,11 @@ Public Class ReportsTests
     Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
     Dim lo_Cell As Object = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Col)
     Assert.Equal(1500D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+    For li_TaxCol As Integer = 2 To 3
+      Dim li_Tax As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = li_TaxCol)
+      lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Tax)
+      Assert.Equal(150D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+    Next
   End Sub
 
   <Fact>
