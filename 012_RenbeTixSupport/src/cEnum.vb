@@ -1054,7 +1054,7 @@ Public Class cEnum
         EmployerMatch = CoHourly
         Factor = 236
         FederalFormula = 1
-        FITW = 237
+        FITW = Federal
         FixedAmount = 6
         FixedByPay = 238
         FixedRate = 239
@@ -1089,7 +1089,7 @@ Public Class cEnum
         LegacyCredit = 260
         LocalCivilTaxes = IN_County
         LocalResearch = Variable
-        Match = 263
+        Match = MatchTips
         MU_AggregatePercentage = 264
         MU_AnnualAmount = 265
         MU_CompanyHourlyRate = 266
@@ -1160,15 +1160,18 @@ Public Class cEnum
         PerStepOT = 315
         PieceRate = 14
         PositiveGross = 316
-        PurchaseRate = 317
-        PurchaseRateAdd = 318
-        PurchaseRateAddDivide = 319
-        PurchaseRateDivide = 320
-        PurchaseRateMultiply = 321
-        PurchaseRateSubtract = 322
-        PurchaseRateSubtractDivide = 323
+        ' The employee deduction window's purchase-rate kinds take their rate from the setup window it
+        ' names (Department, Job Code, Job Class, Job Category), which lists the deductions at 200/210,
+        ' 201/211, 202/212, 203/213: the first four the hourly, the other four the percent kinds.
+        PurchaseRate = Hourly_Dp
+        PurchaseRateAdd = Hourly_J3
+        PurchaseRateAddDivide = Percent_J2
+        PurchaseRateDivide = Hourly_J2
+        PurchaseRateMultiply = Hourly_J1
+        PurchaseRateSubtract = Percent_Dp
+        PurchaseRateSubtractDivide = Percent_J1
         RateOfGross = Percent
-        RateTimesGrossSubtractPurchaseRate = 325
+        RateTimesGrossSubtractPurchaseRate = Percent_J3
         Reported = Variable
         ScheduleD = 327
         SickHours = 328

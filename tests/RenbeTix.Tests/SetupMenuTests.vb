@@ -944,4 +944,87 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The deduction windows name every calculation they offer: the company tax and deduction windows, and an
+  ''' employee's deduction window (as tech support sees it, with the department and job rate kinds). A
+  ''' deduction set there to "Percent, Department Rate" takes the rate Company Setup gives it for the department.
+  ''' </summary>
+  <Fact>
+  Public Sub TheDeductionWindowsNameTheirCalculationsAndADepartmentRatePercentIsPaid()
+    StartWithCompany("Cedar Hollow Mill")
+    Dim li_Union As Integer = ActivitiesMenuTests.CoDed("Union Dues")
+    Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("101", "Lund", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_Union, 0D)})
+    RenbeTix.modMain.go_Program.TechSupport = True
+    Try
+      Using lo_Watch As New DialogWatch
+        For Each lo_Item In {New With {.Menu = RenbeTix.modMain.fMain.mnuSetupTax, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Tax},
+                             New With {.Menu = RenbeTix.modMain.fMain.mnuSetupDed, .Factor = RenbeTix.Support.cEnumB.PayrollFactor.Deduction}}
+          lo_Item.Menu.PerformClick()
+          Application.DoEvents()
+          Using lo_List As New OnForm(Of RenbeTix.frmCoDedMod)(Sub(f)
+                                                               Dim lo_Names = f.cboCalculation.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(i) i.Display.Trim()).ToList()
+                                                               Assert.True(lo_Names.Count > 0 AndAlso Not lo_Names.Any(Function(n) n = "" OrElse n = "Unknown"), String.Join(" | ", lo_Names))
+                                                               f.btnCancel.PerformClick()
+                                                             End Sub)
+            RenbeTix.frmCoFacSel.DefInstance(lo_Item.Factor).btnAdd.PerformClick()
+            Assert.True(lo_List.Done AndAlso lo_List.Error Is Nothing, CStr(lo_List.Error?.Message))
+          End Using
+        Next
+        CloseWindows()
+
+        ' Setup > Employees > Modify > Deductions > Modify: the employee's union dues at the department's percent.
+        RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+        Application.DoEvents()
+        Dim lo_Sel As RenbeTix.frmEmSel = RenbeTix.frmEmSel.DefInstance
+        lo_Sel.btnFind.PerformClick()
+        Application.DoEvents()
+        Dim lo_Find As RenbeTix.frmEmFind = Application.OpenForms.OfType(Of RenbeTix.frmEmFind)().Single()
+        lo_Find.txtSearch.Text = "Lund"
+        lo_Find.btnSearch.PerformClick()
+        Application.DoEvents()
+        lo_Find.lsv.Items(0).Selected = True
+        lo_Find.btnModify.PerformClick()
+        Application.DoEvents()
+        Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+        lo_Mod.tbs.SelectedTab = lo_Mod.tabDeductions
+        Application.DoEvents()
+        lo_Mod.lsvDed.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Union Dues").Selected = True
+        Using lo_Ded As New OnForm(Of RenbeTix.frmEmDedMod)(Sub(f)
+                                                               Dim lo_Names = f.cboCalculation.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(i) i.Display.Trim()).ToList()
+                                                               For Each ls_Name As String In {"Federal Formula", "Match Tips", "Hourly, Department Rate", "Hourly, Job Code Rate", "Hourly, Job Class Rate",
+                                                                                              "Hourly, Job Category Rate", "Percent, Department Rate", "Percent, Job Code Rate", "Percent, Job Class Rate", "Percent, Job Category Rate"}
+                                                                 Assert.True(lo_Names.Contains(ls_Name), ls_Name & ": " & String.Join(" | ", lo_Names))
+                                                               Next
+                                                               f.cboCalculation.SelectedItem = f.cboCalculation.Items.Cast(Of RenbeTix.Support.cListItem)().Single(Function(i) i.Display = "Percent, Department Rate")
+                                                               Assert.Equal("Set in Department Setup", f.txtRate.Text)
+                                                               f.btnOK.PerformClick()
+                                                             End Sub)
+          lo_Mod.btnDedModify.PerformClick()
+          Assert.True(lo_Ded.Done AndAlso Not lo_Ded.Failed AndAlso lo_Ded.Error Is Nothing, "Ded: " & String.Join(" | ", lo_Watch.Messages) & " " & CStr(lo_Ded.Error?.Message))
+        End Using
+        lo_Mod.btnOK.PerformClick()
+        Application.DoEvents()
+        CloseWindows()
+
+        ' The department window (Company Setup's Jobs page, shown with job costing) lists the union dues; rate 2.
+        Using lo_Job As New OnForm(Of RenbeTix.frmCoJobMod)(Sub(f)
+                                                               Assert.Equal(1, f.grd.Rows)
+                                                               Assert.Equal("Union Dues", f.grd.Row(0).Cell(2).Text)
+                                                               f.grd.Row(0).Cell(3).Text = "2"
+                                                               f.btnOK.PerformClick()
+                                                             End Sub)
+          Assert.Equal(DialogResult.OK, New RenbeTix.frmCoJobMod(New N06S.clsCoJob(1, RenbeTix.Support.cEnum.JobType.Department), True).ShowDialog(RenbeTix.modMain.fMain))
+          Assert.True(lo_Job.Error Is Nothing, CStr(lo_Job.Error?.Message))
+        End Using
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+    Finally
+      RenbeTix.modMain.go_Program.TechSupport = False
+    End Try
+    ' 40 h x 15.00 = 600.00; the dues are 2% of it.
+    Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Assert.Equal(600D, lo_Py.GrossPay)
+    Assert.Equal(12D, lo_Py.DedAL.Cast(Of N06S.clsPyDed)().Single(Function(d) d.IdCoDed = li_Union).Amount)
+  End Sub
+
 End Class
