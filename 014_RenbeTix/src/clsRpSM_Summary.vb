@@ -944,7 +944,7 @@ ExitSub:
     'Gather the ids of contractees with paychecks in the selected period, and other ids of the report items
     Dim loCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand
     loCommand.Connection = go_Company.Connection
-    loCommand.CommandText = "SELECT DISTINCT aRc.Id, aRc.Status, Prefix, FirstName, MiddleName, LastName, Suffix, SSAN, FederalEIN, DateOfBirth, HomePhone, EmergencyPhone, SpouseName, ContactName, MobilePhone, Sex, Race, ListPosition "
+    loCommand.CommandText = "SELECT DISTINCT aRc.Id, aRc.Status, Prefix, FirstName, MiddleName, LastName, Suffix, SSAN, FederalEIN, DateOfBirth, HomePhone, EmergencyPhone, SpouseName, ContactName, MobilePhone, Sex, Race, DateTerminated, aRc.Frequency, ListPosition "
     Select Case go_RpController.MiscIntA
       Case 0, 1    'Include only recipients with payments with pay dates within the selected period
         loCommand.CommandText &= "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " &

@@ -832,9 +832,15 @@ Public Class ReportsTests
     Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
-  ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it.</summary>
+  ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it:
+  ''' a copy under the window's next index (so a later drop elsewhere does not flag it).</summary>
   Private Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
-    Dim lo_Item As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
+    Dim lo_Entry As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
+    Dim lo_Form As Form = ao_List.FindForm()
+    Dim lo_MaxIndex As FieldInfo = lo_Form.GetType.GetField("mi_MaxIndex", BindingFlags.NonPublic Or BindingFlags.Instance)
+    lo_MaxIndex.SetValue(lo_Form, CInt(lo_MaxIndex.GetValue(lo_Form)) + 1)
+    Dim lo_Item As New clsRpItem With {.Family = lo_Entry.Family, .IdItem = lo_Entry.IdItem, .Title = lo_Entry.Title,
+                                       .Abbreviation = lo_Entry.Abbreviation, .Index = CInt(lo_MaxIndex.GetValue(lo_Form))}
     Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
     GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Box, {lo_Args})
   End Sub
@@ -843,21 +849,29 @@ Public Class ReportsTests
   Public Sub Form1099SummaryAndCombinedUser4ReportsSetUpWithACompensationAskTheirDatesAndGiveTheRecipientsPayments()
     TaxReportsTests.StartWithCompany("Juniper Orchards")
     TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
-    ' The Reports window's Summary and Combined User 4 setups: the nonemployee compensation dropped on the
-    ' second column, and OK.
+    ' The Reports window's Summary and Combined User 4 setups: their recipient lists titled (no "<>"), the
+    ' nonemployee compensation dropped on the second column, the social security number on a third
+    ' (Summary: the date of termination on a fourth), and OK.
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
       Application.DoEvents()
       Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
       CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup_1099)(Sub(f)
+                                                                    Assert.DoesNotContain("<>", f.lstMan.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
                                                                     DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                    f.nudColumns.Value = 4
+                                                                    DropOn(f.lstMan, "Social Security Number", f.drp02)
+                                                                    DropOn(f.lstMan, "Date of Termination", f.drp03)
                                                                     f.btnOK.PerformClick()
                                                                   End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbSM_User3, {Nothing, Nothing})
       Application.DoEvents()
       CheckTests.WhenShown(Of RenbeTix.frmRpCM_Combined_Setup_1099)(Sub(f)
+                                                                     Assert.DoesNotContain("<>", f.lstMan.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
                                                                      DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                     f.nudColumns.Value = 3
+                                                                     DropOn(f.lstMan, "Social Security Number", f.drp02)
                                                                      f.btnOK.PerformClick()
                                                                    End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbCM_User3, {Nothing, Nothing})
@@ -874,6 +888,9 @@ Public Class ReportsTests
     Dim li_Col As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
     Assert.Equal(cEnumB.RpItemFamily.Compensation, CType(RenbeTix.modMain.go_RpController.RpItemAL(li_Col), clsRpItem).Family)
     Assert.Equal({3000D, 3000D}, SummaryRows().Select(Function(r) r(li_Col)).ToArray())
+    Dim lo_SmRow As Object = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)(0)
+    Dim lo_SmCell As Object = CType(lo_SmRow.GetType.GetField("SmItemAL").GetValue(lo_SmRow), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 2))
+    Assert.Equal("212-45-6789", CStr(lo_SmCell.GetType.GetField("Text").GetValue(lo_SmCell)))
 
     ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment in its quarter column.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099CM_User3, True)
@@ -883,6 +900,8 @@ Public Class ReportsTests
     Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
     Dim lo_Cell As Object = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Col)
     Assert.Equal(1500D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+    lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 2))
+    Assert.Equal("212-45-6789", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
   End Sub
 
   <Fact>
