@@ -832,14 +832,15 @@ Public Class ReportsTests
     Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
-  Private Shared mi_DropIndex As Integer = 1000
-
   ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it:
-  ''' the copy a press on the entry drags, under an index of its own.</summary>
+  ''' a copy under the window's next index (so a later drop elsewhere does not flag it).</summary>
   Private Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
     Dim lo_Entry As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
-    mi_DropIndex += 1
-    Dim lo_Item As New clsRpItem With {.Title = lo_Entry.Title, .Abbreviation = lo_Entry.Abbreviation, .Family = lo_Entry.Family, .IdItem = lo_Entry.IdItem, .Index = mi_DropIndex}
+    Dim lo_Form As Form = ao_List.FindForm()
+    Dim lo_MaxIndex As FieldInfo = lo_Form.GetType.GetField("mi_MaxIndex", BindingFlags.NonPublic Or BindingFlags.Instance)
+    lo_MaxIndex.SetValue(lo_Form, CInt(lo_MaxIndex.GetValue(lo_Form)) + 1)
+    Dim lo_Item As New clsRpItem With {.Family = lo_Entry.Family, .IdItem = lo_Entry.IdItem, .Title = lo_Entry.Title,
+                                       .Abbreviation = lo_Entry.Abbreviation, .Index = CInt(lo_MaxIndex.GetValue(lo_Form))}
     Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
     GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Box, {lo_Args})
   End Sub
@@ -850,25 +851,33 @@ Public Class ReportsTests
     ' 10% of each 1,500.00 payment withheld as federal income tax.
     TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
     Dim ls_Tax As String = CStr(ActivitiesMenuTests.Scalar("SELECT Title FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed)))
-    ' The Reports window's Summary and Combined User 4 setups: the nonemployee compensation dropped on the
-    ' second column, the federal tax on the third and the total taxes on the fourth, and OK.
+    ' The Reports window's Summary and Combined User 4 setups: their recipient lists titled (no "<>"), the
+    ' nonemployee compensation dropped on the second column, the federal tax on the third, the total taxes on
+    ' the fourth, the social security number on a fifth (Summary: the date of termination on a sixth), and OK.
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
       Application.DoEvents()
       Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
       CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup_1099)(Sub(f)
+                                                                    Assert.DoesNotContain("<>", f.lstMan.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
                                                                     DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                    f.nudColumns.Value = 6
                                                                     DropOn(f.lstTax, ls_Tax, f.drp02)
                                                                     DropOn(f.lstOther, "Total Taxes", f.drp03)
+                                                                    DropOn(f.lstMan, "Social Security Number", f.drp04)
+                                                                    DropOn(f.lstMan, "Date of Termination", f.drp05)
                                                                     f.btnOK.PerformClick()
                                                                   End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbSM_User3, {Nothing, Nothing})
       Application.DoEvents()
       CheckTests.WhenShown(Of RenbeTix.frmRpCM_Combined_Setup_1099)(Sub(f)
+                                                                     Assert.DoesNotContain("<>", f.lstMan.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
                                                                      DropOn(f.lstCmp, "Nonemployee Compensation", f.drp01)
+                                                                     f.nudColumns.Value = 5
                                                                      DropOn(f.lstTax, ls_Tax, f.drp02)
                                                                      DropOn(f.lstOther, "Total Taxes", f.drp03)
+                                                                     DropOn(f.lstMan, "Social Security Number", f.drp04)
                                                                      f.btnOK.PerformClick()
                                                                    End Sub, lo_Failures)
       GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbCM_User3, {Nothing, Nothing})
@@ -890,6 +899,9 @@ Public Class ReportsTests
       Dim li_Tax As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = li_TaxCol)
       Assert.Equal({300D, 300D}, SummaryRows().Select(Function(r) r(li_Tax)).ToArray())
     Next
+    Dim lo_SmRow As Object = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)(0)
+    Dim lo_SmCell As Object = CType(lo_SmRow.GetType.GetField("SmItemAL").GetValue(lo_SmRow), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 4))
+    Assert.Equal("212-45-6789", CStr(lo_SmCell.GetType.GetField("Text").GetValue(lo_SmCell)))
 
     ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment, tax and total taxes in their
     ' quarter columns.
@@ -905,6 +917,8 @@ Public Class ReportsTests
       lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Tax)
       Assert.Equal(150D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
     Next
+    lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 4))
+    Assert.Equal("212-45-6789", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
   End Sub
 
   <Fact>
