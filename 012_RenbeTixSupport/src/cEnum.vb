@@ -944,7 +944,7 @@ Public Class cEnum
         UNEMPLOYMENT_EE_NJ = 1398
         Unemployment_Employee = 1399
         Unemployment_Employer = 1400
-        UnemploymentIns = 1401
+        UnemploymentIns = StateUI                   ' CA DE-6's lookups: the state's unemployment and withholding deductions
         UnemploymentInsurance = 1402
         UnemploymentTax = 1403
         W2 = 1404
@@ -956,7 +956,7 @@ Public Class cEnum
         WageFund = 1408
         WAStIIF = 1409
         WAWRF = 1410
-        WHold_CA = 1411
+        WHold_CA = State
         WI = 1412
         Withheld = 1413
         Worked_In_NC = StateUI

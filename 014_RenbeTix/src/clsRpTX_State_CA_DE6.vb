@@ -32,7 +32,7 @@ Public Class clsRpTX_State_CA_DE6
     Dim lx_TotalWHTax As Decimal
     Dim li_Employees As Integer
 
-    Dim li_Qtr As Integer = cGen.Quarter(go_RpController.DateEnd)
+    Dim li_Qtr As Integer = cGen.Quarter(go_RpController.DateEnd) + 1   ' cGen.Quarter counts the quarters from 0
 
     Dim li_Mo1 As Integer = 0
     Dim li_Mo2 As Integer = 0

@@ -345,12 +345,14 @@ Public Class TaxReportsTests
 
   ''' <summary>
   ''' Another state's forms in Reports > Tax Reports > State: titled, each asks its quarter and draws its page, and the
-  ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A through the shared state class, Michigan's
-  ''' UIA 1017 through its own).
+  ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A and Wisconsin's UC-7823 through the shared
+  ''' state class, Michigan's UIA 1017 and California's DE-6 through their own; California's DE-7 asks its year).
   ''' </summary>
   <Theory>
   <InlineData("PA", "Pennsylvania", "PA Form UC-2 Employer's Report of Unemployment Compensation|PA Form UC-2A Employer's Quarterly Report of Wages Paid to Each Employee")>
   <InlineData("MI", "Michigan", "MI UIA 1017 Wage Detail Report")>
+  <InlineData("CA", "California", "CA DE-6 Quarterly Wage and Withholding Report|CA DE-7 Annual Reconciliation Statement|CA DE-88ALL Payroll Tax Deposit")>
+  <InlineData("WI", "Wisconsin", "WI UC-101 Quarterly Contribution Report|WI UC-101A Quarterly Contribution Report|WI UC-7823 Quarterly Wage Report")>
   Public Sub AStatesFormsInTheStateListAreTitledAskTheirDatesAndListThePaysWages(ByVal as_State As String, ByVal as_Name As String, ByVal as_Titles As String)
     StartWithCompany("Tollgate Cooperage")
     AddStateUI(as_State, as_Name)
@@ -376,18 +378,18 @@ Public Class TaxReportsTests
         Assert.Empty(lo_Watch.Messages)
       End Using
       Assert.Empty(lo_Failures)
-      Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+      Assert.Equal(If(lo_Item.Id = cEnumR.RpIdentifier.TX_CA_DE7, #12/31/2006#, #3/31/2006#), RenbeTix.modMain.go_RpController.DateEnd)
       Assert.Equal(1, DrawPages())
       Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
       Application.DoEvents()
     Next
 
-    ' The last form's list of employees: each one's quarter wages.
+    ' The wage list form's list of employees (the last form; California's DE-6): each one's quarter wages.
     Dim lo_Wages As New List(Of Decimal)
-    If as_State = "PA" Then
+    If as_State = "PA" OrElse as_State = "WI" Then
       lo_Wages.AddRange(ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL").Cast(Of Object)().Take(2).Select(Function(r) FieldOf(Of Decimal)(r, "SubjectWages")))
     Else
-      For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_MI_UA1017), "doc").SelectNodes("//Employee/UIWages")
+      For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(If(as_State = "MI", GetType(RenbeTix.clsRpTX_State_MI_UA1017), GetType(RenbeTix.clsRpTX_State_CA_DE6)), "doc").SelectNodes("//Employee/UIWages")
         lo_Wages.Add(CDec(lo_Em.InnerText))
       Next
     End If
