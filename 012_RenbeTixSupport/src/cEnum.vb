@@ -1215,7 +1215,7 @@ Public Class cEnum
         Company
         cCompany = Company
         Combination = 4
-        ctIsEmployee = 5
+        ctIsEmployee = Employee
         eCompanyEmployee = Employee
         eCompanyOnly = 2
         Ee = Employee

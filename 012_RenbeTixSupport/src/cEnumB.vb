@@ -2361,10 +2361,10 @@ Public Class cEnumB
     Comma = 1
     Semicolon = 2
     Space = 3
-    S_comma = 4
-    S_semicolon = 5
-    S_space = 6
-    S_tab = 7
+    S_comma = Comma
+    S_semicolon = Semicolon
+    S_space = Space
+    S_tab = Tab
     Semi_Colon = 8
   End Enum
 
@@ -2566,7 +2566,7 @@ Public Class cEnumB
     Check_Totals = Predefined
     CheckDate = 320
     CheckNumber = 321
-    Closing_Accounts = 322
+    Closing_Accounts = WSOther
     CmpHr = BatchCompensationHours
     Co = 324
     CoDedicated = 325
@@ -2609,7 +2609,7 @@ Public Class cEnumB
     DedConCan = Deduction
     DedRates = 363
     Deductions = Deduction1099
-    DeductionsRate = 365
+    DeductionsRate = Deduction
     DHourly = Incomes_Hourly
     DPiece = Incomes_Piecework
     DSales = Incomes_Sales
@@ -2620,10 +2620,10 @@ Public Class cEnumB
     Em = Management
     EmCustom = 374
     EmData = Management
-    EmField = 376
-    EmFieldRate = 377
+    EmField = WSCustomEm
+    EmFieldRate = WSCustomEmRate
     Employee = Management
-    Employee_Custom = 379
+    Employee_Custom = WSCustomEmRate
     EmployeeNonTaxableLv = LeaveEarned
     EmployeeTaxableLv = LeaveUsed
     EmployeeTaxDed = Tax
@@ -2663,7 +2663,7 @@ Public Class cEnumB
     Incomes_Hourly = BatchIncomeHours
     Incomes_Piecework = BatchIncomePieces
     Incomes_Sales = BatchIncomeSales
-    IncomesRate = 419
+    IncomesRate = Income
     Increasing = Income
     JournalCumulative = Compensation
     JournalIncreasing = Income
@@ -2674,7 +2674,7 @@ Public Class cEnumB
     Leave_Earn = LeaveEarned
     Leave_Used = LeaveUsed
     LeaveE = 429
-    LeaveRate = 430
+    LeaveRate = Leave
     LeaveU = 431
     LP1099MISC = Box1099
     lRpCoCustCust = 433
@@ -2699,9 +2699,9 @@ Public Class cEnumB
     NonQual457 = 452
     [Nothing] = 453
     Number = 454
-    Other = 455
+    Other = WSOther
     OtherDP = Predefined
-    OtherRate = 457
+    OtherRate = Employee
     Others = Predefined
     PaBox = Box1099
     PaCmp = Compensation
@@ -3027,20 +3027,20 @@ Public Class cEnumB
     NameLastFirst = Suffix
     NameMiddle = MIddleName
     NameSuffix = Suffix
-    OtherEmployeeChequeAmount = 293
-    OtherEmployeeChequeNumber = 294
-    OtherEmployeeDueAmount = 295
-    OtherEmployeeGrossAmount = 296
-    OtherEmployeeHourlyRate = 297
-    OtherEmployeeUnionChequeNumber = 298
-    OtherEmployerChequeNumber = 299
-    OtherEmployerCurrentDueAmount = 300
-    OtherEmployerDueChequeNumber = 301
+    OtherEmployeeChequeAmount = EmNumber
+    OtherEmployeeChequeNumber = DefaultDepartment
+    OtherEmployeeDueAmount = Frequency
+    OtherEmployeeGrossAmount = SSAN
+    OtherEmployeeHourlyRate = Badge
+    OtherEmployeeUnionChequeNumber = DefaultJobCategory
+    OtherEmployerChequeNumber = DefaultJobCode
+    OtherEmployerCurrentDueAmount = DateHired
+    OtherEmployerDueChequeNumber = DefaultJobClass
     PayDate = DateOfBirth
     PayerId = Account
     Payfrequency = 304
     PayPeriods = 305
-    PayrollCategory = 306
+    PayrollCategory = NoPay
     PayType = Frequency
     PeriodBeginDate = HomePhone
     PeriodEndDate = DateHired
@@ -3057,7 +3057,7 @@ Public Class cEnumB
     ReceiverName = EmailAddress
     ReceiverPhone = HomePhone
     ReleaseDate = 322
-    RemainingHours = 323
+    RemainingHours = Blank
     ReportGroup = RetireDateEnrollment
     Soc = SSAN
     SS = 326

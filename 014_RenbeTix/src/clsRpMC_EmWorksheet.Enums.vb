@@ -1,26 +1,28 @@
 Partial Public Class clsRpMC_EmWorksheet
 
     ''' <summary>
-    ''' Employee fields a worksheet column can show (IdItem of an item of family Employee).
+    ''' Employee fields a worksheet column can show, as frmEmWorksheetSet lists them: IdItem of an
+    ''' item of family Employee (its filled-in management items), or of Employee_Custom (the custom
+    ''' field's number 0-7).
     ''' </summary>
     Private Enum RpItemEmployee
-        SSN = 1
-        EMCode = 2
-        Badge = 3
-        PayFrequency = 4
-        DateHired = 5
-        JobDepartment = 6
-        Job1 = 7
-        Job2 = 8
-        Job3 = 9
-        Custom0 = 10
-        Custom1 = 11
-        Custom2 = 12
-        Custom3 = 13
-        Custom4 = 14
-        Custom5 = 15
-        Custom6 = 16
-        Custom7 = 17
+        SSN = Support.cEnumB.RpManagementItem.SSAN
+        EMCode = Support.cEnumB.RpManagementItem.EmNumber
+        Badge = Support.cEnumB.RpManagementItem.Badge
+        PayFrequency = Support.cEnumB.RpManagementItem.Frequency
+        DateHired = Support.cEnumB.RpManagementItem.DateHired
+        JobDepartment = Support.cEnumB.RpManagementItem.DefaultDepartment
+        Job1 = Support.cEnumB.RpManagementItem.DefaultJobCode
+        Job2 = Support.cEnumB.RpManagementItem.DefaultJobClass
+        Job3 = Support.cEnumB.RpManagementItem.DefaultJobCategory
+        Custom0 = 0
+        Custom1 = 1
+        Custom2 = 2
+        Custom3 = 3
+        Custom4 = 4
+        Custom5 = 5
+        Custom6 = 6
+        Custom7 = 7
     End Enum
 
 End Class

@@ -355,7 +355,7 @@ Public Class clsRpSM_Summary
           lo_Totals.SmItemAL.Item(C) = lo_SmTTItem
         End If
         If lo_SmItem.Family = 1 Then
-          ' 8 sums employee-paid deductions, 9 employee-paid absorptions, and 10 everything the
+          ' 8 sums the employee-paid taxes, 9 the employee-paid deductions, and 10 everything the
           ' employee pays whatever its TaxDed.
           If lo_SmItem.IdItem = 8 AndAlso (CInt(loReader("TaxDed")) = cEnum.TaxDed.ctDeduction And CInt(loReader("Payer")) = cEnum.DedPayer.ctIsEmployee) Then
             lo_SmItem.IsInUse = True

@@ -86,7 +86,7 @@ Public Class frmEmWorksheetSet
             End Select
 
             ' #### Family ####
-            lo_RpItem.Family = RpItemFamily.Incomes
+            lo_RpItem.Family = RpItemFamily.WSIncome
             ' #### Index ####
             lo_RpItem.IdItem = CInt(lo_Rdr("Id"))
             ' #### Add this to the listbox ####
@@ -129,7 +129,7 @@ Public Class frmEmWorksheetSet
             ' #### Abbreviation ####
             lo_RpItem.Abbreviation = CStr(lo_Rdr("Abbreviation"))
             ' #### Family ####
-            lo_RpItem.Family = RpItemFamily.Deduction
+            lo_RpItem.Family = RpItemFamily.WSDeduction
             ' #### Index ####
             lo_RpItem.IdItem = CInt(lo_Rdr("Id"))
             ' #### Add this to the listbox ####

@@ -9,8 +9,8 @@ Partial Public Class frmRpSM_Summary_Setup
     Private Const cv_OtherIdHoursTotal As Integer = 5
     Private Const cv_OtherIdPiecesTotal As Integer = 6
     Private Const cv_OtherIdSalesTotal As Integer = 7
-    Private Const cv_OtherIdDeductionsTotal As Integer = 8
-    Private Const cv_OtherIdTaxesTotal As Integer = 9
+    Private Const cv_OtherIdDeductionsTotal As Integer = 9
+    Private Const cv_OtherIdTaxesTotal As Integer = 8
     Private Const cv_OtherIdTaxesDeductionsTotal As Integer = 10
     Private Const cv_OtherIdLeaveEarnedTotal As Integer = 11
     Private Const cv_OtherIdLeaveUsedTotal As Integer = 12

@@ -1129,6 +1129,18 @@ Public Class ActivitiesMenuTests
       MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActWorksheets)
       Dim lo_Sheets As RenbeTix.frmEmWorksheetSel = OpenForm(Of RenbeTix.frmEmWorksheetSel)()
       Assert.Equal(2, lo_Sheets.lst.Items.Count)
+      ' Setup: the columns cleared, then the regular wages' rate (filled in) and its hours (left to
+      ' fill in) dropped on the first two, and OK.
+      Dim ls_Regular As String = CStr(Scalar("SELECT Title FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.RegularWages)))
+      CheckTests.WhenShown(Of RenbeTix.frmEmWorksheetSet)(
+        Sub(f)
+          f.btnClear.PerformClick()
+          ReportsTests.DropOn(f.lstIncRate, ls_Regular, f.drp0)
+          ReportsTests.DropOn(f.lstInc, ls_Regular, f.drp1)
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Sheets.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
       lo_Sheets.lst.SetSelected(0, True)
       lo_Sheets.lst.SetSelected(1, True)
       lo_Sheets.btnDisplay.PerformClick()
@@ -1137,6 +1149,21 @@ Public Class ActivitiesMenuTests
       lo_Pages = ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
       Assert.True(TaxFormsTests.CountInk(lo_Pages(0), New Drawing.Rectangle(0, 0, 850, 1100)) > 100, "the worksheet page is blank")
       Assert.Empty(lo_Watch.Messages)
+      ' The report window's File button: each employee's rate, and an empty hours column.
+      Dim ls_File As String = Path.Combine(CommonTests.NewCommonFolder(), "worksheet.csv")
+      CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(
+        Sub(f)
+          f.txtFile.Text = ls_File
+          f.cboDelimiter.SelectedIndex = cEnumB.RpDelimiter.Comma
+          f.chkQuotes.Checked = False
+          f.btnFile.PerformClick()
+          f.Close()
+        End Sub, lo_Failures)
+      RenbeTix.modMain.go_RpController.SendToFile()
+      Assert.Empty(lo_Failures)
+      Dim la_Lines As String() = File.ReadAllLines(ls_File)
+      Assert.Contains(la_Lines, Function(l) l.Contains("Alvarez") AndAlso l.EndsWith(",15.00,"))
+      Assert.Contains(la_Lines, Function(l) l.Contains("Brennan") AndAlso l.EndsWith(",20.00,"))
     End Using
   End Sub
 

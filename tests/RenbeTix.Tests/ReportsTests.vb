@@ -836,12 +836,39 @@ Public Class ReportsTests
 
   ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it:
   ''' the copy a press on the entry drags, under an index of its own.</summary>
-  Private Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
+  Friend Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
     Dim lo_Entry As clsRpItem = ao_List.Items.Cast(Of clsRpItem)().First(Function(i) i.Title = as_Title)
     mi_DropIndex += 1
     Dim lo_Item As New clsRpItem With {.Title = lo_Entry.Title, .Abbreviation = lo_Entry.Abbreviation, .Family = lo_Entry.Family, .IdItem = lo_Entry.IdItem, .Index = mi_DropIndex}
     Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
     GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ao_Box, {lo_Args})
+  End Sub
+
+  <Fact>
+  Public Sub PayrollSummaryUser1SetUpWithTotalTaxesGivesTheTaxesWithheldFromTheEmployee()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' The Reports window's Summary User 1 setup: the total taxes dropped on the second column, and OK.
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup)(Sub(f)
+                                                               DropOn(f.lstOther, "Total Taxes", f.drp01)
+                                                               f.btnOK.PerformClick()
+                                                             End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbSM_User0, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    ' The two pays' gross less their net pay: the employee's taxes, the pays having no deductions.
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.SemiMonthlyUser0, #1/1/2026#, #1/31/2026#)
+    Dim li_Col As Integer = lo_Rp.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
+    Dim ln_Taxes As Decimal = 1400D - la_Py(0).NetPay - la_Py(1).NetPay
+    Assert.True(ln_Taxes > 0D)
+    Assert.Equal(ln_Taxes, SummaryRows()(0)(li_Col))
   End Sub
 
   <Fact>
