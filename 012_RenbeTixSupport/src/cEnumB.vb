@@ -251,7 +251,7 @@ Public Class cEnumB
     SETUP_StateStatus = 1072
     SETUP_StateExemptionsA = 1073
     SETUP_StateExemptionsB = 1074
-    Account = 1075
+    Account = CHECKMICR_Dollars
     AdditionalInfo = CHECK_SignatureBlock
     Addr1 = 1077
     Addr2 = 1078
@@ -261,7 +261,7 @@ Public Class cEnumB
     AddrName = CHECK_Payee
     AdviceToLeft = CHECK_AmountInWords
     Amount = CHECK_AmountWithDollarSign
-    Amount2 = 1085
+    Amount2 = CHECKMICR_Line_AmountNumber
     AmountAsNumber = CHECK_AmountWithoutDollarSign
     AmountCurrency = CHECK_CheckNumber
     AmountInWords = CHECK_AmountInWords
@@ -285,7 +285,7 @@ Public Class cEnumB
     BkNmAd = CHECKMICR_BankNameAndAddress
     BkNmAd300 = ZFOLD_CompanyNameAndAddress
     BoxSecUS = CHECKMICR_BankNameAndAddress
-    Chase = 1109
+    Chase = CHECKMICR_BankNameAndAddress
     ChDateCkNoDt204 = STUB_Date
     ChDateText = CHECK_DateOfCheck
     CheckNo = CHECKMICR_CheckNumber
@@ -296,7 +296,7 @@ Public Class cEnumB
     CkNoLblChNo107 = CHECKMICR_CheckNumber
     CkNoText = CHECK_CheckNumberWithLabel
     CkNumChNo200 = STUB_CheckNumber
-    Class_ = 1120
+    Class_ = CHECKMICR_PayTo4Lines
     CmRcFederalEIN222 = STUBMICR_CompanyFEIN
     CODACCOUNTNO = 1122
     CODACCOUNTNOLABEL = 1123
@@ -331,7 +331,7 @@ Public Class cEnumB
     CustomLabelText1026 = SETUP_Custom6
     CustomLabelText1027 = SETUP_Custom7
     [Date] = CHECK_DateOfCheck
-    Date2 = 1155
+    Date2 = CHECKMICR_Line_Date
     Date250 = STUBMICR_Date
     Date_ = CHECKMICR_Date
     Dated = CHECK_DateOfCheck
@@ -339,9 +339,9 @@ Public Class cEnumB
     DateLblChNo105 = CHECKMICR_Date
     DateLine = CHECKMICR_Line_Date
     DedSectionBox = STUB_DedList
-    DeductionCode = 1163
+    DeductionCode = CHECKMICR_DollarSign
     Department = STUB_Department
-    DepartmentID = 1165
+    DepartmentID = CHECKMICR_Line_AmountScript
     DeptJobCodeCat1030 = SETUP_Dp
     DeptJobCodeCat1031 = SETUP_J1
     DeptJobCodeCat1032 = SETUP_J2
@@ -350,7 +350,7 @@ Public Class cEnumB
     DollarSign = CHECKMICR_DollarSign
     DollarSignLbl = CHECKMICR_DollarSign
     DollarsLblChNo101 = CHECKMICR_Dollars
-    EarningCode = 1174
+    EarningCode = CHECKMICR_Line_Memo
     EchAddr1 = ZFOLD_CompanyNameAndAddress
     EchAddr2 = ZFOLD_PayeeNameAndAddress
     EchBoxCur = STUB_EmNumber
@@ -402,7 +402,7 @@ Public Class cEnumB
     FederalYearNumeric = 1223
     FederalYearString = 1224
     FinAcctNum = 1225
-    Form = 1226
+    Form = CHECKMICR_PayTo2Lines
     IfString = CHECK_CheckNumber
     IncomeLeaveCompensationList = STUB_IncList
     InfoPayee = SETUP_Payee
@@ -469,7 +469,7 @@ Public Class cEnumB
     MailerCoNameAddress = ZFOLD_CompanyNameAndAddress
     MailerPayeeNameAddress = ZFOLD_PayeeNameAndAddress
     Memo = CHECK_Memo
-    Memo5 = 1293
+    Memo5 = CHECKMICR_Memo
     MemoLabel = CHECKMICR_Memo
     MemoLblChNo104 = CHECKMICR_Memo
     MemoLine = CHECKMICR_Line_Memo
@@ -528,7 +528,7 @@ Public Class cEnumB
     Offer = CHECK_PayeeNameAndAddress
     PaidTo = CHECKMICR_PayTo2Lines
     Payee = CHECK_Payee
-    Payee2 = 1352
+    Payee2 = CHECKMICR_Line_PayTo
     PayeeNameAddress = CHECK_PayeeNameAndAddress
     Payer = CHECK_CompanyNameAndAddress
     PayToLine = CHECKMICR_Line_PayTo
@@ -569,7 +569,7 @@ Public Class cEnumB
     SalesPrice = 1390
     SalesQty = 1391
     SalesTotal = 1392
-    Serial = 1393
+    Serial = CHECKMICR_CheckNumber
     Signature = CHECK_SignatureBlock
     SignatureLine = CHECKMICR_SignatureLine
     SpelledAmount = CHECK_AmountInWords
@@ -609,9 +609,9 @@ Public Class cEnumB
     TaxSectionBox = STUB_IncList
     TopPrfEch = STUB_CheckNumber
     TopStubLine = STUBMICR_CompanyNameAndAddress
-    Transaction = 1433
-    Transit = 1434
-    TransitLong = 1435
+    Transaction = CHECKMICR_SignatureLine
+    Transit = CHECKMICR_Amount
+    TransitLong = CHECKMICR_Date
     VoucherAccount = 1436
     VoucherAmountNumeric = 1437
     VoucherBankName = 1438

@@ -146,6 +146,11 @@ Public Class CheckTests
     GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Panel, {lo_Args})
   End Sub
 
+  ''' <summary>What one of the block editor's lists (lstPrime, lstMICR) offers.</summary>
+  Private Shared Function Offered(ByVal ao_Form As frmCkEdit_BlockEdit, ByVal as_List As String) As List(Of cListItem)
+    Return Ctl(Of ListBox)(ao_Form, as_List).Items.Cast(Of cListItem).ToList()
+  End Function
+
   <Fact>
   Public Sub BuildsAStyleBlockByBlockAndSavesTheEditedBlocks()
     Dim lo_Program As cProgram = NewProgram()
@@ -181,25 +186,33 @@ Public Class CheckTests
         Dim lo_BlockLabels As List(Of Label) = Labels(lo_Panel, "BlockLabel")
         Assert.Equal({"Check Block", "Stub Block"}, lo_BlockLabels.Select(Function(l) l.Text))
 
-        ' Edit the check block, whose list offers each element by its title: drop the payee and
-        ' the bank name on it (which shows as its sample), place the payee, take the bank name off
-        ' again.
+        ' With the MICR box ticked (shown where the MICR feature is on), edit the check block, whose
+        ' element list and MICR list offer each element by its title: drop the payee, the bank name
+        ' and the MICR signature line on it (each shows as its sample), place the payee, take the
+        ' other two off again.
+        Ctl(Of CheckBox)(lo_Layout, "chkMICR").Checked = True
         ClickLabel(lo_BlockLabels(0))
         WhenShown(Of frmCkEdit_BlockEdit)(
           Sub(f)
-            Dim lo_Offered As List(Of cListItem) = Ctl(Of ListBox)(f, "lstPrime").Items.Cast(Of cListItem).ToList()
+            Dim lo_Offered As List(Of cListItem) = Offered(f, "lstPrime")
             Assert.Contains(cCkElement.TitleAsString(cEnumB.CkElement.Payee), lo_Offered.Select(Function(i) i.Display))
             Assert.DoesNotContain("", lo_Offered.Select(Function(i) i.Display))
+            Dim lo_OfferedMICR As List(Of cListItem) = Offered(f, "lstMICR")
+            Assert.Equal(15, lo_OfferedMICR.Count)
+            Assert.DoesNotContain("", lo_OfferedMICR.Select(Function(i) i.Display))
             DropElement(f, cEnumB.CkElement.Payee, 100, 40)
             DropElement(f, CType(lo_Offered.Single(Function(i) i.Display = "Bank Name and Address").Id, cEnumB.CkElement), 300, 40)
+            DropElement(f, CType(lo_OfferedMICR.Single(Function(i) i.Display = "Signature Line").Id, cEnumB.CkElement), 300, 120)
             Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
-            Assert.Equal(2, lo_Elements.Count)
-            Assert.NotEqual("", lo_Elements(1).Text)
+            Assert.Equal(3, lo_Elements.Count)
+            Assert.DoesNotContain("", lo_Elements.Select(Function(l) l.Text))
             ClickLabel(lo_Elements(0))
             Ctl(Of NumericUpDown)(f, "nudX").Value = 120
             Ctl(Of NumericUpDown)(f, "nudY").Value = 60
-            ClickLabel(lo_Elements(1))
-            Ctl(Of Button)(f, "btnDelete").PerformClick()
+            For Each lo_Label As Label In lo_Elements.Skip(1)
+              ClickLabel(lo_Label)
+              Ctl(Of Button)(f, "btnDelete").PerformClick()
+            Next
             Ctl(Of Button)(f, "btnOK").PerformClick()
           End Sub, lo_Failures)
         Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
@@ -210,6 +223,7 @@ Public Class CheckTests
         Dim li_Lines As Integer
         WhenShown(Of frmCkEdit_BlockEdit)(
           Sub(f)
+            Assert.DoesNotContain("", Offered(f, "lstPrime").Concat(Offered(f, "lstMICR")).Select(Function(i) i.Display))
             Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
             li_Lines = lo_Elements.Count
             ClickLabel(lo_Elements(0))
@@ -222,6 +236,8 @@ Public Class CheckTests
         Assert.Empty(lo_Failures)
         Assert.True(li_Lines >= 3)
 
+        ' Saved without MICR, as the style list shows only styles without it.
+        Ctl(Of CheckBox)(lo_Layout, "chkMICR").Checked = False
         Ctl(Of TextBox)(lo_Layout, "txtTitle").Text = "Check And Stub"
         Ctl(Of Button)(lo_Layout, "btnOK").PerformClick()
         Application.DoEvents()
