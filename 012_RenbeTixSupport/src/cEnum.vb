@@ -1595,7 +1595,7 @@ Public Class cEnum
         Adjustments = 508
         Advance = 509
         AGENCY_LIABILITY = DpoAmount
-        Amount = CoDeduction    ' frmExAccounts types it Debit; Universal Export's deposit Amount row (enuTaxesSupplemental) is its only other use
+        Amount = DpoAmount
         Amounts_Paid_Non_Employees = 512
         APPROP = 513
         Auto = 514
@@ -1605,7 +1605,7 @@ Public Class cEnum
         Bonus = 518
         Cash = 519
         CategoryTip = DpoAmount
-        CBA = 521
+        CBA = DpoAmount
         cExFamCoCmpBasic = Tax
         cExFamCoDpo = DpoLine
         cExFamCoDpoBasic = DpoAmount
@@ -1655,7 +1655,7 @@ Public Class cEnum
         DpoTaxDed = 568
         DtBa = 569
         Due = 570
-        EARN = 571
+        EARN = Compensation
         Earnings = 572
         EeLiability = 573
         EMCObligations = 574
@@ -1719,7 +1719,7 @@ Public Class cEnum
         Liabilities = 632
         LIABILITY = 633
         Liability_Refund = 634
-        LINE = 635
+        LINE = DpoLine
         MONETARY = Compensation
         Net = NetPay
         NET_PAY = NetPay
@@ -1767,7 +1767,7 @@ Public Class cEnum
         ReceiptsIncome = Compensation
         ReceiptsTaxes = Tax
         REFUND = DpoLineRefund
-        Refunds = 683
+        Refunds = DpoLineRefund
         ReportableCompensations = 684
         ReportableTaxes = 685
         ReverseAdjustments = 686
@@ -1779,7 +1779,7 @@ Public Class cEnum
         Tax_RE = 692
         Tax_Withheld = 693
         TaxDeposit = 694
-        Taxes = 695
+        Taxes = DpoLine
         Taxes_Payments = DpoAmount
         Taxes_PeriodLines = DpoLine
         Taxes_PeriodLinesRefunds = DpoLineRefund
@@ -3222,7 +3222,7 @@ Public Class cEnum
         EmployerPaidBenefitsOptionOnly = 12
         ER = 13
         eTax = 1
-        FEDERAL = 14
+        FEDERAL = [Tax]
         GarnishmentBasic = 15
         GROSSUP = 16
         INACTIVE = 17

@@ -1016,8 +1016,8 @@ Public Class cEnumB
     DED_DPO = DeductionPayment
     DedPayments = DeductionPayment
     Deduction = 22
-    Deductions = 23
-    Deposits = 24
+    Deductions = DeductionPayment
+    Deposits = TaxDeposit
     DpoDed = DeductionPayment
     DpoTax = TaxDeposit
     Employee = 27
@@ -1046,9 +1046,9 @@ Public Class cEnumB
     Pa = Form1099
     PA_CMP = Form1099
     PaComp = Form1099
-    PAY1099 = 53
-    PAY_DED_PMT = 54
-    PAY_TAX_DEP = 55
+    PAY1099 = Form1099
+    PAY_DED_PMT = DeductionPayment
+    PAY_TAX_DEP = TaxDeposit
     Payables = Form1099
     Payment = 57
     Payments = TaxDeposit

@@ -866,11 +866,11 @@ Public Class clsEx_Charter
                   End If 'Inc Modifier
 
                   'GET CASH ACCT ON TOTAL NET
-                  ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAY1099, cEnum.ExFamily.DEDUCTION, cEnum.DedType.PAYCHECK)
+                  ls_Fx = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.PAY1099, cEnum.ExFamily.Net, 1)
 
                   'If Account is missing, update Missing Account List and skip
                   If IsNothing(ls_Fx) OrElse ls_Fx.Length = 0 Then
-                     ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAY1099, cEnum.ExFamily.DEDUCTION, cEnum.DedType.PAYCHECK)
+                     ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.PAY1099, cEnum.ExFamily.Net, 1)
                      lb_MissingAccount = True
                   End If
 

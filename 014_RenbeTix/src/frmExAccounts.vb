@@ -147,10 +147,10 @@ Public Class frmExAccounts
                     ' count ends equal to the list count.
                     grd.Rows = x + 1
                     grd.Row(x).Cell(1).Text = lo_Ea.Title
-                    ' Amount, hours and gross items show as debit. Every other family shows as
-                    ' credit.
+                    ' Company-paid deduction, hours and gross items show as debit. Every other
+                    ' family shows as credit.
                     Select Case lo_Ea.Family
-                        Case cEnum.ExFamily.Amount, cEnum.ExFamily.Hours, cEnum.ExFamily.Gross
+                        Case cEnum.ExFamily.CoDed, cEnum.ExFamily.Hours, cEnum.ExFamily.Gross
                             grd.Row(x).Cell(2).Text = mo_Ex.DebitText
                         Case Else
                             grd.Row(x).Cell(2).Text = mo_Ex.CreditText

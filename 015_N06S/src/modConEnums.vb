@@ -97,9 +97,12 @@ Friend Enum Calc
 End Enum
 
 Friend Class cUtilB
-    ''' <summary>Off and on as the Status and TaxDed columns store them.</summary>
+    ''' <summary>
+    ''' On as the Status column stores an active row; on and off as aCoDpo.TaxDed tells a tax
+    ''' deposit (cEnum.TaxDed.Tax) from a deduction payment (cEnum.TaxDed.Ded).
+    ''' </summary>
     Public Enum TriState
-        Off = 0
+        Off = cEnum.TaxDed.Ded
         On_Renamed = 1
     End Enum
 End Class

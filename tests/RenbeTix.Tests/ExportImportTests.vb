@@ -425,6 +425,69 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' A Form 941 deposit entered through Activities > Enter Deposit and Payment Data, exported with
+  ''' tax deposits included once each row of its Setup's tax deposit accounts (File > Export >
+  ''' Payroll Data > Setup) is filled: Charter writes the deposit's journal, its line debited and
+  ''' the deposit amount credited.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsATaxDepositToCharterOnceItsSetupAccountsAreFilled()
+    Dim ls_Folder As String = Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hawthorn Tile Works"))
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(Application.OpenForms.OfType(Of RenbeTix.frmPmtSel)().Single())
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedItem = lo_Type.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Form 941 Taxes")
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = Application.OpenForms.OfType(Of RenbeTix.frmPmtMod)().Single()
+      lo_Mod.dtp.Value = #6/30/2006#
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      lo_Mod.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Mod, New Object() {0, 1})
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      SetupMenuTests.CloseWindows()
+
+      ' Setup: payroll left out, tax deposits in, every editable row of their accounts filled.
+      CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
+        Sub(f)
+          CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(
+            Sub(a)
+              For li_Row As Integer = 0 To a.grd.Rows - 1
+                If a.grd.Row(li_Row).Cell(3).EditStatus <> cEnumB.EditStatus.NotEditable Then a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
+              Next
+              a.btnOK.PerformClick()
+            End Sub, lo_Failures)
+          f.chkPy.Checked = False
+          f.chkDpoTax.Checked = True
+          f.btnDpoTax.PerformClick()
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Charter Software")
+      lo_Sel.btnSetup.PerformClick()
+      SetupMenuTests.CloseWindows()
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
+      lo_Form.txtFile.Text = Path.Combine(ls_Folder, "charter.txt")
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+      SetupMenuTests.CloseWindows()
+    End Using
+    Assert.Empty(lo_Failures)
+    ' Grouping code, title, date, two entries: the deposit line debited, the deposit amount credited.
+    Dim la_Lines As String() = File.ReadAllLines(Path.Combine(ls_Folder, "charter.txt"))
+    Assert.Equal({"PCPGL", "Tax Deposits for 06-30-2006", "06-30-06", "2"}, la_Lines.Take(4).ToArray())
+    Assert.Equal({"250.75", "-250.75"}, {la_Lines(5), la_Lines(7)})
+    Assert.All({la_Lines(4), la_Lines(6)}, Sub(a) Assert.StartsWith("GL", a))
+  End Sub
+
+  ''' <summary>
   ''' C-Store Books' Setup, from File > Export > Payroll Data, opens on its own settings; the name
   ''' format chosen there is the one its export writes.
   ''' </summary>
