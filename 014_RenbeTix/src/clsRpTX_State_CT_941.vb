@@ -45,7 +45,7 @@ Public Class clsRpTX_State_CT_941
         'Get Gross and Tax Withheld
         li_Gross = clsCoDed.GetId(cEnum.DedAnchor.Gross, "**")
         li_WH = clsCoDed.GetId(cEnum.DedAnchor.Withheld, "**")
-        'Get Cafeteria
+        'Get CT withholding
         Dim li_Cafe125 As Integer = clsCoDed.GetId(cEnum.DedAnchor.Cafe125, "CT")
         Dim li_Cafe401 As Integer = clsCoDed.GetId(cEnum.DedAnchor.Cafe401, "CT")
         Dim li_Cafe457 As Integer = clsCoDed.GetId(cEnum.DedAnchor.Cafe457, "CT")

@@ -209,7 +209,7 @@ Partial Public Class clsRpTX_State_XX
       'Initialize
       ''''''''''''''''''''''''''''''''''''''''
       lai_DedId = clsCoDed.GetId(cEnum.DedAnchor.SUI, "PA")
-      lai_EmId = clsCoDed.GetId(cEnum.DedAnchor.OASDI, "PA")   'Social Security
+      lai_EmId = clsCoDed.GetId(cEnum.DedAnchor.OASDI, "PA")   'Employee UI
 
       lai_MonthlyEmCount = clsRpTax.MonthlyEmployment(go_RpController.DateStart,
                                                       go_RpController.DateEnd,
@@ -235,8 +235,8 @@ Partial Public Class clsRpTX_State_XX
       lo_InitTaxRow = New clsRpTX_State_XX.RpTaxType
       lo_TaxRow = lo_InitTaxRow
       lo_TaxRow.Verbiage = "2. Gross wages"
-      ' Gross wages and the employee contribution come from the OASDI deduction's figures, not
-      ' from the SUI deduction.
+      ' Gross wages and the employee contribution come from the employee UI deduction's figures,
+      ' not from the SUI deduction.
       lo_TaxRow.Amount = lo_TaxAddup.DedData(lai_EmId).Subject
       lo_TaxRow.Action = clsRpTX_State_XX.ppLineAction.None
       ' Later code reads these rows by position: 0 = gross wages through 7 = total remittance, so

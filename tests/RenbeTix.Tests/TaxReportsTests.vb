@@ -345,14 +345,16 @@ Public Class TaxReportsTests
 
   ''' <summary>
   ''' Another state's forms in Reports > Tax Reports > State: titled, each asks its quarter and draws its page, and the
-  ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A and Wisconsin's UC-7823 through the shared
-  ''' state class, Michigan's UIA 1017 and California's DE-6 through their own; California's DE-7 asks its year).
+  ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A, Colorado's UITR-1a and Wisconsin's UC-7823
+  ''' through the shared state class, Michigan's UIA 1017 and California's DE-6 through their own; California's DE-7 asks
+  ''' its year); Colorado's UITR-1 and Wisconsin's UC-101 give the pays' unemployment wages and tax.
   ''' </summary>
   <Theory>
   <InlineData("PA", "Pennsylvania", "PA Form UC-2 Employer's Report of Unemployment Compensation|PA Form UC-2A Employer's Quarterly Report of Wages Paid to Each Employee")>
   <InlineData("MI", "Michigan", "MI UIA 1017 Wage Detail Report")>
   <InlineData("CA", "California", "CA DE-6 Quarterly Wage and Withholding Report|CA DE-7 Annual Reconciliation Statement|CA DE-88ALL Payroll Tax Deposit")>
   <InlineData("WI", "Wisconsin", "WI UC-101 Quarterly Contribution Report|WI UC-101A Quarterly Contribution Report|WI UC-7823 Quarterly Wage Report")>
+  <InlineData("CO", "Colorado", "CO UITR-1 Unemployment Insurance Report|CO UITR-1a Unemployment Insurance Report of Workers Wages")>
   Public Sub AStatesFormsInTheStateListAreTitledAskTheirDatesAndListThePaysWages(ByVal as_State As String, ByVal as_Name As String, ByVal as_Titles As String)
     StartWithCompany("Tollgate Cooperage")
     AddStateUI(as_State, as_Name)
@@ -380,13 +382,18 @@ Public Class TaxReportsTests
       Assert.Empty(lo_Failures)
       Assert.Equal(If(lo_Item.Id = cEnumR.RpIdentifier.TX_CA_DE7, #12/31/2006#, #3/31/2006#), RenbeTix.modMain.go_RpController.DateEnd)
       Assert.Equal(1, DrawPages())
+      ' The summary form: its subject wages (first line) and tax due are the pays' unemployment wages and tax.
+      If lo_Item.Id = cEnumR.RpIdentifier.TX_CO_UITR1 OrElse lo_Item.Id = cEnumR.RpIdentifier.TX_WI_UC101 Then
+        Dim lc_Lines As Decimal() = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpTaxAL").Cast(Of Object)().Select(Function(r) FieldOf(Of Decimal)(r, "Amount")).ToArray()
+        Assert.Equal({SumOfPays(lo_Pys, True, cEnum.DedAnchor.StateUI), SumOfPays(lo_Pys, False, cEnum.DedAnchor.StateUI)}, {lc_Lines(0), lc_Lines(If(as_State = "CO", 3, 4))})
+      End If
       Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
       Application.DoEvents()
     Next
 
     ' The wage list form's list of employees (the last form; California's DE-6): each one's quarter wages.
     Dim lo_Wages As New List(Of Decimal)
-    If as_State = "PA" OrElse as_State = "WI" Then
+    If as_State = "PA" OrElse as_State = "WI" OrElse as_State = "CO" Then
       lo_Wages.AddRange(ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL").Cast(Of Object)().Take(2).Select(Function(r) FieldOf(Of Decimal)(r, "SubjectWages")))
     Else
       For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(If(as_State = "MI", GetType(RenbeTix.clsRpTX_State_MI_UA1017), GetType(RenbeTix.clsRpTX_State_CA_DE6)), "doc").SelectNodes("//Employee/UIWages")
