@@ -2521,11 +2521,13 @@ Public Class cEnum
         HoursAmount = 8
         HoursRate1 = 68
         HoursRate2 = 69
-        HoursXAmount = 70
-        HoursXCoIncRate = 71
-        HoursXPyIncRate = 72
-        HoursXRate = 73
-        HoursXUserDefined = 74
+        ' HoursXAmount..HoursXUserDefined: the kinds whose payroll batch cell is a quantity
+        ' (hours, pieces, sales) with a rate, as frmPyBatchSet heads them (1, 2, 6, 7, 8).
+        HoursXAmount = HoursAndAmount
+        HoursXCoIncRate = Piece
+        HoursXPyIncRate = PercentOfSales
+        HoursXRate = Hourly
+        HoursXUserDefined = HourlyNoCount
         JobProjects = 75
         Jobs = 76
         kAmountPerPayPeriod = 77
@@ -2693,7 +2695,8 @@ Public Class cEnum
         Use
         _Earned = Earn
         _Used = Use
-        Accrual = 5
+        ' Leave used: the payroll batch's used-leave column and the remote payroll's UseEarn 2.
+        Accrual = Use
         Accrue = Earn
         Accum = 7
         Advance = 8

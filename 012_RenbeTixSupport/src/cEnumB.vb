@@ -2552,7 +2552,7 @@ Public Class cEnumB
     _Ded = 305
     _Tax = 306
     Address = Label
-    Amount = 308
+    Amount = BatchIncomeAmount
     Amounts = BatchCompensationAmount
     bat_Ded_Calculation = 310
     bat_Ded_Condition = 311
@@ -2569,7 +2569,8 @@ Public Class cEnumB
     Closing_Accounts = 322
     CmpHr = BatchCompensationHours
     Co = 324
-    CoDedicated = 325
+    ' The 1099 batch window reads the tax and deduction amounts frmPaBatchSet places as Taxes and Deductions.
+    CoDedicated = Taxes
     CoDeduction = Deduction
     CoHours = IncomeHours
     CoInc = Income
@@ -2588,7 +2589,7 @@ Public Class cEnumB
     Constants = Predefined
     Contact = Management
     ContributionPlan = Predefined
-    CoSim = 344
+    CoSim = Deductions
     CoTax = Tax
     Cumulative = Compensation
     Custom = 347
@@ -2602,21 +2603,22 @@ Public Class cEnumB
     Cux = BatchCompensationRate
     DateRange = LeaveType
     Ded = Deduction
-    DedAfterTax = 358
-    DedAfterTaxRate = 359
-    DedBeforeTax = 360
-    DedBeforeTaxRate = 361
+    ' The payroll batch window reads the taxes and deductions frmPyBatchSet places as Tax and Ded.
+    DedAfterTax = Deduction
+    DedAfterTaxRate = BatchDeductionRate
+    DedBeforeTax = Tax
+    DedBeforeTaxRate = BatchTaxRate
     DedConCan = Deduction
-    DedRates = 363
+    DedRates = WSTaxRate
     Deductions = 364
     DeductionsRate = 365
     DHourly = Incomes_Hourly
     DPiece = Incomes_Piecework
     DSales = Incomes_Sales
     DynamicAverage = Deduction
-    Earn = 370
-    EarnHours = 371
-    EarnRate = 372
+    Earn = BatchIncomeAmount
+    EarnHours = BatchIncomeHours
+    EarnRate = BatchIncomeRate
     Em = Management
     EmCustom = 374
     EmData = Management
@@ -2673,9 +2675,9 @@ Public Class cEnumB
     Leave = LeaveType
     Leave_Earn = LeaveEarned
     Leave_Used = LeaveUsed
-    LeaveE = 429
+    LeaveE = BatchLeaveEarned
     LeaveRate = 430
-    LeaveU = 431
+    LeaveU = BatchLeaveUsed
     LP1099MISC = Box1099
     lRpCoCustCust = 433
     lRpCoCustIrs = 434
@@ -2685,7 +2687,7 @@ Public Class cEnumB
     LvReconcileAccrual = 438
     LvReconcileAccrualRate = 439
     LvUsed = LeaveUsed
-    LvWithdrawAccrual = 441
+    LvWithdrawAccrual = BatchLeaveUsed
     LvWithdrawAccrualBalance = 442
     LvWithdrawAdvance = 443
     Management_Custom = CustomRc
@@ -2693,8 +2695,8 @@ Public Class cEnumB
     MediumHoliday = LeaveUsed
     MediumIncreasing = Income
     Misc = Label
-    MuDedicated = 449
-    MuSim = 450
+    MuDedicated = TaxRates
+    MuSim = DedRates
     NewStateTaxes = 451
     NonQual457 = 452
     [Nothing] = 453
@@ -2721,11 +2723,11 @@ Public Class cEnumB
     PyLvEarn = LvEarned
     PyLvOffset = LvUsed
     QTD = 476
-    Quantity = 477
-    RateD = 478
-    RateI = 479
+    Quantity = BatchIncomeHours
+    RateD = BatchDeductionRate
+    RateI = BatchIncomeRate
     Rates = BatchCompensationRate
-    RateT = 481
+    RateT = BatchTaxRate
     Rc = 482
     RecipientCustom = 483
     RepFamilyMonthlyPages = 484
@@ -2739,7 +2741,8 @@ Public Class cEnumB
     Summary = Predefined
     Taxes = 493
     TaxesAndDeductions = Tax
-    TaxRates = 495
+    ' The 1099 batch's tax and deduction rates: an aCoTax item's rate, as clsRpItem heads WSTaxRate.
+    TaxRates = WSTaxRate
     Tm_Hourly = Incomes_Hourly
     Tm_Piece = Incomes_Piecework
     Tm_Sales = Incomes_Sales

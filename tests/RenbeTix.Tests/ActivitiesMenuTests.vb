@@ -1524,4 +1524,55 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Activities > Enter Payroll Data > Batch Entry: Setup puts the regular wages' hours and rate
+  ''' columns and Union Dues in the window (frmPyBatchSet's list drag and box drop); 40 hours at
+  ''' 18.00 and dues of 25.00 typed there and processed save a pay of 40 hours, 18.00 and 720.00
+  ''' with dues of 25.00.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollHourlyIncomeEnteredInTheBatchWindowSavesHoursTimesRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim li_Dues As Integer = CoDed("Union Dues")
+    NewHourlyEmployee("1", "Alvarez", 15D, 0, 1, {New KeyValuePair(Of Integer, Decimal)(li_Dues, 20D)})
+    Dim li_Regular As Integer = CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.RegularWages)))
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnBatch.PerformClick()
+      Application.DoEvents()
+      Dim lo_Batch As RenbeTix.frmPyBatch = OpenForm(Of RenbeTix.frmPyBatch)()
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPyBatchSet)(
+        Sub(f)
+          f.nudColumns.Value = 3
+          For Each lo_Drop As Tuple(Of ListBox, Integer, RenbeTix.Controls.DropBox) In {Tuple.Create(f.lstInc, li_Regular, f.drp0), Tuple.Create(f.lstIncRate, li_Regular, f.drp1), Tuple.Create(f.lstDed, li_Dues, f.drp2)}
+            Dim lo_Org As RenbeTix.Support.clsRpItem = lo_Drop.Item1.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = lo_Drop.Item2)
+            Dim lo_Item As New RenbeTix.Support.clsRpItem With {.Abbreviation = lo_Org.Abbreviation, .Family = lo_Org.Family, .IdItem = lo_Org.IdItem,
+              .RpIdentifier = RenbeTix.modMain.go_RpController.Identifier, .Index = 101 + lo_Drop.Item3.ColNumber, .Status = cEnum.Status.Deleted}
+            Invoke(f, "DropBox_DragDrop", lo_Drop.Item3, New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+          Next
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      lo_Batch.btnSetup.PerformClick()
+      Assert.Empty(lo_Failures)
+      For Each la_Cell As String() In {New String() {"2", "40"}, New String() {"3", "18"}, New String() {"4", "25"}}
+        lo_Batch.grd.Row(0).Cell(CInt(la_Cell(0))).Text = la_Cell(1)
+        Invoke(lo_Batch, "grd_EditComplete", 0, CInt(la_Cell(0)))
+      Next
+      lo_Batch.btnProcess.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("One new payroll record was created."))
+      Dim lo_Table As New DataTable
+      Using lo_Adapter As New OleDbDataAdapter("SELECT Hours, Rate, Amount FROM aPyInc WHERE IdCoInc = " & li_Regular, RenbeTix.modMain.go_Company.Connection)
+        lo_Adapter.Fill(lo_Table)
+      End Using
+      Assert.Equal({40D, 18D, 720D}, {CDec(lo_Table.Rows(0)("Hours")), CDec(lo_Table.Rows(0)("Rate")), CDec(lo_Table.Rows(0)("Amount"))})
+      Assert.Equal(25D, CDec(Scalar("SELECT Amount FROM aPyDed WHERE IdCoDed = ?", li_Dues)))
+    End Using
+  End Sub
+
 End Class
