@@ -1179,7 +1179,7 @@ Public Class cEnum
         SickHours = 328
         SimpleTax = 329
         StandardTax = Percent
-        StateDefined = State
+        StateDefined = CoPercent
         StateFormula = 2
         StateTax2003 = NY_NewYorkResident
         StateTax2005_2010_Custom = NY_YonkersResident

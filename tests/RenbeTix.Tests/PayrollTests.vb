@@ -227,6 +227,27 @@ Public Class PayrollTests
   End Sub
 
   ''' <summary>
+  ''' A state's program assessment, as the state's Add writes it for the company: Georgia's
+  ''' administrative assessment (0.08% of wages up to 8,500, company paid) on two Georgia employees'
+  ''' pays is that share of each one's wages up to the base, not the state's withholding.
+  ''' </summary>
+  <Fact>
+  Public Sub AStatesProgramAssessmentIsItsRateOfTheWagesUpToItsWageBase()
+    OpenNewCompany("Savannah Looms")
+    modMain.go_Company.AddState("GA")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(modMain.go_Company.Connection, "GA")
+    Dim li_AA As Integer = clsCoDed.GetId(cEnum.DedAnchor.State_GeorgiaAdmin, "GA")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("31", "Okafor", 25D, as_State:="GA")
+    Dim lo_Em2 As clsEm = ActivitiesMenuTests.NewHourlyEmployee("32", "Adeyemi", 150D, as_State:="GA")
+
+    Assert.Equal(0.8D, Ded(New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True), li_AA).Amount)
+    Assert.Equal(4.8D, Ded(New clsPy(RunPay(lo_Em2.Id, #1/6/2006#, 40D), True), li_AA).Amount)
+    ' Only 8,500 - 6,000 of the second 6,000 is under the base.
+    Assert.Equal(2D, Ded(New clsPy(RunPay(lo_Em2.Id, #1/13/2006#, 40D), True), li_AA).Amount)
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
   ''' Ohio added as Company Setup's state page adds it, its unemployment rate typed into the page's
   ''' grid (2.7%): each new Ohio employee's wages bear it up to Ohio's 9,000 wage base.
   ''' </summary>
