@@ -106,11 +106,11 @@ Public Class cEnumB
     Monet = ZStub
     MultiSBSe = Data
     Payroll_Standard = Check
-    Personal_Bank_Standard = 30
+    Personal_Bank_Standard = ZCheck
     Personal_Voucher = 31
-    Print_Standard = 32
+    Print_Standard = Stub
     Pro = Data
-    Report_Standard = 34
+    Report_Standard = ZStub
     Req = StubHandwritten
     SalesOrder_Standard = 36
     SSTLeftBlock = ZCheck
@@ -120,7 +120,7 @@ Public Class cEnumB
     StandardStubX = Stub
     Statement_365 = 42
     StatementW_22 = 43
-    StatementW_24 = 44
+    StatementW_24 = Data
     StubSection = Stub
     StubZFold = ZStub
     TopBlock01 = Check
@@ -138,7 +138,8 @@ Public Class cEnumB
   ''' Values are grouped by element kind in blocks of hundreds, with the SETUP options from 1000 up.
   ''' A new element keeps the grouping by taking a free value in its block. The names the editor,
   ''' the built-in styles, the check printer and the style converter give an element take that
-  ''' element's value; the block editor's items of other block kinds follow the SETUP options.
+  ''' element's value, as do the block editor's items for the blocks the block picker adds; its
+  ''' items of other block kinds follow the SETUP options.
   ''' </summary>
   Public Enum CkElement As Integer
 
@@ -538,23 +539,23 @@ Public Class cEnumB
     PayToTheOrderOf4Lines = CHECKMICR_PayTo4Lines
     PayToTheOrdLblChNo102 = CHECKMICR_PayTo2Lines
     PayToTheOrdLblChNo103 = CHECKMICR_PayTo4Lines
-    PrintAcct = 1362
-    PrintAmount = 1363
-    PrintAnyDate = 1364
-    PrintAsterisk1 = 1365
-    PrintAsterisk4 = 1366
-    PrintBiPfinBoxFromMargin = 1367
+    PrintAcct = STUBMICR_CompanyNameAndAddress
+    PrintAmount = STUB_SSAN
+    PrintAnyDate = STUB_IncList
+    PrintAsterisk1 = STUB_FedStatus
+    PrintAsterisk4 = STUB_FedExemptions
+    PrintBiPfinBoxFromMargin = STUB_Department
     PrintBiPfinOfficeBoxFromMargin = 1368
-    PrintBoxFromLeft = 1369
-    PrintBoxFromMargin = 1370
-    PrintCheckNo = 1371
-    PrintLine = 1372
-    PrintMemo = 1373
-    PrintNumericDate = 1374
-    PrintRT1 = 1375
-    PrintStringDate = 1376
-    PrintText = 1377
-    PrintX = 1378
+    PrintBoxFromLeft = STUB_StateExemptionsA
+    PrintBoxFromMargin = STUB_StateExemptionsB
+    PrintCheckNo = STUBMICR_CompanyFEIN
+    PrintLine = STUB_StateStatus
+    PrintMemo = STUB_Payee
+    PrintNumericDate = STUB_EmNumber
+    PrintRT1 = STUBMICR_CompanyName
+    PrintStringDate = STUB_Date
+    PrintText = STUB_CheckNumber
+    PrintX = STUB_DedList
     PyCtJobTitle1040 = SETUP_JobTitle
     REAmount = STUBMICR_Amount
     REDate = STUBMICR_Date
@@ -576,30 +577,30 @@ Public Class cEnumB
     SSAN = STUB_SSAN
     StateAllowances = STUB_StateExemptionsB
     StateExemptions = STUB_StateExemptionsA
-    StatementAsterisk1 = 1400
-    StatementAsterisk4 = 1401
-    StatementBegDate = 1402
-    StatementBegNumeric = 1403
-    StatementBegString = 1404
+    StatementAsterisk1 = SETUP_Dp
+    StatementAsterisk4 = SETUP_J1
+    StatementBegDate = SETUP_EmNumber
+    StatementBegNumeric = SETUP_Payee
+    StatementBegString = SETUP_PayeeNameAndAddress
     StatementBiPfinBox = 1405
-    StatementDayNumeric = 1406
-    StatementDayString = 1407
-    StatementEndDate = 1408
-    StatementEndNumeric = 1409
-    StatementEndString = 1410
-    StatementLine = 1411
-    StatementMonthNumeric = 1412
-    StatementMonthString = 1413
-    StatementOptional = 1414
-    StatementOther = 1415
-    StatementPTax = 1416
-    StatementQTaxCalendar = 1417
-    StatementQTaxFiscal = 1418
-    StatementWC = 1419
-    StatementYearNumeric = 1420
-    StatementYearString = 1421
-    StatementYTaxCalendar = 1422
-    StatementYTaxFiscal = 1423
+    StatementDayNumeric = SETUP_SpouseName
+    StatementDayString = SETUP_MobilePhone
+    StatementEndDate = SETUP_Sex
+    StatementEndNumeric = SETUP_SSAN
+    StatementEndString = SETUP_DateOfBirth
+    StatementLine = SETUP_Custom7
+    StatementMonthNumeric = SETUP_HomePhone
+    StatementMonthString = SETUP_ContactName
+    StatementOptional = SETUP_EMailAddress
+    StatementOther = SETUP_Custom5
+    StatementPTax = SETUP_Custom0
+    StatementQTaxCalendar = SETUP_Custom1
+    StatementQTaxFiscal = SETUP_Custom2
+    StatementWC = SETUP_Custom6
+    StatementYearNumeric = SETUP_Race
+    StatementYearString = SETUP_EmergencyPhone
+    StatementYTaxCalendar = SETUP_Custom3
+    StatementYTaxFiscal = SETUP_Custom4
     StateStatus = STUB_StateStatus
     StubCheckNo = STUB_CheckNumber
     StubCoNameAddress = STUBMICR_CompanyNameAndAddress

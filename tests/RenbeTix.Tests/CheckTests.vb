@@ -172,6 +172,34 @@ Public Class CheckTests
         Dim lo_Panel As Panel = Ctl(Of Panel)(lo_Layout, "pnl")
         Assert.Empty(Labels(lo_Panel, "BlockLabel"))
 
+        ' Each block the block picker offers, added on its own and opened in the block editor,
+        ' offers its elements by their titles (how many, by block); then it is deleted again. No
+        ' case of the element list serves the message and Z-fold address blocks.
+        Dim lo_Counts As New Dictionary(Of String, Integer) From {
+          {"Standard Check Block", 10}, {"Standard Stub Block", 13}, {"Standard Message Block", 0}, {"Standard Setup Data Block", 23},
+          {"Z-Fold Check Block", 10}, {"Z-Fold Stub Block", 13}, {"Z-Fold Address Block", 0}}
+        Dim lo_Shown As New Dictionary(Of String, Integer)
+        For Each ls_Block As String In lo_Counts.Keys
+          WhenShown(Of frmCkEdit_BlockSel)(
+            Sub(f)
+              Dim lo_Lst As ListBox = Ctl(Of ListBox)(f, "lst")
+              lo_Lst.SelectedItem = ItemNamed(lo_Lst.Items, ls_Block)
+              Ctl(Of Button)(f, "btnOK").PerformClick()
+            End Sub, lo_Failures)
+          Ctl(Of Button)(lo_Layout, "btnAdd").PerformClick()
+          ClickLabel(Labels(lo_Panel, "BlockLabel").Single())
+          WhenShown(Of frmCkEdit_BlockEdit)(
+            Sub(f)
+              Assert.DoesNotContain("", Offered(f, "lstPrime").Select(Function(i) i.Display))
+              lo_Shown(ls_Block) = Offered(f, "lstPrime").Count
+              Ctl(Of Button)(f, "btnCancel").PerformClick()
+            End Sub, lo_Failures)
+          Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
+          Ctl(Of Button)(lo_Layout, "btnDelete").PerformClick()
+        Next
+        Assert.Empty(lo_Failures)
+        Assert.Equal(lo_Counts, lo_Shown)
+
         ' A check block in slot 0 and a stub block, which comes with its lines, in slot 1.
         For Each ls_Block As String In {"Standard Check Block", "Standard Stub Block"}
           WhenShown(Of frmCkEdit_BlockSel)(
@@ -218,12 +246,20 @@ Public Class CheckTests
         Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
         Assert.Empty(lo_Failures)
 
-        ' Edit the stub block: move its first line down and delete its second.
+        ' Edit the stub block: drop the SSAN on it (which shows as its sample) and take it off
+        ' again, move its first line down and delete its second.
         ClickLabel(lo_BlockLabels(1))
         Dim li_Lines As Integer
         WhenShown(Of frmCkEdit_BlockEdit)(
           Sub(f)
-            Assert.DoesNotContain("", Offered(f, "lstPrime").Concat(Offered(f, "lstMICR")).Select(Function(i) i.Display))
+            Dim lo_OfferedMICR As List(Of cListItem) = Offered(f, "lstMICR")
+            Assert.Equal({"Company Name", "Company Name and Address", "Company FEIN"}, lo_OfferedMICR.Select(Function(i) i.Display))
+            Dim lo_Before As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
+            DropElement(f, CType(Offered(f, "lstPrime").Single(Function(i) i.Display = "SSAN").Id, cEnumB.CkElement), 300, 60)
+            Dim lo_SSAN As Label = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel").Except(lo_Before).Single()
+            Assert.Equal("SSAN", lo_SSAN.Text)
+            ClickLabel(lo_SSAN)
+            Ctl(Of Button)(f, "btnDelete").PerformClick()
             Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
             li_Lines = lo_Elements.Count
             ClickLabel(lo_Elements(0))
