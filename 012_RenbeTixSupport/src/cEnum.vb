@@ -2703,9 +2703,10 @@ Public Class cEnum
         Accrue = Earn
         Accum = 7
         Advance = 8
-        Amount = 9
+        ' Leave earned: the remote payroll's UseEarn 1, as posted (EarnedAccrued) and as processed (Amount).
+        Amount = Earn
         Earned = Earn
-        EarnedAccrued = 11
+        EarnedAccrued = Earn
         EarnHours = Use
         Earnings = Earn
         eEarn = 14

@@ -138,8 +138,9 @@ Public Class cEnumB
   ''' Values are grouped by element kind in blocks of hundreds, with the SETUP options from 1000 up.
   ''' A new element keeps the grouping by taking a free value in its block. The names the editor,
   ''' the built-in styles, the check printer and the style converter give an element take that
-  ''' element's value, as do the block editor's items for the blocks the block picker adds; its
-  ''' items of other block kinds follow the SETUP options.
+  ''' element's value, as do the block editor's items for the blocks the block picker adds and the
+  ''' elements a new setup data block comes with (MULTISSLOT*: SETUP_Payee..SETUP_J1 in the order
+  ''' they are added); its items of other block kinds follow the SETUP options.
   ''' </summary>
   Public Enum CkElement As Integer
 
@@ -501,29 +502,29 @@ Public Class cEnumB
     MisStateEx1074 = SETUP_StateExemptionsB
     MisStateStatus1072 = SETUP_StateStatus
     MultCur = CHECK_CheckNumberWithLabel
-    MULTISSLOT1 = 1324
-    MULTISSLOT10 = 1325
-    MULTISSLOT11 = 1326
-    MULTISSLOT11ZFOLD = 1327
-    MULTISSLOT12 = 1328
-    MULTISSLOT13 = 1329
-    MULTISSLOT14 = 1330
-    MULTISSLOT15 = 1331
-    MULTISSLOT16 = 1332
-    MULTISSLOT17 = 1333
-    MULTISSLOT18 = 1334
-    MULTISSLOT2 = 1335
-    MULTISSLOT21 = 1336
-    MULTISSLOT22 = 1337
-    MULTISSLOT23 = 1338
-    MULTISSLOT24 = 1339
-    MULTISSLOT3 = 1340
-    MULTISSLOT4 = 1341
-    MULTISSLOT5 = 1342
-    MULTISSLOT6 = 1343
-    MULTISSLOT7 = 1344
-    MULTISSLOT8 = 1345
-    MULTISSLOT9 = 1346
+    MULTISSLOT1 = SETUP_Payee
+    MULTISSLOT10 = SETUP_EmergencyPhone
+    MULTISSLOT11 = SETUP_ContactName
+    MULTISSLOT11ZFOLD = SETUP_EMailAddress
+    MULTISSLOT12 = SETUP_MobilePhone
+    MULTISSLOT13 = SETUP_Custom0
+    MULTISSLOT14 = SETUP_Custom1
+    MULTISSLOT15 = SETUP_Custom2
+    MULTISSLOT16 = SETUP_Custom3
+    MULTISSLOT17 = SETUP_Custom4
+    MULTISSLOT18 = SETUP_Custom5
+    MULTISSLOT2 = SETUP_PayeeNameAndAddress
+    MULTISSLOT21 = SETUP_Custom6
+    MULTISSLOT22 = SETUP_Custom7
+    MULTISSLOT23 = SETUP_Dp
+    MULTISSLOT24 = SETUP_J1
+    MULTISSLOT3 = SETUP_EmNumber
+    MULTISSLOT4 = SETUP_SSAN
+    MULTISSLOT5 = SETUP_DateOfBirth
+    MULTISSLOT6 = SETUP_Sex
+    MULTISSLOT7 = SETUP_Race
+    MULTISSLOT8 = SETUP_HomePhone
+    MULTISSLOT9 = SETUP_SpouseName
     Name = 1347
     NameSSANCmRc201 = STUB_Payee
     Offer = CHECK_PayeeNameAndAddress

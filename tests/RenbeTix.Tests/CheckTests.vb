@@ -173,7 +173,8 @@ Public Class CheckTests
         Assert.Empty(Labels(lo_Panel, "BlockLabel"))
 
         ' Each block the block picker offers, added on its own and opened in the block editor,
-        ' offers its elements by their titles (how many, by block); then it is deleted again. No
+        ' offers its elements by their titles (how many, by block) and shows the elements it came
+        ' with by their titles; then it is deleted again. No
         ' case of the element list serves the message and Z-fold address blocks.
         Dim lo_Counts As New Dictionary(Of String, Integer) From {
           {"Standard Check Block", 10}, {"Standard Stub Block", 13}, {"Standard Message Block", 0}, {"Standard Setup Data Block", 23},
@@ -191,6 +192,7 @@ Public Class CheckTests
           WhenShown(Of frmCkEdit_BlockEdit)(
             Sub(f)
               Assert.DoesNotContain("", Offered(f, "lstPrime").Select(Function(i) i.Display))
+              Assert.DoesNotContain("", Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel").Select(Function(l) l.Text))
               lo_Shown(ls_Block) = Offered(f, "lstPrime").Count
               Ctl(Of Button)(f, "btnCancel").PerformClick()
             End Sub, lo_Failures)
