@@ -713,7 +713,7 @@ Public Class cEnum
         Mswtf = MA_WTF
         NHCostEmployee = 1241
         NHCostEmployer = 1242
-        NJ = 1243
+        NJ = NJ_UI_E
         NjDi = 1244
         NjEmployeeTr = 1245
         NjEmployerTr = 1246
@@ -725,7 +725,7 @@ Public Class cEnum
         NJWorkforce = 1252
         Non_SIMPLE_401K = SIMPLE_C
         None = 0
-        NV = 1254
+        NV = NV_CEP
         NY_CT = StateAdd
         NY_SWF = State
         NY_UI = StateUI

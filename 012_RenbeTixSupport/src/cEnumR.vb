@@ -2336,7 +2336,7 @@ Public Class cEnumR
 		RpTX_StateReportOfTotalEmploymentAndWages = TX_TN_LB0456_Test
 		RpTX_StateRsf = 1018
 		RpTX_StateSchedule = TX_KY_UI3
-		RpTX_StateSdf = 1020
+		RpTX_StateSdf = TX_MA_1700HI
 		rpTX_StateSel = TX_StateReports
 		RpTX_StateStateEmploymentTaxReturn = TX_TX_C3
 		RpTX_StateStateReportOfEmployerContributionsAndEmployees = TX_NJ_927
@@ -2361,8 +2361,8 @@ Public Class cEnumR
 		RpTX_StateWageReportPa = TX_PA_UC2A
 		RpTX_StateWH = 1043
 		RpTX_StateWhlife = TX_TN_LB0456
-		RpTX_StateWorkingTogetherFund = 1045
-		RpTX_StateWrrf = 1046
+		RpTX_StateWorkingTogetherFund = TX_MA_Form1
+		RpTX_StateWrrf = TX_MA_WR1
 		RpTX_SubjectWages = 1047
 		RpTX_SubjectWagesByEmployee = 1048
 		rpTX_SymCra = TX_SD_UID21

@@ -164,7 +164,10 @@ Partial Friend Class clsRpController
                 RenbeTix.Support.cEnumR.RpIdentifier.rpTX_SymWageHistoryDetail, _
                 RenbeTix.Support.cEnumR.RpIdentifier.rpTX_SymTransmitt_FormW2_Balanced, _
                 RenbeTix.Support.cEnumR.RpIdentifier.rpTX_SymTransmitt_FormW2_Unbalanced, _
-                RenbeTix.Support.cEnumR.RpIdentifier.rpTX_SymTransmitt_FormW2_Summary
+                RenbeTix.Support.cEnumR.RpIdentifier.rpTX_SymTransmitt_FormW2_Summary, _
+                RenbeTix.Support.cEnumR.RpIdentifier.TX_MA_Form1, _
+                RenbeTix.Support.cEnumR.RpIdentifier.TX_MA_1700HI, _
+                RenbeTix.Support.cEnumR.RpIdentifier.TX_MA_WR1
 
                 ' State and federal tax forms follow the same date, initialize, generate, display
                 ' sequence as the general reports.

@@ -346,8 +346,8 @@ Public Class TaxReportsTests
   ''' <summary>
   ''' Another state's forms in Reports > Tax Reports > State: titled, each asks its quarter and draws its page, and the
   ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A, Colorado's UITR-1a and Wisconsin's UC-7823
-  ''' through the shared state class, Michigan's UIA 1017 and California's DE-6 through their own; California's DE-7 asks
-  ''' its year); Colorado's UITR-1 and Wisconsin's UC-101 give the pays' unemployment wages and tax.
+  ''' through the shared state class, Michigan's UIA 1017, California's DE-6 and Massachusetts' WR-1 through their own;
+  ''' California's DE-7 asks its year); Colorado's UITR-1 and Wisconsin's UC-101 give the pays' unemployment wages and tax.
   ''' </summary>
   <Theory>
   <InlineData("PA", "Pennsylvania", "PA Form UC-2 Employer's Report of Unemployment Compensation|PA Form UC-2A Employer's Quarterly Report of Wages Paid to Each Employee")>
@@ -355,6 +355,7 @@ Public Class TaxReportsTests
   <InlineData("CA", "California", "CA DE-6 Quarterly Wage and Withholding Report|CA DE-7 Annual Reconciliation Statement|CA DE-88ALL Payroll Tax Deposit")>
   <InlineData("WI", "Wisconsin", "WI UC-101 Quarterly Contribution Report|WI UC-101A Quarterly Contribution Report|WI UC-7823 Quarterly Wage Report")>
   <InlineData("CO", "Colorado", "CO UITR-1 Unemployment Insurance Report|CO UITR-1a Unemployment Insurance Report of Workers Wages")>
+  <InlineData("MA", "Massachusetts", "MA Form 1 Unemployment Insurance Contribution Report|MA Form 1700-HI Health Insurance Quarterly Contributon Report|MA Form WR-1 Employer's Quarterly Report of Wages Paid")>
   Public Sub AStatesFormsInTheStateListAreTitledAskTheirDatesAndListThePaysWages(ByVal as_State As String, ByVal as_Name As String, ByVal as_Titles As String)
     StartWithCompany("Tollgate Cooperage")
     AddStateUI(as_State, as_Name)
@@ -396,7 +397,7 @@ Public Class TaxReportsTests
     If as_State = "PA" OrElse as_State = "WI" OrElse as_State = "CO" Then
       lo_Wages.AddRange(ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL").Cast(Of Object)().Take(2).Select(Function(r) FieldOf(Of Decimal)(r, "SubjectWages")))
     Else
-      For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(If(as_State = "MI", GetType(RenbeTix.clsRpTX_State_MI_UA1017), GetType(RenbeTix.clsRpTX_State_CA_DE6)), "doc").SelectNodes("//Employee/UIWages")
+      For Each lo_Em As Xml.XmlNode In ReportField(Of Xml.XmlDocument)(If(as_State = "MI", GetType(RenbeTix.clsRpTX_State_MI_UA1017), If(as_State = "MA", GetType(RenbeTix.clsRpTX_State_MA_WR1), GetType(RenbeTix.clsRpTX_State_CA_DE6))), "doc").SelectNodes("//Employee/UIWages")
         lo_Wages.Add(CDec(lo_Em.InnerText))
       Next
     End If
