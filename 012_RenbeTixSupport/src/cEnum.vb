@@ -1643,9 +1643,9 @@ Public Class cEnum
         DepositAmount = 556
         DepositLine = 557
         DepositRefund = 558
-        DepositsTaxDeposit = 559
-        DepositsTaxRefund = 560
-        DepositsTaxTax = 561
+        DepositsTaxDeposit = DpoAmount
+        DepositsTaxRefund = DpoLineRefund
+        DepositsTaxTax = DpoLine
         DirectSimple = 562
         Dp_Tp_Deposit = DpoAmount
         Dp_Tp_Line = DpoLine

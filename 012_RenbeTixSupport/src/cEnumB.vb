@@ -1065,7 +1065,7 @@ Public Class cEnumB
     Recipients = 68
     Reportable = 69
     Tax = 70
-    Taxes = 71
+    Taxes = TaxDeposit
     Wages = Py
     IncomeType = Payroll
     Compensation = Form1099

@@ -427,8 +427,8 @@ Public Class ExportImportTests
   ''' <summary>
   ''' A Form 941 deposit entered through Activities > Enter Deposit and Payment Data, exported with
   ''' tax deposits included once each row of its Setup's tax deposit accounts (File > Export >
-  ''' Payroll Data > Setup) is filled: Charter writes the deposit's journal, its line debited and
-  ''' the deposit amount credited.
+  ''' Payroll Data > Setup) is filled: Charter, and GLS Detail, write the deposit's journal, its
+  ''' line debited and the deposit amount credited.
   ''' </summary>
   <Fact>
   Public Sub ExportsATaxDepositToCharterOnceItsSetupAccountsAreFilled()
@@ -451,40 +451,46 @@ Public Class ExportImportTests
       SetupMenuTests.CloseWindows()
 
       ' Setup: payroll left out, tax deposits in, every editable row of their accounts filled.
-      CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
-        Sub(f)
-          CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(
-            Sub(a)
-              For li_Row As Integer = 0 To a.grd.Rows - 1
-                If a.grd.Row(li_Row).Cell(3).EditStatus <> cEnumB.EditStatus.NotEditable Then a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
-              Next
-              a.btnOK.PerformClick()
-            End Sub, lo_Failures)
-          f.chkPy.Checked = False
-          f.chkDpoTax.Checked = True
-          f.btnDpoTax.PerformClick()
-          f.btnOK.PerformClick()
-        End Sub, lo_Failures)
-      RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
-      Application.DoEvents()
-      Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
-      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Charter Software")
-      lo_Sel.btnSetup.PerformClick()
-      SetupMenuTests.CloseWindows()
-      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Charter Software")
-      lo_Form.txtFile.Text = Path.Combine(ls_Folder, "charter.txt")
-      lo_Form.dtpStart.Value = #6/1/2006#
-      lo_Form.dtpEnd.Value = #6/30/2006#
-      lo_Form.btnCreate.PerformClick()
-      Application.DoEvents()
-      SetupMenuTests.CloseWindows()
+      For Each ls_Title As String In {"Charter Software", "Generic GLS - Detail"}
+        CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
+          Sub(f)
+            CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(
+              Sub(a)
+                For li_Row As Integer = 0 To a.grd.Rows - 1
+                  If a.grd.Row(li_Row).Cell(3).EditStatus <> cEnumB.EditStatus.NotEditable Then a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
+                Next
+                a.btnOK.PerformClick()
+              End Sub, lo_Failures)
+            f.chkPy.Checked = False
+            f.chkDpoTax.Checked = True
+            f.btnDpoTax.PerformClick()
+            f.btnOK.PerformClick()
+          End Sub, lo_Failures)
+        RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+        Application.DoEvents()
+        Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+        lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = ls_Title)
+        lo_Sel.btnSetup.PerformClick()
+        SetupMenuTests.CloseWindows()
+        Dim lo_Form As RenbeTix.frmExFile = OpenExport(ls_Title)
+        lo_Form.txtFile.Text = Path.Combine(ls_Folder, ls_Title & ".txt")
+        lo_Form.dtpStart.Value = #6/1/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+        SetupMenuTests.CloseWindows()
+      Next
     End Using
     Assert.Empty(lo_Failures)
     ' Grouping code, title, date, two entries: the deposit line debited, the deposit amount credited.
-    Dim la_Lines As String() = File.ReadAllLines(Path.Combine(ls_Folder, "charter.txt"))
+    Dim la_Lines As String() = File.ReadAllLines(Path.Combine(ls_Folder, "Charter Software.txt"))
     Assert.Equal({"PCPGL", "Tax Deposits for 06-30-2006", "06-30-06", "2"}, la_Lines.Take(4).ToArray())
     Assert.Equal({"250.75", "-250.75"}, {la_Lines(5), la_Lines(7)})
     Assert.All({la_Lines(4), la_Lines(6)}, Sub(a) Assert.StartsWith("GL", a))
+    ' GLS Detail: the same debit and credit rows, each on its Setup account.
+    Dim la_Gls As String() = File.ReadAllLines(Path.Combine(ls_Folder, "Generic GLS - Detail.txt"))
+    Assert.Equal({"""06/30/06"",""250.75"",""""", """06/30/06"","""",""250.75"""}, la_Gls.Select(Function(l) String.Join(",", l.Split(","c).Skip(1).Take(3))).ToArray())
+    Assert.All(la_Gls, Sub(l) Assert.StartsWith("""GL", l))
   End Sub
 
   ''' <summary>
