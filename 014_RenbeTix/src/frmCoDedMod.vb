@@ -79,19 +79,8 @@ Public Class frmCoDedMod
     txtTitle.Text = mo_CoDed.Title
     txtAbbreviation.Text = mo_CoDed.Abbreviation
 
-    ' If the stored value matches none of the listed items, no selection is made.
-    For i As Integer = 0 To cboCalculation.Items.Count - 1
-      If CType(cboCalculation.Items(i), cListItem).Id = CInt(mo_CoDed.Calculation) Then
-        cboCalculation.SelectedIndex = i
-        Exit For
-      End If
-    Next
-    For i As Integer = 0 To cboPayer.Items.Count - 1
-      If CType(cboPayer.Items(i), cListItem).Id = CInt(mo_CoDed.Payer) Then
-        cboPayer.SelectedIndex = i
-        Exit For
-      End If
-    Next
+    SelectById(cboCalculation, CInt(mo_CoDed.Calculation))
+    SelectById(cboPayer, CInt(mo_CoDed.Payer))
 
     txtRate.Text = Format(mo_CoDed.Rate0, "0.00####")
     txtWagebase.Text = Format(mo_CoDed.Wagebase, "0.00")
@@ -276,9 +265,17 @@ Public Class frmCoDedMod
         cboDeposit.Items.Add(New cListItem(CStr(lo_Reader.Item("Title")), CInt(lo_Reader.Item("Id"))))
       Loop
     End Using
-    For i As Integer = 0 To cboDeposit.Items.Count - 1
-      If CType(cboDeposit.Items(i), cListItem).Id = mo_CoDed.IdCoDpoLine Then
-        cboDeposit.SelectedIndex = i
+    SelectById(cboDeposit, mo_CoDed.IdCoDpoLine)
+  End Sub
+
+  ''' <summary>
+  ''' Selects the list item whose Id is ai_Id. If the stored value matches none of the listed
+  ''' items, no selection is made.
+  ''' </summary>
+  Private Shared Sub SelectById(ByVal ao_Combo As ComboBox, ByVal ai_Id As Integer)
+    For i As Integer = 0 To ao_Combo.Items.Count - 1
+      If CType(ao_Combo.Items(i), cListItem).Id = ai_Id Then
+        ao_Combo.SelectedIndex = i
         Exit For
       End If
     Next
