@@ -2340,7 +2340,7 @@ Public Class cEnumB
     TimeDate = 6
     AllPayDate = 7
     CurrentMonth = 8
-    CurrentObject = 9
+    CurrentObject = PayDate
     CurrentQuarter = 10
     JanBeg2PrevEnd = 11
     LastMonth = 12

@@ -53,7 +53,7 @@ Public Class clsRpCM_Combined
         Dim IdRecAI() As Integer
         Dim AreSameDates, AreSameMonths, AreSameQuarters, AreSameYears As Boolean
         Dim DateStart As Date
-        Dim WeekAsInteger, MonthAsInteger, QuarterAsInteger As Integer
+        Dim MonthAsInteger, QuarterAsInteger, YearAsInteger As Integer
         Dim RpItem As clsRpItem
         Dim SqlString, FirstDayOfYearString As String
         Dim Amount, TotalAmount As CmItemType
@@ -106,7 +106,7 @@ Public Class clsRpCM_Combined
         HasCustom = False
 
         DateStart = go_RpController.DateStart
-        WeekAsInteger = DatePart(DateInterval.WeekOfYear, DateStart)
+        YearAsInteger = DatePart(DateInterval.Year, DateStart)
         MonthAsInteger = DatePart(DateInterval.Month, DateStart)
         QuarterAsInteger = DatePart(DateInterval.Quarter, DateStart)
         ' This is month/day/year text that goes between DTCHAR delimiters in the date bounds of
@@ -329,14 +329,12 @@ Public Class clsRpCM_Combined
         Do While DR.Read
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            ' MAmount gathers pay dates whose week-of-year number equals DateStart's, QAmount
-            ' those whose month number equals DateStart's, and YAmount those whose quarter number
-            ' equals DateStart's. DatePart with default arguments starts weeks on Sunday and puts
-            ' January 1 in week 1. No year is compared here; the query bounds pay dates from
-            ' January 1 of go_Program.Year to DateEnd.
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            ' MAmount gathers pay dates in DateStart's month, QAmount those in its quarter and
+            ' YAmount those in its year; the query bounds pay dates from January 1 of
+            ' go_Program.Year to DateEnd.
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
@@ -565,9 +563,9 @@ Public Class clsRpCM_Combined
         Do While DR.Read
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
@@ -723,9 +721,9 @@ Public Class clsRpCM_Combined
 
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
@@ -846,9 +844,9 @@ Public Class clsRpCM_Combined
 
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
@@ -923,7 +921,7 @@ Public Class clsRpCM_Combined
         Dim IdRecAI() As Integer
         Dim AreSameDates, AreSameMonths, AreSameQuarters, AreSameYears As Boolean
         Dim DateStart As Date
-        Dim WeekAsInteger, MonthAsInteger, QuarterAsInteger As Integer
+        Dim MonthAsInteger, QuarterAsInteger, YearAsInteger As Integer
         Dim RpItem As clsRpItem
         Dim SqlString, FirstDayOfYearString As String
         Dim Amount, TotalAmount As CmItemType
@@ -973,7 +971,7 @@ Public Class clsRpCM_Combined
         HasCustom = False
 
         DateStart = go_RpController.DateStart
-        WeekAsInteger = DatePart(DateInterval.WeekOfYear, DateStart)
+        YearAsInteger = DatePart(DateInterval.Year, DateStart)
         MonthAsInteger = DatePart(DateInterval.Month, DateStart)
         QuarterAsInteger = DatePart(DateInterval.Quarter, DateStart)
         FirstDayOfYearString = "1/1/" & go_Program.Year.ToString
@@ -1127,11 +1125,11 @@ Public Class clsRpCM_Combined
         Do While DR.Read
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            ' The same period rules as Generate apply: week number feeds MAmount, month number
-            ' QAmount and quarter number YAmount.
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            ' The same period rules as Generate apply: DateStart's month feeds MAmount, its quarter
+            ' QAmount and its year YAmount.
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))
@@ -1281,9 +1279,9 @@ Public Class clsRpCM_Combined
         Do While DR.Read
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))
@@ -1434,9 +1432,9 @@ Public Class clsRpCM_Combined
 
             ' Set year,quarter ... flags
             AreSameDates = CDate(DR("PayDate")) = go_RpController.DateStart
-            AreSameMonths = DatePart(DateInterval.WeekOfYear, CDate(DR("PayDate"))) = WeekAsInteger
-            AreSameQuarters = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
-            AreSameYears = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameMonths = DatePart(DateInterval.Month, CDate(DR("PayDate"))) = MonthAsInteger
+            AreSameQuarters = DatePart(DateInterval.Quarter, CDate(DR("PayDate"))) = QuarterAsInteger
+            AreSameYears = DatePart(DateInterval.Year, CDate(DR("PayDate"))) = YearAsInteger
 
             ' Add to company rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))

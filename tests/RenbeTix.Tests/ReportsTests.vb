@@ -461,6 +461,29 @@ Public Class ReportsTests
     Assert.Equal(1400D, Rows(GetType(RenbeTix.clsRpPD_Totals), "mo_RpDataAL")("1:Total Income:"))
   End Sub
 
+  <Fact>
+  Public Sub AReportStackSetAddedFromItsWindowOpensWithItsPeriodChosenAndSaves()
+    CompanyWithTwoPayrolls()
+    ' Reports > Report Stack Sets > Add: the new set's period is the Current Pay Date; a name, then OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpStackSetMod)(Sub(f)
+                                                        Assert.Equal("Current Pay Date", CType(f.cbo.SelectedItem, cListItem).Display)
+                                                        f.txtName.Text = "Quarter End"
+                                                        f.btnOK.PerformClick()
+                                                      End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpStackSets.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpStackSetSel = Application.OpenForms.OfType(Of RenbeTix.frmRpStackSetSel)().Single()
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Contains("Quarter End", lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+      lo_Sel.Close()
+    End Using
+  End Sub
+
 
   ''' <summary>
   ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
@@ -873,6 +896,18 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub CombinedReportGivesThePayDateMonthQuarterAndYearToDate()
+    CompanyWithTwoPayrolls()
+    ' A Combined user report of the total earnings on the second pay date: D that pay (600.00); M, Q and Y
+    ' both January pays (1,400.00).
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, 1})
+    Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Cell As Object = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(0)
+    Assert.Equal({600D, 1400D, 1400D, 1400D}, {"DAmount", "MAmount", "QAmount", "YAmount"}.Select(Function(n) CDec(lo_Cell.GetType.GetField(n).GetValue(lo_Cell))).ToArray())
+  End Sub
+
+  <Fact>
   Public Sub Form1099SummaryAndCombinedUser4ReportsSetUpWithACompensationAskTheirDatesAndGiveTheRecipientsPayments()
     TaxReportsTests.StartWithCompany("Juniper Orchards")
     ' 10% of each 1,500.00 payment withheld as federal income tax.
@@ -930,19 +965,19 @@ Public Class ReportsTests
     Dim lo_SmCell As Object = CType(lo_SmRow.GetType.GetField("SmItemAL").GetValue(lo_SmRow), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 4))
     Assert.Equal("212-45-6789", CStr(lo_SmCell.GetType.GetField("Text").GetValue(lo_SmCell)))
 
-    ' Combined > User 4, from 1/1/2006: the recipient's first-quarter payment, tax and total taxes in their
-    ' quarter columns.
+    ' Combined > User 4, from 1/1/2006: the recipient's two payments, tax and total taxes in their year
+    ' columns.
     Run1099Report(RenbeTix.modMain.fMain.mnuRp1099CM_User3, True)
     Assert.Equal(cEnumR.RpIdentifier.CM_User3_1099, RenbeTix.modMain.go_RpController.Identifier)
     Assert.Equal(#1/1/2006#, RenbeTix.modMain.go_RpController.DateStart)
     li_Col = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 1)
     Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
     Dim lo_Cell As Object = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Col)
-    Assert.Equal(1500D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+    Assert.Equal(3000D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
     For li_TaxCol As Integer = 2 To 3
       Dim li_Tax As Integer = RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = li_TaxCol)
       lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(li_Tax)
-      Assert.Equal(150D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
+      Assert.Equal(300D, CDec(lo_Cell.GetType.GetField("YAmount").GetValue(lo_Cell)))
     Next
     lo_Cell = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)(RenbeTix.modMain.go_RpController.RpItemAL.Cast(Of clsRpItem)().ToList().FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = 4))
     Assert.Equal("212-45-6789", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
