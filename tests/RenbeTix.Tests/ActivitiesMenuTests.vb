@@ -1500,6 +1500,45 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' In 1099 mode, a MISC recipient paid by job: the payment window of a new payment opens the job
+  ''' window, and 6 hours typed on Regular Compensation (45.00) there and OK save a payment of
+  ''' 6 hours and 270.00, in the job line and in the payment's compensation.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentByJobPaysTheJobWindowsHoursTimesRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.PayByJob = True
+    lo_Rc.CmpAL.Cast(Of clsRcCmp)().Single(Function(c) c.Title = "Regular Compensation").Rate = 45D
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPaJbMod)(Sub(f)
+                                                     f.grdCmp.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = "Regular Compensation").Cells(1).Value = "6"
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      OpenForm(Of RenbeTix.frmPaMod)().btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(270D, CDec(Scalar("SELECT Amount FROM aPaJbCmp WHERE Hours = 6")))
+    Assert.Equal(270D, CDec(Scalar("SELECT Amount FROM aPaCmp WHERE Hours = 6")))
+    Assert.Equal(270D, CDec(Scalar("SELECT GrossPay FROM aPa")))
+  End Sub
+
+  ''' <summary>
   ''' In 1099 mode, Batch Entry from the payment list: Setup puts the recipient's hourly Regular
   ''' Compensation's hours and rate columns in the window (frmPaBatchSet's list drag and box drop);
   ''' 12 hours at 40.00 typed there and processed save a payment of 12 hours, 40.00 and 480.00.
