@@ -126,7 +126,7 @@ Public Class cEnum
         ctFixed = 18
         ctLastPay = 19
         ctPerHour = 20
-        Daily = 21
+        Daily = Piece
         Duration = 22
         eAMT = 23
         eIncomDiv = Variable
@@ -151,17 +151,17 @@ Public Class cEnum
         Mileage = 41
         Miles = 42
         MinimumAdditional = Variable
-        Monthly = 44
+        Monthly = Variable
         NonemployeeComp = 45
         NonHourlySalary = 46
-        Once = 47
+        Once = Fixed
         OptionalSecondFreeAmount1 = PercentOfSales
         OptionalSecondFreeAmount2 = 49
         OT = 50
         Percent_Current_Amount = PercentOfSales
         Percent_Year_To_Date = 52
         PercentageOfSales = 5
-        PerPay = 53
+        PerPay = PercentOfSales
         PerUnit = Piece
         PieceRate = 2
         Pieces = Piece
@@ -2755,7 +2755,7 @@ Public Class cEnum
         ''' </summary>
         All = 10
         AccountsPayable = 11
-        AddNew = 12
+        AddNew = Payroll
         Any = None
         Bookkeeper = 14
         CalendarYear = 15
@@ -2901,7 +2901,7 @@ Public Class cEnum
         Deduction_LaserWageCheckRegister = RetirementPlanE
         eNA = None
         FringeBenefitsIncludedInBox1 = FringeBenefit
-        Gross = 16394
+        Gross = None
         IncludeUnpaid = 16395
         Min_Wage = 16396
         NewHireReporting = 16397

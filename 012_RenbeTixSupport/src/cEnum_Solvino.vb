@@ -118,21 +118,21 @@ Public Class cEnum_Solvino
         cCountPercent = 11
         cCountPercentCut = 12
         cPercent = 13
-        Daily = 14
+        Daily = ppIM_Piece
         Flat = 15
         Flat_Amount = ppIM_Fixed
         GrossMultiple = 17
         Hourly = ppIM_Hourly
         Hrs_Piece_X_Rate = ppIM_Piece
         Hrs_TUAW_X_Rate = ppIM_Hourly
-        Monthly = 20
+        Monthly = ppIM_Salary
         Percent_Current = ppIM_PercentOfSales
         Percent_YTD = 22
         PercentBasePay = 23
         PercentbyClass = 24
         PercentOfOvertime = 25
-        PerPay = 26
-        Yearly = 27
+        PerPay = ppIM_PercentOfSales
+        Yearly = ppIM_Fixed
     End Enum
 
     ''' <summary>

@@ -48,13 +48,13 @@ Public Class clsConSolvino_Recipient
                 'Calculation Method
                 lo_IncomeMethod = lo_DR("Method")
                 Select Case lo_IncomeMethod
-                    Case cEnum_Solvino.ppIncMethod.Hourly : loCmp.Calculation = CmpCalculation.Hourly
+                    ' Hourly not counted has no counterpart and becomes Hourly.
+                    Case cEnum_Solvino.ppIncMethod.Hourly, cEnum_Solvino.ppIncMethod.ppIM_HourlyNoCount : loCmp.Calculation = CmpCalculation.Hourly
                     Case cEnum_Solvino.ppIncMethod.Daily : loCmp.Calculation = CmpCalculation.Daily
-                    ' Yearly has no yearly counterpart and becomes Once.
                     Case cEnum_Solvino.ppIncMethod.Yearly : loCmp.Calculation = CmpCalculation.Once
                     Case cEnum_Solvino.ppIncMethod.Monthly : loCmp.Calculation = CmpCalculation.Monthly
                     Case cEnum_Solvino.ppIncMethod.PerPay : loCmp.Calculation = CmpCalculation.PerPay
-                    ' Unrecognised old methods fall back to Monthly.
+                    ' Variable and unrecognised old methods become Variable, as Salary does.
                     Case Else : loCmp.Calculation = CmpCalculation.Monthly
                 End Select
 

@@ -159,6 +159,62 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Transfer Data with "stop and ask" for inactive and archived employees: the question about the
+  ''' inactive and the archived employee is put in an employee's words, the archived recipient's in
+  ''' a recipient's; the choices offered first keep each as it was.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferStopAndAskAsksAboutAnEmployeeInAnEmployeesWords()
+    Dim ls_OldCoFile As String = Nothing
+    Dim ls_OldCommon As String = LastYear(ls_OldCoFile)
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_NewFolder)
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+    N06S.modMain.fMain = New N06S.frmMain
+    Dim lo_Asked As New List(Of String)
+    Dim lo_Timer As New Timer With {.Interval = 50}
+    AddHandler lo_Timer.Tick, Sub()
+                                For Each lo_Ask As frmWizardEmInactive In Application.OpenForms.OfType(Of frmWizardEmInactive)().Where(Function(f) f.Visible).ToList()
+                                  lo_Asked.Add(lo_Ask.Text & " / " & Ctl(Of Label)(lo_Ask, "lblName").Text)
+                                  Ctl(Of Button)(lo_Ask, "btnOK").PerformClick()
+                                Next
+                              End Sub
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Nemesis").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      Ctl(Of RadioButton)(lo_Wizard, "rdoInactive_StopAndAsk").Checked = True
+      lo_Next.PerformClick()                                   ' Inactive
+      Ctl(Of RadioButton)(lo_Wizard, "rdoArchive_StopAndAsk").Checked = True
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of RadioButton)(lo_Wizard, "rdoOldCommonDatabase_JET").Checked = True
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonDatabase_JETFile").Text = ls_OldCommon
+      lo_Next.PerformClick()                                   ' OldCommonDatabase
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder
+      lo_Next.PerformClick()                                   ' JETCopyDatabase
+      lo_Next.PerformClick()                                   ' CoList
+      lo_Timer.Start()
+      lo_Next.PerformClick()                                   ' JETCoSetup: converts the company, asking
+      Assert.Contains("Harbor Bakery", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+    Finally
+      lo_Timer.Dispose()
+      lo_Wizard.Dispose()
+      N06S.modMain.fMain.Dispose()
+      N06S.modMain.fMain = Nothing
+    End Try
+    Assert.Equal({" Inactive Employee / Employee Name:", " Archived Employee / Employee Name:", " Archived Form 1099 Recipient / Recipient Name:"}, lo_Asked)
+  End Sub
+
   <Fact>
   Public Sub SqlServerTransferCopiesLastYearsDatabasesAndConvertsTheCommonDataAndTheCompany()
     ' Last year on a SQL Server (the stand-in): common database N05 with one company, N05_Harbor.
@@ -467,6 +523,42 @@ Public Class N06STests
       Assert.Equal(CInt(cEnum.Status.Active), CInt(lo_Co.Command.ExecuteScalar()))
     Next
     lo_Co.Close()
+  End Sub
+
+  ''' <summary>
+  ''' The older product's conversion of a recipient's own compensation: Rent at a fixed 350.00
+  ''' (its method 5) comes over fixed, and the recipient's payment pays the 350.00.
+  ''' </summary>
+  <Fact>
+  Public Sub AConvertedRecipientsFixedCompensationPaysItsAmount()
+    Dim lo_Program As cProgram = Nothing
+    Dim ls_CoFile As String = CompanyTests.NewCompany(lo_Program, "Ostrom Holdings")
+    modMain.go_Program = lo_Program
+    modMain.go_User = New cUser(1, lo_Program.Connection)
+    modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
+    Assert.True(modMain.go_Company.Open(ls_CoFile))
+    modMain.DTCHAR = "#"
+    Dim ls_OldFile As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N") & ".05D")
+    OlderProductData(ls_OldFile, _
+        "CREATE TABLE ReCmp (IdRe INT, IdCoCmp INT, Rate DECIMAL, Basis DECIMAL, Method INT, TaxExempt BIT)", _
+        "INSERT INTO ReCmp VALUES (1, 1, 0, 350, 5, 0)")
+    Dim lo_Rc As New clsRc
+    lo_Rc.Name.Last = "Ostrom"
+    lo_Rc.Name.First = "Lars"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT Id FROM aCoCmp WHERE Title = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Title", "Rent")
+    Dim li_Rent As Integer = CInt(lo_Cmd.ExecuteScalar())
+    Using lo_OldCNN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_OldFile)
+      clsConSolvino_Recipient.Compensation(lo_OldCNN, 1, lo_Rc.Id, New Integer() {0, li_Rent})
+    End Using
+
+    Dim lo_Pa As New clsPa(#3/31/2006#, #3/1/2006#, #3/31/2006#, lo_Rc.Id)
+    lo_Pa.Calculate(True)
+    Assert.Equal(350D, Assert.Single(lo_Pa.CmpAL.Cast(Of clsPaCmp)()).Amount)
+    Assert.Equal(350D, lo_Pa.GrossPay)
+    modMain.go_Company.Close()
   End Sub
 
   ''' <summary>

@@ -382,6 +382,33 @@ Public Class PayrollTests
     Assert.Equal(1000D, lo_Py.GrossPay)
   End Sub
 
+  ''' <summary>
+  ''' An income added to the company's list (clsCoInc as Setup > Income List > Add makes it), Mileage
+  ''' at a fixed 45.00, is not counted toward the minimum wage, as the default incomes are not: a
+  ''' 32-hour pay at 12.25 with it has nothing for the pay window's minimum wage check to question.
+  ''' </summary>
+  <Fact>
+  Public Sub ANewIncomeIsNotCountedTowardTheMinimumWage()
+    OpenNewCompany("Bayside Couriers")
+    Dim lo_CoInc As New clsCoInc
+    lo_CoInc.Title = "Mileage"
+    lo_CoInc.Abbreviation = "Mileage"
+    lo_CoInc.Calculation = cEnum.IncCalculation.Fixed
+    lo_CoInc.Basis = 45D
+    lo_CoInc.Save()
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("32", "Okafor", 12.25D)
+    lo_Em.IncAL.Add(New clsEmInc(lo_Em.Id, lo_CoInc.Id))
+    lo_Em.Save()
+    Dim lo_Py As New clsPy(#1/6/2006#, #12/31/2005#, #1/6/2006#, lo_Em.Id)
+    For Each lo_Inc As clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = 32D
+    Next
+    lo_Py.Calculate(True)
+    Assert.Equal(32D * 12.25D + 45D, lo_Py.GrossPay)
+    Assert.Equal(0D, lo_Py.MinWage)
+    modMain.go_Company.Close()
+  End Sub
+
   <Fact>
   Public Sub APayForAnEmployeeNotOnFileIsRefusedAndNothingIsSaved()
     OpenNewCompany("Granite Works")
