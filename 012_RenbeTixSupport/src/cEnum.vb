@@ -690,7 +690,7 @@ Public Class cEnum
         JsRf = TN_JSF
         K401_CoMatch = 902
         K401_EmplyDfrd = 901
-        LcTx = 1222
+        LcTx = StateAdd
         LocalTax = 1223
         LOTAX = 1224
         MaritalDeduction = FICA_C
@@ -929,14 +929,14 @@ Public Class cEnum
         TX_SUTA_Taxable = EIC_Single
         TX_UI = StateUI
         TxSt = State
-        TxStSupp = StateAdd
+        TxStSupp = StateFixed
         TXTGC = 1387
         TXXT = 1388
         UC_EE = StateUI
         UCT = StateUI
         UI_AdminTax = NH_AC
         UIFHI = HI_ETA
-        UITax = StateUI
+        UITax = State_NewJerseyUIEmployee
         UITGA = GA_AA
         UnemployInsurance = StateUI
         UNEMPLOYMENT_EE_MA = 1396
@@ -974,9 +974,9 @@ Public Class cEnum
         WVT_WV = 1426
         WVT_WY = 1427
         NonQual457 = 1428
-        UIER_CA2006 = 1429
-        UIHC_PA2006 = 1430
-        VA = 1431
+        UIER_CA2006 = State_NewJerseyHealthcareSubsidyEmployee
+        UIHC_PA2006 = State_NewJerseySDIEmployee
+        VA = State_NewJerseyWorkforceDevelopEmployee
 
     End Enum
 

@@ -218,8 +218,8 @@ Public Class clsRpTX_FormW2
                 fMain.ProgressUpdate(li_index, "")
                 li_index += 1
 
-                ' Collects the states in which the employee had a state, local or supplemental
-                ' state deduction with a nonzero Pot or Amount on a paid record.
+                ' Collects the states in which the employee had a state withholding deduction (its
+                ' own, additional or fixed-rate row) with a nonzero Pot or Amount on a paid record.
                 lo_cmd.CommandText = ("SELECT DISTINCT aCoDed.TaxState, aCoDed.ListPosition FROM aPy INNER JOIN (aCoDed INNER JOIN aPyDed ON aCoDed.Id = aPyDed.IdCoDed) ON aPy.Id = aPyDed.IdPy " & _
                                       "WHERE (aCoDed.Anchor = " & cEnum.DedAnchor.TxSt & " OR aCoDed.Anchor = " & cEnum.DedAnchor.LcTx & " OR aCoDed.Anchor = " & cEnum.DedAnchor.TxStSupp & ") " & _
                                       "AND aPy.Status = " & cEnumB.PayStatus.Paid & " " & _
@@ -631,8 +631,8 @@ Public Class clsRpTX_FormW2
                     lo_data.State1Entity = CStr(ld_rd("TaxEntityCode"))
                 End If
             ElseIf lc_type = cEnum.DedAnchor.LcTx Then
-                ' Local-anchored tax counts toward the state tax of its TaxState, with no wages
-                ' added.
+                ' The state's additional withholding counts toward the state tax of its TaxState,
+                ' with no wages added: its pot repeats the state row's.
                 If CStr(ld_rd("TaxState")) = au_W2Item.State0 Then
                     lo_data.State0Tax += CDec(ld_rd("Amount"))
                 ElseIf CStr(ld_rd("TaxState")) = au_W2Item.State1 Then
@@ -640,8 +640,8 @@ Public Class clsRpTX_FormW2
                 End If
 
             ElseIf lc_type = cEnumB.DedAnchor.UITax Or lc_type = cEnumB.DedAnchor.VA Or lc_type = cEnumB.DedAnchor.UIER_CA2006 Then
-                ' These amounts are kept apart and later shown as Box 14 lines: UI/HC/WD from
-                ' lm_local4 and DI from lm_local3.
+                ' The employee's New Jersey contributions are kept apart and later shown as Box 14
+                ' lines: UI/HC/WD from lm_local4 and DI from lm_local3.
                 lm_local4 += CDec(ld_rd("Amount"))
             ElseIf lc_type = cEnumB.DedAnchor.UIHC_PA2006 Then
                 lm_local3 += CDec(ld_rd("Amount"))

@@ -22,11 +22,12 @@ Partial Public Class clsRpTX_StateWH
     End Enum
 
     ''' <summary>
-    ''' Anchors of the state withholding deduction and of its fixed override (aCoDed.Anchor).
+    ''' Anchors of the state withholding deduction and of its additional withholding, whose pot
+    ''' repeats the state row's wages (aCoDed.Anchor).
     ''' </summary>
     Private Enum enumPyDedAnchor
         StateWithholding = Support.cEnum.DedAnchor.State
-        StatePotOverride = Support.cEnum.DedAnchor.StateFixed
+        StatePotOverride = Support.cEnum.DedAnchor.StateAdd
     End Enum
 
     Private Class clsEnum

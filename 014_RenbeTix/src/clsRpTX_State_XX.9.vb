@@ -33,7 +33,7 @@ Partial Public Class clsRpTX_State_XX
 		lo_Cmd.Connection = go_Company.Connection
 
 		'*** Get liability type ids
-		Dim ln_IdUI As Integer = clsCoDed.GetId(cEnum.DedAnchor.UITax, "NV")
+		Dim ln_IdUI As Integer = clsCoDed.GetId(cEnum.DedAnchor.StateUI, "NV")
 		Dim ln_IdWF As Integer = clsCoDed.GetId(cEnum.DedAnchor.WageFund, "NV")
 
 		'*** Get data for reports

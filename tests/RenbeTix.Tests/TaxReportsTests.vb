@@ -344,6 +344,103 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>
+  ''' Ohio's taxes as the state's Add writes them, and an employee who has 10.00 of Ohio's additional withholding
+  ''' taken (its row holds the pay's wages again): the State Withholding report and the W-2 give the 740.00 pay's
+  ''' wages once and the state tax with the additional 10.00.
+  ''' </summary>
+  <Fact>
+  Public Sub TheAdditionalStateWithholdingAddsToTheStateTaxNotToItsWages()
+    StartWithCompany("Keelson Chandlery")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "123-45-6789"
+    Dim lo_Add As New N06S.clsEmDed(0, N06S.clsCoDed.GetId(cEnum.DedAnchor.Anchor91_WithholdingTaxAdd, "OH"))
+    lo_Add.Basis = 10D
+    lo_Em.DedAL.Add(lo_Add)
+    lo_Em.Save()
+    Dim lo_Py As New N06S.clsPy(#1/13/2006#, #1/7/2006#, #1/13/2006#, lo_Em.Id)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then lo_Inc.Hours = 40 : lo_Inc.Rate = 18.5D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Save()
+    Dim lc_Tax As Decimal = SumOfPays({lo_Py}, False, cEnum.DedAnchor.State, cEnum.DedAnchor.StateAdd)
+    Assert.Equal(10D, SumOfPays({lo_Py}, False, cEnum.DedAnchor.StateAdd))
+
+    ' Reports > Tax Reports > State Tax Reports > OH Income Tax Withholding Report over the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWH)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal({740D, lc_Tax}, {RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Pot, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(0).Amount})
+    Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+    lo_Sel.Close()
+
+    ' Reports > Tax Reports > Form W-2: the employee's Ohio wages and tax.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_W2Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Dim lu_W2 As RenbeTix.clsRpTX_FormW2.W2Type = RenbeTix.clsRpTX_FormW2.GetData(CType(lo_W2Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType))
+    Assert.Equal("OH", lu_W2.State0)
+    Assert.Equal({740D, lc_Tax}, {lu_W2.State0Wages, lu_W2.State0Tax})
+  End Sub
+
+  ''' <summary>
+  ''' New Jersey's taxes as the state's Add writes them, the company's unemployment and the employee's own
+  ''' contributions given rates: the W-2's box 14 lines are the employee's contributions, UI/HC/WD (unemployment,
+  ''' health care subsidy and workforce development together) and DI (disability), never the company's tax.
+  ''' </summary>
+  <Fact>
+  Public Sub TheW2sBox14LinesAreTheEmployeesNewJerseyContributions()
+    StartWithCompany("Passaic Cordage")
+    RenbeTix.modMain.go_Company.AddState("NJ")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "NJ")
+    For Each lo_Rate As KeyValuePair(Of cEnum.DedAnchor, Decimal) In New Dictionary(Of cEnum.DedAnchor, Decimal) From {
+        {cEnum.DedAnchor.StateUI, 2.6D}, {cEnum.DedAnchor.State_NewJerseyUIEmployee, 0.425D}, {cEnum.DedAnchor.State_NewJerseyHealthcareSubsidyEmployee, 0.1D},
+        {cEnum.DedAnchor.State_NewJerseyWorkforceDevelopEmployee, 0.025D}, {cEnum.DedAnchor.State_NewJerseySDIEmployee, 0.5D}}
+      Dim lo_CoDed As New N06S.clsCoDed(N06S.clsCoDed.GetId(lo_Rate.Key, "NJ"))
+      lo_CoDed.Rate0 = lo_Rate.Value
+      lo_CoDed.Rate1 = lo_Rate.Value
+      lo_CoDed.Rate2 = lo_Rate.Value
+      lo_CoDed.Rate3 = lo_Rate.Value
+      lo_CoDed.Save()
+    Next
+    Dim lo_Em As New N06S.clsEm("101", 0, "NJ")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "123-45-6789"
+    lo_Em.Save()
+    Dim lo_Py As New N06S.clsPy(#1/13/2006#, #1/7/2006#, #1/13/2006#, lo_Em.Id)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then lo_Inc.Hours = 40 : lo_Inc.Rate = 18.5D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Save()
+    Assert.True(SumOfPays({lo_Py}, False, cEnum.DedAnchor.StateUI) > 0)
+    Dim lc_UIHCWD As Decimal = SumOfPays({lo_Py}, False, cEnum.DedAnchor.State_NewJerseyUIEmployee, cEnum.DedAnchor.State_NewJerseyHealthcareSubsidyEmployee, cEnum.DedAnchor.State_NewJerseyWorkforceDevelopEmployee)
+    Dim lc_DI As Decimal = SumOfPays({lo_Py}, False, cEnum.DedAnchor.State_NewJerseySDIEmployee)
+
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Dim lu_W2 As RenbeTix.clsRpTX_FormW2.W2Type = RenbeTix.clsRpTX_FormW2.GetData(CType(lo_Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType))
+    Assert.Equal({"UI/HC/WD   " & Format(lc_UIHCWD, "0.00"), "DI   " & Format(lc_DI, "0.00"), Nothing}, {lu_W2.Other0, lu_W2.Other1, lu_W2.Other2})
+  End Sub
+
+  ''' <summary>
   ''' Another state's forms in Reports > Tax Reports > State: titled, each asks its quarter and draws its page, and the
   ''' wage list form lists each employee's quarter wages (Pennsylvania's UC-2A, Colorado's UITR-1a and Wisconsin's UC-7823
   ''' through the shared state class, Michigan's UIA 1017, California's DE-6 and Massachusetts' WR-1 through their own;
