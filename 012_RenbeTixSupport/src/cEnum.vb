@@ -593,10 +593,10 @@ Public Class cEnum
         EE_MED = Medicare_E
         EE_SST = FICA_E
         EESpouse = 1128
-        EIC = 1129
-        EICAdvance = 1130
-        EICExtra = 1131
-        EicTx = 1132
+        EIC = EIC_Single
+        EICAdvance = EIC_Married
+        EICExtra = EIC_Dual
+        EicTx = FedAdd
         EITC = EIC_Single
         Employee_Medicare = Medicare_E
         Employee_Social_Security = FICA_E
@@ -636,7 +636,7 @@ Public Class cEnum
         FedSup = FedFixed
         FedTax = 1170
         FedWh = Tax_Withholding
-        FedWhSupp = 1172
+        FedWhSupp = FedFixed
         FICA = FICA_E
         Fica_Company = 4
         FICA_EE = 1174

@@ -346,7 +346,7 @@ Public Class TaxReportsTests
   ''' <summary>
   ''' Ohio's taxes as the state's Add writes them, and an employee who has 10.00 of Ohio's additional withholding
   ''' taken (its row holds the pay's wages again): the State Withholding report and the W-2 give the 740.00 pay's
-  ''' wages once and the state tax with the additional 10.00.
+  ''' wages once and the state tax with the additional 10.00; the federal additional 5.00 is likewise tax, not wages.
   ''' </summary>
   <Fact>
   Public Sub TheAdditionalStateWithholdingAddsToTheStateTaxNotToItsWages()
@@ -361,6 +361,9 @@ Public Class TaxReportsTests
     Dim lo_Add As New N06S.clsEmDed(0, N06S.clsCoDed.GetId(cEnum.DedAnchor.Anchor91_WithholdingTaxAdd, "OH"))
     lo_Add.Basis = 10D
     lo_Em.DedAL.Add(lo_Add)
+    Dim lo_FedAdd As New N06S.clsEmDed(0, N06S.clsCoDed.GetId(cEnum.DedAnchor.FedAdd, "**"))
+    lo_FedAdd.Basis = 5D
+    lo_Em.DedAL.Add(lo_FedAdd)
     lo_Em.Save()
     Dim lo_Py As New N06S.clsPy(#1/13/2006#, #1/7/2006#, #1/13/2006#, lo_Em.Id)
     For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
@@ -395,6 +398,8 @@ Public Class TaxReportsTests
     Dim lu_W2 As RenbeTix.clsRpTX_FormW2.W2Type = RenbeTix.clsRpTX_FormW2.GetData(CType(lo_W2Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType))
     Assert.Equal("OH", lu_W2.State0)
     Assert.Equal({740D, lc_Tax}, {lu_W2.State0Wages, lu_W2.State0Tax})
+    ' The federal additional withholding likewise adds to the federal tax, not to its wages.
+    Assert.Equal({SumOfPays({lo_Py}, True, cEnum.DedAnchor.Fed), SumOfPays({lo_Py}, False, cEnum.DedAnchor.Fed, cEnum.DedAnchor.FedAdd)}, {lu_W2.FedWages, lu_W2.FedTax})
   End Sub
 
   ''' <summary>
