@@ -1694,7 +1694,7 @@ Public Class cEnum
         Family_200 = DpoLine
         Family_201 = DpoLineRefund
         Family_202 = DpoAmount
-        Form1099 = 610
+        Form1099 = Compensation
         Form1099_Legacy_Components_NonQualified = Compensation
         Form1099_Legacy_Taxes_ProviderRemitted = Tax
         FormBoxCmp = 613
@@ -3418,7 +3418,7 @@ Public Class cEnum
     End Enum
 
     Public Enum DedCalc
-        cWhenCalled = DedCalculation.CoPercent
+        cWhenCalled = DedCalculation.AgPercent
         StdDedIN = 2
         Accrual = 3
         Arrears = 4

@@ -1012,7 +1012,7 @@ Public Class cEnumB
     cExCatEm = Payroll
     cExCatRc = Form1099
     CHK = Payroll
-    CmpRecord = 17
+    CmpRecord = Form1099
     Company = 18
     Customer = Payroll
     DED_DPO = DeductionPayment
@@ -1060,7 +1060,7 @@ Public Class cEnumB
     Py = Payroll
     PY_EMS = Payroll
     PyDeductions = DeductionPayment
-    PyRecord = 65
+    PyRecord = Payroll
     PyTaxDed = TaxDeposit
     Receivable = Py
     Recipients = 68

@@ -708,7 +708,7 @@ Public Class clsRpMC_ExSetup
 												' NetPayAdjust is debited and NetPayAdjustOffset
 												' falls to the credit side, so the rounding pair
 												' always appears on opposite sides.
-												Case cEnum.ExFamily.Income, cEnum.ExFamily.Deduction, cEnum.ExFamily.DirectSimple, cEnum.ExFamily.NetPayAdjust
+												Case cEnum.ExFamily.Income, cEnum.ExFamily.CoDeduction, cEnum.ExFamily.DirectSimple, cEnum.ExFamily.NetPayAdjust
 
 													lo_g.DrawString(mo_Ex.DebitText, lr_BodyFont, lr_Brush, lo_Rate(2) - 50, lf_Top) 'Payroll
 												Case Else
@@ -795,7 +795,7 @@ Public Class clsRpMC_ExSetup
 									'Print Company based accounts
 									lo_g.DrawString(lo_ExAcct.Title, lr_BodyFont, lr_Brush, lo_Rate(1), lf_Top) 'Company
 									Select Case lo_ExAcct.Family
-										Case cEnum.ExFamily.Income, cEnum.ExFamily.Deduction, cEnum.ExFamily.DirectSimple
+										Case cEnum.ExFamily.Income, cEnum.ExFamily.CoDeduction, cEnum.ExFamily.DirectSimple
 											lo_g.DrawString(mo_Ex.DebitText, lr_BodyFont, lr_Brush, lo_Rate(2), lf_Top) 'Payroll
 										Case Else
 											lo_g.DrawString(mo_Ex.CreditText, lr_BodyFont, lr_Brush, lo_Rate(2), lf_Top) 'Payroll

@@ -425,6 +425,67 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Universal Export writes the employer's Medicare the pay holds, 6.53 on 450.00 of wages (1.45 %),
+  ''' and the pay balances at its gross and the employer's taxes.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheEmployersMedicareAsThePayHoldsItToUniversalExport()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Birch Lane Framing")), "payroll.dat")
+    Dim lo_Em As New PrivaDex.Employee()
+    lo_Em.FirstName = "Ben"
+    lo_Em.LastName = "Ito"
+    lo_Em.SSAN = "987654321"
+    lo_Em.Save()
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(PrivaDexTests.EmployeeHours("987-65-4321", "30", "15"), #7/14/2006#, #7/1/2006#, #7/14/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #7/1/2006#
+      lo_Form.dtpEnd.Value = #7/31/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Pay = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
+    Assert.Equal({"6.53", "6.53"}, la_Pay.Where(Function(r) r(5) = "Medicare - Company").Select(Function(r) r(3) & r(4)).ToArray())
+    ' Debits: the wages and the employer's social security, Medicare and FUTA.
+    Assert.Equal(450D + 27.9D + 6.53D + 3.6D, CDec(la_Pay.Sum(Function(r) Val(r(3)))))
+    Assert.Equal(la_Pay.Sum(Function(r) Val(r(3))), la_Pay.Sum(Function(r) Val(r(4))), 2)
+  End Sub
+
+  ''' <summary>
+  ''' File > Export > Payroll Data > Setup > Print prints the setup's payroll and Form 1099 accounts as
+  ''' they are saved.
+  ''' </summary>
+  <Fact>
+  Public Sub PrintsTheExportSetupWithItsPayrollAndForm1099Accounts()
+    UtilitiesMenuTests.PaidCompany("Cedar Gap Roofing")
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Py, cEnumB.ExModifier.Line)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Pa, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+      If lo_Account.Title = "Regular Hourly Wages" Then lo_Account.Account = "5000 Wages"
+    Next
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PaAL
+      lo_Account.Account = "6000 " & lo_Account.Title
+    Next
+    lo_Ex.Save()
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+
+    ' The Print button's report, on the export as a new Setup window holds it.
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.Export, "**", 0, Nothing)
+    RenbeTix.modMain.go_RpController.Generate(New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail))
+    ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)
+    Dim lo_Printed As N06S.clsEx = TaxReportsTests.ReportField(Of N06S.clsEx)(GetType(RenbeTix.clsRpMC_ExSetup), "mo_Ex")
+    Assert.Contains(lo_Printed.PyAL.Cast(Of N06S.clsExAccount)(), Function(a) a.Account = "5000 Wages")
+    Assert.NotEmpty(lo_Printed.PaAL)
+    Assert.All(lo_Printed.PaAL.Cast(Of N06S.clsExAccount)(), Sub(a) Assert.Equal("6000 " & a.Title, a.Account))
+  End Sub
+
+  ''' <summary>
   ''' A Form 941 deposit entered through Activities > Enter Deposit and Payment Data, exported with
   ''' tax deposits included once each row of its Setup's tax deposit accounts (File > Export >
   ''' Payroll Data > Setup) is filled: Charter, and GLS Detail, write the deposit's journal, its
