@@ -2338,19 +2338,19 @@ Public Class cEnumB
     Range = 4
     Annual = 5
     TimeDate = 6
-    AllPayDate = 7
-    CurrentMonth = 8
+    AllPayDate = PayDate
+    CurrentMonth = Month
     CurrentObject = PayDate
-    CurrentQuarter = 10
+    CurrentQuarter = Quarter
     JanBeg2PrevEnd = 11
     LastMonth = 12
     MonthBeg2PrevEnd = 13
     MonthBegCurrYear = 14
     MonthEndCurrYear = 15
-    NewestPayDate = 16
+    NewestPayDate = PayDate
     NoDates = 17
     SAME_AS_LAST_REPORT = 18
-    ThisMonth = 19
+    ThisMonth = Month
     Today = 20
   End Enum
 

@@ -484,6 +484,60 @@ Public Class ReportsTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub AReportStackAddedFromTheReportsWindowOpensWithItsPeriodChosenAndSaves()
+    CompanyWithTwoPayrolls()
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    ' Form 1099 Reports window, Report Stacks tab, Add: the new stack's period is the Current Month; a name, then OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpStackMod)(Sub(f)
+                                                     Assert.Equal("Current Month", CType(f.cbo.SelectedItem, cListItem).Display)
+                                                     f.txtName.Text = "Month End"
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabStack
+      Application.DoEvents()
+      lo_Sel.btnStackAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Month End", CType(lo_Sel.cboStack.SelectedItem, cListItem).Display)
+      lo_Sel.Close()
+    End Using
+    ' Back to payroll mode for the tests that follow.
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  <Fact>
+  Public Sub AStackOfTheCurrentQuarterRunsOverTheQuarterItsDatesWindowChooses()
+    CompanyWithTwoPayrolls()
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    lo_Stack.Name = "Quarter End"
+    lo_Stack.Period = cEnumB.RpDefaultDates.Quarter
+    lo_Stack.ItemAL.Add(New RenbeTix.clsRpStackItem(0, cEnumR.RpIdentifier.PD_Totals))
+    lo_Stack.Save()
+    RenbeTix.clsPMain.StackMenuBuilder()
+
+    ' The dates window opens with the stack's period, the quarter of today, chosen; OK takes it.
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Dim lo_Dates As Timer = WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick())
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpStack.MenuItems(0).PerformClick()
+      Application.DoEvents()
+    End Using
+    lo_Dates.Dispose()
+
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_Totals, lo_Rp.Identifier)
+    Assert.Equal(DateSerial(CInt(RenbeTix.modMain.go_Program.Year), ((DateAndTime.Month(DateAndTime.Today) - 1) \ 3) * 3 + 4, 0), lo_Rp.DateEnd)
+  End Sub
+
 
   ''' <summary>
   ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
