@@ -2903,17 +2903,17 @@ Public Class cEnum
         FringeBenefitsIncludedInBox1 = FringeBenefit
         Gross = None
         IncludeUnpaid = 16395
-        Min_Wage = 16396
+        Min_Wage = MinWage
         NewHireReporting = 16397
         NoHistory = 16398
-        Non_Monetary = 16399
+        Non_Monetary = NonMonetary
         NonqualifiedPlans_SectionD = NonMonetary
         NonqualifiedPlans_SectionH = Reimbursement
         Normal = None
         NotDeductedFromNet = 16403
         NotInOvertime = 16404
         NotOnW2 = None
-        Other_W2D_Setup = 16406
+        Other_W2D_Setup = W2OtherBox
         OtherEarningsNontaxable = Overtime
         OVouts = 16408
         PensionByEmp = 16409
@@ -2926,7 +2926,7 @@ Public Class cEnum
         TipsReportedOnPaystub = Tips
         Vacation = 16417
         W2 = 16418
-        W2D = 16419
+        W2D = FringeBenefit
         GL_Liability = 16420
         RgEarning = 16421
     End Enum
@@ -3733,9 +3733,9 @@ Public Class cEnum
 
     Public Enum PyIncCodes
         Base = 1
-        Min = 2
-        NonGross = 3
-        OT = 4
+        Min = ReportCode.MinWage
+        NonGross = ReportCode.NonMonetary
+        OT = ReportCode.Overtime
     End Enum
 
     Public Enum PymtAnchor

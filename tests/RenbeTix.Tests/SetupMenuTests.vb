@@ -210,6 +210,45 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Setup > Income List, Modify on the regular wages: "Count toward minimum wage" checked and OK
+  ''' makes a pay's regular wages its minimum wage total, which the pay window checks on save
+  ''' (32 h x 4.00), and leaves the hours straight time.
+  ''' </summary>
+  <Fact>
+  Public Sub RegularWagesCheckedToCountTowardTheMinimumWageAreThePaysMinimumWageTotal()
+    StartWithCompany("Cedar Mill Diner")
+    ' A pre-defined income opens for change under tech support only.
+    RenbeTix.modMain.go_Program.TechSupport = True
+    Try
+      Using lo_Watch As New DialogWatch
+        RenbeTix.modMain.fMain.mnuSetupInc.PerformClick()
+        Application.DoEvents()
+        Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.Income)
+        Dim ls_Title As String = CStr(ActivitiesMenuTests.Scalar("SELECT Title FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.RegularWages)))
+        lo_List.lst.SelectedIndex = lo_List.lst.Items.Cast(Of RenbeTix.Support.cListItem)().ToList().FindIndex(Function(i) i.Display.Trim() = ls_Title)
+        Using lo_On As New OnForm(Of RenbeTix.frmCoIncMod)(Sub(f)
+                                                             f.chkMinWage.Checked = True
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+          lo_List.btnModify.PerformClick()
+          Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Inc: " & String.Join(" | ", lo_Watch.Messages) & " " & CStr(lo_On.Error?.Message))
+        End Using
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+    Finally
+      RenbeTix.modMain.go_Program.TechSupport = False
+    End Try
+    Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("32", "Okafor", 4D)
+    Dim lo_Py As New N06S.clsPy(#1/6/2006#, #12/31/2005#, #1/6/2006#, lo_Em.Id)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = 32D
+    Next
+    lo_Py.Calculate(True)
+    Assert.Equal(128D, lo_Py.MinWage)
+    Assert.Equal(0D, lo_Py.OTHours)
+  End Sub
+
   <Fact>
   Public Sub EmployeeSelectionAddsAnEmployeeAndRefusesAnEmptyLastName()
     StartWithCompany("Juniper Flats Nursery")
