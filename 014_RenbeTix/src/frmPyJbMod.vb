@@ -7,7 +7,8 @@ Imports RenbeTix.Support
 ''' Job costing of a pay record paid by job: the record's job packages (clsPyJb in JbAL), each
 ''' with its department jobs (aJ1, aJ2, aJ3) and its earnings' hours, rate and amount. The caller
 ''' pushes itself on go_FormStack before ShowDialog and recalculates the record afterwards; OK
-''' keeps the edits, Cancel restores the packages the form was opened with.
+''' keeps the edits and gives the record's earnings the packages' sums, Cancel restores the
+''' packages the form was opened with.
 ''' </summary>
 Public Class frmPyJbMod
 
@@ -243,6 +244,11 @@ Public Class frmPyJbMod
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ReadGrid()
+        ' Each package's lines are priced and the record takes their sums before the caller recalculates.
+        For Each lo_Jb As clsPyJb In mo_Py.JbAL
+            lo_Jb.Calculate()
+        Next
+        mo_Py.ApplyJobs()
         mb_Saved = True
         Me.DialogResult = DialogResult.OK
         Me.Close()

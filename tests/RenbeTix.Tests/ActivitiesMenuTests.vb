@@ -1539,6 +1539,41 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Enter Payroll Data for an hourly employee paid by job (regular wages at 15.00): the new pay
+  ''' opens the job window, and 8 hours typed on the regular wages there and OK, OK save a pay of
+  ''' 8 hours and 120.00, in the job line, in the pay's regular wages and in its gross.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollByJobPaysTheJobWindowsHoursTimesRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    lo_Em.PayByJob = True
+    lo_Em.Save()
+    Dim ls_Regular As String = CStr(Scalar("SELECT Title FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.RegularWages)))
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPyJbMod)(Sub(f)
+                                                     f.grdInc.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = ls_Regular).Cells(1).Value = "8"
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      OpenForm(Of RenbeTix.frmPyMod)().btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(120D, CDec(Scalar("SELECT Amount FROM aPyJbInc WHERE Hours = 8")))
+    Assert.Equal(120D, CDec(Scalar("SELECT Amount FROM aPyInc WHERE Hours = 8")))
+    Assert.Equal(120D, CDec(Scalar("SELECT GrossPay FROM aPy")))
+  End Sub
+
+  ''' <summary>
   ''' In 1099 mode, Batch Entry from the payment list: Setup puts the recipient's hourly Regular
   ''' Compensation's hours and rate columns in the window (frmPaBatchSet's list drag and box drop);
   ''' 12 hours at 40.00 typed there and processed save a payment of 12 hours, 40.00 and 480.00.
