@@ -441,6 +441,8 @@ Public Class N06STests
     Assert.Equal(18.5D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "101", "Regular Hourly Wages")))
     Assert.Equal(27.75D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "101", "Overtime Hourly Wages")))
     Assert.Equal(16D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Regular Hourly Wages")))
+    ' Its report code keeps its meaning: the old Regular's 1 (minimum wage) still counts toward the minimum wage.
+    Assert.Equal(CInt(cEnum.ReportCode.MinWage), CInt(ActivitiesMenuTests.Scalar("SELECT ReportCode FROM aCoInc WHERE Title = ?", "Regular Hourly Wages")))
     Assert.Equal(24D, CDec(ActivitiesMenuTests.Scalar(ls_Rate, "102", "Overtime Hourly Wages")))
     ' The older product's hourly income is the new hourly calculation, and a week's pay of the
     ' converted employee is hours x rate.
