@@ -2924,7 +2924,7 @@ Public Class cEnum
         Statutory_ThirdPartySickPay = SickPay
         SUIBase = Reimbursement
         TipsReportedOnPaystub = Tips
-        Vacation = 16417
+        Vacation = NonMonetary
         W2 = MinWage
         W2D = FringeBenefit
         GL_Liability = 16420

@@ -93,7 +93,7 @@ Public Class clsRpTax
             li_IDCoDed = CInt(ldr_Row("IdCoInc"))
             ltyp_PyAddup.IncData(li_IDCoDed).HasIncData = True
             ltyp_PyAddup.IncData(li_IDCoDed).Amount += CDec(ldr_Row("Amount"))
-            ' ReportCode is a bit set, so one income line can count as vacation, tips and sick pay
+            ' ReportCode is a bit set, so one income line can count as non-monetary, tips and sick pay
             ' at the same time.
             If (CInt(ldr_Row("ReportCode")) And RenbeTix.Support.cEnum.ReportCode.Vacation) = RenbeTix.Support.cEnum.ReportCode.Vacation Then ltyp_PyAddup.IncData(li_IDCoDed).IsNonMonetary = True
             If (CInt(ldr_Row("ReportCode")) And RenbeTix.Support.cEnum.ReportCode.Tips) = RenbeTix.Support.cEnum.ReportCode.Tips Then ltyp_PyAddup.TotalTips += CDec(ldr_Row("Amount"))
@@ -395,7 +395,7 @@ Public Class clsRpTax
             'add up header amounts
             li_CmpID = CInt(ldr_Row("IdCoCmp"))
             ltyp_PaAddup.CmpData(li_CmpID).HasCmpData = True
-            ' IsNonMonetary sticks once any row carries the vacation bit.
+            ' IsNonMonetary sticks once any row carries the non-monetary bit.
             If (CInt(ldr_Row("ReportCode")) And RenbeTix.Support.cEnum.ReportCode.Vacation) = RenbeTix.Support.cEnum.ReportCode.Vacation Then ltyp_PaAddup.CmpData(li_CmpID).IsNonMonetary = True
             ltyp_PaAddup.CmpData(li_CmpID).Amount += CDec(ldr_Row("Amount"))
         Next

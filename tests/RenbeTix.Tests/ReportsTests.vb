@@ -1040,7 +1040,16 @@ Public Class ReportsTests
   <Fact>
   Public Sub GeneralLedgerDebitsTheWagesAndTheCompanysTaxesAndBalances()
     Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
-    ' The company's own social security, Medicare and FUTA of the two pays.
+    ' A third pay with 50.00 of Fringe Benefits, non-monetary: left out of net pay, credited to its own account.
+    Dim lo_Em As New N06S.clsEm(la_Py(0).IdEm)
+    lo_Em.IncAL.Add(New N06S.clsEmInc(lo_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.FringeBenefits)))))
+    lo_Em.Save()
+    Dim lo_Fringe As New N06S.clsPy(#1/23/2026#, #1/10/2026#, #1/23/2026#, lo_Em.Id)
+    lo_Fringe.IncAL.Cast(Of N06S.clsPyInc)().Single(Function(i) i.Anchor = cEnum.IncAnchor.FringeBenefits).Amount = 50D
+    lo_Fringe.Calculate(False)
+    lo_Fringe.Save()
+    la_Py = {la_Py(0), la_Py(1), lo_Fringe}
+    ' The company's own social security, Medicare and FUTA of the three pays.
     Dim lc_CoTaxes As Decimal = la_Py.SelectMany(Function(p) p.DedAL.Cast(Of N06S.clsPyDed)()) _
       .Where(Function(d) {cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_C, cEnum.DedAnchor.FUTA}.Contains(d.Anchor)).Sum(Function(d) d.Amount)
     Assert.True(lc_CoTaxes > 0)
@@ -1061,8 +1070,8 @@ Public Class ReportsTests
     ' The payroll section's totals: the wages and the company's taxes debited, as much as is credited.
     Dim lo_Total As Object = CType(GetType(RenbeTix.clsRpPD_GeneralLedger).GetField("mo_DataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList) _
       .Cast(Of Object)().First(Function(r) CInt(r.GetType.GetField("Family").GetValue(r)) = CInt(cEnum.ExFamily.Total))
-    Assert.Equal(1400D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("DebitAmount").GetValue(lo_Total)))
-    Assert.Equal(1400D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("CreditAmount").GetValue(lo_Total)))
+    Assert.Equal(1450D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("DebitAmount").GetValue(lo_Total)))
+    Assert.Equal(1450D + lc_CoTaxes, CDec(lo_Total.GetType.GetField("CreditAmount").GetValue(lo_Total)))
     For Each lo_F As RenbeTix.frmReport In Application.OpenForms.OfType(Of RenbeTix.frmReport)().ToList()
       lo_F.Close()
     Next
