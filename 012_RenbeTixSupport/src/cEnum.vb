@@ -159,7 +159,7 @@ Public Class cEnum
         OptionalSecondFreeAmount2 = 49
         OT = 50
         Percent_Current_Amount = PercentOfSales
-        Percent_Year_To_Date = 52
+        Percent_Year_To_Date = Variable
         PercentageOfSales = 5
         PerPay = PercentOfSales
         PerUnit = Piece

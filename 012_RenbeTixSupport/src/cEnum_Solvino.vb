@@ -127,7 +127,7 @@ Public Class cEnum_Solvino
         Hrs_TUAW_X_Rate = ppIM_Hourly
         Monthly = ppIM_Salary
         Percent_Current = ppIM_PercentOfSales
-        Percent_YTD = 22
+        Percent_YTD = ppIM_Variable
         PercentBasePay = 23
         PercentbyClass = 24
         PercentOfOvertime = 25
