@@ -3703,7 +3703,7 @@ Public Class cEnum
 
     Public Enum PmtStatus
         COMPUTED = 1
-        OK = 2
+        OK = Status.Active
         PmtComplete = 3
         Printed = 4
         Verified = 5

@@ -489,7 +489,7 @@ Public Class ExportImportTests
   ''' A Form 941 deposit entered through Activities > Enter Deposit and Payment Data, exported with
   ''' tax deposits included once each row of its Setup's tax deposit accounts (File > Export >
   ''' Payroll Data > Setup) is filled: Charter, and GLS Detail, write the deposit's journal, its
-  ''' line debited and the deposit amount credited.
+  ''' line debited and the deposit amount credited; Business writes the deposit's check to its check file.
   ''' </summary>
   <Fact>
   Public Sub ExportsATaxDepositToCharterOnceItsSetupAccountsAreFilled()
@@ -541,8 +541,23 @@ Public Class ExportImportTests
         Application.DoEvents()
         SetupMenuTests.CloseWindows()
       Next
+      ' Business with tax deposits in: its check file, which needs no accounts.
+      Dim lo_Business As New N06S.clsEx(cEnumB.ExIdentifier.Business)
+      lo_Business.SaveSetting("Include Tax Deposits", "1")
+      lo_Business.SaveSetting("Include GL Data", "0")
+      Dim lo_File As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Business)
+      lo_File.Show()
+      Application.DoEvents()
+      lo_File.txtBusiness_CheckData.Text = Path.Combine(ls_Folder, "business-ck.txt")
+      lo_File.dtpStart.Value = #6/1/2006#
+      lo_File.dtpEnd.Value = #6/30/2006#
+      lo_File.btnCreate.PerformClick()
+      Application.DoEvents()
+      SetupMenuTests.CloseWindows()
     End Using
     Assert.Empty(lo_Failures)
+    ' Business' check register holds, beside the pays', the deposit's check (no number) to its payee, the deposit's title.
+    Assert.Contains("None" & vbTab & "06/30/2006" & vbTab & "[Form 941 Taxes]" & vbTab & "250.75", File.ReadAllLines(Path.Combine(ls_Folder, "business-ck.txt")))
     ' Grouping code, title, date, two entries: the deposit line debited, the deposit amount credited.
     Dim la_Lines As String() = File.ReadAllLines(Path.Combine(ls_Folder, "Charter Software.txt"))
     Assert.Equal({"PCPGL", "Tax Deposits for 06-30-2006", "06-30-06", "2"}, la_Lines.Take(4).ToArray())
