@@ -3704,10 +3704,10 @@ Public Class cEnum
     Public Enum PmtStatus
         COMPUTED = 1
         OK = Status.Active
-        PmtComplete = 3
-        Printed = 4
-        Verified = 5
-        Entity_Pmt = 6
+        PmtComplete = OK
+        Printed = OK
+        Verified = OK
+        Entity_Pmt = OK
         Posted = 3
     End Enum
 

@@ -489,7 +489,8 @@ Public Class ExportImportTests
   ''' A Form 941 deposit entered through Activities > Enter Deposit and Payment Data, exported with
   ''' tax deposits included once each row of its Setup's tax deposit accounts (File > Export >
   ''' Payroll Data > Setup) is filled: Charter, and GLS Detail, write the deposit's journal, its
-  ''' line debited and the deposit amount credited; Business writes the deposit's check to its check file.
+  ''' line debited and the deposit amount credited; Business writes the deposit's check to its check file,
+  ''' Peachtree the deposit's journal entry.
   ''' </summary>
   <Fact>
   Public Sub ExportsATaxDepositToCharterOnceItsSetupAccountsAreFilled()
@@ -554,8 +555,23 @@ Public Class ExportImportTests
       lo_File.btnCreate.PerformClick()
       Application.DoEvents()
       SetupMenuTests.CloseWindows()
+      ' Peachtree with tax deposits in and payroll left out.
+      Dim lo_Peachtree As New N06S.clsEx(cEnumB.ExIdentifier.Peachtree)
+      lo_Peachtree.SaveSetting("Include Tax Deposits", "1")
+      lo_Peachtree.SaveSetting("Include Payroll", "0")
+      lo_File = New RenbeTix.frmExFile(cEnumB.ExIdentifier.Peachtree)
+      lo_File.Show()
+      Application.DoEvents()
+      lo_File.txtFile.Text = Path.Combine(ls_Folder, "peachtree.csv")
+      lo_File.dtpStart.Value = #6/1/2006#
+      lo_File.dtpEnd.Value = #6/30/2006#
+      lo_File.btnCreate.PerformClick()
+      Application.DoEvents()
+      SetupMenuTests.CloseWindows()
     End Using
     Assert.Empty(lo_Failures)
+    ' Peachtree's journal entry for the deposit: its amount credited.
+    Assert.Contains("06/30/06,Form 941 Taxes,,2,,Deposit Amount,-250.75,,,,", File.ReadAllLines(Path.Combine(ls_Folder, "peachtree.csv")))
     ' Business' check register holds, beside the pays', the deposit's check (no number) to its payee, the deposit's title.
     Assert.Contains("None" & vbTab & "06/30/2006" & vbTab & "[Form 941 Taxes]" & vbTab & "250.75", File.ReadAllLines(Path.Combine(ls_Folder, "business-ck.txt")))
     ' Grouping code, title, date, two entries: the deposit line debited, the deposit amount credited.
