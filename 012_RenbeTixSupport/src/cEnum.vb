@@ -1311,7 +1311,7 @@ Public Class cEnum
         TaxDeposits2 = MA_HLTH
         Taxes = 1037
         TotalDeposits = None
-        UiTax = 1039
+        UiTax = State
         UnemploymentInsurance = StateUI
         WA_WorkBenefit = WA_IIF
 	End Enum
@@ -1477,15 +1477,15 @@ Public Class cEnum
         OR_BF = 470
         OR_LC = 472
         OR_TM = 471
-        Other3 = 1070
-        Other4 = 1071
+        Other3 = OR_TriMet
+        Other4 = OR_Lane
         OtherFederalIncomeTax = Form1099_Form945
         OtherStateIncomeTax = Form1099_State
         PR_DT = PR_SDI
         RI_DT = 500
         RI_JD = 501
-        Sdi = 1074
-        Self = 1075
+        Sdi = StateUI
+        Self = StateWH
         State_AlabamaESA = 110
         State_ArizonaTraining = 130
         State_CaliforniaETT = 141
@@ -1527,7 +1527,7 @@ Public Class cEnum
         SuiTxEmployerLiability = 1077
         SuiTxOther2EmployerLiability = 1078
         SuiTxOtherEmployerLiability = 1079
-        Sutaxfer = 1080
+        Sutaxfer = OR_WBF
         TN_JS = 530
         TX_ET = 540
         TX_UO = 541
@@ -3640,7 +3640,7 @@ Public Class cEnum
     End Enum
 
     Public Enum PayablesAnchor
-        StateTax = 1
+        StateTax = DpoAnchor.State
     End Enum
 
     Public Enum PaycheckStatus
@@ -3692,9 +3692,9 @@ Public Class cEnum
     End Enum
 
     Public Enum PmtLineAnchor
-        StateADM = 1
-        StateTaxLiab = 2
-        StateWH = 3
+        StateADM = DpoLineAnchor.StateWH_Credit
+        StateTaxLiab = DpoLineAnchor.StateUI_Credit
+        StateWH = DpoLineAnchor.StateWH
     End Enum
 
     Public Enum PmtRecType
