@@ -3186,7 +3186,7 @@ Public Class cEnum
         OverPercent = 30
         Pct = 31
         Percent_of_Net = 32
-        Percent_of_Wages = 33
+        Percent_of_Wages = Percent
         Percentage = 34
         PercentGross = 35
         PercentNet = 36

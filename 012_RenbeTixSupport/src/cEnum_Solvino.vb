@@ -398,7 +398,7 @@ Public Class cEnum_Solvino
         OverPercent = 58
         Percent = ppDM_Percent
         Percent_of_Net = 59
-        Percentage_of_Wages = 60
+        Percentage_of_Wages = ppDM_Percent
         PercentGross = ppDM_Percent
         PercentNet = 62
         PercentnetByEmployee = 63
@@ -586,7 +586,7 @@ Public Class cEnum_Solvino
         B1099_R_Other = 77
         B1099_R_State_Tax_Withheld = 78
         B1099_INT_Fed_Tax_Withheld = 79
-        B1099_MISC_State_Tax_Withheld = 80
+        B1099_MISC_State_Tax_Withheld = ppTB_TAX_11
         W2G_Winnings = 81
         W2G_Fed_Tax_Withheld = 82
         W2G_Other_Winnings = 83

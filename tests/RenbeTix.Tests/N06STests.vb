@@ -358,7 +358,11 @@ Public Class N06STests
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (1, 2, 27.75)", _
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 1, 16)", _
         "INSERT INTO EmInc (IdEm, IdCoInc, Rate) VALUES (2, 2, 24)", _
-        "INSERT INTO CoDed VALUES (1, 1000, 3, 'Uniform Rental', 'UNIF', 'ME', 0, 0, '', 1, '', '', 1, 17, 1.5, 1.5, 1.5, 1.5, 0, -1, '00000000')")
+        "INSERT INTO CoDed VALUES (1, 1000, 3, 'Uniform Rental', 'UNIF', 'ME', 0, 0, '', 1, '', '', 1, 17, 1.5, 1.5, 1.5, 1.5, 0, -1, '00000000')", _
+        "CREATE TABLE CoTax (Id INT, Anchor INT, State VARCHAR(2), TaxDed INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), IdTt INT, " & _
+        "Box INT, [Order] INT, Method INT, Rate DECIMAL, Basis DECIMAL, Cutoff DECIMAL)", _
+        "INSERT INTO CoTax VALUES (1, 3, 'VT', 2, 'Vermont Withholding', 'VT WH', 0, 64, 1, 4, 3, 0, -1)", _
+        "INSERT INTO CoTax VALUES (2, 1, 'US', 2, 'Federal Withholding', 'FIT', 0, 61, 2, 4, 28, 0, -1)")
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128) & ("00002" & "<DELETED>").PadRight(128))
     File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), _
         "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf & vbCrLf & _
@@ -449,6 +453,20 @@ Public Class N06STests
     Assert.Equal(CInt(cEnum.IncCalculation.Hourly), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoInc WHERE Title = ?", "Regular Hourly Wages")))
     ' Its aggregate percent deduction (method 17) is the new Aggregate Percentage (15), not 17.
     Assert.Equal(CInt(cEnum.DedCalculation.AgPercent), CInt(ActivitiesMenuTests.Scalar("SELECT Calculation FROM aCoDed WHERE Title = ?", "Uniform Rental")))
+    ' Its 1099 state withholding (tax box 11, code 64) stays in the state tax withheld box.
+    Assert.Equal(CInt(cEnum.Form1099Box.TAX_State), CInt(ActivitiesMenuTests.Scalar("SELECT Box FROM aCoTax WHERE Title = ?", "Vermont Withholding")))
+    ' Its 1099 federal withholding at 28 percent (method 4) stays a percent: a new recipient's
+    ' payment of 1000.00 withholds 280.00.
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC, 0, "ME")
+    lo_Rc.Name.Last = "Quay"
+    lo_Rc.Name.First = "Ole"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.TaxAL.Add(New clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC))
+    lo_Rc.Save()
+    Dim lo_Pa As New clsPa(#3/31/2006#, #3/1/2006#, #3/31/2006#, lo_Rc.Id)
+    lo_Pa.CmpAL.Cast(Of clsPaCmp)().First(Function(c) c.Title = "Nonemployee Compensation").Amount = 1000D
+    lo_Pa.Calculate(True)
+    Assert.Equal(280D, Assert.Single(lo_Pa.TaxAL.Cast(Of clsPaTax)()).Amount)
     Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE EmNumber = ?", "101"))
     Assert.Equal(40D * 18.5D, New clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True).GrossPay)
     SetupMenuTests.CloseWindows()
