@@ -938,24 +938,24 @@ Public Class cEnumB
   Public Enum EmRc As Integer
     Employee = 1
     Recipient = 2
-    Accounts = 3
-    cCustom = 4
+    Accounts = Recipient
+    cCustom = Recipient
     cmMan = Recipient
-    Custom_Tab_Item = 6
-    CustomComment = 7
-    CustomField = 8
-    E = 9
-    EM = 10
+    Custom_Tab_Item = Recipient
+    CustomComment = Recipient
+    CustomField = Recipient
+    E = Employee
+    EM = Employee
     EmLabor = 11
-    eRc = 12
-    lCustomCust = 13
-    lCustomIrs = 14
-    Master = 15
-    Payroll = 16
-    Pe = 17
-    RC = 18
-    Reconciliation = 19
-    TaxForms = 20
+    eRc = Recipient
+    lCustomCust = Employee
+    lCustomIrs = Recipient
+    Master = Employee
+    Payroll = Employee
+    Pe = Employee
+    RC = Recipient
+    Reconciliation = Recipient
+    TaxForms = Recipient
   End Enum
 
   Public Enum EmailAuthentication As Integer
@@ -1413,7 +1413,7 @@ Public Class cEnumB
   Public Enum InputMode As Byte
     AlphaNumeric = 0
     DatePicker = 1
-    _Text = 2
+    _Text = AlphaNumeric
     Alpha = 3
     Both = 4
     BWUDate = DatePicker ' the date mode of CustomInput; custom field types store 1 for Date

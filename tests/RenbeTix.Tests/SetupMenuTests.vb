@@ -704,6 +704,7 @@ Public Class SetupMenuTests
       Dim lo_Custom As RenbeTix.frmEmCustom = RenbeTix.frmEmCustom.DefInstance(RenbeTix.Support.cEnumB.EmRc.EM)
       Assert.True(lo_Custom.Visible)
       lo_Custom.txtTitle0.Text = "Herd Certification"
+      lo_Custom.txtAbbreviation0.Text = ""
       If lo_Custom.cbo0.SelectedIndex < 0 Then lo_Custom.cbo0.SelectedIndex = 0
       lo_Custom.btnOK.PerformClick()
       Application.DoEvents()
@@ -719,6 +720,49 @@ Public Class SetupMenuTests
       Assert.Equal("0041", lo_Mod.txtEmNumber.Text)
       Assert.Equal("Milking Shed", lo_Mod.chkGroupA.Text)
       lo_Mod.btnCancel.PerformClick()
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub CustomFieldsOpenWithTheCompanysFieldsAndATitleTypedThereIsTheEmployeesField()
+    StartWithCompany("Alder Creek Freight")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Classes As New List(Of String)
+    Using lo_Watch As New DialogWatch
+      ' Setup > Employees > Custom Fields: the new company's employee fields; the first is renamed.
+      lo_Main.mnuSetupEmCustom.PerformClick()
+      Application.DoEvents()
+      Dim lo_Custom As RenbeTix.frmEmCustom = Application.OpenForms.OfType(Of RenbeTix.frmEmCustom)().Single()
+      Assert.Equal(" Custom Fields: Employees", lo_Custom.Text)
+      Assert.Equal("Custom 2", lo_Custom.txtTitle1.Text)
+      lo_Custom.txtTitle0.Text = "Forklift Licence"
+      lo_Custom.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      ' The employees' first field is offered by name as a certified project's work class.
+      lo_Main.mnuRpTM_Certified.PerformClick()
+      Application.DoEvents()
+      Dim lo_Projects As RenbeTix.frmRpTM_Certified_ProjSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTM_Certified_ProjSel)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpTM_Certified_ProjSetup)(Sub(f)
+                                                                       lo_Classes.AddRange(f.cboWorkClass.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(c) c.Display))
+                                                                       f.btnCancel.PerformClick()
+                                                                     End Sub, lo_Failures)
+      lo_Projects.btnAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Contains("Use Forklift Licence", lo_Classes)
+
+      ' Setup > Recipients > Custom Fields (1099 mode): the recipients' fields.
+      lo_Main.mnuMode.PerformClick()
+      Application.DoEvents()
+      lo_Main.mnuSetupRcCustom.PerformClick()
+      Application.DoEvents()
+      lo_Custom = Application.OpenForms.OfType(Of RenbeTix.frmEmCustom)().Single()
+      Assert.Equal(" Custom Fields: Form 1099 Recipients", lo_Custom.Text)
+      Assert.Equal("Custom 1", lo_Custom.txtTitle0.Text)
+      lo_Custom.btnCancel.PerformClick()
     End Using
   End Sub
 
