@@ -2832,7 +2832,7 @@ Public Class cEnum
         Add = User
         BuiltIn = 6
         cLIst = 7
-        Constant = 8
+        Constant = User
         Construct = 9
         Control = 10
         [Default] = 11
@@ -2845,7 +2845,7 @@ Public Class cEnum
         Intermediate = 17
         Invoice = User
         Leave = 19
-        Locked = 20
+        Locked = PermanentHidden
         Lv_Earned_Sick_or_Vac = 21
         Modify = User
         NoValue = 23
@@ -2861,7 +2861,7 @@ Public Class cEnum
         User = Normal
         UserGenerated = 34
         System = PermanentHidden
-        Block = 36
+        Block = PermanentHidden
     End Enum
 
     ''' <summary>Flags to report miscellaneous code types on W-2s and 1099s.</summary>

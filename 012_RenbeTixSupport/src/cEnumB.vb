@@ -3165,12 +3165,12 @@ Public Class cEnumB
     ByJobClass = 5
     ByJobCategory = 6
     Department = 7
-    EmpGroup = 8
+    EmpGroup = EmployeeGroup
     EmployeeGroup = 9
     JobCategory = 10
     JobClass = 11
     JobCode = 12
-    RcGroups = 13
+    RcGroups = RecipientGroup
     RecipientGroup = 14
   End Enum
 

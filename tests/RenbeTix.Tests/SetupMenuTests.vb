@@ -621,6 +621,35 @@ Public Class SetupMenuTests
   End Sub
 
   <Fact>
+  Public Sub ADepositTypeTakesALineItemTheUserAdds()
+    StartWithCompany("Tamarack Mill Supply")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Deposit Type List: a new deduction payee, and Add on its line items.
+      Using lo_Line As New OnForm(Of RenbeTix.frmCoDpoLineMod)(Sub(f)
+                                                                  f.txtTitle.Text = "Union Dues"
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub)
+        Using lo_Dpo As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                               f.txtTitle.Text = "Millwrights Local 12"
+                                                               ClickTab(f.tbs, f.tabLineItems)
+                                                               f.btnAdd.PerformClick()
+                                                               f.btnOK.PerformClick()
+                                                             End Sub)
+          ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                             f.tbs.SelectedIndex = 1
+                                                                             f.btnAdd.PerformClick()
+                                                                             f.btnOK.PerformClick()
+                                                                           End Sub, lo_Watch)
+          Assert.True(lo_Dpo.Done AndAlso Not lo_Dpo.Failed AndAlso lo_Dpo.Error Is Nothing, "Dpo: " & String.Join(" | ", lo_Watch.Messages))
+        End Using
+        Assert.True(lo_Line.Done AndAlso Not lo_Line.Failed AndAlso lo_Line.Error Is Nothing, "Line: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+    End Using
+    Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'Millwrights Local 12' AND aCoDpoLine.Title = 'Union Dues'")))
+  End Sub
+
+  <Fact>
   Public Sub LeaveTypeAndForm1099CompensationListsAddAnItemWithTheirDefaultMethods()
     StartWithCompany("Larkspur Field Surveys")
     Dim lo_Main = RenbeTix.modMain.fMain
