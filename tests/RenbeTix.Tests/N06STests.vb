@@ -564,6 +564,66 @@ Public Class N06STests
   End Sub
 
   ''' <summary>
+  ''' The older product's transfer of company compensations that match none of the new company's:
+  ''' each comes over under its form (1 MISC, 2 DIV, 3 INT), the form type a recipient's Add
+  ''' Compensation list of that form offers.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferFromTheOlderProductKeepsTheFormOfACompensationMatchingNone()
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "SKERRY.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Skerry Cooperative" & vbCrLf)
+    Const ls_Cmp As String = "INSERT INTO CoCmp VALUES "
+    OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), _
+        "CREATE TABLE CoTax (Id INT, Anchor INT)", _
+        "CREATE TABLE CoCmp (Id INT, Anchor INT, FormType INT, Title0 VARCHAR(30), Abbrev0 VARCHAR(10), Method INT, " & _
+        "Rate DECIMAL, Basis DECIMAL, [Order] INT, Box INT, TaxExempt INT)", _
+        ls_Cmp & "(1, 9001, 1, 'Boat Slip Rent', 'SLIP', 5, 0, 0, 1, 0, 0)", _
+        ls_Cmp & "(2, 9002, 2, 'Patronage Dividend', 'PATR', 5, 0, 0, 2, 0, 0)", _
+        ls_Cmp & "(3, 9003, 3, 'Member Loan Interest', 'LOAN', 5, 0, 0, 3, 0, 0)")
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      For li_Page As Integer = 1 To 5                          ' Program, CoNotes, EmNotes, Inactive, Archive
+        lo_Next.PerformClick()
+      Next
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      lo_Next.PerformClick()                                   ' CoList
+      lo_Next.PerformClick()                                   ' JETCoSetup: makes the company and converts it
+      Assert.Contains("Company Data Transfer Complete.", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+    Finally
+      lo_Wizard.Dispose()
+    End Try
+
+    Dim lo_Co As New cCo(modMain.go_Program.Connection, modMain.go_Program.Persisted.Provider)
+    Assert.True(lo_Co.Open(Path.Combine(ls_NewFolder, "SKERRY.D06")))
+    For Each lo_Cmp As KeyValuePair(Of String, cEnum.Form1099Type) In New Dictionary(Of String, cEnum.Form1099Type) From {
+        {"Boat Slip Rent", cEnum.Form1099Type.Form1099Misc}, {"Patronage Dividend", cEnum.Form1099Type.Form1099Div},
+        {"Member Loan Interest", cEnum.Form1099Type.Form1099Int}}
+      lo_Co.Command.CommandText = "SELECT FormType FROM aCoCmp WHERE Title = '" & lo_Cmp.Key & "'"
+      Assert.Equal(lo_Cmp.Key & " " & CInt(lo_Cmp.Value), lo_Cmp.Key & " " & CInt(lo_Co.Command.ExecuteScalar()))
+    Next
+    lo_Co.Close()
+  End Sub
+
+  ''' <summary>
   ''' Action > Enter Activation Code with a made-up code (one the program refuses): frmActivation
   ''' says "Invalid Activation Code" and stays on its code page, and the code is not kept.
   ''' </summary>

@@ -476,6 +476,118 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>Setup > Recipients in 1099 mode: Recipient Selection's Add for the form type at the index, the recipient named.</summary>
+  Private Shared Function AddRecipient(ByVal ai_FormType As Integer, ByVal as_Last As String) As RenbeTix.frmRcMod
+    RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+    Application.DoEvents()
+    RenbeTix.frmRcSel.DefInstance.cboFormType.SelectedIndex = ai_FormType
+    RenbeTix.frmRcSel.DefInstance.btnAdd.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+    lo_Mod.txtLastName.Text = as_Last
+    Return lo_Mod
+  End Function
+
+  ''' <summary>Recipient Selection's Find: the recipient of that last name opened again.</summary>
+  Private Shared Function ReopenRecipient(ByVal as_Last As String) As RenbeTix.frmRcMod
+    RenbeTix.frmRcSel.DefInstance.btnFind.PerformClick()
+    Application.DoEvents()
+    Dim lo_Find As RenbeTix.frmRcFind = Application.OpenForms.OfType(Of RenbeTix.frmRcFind)().Single()
+    lo_Find.txtSearch.Text = as_Last
+    lo_Find.btnSearch.PerformClick()
+    Application.DoEvents()
+    lo_Find.lsv.Items(0).Selected = True
+    lo_Find.btnModify.PerformClick()
+    Application.DoEvents()
+    Return Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+  End Function
+
+  ''' <summary>
+  ''' The recipient's Account tab: a 1099-MISC recipient's contract and a 1099-R recipient's
+  ''' frequency and distribution code are typed in their panels, saved, and shown again reopened.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsMiscContractAndRDistributionCodeAreSavedAndReopened()
+    StartWithCompany("Gull Rock Leasing")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(0, "Pellegrino")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
+      Assert.True(lo_Mod.pnlAccountMISC.Visible)
+      lo_Mod.txtAccountTitle.Text = "Pier 4 Dredging"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      lo_Mod = AddRecipient(3, "Halvorsen")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
+      Assert.True(lo_Mod.pnlAccountR.Visible)
+      lo_Mod.cboAccountFrequency.SelectedIndex = 4
+      lo_Mod.txtAccountDistributionCodes.Text = "7"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("Pier 4 Dredging", CStr(ActivitiesMenuTests.Scalar("SELECT Contract FROM aRc WHERE LastName = 'Pellegrino'")))
+      Assert.Equal("7", CStr(ActivitiesMenuTests.Scalar("SELECT DistributionCodes FROM aRc WHERE LastName = 'Halvorsen'")))
+      Assert.Equal(CInt(cEnum.Frequency.Monthly), CInt(ActivitiesMenuTests.Scalar("SELECT Frequency FROM aRc WHERE LastName = 'Halvorsen'")))
+
+      lo_Mod = ReopenRecipient("Pellegrino")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
+      Assert.Equal("Pier 4 Dredging", lo_Mod.txtAccountTitle.Text)
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+      lo_Mod = ReopenRecipient("Halvorsen")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
+      Assert.Equal("7", lo_Mod.txtAccountDistributionCodes.Text)
+      Assert.Equal(4, lo_Mod.cboAccountFrequency.SelectedIndex)
+      lo_Mod.btnCancel.PerformClick()
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A 1099-R recipient's Federal Income Tax (the company's 25 %): the Taxes tab shows its rate, the tax
+  ''' window shows and edits it, and the Status tab's federal filing status and exemptions are saved.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsFederalIncomeTaxRateAndFilingStatusAreShownEditedAndSaved()
+    StartWithCompany("Tern Island Charters")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(3, "Okonkwo")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Federal Income Tax"))
+        lo_Mod.btnTaxAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Dim lo_Row As ListViewItem = lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax")
+      Assert.Equal("25.00%", lo_Row.SubItems(1).Text)
+      lo_Row.Selected = True
+      Dim ls_Shown As String = Nothing
+      Using lo_Tax As New OnForm(Of RenbeTix.frmRcTaxMod)(Sub(f)
+                                                             ls_Shown = CType(f.cboCalculation.SelectedItem, RenbeTix.Support.cListItem).Display & " " & f.txtRate.Text
+                                                             f.txtRate.Text = "22"
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        lo_Mod.btnTaxModify.PerformClick()
+        Assert.True(lo_Tax.Done AndAlso Not lo_Tax.Failed, "Tax window: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Assert.Equal("Percent of Compensation 25.00", ls_Shown)
+      Assert.Equal("22.00%", lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax").SubItems(1).Text)
+      ClickTab(lo_Mod.tbs, lo_Mod.tabStatus)
+      Assert.True(lo_Mod.grpStatusFederal.Enabled)
+      lo_Mod.cboStatusFedFiling.SelectedIndex = 1
+      lo_Mod.txtStatusFedExemptions.Text = "2"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Const ls_Tax As String = "SELECT aRcTax.{0} FROM (aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id) INNER JOIN aRc ON aRcTax.IdRc = aRc.Id WHERE aCoTax.Title = 'Federal Income Tax' AND aRc.LastName = 'Okonkwo'"
+    Assert.Equal(22D, CDec(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "Rate"))))
+    Assert.Equal(0D, CDec(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "Basis"))))
+    Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "MaritalStatus"))))
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "ExemptionsA"))))
+  End Sub
+
   ''' <summary>A menu item whose handler shows a modal form: the action fills the form and presses its OK.</summary>
   Private Shared Sub ClickAndFill(Of T As Form)(ByVal ao_Menu As MenuItem, ByVal ao_Action As Action(Of T), ByVal ao_Watch As DialogWatch)
     Using lo_On As New OnForm(Of T)(ao_Action)
