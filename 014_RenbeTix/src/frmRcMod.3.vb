@@ -57,7 +57,7 @@ Partial Public Class frmRcMod
                 ' one without the other selects the wrong frequency. A frequency not listed leaves
                 ' nothing selected.
                 cboAccountFrequency.Items.Clear()
-                cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.Annually))
+                cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.Daily))
                 cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.FiftyTwoWeeks))
                 cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.TwentySixBiWeeks))
                 cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.TwentyFourBiMonthly))
@@ -66,7 +66,7 @@ Partial Public Class frmRcMod
                 cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.TwoSemiAnnually))
                 cboAccountFrequency.Items.Add(cGenB.FrequencyAsString(cEnum.Frequency.OneAnnually))
                 Select Case mo_Rc.Frequency
-                    Case cEnum.Frequency.Annually : cboAccountFrequency.SelectedIndex = 0
+                    Case cEnum.Frequency.Daily : cboAccountFrequency.SelectedIndex = 0
                     Case cEnum.Frequency.FiftyTwoWeeks : cboAccountFrequency.SelectedIndex = 1
                     Case cEnum.Frequency.TwentySixBiWeeks : cboAccountFrequency.SelectedIndex = 2
                     Case cEnum.Frequency.TwentyFourBiMonthly : cboAccountFrequency.SelectedIndex = 3

@@ -521,14 +521,14 @@ Public Class SetupMenuTests
       lo_Mod = AddRecipient(3, "Halvorsen")
       ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
       Assert.True(lo_Mod.pnlAccountR.Visible)
-      lo_Mod.cboAccountFrequency.SelectedIndex = 4
+      lo_Mod.cboAccountFrequency.SelectedIndex = lo_Mod.cboAccountFrequency.FindStringExact("Annually")
       lo_Mod.txtAccountDistributionCodes.Text = "7"
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
       Assert.Equal("Pier 4 Dredging", CStr(ActivitiesMenuTests.Scalar("SELECT Contract FROM aRc WHERE LastName = 'Pellegrino'")))
       Assert.Equal("7", CStr(ActivitiesMenuTests.Scalar("SELECT DistributionCodes FROM aRc WHERE LastName = 'Halvorsen'")))
-      Assert.Equal(CInt(cEnum.Frequency.Monthly), CInt(ActivitiesMenuTests.Scalar("SELECT Frequency FROM aRc WHERE LastName = 'Halvorsen'")))
+      Assert.Equal(CInt(cEnum.Frequency.Annually), CInt(ActivitiesMenuTests.Scalar("SELECT Frequency FROM aRc WHERE LastName = 'Halvorsen'")))
 
       lo_Mod = ReopenRecipient("Pellegrino")
       ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
@@ -538,7 +538,7 @@ Public Class SetupMenuTests
       lo_Mod = ReopenRecipient("Halvorsen")
       ClickTab(lo_Mod.tbs, lo_Mod.tabAccount)
       Assert.Equal("7", lo_Mod.txtAccountDistributionCodes.Text)
-      Assert.Equal(4, lo_Mod.cboAccountFrequency.SelectedIndex)
+      Assert.Equal("Annually", lo_Mod.cboAccountFrequency.Text)
       lo_Mod.btnCancel.PerformClick()
     End Using
   End Sub
