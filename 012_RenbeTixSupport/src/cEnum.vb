@@ -2089,7 +2089,7 @@ Public Class cEnum
         _MISC = MISC
         _R = R
         C = DIV
-        DEFERRED = 18
+        DEFERRED = INT
         DIVIDENDS = DIV
         eCO = MISC Or DIV Or INT Or R
         eINT = INT
@@ -2121,19 +2121,19 @@ Public Class cEnum
         K72 = R
         Miscellaneous = MISC
         NEC = MISC
-        NORMAL = 50
+        NORMAL = MISC
         NoValue = 51
         Pension = R
         RB_BasicRent = 53
         RETIREMENT = R
-        Type1099Misc = 55
-        TypeMISC = 56
-        TypeR = 57
+        Type1099Misc = MISC
+        TypeMISC = MISC
+        TypeR = R
         v1099A = 58
         v1099B = 59
         v1099MISC = 60
         vR = 61
-        WITHHOLDING = 62
+        WITHHOLDING = DIV
         A_Federal = MISC
         B_State_Local = DIV
         C_City = INT
@@ -3123,7 +3123,7 @@ Public Class cEnum
         Employer = 1005
         EMPTAX__INCOMETAX = State
         EMPTAX__INCOMETAX_LOCAL = StateAdd
-        Federal = 1008
+        Federal = Fed
         FederalIT = Fed
         FederalTaxes = 1010
         FEDERALUnitedStatesFederal = 1011
@@ -3136,12 +3136,12 @@ Public Class cEnum
         NYC = FedBackup
         PaPeriodResults = Fed
         PEA_PayrollEarlyWythdrawalPenalty = 300
-        ReturnCurrentState = 1018
+        ReturnCurrentState = State
         StateIT = FedAdd
         STATEState = 1020
         TIB_TaxIncomeBeforeProfitSahring = State
         TIT_TaxStateAdditional = 101
-        tx_HI_StateUI = 1022
+        tx_HI_StateUI = DpoLineAnchor.StateUI
         UcPaymentResults = FedAdd
     End Enum
 
@@ -3184,12 +3184,12 @@ Public Class cEnum
         OPA = 28
         OverFixed = 29
         OverPercent = 30
-        Pct = 31
+        Pct = Percent
         Percent_of_Net = 32
         Percent_of_Wages = Percent
-        Percentage = 34
-        PercentGross = 35
-        PercentNet = 36
+        Percentage = Percent
+        PercentGross = Percent
+        PercentNet = Percent
         PercentOfAmount = 37
         PercentOfCalc = 38
         PercentOfCompensation = 3
@@ -3199,7 +3199,7 @@ Public Class cEnum
         Premium = 42
         StateFormula = 2
         StateWthTotal = 43
-        ToBox10 = 44
+        ToBox10 = Variable
         ToBox9 = 45
         Units_Times_Rate = 46
         VariableAmount = 4
