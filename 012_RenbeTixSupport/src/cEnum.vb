@@ -1593,11 +1593,11 @@ Public Class cEnum
         AdjustmentCredit = 506
         AdjustmentDebit = 507
         Adjustments = 508
-        Advance = 509
+        Advance = NonMonetary
         AGENCY_LIABILITY = DpoAmount
         Amount = DpoAmount
         Amounts_Paid_Non_Employees = 512
-        APPROP = 513
+        APPROP = NonMonetary
         Auto = 514
         Balance = 515
         Bank = 516
@@ -1717,7 +1717,7 @@ Public Class cEnum
         JOB2 = 630
         JOB3 = 631
         Liabilities = 632
-        LIABILITY = 633
+        LIABILITY = NonMonetary
         Liability_Refund = 634
         LINE = DpoLine
         MONETARY = Compensation
@@ -1789,7 +1789,7 @@ Public Class cEnum
         TotalCompTax = 702
         WagesDedEmployee = Ded
         WagesDedEmployer = CoDed
-        WagesNonMonetary = 705
+        WagesNonMonetary = NonMonetary
         WagesPayrollClear = Net
         WagesWages = Inc
         Withholding = Tax
@@ -2927,7 +2927,7 @@ Public Class cEnum
         Vacation = NonMonetary
         W2 = MinWage
         W2D = FringeBenefit
-        GL_Liability = 16420
+        GL_Liability = NonMonetary
         RgEarning = 16421
     End Enum
 

@@ -76,6 +76,75 @@ Public Class ExportImportTests
     Assert.Equal(la_Lines.Count(Function(l) l.StartsWith("TRNS" & vbTab)), la_Lines.Count(Function(l) l = "ENDTRNS"))
   End Sub
 
+  ''' <summary>
+  ''' A pay with 100.00 of Fringe Benefits, non-monetary: the Setup Accounts list of QuickBooks, GLS
+  ''' Detail, Peachtree and Charter holds the income's credit row beside its debit row, and each
+  ''' export posts the 100.00 credit on that account, balanced, with no missing account in its log.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsANonMonetaryIncomesCreditToItsSetupAccount()
+    Dim ls_Folder As String = Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Birch Lane Bakery"))
+    Dim lo_Em As New N06S.clsEm(CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm")))
+    lo_Em.IncAL.Add(New N06S.clsEmInc(lo_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.FringeBenefits)))))
+    lo_Em.Save()
+    Dim lo_Doc As New Xml.XmlDocument
+    lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+      "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours><Income_Rate>20</Income_Rate></Income_Hourly>" & _
+      "<Income_Amount><Income_Abbreviation>Benefits</Income_Abbreviation><Income_Amount>100</Income_Amount></Income_Amount></Payroll_Record></Pay>")
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #7/14/2006#, #7/1/2006#, #7/14/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+
+    For Each lo_Format In {New With {.Id = cEnumB.ExIdentifier.QuickBooks, .Title = "QuickBooks", .File = "payroll.iif"},
+                           New With {.Id = cEnumB.ExIdentifier.GenericGLS_Detail, .Title = "Generic GLS - Detail", .File = "gl.csv"},
+                           New With {.Id = cEnumB.ExIdentifier.PeachTree, .Title = "Peachtree Accounting", .File = "peachtree.csv"},
+                           New With {.Id = cEnumB.ExIdentifier.Charter, .Title = "Charter Software", .File = "charter.txt"}}
+      ' Setup Accounts: every row filled, the Fringe Benefits credit row with its clearing account.
+      Dim lo_Ex As New N06S.clsEx(lo_Format.Id)
+      lo_Ex.FillAccounts(cEnumB.ExCategory.Py, If(lo_Format.Id = cEnumB.ExIdentifier.Charter, cEnumB.ExModifier.ByAccount, cEnumB.ExModifier.Line))
+      Dim lo_Fringe = lo_Ex.PyAL.Cast(Of N06S.clsExAccount)().Where(Function(a) a.Title = "Fringe Benefits").ToList()
+      Assert.Equal(2, lo_Fringe.Count)
+      For Each lo_Account As N06S.clsExAccount In lo_Ex.PyAL
+        lo_Account.Account = "GL " & lo_Account.Title
+      Next
+      lo_Fringe.Single(Function(a) a.Family <> cEnum.ExFamily.Inc).Account = "Fringe Clearing"
+      lo_Ex.Save()
+      ' Each format exports the pay, whichever exported it before.
+      lo_Ex.SaveSetting("Include All Items", "1")
+
+      Dim ls_File As String = Path.Combine(ls_Folder, lo_Format.File)
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As RenbeTix.frmExFile = OpenExport(lo_Format.Title)
+        lo_Form.txtFile.Text = ls_File
+        lo_Form.dtpStart.Value = #7/1/2006#
+        lo_Form.dtpEnd.Value = #7/31/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+      Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+      SetupMenuTests.CloseWindows()
+
+      Dim la_Lines As String() = File.ReadAllLines(ls_File)
+      Select Case lo_Format.Id
+        Case cEnumB.ExIdentifier.QuickBooks
+          ' The check's splits, the fringe's 100.00 and its -100.00 among them, add up to its amount.
+          Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "07/14/06" & vbTab & "Fringe Clearing" & vbTab & "-100.00", la_Lines)
+          Dim la_Check As String() = la_Lines.SkipWhile(Function(l) Not l.StartsWith("TRNS" & vbTab & "CHECK")).TakeWhile(Function(l) l <> "ENDTRNS").ToArray()
+          Assert.Equal(-Val(la_Check(0).Split(CChar(vbTab))(5)), la_Check.Skip(1).Sum(Function(l) Val(l.Split(CChar(vbTab)).Last())), 2)
+        Case cEnumB.ExIdentifier.GenericGLS_Detail
+          Assert.Contains(la_Lines, Function(l) l.StartsWith("""Fringe Clearing"",""07/14/06"","""",""100.00"",""Fringe Benefits"""))
+          Dim la_Rows = la_Lines.Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).Where(Function(a) a.Length > 3 AndAlso a(1) = "07/14/06").ToList()
+          Assert.Equal(la_Rows.Sum(Function(a) Val(a(2))), la_Rows.Sum(Function(a) Val(a(3))), 2)
+        Case cEnumB.ExIdentifier.Charter
+          Assert.Equal("-100.00", la_Lines(Array.IndexOf(la_Lines, "Fringe Clearing") + 1))
+          Assert.Equal(0, Enumerable.Range(0, CInt(la_Lines(3))).Sum(Function(i) Val(la_Lines(5 + 2 * i))), 2)
+        Case cEnumB.ExIdentifier.PeachTree
+          Assert.Contains(la_Lines, Function(l) l.Contains(",Fringe Clearing,Fringe Benefits,-100.00,"))
+          Assert.Equal(0, la_Lines.Sum(Function(l) Val(l.Split(","c)(6))), 2)
+      End Select
+    Next
+  End Sub
+
   <Fact>
   Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
