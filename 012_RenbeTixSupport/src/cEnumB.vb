@@ -1376,8 +1376,8 @@ Public Class cEnumB
   Public Enum ImExistingRecordOption As Integer
     Skip = 1
     DoubleUp = 2
-    _Add = 3
-    Replace = 4
+    _Add = DoubleUp
+    Replace = DoubleUp
   End Enum
 
   Public Enum ImIdentifier As Integer
