@@ -1616,10 +1616,10 @@ Public Class cEnum
         cExFamEmInc = Income
         cExFamEmNonMon = NonMonetary
         cExFamRcCmp = Compensation
-        CharterNoDepartment = 532
-        CharterNoJobCategory = 533
-        CharterNoJobClass = 534
-        CharterNoJobCode = 535
+        CharterNoDepartment = INSIDE
+        CharterNoJobCategory = JOB3
+        CharterNoJobClass = JOB2
+        CharterNoJobCode = JOB1
         ChecksCoDed = CoDeduction
         ChecksEeDed = Deduction
         ChecksIncome = Income

@@ -1027,14 +1027,14 @@ Public Class cEnumB
     Employees = 29
     EX_EMPLOYEE = 30
     Expand = 31
-    Expand_Payroll = 32
-    Expand_Personnel = 33
+    Expand_Payroll = Payroll
+    Expand_Personnel = Form1099
     Expense = 34
     Expense_Form1099 = 35
     Expense_Payroll = 36
     ExpenseAccount = 37
     ExpImportAccount = Py
-    FileFormatD = 39
+    FileFormatD = Payroll
     FormBox = 40
     Income = 41
     Invoice = Form1099
