@@ -1027,14 +1027,14 @@ Public Class cEnumB
     Employees = 29
     EX_EMPLOYEE = 30
     Expand = 31
-    Expand_Payroll = 32
-    Expand_Personnel = 33
+    Expand_Payroll = Payroll
+    Expand_Personnel = Form1099
     Expense = 34
     Expense_Form1099 = 35
     Expense_Payroll = 36
     ExpenseAccount = 37
     ExpImportAccount = Py
-    FileFormatD = 39
+    FileFormatD = Payroll
     FormBox = 40
     Income = 41
     Invoice = Form1099
@@ -1376,8 +1376,8 @@ Public Class cEnumB
   Public Enum ImExistingRecordOption As Integer
     Skip = 1
     DoubleUp = 2
-    _Add = 3
-    Replace = 4
+    _Add = DoubleUp
+    Replace = DoubleUp
   End Enum
 
   Public Enum ImIdentifier As Integer
