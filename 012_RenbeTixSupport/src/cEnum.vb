@@ -2331,8 +2331,8 @@ Public Class cEnum
         _4Qtrs = 4
         _52Wks = 52
         Annual = 1
-        Bi_SemiMonthly = 366
-        Biannual = 367
+        Bi_SemiMonthly = Semimonthly
+        Biannual = Semiannually
         Biannually = 2
         DailyM_F = 260
         FiftyTwoWeeks = 52
@@ -3052,9 +3052,9 @@ Public Class cEnum
         New_ = 57
         NEW_BLANK = 58
         New_or_Edit = 59
-        NEW_RECORD = 6
+        NEW_RECORD = Active
         NewRec = Active
-        NO_CHANGE = 60
+        NO_CHANGE = Active
         NoData = 61
         NonDeleted = Active
         NonSelCheck = 63

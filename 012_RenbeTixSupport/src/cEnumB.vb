@@ -3809,7 +3809,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum CkAct
-    Deposit = 1
+    Deposit = cEnum.RecordType.Normal
   End Enum
 
   Public Enum CkLayoutBlockType

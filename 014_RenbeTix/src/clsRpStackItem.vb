@@ -80,7 +80,7 @@ Public Class clsRpStackItem
         Loop
         lt_Reader.Close()
         mi_Index = 0
-        ' NO_CHANGE means a later Save deletes this row rather than writing it.
+        ' NO_CHANGE is the Active status the stack lists show; a later Save writes the row back in place.
         me_Status = cEnum.Status.NO_CHANGE
     End Sub
 

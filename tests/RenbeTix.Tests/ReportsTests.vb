@@ -515,6 +515,53 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub AReportStackMadeInTheForm1099ReportsWindowKeepsItsReportAndRunsIt()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' Report Stacks tab, Add: the vacation leave summary added to the stack, a name, then OK.
+    Dim lo_Failures As New List(Of Exception)
+    Dim le_Report As cEnumR.RpIdentifier
+    CheckTests.WhenShown(Of RenbeTix.frmRpStackMod)(Sub(f)
+                                                     f.tre.SelectedNode = f.tre.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Payroll Leave Reports").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Leave Summary Report - Vacation Leave")
+                                                     le_Report = CType(f.tre.SelectedNode.Tag, RenbeTix.clsRpStackItem).Identifier
+                                                     f.btnAdd.PerformClick()
+                                                     f.txtName.Text = "Year End"
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabStack
+      Application.DoEvents()
+      lo_Sel.btnStackAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      ' The saved stack lists its report; Run makes it over the dates chosen.
+      Assert.Equal(1, lo_Sel.lstStack.Items.Count)
+      CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                    f.rdoRange.Checked = True
+                                                    f.dtpStart.Value = #1/1/2006#
+                                                    f.dtpEnd.Value = #12/31/2006#
+                                                    f.btnOK.PerformClick()
+                                                  End Sub, lo_Failures)
+      lo_Sel.btnStackRun.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(le_Report, lo_Rp.Identifier)
+    Assert.True(lo_Rp.IsStacked)
+    Assert.True(lo_Rp.PageNumber > 0)
+    ' Back to payroll mode for the tests that follow.
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  <Fact>
   Public Sub AStackOfTheCurrentQuarterRunsOverTheQuarterItsDatesWindowChooses()
     CompanyWithTwoPayrolls()
     Dim lo_Stack As New RenbeTix.clsRpStack

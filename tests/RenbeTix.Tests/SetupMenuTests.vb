@@ -956,6 +956,49 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.ExemptionsA" & ls_From, "OH Income Tax", li_IdEm)))
   End Sub
 
+  ''' <summary>
+  ''' The employee window's Pay page: Semimonthly chosen and saved opens again as Semimonthly, and her
+  ''' pay runs on 24 periods a year.
+  ''' </summary>
+  <Fact>
+  Public Sub ASemimonthlyEmployeeReopensAsSemimonthlyAndIsPaidOn24Periods()
+    StartWithCompany("Ashland Feed Supply")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmEmSel = RenbeTix.frmEmSel.DefInstance
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Delia"
+      lo_Mod.txtLastName.Text = "Forsythe"
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabPay
+      Application.DoEvents()
+      lo_Mod.cboPayFrequency.SelectedIndex = 3
+      Assert.Equal(cGenB.FrequencyAsString(cEnum.Frequency.Semimonthly), lo_Mod.cboPayFrequency.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.False(lo_Mod.Visible)
+
+      ' Employee Selection, Modify: the Pay page shows Semimonthly again.
+      lo_Sel = RenbeTix.frmEmSel.DefInstance
+      lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of Object)().ToList().FindIndex(Function(i) lo_Sel.lst.GetItemText(i).Contains("Forsythe"))
+      lo_Sel.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabPay
+      Application.DoEvents()
+      Assert.Equal(3, lo_Mod.cboPayFrequency.SelectedIndex)
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Forsythe'"))
+    Dim lo_Py As New N06S.clsPy(#1/15/2026#, #1/1/2026#, #1/15/2026#, li_IdEm)
+    Assert.Equal(24, CInt(lo_Py.Frequency))
+  End Sub
+
   <Fact>
   Public Sub LeaveTypeListModifiesADefaultLeaveTypeWithItsUseMethod()
     StartWithCompany("Quillwort Garden Supply")
