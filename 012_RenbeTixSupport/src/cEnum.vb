@@ -627,7 +627,7 @@ Public Class cEnum
         Federal = 1160
         Federal_And_State_Filing_Status = Fed
         FEDERAL_TAX_LEVY_N = 1162
-        FEDERALUnitedStatesFederal = 1163
+        FEDERALUnitedStatesFederal = Fed
         FederalWH = 1164
         FederalWH2 = 1165
         FederalWH3 = 1166
@@ -867,7 +867,7 @@ Public Class cEnum
         StateIT_OA = StateAdd
         StateIT_OB = 1328
         StateNH = 1329
-        STATEState = 1330
+        STATEState = State
         StateSuiEmlrTx = 1331
         StateSuiEmlrTxOther = 1332
         StateSuiEmlrTxOther2 = 1333
@@ -2096,7 +2096,7 @@ Public Class cEnum
         eM = DIV Or INT
         eROY = R
         eSTT = MISC Or DIV Or INT Or R
-        F1099 = 25
+        F1099 = R
         F1099INT = INT
         F1099MISC = MISC
         F1099NEC = 28
@@ -3126,7 +3126,7 @@ Public Class cEnum
         Federal = 1008
         FederalIT = Fed
         FederalTaxes = 1010
-        FEDERALUnitedStatesFederal = 1011
+        FEDERALUnitedStatesFederal = Fed
         FiscalOptMonth = 1012
         FIT_FederalIncomeTax = 1
         FTA_FederalTaxAdjustmets = FedAdd
@@ -3138,7 +3138,7 @@ Public Class cEnum
         PEA_PayrollEarlyWythdrawalPenalty = 300
         ReturnCurrentState = 1018
         StateIT = FedAdd
-        STATEState = 1020
+        STATEState = State
         TIB_TaxIncomeBeforeProfitSahring = State
         TIT_TaxStateAdditional = 101
         tx_HI_StateUI = 1022

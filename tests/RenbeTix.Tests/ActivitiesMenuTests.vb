@@ -791,6 +791,55 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Print Checks > Display, with the Federal Status element on the check style's stub (as the check
+  ''' editor saves it): the stub prints the employee's federal filing status, so the page carries more
+  ''' ink than the same page drawn without that element.
+  ''' </summary>
+  <Fact>
+  Public Sub TheCheckStubsFederalStatusElementPrintsTheEmployeesStatus()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct)
+      lo_Act.BankACH = "041000124"
+      lo_Act.Account = "123456789"
+      lo_Act.LastCheckNumber = 1000
+      lo_Act.PrintSetup.PrinterName = "PDF"
+      lo_Act.PaperSourceKind = RenbeTix.modMain.go_User.PaperSource
+      lo_Act.PaperSourceName = RenbeTix.modMain.go_User.PaperSourceName
+      Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
+      lo_Cmn.Open()
+      lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
+      Dim lo_Cmd As New OleDbCommand("SELECT MIN(Id) FROM aCkBlock WHERE IdCkStyle = ? AND Identifier = ?", lo_Cmn)
+      lo_Cmd.Parameters.AddWithValue("@IdCkStyle", lo_Act.IdCkStyle)
+      lo_Cmd.Parameters.AddWithValue("@Identifier", CInt(cEnumB.CkBlock.Stub))
+      Dim lo_Element As New RenbeTix.Check.cCkElement(cEnumB.CkElement.STUB_FedStatus) With {.IdCkBlock = CInt(lo_Cmd.ExecuteScalar()), .X = 600, .Y = 10}
+      lo_Element.Save(lo_Cmn)
+      lo_Cmn.Close()
+      lo_Act.Save()
+
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
+      lo_Sel.btnCheckDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      Dim lo_With As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
+      For Each lo_Block As RenbeTix.Check.cCkBlock In lo_Rp.CkStyle.BlockAL
+        lo_Block.ElementAL.Remove(lo_Block.ElementAL.Cast(Of RenbeTix.Check.cCkElement)().FirstOrDefault(Function(e) e.Identifier = cEnumB.CkElement.STUB_FedStatus))
+      Next
+      Dim lo_Without As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
+      Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
+      Assert.True(TaxFormsTests.CountInk(lo_With, lo_Page) > TaxFormsTests.CountInk(lo_Without, lo_Page), "the Federal Status element prints nothing")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
   ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
   ''' originator for the current company and frmDDProcess writes the ACH file: a file header, one
