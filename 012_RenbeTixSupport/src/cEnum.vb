@@ -3748,8 +3748,8 @@ Public Class cEnum
         COMPUTED = 1
         Final = 4
         Paid = 1
-        Payroll = 6
-        Posted = 7
+        Payroll = Calculated
+        Posted = Calculated
         Verified = 1
         Included = 1
     End Enum

@@ -791,6 +791,38 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Enter Payroll Data's Clone, a week after a payroll for two: the clone window offers the saved
+  ''' payroll's pay date as its base, and OK adds both employees' pays on the new date.
+  ''' </summary>
+  <Fact>
+  Public Sub CloneCopiesTheSavedPayrollToTheNextPayDate()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo()
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate.AddDays(7)
+      lo_Sel.dtpBeginDate.Value = md_PayDate.AddDays(1)
+      lo_Sel.dtpEndDate.Value = md_PayDate.AddDays(7)
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(2, lo_Sel.lstToBePaid.Items.Count)
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.lstToBePaid.SetSelected(1, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPyClone)(Sub(f)
+                                                    Assert.Equal(md_PayDate, CType(f.cboBaseDate.SelectedItem, cListDate).ListDate)
+                                                    f.btnOK.PerformClick()
+                                                  End Sub, lo_Failures)
+      lo_Sel.btnClone.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal(1, lo_Watch.Messages.Count)
+      Assert.Contains("2 new payroll records were added", lo_Watch.Messages(0))
+    End Using
+    Assert.Equal(1200D, CDec(Scalar("SELECT SUM(GrossPay) FROM aPy WHERE PayDate = ?", md_PayDate.AddDays(7))))
+  End Sub
+
+  ''' <summary>
   ''' Print Checks > Display, with the Federal Status element on the check style's stub (as the check
   ''' editor saves it): the stub prints the employee's federal filing status, so the page carries more
   ''' ink than the same page drawn without that element.
