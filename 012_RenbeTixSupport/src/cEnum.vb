@@ -3342,11 +3342,11 @@ Public Class cEnum
 
     Public Enum CkMemo
         None = 0
-        EIN = 1
-        Grand = 2
-        PerEm = 3
-        User = 4
-        PrdReported = 5
+        EIN = 4
+        Grand = 3
+        PerEm = 2
+        User = 1
+        PrdReported = 3
     End Enum
 
     Public Enum CmpReport

@@ -823,6 +823,34 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Print Checks > Summaries > Display, with the summary's memo on and the payroll memo set to the
+  ''' period reported (3, as Check Options saves it): the summary prints the pay period, so the page
+  ''' carries more ink than with the memo set to none (0).
+  ''' </summary>
+  <Fact>
+  Public Sub ThePayrollSummaryPrintsThePeriodReportedMemo()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo()
+      RenbeTix.modMain.go_Company.SaveSetting("Summary Options", "Payroll Include Memo", CStr(True))
+      RenbeTix.modMain.go_Company.SaveSetting("Check Options", "Payroll Memo Option", "3")
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      lo_Sel.lsv.Items(0).Selected = True
+      lo_Sel.btnSummaryDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
+      Dim li_With As Integer = ReportsTests.DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page))
+      RenbeTix.modMain.go_Company.SaveSetting("Check Options", "Payroll Memo Option", "0")
+      Dim li_Without As Integer = ReportsTests.DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page))
+      Assert.True(li_With > li_Without, "the summary prints no memo")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Print Checks > Display, with the Federal Status element on the check style's stub (as the check
   ''' editor saves it): the stub prints the employee's federal filing status, so the page carries more
   ''' ink than the same page drawn without that element.

@@ -94,6 +94,9 @@ Public Class ReportsTests
     ao_Rp.MeasurePages = True
     ao_Rp.PrintIndex = 0
     ao_Rp.PrintSubIndex = 0
+    ' The preview has run the report's sections to their end; they start again, as a print does.
+    ao_Rp.PrintFamilyA = 0
+    ao_Rp.PrintIndexA = 0
     ao_Rp.PageNumber = 0
     ao_Rp.TotalPages = 0
     Do While lb_More
