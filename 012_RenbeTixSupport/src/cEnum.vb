@@ -3498,7 +3498,7 @@ Public Class cEnum
 
     Public Enum enumPyStatus
         psModified = 1
-        psPaid = 2
+        psPaid = Status.Active
     End Enum
 
     Public Enum enumRpTotalItem

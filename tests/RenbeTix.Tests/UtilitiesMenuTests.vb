@@ -460,6 +460,37 @@ Public Class UtilitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The tech window's Washington State IIF update checks the company's paid pays (two here; their net
+  ''' pays match their incomes less the employee's deductions, so none is changed).
+  ''' </summary>
+  <Fact>
+  Public Sub TechSupportsWashingtonIIFUpdateChecksThePaidPays()
+    PaidCompany("Juniper Hill Farm")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      lo_Main.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmCoSel.DefInstance.btnTech.PerformClick()
+      Application.DoEvents()
+      Dim lo_Tech As RenbeTix.frmTechSupport = Application.OpenForms.OfType(Of RenbeTix.frmTechSupport)().Single()
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabAction
+      GetType(RenbeTix.frmTechSupport).GetMethod("tbs_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("btnRun_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+        .Invoke(lo_Tech.rpbAction_WAIIF, {Nothing, EventArgs.Empty})
+      Application.DoEvents()
+      Dim ls_Message As String = lo_Watch.Messages.Single(Function(m) m.StartsWith("Washington State IIF Update"))
+      Assert.Contains("Records Checked: 2.", ls_Message)
+      Assert.Contains("Records Updated: 0.", ls_Message)
+      lo_Tech.Close()
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+    End Using
+    Assert.False(RenbeTix.modMain.go_Program.TechSupport)
+  End Sub
+
+  ''' <summary>
   ''' Help > Contents, Index, Search and Technical Support ask for N06.chm, which no viewer shows
   ''' here: each returns with nothing to say. Help > Web Resources finds no browser here: a warning
   ''' names the page and the main window goes on; so does the link of Help > About's box.
