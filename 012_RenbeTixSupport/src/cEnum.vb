@@ -627,7 +627,7 @@ Public Class cEnum
         Federal = 1160
         Federal_And_State_Filing_Status = Fed
         FEDERAL_TAX_LEVY_N = 1162
-        FEDERALUnitedStatesFederal = 1163
+        FEDERALUnitedStatesFederal = Fed
         FederalWH = 1164
         FederalWH2 = 1165
         FederalWH3 = 1166
@@ -867,7 +867,7 @@ Public Class cEnum
         StateIT_OA = StateAdd
         StateIT_OB = 1328
         StateNH = 1329
-        STATEState = 1330
+        STATEState = State
         StateSuiEmlrTx = 1331
         StateSuiEmlrTxOther = 1332
         StateSuiEmlrTxOther2 = 1333
@@ -2096,7 +2096,7 @@ Public Class cEnum
         eM = DIV Or INT
         eROY = R
         eSTT = MISC Or DIV Or INT Or R
-        F1099 = 25
+        F1099 = R
         F1099INT = INT
         F1099MISC = MISC
         F1099NEC = 28
@@ -2331,8 +2331,8 @@ Public Class cEnum
         _4Qtrs = 4
         _52Wks = 52
         Annual = 1
-        Bi_SemiMonthly = 366
-        Biannual = 367
+        Bi_SemiMonthly = Semimonthly
+        Biannual = Semiannually
         Biannually = 2
         DailyM_F = 260
         FiftyTwoWeeks = 52
@@ -3052,9 +3052,9 @@ Public Class cEnum
         New_ = 57
         NEW_BLANK = 58
         New_or_Edit = 59
-        NEW_RECORD = 6
+        NEW_RECORD = Active
         NewRec = Active
-        NO_CHANGE = 60
+        NO_CHANGE = Active
         NoData = 61
         NonDeleted = Active
         NonSelCheck = 63
@@ -3126,7 +3126,7 @@ Public Class cEnum
         Federal = Fed
         FederalIT = Fed
         FederalTaxes = 1010
-        FEDERALUnitedStatesFederal = 1011
+        FEDERALUnitedStatesFederal = Fed
         FiscalOptMonth = 1012
         FIT_FederalIncomeTax = 1
         FTA_FederalTaxAdjustmets = FedAdd
@@ -3138,7 +3138,7 @@ Public Class cEnum
         PEA_PayrollEarlyWythdrawalPenalty = 300
         ReturnCurrentState = State
         StateIT = FedAdd
-        STATEState = 1020
+        STATEState = State
         TIB_TaxIncomeBeforeProfitSahring = State
         TIT_TaxStateAdditional = 101
         tx_HI_StateUI = DpoLineAnchor.StateUI
@@ -3342,11 +3342,11 @@ Public Class cEnum
 
     Public Enum CkMemo
         None = 0
-        EIN = 1
-        Grand = 2
-        PerEm = 3
-        User = 4
-        PrdReported = 5
+        EIN = 4
+        Grand = 3
+        PerEm = 2
+        User = 1
+        PrdReported = 3
     End Enum
 
     Public Enum CmpReport
@@ -3498,7 +3498,7 @@ Public Class cEnum
 
     Public Enum enumPyStatus
         psModified = 1
-        psPaid = 2
+        psPaid = Status.Active
     End Enum
 
     Public Enum enumRpTotalItem
@@ -3748,8 +3748,8 @@ Public Class cEnum
         COMPUTED = 1
         Final = 4
         Paid = 1
-        Payroll = 6
-        Posted = 7
+        Payroll = Calculated
+        Posted = Calculated
         Verified = 1
         Included = 1
     End Enum

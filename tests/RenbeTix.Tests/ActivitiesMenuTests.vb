@@ -791,6 +791,115 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Enter Payroll Data's Clone, a week after a payroll for two: the clone window offers the saved
+  ''' payroll's pay date as its base, and OK adds both employees' pays on the new date.
+  ''' </summary>
+  <Fact>
+  Public Sub CloneCopiesTheSavedPayrollToTheNextPayDate()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo()
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate.AddDays(7)
+      lo_Sel.dtpBeginDate.Value = md_PayDate.AddDays(1)
+      lo_Sel.dtpEndDate.Value = md_PayDate.AddDays(7)
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(2, lo_Sel.lstToBePaid.Items.Count)
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.lstToBePaid.SetSelected(1, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPyClone)(Sub(f)
+                                                    Assert.Equal(md_PayDate, CType(f.cboBaseDate.SelectedItem, cListDate).ListDate)
+                                                    f.btnOK.PerformClick()
+                                                  End Sub, lo_Failures)
+      lo_Sel.btnClone.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal(1, lo_Watch.Messages.Count)
+      Assert.Contains("2 new payroll records were added", lo_Watch.Messages(0))
+    End Using
+    Assert.Equal(1200D, CDec(Scalar("SELECT SUM(GrossPay) FROM aPy WHERE PayDate = ?", md_PayDate.AddDays(7))))
+  End Sub
+
+  ''' <summary>
+  ''' Print Checks > Summaries > Display, with the summary's memo on and the payroll memo set to the
+  ''' period reported (3, as Check Options saves it): the summary prints the pay period, so the page
+  ''' carries more ink than with the memo set to none (0).
+  ''' </summary>
+  <Fact>
+  Public Sub ThePayrollSummaryPrintsThePeriodReportedMemo()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo()
+      RenbeTix.modMain.go_Company.SaveSetting("Summary Options", "Payroll Include Memo", CStr(True))
+      RenbeTix.modMain.go_Company.SaveSetting("Check Options", "Payroll Memo Option", "3")
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      lo_Sel.lsv.Items(0).Selected = True
+      lo_Sel.btnSummaryDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
+      Dim li_With As Integer = ReportsTests.DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page))
+      RenbeTix.modMain.go_Company.SaveSetting("Check Options", "Payroll Memo Option", "0")
+      Dim li_Without As Integer = ReportsTests.DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page))
+      Assert.True(li_With > li_Without, "the summary prints no memo")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Print Checks > Display, with the Federal Status element on the check style's stub (as the check
+  ''' editor saves it): the stub prints the employee's federal filing status, so the page carries more
+  ''' ink than the same page drawn without that element.
+  ''' </summary>
+  <Fact>
+  Public Sub TheCheckStubsFederalStatusElementPrintsTheEmployeesStatus()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct)
+      lo_Act.BankACH = "041000124"
+      lo_Act.Account = "123456789"
+      lo_Act.LastCheckNumber = 1000
+      lo_Act.PrintSetup.PrinterName = "PDF"
+      lo_Act.PaperSourceKind = RenbeTix.modMain.go_User.PaperSource
+      lo_Act.PaperSourceName = RenbeTix.modMain.go_User.PaperSourceName
+      Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
+      lo_Cmn.Open()
+      lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
+      Dim lo_Cmd As New OleDbCommand("SELECT MIN(Id) FROM aCkBlock WHERE IdCkStyle = ? AND Identifier = ?", lo_Cmn)
+      lo_Cmd.Parameters.AddWithValue("@IdCkStyle", lo_Act.IdCkStyle)
+      lo_Cmd.Parameters.AddWithValue("@Identifier", CInt(cEnumB.CkBlock.Stub))
+      Dim lo_Element As New RenbeTix.Check.cCkElement(cEnumB.CkElement.STUB_FedStatus) With {.IdCkBlock = CInt(lo_Cmd.ExecuteScalar()), .X = 600, .Y = 10}
+      lo_Element.Save(lo_Cmn)
+      lo_Cmn.Close()
+      lo_Act.Save()
+
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
+      lo_Sel.btnCheckDisplay.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmReport)().Dispose()
+      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      Dim lo_With As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
+      For Each lo_Block As RenbeTix.Check.cCkBlock In lo_Rp.CkStyle.BlockAL
+        lo_Block.ElementAL.Remove(lo_Block.ElementAL.Cast(Of RenbeTix.Check.cCkElement)().FirstOrDefault(Function(e) e.Identifier = cEnumB.CkElement.STUB_FedStatus))
+      Next
+      Dim lo_Without As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
+      Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
+      Assert.True(TaxFormsTests.CountInk(lo_With, lo_Page) > TaxFormsTests.CountInk(lo_Without, lo_Page), "the Federal Status element prints nothing")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
   ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
   ''' originator for the current company and frmDDProcess writes the ACH file: a file header, one
