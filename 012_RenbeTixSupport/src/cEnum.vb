@@ -1697,8 +1697,8 @@ Public Class cEnum
         Form1099 = Compensation
         Form1099_Legacy_Components_NonQualified = Compensation
         Form1099_Legacy_Taxes_ProviderRemitted = Tax
-        FormBoxCmp = 613
-        FormBoxTax = 614
+        FormBoxCmp = Compensation
+        FormBoxTax = Tax
         GarnDed = 615
         GarnYear = 616
         Gross = Income
@@ -1768,8 +1768,8 @@ Public Class cEnum
         ReceiptsTaxes = Tax
         REFUND = DpoLineRefund
         Refunds = DpoLineRefund
-        ReportableCompensations = 684
-        ReportableTaxes = 685
+        ReportableCompensations = Compensation
+        ReportableTaxes = Tax
         ReverseAdjustments = 686
         Rounding = 687
         RoundingOffset = 688

@@ -1035,7 +1035,7 @@ Public Class cEnumB
     ExpenseAccount = 37
     ExpImportAccount = Py
     FileFormatD = Payroll
-    FormBox = 40
+    FormBox = Form1099
     Income = 41
     Invoice = Form1099
     kCategory1 = Payroll
@@ -1064,7 +1064,7 @@ Public Class cEnumB
     PyTaxDed = TaxDeposit
     Receivable = Py
     Recipients = 68
-    Reportable = 69
+    Reportable = Form1099
     Tax = 70
     Taxes = TaxDeposit
     Wages = Py

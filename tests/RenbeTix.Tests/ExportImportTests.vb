@@ -145,6 +145,88 @@ Public Class ExportImportTests
     Next
   End Sub
 
+  ''' <summary>
+  ''' File > Export with "Include Form 1099": a recipient's 500.00 compensation, 10% federal tax
+  ''' withheld, goes to QuickBooks and Generic GLS - Detail on the 1099 accounts Setup Accounts lists,
+  ''' balanced; a blank account of a paid non-monetary compensation is listed by its title.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAForm1099PaymentToTheAccountsItsSetupLists()
+    Dim ls_Folder As String = Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Tamarack Survey Co"))
+    Dim lo_Prize As New N06S.clsCoCmp(cEnum.Form1099Type.MISC)
+    lo_Prize.Title = "Prize"
+    lo_Prize.Abbreviation = "Prize"
+    lo_Prize.ReportCode = cEnum.ReportCode.NonMonetary
+    lo_Prize.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_Prize.Id))
+    Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC)
+    lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+    lo_Tax.Rate = 10D
+    lo_Rc.TaxAL.Add(lo_Tax)
+    lo_Rc.Save()
+    For Each ld_Date As Date In {#7/14/2006#, #8/14/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-13), ld_Date, lo_Rc.Id)
+      For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+        ' July pays the compensation, August the prize.
+        lo_Cmp.Amount = If(lo_Cmp.Title = If(ld_Date.Month = 7, "Nonemployee Compensation", "Prize"), If(ld_Date.Month = 7, 500D, 100D), 0D)
+      Next
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+
+    For Each lo_Format In {New With {.Id = cEnumB.ExIdentifier.QuickBooks, .Title = "QuickBooks", .File = "payroll.iif"},
+                           New With {.Id = cEnumB.ExIdentifier.GenericGLS_Detail, .Title = "Generic GLS - Detail", .File = "gl.csv"}}
+      ' Setup Accounts' Form 1099 rows filled, but for the Prize's non-monetary credit.
+      Dim lo_Ex As New N06S.clsEx(lo_Format.Id)
+      lo_Ex.FillAccounts(cEnumB.ExCategory.Pa, cEnumB.ExModifier.Line)
+      For Each lo_Account As N06S.clsExAccount In lo_Ex.PaAL
+        If lo_Account.Family <> cEnum.ExFamily.Liability Then lo_Account.Account = "GL " & lo_Account.Title
+      Next
+      lo_Ex.Save()
+      lo_Ex.SaveSetting("Include Payroll", "0")
+      lo_Ex.SaveSetting("Include Form 1099", "1")
+      lo_Ex.SaveSetting("Include All Items", "1")
+
+      For Each ld_End As Date In {#7/31/2006#, #8/31/2006#}
+        Dim ls_File As String = Path.Combine(ls_Folder, lo_Format.File)
+        Using lo_Watch As New DialogWatch
+          Dim lo_Form As RenbeTix.frmExFile = OpenExport(lo_Format.Title)
+          lo_Form.txtFile.Text = ls_File
+          lo_Form.dtpStart.Value = ld_End.AddDays(1 - ld_End.Day)
+          lo_Form.dtpEnd.Value = ld_End
+          lo_Form.btnCreate.PerformClick()
+          Application.DoEvents()
+        End Using
+        Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim la_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList).Cast(Of N06S.clsExMissingAccount)().Select(Function(m) m.Description)
+        SetupMenuTests.CloseWindows()
+        Dim la_Lines As String() = File.ReadAllLines(ls_File)
+        If ld_End.Month = 8 Then
+          Assert.Equal({"Prize"}, la_Missing)
+          Continue For
+        End If
+        Assert.Empty(la_Missing)
+        If lo_Format.Id = cEnumB.ExIdentifier.QuickBooks Then
+          Assert.Contains("SPL" & vbTab & "CHECK" & vbTab & "07/14/06" & vbTab & "GL Nonemployee Compensation" & vbTab & "500.00", la_Lines)
+          Assert.Contains(la_Lines, Function(l) l.StartsWith("SPL" & vbTab & "CHECK" & vbTab & "07/14/06" & vbTab & "GL ") AndAlso l.EndsWith(vbTab & "-50.00"))
+          Dim la_Check As String() = la_Lines.SkipWhile(Function(l) Not l.StartsWith("TRNS" & vbTab & "CHECK")).TakeWhile(Function(l) l <> "ENDTRNS").ToArray()
+          Assert.Equal(-Val(la_Check(0).Split(CChar(vbTab))(5)), la_Check.Skip(1).Sum(Function(l) Val(l.Split(CChar(vbTab)).Last())), 2)
+        Else
+          Assert.Contains(la_Lines, Function(l) l.StartsWith("""GL Nonemployee Compensation"",""07/14/06"",""500.00"","""""))
+          Assert.Contains(la_Lines, Function(l) l.StartsWith("""GL Net Pay"",""07/14/06"","""",""450.00"""))
+          Assert.Contains(la_Lines, Function(l) l.StartsWith("""GL ") AndAlso l.Contains(""",""07/14/06"","""",""50.00"","""))
+          Dim la_Rows = la_Lines.Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).Where(Function(a) a.Length > 3).ToList()
+          Assert.Equal(la_Rows.Sum(Function(a) Val(a(2))), la_Rows.Sum(Function(a) Val(a(3))), 2)
+        End If
+      Next
+    Next
+  End Sub
+
   <Fact>
   Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
