@@ -3008,7 +3008,7 @@ Public Class cEnum
         Closed = 20
         cnsOK = 21
         cnsSystemError = 22
-        Companion = 23
+        Companion = Inactive
         Complete = Active
         Delete = Deleted
         DELETE_A_MODE = 26
@@ -3023,14 +3023,14 @@ Public Class cEnum
         eIsBlue = 32
         eMarkedForDeletion = 33
         eMov = 34
-        Enabled = 35
+        Enabled = Active
         ePrime = Active
         [Error] = 37
         Error_1 = 38
         Existing = 39
         Extension = 40
         ExtensionVoid = 41
-        Final = 42
+        Final = Active
         HasChanged = 43
         Hidden = 44
         Historical = 45
@@ -3078,7 +3078,7 @@ Public Class cEnum
         Toggled = 81
         ToInsert = 82
         Unchanged = 83
-        Update = 84
+        Update = Active
         Used = 85
         VALID = Active
         vb_N06_APPROVED = 87
@@ -3095,7 +3095,7 @@ Public Class cEnum
         Working = 97
         Zero = 98
         _Historical = Active
-        Completed = 100
+        Completed = Active
         Current = 1
         PayrollFinalized = 1
     End Enum
@@ -3157,12 +3157,12 @@ Public Class cEnum
         Variable
         Fixed
         Hourly
-        Amount = 7
+        Amount = Fixed
         Auto1 = 8
         Auto2 = 9
         CheckNumber = 10
         DeductionOnlyAmount = 11
-        Enterable = 12
+        Enterable = Variable
         eSAI = Fixed
         eTID = Variable
         eTIF = Percent
@@ -3626,7 +3626,7 @@ Public Class cEnum
 
     Public Enum PaStatus
         Active = 1
-        Complete = 2
+        Complete = Active
         Loggged = Active
     End Enum
 

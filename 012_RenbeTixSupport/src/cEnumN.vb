@@ -16,7 +16,7 @@ Public Class cEnumN
 
   '--- aPy.Status, as cEnum.PayStatus
   Public Enum PayStatus As Integer
-    Paid = 5
+    Paid = cEnum.PayStatus.Paid
   End Enum
 
 End Class

@@ -272,7 +272,7 @@ Partial Public Class frmPaMod
         ' year-to-date lists, because FillData adds the record's amounts back on top of those
         ' totals. Example: YTD gross 5,000.00 with 400.00 from this record drops to 4,600.00 and
         ' is shown again as 5,000.00.
-        If mo_Pa.Status = cEnum.Status.Final Or mo_Pa.Status = cEnum.Status.Deleted Then
+        If (mo_Pa.Id <> 0 And mo_Pa.Status = cEnum.Status.Final) Or mo_Pa.Status = cEnum.Status.Deleted Then
             'Reverse Year to Date totals
             For Each lo_PaCmp In mo_Pa.CmpAL()
                 For Each lo_PaCmpYTD In mo_Pa.CmpYTDAL()

@@ -1539,6 +1539,147 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' In 1099 mode, a recipient given the company's Federal Income Tax Additional (a fixed amount)
+  ''' of 50.00 on its Taxes tab and paid 500.00 in the payment window has 50.00 withheld.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentWithholdsTheRecipientsFixedAdditionalFederalTax()
+    StartWithCompany("Juniper Landscaping")
+    Dim li_IdCoTax As Integer = CInt(Scalar("SELECT Id FROM aCoTax WHERE Title = ?", "Federal Income Tax Additional"))
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    Dim lo_Tax As New clsRcTax(0, li_IdCoTax, cEnum.Form1099Type.MISC)
+    lo_Tax.Basis = 50D
+    lo_Rc.TaxAL.Add(lo_Tax)
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenNewPayment(md_PayDate)
+      TypePayment(lo_Mod, 500D)
+      Assert.Equal("50.00", lo_Mod.lblSumTaxYTD.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(50D, CDec(Scalar("SELECT Amount FROM aPaTax WHERE IdCoTax = ?", li_IdCoTax)))
+    Assert.Equal(450D, CDec(Scalar("SELECT NetPay FROM aPa")))
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a 1099-INT recipient with the Early Withdrawal Penalty (a variable amount) is
+  ''' paid 1,500.00 with a penalty of 25.00 typed in the tax grid; reopened from the payment list
+  ''' (Enter Data, Modify) the penalty is still 25.00, the year to date counts the payment once
+  ''' (1,500.00) and OK keeps it an active payment.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentsVariableTaxIsTypedAndAReopenedPaymentCountsOnceInItsYearToDate()
+    StartWithCompany("Juniper Orchards")
+    Dim li_IdCoTax As Integer = CInt(Scalar("SELECT Id FROM aCoTax WHERE Title = ?", "Early Withdrawal Penalty"))
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.INT, 0, "OH")
+    lo_Rc.Name.Last = "Okafor"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.TaxAL.Add(New clsRcTax(0, li_IdCoTax, cEnum.Form1099Type.INT))
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenNewPayment(md_PayDate)
+      TypePayment(lo_Mod, 1500D)
+      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdTax.Rows).Single(Function(r) lo_Mod.grdTax.Row(r).Cell(0).Text = "Early Withdrawal Penalty")
+      Assert.Equal(cEnumB.EditStatus.Enterable, lo_Mod.grdTax.Row(li_Row).Cell(1).EditStatus)
+      lo_Mod.grdTax.Row(li_Row).Cell(1).Text = "25"
+      Invoke(lo_Mod, "grdTax_EditComplete", li_Row, 1)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(25D, CDec(Scalar("SELECT Amount FROM aPaTax WHERE IdCoTax = ?", li_IdCoTax)))
+
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstWithRecords.SetSelected(0, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPaSelExisting)(Sub(f) f.btnModify.PerformClick(), lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      lo_Mod = OpenForm(Of RenbeTix.frmPaMod)()
+      li_Row = Enumerable.Range(0, lo_Mod.grdTax.Rows).Single(Function(r) lo_Mod.grdTax.Row(r).Cell(0).Text = "Early Withdrawal Penalty")
+      Assert.Equal("25.00", lo_Mod.grdTax.Row(li_Row).Cell(1).Text)
+      Assert.Equal("1500.00", lo_Mod.lblSumCmpYTD.Text)
+      Assert.Equal("25.00", lo_Mod.lblSumDedYTD.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(CInt(cEnum.Status.Active), CInt(Scalar("SELECT Status FROM aPa")))
+    Assert.Equal(25D, CDec(Scalar("SELECT Amount FROM aPaTax WHERE IdCoTax = ?", li_IdCoTax)))
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a payment of 500.00 saved on one pay date is cloned to the next: Clone in the
+  ''' payment list offers the saved payment's date as the base date, and OK adds a payment of 500.00
+  ''' on the new date.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099PaymentIsClonedFromTheSavedPaymentsDate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenNewPayment(md_PayDate)
+      TypePayment(lo_Mod, 500D)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate.AddDays(14)
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      Dim ld_Offered As New List(Of Date)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPaClone)(Sub(f)
+                                                     ld_Offered.AddRange(f.cboBaseDate.Items.Cast(Of cListDate)().Select(Function(i) i.ListDate))
+                                                     f.btnOK.PerformClick()
+                                                     ' With no date offered OK is off and the window stays.
+                                                     If f.Visible Then f.Close()
+                                                   End Sub, lo_Failures)
+      lo_Sel.btnClone.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal({md_PayDate}, ld_Offered.ToArray())
+      Assert.DoesNotContain(lo_Watch.Messages, Function(m) m.StartsWith("No Pay Dates"))
+    End Using
+    Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPa WHERE Status = ?", CInt(cEnum.Status.Active))))
+    Assert.Equal(500D, CDec(Scalar("SELECT GrossPay FROM aPa WHERE PayDate = ?", md_PayDate.AddDays(14))))
+  End Sub
+
+  ''' <summary>Activities > Form 1099 payments in 1099 mode on a pay date, the first recipient chosen and Enter Data.</summary>
+  Private Shared Function OpenNewPayment(ByVal ad_PayDate As Date) As RenbeTix.frmPaMod
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+    lo_Sel.dtpPayDate.Value = ad_PayDate
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstToBePaid.SetSelected(0, True)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Return OpenForm(Of RenbeTix.frmPaMod)()
+  End Function
+
+  ''' <summary>
+  ''' The first compensation row paid ac_Amount: 10 hours at a tenth of it where the row takes hours
+  ''' and rate, else the amount typed in its amount column.
+  ''' </summary>
+  Private Shared Sub TypePayment(ByVal ao_Mod As RenbeTix.frmPaMod, ByVal ac_Amount As Decimal)
+    Dim li_Row As Integer = Enumerable.Range(0, ao_Mod.grdCmp.Rows).First(Function(r) ao_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+    ao_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+    ao_Mod.grdCmp.Row(li_Row).Cell(2).Text = CStr(ac_Amount / 10)
+    ao_Mod.grdCmp.Row(li_Row).Cell(3).Text = CStr(ac_Amount)
+    Invoke(ao_Mod, "grdCmp_EditComplete", li_Row, 3)
+  End Sub
+
+  ''' <summary>
   ''' Enter Payroll Data for an hourly employee paid by job (regular wages at 15.00): the new pay
   ''' opens the job window, and 8 hours typed on the regular wages there and OK, OK save a pay of
   ''' 8 hours and 120.00, in the job line, in the pay's regular wages and in its gross.

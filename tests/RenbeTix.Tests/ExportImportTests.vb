@@ -586,6 +586,32 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' File > Export > Payroll Data, Peachtree with Form 1099 data in and payroll left out: the 1,500.00
+  ''' payment saved in 1099 mode on June 30 is written as its journal entry.
+  ''' </summary>
+  <Fact>
+  Public Sub PeachtreeExportsTheSavedForm1099Payment()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "peachtree.csv")
+    Dim lo_Peachtree As New N06S.clsEx(cEnumB.ExIdentifier.Peachtree)
+    lo_Peachtree.SaveSetting("Include Form 1099", "1")
+    lo_Peachtree.SaveSetting("Include Payroll", "0")
+    Using lo_Watch As New DialogWatch
+      Dim lo_File As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Peachtree)
+      lo_File.Show()
+      Application.DoEvents()
+      lo_File.txtFile.Text = ls_File
+      lo_File.dtpStart.Value = #6/1/2006#
+      lo_File.dtpEnd.Value = #6/30/2006#
+      lo_File.btnCreate.PerformClick()
+      Application.DoEvents()
+      SetupMenuTests.CloseWindows()
+    End Using
+    Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.StartsWith("06/30/06,Form 1099 06/30/06,") AndAlso l.Contains(",-1500.00,"))
+  End Sub
+
+  ''' <summary>
   ''' C-Store Books' Setup, from File > Export > Payroll Data, opens on its own settings; the name
   ''' format chosen there is the one its export writes.
   ''' </summary>
