@@ -888,8 +888,8 @@ Public Class cEnumR
 		CombinedUser5 = CM_User5
 		ComHBen = 30163
 		ComHCk = 30164
-		ComHD = 30165
-		ComHE = 30166
+		ComHD = CM_TaxDed
+		ComHE = CM_Income
 		ComHEDiff = 30167
 		ComHSeq = 30168
 		CompanyAddress = OT_CoAddress
@@ -1602,7 +1602,7 @@ Public Class cEnumR
 		PayAuditoryReport = SM_ByEmployee1
 		PayBatch = 30747
 		PayBatchByRecipient = 30748
-		PayCheck = 30749
+		PayCheck = PD_CheckRegister   ' the report stack tree's leaves (frmRpStackMod) run and title the reports they name
 		PaycheckPa39 = 30750
 		PaycheckPa80 = 30751
 		PaycheckRegister = 30752
@@ -2602,11 +2602,11 @@ Public Class cEnumR
 		SumCoPaidTaxes = SM_ByEmployee1
 		SumCoTotals = SM_Income
 		SumCoTotals1099 = SM_User1_1099
-		SumD = 31413
+		SumD = SM_TaxDed
 		SumD1099His = 31414
 		SumDeductionsRetirement = DN_Retirement
 		SumDHis = 31416
-		SumE = 31417
+		SumE = SM_Income
 		SumEDiff = 31418
 		SumEe = 31419
 		SumHrly = 31420

@@ -565,6 +565,55 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub AStackOfASummaryAndAPayDateReportPickedByTheirTitlesRunsBoth()
+    CompanyWithTwoPayrolls()
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    ' Form 1099 Reports window (its Report Stacks tab), Add: the summary income report and the check
+    ' register, picked by the titles the report tree shows, added, a name, then OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpStackMod)(Sub(f)
+                                                     For Each la_Pick As String() In {New String() {"Payroll Summary Reports", "Summary Report - Income"}, New String() {"Payroll Pay Date Reports", "Check Register Report"}}
+                                                       f.tre.SelectedNode = f.tre.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = la_Pick(0)).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = la_Pick(1))
+                                                       f.btnAdd.PerformClick()
+                                                     Next
+                                                     f.txtName.Text = "Month End"
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabStack
+      Application.DoEvents()
+      lo_Sel.btnStackAdd.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal(2, lo_Sel.lstStack.Items.Count)
+      CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                    f.rdoRange.Checked = True
+                                                    f.dtpStart.Value = #1/1/2026#
+                                                    f.dtpEnd.Value = #1/31/2026#
+                                                    f.btnOK.PerformClick()
+                                                  End Sub, lo_Failures)
+      lo_Sel.btnStackRun.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    ' The stack ran the summary, then the check register, which printed last.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    Assert.Equal(cEnumR.RpIdentifier.PD_CheckRegister, lo_Rp.Identifier)
+    Assert.True(lo_Rp.IsStacked)
+    Assert.True(lo_Rp.PageNumber > 0)
+    ' Back to payroll mode for the tests that follow.
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  <Fact>
   Public Sub AStackOfTheCurrentQuarterRunsOverTheQuarterItsDatesWindowChooses()
     CompanyWithTwoPayrolls()
     Dim lo_Stack As New RenbeTix.clsRpStack
