@@ -495,7 +495,7 @@ Public Class cEnum
         CoStateAltExpense = SD_IF
         CoStateSuiExpense = StateUI
         Credit_Union_Payments = SavingsBond
-        CumulativeIncomeTaxSick = 1031
+        CumulativeIncomeTaxSick = FedAdd
         DA_ASSET_ADVANCE_LEASING_DEDUCTION = 1032
         DA_ASSET_ADVANCE_LEASING_PAYMENT = 1033
         DA_ATVAIM_LEAVE_ADVANCES = 1034
@@ -674,11 +674,11 @@ Public Class cEnum
         IncomeDeduction = Medicare_C
         IncomeTax = State
         IncomeTaxOwed = StateFixed
-        IncomeTaxRefundableCredit = 1208
-        IncomeTaxRefundableCreditOther = 1209
-        IncomeTaxRefundableCreditOver65 = 1210
+        IncomeTaxRefundableCredit = EIC_Single
+        IncomeTaxRefundableCreditOther = EIC_Married
+        IncomeTaxRefundableCreditOver65 = EIC_Dual
         IncomeTaxWithheld = Tax_Withholding
-        IncomeTaxWithheldExempt = 1212
+        IncomeTaxWithheldExempt = FedFixed
         IncomeTaxWk = StateAdd
         Insurance = 1214
         InsuranceCompany = 1215
@@ -905,10 +905,10 @@ Public Class cEnum
         Tax_FixedRate = FedFixed
         Tax_Withholding = Fed
         Taxable_wks_fed_wh = Fed
-        Taxable_wks_local_wh = 1368
+        Taxable_wks_local_wh = FedFixed
         Taxable_wks_medi_e = Medicare_C
         Taxable_wks_SS_e = FICA_C
-        Taxable_wks_state_wh = 1371
+        Taxable_wks_state_wh = FedAdd
         TaxES = StateUI
         TaxFed = Fed
         TaxJDF = RI_JDF
@@ -973,7 +973,7 @@ Public Class cEnum
         WVT_WI = 1425
         WVT_WV = 1426
         WVT_WY = 1427
-        NonQual457 = 1428
+        NonQual457 = Plan457B
         UIER_CA2006 = State_NewJerseyHealthcareSubsidyEmployee
         UIHC_PA2006 = State_NewJerseySDIEmployee
         VA = State_NewJerseyWorkforceDevelopEmployee

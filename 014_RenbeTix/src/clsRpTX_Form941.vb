@@ -391,7 +391,7 @@ Public Class clsRpTX_Form941
         Case cEnum.DedAnchor.IncomeTaxWithheld, _
              cEnum.DedAnchor.CumulativeIncomeTaxSick, _
              cEnum.DedAnchor.IncomeTaxWithheldExempt
-          ' Withholding on sick pay counts toward tax withheld, but its base is kept out of wages.
+          ' Additional withholding counts toward tax withheld, but its base (the same wages) is kept out.
           ' Sick pay wages are added separately in GenerateFinal when "Include Sick Pay" is Yes.
           If lu_FormData.DedData(li_Counter).Anchor <> cEnum.DedAnchor.CumulativeIncomeTaxSick Then
             mu_Data.HolderForTotalWages += lu_FormData.DedData(li_Counter).Pot

@@ -248,8 +248,8 @@ Public Class clsRpTX_Form944
                 cEnum.DedAnchor.Taxable_wks_state_wh, _
                 cEnum.DedAnchor.Taxable_wks_local_wh
 
-            ' State-wage rows add nothing to the wage total, while federal and local rows do. The
-            ' withheld amounts of all three are summed.
+            ' Additional withholding rows add nothing to the wage total, while the withholding and
+            ' fixed rate rows do. The withheld amounts of all three are summed.
             If Not (lu_D941.DedData(li_D).Anchor = cEnum.DedAnchor.Taxable_wks_state_wh) Then
               mu_Data.HolderForTotalWages += lu_D941.DedData(li_D).Pot
             End If

@@ -119,6 +119,38 @@ Public Class TaxReportsTests
     Assert.True(DrawPages() >= 2)
   End Sub
 
+  ''' <summary>The company's "Fed Add" (additional federal withholding) given 10.00 a pay, and an employee paid with it.</summary>
+  Private Shared Function PayWithFedAdd(ByVal ad_Dates() As Date) As List(Of N06S.clsPy)
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("UPDATE aCoDed SET Basis = ? WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Basis", 10D)
+    lo_Cmd.Parameters.AddWithValue("@Abbreviation", "Fed Add")
+    lo_Cmd.ExecuteNonQuery()
+    Return PayEmployee("101", "Okafor", "123-45-6789", 20D, ad_Dates, "Fed Add")
+  End Function
+
+  <Fact>
+  Public Sub Form941CountsTheAdditionalFederalWithholdingAndTheAdvanceEIC()
+    StartWithCompany("Quarry Hill Stoneworks")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayWithFedAdd(Quarter1)
+    Assert.Equal(30D, SumOfPays(lo_Pys, False, cEnum.DedAnchor.FedAdd))
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 8D, Quarter1, "EIC-Sng"))
+    Dim lc_EIC As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.EIC_Single)
+    Assert.NotEqual(0D, lc_EIC)
+
+    ' Reports > Tax Reports > Form 941, the first quarter: line 3 adds the additional withholding, line 2 its wages once, line 9 the advance EIC.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed) + 30D, RenbeTix.clsRpTX_Form941.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(3 * 800D + 3 * 320D, RenbeTix.clsRpTX_Form941.mu_Data.HolderForTotalWages)
+    Assert.Equal(lc_EIC, RenbeTix.clsRpTX_Form941.mu_Data.AdvanceEarnedIncomeCreditPymts)
+  End Sub
+
   <Fact>
   Public Sub FormW2ListsEachEmployeeWithTheYearsWagesAndWithholding()
     StartWithCompany("Ridgeway Joinery")
@@ -140,6 +172,19 @@ Public Class TaxReportsTests
     Assert.Equal(1600D, lu_W2.FedWages)
     Assert.Equal(lc_FIT, lu_W2.FedTax)
     Assert.Equal(1600D, lu_W2.SSWages)
+  End Sub
+
+  <Fact>
+  Public Sub FormW2LeavesBox13RetirementPlanEmptyForA457bPlan()
+    StartWithCompany("Ridgeway Joinery")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#}, "457b")
+    Assert.Contains(lo_Pys(0).DedAL.Cast(Of N06S.clsPyDed)(), Function(d) d.Abbreviation = "457b")
+
+    ' Reports > Tax Reports > Form W-2: a section 457(b) plan does not check box 13.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Assert.False(RenbeTix.clsRpTX_FormW2.GetData(CType(lo_Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType)).Retirement)
   End Sub
 
   <Fact>
@@ -1037,6 +1082,18 @@ Public Class TaxReportsTests
     Assert.Equal(lc_MedWages, RenbeTix.clsRpTX_Form944.mu_Data.TaxableMedicareWagesTips)
     Assert.Equal(lc_January, RenbeTix.clsRpTX_Form944.mc_Monthly(0))
     Assert.Equal(lc_Liability, RenbeTix.clsRpTX_Form944.mc_Annual)
+  End Sub
+
+  <Fact>
+  Public Sub Form944CountsTheAdditionalFederalWithholding()
+    StartWithCompany("Larkspur Farms")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayWithFedAdd(New Date() {#1/13/2006#, #5/12/2006#})
+
+    ' Setup's federal type 3 makes Reports > Tax Reports > Form 941 open Form 944.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "3")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed) + 20D, RenbeTix.clsRpTX_Form944.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(2 * 800D, RenbeTix.clsRpTX_Form944.mu_Data.HolderForTotalWages)
   End Sub
 
   <Fact>
