@@ -3453,7 +3453,7 @@ Public Class cEnum
 
     Public Enum DepositAnchor
         Fed_TaxDep = 1
-        Tax = 2
+        Tax = DpoAnchor.State
     End Enum
 
     Public Enum DepositType

@@ -552,6 +552,48 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
+  ''' <summary>Activities > Enter Deposit and Payment Data: a deposit of the type titled as_Type, the amount typed into the given line, saved with OK.</summary>
+  Friend Shared Sub EnterDeposit(ByVal as_Type As String, ByVal ai_Row As Integer, ByVal as_Amount As String, Optional ByVal ad_Date As Date = #3/31/2006#)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(Application.OpenForms.OfType(Of RenbeTix.frmPmtSel)().Single())
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedItem = lo_Type.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = as_Type)
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = Application.OpenForms.OfType(Of RenbeTix.frmPmtMod)().Single()
+      lo_Mod.dtp.Value = ad_Date
+      lo_Mod.grd.Row(ai_Row).Cell(1).Text = as_Amount
+      lo_Mod.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Mod, New Object() {ai_Row, 1})
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  <Fact>
+  Public Sub CaliforniaDE7TakesOffTheCaliforniaDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CA", "California")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CA")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "CA UI")
+    EnterDeposit("CA State Taxes", 0, "250.75")
+
+    ' Reports > Tax Reports > State Tax Reports > CA DE-7: its deposits line.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_CA_DE7)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("250.75", ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_CA_DE7), "doc").SelectSingleNode("//Deposits").InnerText)
+  End Sub
+
   <Fact>
   Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
     StartWithCompany("Tollgate Ropeworks")
