@@ -3369,12 +3369,12 @@ Public Class cEnum
     Public Enum CoDpoAnchor
         DEPOSITS = DpoAnchor.FUTA
         EXPENSE = 2
-        taxWH = 3
+        taxWH = DpoAnchor.StateWH
     End Enum
 
     Public Enum CoDpoLineAnchor
-        taxWHCredit = 1
-        taxWHPayment = 2
+        taxWHCredit = DpoLineAnchor.StateWH_Credit
+        taxWHPayment = DpoLineAnchor.StateWH
     End Enum
 
     Public Enum CoDpoType

@@ -552,8 +552,8 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
-  ''' <summary>Activities > Enter Deposit and Payment Data: a deposit of the type titled as_Type, the amount typed into the given line, saved with OK.</summary>
-  Friend Shared Sub EnterDeposit(ByVal as_Type As String, ByVal ai_Row As Integer, ByVal as_Amount As String, Optional ByVal ad_Date As Date = #3/31/2006#)
+  ''' <summary>Activities > Enter Deposit and Payment Data: a deposit of the type titled as_Type, the amount typed into its line titled as_Line, saved with OK; its date's quarter is the quarter it applies to.</summary>
+  Friend Shared Sub EnterDeposit(ByVal as_Type As String, ByVal as_Line As String, ByVal as_Amount As String, Optional ByVal ad_Date As Date = #3/31/2006#)
     Using lo_Watch As New DialogWatch
       MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
       Dim lo_Type As New RenbeTix.frmPmtTypeSel(Application.OpenForms.OfType(Of RenbeTix.frmPmtSel)().Single())
@@ -564,8 +564,10 @@ Public Class TaxReportsTests
       Application.DoEvents()
       Dim lo_Mod As RenbeTix.frmPmtMod = Application.OpenForms.OfType(Of RenbeTix.frmPmtMod)().Single()
       lo_Mod.dtp.Value = ad_Date
-      lo_Mod.grd.Row(ai_Row).Cell(1).Text = as_Amount
-      lo_Mod.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Mod, New Object() {ai_Row, 1})
+      lo_Mod.cboQuarter.SelectedIndex = (ad_Date.Month - 1) \ 3
+      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grd.Rows).Single(Function(r) lo_Mod.grd.Row(r).Cell(0).Text = as_Line)
+      lo_Mod.grd.Row(li_Row).Cell(1).Text = as_Amount
+      lo_Mod.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Mod, New Object() {li_Row, 1})
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Watch.Messages)
@@ -579,7 +581,7 @@ Public Class TaxReportsTests
     AddStateUI("CA", "California")
     RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CA")
     PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "CA UI")
-    EnterDeposit("CA State Taxes", 0, "250.75")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "250.75")
 
     ' Reports > Tax Reports > State Tax Reports > CA DE-7: its deposits line.
     RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
@@ -592,6 +594,32 @@ Public Class TaxReportsTests
     Application.DoEvents()
     Assert.Empty(lo_Failures)
     Assert.Equal("250.75", ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_CA_DE7), "doc").SelectSingleNode("//Deposits").InnerText)
+  End Sub
+
+  <Fact>
+  Public Sub ConnecticutCT941TakesTheCreditAndPaymentsOfTheConnecticutIncomeTaxDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CT", "Connecticut")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CT")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "CT UI")
+    EnterDeposit("CT Income Tax", "CT Income Tax Deposits", "250.75")
+    EnterDeposit("CT Income Tax", "CT Credit", "20.00")
+
+    ' Reports > Tax Reports > State Tax Reports > CT-941, the first quarter: lines 4 and 5.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_CT_941)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_State_CT_941), "mu_RpData")
+    Assert.Equal({20D, 250.75D}, {FieldOf(Of Decimal)(lo_Data, "Credit"), FieldOf(Of Decimal)(lo_Data, "Payments")})
   End Sub
 
   <Fact>
