@@ -3141,7 +3141,7 @@ Public Class cEnum
         STATEState = 1020
         TIB_TaxIncomeBeforeProfitSahring = State
         TIT_TaxStateAdditional = 101
-        tx_HI_StateUI = 1022
+        tx_HI_StateUI = DpoLineAnchor.StateUI
         UcPaymentResults = FedAdd
     End Enum
 

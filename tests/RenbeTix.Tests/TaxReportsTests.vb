@@ -623,6 +623,31 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub HawaiiUCB6TakesOffTheQuartersHawaiiUnemploymentDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("HI", "Hawaii")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "HI")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "HI UI")
+    EnterDeposit("HI Unemployment Tax", "HI Unemployment Ins Deposits", "50.25")
+
+    ' Reports > Tax Reports > State Tax Reports > HI UC-B6, the first quarter: line 12.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_HI_UCB6)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Line As Object = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpTaxAL").Cast(Of Object)().Single(Function(r) FieldOf(Of String)(r, "Verbiage") = "12. Overpayment")
+    Assert.Equal(50.25D, FieldOf(Of Decimal)(lo_Line, "Amount"))
+  End Sub
+
+  <Fact>
   Public Sub TheW2ElectronicFileHoldsEachEmployeesWagesAndWithholding()
     StartWithCompany("Tollgate Ropeworks")
     ' Ohio, with its income tax on the employees.
