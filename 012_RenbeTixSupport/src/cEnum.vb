@@ -1296,7 +1296,7 @@ Public Class cEnum
         OtherState = Form1099_State
         PAYROLL = 1022
         SDIO = PR_SDI
-        States = 1024
+        States = StateUI
         StateTax = StateWH
         StateTaxes = 1026
         StateTaxPayable = 1027
@@ -3368,7 +3368,7 @@ Public Class cEnum
 
     Public Enum CoDpoAnchor
         DEPOSITS = DpoAnchor.FUTA
-        EXPENSE = 2
+        EXPENSE = DpoAnchor.StateUI
         taxWH = DpoAnchor.StateWH
     End Enum
 

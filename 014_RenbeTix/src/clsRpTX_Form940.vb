@@ -342,8 +342,8 @@ Public Class clsRpTX_Form940
 				lo_StateData.iPaid = lo_Cmd.ExecuteScalar
 			End If
 
-			' Refund lines on expense payments for the same state and quarter span are added to
-			' column i.
+			' Refund (credit) lines of the state's unemployment deposits for the same state and
+			' quarter span are added to column i.
 			lo_Cmd.CommandText = "SELECT Sum(Amount) AS Total FROM aCoDpo INNER JOIN (aPmt INNER JOIN aPmtLine ON aPmt.Id = aPmtLine.IdPmt) " & _
 				"ON aCoDpo.Id = aPmt.IdCoDpo WHERE aCoDpo.Anchor = " & cEnum.CoDpoAnchor.EXPENSE & _
 				" AND aCoDpo.TaxState = ?" & _

@@ -224,6 +224,26 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub Form940ColumnICountsTheCreditOfTheStateUnemploymentDeposit()
+    StartWithCompany("Millbrook Cooperage")
+    AddStateUI("OH", "Ohio")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    EnterDeposit("OH Unemployment Tax", "OH Credit", "40.00")
+
+    ' Reports > Tax Reports > FUTA Reports > Form 940: the credit applied to Ohio's unemployment counts as paid to the state (column i).
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    ' Each row of Ohio's rates that covers the first quarter.
+    Dim lo_Rows As List(Of RenbeTix.clsRpTX_Form940.StateDataType) = RenbeTix.clsRpTX_Form940.mo_StateDataAL.Cast(Of RenbeTix.clsRpTX_Form940.StateDataType)().Where(Function(r) r.dFrom = #1/1/2006#).ToList()
+    Assert.NotEmpty(lo_Rows)
+    Assert.All(lo_Rows, Sub(r) Assert.Equal(40D, r.iPaid))
+  End Sub
+
+  <Fact>
   Public Sub FormW2sPreviewAndPrintWithTheEmployeesWages()
     StartWithCompany("Hollins Wheelwrights")
     PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#})
@@ -1189,6 +1209,22 @@ Public Class TaxReportsTests
     Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
     Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed) + 20D, RenbeTix.clsRpTX_Form944.mu_Data.TotalIncomeTaxWithheld)
     Assert.Equal(2 * 800D, RenbeTix.clsRpTX_Form944.mu_Data.HolderForTotalWages)
+  End Sub
+
+  <Fact>
+  Public Sub ScheduleHCountsTheCreditOfTheStateUnemploymentDeposit()
+    StartWithCompany("Larkspur Farms")
+    AddStateUI("OH", "Ohio")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    EnterDeposit("OH Unemployment Tax", "OH Credit", "40.00")
+
+    ' Setup's federal type 2 makes Reports > Tax Reports > Form 941 open Schedule H: the credit counts as paid to Ohio.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "2")
+    RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941)
+    Dim lo_Rows As List(Of Object) = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_ScheduleH), "mo_StateDataAL").Cast(Of Object)().Where(Function(r) FieldOf(Of Date)(r, "dFrom") = #1/1/2006#).ToList()
+    Assert.NotEmpty(lo_Rows)
+    Assert.All(lo_Rows, Sub(r) Assert.Equal(40D, FieldOf(Of Decimal)(r, "iPaid")))
   End Sub
 
   <Fact>
