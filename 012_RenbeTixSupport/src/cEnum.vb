@@ -1294,7 +1294,7 @@ Public Class cEnum
         NoAnchor = None
         OtherFederal = Form1099_Form945
         OtherState = Form1099_State
-        PAYROLL = 1022
+        PAYROLL = Form941
         SDIO = PR_SDI
         States = StateUI
         StateTax = StateWH

@@ -1363,6 +1363,36 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>The deposit window's EFTPS button on a Form 941 deposit: the EFTPS window names its tax type, period and form code.</summary>
+  <Fact>
+  Public Sub Form941DepositOpensTheEFTPSWindowWithItsTaxTypeAndPeriod()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Shown As String = ""
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(OpenForm(Of RenbeTix.frmPmtSel)())
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedItem = lo_Type.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Form 941 Taxes")
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = OpenForm(Of RenbeTix.frmPmtMod)()
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      Invoke(lo_Mod, "grd_EditComplete", 0, 1)
+      lo_Mod.cboQuarter.SelectedIndex = 1
+      CheckTests.WhenShown(Of RenbeTix.frmPmtEFTPS)(Sub(f)
+                                                      ls_Shown = f.txtTaxType.Text & "|" & f.txtPeriod.Text & "|" & f.txtQual.Text
+                                                      f.btnClose.PerformClick()
+                                                    End Sub, lo_Failures)
+      lo_Mod.btnEFTPS.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal("Form 941 Taxes|" & cGenB.DateToQuarterString(#6/1/2006#) & "|94105", ls_Shown)
+  End Sub
+
   ''' <summary>
   ''' In 1099 mode, a 1099-DIV, INT and R recipient's amount typed in frmPaMod's compensation grid
   ''' is saved and shows in box 1a / 1 / 1 of its form's preview.
