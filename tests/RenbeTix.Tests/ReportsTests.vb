@@ -153,6 +153,18 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub DepositReportsFederalSubtotalHoldsThePaysFederalTaxes()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' Reports > Pay Distribution > Deposit over the second pay: federal income tax, both shares of social security and Medicare.
+    Generate(cEnumR.RpIdentifier.PD_Deposit, PayDate2, PayDate2)
+    Dim la_Federal As cEnum.DedAnchor() = {cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C}
+    Dim lc_Taxes As Decimal = la_Py(1).DedAL.Cast(Of N06S.clsPyDed)().Where(Function(d) la_Federal.Contains(d.Anchor)).Sum(Function(d) d.Amount)
+    Dim lo_Subtotal As Object = CType(GetType(RenbeTix.clsRpPD_Deposit).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList) _
+      .Cast(Of Object)().First(Function(r) CInt(r.GetType.GetField("LineType").GetValue(r)) = 3)
+    Assert.Equal(lc_Taxes, CDec(lo_Subtotal.GetType.GetField("Amount").GetValue(lo_Subtotal)))
+  End Sub
+
+  <Fact>
   Public Sub PayrollTotalsReportSaysSoWhenNoPayrollFallsInTheRange()
     CompanyWithTwoPayrolls()
     Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #3/1/2026#, #3/31/2026#)
@@ -1108,12 +1120,17 @@ Public Class ReportsTests
     End Using
     Assert.Empty(lo_Failures)
     Assert.Equal(1, TaxReportsTests.DrawPages())
-    ' The employee's row: the last pay's gross, social security and net (no timesheets, so no project hours).
+    ' The employee's row: the last pay's gross, deductions and net (no timesheets, so no project hours).
     Dim lo_Row As Object = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTM_Certified), "mo_RpDataAL").Cast(Of Object)().Single()
     Dim lo_T As Type = lo_Row.GetType
     Assert.Equal(600D, CDec(lo_T.GetField("GrossPayroll").GetValue(lo_Row)))
     Assert.Equal(la_Py(1).NetPay, CDec(lo_T.GetField("NetPay").GetValue(lo_Row)))
     Assert.Equal(la_Py(1).GrossPay - la_Py(1).NetPay, CDec(lo_T.GetField("TotalDed").GetValue(lo_Row)))
+    ' Its federal withholding and FICA columns: the pay's federal income tax, and its social security and Medicare.
+    Dim lo_Deds As List(Of N06S.clsPyDed) = la_Py(1).DedAL.Cast(Of N06S.clsPyDed)().ToList()
+    Assert.Equal(lo_Deds.Where(Function(d) d.Anchor = cEnum.DedAnchor.Fed).Sum(Function(d) d.Amount), CDec(lo_T.GetField("FedWH").GetValue(lo_Row)))
+    Assert.Equal(lo_Deds.Where(Function(d) d.Anchor = cEnum.DedAnchor.FICA_E OrElse d.Anchor = cEnum.DedAnchor.Medicare_E).Sum(Function(d) d.Amount), CDec(lo_T.GetField("FICA").GetValue(lo_Row)))
+    Assert.True(CDec(lo_T.GetField("FedWH").GetValue(lo_Row)) > 0)
   End Sub
 
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
