@@ -3243,8 +3243,8 @@ Public Class cEnum
         TaxPaid = [Deduction]
         TaxWithheld = [Tax]
         WageTax = [Tax]
-        Deposit = 28
-        NonTaxPay = 29
+        Deposit = [Tax]
+        NonTaxPay = [Deduction]
     End Enum
 
 	Public Enum ValidateDataType

@@ -165,6 +165,16 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub CheckRegisterListsTheTaxDepositCheck()
+    CompanyWithTwoPayrolls()
+    TaxReportsTests.EnterDeposit("Form 941 Taxes", "Federal Income Tax Deposits", "250.75", PayDate2)
+    ' Reports > Pay Distribution > Register over the month: the deposit's check among the pays' checks.
+    Generate(cEnumR.RpIdentifier.PD_Register, #1/1/2026#, #1/31/2026#)
+    Dim lo_Rows As List(Of Object) = CType(GetType(RenbeTix.clsRpPD_Register).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Cast(Of Object)().ToList()
+    Assert.Contains(lo_Rows, Function(r) CStr(r.GetType.GetField("Type").GetValue(r)) = "Deposit Check" AndAlso CDec(r.GetType.GetField("Amount").GetValue(r)) = 250.75D)
+  End Sub
+
+  <Fact>
   Public Sub PayrollTotalsReportSaysSoWhenNoPayrollFallsInTheRange()
     CompanyWithTwoPayrolls()
     Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.PD_Totals, #3/1/2026#, #3/31/2026#)
