@@ -624,7 +624,7 @@ Public Class cEnum
         Fed_WH = FICA_C
         FedBase = Fed
         FedEIC = EIC_Single
-        Federal = 1160
+        Federal = Fed
         Federal_And_State_Filing_Status = Fed
         FEDERAL_TAX_LEVY_N = 1162
         FEDERALUnitedStatesFederal = 1163

@@ -291,6 +291,35 @@ Public Class SetupMenuTests
     ao_OK.PerformClick()
   End Sub
 
+  ''' <summary>Employee window, Taxes, Delete on the federal income tax with "all employees": refused for an income tax, the others keep it.</summary>
+  <Fact>
+  Public Sub TheFederalIncomeTaxIsNotDeletedFromAllEmployeesAtOnce()
+    StartWithCompany("Tamarack Lumber")
+    TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {})
+    TaxReportsTests.PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {})
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f)
+                                                      f.rdoAll.Checked = True
+                                                      f.btnOK.PerformClick()
+                                                    End Sub, lo_Failures)
+      lo_Mod.btnTaxDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("Income taxes must be deleted from other employees individually"))
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Federal Income Tax'")))
+  End Sub
+
   <Fact>
   Public Sub AnEmployeeWithIncomesTaxesDeductionsAndLeaveIsAddedFoundChangedAndSaved()
     StartWithCompany("Tamarack Lumber")
