@@ -88,12 +88,12 @@ Public Class cEnum
         NondividendCap = NonDividendDistribution
         NonemployeeComp = 12
         NoPay = NonEmployee
-        Overtime = 1011
+        Overtime = OvertimeComp
         OvertimeComp = 2
         ParachutePayments = 13
         Pay = RegularWages
         QualifiedInvestment = Section1202Gain
-        Regular = 1014
+        Regular = RegularComp
         RegularComp = 1
         Royalty_Distribution = Distribution
         RoyaltyIncome = 6

@@ -1393,6 +1393,43 @@ Public Class ActivitiesMenuTests
     Assert.Equal("Form 941 Taxes|" & cGenB.DateToQuarterString(#6/1/2006#) & "|94105", ls_Shown)
   End Sub
 
+  ''' <summary>In 1099 mode, the payment window's time calculator with automatic overtime: its regular and overtime hours go to the Regular and Overtime Compensation lines.</summary>
+  <Fact>
+  Public Sub Form1099PaymentsTimeCalculatorFillsTheRegularAndOvertimeHours()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+      lo_Rc.Name.Last = "Castillo"
+      lo_Rc.Name.First = "Rosa"
+      lo_Rc.Name.Middle = ""
+      lo_Rc.CmpAL.Add(New clsRcCmp(0, CInt(Scalar("SELECT Id FROM aCoCmp WHERE Title = ?", "Overtime Compensation"))))
+      lo_Rc.Save()
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      Dim lf_Row As Func(Of String, Integer) = Function(t) Enumerable.Range(0, lo_Mod.grdCmp.Rows).Single(Function(r) lo_Mod.grdCmp.Row(r).Cell(0).Text = t)
+      CheckTests.WhenShown(Of RenbeTix.frmSpCalculator)(Sub(f)
+                                                          f.tbs.SelectedIndex = 0
+                                                          f.chkOvertime.Checked = True
+                                                          f.txtRgHours.Text = "40"
+                                                          f.txtOtHours.Text = "5"
+                                                          f.btnApply.PerformClick()
+                                                        End Sub, lo_Failures)
+      Invoke(lo_Mod, "grdCmp_KeyActivated", cEnumB.KeyAction.CalculatorTime, lf_Row("Regular Compensation"), 1)
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal({40D, 5D}, {CDec(lo_Mod.grdCmp.Row(lf_Row("Regular Compensation")).Cell(1).Text), CDec(lo_Mod.grdCmp.Row(lf_Row("Overtime Compensation")).Cell(1).Text)})
+      lo_Mod.Close()
+    End Using
+  End Sub
+
   ''' <summary>
   ''' In 1099 mode, a 1099-DIV, INT and R recipient's amount typed in frmPaMod's compensation grid
   ''' is saved and shows in box 1a / 1 / 1 of its form's preview.
