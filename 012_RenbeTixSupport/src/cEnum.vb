@@ -3136,7 +3136,7 @@ Public Class cEnum
         NYC = FedBackup
         PaPeriodResults = Fed
         PEA_PayrollEarlyWythdrawalPenalty = 300
-        ReturnCurrentState = 1018
+        ReturnCurrentState = State
         StateIT = FedAdd
         STATEState = 1020
         TIB_TaxIncomeBeforeProfitSahring = State

@@ -427,6 +427,39 @@ Public Class SetupMenuTests
     Application.DoEvents()
   End Sub
 
+  ''' <summary>In 1099 mode, a 1099-R payee's Status tab: the exemptions typed for his state's income tax are saved with it.</summary>
+  <Fact>
+  Public Sub ARecipientsStateExemptionsAreSavedWithHisStateIncomeTax()
+    StartWithCompany("Heron Bay Consulting")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmRcSel.DefInstance.cboFormType.SelectedIndex = 3
+      RenbeTix.frmRcSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      lo_Mod.txtFirstName.Text = "Wendell"
+      lo_Mod.txtLastName.Text = "Achterberg"
+      ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "OH Income Tax"))
+        lo_Mod.btnTaxAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      ' Status: Ohio's exemptions.
+      ClickTab(lo_Mod.tbs, lo_Mod.tabStatus)
+      Assert.Equal("OH", lo_Mod.lblStatusCurrentState.Text)
+      lo_Mod.txtStatusExemptionsA.Text = "3"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(3, CInt(ActivitiesMenuTests.Scalar("SELECT ExemptionsA FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'OH Income Tax'")))
+  End Sub
+
   <Fact>
   Public Sub ARecipientWithACompensationAndATaxIsAddedFoundChangedAndSavedIn1099Mode()
     StartWithCompany("Heron Bay Consulting")
