@@ -88,12 +88,12 @@ Public Class cEnum
         NondividendCap = NonDividendDistribution
         NonemployeeComp = 12
         NoPay = NonEmployee
-        Overtime = 1011
+        Overtime = OvertimeComp
         OvertimeComp = 2
         ParachutePayments = 13
         Pay = RegularWages
         QualifiedInvestment = Section1202Gain
-        Regular = 1014
+        Regular = RegularComp
         RegularComp = 1
         Royalty_Distribution = Distribution
         RoyaltyIncome = 6
@@ -495,7 +495,7 @@ Public Class cEnum
         CoStateAltExpense = SD_IF
         CoStateSuiExpense = StateUI
         Credit_Union_Payments = SavingsBond
-        CumulativeIncomeTaxSick = 1031
+        CumulativeIncomeTaxSick = FedAdd
         DA_ASSET_ADVANCE_LEASING_DEDUCTION = 1032
         DA_ASSET_ADVANCE_LEASING_PAYMENT = 1033
         DA_ATVAIM_LEAVE_ADVANCES = 1034
@@ -623,16 +623,16 @@ Public Class cEnum
         Fed_Unemp_Tax = FUTA
         Fed_WH = FICA_C
         FedBase = Fed
-        FedEIC = 1159
-        Federal = 1160
+        FedEIC = EIC_Single
+        Federal = Fed
         Federal_And_State_Filing_Status = Fed
         FEDERAL_TAX_LEVY_N = 1162
         FEDERALUnitedStatesFederal = Fed
-        FederalWH = 1164
-        FederalWH2 = 1165
-        FederalWH3 = 1166
+        FederalWH = Fed
+        FederalWH2 = FedAdd
+        FederalWH3 = FedFixed
         FedERTC = 1167
-        FedI = 1168
+        FedI = Fed
         FedSup = FedFixed
         FedTax = 1170
         FedWh = Tax_Withholding
@@ -641,7 +641,7 @@ Public Class cEnum
         Fica_Company = 4
         FICA_EE = 1174
         Fica_Employee = 5
-        FICACompany = 1175
+        FICACompany = FICA_C
         FirmIntegration = 1176
         Fit = AZ_JTT
         FIT_Advance_Earned_Income_Credit_Passed_To_Employee = EIC_Single
@@ -674,11 +674,11 @@ Public Class cEnum
         IncomeDeduction = Medicare_C
         IncomeTax = State
         IncomeTaxOwed = StateFixed
-        IncomeTaxRefundableCredit = 1208
-        IncomeTaxRefundableCreditOther = 1209
-        IncomeTaxRefundableCreditOver65 = 1210
+        IncomeTaxRefundableCredit = EIC_Single
+        IncomeTaxRefundableCreditOther = EIC_Married
+        IncomeTaxRefundableCreditOver65 = EIC_Dual
         IncomeTaxWithheld = Tax_Withholding
-        IncomeTaxWithheldExempt = 1212
+        IncomeTaxWithheldExempt = FedFixed
         IncomeTaxWk = StateAdd
         Insurance = 1214
         InsuranceCompany = 1215
@@ -700,14 +700,14 @@ Public Class cEnum
         Med_Wages = FedAdd
         Med_WT = Medicare_E
         Medi_tax_e = Medicare_E
-        Medicare = 1232
+        Medicare = Medicare_E
         Medicare_Company = 6
         MEDICARE_EE = 1233
         MEDICARE_EE_ADDITIONAL = 1234
         Medicare_Employee = 7
         MedicareEmployee = Medicare_Employee
         MedicareEmployer = Medicare_Company
-        MediCompany = 1237
+        MediCompany = Medicare_C
         MedWk = Medicare_Employee
         MnWorkforceEnhancementFee = MN_WEF
         Mswtf = MA_WTF
@@ -879,9 +879,9 @@ Public Class cEnum
         StateTN = 1339
         StateUIEE = StateUI
         StateUIER = CA_ETT
-        StateWH = 1342
-        StateWH2 = 1343
-        StateWH3 = 1344
+        StateWH = State
+        StateWH2 = StateAdd
+        StateWH3 = StateFixed
         StdDedIN = 1345
         STTAX = 1346
         SUI = StateUI
@@ -905,10 +905,10 @@ Public Class cEnum
         Tax_FixedRate = FedFixed
         Tax_Withholding = Fed
         Taxable_wks_fed_wh = Fed
-        Taxable_wks_local_wh = 1368
+        Taxable_wks_local_wh = FedFixed
         Taxable_wks_medi_e = Medicare_C
         Taxable_wks_SS_e = FICA_C
-        Taxable_wks_state_wh = 1371
+        Taxable_wks_state_wh = FedAdd
         TaxES = StateUI
         TaxFed = Fed
         TaxJDF = RI_JDF
@@ -973,7 +973,7 @@ Public Class cEnum
         WVT_WI = 1425
         WVT_WV = 1426
         WVT_WY = 1427
-        NonQual457 = 1428
+        NonQual457 = Plan457B
         UIER_CA2006 = State_NewJerseyHealthcareSubsidyEmployee
         UIHC_PA2006 = State_NewJerseySDIEmployee
         VA = State_NewJerseyWorkforceDevelopEmployee
@@ -1294,9 +1294,9 @@ Public Class cEnum
         NoAnchor = None
         OtherFederal = Form1099_Form945
         OtherState = Form1099_State
-        PAYROLL = 1022
+        PAYROLL = Form941
         SDIO = PR_SDI
-        States = 1024
+        States = StateUI
         StateTax = StateWH
         StateTaxes = 1026
         StateTaxPayable = 1027
@@ -3243,8 +3243,8 @@ Public Class cEnum
         TaxPaid = [Deduction]
         TaxWithheld = [Tax]
         WageTax = [Tax]
-        Deposit = 28
-        NonTaxPay = 29
+        Deposit = [Tax]
+        NonTaxPay = [Deduction]
     End Enum
 
 	Public Enum ValidateDataType
@@ -3368,13 +3368,13 @@ Public Class cEnum
 
     Public Enum CoDpoAnchor
         DEPOSITS = DpoAnchor.FUTA
-        EXPENSE = 2
-        taxWH = 3
+        EXPENSE = DpoAnchor.StateUI
+        taxWH = DpoAnchor.StateWH
     End Enum
 
     Public Enum CoDpoLineAnchor
-        taxWHCredit = 1
-        taxWHPayment = 2
+        taxWHCredit = DpoLineAnchor.StateWH_Credit
+        taxWHPayment = DpoLineAnchor.StateWH
     End Enum
 
     Public Enum CoDpoType
@@ -3453,7 +3453,7 @@ Public Class cEnum
 
     Public Enum DepositAnchor
         Fed_TaxDep = 1
-        Tax = 2
+        Tax = DpoAnchor.State
     End Enum
 
     Public Enum DepositType

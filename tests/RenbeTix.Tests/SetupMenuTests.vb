@@ -291,6 +291,35 @@ Public Class SetupMenuTests
     ao_OK.PerformClick()
   End Sub
 
+  ''' <summary>Employee window, Taxes, Delete on the federal income tax with "all employees": refused for an income tax, the others keep it.</summary>
+  <Fact>
+  Public Sub TheFederalIncomeTaxIsNotDeletedFromAllEmployeesAtOnce()
+    StartWithCompany("Tamarack Lumber")
+    TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {})
+    TaxReportsTests.PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {})
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f)
+                                                      f.rdoAll.Checked = True
+                                                      f.btnOK.PerformClick()
+                                                    End Sub, lo_Failures)
+      lo_Mod.btnTaxDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("Income taxes must be deleted from other employees individually"))
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Federal Income Tax'")))
+  End Sub
+
   <Fact>
   Public Sub AnEmployeeWithIncomesTaxesDeductionsAndLeaveIsAddedFoundChangedAndSaved()
     StartWithCompany("Tamarack Lumber")
@@ -396,6 +425,39 @@ Public Class SetupMenuTests
     ao_Tabs.SelectedTab = ao_Page
     GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ao_Tabs, {EventArgs.Empty})
     Application.DoEvents()
+  End Sub
+
+  ''' <summary>In 1099 mode, a 1099-R payee's Status tab: the exemptions typed for his state's income tax are saved with it.</summary>
+  <Fact>
+  Public Sub ARecipientsStateExemptionsAreSavedWithHisStateIncomeTax()
+    StartWithCompany("Heron Bay Consulting")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmRcSel.DefInstance.cboFormType.SelectedIndex = 3
+      RenbeTix.frmRcSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      lo_Mod.txtFirstName.Text = "Wendell"
+      lo_Mod.txtLastName.Text = "Achterberg"
+      ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "OH Income Tax"))
+        lo_Mod.btnTaxAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      ' Status: Ohio's exemptions.
+      ClickTab(lo_Mod.tbs, lo_Mod.tabStatus)
+      Assert.Equal("OH", lo_Mod.lblStatusCurrentState.Text)
+      lo_Mod.txtStatusExemptionsA.Text = "3"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(3, CInt(ActivitiesMenuTests.Scalar("SELECT ExemptionsA FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'OH Income Tax'")))
   End Sub
 
   <Fact>

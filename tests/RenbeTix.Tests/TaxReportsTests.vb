@@ -119,6 +119,38 @@ Public Class TaxReportsTests
     Assert.True(DrawPages() >= 2)
   End Sub
 
+  ''' <summary>The company's "Fed Add" (additional federal withholding) given 10.00 a pay, and an employee paid with it.</summary>
+  Private Shared Function PayWithFedAdd(ByVal ad_Dates() As Date) As List(Of N06S.clsPy)
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("UPDATE aCoDed SET Basis = ? WHERE Abbreviation = ?", RenbeTix.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Basis", 10D)
+    lo_Cmd.Parameters.AddWithValue("@Abbreviation", "Fed Add")
+    lo_Cmd.ExecuteNonQuery()
+    Return PayEmployee("101", "Okafor", "123-45-6789", 20D, ad_Dates, "Fed Add")
+  End Function
+
+  <Fact>
+  Public Sub Form941CountsTheAdditionalFederalWithholdingAndTheAdvanceEIC()
+    StartWithCompany("Quarry Hill Stoneworks")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayWithFedAdd(Quarter1)
+    Assert.Equal(30D, SumOfPays(lo_Pys, False, cEnum.DedAnchor.FedAdd))
+    lo_Pys.AddRange(PayEmployee("102", "Lindqvist", "234-56-7890", 8D, Quarter1, "EIC-Sng"))
+    Dim lc_EIC As Decimal = SumOfPays(lo_Pys, False, cEnum.DedAnchor.EIC_Single)
+    Assert.NotEqual(0D, lc_EIC)
+
+    ' Reports > Tax Reports > Form 941, the first quarter: line 3 adds the additional withholding, line 2 its wages once, line 9 the advance EIC.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed) + 30D, RenbeTix.clsRpTX_Form941.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(3 * 800D + 3 * 320D, RenbeTix.clsRpTX_Form941.mu_Data.HolderForTotalWages)
+    Assert.Equal(lc_EIC, RenbeTix.clsRpTX_Form941.mu_Data.AdvanceEarnedIncomeCreditPymts)
+  End Sub
+
   <Fact>
   Public Sub FormW2ListsEachEmployeeWithTheYearsWagesAndWithholding()
     StartWithCompany("Ridgeway Joinery")
@@ -140,6 +172,19 @@ Public Class TaxReportsTests
     Assert.Equal(1600D, lu_W2.FedWages)
     Assert.Equal(lc_FIT, lu_W2.FedTax)
     Assert.Equal(1600D, lu_W2.SSWages)
+  End Sub
+
+  <Fact>
+  Public Sub FormW2LeavesBox13RetirementPlanEmptyForA457bPlan()
+    StartWithCompany("Ridgeway Joinery")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#}, "457b")
+    Assert.Contains(lo_Pys(0).DedAL.Cast(Of N06S.clsPyDed)(), Function(d) d.Abbreviation = "457b")
+
+    ' Reports > Tax Reports > Form W-2: a section 457(b) plan does not check box 13.
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    Assert.False(RenbeTix.clsRpTX_FormW2.GetData(CType(lo_Sel.lst.Items(0), RenbeTix.clsRpTX_FormW2.W2ListType)).Retirement)
   End Sub
 
   <Fact>
@@ -176,6 +221,26 @@ Public Class TaxReportsTests
     Assert.Equal(RenbeTix.clsRpTX_Form940.mc_FUTATax, RenbeTix.clsRpTX_Form940.mc_QuarterAmount.Sum())
     Assert.Equal(RenbeTix.clsRpTX_Form940.mc_TotalPayments, RenbeTix.clsRpTX_Form940.mc_TaxableWages + RenbeTix.clsRpTX_Form940.mc_Sum2and3)
     Assert.True(DrawPages() >= 2)
+  End Sub
+
+  <Fact>
+  Public Sub Form940ColumnICountsTheCreditOfTheStateUnemploymentDeposit()
+    StartWithCompany("Millbrook Cooperage")
+    AddStateUI("OH", "Ohio")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    EnterDeposit("OH Unemployment Tax", "OH Credit", "40.00")
+
+    ' Reports > Tax Reports > FUTA Reports > Form 940: the credit applied to Ohio's unemployment counts as paid to the state (column i).
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    ' Each row of Ohio's rates that covers the first quarter.
+    Dim lo_Rows As List(Of RenbeTix.clsRpTX_Form940.StateDataType) = RenbeTix.clsRpTX_Form940.mo_StateDataAL.Cast(Of RenbeTix.clsRpTX_Form940.StateDataType)().Where(Function(r) r.dFrom = #1/1/2006#).ToList()
+    Assert.NotEmpty(lo_Rows)
+    Assert.All(lo_Rows, Sub(r) Assert.Equal(40D, r.iPaid))
   End Sub
 
   <Fact>
@@ -505,6 +570,101 @@ Public Class TaxReportsTests
     End If
     Assert.Equal({2400D, 1800D}, lo_Wages.ToArray())
     lo_Sel.Close()
+  End Sub
+
+  ''' <summary>Activities > Enter Deposit and Payment Data: a deposit of the type titled as_Type, the amount typed into its line titled as_Line, saved with OK; its date's quarter is the quarter it applies to.</summary>
+  Friend Shared Sub EnterDeposit(ByVal as_Type As String, ByVal as_Line As String, ByVal as_Amount As String, Optional ByVal ad_Date As Date = #3/31/2006#)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(Application.OpenForms.OfType(Of RenbeTix.frmPmtSel)().Single())
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedItem = lo_Type.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = as_Type)
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = Application.OpenForms.OfType(Of RenbeTix.frmPmtMod)().Single()
+      lo_Mod.dtp.Value = ad_Date
+      lo_Mod.cboQuarter.SelectedIndex = (ad_Date.Month - 1) \ 3
+      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grd.Rows).Single(Function(r) lo_Mod.grd.Row(r).Cell(0).Text = as_Line)
+      lo_Mod.grd.Row(li_Row).Cell(1).Text = as_Amount
+      lo_Mod.GetType().GetMethod("grd_EditComplete", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Mod, New Object() {li_Row, 1})
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  <Fact>
+  Public Sub CaliforniaDE7TakesOffTheCaliforniaDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CA", "California")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CA")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "CA UI")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "250.75")
+
+    ' Reports > Tax Reports > State Tax Reports > CA DE-7: its deposits line.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_CA_DE7)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("250.75", ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_CA_DE7), "doc").SelectSingleNode("//Deposits").InnerText)
+  End Sub
+
+  <Fact>
+  Public Sub ConnecticutCT941TakesTheCreditAndPaymentsOfTheConnecticutIncomeTaxDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CT", "Connecticut")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CT")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "CT UI")
+    EnterDeposit("CT Income Tax", "CT Income Tax Deposits", "250.75")
+    EnterDeposit("CT Income Tax", "CT Credit", "20.00")
+
+    ' Reports > Tax Reports > State Tax Reports > CT-941, the first quarter: lines 4 and 5.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_CT_941)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_State_CT_941), "mu_RpData")
+    Assert.Equal({20D, 250.75D}, {FieldOf(Of Decimal)(lo_Data, "Credit"), FieldOf(Of Decimal)(lo_Data, "Payments")})
+  End Sub
+
+  <Fact>
+  Public Sub HawaiiUCB6TakesOffTheQuartersHawaiiUnemploymentDeposits()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("HI", "Hawaii")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "HI")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "HI UI")
+    EnterDeposit("HI Unemployment Tax", "HI Unemployment Ins Deposits", "50.25")
+
+    ' Reports > Tax Reports > State Tax Reports > HI UC-B6, the first quarter: line 12.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_HI_UCB6)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Line As Object = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpTaxAL").Cast(Of Object)().Single(Function(r) FieldOf(Of String)(r, "Verbiage") = "12. Overpayment")
+    Assert.Equal(50.25D, FieldOf(Of Decimal)(lo_Line, "Amount"))
   End Sub
 
   <Fact>
@@ -1037,6 +1197,34 @@ Public Class TaxReportsTests
     Assert.Equal(lc_MedWages, RenbeTix.clsRpTX_Form944.mu_Data.TaxableMedicareWagesTips)
     Assert.Equal(lc_January, RenbeTix.clsRpTX_Form944.mc_Monthly(0))
     Assert.Equal(lc_Liability, RenbeTix.clsRpTX_Form944.mc_Annual)
+  End Sub
+
+  <Fact>
+  Public Sub Form944CountsTheAdditionalFederalWithholding()
+    StartWithCompany("Larkspur Farms")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayWithFedAdd(New Date() {#1/13/2006#, #5/12/2006#})
+
+    ' Setup's federal type 3 makes Reports > Tax Reports > Form 941 open Form 944.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "3")
+    Assert.True(RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941) >= 1)
+    Assert.Equal(SumOfPays(lo_Pys, False, cEnum.DedAnchor.Fed) + 20D, RenbeTix.clsRpTX_Form944.mu_Data.TotalIncomeTaxWithheld)
+    Assert.Equal(2 * 800D, RenbeTix.clsRpTX_Form944.mu_Data.HolderForTotalWages)
+  End Sub
+
+  <Fact>
+  Public Sub ScheduleHCountsTheCreditOfTheStateUnemploymentDeposit()
+    StartWithCompany("Larkspur Farms")
+    AddStateUI("OH", "Ohio")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    EnterDeposit("OH Unemployment Tax", "OH Credit", "40.00")
+
+    ' Setup's federal type 2 makes Reports > Tax Reports > Form 941 open Schedule H: the credit counts as paid to Ohio.
+    RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", "2")
+    RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941)
+    Dim lo_Rows As List(Of Object) = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_ScheduleH), "mo_StateDataAL").Cast(Of Object)().Where(Function(r) FieldOf(Of Date)(r, "dFrom") = #1/1/2006#).ToList()
+    Assert.NotEmpty(lo_Rows)
+    Assert.All(lo_Rows, Sub(r) Assert.Equal(40D, FieldOf(Of Decimal)(r, "iPaid")))
   End Sub
 
   <Fact>
