@@ -1895,27 +1895,27 @@ Public Class cEnum
         BoxE9InvestmentExpenses = DED_InvestmentExpenses
         BoxG2EarlyWithdrawal = DED_EarlyWithdrawal
         BxDIV1a = DIV_OrdinaryDividends
-        BxDIV1b = 158
-        BxDIV2 = 159
-        BxDIV3 = 160
-        BxDIV4 = 161
-        BxDIV5 = 162
-        BxDIV6 = 163
-        BxDIV7 = 164
+        BxDIV1b = DIV_GainTotal
+        BxDIV2 = DIV_Gain28
+        BxDIV3 = DIV_Gain1250
+        BxDIV4 = DIV_Gain1202
+        BxDIV5 = DIV_NonDividend
+        BxDIV6 = DIV_Cash
+        BxDIV7 = DIV_NonCash
         BxFedTax = TAX_Federal
         BxINT1 = INT_Interest
         BxINT3 = INT_SavingsBonds
         BxMISC1 = MISC_Rents
-        BxMISC10 = MISC_CropInsurance
-        BxMISC11 = 170
-        BxMISC13 = MISC_GoldenParachute
+        BxMISC10 = MISC_GoldenParachute
+        BxMISC11 = MISC_Attorney
+        BxMISC13 = MISC_409AIncome
         BxMISC2 = MISC_Royalties
         BxMISC3 = MISC_OtherIncome
-        BxMISC4 = 174
-        BxMISC5 = MISC_FishingBoat
-        BxMISC6 = MISC_MedicalPayments
-        BxMISC7 = MISC_NonEmployeeCompensation
-        BxMISC9 = 178
+        BxMISC4 = MISC_FishingBoat
+        BxMISC5 = MISC_MedicalPayments
+        BxMISC6 = MISC_NonEmployeeCompensation
+        BxMISC7 = MISC_InLieuOfDividend
+        BxMISC9 = MISC_CropInsurance
         BxR1 = R_GrossDistribution
         C60 = TAX_Federal
         C61 = TAX_Foreign
@@ -3570,10 +3570,10 @@ Public Class cEnum
     End Enum
 
     Public Enum Forms
-        Div = 1
-        Int = 2
-        Misc = 3
-        Remunerations = 4
+        Div = Form1099Type.DIV
+        Int = Form1099Type.INT
+        Misc = Form1099Type.MISC
+        Remunerations = Form1099Type.R
     End Enum
 
     Public Enum IncCalc
@@ -3785,10 +3785,10 @@ Public Class cEnum
     End Enum
 
     Public Enum RptSortOrder
-        FirstName = 1
-        LastName = 2
-        ListPosition = 3
-        SSAN = 4
+        FirstName = 2
+        LastName = 1
+        ListPosition = 4
+        SSAN = 3
     End Enum
 
     Public Enum RT

@@ -1331,20 +1331,20 @@ Public Class cEnumB
     CopyD_Reverse = 16
     Copy1 = 17
     Copy2 = 18
-    _BlackCarbonD_CopyD = 19
-    _BlackColor_CopyD = 20
-    _BW_Copy1 = 21
-    _BW_Copy2 = 22
-    _MaroonCarbonB_CopyB = 23
-    _MaroonColor_CopyB = 24
-    _Plain_Original = 25
-    _Printer_CopyA = 26
-    _Printer_CopyD = 27
-    _Printer_Original = 28
-    _RedCarbonC_CopyC = 29
-    _RedColor_CopyC = 30
-    _Standard_Original = 31
-    _Standard_Void = 32
+    _BlackCarbonD_CopyD = CopyD_Reverse
+    _BlackColor_CopyD = CopyD
+    _BW_Copy1 = Copy1
+    _BW_Copy2 = Copy2
+    _MaroonCarbonB_CopyB = CopyB_Reverse
+    _MaroonColor_CopyB = CopyB
+    _Plain_Original = FillBlankD
+    _Printer_CopyA = FillBlankB
+    _Printer_CopyD = FillBlank2
+    _Printer_Original = FillBlankA
+    _RedCarbonC_CopyC = CopyC_Reverse
+    _RedColor_CopyC = CopyC
+    _Standard_Original = FillBlankC
+    _Standard_Void = FillBlank1
   End Enum
 
   Public Enum FormW2Option As Integer
@@ -1364,13 +1364,13 @@ Public Class cEnumB
     '------------------------Reverse values modification for 03
     CopyD_2Up_Reverse = 12
     Copy2_2Up_Reverse = 13
-    Copy2_2Up_N = 14
-    CopyB_2Up_N = 15
-    CopyC_2Up_N = 16
-    CopyD_2Up_N = 17
-    Info_2Up = 18
-    Sick_2Up = 19
-    Sick_4Up = 20
+    Copy2_2Up_N = Copy2_2Up_Reverse
+    CopyB_2Up_N = CopyB_2Up_Reverse
+    CopyC_2Up_N = CopyC_2Up_Reverse
+    CopyD_2Up_N = CopyD_2Up_Reverse
+    Info_2Up = FillBlank
+    Sick_2Up = Employee_4Up
+    Sick_4Up = Company_4Up
   End Enum
 
   Public Enum ImExistingRecordOption As Integer
@@ -2226,14 +2226,14 @@ Public Class cEnumB
     ByDate = 2
     ByPayee = 3
     ByType = 4
-    AcctDateTypePayee = 5
-    AcctNumDateTypePayee = 6
-    AcctPayeeTypeDate = 7
-    AcctTypeDatePayee = 8
-    CheckNumber = 9
-    [Date] = 10
-    Payee = 11
-    Type = 12
+    AcctDateTypePayee = ByDate
+    AcctNumDateTypePayee = ByNumber
+    AcctPayeeTypeDate = ByPayee
+    AcctTypeDatePayee = ByType
+    CheckNumber = ByNumber
+    [Date] = ByDate
+    Payee = ByPayee
+    Type = ByType
   End Enum
 
   ''' <summary>

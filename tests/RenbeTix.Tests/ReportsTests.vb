@@ -340,6 +340,40 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub TheCheckRegisterSetupOpensOnCheckNumberAndTheRegisterListsTheChecksByNumber()
+    Dim lo_Pys As N06S.clsPy() = CompanyWithTwoPayrolls()
+    ' The two paychecks written on the payroll account, the later one with the lower number.
+    For li_Py As Integer = 0 To 1
+      lo_Pys(li_Py).IdCkAct = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCkAct WHERE InRegister <> 0"))
+      lo_Pys(li_Py).CheckNumber = 1002 - li_Py
+      lo_Pys(li_Py).Save()
+    Next
+    ' Reports window, Pay Date tab, the Check Register's Setup: OK as it opens.
+    Dim lo_Failures As New List(Of Exception)
+    Dim lb_ByNumber As Boolean = False
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabPayDate
+      CheckTests.WhenShown(Of RenbeTix.frmRpPD_Register_Setup)(Sub(f)
+                                                                  lb_ByNumber = f.rdoSortCheckNumber.Checked
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbPD_CheckRegister, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.True(lb_ByNumber)
+
+    Generate(cEnumR.RpIdentifier.PD_CheckRegister, PayDate1, PayDate2)
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpPD_Register).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Assert.Equal({"1001", "1002"}, lo_Rows.Cast(Of Object)().Take(2).Select(Function(r) CStr(r.GetType.GetField("Number").GetValue(r))).ToArray())
+  End Sub
+
+  <Fact>
   Public Sub TheRetirementPlanSummarySetupOffersTheCompanysNameFormatAndSavesItOnOK()
     NewCompany("Birch Lane Bakery")
     ' Reports window, Deduction tab, the Retirement Plan Summary's Setup, OK as it opens.

@@ -278,6 +278,39 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub TheStateWageListSortsByTheFirstNameItsSetupSaves()
+    StartWithCompany("Lockkeeper Mills")
+    AddStateUI("OH", "Ohio")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    Dim lo_Em As New N06S.clsEm(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")(0).IdEm)
+    lo_Em.Name.First = "Zoe"
+    lo_Em.Save()
+
+    ' Reports > Tax Reports > State Tax Reports: the wage list's Setup sorts by first name, then the list is run over the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWageList)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_StateWageList_Setup)(Sub(f)
+                                                                   f.cboSortOrder.SelectedIndex = f.cboSortOrder.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "By First Name")
+                                                                   f.btnOK.PerformClick()
+                                                                 End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Application.DoEvents()
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    ' Ada Okafor before Zoe Lindqvist.
+    Dim lo_Rows As List(Of RenbeTix.clsRpTX_StateWageList.RpDataType) = RenbeTix.clsRpTX_StateWageList.mo_RpDataAL.Cast(Of RenbeTix.clsRpTX_StateWageList.RpDataType)().ToList()
+    Assert.Equal({"123-45-6789", "234-56-7890", "Totals:"}, lo_Rows.Select(Function(r) r.SSAN).ToArray())
+  End Sub
+
+  <Fact>
   Public Sub TheStateWageListAndWithholdingReportsAskTheirDatesAndGiveTheQuartersWagesAndTax()
     StartWithCompany("Lockkeeper Mills")
     AddStateUI("OH", "Ohio")
@@ -720,6 +753,89 @@ Public Class TaxReportsTests
       Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
       Assert.Equal(1, CInt(lo_Data.GetType.GetField("NumberOfForms").GetValue(lo_Data)))
       Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Next
+  End Sub
+
+  <Fact>
+  Public Sub Form1096AddsUpTheSubstitutePaymentsAndTheCapitalGainBoxes()
+    ' The payments' compensation put in 1099-MISC's substitute payments box, or 1099-DIV's total capital gain box.
+    For Each ls_Form As String In New String() {"MISC", "DIV"}
+      StartWithCompany("Juniper Orchards")
+      PayRecipientIn1099Mode("Castillo", "212-45-6789", If(ls_Form = "MISC", cEnum.Form1099Type.MISC, cEnum.Form1099Type.DIV))
+      Dim lo_CoCmp As New N06S.clsCoCmp(CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoCmp WHERE Title = ?", If(ls_Form = "MISC", "Nonemployee Compensation", "Investor Payment"))))
+      lo_CoCmp.Box = If(ls_Form = "MISC", cEnum.Form1099Box.SubstitutePayments, cEnum.Form1099Box.DiviTotlCapital)
+      lo_CoCmp.Save()
+
+      RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+      Application.DoEvents()
+      Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+      If ls_Form = "MISC" Then lo_1096.rdoMISC.Checked = True Else lo_1096.rdoDIV.Checked = True
+      lo_1096.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+      Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Next
+  End Sub
+
+  ''' <summary>The open report's first page drawn onto a white bitmap through the controller's page handler: whether anything is inked on it.</summary>
+  Private Shared Function FirstPageInked() As Boolean
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.PrintIndex = 0
+    lo_Rp.MiscIntB = 0
+    lo_Rp.PageNumber = 0
+    Using lo_Bmp As New Drawing.Bitmap(850, 1100)
+      Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
+        lo_G.Clear(Drawing.Color.White)
+        Dim lo_Args As New System.Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), New System.Drawing.Printing.PageSettings())
+        GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Rp, {Nothing, lo_Args})
+      End Using
+      Return ReportsTests.Inked(lo_Bmp)
+    End Using
+  End Function
+
+  <Fact>
+  Public Sub Form1099FilledInOnAnExistingCopyBPrintsTheRecipient()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    ' The print window's output: fill in the blanks of an existing Copy B.
+    Dim lo_Print As RenbeTix.frmRpTX_Form1099_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Print)().Single()
+    lo_Print.cboOutput.SelectedIndex = lo_Print.cboOutput.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = 2)
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.True(FirstPageInked())
+  End Sub
+
+  <Fact>
+  Public Sub FormW2sFilledInOnAFormAsAReverseCopyOrFourUpPrint()
+    StartWithCompany("Hollins Wheelwrights")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#})
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    lo_Sel.lst.SetSelected(0, True)
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    ' The print window's outputs: fill in an existing W-2, Copy B reverse, the employee's and the company's 4-up copies.
+    For Each li_Output As Integer In New Integer() {1, 4, 10, 11}
+      lo_Sel.btnPrint.PerformClick()
+      Application.DoEvents()
+      Dim lo_Print As RenbeTix.frmRpTX_FormW2_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Print)().Last()
+      lo_Print.cboOutput.SelectedIndex = lo_Print.cboOutput.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = li_Output)
+      Using lo_Watch As New DialogWatch
+        lo_Print.btnPrint.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      lo_Print.Close()
+      Assert.True(FirstPageInked(), "output " & li_Output)
     Next
   End Sub
 
