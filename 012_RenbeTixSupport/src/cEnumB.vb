@@ -4107,10 +4107,10 @@ Public Class cEnumB
   End Enum
 
   Public Enum StateWH
-    _OASDI = 1
-    _SDI = 2
-    _State = 3
-    _SUI = 4
+    _OASDI = TaxAnchor.FedAdd
+    _SDI = TaxAnchor.StateFixed
+    _State = TaxAnchor.State
+    _SUI = TaxAnchor.StateAdd
   End Enum
 
   Public Enum Switches

@@ -902,8 +902,8 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
-  ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
-  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
+  ''' With a rate, the company's federal income tax (or the tax of the anchor given) is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
+  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0, Optional ByVal ae_TaxAnchor As cEnum.TaxAnchor = cEnum.TaxAnchor.Fed)
     Dim ls_Title As String = "Nonemployee Compensation"
     Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
     If ae_FormType <> cEnum.Form1099Type.MISC Then
@@ -921,7 +921,7 @@ Public Class TaxReportsTests
     If ae_FormType <> cEnum.Form1099Type.MISC Then lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_CoCmp.Id))
     If ac_FedRate <> 0 Then
       ' The company's federal income tax withheld at a percentage of the compensation.
-      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), ae_FormType)
+      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(ae_TaxAnchor))), ae_FormType)
       lo_Tax.Calculation = cEnum.TaxCalculation.Percent
       lo_Tax.Rate = ac_FedRate
       lo_Rc.TaxAL.Add(lo_Tax)
@@ -938,6 +938,38 @@ Public Class TaxReportsTests
     RenbeTix.modMain.fMain.mnuMode.PerformClick()
     Application.DoEvents()
     Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+  End Sub
+
+  <Fact>
+  Public Sub InForm1099ModeTheStateTaxAndTheFederalTaxableAmountArePrintedOnTheForms()
+    ' 1099-MISC: the recipient's Ohio income tax, 3% of each payment, in the state boxes.
+    StartWithCompany("Juniper Orchards")
+    ' Ohio added as Company Setup's state page adds it.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=3D, ae_TaxAnchor:=cEnum.TaxAnchor.State)
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Equal({"90.00", "3000.00"}, {lo_Preview.lblMISC_StWithheld0.Text, lo_Preview.lblMISC_StIncome0.Text})
+    Assert.StartsWith("OH/", lo_Preview.lblMISC_StNumber0.Text)
+    lo_Preview.Close()
+    lo_Sel.Close()
+
+    ' 1099-R: the distribution the federal income tax was withheld from is box 2a, the taxable amount.
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.R, ac_FedRate:=10D)
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099R.PerformClick()
+    Application.DoEvents()
+    lo_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    lo_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Equal("3000.00", lo_Preview.lblR_TaxableAmount.Text)
+    lo_Preview.Close()
   End Sub
 
   <Fact>
