@@ -3407,10 +3407,10 @@ Public Class cEnum
     End Enum
 
     Public Enum DateFormat
-        MM_DD_YY = 1
+        MM_DD_YY = 0
         MM_DD_YYYY = 2
-        YMD = 3
-        YYYY_MM_DD = 4
+        YMD = 4
+        YYYY_MM_DD = 3
     End Enum
 
     Public Enum DedAnchorLine

@@ -412,9 +412,9 @@ Public Class ExportImportTests
       Application.DoEvents()
     End Using
     SetupMenuTests.CloseWindows()
-    ' Columns: job code, account, pay date, debit, credit, payroll item, check number, name.
+    ' Columns: job code, account, pay date (the layout's default MM/DD/YYYY), debit, credit, payroll item, check number, name.
     Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
-    For Each ls_Date As String In {"06/16/06", "06/30/06"}
+    For Each ls_Date As String In {"06/16/2006", "06/30/2006"}
       Dim la_Pay = la_Rows.Where(Function(r) r(2) = ls_Date).ToList()
       Assert.Contains(la_Pay, Function(r) r(3) = "800.00" And r(5) = "Regular Hourly Wages")
       Assert.Contains(la_Pay, Function(r) r(3) = "49.60" And r(5) = "Social Security - Company")
