@@ -343,6 +343,39 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub TheStateWageListSortsByTheFirstNameItsSetupSaves()
+    StartWithCompany("Lockkeeper Mills")
+    AddStateUI("OH", "Ohio")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    Dim lo_Em As New N06S.clsEm(PayEmployee("102", "Lindqvist", "234-56-7890", 15D, Quarter1, "OH UI")(0).IdEm)
+    lo_Em.Name.First = "Zoe"
+    lo_Em.Save()
+
+    ' Reports > Tax Reports > State Tax Reports: the wage list's Setup sorts by first name, then the list is run over the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWageList)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_StateWageList_Setup)(Sub(f)
+                                                                   f.cboSortOrder.SelectedIndex = f.cboSortOrder.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "By First Name")
+                                                                   f.btnOK.PerformClick()
+                                                                 End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Application.DoEvents()
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    ' Ada Okafor before Zoe Lindqvist.
+    Dim lo_Rows As List(Of RenbeTix.clsRpTX_StateWageList.RpDataType) = RenbeTix.clsRpTX_StateWageList.mo_RpDataAL.Cast(Of RenbeTix.clsRpTX_StateWageList.RpDataType)().ToList()
+    Assert.Equal({"123-45-6789", "234-56-7890", "Totals:"}, lo_Rows.Select(Function(r) r.SSAN).ToArray())
+  End Sub
+
+  <Fact>
   Public Sub TheStateWageListAndWithholdingReportsAskTheirDatesAndGiveTheQuartersWagesAndTax()
     StartWithCompany("Lockkeeper Mills")
     AddStateUI("OH", "Ohio")
@@ -883,6 +916,89 @@ Public Class TaxReportsTests
     Next
   End Sub
 
+  <Fact>
+  Public Sub Form1096AddsUpTheSubstitutePaymentsAndTheCapitalGainBoxes()
+    ' The payments' compensation put in 1099-MISC's substitute payments box, or 1099-DIV's total capital gain box.
+    For Each ls_Form As String In New String() {"MISC", "DIV"}
+      StartWithCompany("Juniper Orchards")
+      PayRecipientIn1099Mode("Castillo", "212-45-6789", If(ls_Form = "MISC", cEnum.Form1099Type.MISC, cEnum.Form1099Type.DIV))
+      Dim lo_CoCmp As New N06S.clsCoCmp(CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoCmp WHERE Title = ?", If(ls_Form = "MISC", "Nonemployee Compensation", "Investor Payment"))))
+      lo_CoCmp.Box = If(ls_Form = "MISC", cEnum.Form1099Box.SubstitutePayments, cEnum.Form1099Box.DiviTotlCapital)
+      lo_CoCmp.Save()
+
+      RenbeTix.modMain.fMain.mnuRp1099TX_Form1096.PerformClick()
+      Application.DoEvents()
+      Dim lo_1096 As RenbeTix.frmRpTX_Form1096_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1096_Sel)().Single()
+      If ls_Form = "MISC" Then lo_1096.rdoMISC.Checked = True Else lo_1096.rdoDIV.Checked = True
+      lo_1096.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_Form1096), "mu_RpData")
+      Assert.Equal(3000D, CDec(lo_Data.GetType.GetField("Amount").GetValue(lo_Data)))
+    Next
+  End Sub
+
+  ''' <summary>The open report's first page drawn onto a white bitmap through the controller's page handler: whether anything is inked on it.</summary>
+  Private Shared Function FirstPageInked() As Boolean
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.PrintIndex = 0
+    lo_Rp.MiscIntB = 0
+    lo_Rp.PageNumber = 0
+    Using lo_Bmp As New Drawing.Bitmap(850, 1100)
+      Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
+        lo_G.Clear(Drawing.Color.White)
+        Dim lo_Args As New System.Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), New System.Drawing.Printing.PageSettings())
+        GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Rp, {Nothing, lo_Args})
+      End Using
+      Return ReportsTests.Inked(lo_Bmp)
+    End Using
+  End Function
+
+  <Fact>
+  Public Sub Form1099FilledInOnAnExistingCopyBPrintsTheRecipient()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    lo_Sel.btnPrint.PerformClick()
+    Application.DoEvents()
+    ' The print window's output: fill in the blanks of an existing Copy B.
+    Dim lo_Print As RenbeTix.frmRpTX_Form1099_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Print)().Single()
+    lo_Print.cboOutput.SelectedIndex = lo_Print.cboOutput.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = 2)
+    Using lo_Watch As New DialogWatch
+      lo_Print.btnPrint.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.True(FirstPageInked())
+  End Sub
+
+  <Fact>
+  Public Sub FormW2sFilledInOnAFormAsAReverseCopyOrFourUpPrint()
+    StartWithCompany("Hollins Wheelwrights")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#1/13/2006#})
+    RenbeTix.modMain.fMain.mnuRpTX_FormW2.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_FormW2_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Sel)().Last()
+    lo_Sel.lst.SetSelected(0, True)
+    RenbeTix.modMain.go_User.Setting_ShowPrinterDialog = False
+    ' The print window's outputs: fill in an existing W-2, Copy B reverse, the employee's and the company's 4-up copies.
+    For Each li_Output As Integer In New Integer() {1, 4, 10, 11}
+      lo_Sel.btnPrint.PerformClick()
+      Application.DoEvents()
+      Dim lo_Print As RenbeTix.frmRpTX_FormW2_Print = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FormW2_Print)().Last()
+      lo_Print.cboOutput.SelectedIndex = lo_Print.cboOutput.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = li_Output)
+      Using lo_Watch As New DialogWatch
+        lo_Print.btnPrint.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+      lo_Print.Close()
+      Assert.True(FirstPageInked(), "output " & li_Output)
+    Next
+  End Sub
+
   ''' <summary>The sum of one field over the rows a report class keeps for its pages (a Private Shared array of Structures).</summary>
   Private Shared Function SumOfRows(ByVal ao_Class As Type, ByVal as_Array As String, ByVal as_Field As String) As Decimal
     Dim lc_Sum As Decimal = 0
@@ -946,8 +1062,8 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
-  ''' With a rate, the company's federal income tax is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
-  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0)
+  ''' With a rate, the company's federal income tax (or the tax of the anchor given) is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
+  Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0, Optional ByVal ae_TaxAnchor As cEnum.TaxAnchor = cEnum.TaxAnchor.Fed)
     Dim ls_Title As String = "Nonemployee Compensation"
     Dim lo_CoCmp As New N06S.clsCoCmp(ae_FormType)
     If ae_FormType <> cEnum.Form1099Type.MISC Then
@@ -965,7 +1081,7 @@ Public Class TaxReportsTests
     If ae_FormType <> cEnum.Form1099Type.MISC Then lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_CoCmp.Id))
     If ac_FedRate <> 0 Then
       ' The company's federal income tax withheld at a percentage of the compensation.
-      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), ae_FormType)
+      Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(ae_TaxAnchor))), ae_FormType)
       lo_Tax.Calculation = cEnum.TaxCalculation.Percent
       lo_Tax.Rate = ac_FedRate
       lo_Rc.TaxAL.Add(lo_Tax)
@@ -982,6 +1098,38 @@ Public Class TaxReportsTests
     RenbeTix.modMain.fMain.mnuMode.PerformClick()
     Application.DoEvents()
     Assert.Equal(cEnum.ProgramMode.Form1099, RenbeTix.modMain.go_Program.ProgramMode)
+  End Sub
+
+  <Fact>
+  Public Sub InForm1099ModeTheStateTaxAndTheFederalTaxableAmountArePrintedOnTheForms()
+    ' 1099-MISC: the recipient's Ohio income tax, 3% of each payment, in the state boxes.
+    StartWithCompany("Juniper Orchards")
+    ' Ohio added as Company Setup's state page adds it.
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=3D, ae_TaxAnchor:=cEnum.TaxAnchor.State)
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_Form1099_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    Dim lo_Preview As RenbeTix.frmRpTX_Form1099_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Equal({"90.00", "3000.00"}, {lo_Preview.lblMISC_StWithheld0.Text, lo_Preview.lblMISC_StIncome0.Text})
+    Assert.StartsWith("OH/", lo_Preview.lblMISC_StNumber0.Text)
+    lo_Preview.Close()
+    lo_Sel.Close()
+
+    ' 1099-R: the distribution the federal income tax was withheld from is box 2a, the taxable amount.
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789", cEnum.Form1099Type.R, ac_FedRate:=10D)
+    RenbeTix.modMain.fMain.mnuRp1099TX_Form1099R.PerformClick()
+    Application.DoEvents()
+    lo_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Sel)().Single()
+    lo_Sel.btnPreview.PerformClick()
+    Application.DoEvents()
+    lo_Preview = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_Form1099_Preview)().Single()
+    Assert.Equal("3000.00", lo_Preview.lblR_TaxableAmount.Text)
+    lo_Preview.Close()
   End Sub
 
   <Fact>
