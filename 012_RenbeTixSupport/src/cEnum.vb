@@ -2760,7 +2760,7 @@ Public Class cEnum
         Bookkeeper = 14
         CalendarYear = 15
         CH = 16
-        Checking = 17
+        Checking = Payroll
         CkAdd = 18
         CkSel = 19
         Common = Payroll

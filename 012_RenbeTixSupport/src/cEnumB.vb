@@ -1630,9 +1630,9 @@ Public Class cEnumB
     FrmPrev = 7
     GlublInv = 8
     InvList = 9
-    InvoiceForm = 10
+    InvoiceForm = InvList
     ItmMnt = 11
-    ListForm = 12
+    ListForm = InvList
     SetupForm = 13
   End Enum
 
@@ -1830,10 +1830,10 @@ Public Class cEnumB
     InvalidDBName
     DBExists
     BadCompanyName = 13
-    BadCoName = 14
+    BadCoName = BadCompanyName
     BadDatabaseFileSpec = 15
     BadDataBaseName = IllegalCharInName
-    BadDataFileSpec = 17
+    BadDataFileSpec = BadJetFileSpec
     BadJetFileSpec = 18
     BadName = 19
     BadSqlDatabase = 20
@@ -1911,12 +1911,12 @@ Public Class cEnumB
     OpenFailed = 4
     NoPermission = 5
     VersionConflict = 6
-    Canceled = 7
+    Canceled = AlreadyOpen
     CompanyPasswordRefused = 8
-    Empty = 9
+    Empty = AlreadyOpen
     Fail = 10
-    FileNotFound = 11
-    Found = 12
+    FileNotFound = Fail
+    Found = Success
     IllegalVersion = 13
     IsOK = 14
     MissingSQLProgFiles = 15
@@ -2049,27 +2049,27 @@ Public Class cEnumB
     [Continue] = 3
     Void = 4
     Delete = 5
-    ActualDelete = 6
+    ActualDelete = Duplicate
     Back = 7
-    BackRc = 8
+    BackRc = Back
     Cancelled = 9
-    Close = 10
+    Close = Cancel
     DeleteAll = 11
     Duplicate = 12
-    Exit_ = 13
-    Forward = 14
-    GoBack = 15
-    GoNext = 16
+    Exit_ = Cancel
+    Forward = [Next]
+    GoBack = Back
+    GoNext = [Next]
     [Next] = 17
-    NextRc = 18
+    NextRc = [Next]
     NoChoice = 19
-    Proceed = 20
+    Proceed = Success
     Replacement = 21
     Same = 22
     Success = 23
     Unknown = 24
     Voided = 25
-    VoidReDo = 26
+    VoidReDo = Replacement
   End Enum
 
   Public Enum ProgramFeature As Integer
@@ -3809,7 +3809,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum CkAct
-    Deposit = 1
+    Deposit = cEnum.RecordType.Normal
   End Enum
 
   Public Enum CkLayoutBlockType
@@ -4019,7 +4019,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum KeyAscii
-    Enter = 1
+    Enter = 13
   End Enum
 
   Public Enum MaintainableStatus

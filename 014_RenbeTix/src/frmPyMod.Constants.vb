@@ -6,7 +6,7 @@
 Friend Module modPyMod
 
     ' Fill's results (frmPyModPermission: Next and Back skip the employee)
-    Friend Const PyFillOK As Support.cEnumB.PayrollSequence = Support.cEnumB.PayrollSequence.Success
+    Friend Const PyFillOK As Support.cEnumB.PayrollSequence = Support.cEnumB.PayrollSequence.Close
     Friend Const PySkip As Support.cEnumB.PayrollSequence = Support.cEnumB.PayrollSequence.Back
     Friend Const PySkipAhead As Support.cEnumB.PayrollSequence = Support.cEnumB.PayrollSequence.Next
 

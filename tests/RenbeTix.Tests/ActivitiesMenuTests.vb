@@ -208,6 +208,115 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>Enter Payroll Data for two employees: Next, then Back shows the first employee again in the same window.</summary>
+  <Fact>
+  Public Sub BackInThePayrollWindowShowsThePreviousEmployeeAgain()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    NewHourlyEmployee("2", "Brennan", 20D)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.lstToBePaid.SetSelected(1, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPyMod = OpenForm(Of RenbeTix.frmPyMod)()
+      lo_Mod.btnNext.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Brennan", lo_Mod.txtEmployee.Text)
+      lo_Mod.btnBack.PerformClick()
+      Application.DoEvents()
+      Assert.True(lo_Mod.Visible)
+      Assert.Contains("Alvarez", lo_Mod.txtEmployee.Text)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>Enter Payroll Data on a date before the employee's last pay: Continue in the question goes on to the new pay.</summary>
+  <Fact>
+  Public Sub APayBeforeTheEmployeesLastPayDateIsEnteredAfterContinue()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim lo_Last As New clsPy(md_PayDate.AddDays(7), md_PayDate, md_PayDate.AddDays(7), lo_Em.Id)
+    lo_Last.Calculate(True)
+    lo_Last.Save()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      CheckTests.WhenShown(Of RenbeTix.frmPyModSequence)(Sub(f) f.btnContinue.PerformClick(), lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Contains("Alvarez", OpenForm(Of RenbeTix.frmPyMod)().txtEmployee.Text)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+  End Sub
+
+  ''' <summary>With Tab on Enter set, Enter in the payroll selection's pay date is taken as a Tab.</summary>
+  <Fact>
+  Public Sub EnterInThePayrollPayDateMovesOnWhenTheUserTabsOnEnter()
+    StartWithCompany("Juniper Landscaping")
+    RenbeTix.modMain.go_User.Setting_TabOnEnter = True
+    Try
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Focus()
+      Dim lo_Key As New KeyPressEventArgs(ChrW(13))
+      Invoke(lo_Sel, "dtpPayDate_KeyPress", lo_Sel.dtpPayDate, lo_Key)
+      Application.DoEvents()
+      Assert.True(lo_Key.Handled)
+    Finally
+      RenbeTix.modMain.go_User.Setting_TabOnEnter = False
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a saved payment opened again from the list's existing records (Modify), a check
+  ''' number typed, Delete: the delete choice's Delete marks the payment deleted.
+  ''' </summary>
+  <Fact>
+  Public Sub AForm1099PaymentWithACheckNumberIsDeletedThroughTheDeleteChoice()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmPaMod)().btnOK.PerformClick()
+      Application.DoEvents()
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstWithRecords.SetSelected(0, True)
+      CheckTests.WhenShown(Of RenbeTix.frmPaSelExisting)(Sub(f) f.btnModify.PerformClick(), lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      lo_Mod.txtCheckNumber.Text = "1001"
+      CheckTests.WhenShown(Of RenbeTix.frmPaModDelete)(Sub(f) f.btnDelete.PerformClick(), lo_Failures)
+      lo_Mod.btnDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(CInt(cEnum.Status.Deleted), CInt(Scalar("SELECT Status FROM aPa")))
+  End Sub
+
   ''' <summary>
   ''' The employer's social security, Medicare and FUTA lines of a pay entered through Enter Payroll
   ''' Data take their share of the wages (the company's incomes feed the company-paid federal taxes)

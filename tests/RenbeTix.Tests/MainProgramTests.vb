@@ -286,6 +286,70 @@ Public Class MainProgramTests
     Assert.False(lo_Main.mnuLastFour0.Visible)
   End Sub
 
+  <Fact>
+  Public Sub NewCompanyWithoutANameOrAFileAsksForThem()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    ClickMenu(RenbeTix.modMain.fMain.mnuFileNew)
+    Dim lo_New As RenbeTix.frmCoNew_JET = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmCoNew_JET)().Single()
+    Using lo_Watch As New DialogWatch
+      lo_New.btnOK.PerformClick()
+      lo_New.txtName.Text = "Cedar Ridge Roofing"
+      lo_New.txtFileSpec.Text = ""
+      lo_New.btnOK.PerformClick()
+      Assert.Equal({"No Company Name", "No File"}, lo_Watch.Messages.Select(Function(m) m.Split(":"c)(0)).ToArray())
+    End Using
+    lo_New.btnCancel.PerformClick()
+  End Sub
+
+  ''' <summary>The toolbar's company list with the open company picked: Modify opens its setup, OK closes the list.</summary>
+  <Fact>
+  Public Sub CompanyListModifiesOrKeepsTheCompanyAlreadyOpen()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Cedar Ridge Roofing")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmCoSel = RenbeTix.frmCoSel.DefInstance
+      lo_Sel.lst.SelectedIndex = 0
+      lo_Sel.btnMod.PerformClick()
+      Application.DoEvents()
+      Assert.True(RenbeTix.frmCoMod.DefInstance.Visible)
+      SetupMenuTests.CloseWindows()
+      RenbeTix.modMain.fMain.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      lo_Sel = RenbeTix.frmCoSel.DefInstance
+      lo_Sel.lst.SelectedIndex = 0
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.False(lo_Sel.Visible)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>The toolbar's company list, a company whose file is gone picked, OK: the list offers to drop it.</summary>
+  <Fact>
+  Public Sub CompanyListOffersToDropACompanyWhoseFileIsGone()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    NewJetCompany("Cedar Ridge Roofing")
+    Dim ls_Cedar As String = RenbeTix.modMain.go_Company.Database
+    NewJetCompany("Alder Creek Farms")
+    File.Delete(ls_Cedar)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      RenbeTix.modMain.fMain.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmCoSel = RenbeTix.frmCoSel.DefInstance
+      lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Cedar Ridge Roofing")
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.StartsWith("No Company File"))
+    End Using
+    Assert.Equal(1, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Assert.Equal("Alder Creek Farms", RenbeTix.modMain.go_Company.Name)
+  End Sub
+
   ''' <summary>
   ''' File > New Company, then Cancel: the open company stays in payroll mode, with its payroll menus,
   ''' and File > Export > Employee Data lists and exports its two employees.

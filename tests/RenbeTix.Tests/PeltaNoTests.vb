@@ -307,6 +307,35 @@ Public Class PeltaNoTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The invoice list (Activities > Invoicing) in the running main program: its Company Options,
+  ''' then Cancel, go back to the invoice list.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanyOptionsOpenedFromTheInvoiceListGoBackToIt()
+    SetupMenuTests.StartWithCompany("Lakeside Invoicing")
+    SetupMenuTests.CloseWindows()
+    Using New DialogWatch()
+      Dim lo_List As New PeltaNo.frmInvList(0, 0)
+      lo_List.Show()
+      Application.DoEvents()
+      Press(lo_List, "btnCoSetup")
+      Dim lo_Options As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Visible AndAlso (TypeOf f Is PeltaNo.frmCoInvOpt OrElse TypeOf f Is PeltaNo.frmCoOptUseDef))
+      Press(lo_Options, "btnCancel")
+      Assert.True(Application.OpenForms.OfType(Of PeltaNo.frmInvList)().Any(Function(f) f.Visible))
+      Assert.False(Application.OpenForms.OfType(Of PeltaNo.frmCoInvSetup)().Any(Function(f) f.Visible))
+    End Using
+    For Each lo_Form As Form In Application.OpenForms.OfType(Of PeltaNo.frmInvList)().ToList()
+      lo_Form.Dispose()
+    Next
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  Private Shared Sub Press(ByVal ao_Form As Form, ByVal as_Button As String)
+    CType(ao_Form.GetType().GetProperty(as_Button, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(ao_Form), Button).PerformClick()
+    Application.DoEvents()
+  End Sub
+
   <Fact>
   Public Sub TheInvoiceNumbersReportListsTheCompanysInvoicesInTheChosenOrder()
     Using New DialogWatch()

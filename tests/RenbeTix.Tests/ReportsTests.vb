@@ -340,6 +340,34 @@ Public Class ReportsTests
   End Sub
 
   <Fact>
+  Public Sub InPayrollModeTheDepartmentBreakoutSetupOffersNoRecipient()
+    NewCompany("Birch Lane Bakery")
+    ' Reports window, Department tab, the Department report's Setup, its breakout window.
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Offered As New List(Of String)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDepartment
+      CheckTests.WhenShown(Of RenbeTix.frmRpDP_Department_Setup)(
+        Sub(f)
+          CheckTests.WhenShown(Of RenbeTix.frmRpDP_Breakout_Setup)(Sub(b)
+                                                                     lo_Offered.AddRange(b.lstAvailable.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+                                                                     b.btnCancel.PerformClick()
+                                                                   End Sub, lo_Failures)
+          f.GetType.GetMethod("LinkLabel1_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, Nothing})
+          f.Close()
+        End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDP_DepartmentOverview, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal({"Department", "Job Code", "Job Class", "Job Category"}, lo_Offered.ToArray())
+  End Sub
+
+  <Fact>
   Public Sub TheRetirementPlanSummarySetupOffersTheCompanysNameFormatAndSavesItOnOK()
     NewCompany("Birch Lane Bakery")
     ' Reports window, Deduction tab, the Retirement Plan Summary's Setup, OK as it opens.

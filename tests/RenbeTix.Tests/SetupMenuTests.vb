@@ -942,6 +942,61 @@ Public Class SetupMenuTests
   End Sub
 
   <Fact>
+  Public Sub UserPermissionsByGroupShowTheCompanysEmployeeGroups()
+    StartWithCompany("Larkspur Dairy")
+    ' The company uses employee groups (its setup's Employee Groups box).
+    Dim lo_Cnn = RenbeTix.modMain.go_Program.Connection
+    lo_Cnn.Open()
+    Dim lo_Cmd As New OleDb.OleDbCommand("UPDATE aCompany SET UseEmGroups = ? WHERE Id = ?", lo_Cnn)
+    lo_Cmd.Parameters.AddWithValue("@p0", True)
+    lo_Cmd.Parameters.AddWithValue("@p1", RenbeTix.modMain.go_Company.Id)
+    lo_Cmd.ExecuteNonQuery()
+    lo_Cnn.Close()
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Shown As String = ""
+    Using lo_Watch As New DialogWatch
+      ' Setup > Manage Users > Add, Permissions, View Employee Setup's By Group button (the open company).
+      RenbeTix.modMain.fMain.mnuSetupUsers.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmUserSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_User As RenbeTix.frmUserMod = Application.OpenForms.OfType(Of RenbeTix.frmUserMod)().Single()
+      lo_User.txtLast.Text = "Okafor"
+      lo_User.txtLogon.Text = "cokafor"
+      lo_User.txtPassword.Text = "larkspur"
+      lo_User.btnPermissions.PerformClick()
+      Application.DoEvents()
+      CheckTests.WhenShown(Of RenbeTix.frmUserPermissionsGroup)(Sub(f)
+                                                                 ls_Shown = f.grp.Text & ": " & f.chkGroupA.Text
+                                                                 f.btnCancel.PerformClick()
+                                                               End Sub, lo_Failures)
+      Application.OpenForms.OfType(Of RenbeTix.frmUserPermissions)().Single().btnPyViewEmployee.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal("Employee Groups: " & RenbeTix.modMain.go_Company.EmpGroup(0), ls_Shown)
+  End Sub
+
+  <Fact>
+  Public Sub TheEmployeeWindowsPayTabPaysFromThePayrollCheckingAccount()
+    StartWithCompany("Quince Orchard")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Employees > Employee Selection, Add, the Pay tab.
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabPay
+      Application.DoEvents()
+      Assert.Equal({"Payroll Checking Account"}, lo_Mod.cboPayPayFrom.Items.Cast(Of RenbeTix.Support.cListItem)().Select(Function(i) i.Display).ToArray())
+      Assert.Equal(0, lo_Mod.cboPayPayFrom.SelectedIndex)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  <Fact>
   Public Sub CheckingAccountListAddsAnAccountThatOpensAgainWithItsOffsetDebitCode()
     StartWithCompany("Sorrel Creek Grain")
     Using lo_Watch As New DialogWatch
