@@ -3350,7 +3350,7 @@ Public Class cEnum
     End Enum
 
     Public Enum CmpReport
-        Tips = 1
+        Tips = ReportCode.NonMonetary
     End Enum
 
     Public Enum CoCmpAnchor

@@ -982,8 +982,8 @@ Public Class clsPa
             ' Rounding applies whether or not amounts were recomputed, so entered amounts are
             ' rounded too.
             lk_PaCmp.Amount = Support.cGen.Round(lk_PaCmp.Amount, Support.cEnum.Round.Dollar)
-            ' Cmps with the Tips report bit stay out of gross pay but still feed the tax pots
-            ' below.
+            ' Non-monetary cmps (report bit 1024) stay out of gross pay but still feed the tax
+            ' pots below.
             If (lk_PaCmp.ReportCode And Support.cEnum.CmpReport.Tips) <> Support.cEnum.CmpReport.Tips Then
                 mc_GrossPay += lk_PaCmp.Amount
             End If

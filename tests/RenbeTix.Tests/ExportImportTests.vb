@@ -227,6 +227,60 @@ Public Class ExportImportTests
     Next
   End Sub
 
+  ''' <summary>
+  ''' A 1099 payment of 500.00 cash and a 100.00 non-monetary prize (the compensation window's
+  ''' Non-monetary bit), 10% federal tax on both, pays 440.00 net; its Form 1099 export balances.
+  ''' </summary>
+  <Fact>
+  Public Sub PaysA1099NonMonetaryCompensationOutsideNetPay()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Sawtooth Survey Co")), "gl.csv")
+    Dim lo_Prize As New N06S.clsCoCmp(cEnum.Form1099Type.MISC)
+    lo_Prize.Title = "Prize"
+    lo_Prize.Abbreviation = "Prize"
+    lo_Prize.ReportCode = 1024
+    lo_Prize.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_Prize.Id))
+    Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC)
+    lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+    lo_Tax.Rate = 10D
+    lo_Rc.TaxAL.Add(lo_Tax)
+    lo_Rc.Save()
+    Dim lo_Pa As New N06S.clsPa(#7/14/2006#, #7/1/2006#, #7/14/2006#, lo_Rc.Id)
+    For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+      lo_Cmp.Amount = If(lo_Cmp.Title = "Prize", 100D, If(lo_Cmp.Title = "Nonemployee Compensation", 500D, 0D))
+    Next
+    lo_Pa.Calculate(True)
+    lo_Pa.Save()
+    Assert.Equal(440D, lo_Pa.NetPay)
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Pa, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PaAL
+      lo_Account.Account = "GL " & lo_Account.Title
+    Next
+    lo_Ex.Save()
+    lo_Ex.SaveSetting("Include Payroll", "0")
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Generic GLS - Detail")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #7/1/2006#
+      lo_Form.dtpEnd.Value = #7/31/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Lines As String() = File.ReadAllLines(ls_File)
+    Assert.Contains(la_Lines, Function(l) l.StartsWith("""GL Net Pay"",""07/14/06"","""",""440.00"""))
+    Dim la_Rows = la_Lines.Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).Where(Function(a) a.Length > 3).ToList()
+    Assert.Equal(la_Rows.Sum(Function(a) Val(a(2))), la_Rows.Sum(Function(a) Val(a(3))), 2)
+  End Sub
+
   <Fact>
   Public Sub ImportsAPayrollFileMadeByHandAndReportsItsBadRecord()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Alder Creek Nursery")
