@@ -916,9 +916,9 @@ Public Class cEnum
         TaxState = State
         TaxStateBase = State
         TaxTDI = RI_TDI
-        TaxWithholding1_2 = 1379
-        TaxWithholding1_3 = 1380
-        TaxWithholdingConstruc = 1381
+        TaxWithholding1_2 = State
+        TaxWithholding1_3 = StateAdd
+        TaxWithholdingConstruc = StateFixed
         TNXT = 1382
         TSP = PlanRetire
         TSPMatch = PlanMatch
@@ -3746,7 +3746,7 @@ Public Class cEnum
         Calculated = 1
         Closed = Calculated
         COMPUTED = 1
-        Final = 4
+        Final = Calculated
         Paid = 1
         Payroll = Calculated
         Posted = Calculated

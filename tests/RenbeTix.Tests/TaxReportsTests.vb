@@ -1356,6 +1356,53 @@ Public Class TaxReportsTests
     Assert.StartsWith("T0000001", ls_Lines(4))
   End Sub
 
+  ''' <summary>
+  ''' Oregon's taxes as the state's Add writes them, an Oregon employee paid over the first quarter: Reports > Tax
+  ''' Reports > State Tax Reports > OR Schedule B lists the pays' Oregon withholding by pay date and month.
+  ''' </summary>
+  <Fact>
+  Public Sub OregonScheduleBListsThePaysWithholdingByPayDate()
+    StartWithCompany("Willamette Sawworks")
+    RenbeTix.modMain.go_Company.AddState("OR")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OR")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OR")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "123-45-6789"
+    lo_Em.Save()
+    Dim lc_Tax As New List(Of Decimal)
+    For Each ld_Date As Date In Quarter1
+      Dim lo_Py As New N06S.clsPy(ld_Date, ld_Date.AddDays(-6), ld_Date, lo_Em.Id)
+      For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+        If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then lo_Inc.Hours = 40 : lo_Inc.Rate = 20D
+      Next
+      lo_Py.Calculate(True)
+      lo_Py.Save()
+      lc_Tax.Add(SumOfPays({lo_Py}, False, cEnum.DedAnchor.State, cEnum.DedAnchor.StateAdd, cEnum.DedAnchor.StateFixed))
+    Next
+    Assert.True(lc_Tax(0) > 0)
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_OR_ScheduleB)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(1, DrawPages())
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_State_OR_ScheduleB), "mu_RpData")
+    Dim lc_Daily As Decimal(,) = FieldOf(Of Decimal(,))(lo_Data, "Daily")
+    Assert.Equal(lc_Tax.ToArray(), {lc_Daily(0, 13), lc_Daily(1, 10), lc_Daily(2, 10)})
+    Assert.Equal(lc_Tax.ToArray(), FieldOf(Of Decimal())(lo_Data, "Monthly").Take(3).ToArray())
+    Assert.Equal(lc_Tax.Sum(), FieldOf(Of Decimal)(lo_Data, "TotalWithheld"))
+  End Sub
+
   ''' <summary>An amount as the electronic file writes it: cents, right-justified, zero-filled to 11.</summary>
   Private Shared Function Cents(ByVal ac_Amount As Decimal) As String
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
