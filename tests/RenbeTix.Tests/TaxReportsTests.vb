@@ -120,6 +120,25 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub Form941IsTitledByItsForm()
+    StartWithCompany("Hollis Quarry")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1)
+
+    ' Reports > Tax Reports > Form 941: the report's title (its heading and print job name) is the form's.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Report As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible)
+    Assert.Equal("Form 941 Employer's Quarterly Federal Tax Return", RenbeTix.modMain.go_RpController.Title)
+    Assert.Equal("Form 941 Employer's Quarterly Federal Tax Return", lo_Report.ppv.Document.DocumentName)
+  End Sub
+
+  <Fact>
   Public Sub FormW2ListsEachEmployeeWithTheYearsWagesAndWithholding()
     StartWithCompany("Ridgeway Joinery")
     Dim lc_FIT As Decimal = 0
