@@ -3019,7 +3019,7 @@ Public Class cEnum
         e_001_Active = 1
         eActive = 1
         eDeleted = 5
-        Edit = 31
+        Edit = Active
         eIsBlue = 32
         eMarkedForDeletion = 33
         eMov = 34

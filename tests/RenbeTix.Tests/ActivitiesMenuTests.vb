@@ -209,6 +209,39 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Payroll Data > a saved pay > Modify (frmPySelExisting): frmPyMod shows the
+  ''' year to date with the 600.00 pay once, 30 hours instead of 40 and OK save the pay as 450.00, and
+  ''' it stays an active pay that the pay date's list still shows.
+  ''' </summary>
+  <Fact>
+  Public Sub AModifiedPayIsSavedWithItsNewAmountAndCountsOnceInItsYearToDate()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstWithRecords.SetSelected(0, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPySelExisting)(Sub(f) f.btnModify.PerformClick(), lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Dim lo_Mod As RenbeTix.frmPyMod = OpenForm(Of RenbeTix.frmPyMod)()
+      Assert.Contains("Alvarez", lo_Mod.txtEmployee.Text)
+      Assert.Equal("600.00", lo_Mod.lblSumIncYTD.Text)
+      EnterHours(lo_Mod, 30D)
+      Assert.Equal("450.00", lo_Mod.lblSumIncYTD.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(2, lo_Sel.lstWithRecords.Items.Count)
+      Assert.Equal(CInt(cEnum.Status.Active), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(450D, CDec(Scalar("SELECT GrossPay FROM aPy WHERE Id = ?", la_Ids(0))))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' The employer's social security, Medicare and FUTA lines of a pay entered through Enter Payroll
   ''' Data take their share of the wages (the company's incomes feed the company-paid federal taxes)
   ''' and leave the net pay alone.
