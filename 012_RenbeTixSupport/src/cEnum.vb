@@ -2818,7 +2818,7 @@ Public Class cEnum
         ExportedSwitch = Exported
         ExportOK = Exported
         HasExported = Exported
-        IsDeleted = 8
+        IsDeleted = Exported
         IsVoid = Exported
         NoExport = Exported
     End Enum

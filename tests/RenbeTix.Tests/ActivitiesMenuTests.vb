@@ -242,6 +242,29 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Payroll Data > a saved pay > Delete (frmPySelExisting), answered Yes: the pay
+  ''' is stored as deleted and the pay date's list shows only the other pay.
+  ''' </summary>
+  <Fact>
+  Public Sub ADeletedPayLeavesThePayDatesList()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim la_Ids As Integer() = EnterPayrollForTwo()
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstWithRecords.SetSelected(0, True)
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPySelExisting)(Sub(f) f.btnDelete.PerformClick(), lo_Failures)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(1, lo_Sel.lstWithRecords.Items.Count)
+      Assert.Equal(CInt(cEnum.Status.Deleted), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", la_Ids(0))))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' The employer's social security, Medicare and FUTA lines of a pay entered through Enter Payroll
   ''' Data take their share of the wages (the company's incomes feed the company-paid federal taxes)
   ''' and leave the net pay alone.
