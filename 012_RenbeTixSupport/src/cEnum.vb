@@ -2818,7 +2818,7 @@ Public Class cEnum
         ExportedSwitch = Exported
         ExportOK = Exported
         HasExported = Exported
-        IsDeleted = 8
+        IsDeleted = Exported
         IsVoid = Exported
         NoExport = Exported
     End Enum
@@ -3019,7 +3019,7 @@ Public Class cEnum
         e_001_Active = 1
         eActive = 1
         eDeleted = 5
-        Edit = 31
+        Edit = Active
         eIsBlue = 32
         eMarkedForDeletion = 33
         eMov = 34
