@@ -123,9 +123,9 @@ Public Class cEnum
         ByAmount = 15
         Commissions = PercentOfSales
         Contractor = 17
-        ctFixed = 18
+        ctFixed = Piece
         ctLastPay = 19
-        ctPerHour = 20
+        ctPerHour = Hourly
         Daily = Piece
         Duration = 22
         eAMT = 23
@@ -2488,13 +2488,13 @@ Public Class cEnum
         Calculation_Piece = 2
         Calculation_PieceDay = 36
         Calculation_PieceWeek = 37
-        Commission = 38
-        CommissionHours = 39
+        Commission = PercentOfSales
+        CommissionHours = HourlyNoCount
         Cost = HoursAndAmount
-        ctFixed = 41
-        ctFromGrossPerHour = 42
-        ctLastPay = 43
-        ctPerHour = 44
+        ctFixed = Piece
+        ctFromGrossPerHour = HoursAndAmount
+        ctLastPay = PercentOfSales
+        ctPerHour = Hourly
         Custom = HourlyNoCount
         CustomByHour = HoursAndAmount
         Days = 47
@@ -2539,7 +2539,7 @@ Public Class cEnum
         kPercentageOfPayBasis = 80
         Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
-        LvMgmt = 83
+        LvMgmt = HourlyNoCount
         MilesProrated = 84
         None = Piece
         OneRateByMultiHrs = 85
@@ -2557,7 +2557,7 @@ Public Class cEnum
         Piece_Rate = 2
         PieceRate = Piece
         PiecesAmount = 96
-        PiecesHours = 97
+        PiecesHours = Piece
         Piecework = 98
         PYINC_FIXEDNOE = 99
         PYINC_HOURS = 100
@@ -2709,9 +2709,9 @@ Public Class cEnum
         EarnedAccrued = Earn
         EarnHours = Use
         Earnings = Earn
-        eEarn = 14
-        Paid = 15
-        Taken = 16
+        eEarn = Earn
+        Paid = Earn
+        Taken = Use
         Used = Use
         UseLeave = Use
         YearAmount = 19
@@ -3580,10 +3580,10 @@ Public Class cEnum
         Amount = 1
         Amount_Base_Hourly = 2
         Hours = 3
-        HoursTimesCompanyRate = 4
-        HoursTimesRate = 5
-        Pieces = 6
-        Sales = 7
+        HoursTimesCompanyRate = IncCalculation.Hourly
+        HoursTimesRate = IncCalculation.HoursAndAmount
+        Pieces = IncCalculation.Piece
+        Sales = IncCalculation.PercentOfSales
     End Enum
 
     Public Enum ListType
@@ -3648,7 +3648,7 @@ Public Class cEnum
     End Enum
 
     Public Enum PayComp
-        Reimbursement = 1
+        Reimbursement = ReportCode.Reimbursement
     End Enum
 
     Public Enum Payer
@@ -3780,8 +3780,8 @@ Public Class cEnum
     End Enum
 
     Public Enum ReportCodes
-        ctEmployerOnly = 1
-        ctNeitherReportee = 2
+        ctEmployerOnly = ReportCode.FringeBenefit
+        ctNeitherReportee = ReportCode.Reimbursement
     End Enum
 
     Public Enum RptSortOrder

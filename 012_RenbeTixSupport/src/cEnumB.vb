@@ -4052,7 +4052,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum PyIncRc
-    Fringe = 1
+    Fringe = ReportCode.FringeBenefit
     Gross = 2
   End Enum
 

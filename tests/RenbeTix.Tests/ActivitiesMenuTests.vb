@@ -447,7 +447,8 @@ Public Class ActivitiesMenuTests
   ''' Enter Timesheet Data with the company's timesheet mode chosen in frmTmSel's Mode window
   ''' (frmTmMode's OK saves it): the first employee is chosen and Enter opens the mode's window.
   ''' </summary>
-  Private Shared Function OpenTimesheetMode(Of T As Form)(ByVal ae_Mode As TGeneral.ppTmMode, Optional ByVal ab_SetUpIncome As Boolean = False) As T
+  Private Shared Function OpenTimesheetMode(Of T As Form)(ByVal ae_Mode As TGeneral.ppTmMode, Optional ByVal ab_SetUpIncome As Boolean = False,
+                                                          Optional ByVal ai_IdCoInc As Integer = 0) As T
     MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
     Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
     lo_Sel.btnMode.PerformClick()
@@ -460,7 +461,7 @@ Public Class ActivitiesMenuTests
       Dim lo_Failures As New List(Of Exception)
       CheckTests.WhenShown(Of RenbeTix.frmTmType2_Setup)(
         Sub(f)
-          Dim lo_Org As RenbeTix.Support.clsRpItem = f.lstHourly.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = RegularWagesId())
+          Dim lo_Org As RenbeTix.Support.clsRpItem = f.lstHourly.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = If(ai_IdCoInc = 0, RegularWagesId(), ai_IdCoInc))
           Dim lo_Item As New RenbeTix.Support.clsRpItem With {.Abbreviation = lo_Org.Abbreviation, .Family = lo_Org.Family, .IdItem = lo_Org.IdItem,
             .RpIdentifier = RenbeTix.modMain.go_RpController.Identifier, .Index = 101, .Status = cEnum.Status.Deleted}
           Invoke(f, "DropBox_DragDrop", f.drp0, New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
@@ -632,6 +633,43 @@ Public Class ActivitiesMenuTests
       Assert.Equal(RegularWagesId(), CInt(lo_Row("IdCoInc")))
       Assert.Equal(md_PayDate, CDate(lo_Row("PunchIn")))
       Assert.Equal(6D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode D with the piece work set up as its column: Process makes the pieces typed the pay's
+  ''' piece work pieces, paid at the employee's piece rate (120 x 0.50 = 60.00).
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetPiecesBecomeThePiecesOfThePayPaidAtThePieceRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim li_IdPiece As Integer = CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.PieceWork)))
+    Dim lo_EmInc As New clsEmInc(lo_Em.Id, li_IdPiece)
+    lo_EmInc.Rate = 0.5D
+    lo_Em.IncAL.Add(lo_EmInc)
+    lo_Em.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeD = OpenTimesheetMode(Of RenbeTix.frmTmModeD)(TGeneral.ppTmMode.DHourly_Mode, True, li_IdPiece)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "120")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.btnProcess.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmTmProcess = OpenForm(Of RenbeTix.frmTmProcess)()
+      lo_Process.dtpStart.Value = md_PayDate.AddDays(-4)
+      lo_Process.dtpEnd.Value = md_PayDate
+      lo_Process.dtpPayDate.Value = md_PayDate
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Py As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_Em.Id)), True)
+      Dim lo_Inc As clsPyInc = lo_Py.IncAL.Cast(Of clsPyInc)().Single(Function(i) i.IdCoInc = li_IdPiece)
+      Assert.Equal(120D, lo_Inc.Hours)
+      Assert.Equal(60D, lo_Inc.Amount)
     End Using
   End Sub
 

@@ -37,17 +37,20 @@ Public Class ReportsTests
 
   ''' <summary>One pay of an employee's hourly income, with any leave earned and used typed in, computed and saved as the payroll screen saves it.</summary>
   Private Shared Function Pay(ByVal ai_IdEm As Integer, ByVal ad_PayDate As Date, ByVal an_Hours As Decimal, ByVal an_Rate As Decimal,
-                             Optional ByVal an_LvEarned As Decimal = 0, Optional ByVal an_LvUsed As Decimal = 0) As N06S.clsPy
+                             Optional ByVal an_LvEarned As Decimal = 0, Optional ByVal an_LvUsed As Decimal = 0,
+                             Optional ByVal an_Fringe As Decimal = 0, Optional ByVal an_Reimbursed As Decimal = 0) As N06S.clsPy
     Dim lo_Py As New N06S.clsPy(ad_PayDate, ad_PayDate.AddDays(-13), ad_PayDate, ai_IdEm)
     Dim lb_Found As Boolean = False
     lo_Py.PayByJob = False
     For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
-      If lo_Inc.Calculation = cEnum.IncCalculation.Hourly Then
+      If lo_Inc.Calculation = cEnum.IncCalculation.Hourly And Not lb_Found Then
         lo_Inc.Hours = an_Hours
         lo_Inc.Rate = an_Rate
         lb_Found = True
-        Exit For
       End If
+      ' The new company's Fringe Benefits and Non-Taxed Reimbursements, typed in.
+      If lo_Inc.Title = "Fringe Benefits" Then lo_Inc.Amount = an_Fringe
+      If lo_Inc.Title = "Non-Taxed Reimbursements" Then lo_Inc.Amount = an_Reimbursed
     Next
     Assert.True(lb_Found)
     lo_Py.Calculate(True)
@@ -71,6 +74,13 @@ Public Class ReportsTests
   End Function
 
   ''' <summary>The report as its menu item makes it, over the dates its setup would give, generated.</summary>
+  ''' <summary>The new company's Fringe Benefits and Non-Taxed Reimbursements, given to an employee as its income window adds them.</summary>
+  Private Shared Sub AddFringeAndReimbursements(ByVal ao_Em As N06S.clsEm)
+    For Each ls_Title As String In {"Fringe Benefits", "Non-Taxed Reimbursements"}
+      ao_Em.IncAL.Add(New N06S.clsEmInc(ao_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Title = ?", ls_Title))))
+    Next
+  End Sub
+
   Friend Shared Function Generate(ByVal ae_Id As cEnumR.RpIdentifier, ByVal ad_Start As Date, ByVal ad_End As Date) As RenbeTix.clsRpController
     RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(ae_Id, "**", 0, Nothing)
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
@@ -216,6 +226,40 @@ Public Class ReportsTests
   End Sub
 
 
+  ''' <summary>
+  ''' The summary's Total Income Less Fringe and Less Reimbursements leave out the incomes the new
+  ''' company codes Fringe Benefit and Reimbursement, in the summary and in the summary by employee,
+  ''' whose Total Hours adds the hourly income's hours.
+  ''' </summary>
+  <Fact>
+  Public Sub SummaryTotalsLessFringeAndLessReimbursementsLeaveThemOutAndTheByEmployeeSummaryAddsTheHours()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Name.Prefix = ""
+    lo_Em.Name.Suffix = ""
+    AddFringeAndReimbursements(lo_Em)
+    lo_Em.Save()
+    Pay(lo_Em.Id, PayDate1, 40D, 20D, an_Fringe:=30D, an_Reimbursed:=50D)
+    Dim lo_Items As Integer()() = {New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncomeLessFringe},
+                                   New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncomeLessReimbursemnts},
+                                   New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalHours}}
+    Layout(cEnumR.RpIdentifier.PD_Summary, lo_Items)
+    Generate(cEnumR.RpIdentifier.PD_Summary, PayDate1, PayDate1)
+    Assert.Equal(New Decimal() {850D, 830D, 40D}, SummaryRows().Last)
+    ' The by-employee summary of the employee its employee list hands on.
+    Layout(cEnumR.RpIdentifier.SumPayrollByEmployee, lo_Items)
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.SumPayrollByEmployee, "**", 0, Nothing)
+    lo_Rp.GetType.GetField("mi_IdItem", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, lo_Em.Id)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = PayDate1
+    lo_Rp.DateEnd = PayDate1
+    lo_Rp.Generate()
+    Assert.Equal(New Decimal() {850D, 830D, 40D}, SummaryRows().Last)
+  End Sub
+
   ''' <summary>The department report's rows (by breakout, totals last) as whether each is the totals row and the amounts of its cells.</summary>
   Private Shared Function DepartmentRows() As List(Of KeyValuePair(Of Boolean, Decimal()))
     Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpDP_Department).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
@@ -337,6 +381,58 @@ Public Class ReportsTests
     Dim lo_Rows As List(Of KeyValuePair(Of Boolean, Decimal())) = DepartmentRows()
     Assert.Equal({1600D, 800D, 2400D}, lo_Rows.Select(Function(r) r.Value(0)).ToArray)
     Assert.True(lo_Rows.Last.Key)
+  End Sub
+
+  ''' <summary>
+  ''' The department report's leave earned and used columns give the vacation the pay earned and used,
+  ''' and its Total Income Less Fringe leaves out the Fringe Benefits income.
+  ''' </summary>
+  <Fact>
+  Public Sub TheDepartmentReportGivesTheLeaveEarnedAndUsedAndTheIncomeLessFringe()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    Dim li_IdCoLv As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'"))
+    lo_Em.LvAL.Add(New N06S.clsEmLv(0, li_IdCoLv))
+    AddFringeAndReimbursements(lo_Em)
+    lo_Em.Save()
+    Pay(lo_Em.Id, PayDate1, 40D, 20D, 4D, 2D, an_Fringe:=30D)
+    Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.LvEarned, li_IdCoLv},
+           New Integer() {cEnumB.RpItemFamily.LvUsed, li_IdCoLv}, New Integer() {cEnumB.RpItemFamily.OtherDP, cEnumB.IdItem.TotalIncomeLessFringe})
+    Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, PayDate1, PayDate1)
+    Assert.Equal(New Decimal() {4D, 2D, 800D}, DepartmentRows().Last.Value)
+  End Sub
+
+  ''' <summary>
+  ''' The department report's setup offers an hours item for the hourly incomes and a pieces item for the
+  ''' piece work, and none for an amount such as the bonus.
+  ''' </summary>
+  <Fact>
+  Public Sub TheDepartmentSetupOffersTheHoursOfTheHourlyIncomesAndThePiecesOfThePieceWork()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Titles As New List(Of String)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDepartment
+      CheckTests.WhenShown(Of RenbeTix.frmRpDP_Department_Setup)(
+        Sub(f)
+          lo_Titles.AddRange(f.lstInc.Items.Cast(Of clsRpItem)().Select(Function(i) i.Title))
+          f.btnCancel.PerformClick()
+        End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDP_DepartmentOverview, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Contains("Regular Hourly Wages (Hours)", lo_Titles)
+    Assert.Contains("Piece Work (Pieces)", lo_Titles)
+    Assert.DoesNotContain("Bonus (Hours)", lo_Titles)
   End Sub
 
   <Fact>
