@@ -2539,13 +2539,13 @@ Public Class cEnum
         kPercentageOfPayBasis = 80
         Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
-        LvMgmt = HourlyNoCount
+        LvMgmt = 83
         MilesProrated = 84
         None = Piece
         OneRateByMultiHrs = 85
         OvertimeHours = 86
-        PartialMonth = 87
-        PartialSLProgAmt = 88
+        PartialMonth = Hourly
+        PartialSLProgAmt = HoursAndAmount
         Pennies = 89
         PEO = 90
         Percent = Salary
@@ -2558,7 +2558,7 @@ Public Class cEnum
         PieceRate = Piece
         PiecesAmount = 96
         PiecesHours = Piece
-        Piecework = 98
+        Piecework = Piece
         PYINC_FIXEDNOE = 99
         PYINC_HOURS = 100
         PYINC_NOEINHOURS = 101
@@ -2579,7 +2579,7 @@ Public Class cEnum
         Unit = PercentOfSales
         Units = 117
         UnpdLv = 118
-        UserDefinedProgramming = 119
+        UserDefinedProgramming = PercentOfSales
         VacationHours = 120
         Variable_Amount = 4
         WageHourRate = 121
@@ -2709,7 +2709,7 @@ Public Class cEnum
         EarnedAccrued = Earn
         EarnHours = Use
         Earnings = Earn
-        eEarn = Earn
+        eEarn = 14
         Paid = Earn
         Taken = Use
         Used = Use
@@ -3648,7 +3648,7 @@ Public Class cEnum
     End Enum
 
     Public Enum PayComp
-        Reimbursement = ReportCode.Reimbursement
+        Reimbursement = 1
     End Enum
 
     Public Enum Payer

@@ -828,6 +828,39 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>A saved pay of 40 h regular wages at 15.00 and 100 pieces of piece work at 0.50.</summary>
+  Private Shared Function HourlyAndPiecePay() As clsPy
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim li_IdPiece As Integer = CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.PieceWork)))
+    Dim lo_EmInc As New clsEmInc(lo_Em.Id, li_IdPiece)
+    lo_EmInc.Rate = 0.5D
+    lo_Em.IncAL.Add(lo_EmInc)
+    lo_Em.Save()
+    Dim lo_Py As New clsPy(md_PayDate, md_PayDate.AddDays(-13), md_PayDate, lo_Em.Id)
+    For Each lo_Inc As clsPyInc In lo_Py.IncAL
+      If lo_Inc.IdCoInc = RegularWagesId() Then lo_Inc.Hours = 40D
+      If lo_Inc.IdCoInc = li_IdPiece Then lo_Inc.Hours = 100D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    Return New clsPy(lo_Py.Id, True)
+  End Function
+
+  ''' <summary>
+  ''' The pay stub sent by email (and the check summary, from the same lines) gives the regular wages
+  ''' their hours and rate and the piece work its pieces and rate, and totals both.
+  ''' </summary>
+  <Fact>
+  Public Sub EmailedPayStubGivesTheHourlyAndPieceIncomesTheirHoursAndRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Py As clsPy = HourlyAndPiecePay()
+    Dim ls_Body As String = CStr(GetType(RenbeTix.clsRpCK_Email).GetMethod("PayrollBody", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {lo_Py, New clsEm(lo_Py.IdEm, True)}))
+    For Each ls_Cell As String In {">40.00<", ">15.00<", ">100.00<", ">0.50<", ">40.00/100.00<"}
+      Assert.Contains(ls_Cell, ls_Body)
+    Next
+  End Sub
+
   ''' <summary>
   ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
   ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
