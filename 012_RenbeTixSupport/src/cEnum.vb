@@ -2498,8 +2498,8 @@ Public Class cEnum
         Custom = HourlyNoCount
         CustomByHour = HoursAndAmount
         Days = 47
-        [Decimal] = 48
-        DeptProjects = 49
+        [Decimal] = Hourly
+        DeptProjects = Piece
         Difference = 50
         Duration = 51
         eAmount = 52
@@ -2531,8 +2531,8 @@ Public Class cEnum
         HoursXPyIncRate = PercentOfSales
         HoursXRate = Hourly
         HoursXUserDefined = HourlyNoCount
-        JobProjects = 75
-        Jobs = 76
+        JobProjects = HourlyNoCount
+        Jobs = PercentOfSales
         kAmountPerPayPeriod = 77
         kAsSetupToPayFrequency = 78
         kPercentageOfAmount = 79

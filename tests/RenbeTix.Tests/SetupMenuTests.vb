@@ -281,6 +281,27 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The employee window's Incomes tab shows an hourly income's rate (the regular wages at the
+  ''' company's 5.15), not its empty amount.
+  ''' </summary>
+  <Fact>
+  Public Sub TheEmployeeWindowsIncomesShowTheRegularWagesRate()
+    StartWithCompany("Juniper Flats Nursery")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      Dim lo_Item As ListViewItem = lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Regular Hourly Wages")
+      Assert.Equal("5.15", lo_Item.SubItems(1).Text)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
   ''' <summary>Selects the one item of a pick list (frmEmFacSel, frmRcFacSel...) whose title is given, then OK.</summary>
   Private Shared Sub PickAndOK(ByVal ao_List As ListBox, ByVal ao_OK As Button, ByVal as_Title As String)
     ao_List.ClearSelected()
