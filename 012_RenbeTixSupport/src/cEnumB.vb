@@ -2009,7 +2009,7 @@ Public Class cEnumB
     AddCompanyCompensation1099INT = 16
     AddCompanyCompensation1099MISC = 17
     AddCompanyCompensation1099R = 18
-    AddCompanyDeduction = 19
+    AddCompanyDeduction = Deduction
     AddCompanyTax = 20
     AddEmployeeDeduction = 21
     AddEmployeeTax = 22

@@ -497,6 +497,36 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A 1099-INT recipient's Deductions tab: Add lists the company's 1099-INT deductions, and the one
+  ''' picked is saved with the recipient.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsDeductionIsAddedFromTheCompanysDeductionList()
+    StartWithCompany("Heron Bay Consulting")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRcSel = RenbeTix.frmRcSel.DefInstance
+      lo_Sel.cboFormType.SelectedIndex = 2
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      lo_Mod.txtLastName.Text = "Achterberg"
+      ClickTab(lo_Mod.tbs, lo_Mod.tabDeductions)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Investment Expense"))
+        lo_Mod.btnDedAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed AndAlso lo_Pick.Error Is Nothing, "Ded: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id INNER JOIN aRc ON aRcTax.IdRc = aRc.Id WHERE aCoTax.Title = 'Investment Expense' AND aRc.LastName = 'Achterberg'")))
+    End Using
+  End Sub
+
   ''' <summary>A menu item whose handler shows a modal form: the action fills the form and presses its OK.</summary>
   Private Shared Sub ClickAndFill(Of T As Form)(ByVal ao_Menu As MenuItem, ByVal ao_Action As Action(Of T), ByVal ao_Watch As DialogWatch)
     Using lo_On As New OnForm(Of T)(ao_Action)
