@@ -1005,6 +1005,32 @@ Public Class ReportsTests
     Assert.Equal(3000D, DepartmentRows().Single(Function(r) r.Key).Value.Single())
   End Sub
 
+  ''' <summary>
+  ''' The Form 1099 summary by recipient's Total Hours adds the hours of the recipient's hourly
+  ''' regular compensation (10 h in each of two payments).
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099SummaryByRecipientTotalHoursAddsTheHourlyCompensationsHours()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#3/31/2006#, #6/30/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      lo_Pa.CmpAL.Cast(Of N06S.clsPaCmp)().Single(Function(c) c.Title = "Regular Compensation").Hours = 10D
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Layout(cEnumR.RpIdentifier.SM_ByRecipient0, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalHours})
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099SM_ByRecipient0, True)
+    Assert.Equal(20D, SummaryRows().Last()(0))
+  End Sub
+
   ''' <summary>A list entry of a report setup window dropped on one of its grid's boxes, as a drag from the list leaves it:
   ''' a copy under the window's next index (so a later drop elsewhere does not flag it).</summary>
   Friend Shared Sub DropOn(ByVal ao_List As ListBox, ByVal as_Title As String, ByVal ao_Box As Control)
