@@ -3601,10 +3601,10 @@ Public Class cEnum
     End Enum
 
     Public Enum MethodOfCalc
-        Amount = 1
-        HIU = 2
-        Hours = 3
-        Percent = 4
+        Amount = IncCalculation.Piece
+        HIU = IncCalculation.HoursAndAmount
+        Hours = IncCalculation.Hourly
+        Percent = IncCalculation.PercentOfSales
     End Enum
 
     Public Enum OfficeStatus

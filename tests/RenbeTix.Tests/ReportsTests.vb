@@ -1083,6 +1083,18 @@ Public Class ReportsTests
     Assert.Equal({600D, 1400D, 1400D, 1400D}, {"DAmount", "MAmount", "QAmount", "YAmount"}.Select(Function(n) CDec(lo_Cell.GetType.GetField(n).GetValue(lo_Cell))).ToArray())
   End Sub
 
+  ''' <summary>The Combined report's Total Hours adds the hourly wages' hours (30 h on the second pay date, 70 h in the year); its Total Pieces has none.</summary>
+  <Fact>
+  Public Sub CombinedReportsTotalHoursAddsTheHourlyWagesHours()
+    CompanyWithTwoPayrolls()
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, cEnumB.RpPredefinedItem.TotalHours},
+           New Integer() {cEnumB.RpItemFamily.Summary, cEnumB.RpPredefinedItem.TotalPieces})
+    Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Dim lo_Cells As ArrayList = CType(lo_Rows(0).GetType.GetField("CMItemAL").GetValue(lo_Rows(0)), ArrayList)
+    Assert.Equal({30D, 70D, 0D, 0D}, {lo_Cells(0), lo_Cells(0), lo_Cells(1), lo_Cells(1)}.Zip({"DAmount", "YAmount", "DAmount", "YAmount"}, Function(c, n) CDec(c.GetType.GetField(n).GetValue(c))).ToArray())
+  End Sub
+
   <Fact>
   Public Sub Form1099SummaryAndCombinedUser4ReportsSetUpWithACompensationAskTheirDatesAndGiveTheRecipientsPayments()
     TaxReportsTests.StartWithCompany("Juniper Orchards")
