@@ -123,9 +123,9 @@ Public Class cEnum
         ByAmount = 15
         Commissions = PercentOfSales
         Contractor = 17
-        ctFixed = 18
+        ctFixed = Piece
         ctLastPay = 19
-        ctPerHour = 20
+        ctPerHour = Hourly
         Daily = Piece
         Duration = 22
         eAMT = 23
@@ -2488,18 +2488,18 @@ Public Class cEnum
         Calculation_Piece = 2
         Calculation_PieceDay = 36
         Calculation_PieceWeek = 37
-        Commission = 38
-        CommissionHours = 39
+        Commission = PercentOfSales
+        CommissionHours = HourlyNoCount
         Cost = HoursAndAmount
-        ctFixed = 41
-        ctFromGrossPerHour = 42
-        ctLastPay = 43
-        ctPerHour = 44
+        ctFixed = Piece
+        ctFromGrossPerHour = HoursAndAmount
+        ctLastPay = PercentOfSales
+        ctPerHour = Hourly
         Custom = HourlyNoCount
         CustomByHour = HoursAndAmount
         Days = 47
-        [Decimal] = 48
-        DeptProjects = 49
+        [Decimal] = Hourly
+        DeptProjects = Piece
         Difference = 50
         Duration = 51
         eAmount = 52
@@ -2531,8 +2531,8 @@ Public Class cEnum
         HoursXPyIncRate = PercentOfSales
         HoursXRate = Hourly
         HoursXUserDefined = HourlyNoCount
-        JobProjects = 75
-        Jobs = 76
+        JobProjects = HourlyNoCount
+        Jobs = PercentOfSales
         kAmountPerPayPeriod = 77
         kAsSetupToPayFrequency = 78
         kPercentageOfAmount = 79
@@ -2544,8 +2544,8 @@ Public Class cEnum
         None = Piece
         OneRateByMultiHrs = 85
         OvertimeHours = 86
-        PartialMonth = 87
-        PartialSLProgAmt = 88
+        PartialMonth = Hourly
+        PartialSLProgAmt = HoursAndAmount
         Pennies = 89
         PEO = 90
         Percent = Salary
@@ -2557,8 +2557,8 @@ Public Class cEnum
         Piece_Rate = 2
         PieceRate = Piece
         PiecesAmount = 96
-        PiecesHours = 97
-        Piecework = 98
+        PiecesHours = Piece
+        Piecework = Piece
         PYINC_FIXEDNOE = 99
         PYINC_HOURS = 100
         PYINC_NOEINHOURS = 101
@@ -2579,7 +2579,7 @@ Public Class cEnum
         Unit = PercentOfSales
         Units = 117
         UnpdLv = 118
-        UserDefinedProgramming = 119
+        UserDefinedProgramming = PercentOfSales
         VacationHours = 120
         Variable_Amount = 4
         WageHourRate = 121
@@ -2710,8 +2710,8 @@ Public Class cEnum
         EarnHours = Use
         Earnings = Earn
         eEarn = 14
-        Paid = 15
-        Taken = 16
+        Paid = Earn
+        Taken = Use
         Used = Use
         UseLeave = Use
         YearAmount = 19
@@ -3580,10 +3580,10 @@ Public Class cEnum
         Amount = 1
         Amount_Base_Hourly = 2
         Hours = 3
-        HoursTimesCompanyRate = 4
-        HoursTimesRate = 5
-        Pieces = 6
-        Sales = 7
+        HoursTimesCompanyRate = IncCalculation.Hourly
+        HoursTimesRate = IncCalculation.HoursAndAmount
+        Pieces = IncCalculation.Piece
+        Sales = IncCalculation.PercentOfSales
     End Enum
 
     Public Enum ListType
@@ -3601,10 +3601,10 @@ Public Class cEnum
     End Enum
 
     Public Enum MethodOfCalc
-        Amount = 1
-        HIU = 2
-        Hours = 3
-        Percent = 4
+        Amount = IncCalculation.Piece
+        HIU = IncCalculation.HoursAndAmount
+        Hours = IncCalculation.Hourly
+        Percent = IncCalculation.PercentOfSales
     End Enum
 
     Public Enum OfficeStatus
@@ -3780,8 +3780,8 @@ Public Class cEnum
     End Enum
 
     Public Enum ReportCodes
-        ctEmployerOnly = 1
-        ctNeitherReportee = 2
+        ctEmployerOnly = ReportCode.FringeBenefit
+        ctNeitherReportee = ReportCode.Reimbursement
     End Enum
 
     Public Enum RptSortOrder

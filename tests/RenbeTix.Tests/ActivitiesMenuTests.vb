@@ -612,7 +612,8 @@ Public Class ActivitiesMenuTests
   ''' Enter Timesheet Data with the company's timesheet mode chosen in frmTmSel's Mode window
   ''' (frmTmMode's OK saves it): the first employee is chosen and Enter opens the mode's window.
   ''' </summary>
-  Private Shared Function OpenTimesheetMode(Of T As Form)(ByVal ae_Mode As TGeneral.ppTmMode, Optional ByVal ab_SetUpIncome As Boolean = False) As T
+  Private Shared Function OpenTimesheetMode(Of T As Form)(ByVal ae_Mode As TGeneral.ppTmMode, Optional ByVal ab_SetUpIncome As Boolean = False,
+                                                          Optional ByVal ai_IdCoInc As Integer = 0) As T
     MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
     Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
     lo_Sel.btnMode.PerformClick()
@@ -625,7 +626,7 @@ Public Class ActivitiesMenuTests
       Dim lo_Failures As New List(Of Exception)
       CheckTests.WhenShown(Of RenbeTix.frmTmType2_Setup)(
         Sub(f)
-          Dim lo_Org As RenbeTix.Support.clsRpItem = f.lstHourly.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = RegularWagesId())
+          Dim lo_Org As RenbeTix.Support.clsRpItem = f.lstHourly.Items.Cast(Of RenbeTix.Support.clsRpItem)().Single(Function(i) i.IdItem = If(ai_IdCoInc = 0, RegularWagesId(), ai_IdCoInc))
           Dim lo_Item As New RenbeTix.Support.clsRpItem With {.Abbreviation = lo_Org.Abbreviation, .Family = lo_Org.Family, .IdItem = lo_Org.IdItem,
             .RpIdentifier = RenbeTix.modMain.go_RpController.Identifier, .Index = 101, .Status = cEnum.Status.Deleted}
           Invoke(f, "DropBox_DragDrop", f.drp0, New DragEventArgs(New DataObject("RpItemFormat", lo_Item), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
@@ -801,6 +802,43 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Timesheet mode D with the piece work set up as its column: Process makes the pieces typed the pay's
+  ''' piece work pieces, paid at the employee's piece rate (120 x 0.50 = 60.00).
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetPiecesBecomeThePiecesOfThePayPaidAtThePieceRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim li_IdPiece As Integer = CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.PieceWork)))
+    Dim lo_EmInc As New clsEmInc(lo_Em.Id, li_IdPiece)
+    lo_EmInc.Rate = 0.5D
+    lo_Em.IncAL.Add(lo_EmInc)
+    lo_Em.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeD = OpenTimesheetMode(Of RenbeTix.frmTmModeD)(TGeneral.ppTmMode.DHourly_Mode, True, li_IdPiece)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "120")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmTmSel = OpenForm(Of RenbeTix.frmTmSel)()
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.btnProcess.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmTmProcess = OpenForm(Of RenbeTix.frmTmProcess)()
+      lo_Process.dtpStart.Value = md_PayDate.AddDays(-4)
+      lo_Process.dtpEnd.Value = md_PayDate
+      lo_Process.dtpPayDate.Value = md_PayDate
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Py As New clsPy(CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ?", lo_Em.Id)), True)
+      Dim lo_Inc As clsPyInc = lo_Py.IncAL.Cast(Of clsPyInc)().Single(Function(i) i.IdCoInc = li_IdPiece)
+      Assert.Equal(120D, lo_Inc.Hours)
+      Assert.Equal(60D, lo_Inc.Amount)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Timesheet mode G (by employee, an income's hours over the days shown): with the regular wages
   ''' set up as a column, hours typed on the first day are stored against that income, and shown
   ''' editable when the days are opened again.
@@ -953,6 +991,39 @@ Public Class ActivitiesMenuTests
       Dim ls_Words As String = CStr(GetType(RenbeTix.clsRpCK_Check).GetMethod("AmountToWords", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(Decimal), GetType(Boolean)}, Nothing).Invoke(Nothing, New Object() {488.33D, False}))
       Assert.StartsWith("Four Hundred Eighty-Eight Dollars and Thirty-Three", ls_Words)
     End Using
+  End Sub
+
+  ''' <summary>A saved pay of 40 h regular wages at 15.00 and 100 pieces of piece work at 0.50.</summary>
+  Private Shared Function HourlyAndPiecePay() As clsPy
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Dim li_IdPiece As Integer = CInt(Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.PieceWork)))
+    Dim lo_EmInc As New clsEmInc(lo_Em.Id, li_IdPiece)
+    lo_EmInc.Rate = 0.5D
+    lo_Em.IncAL.Add(lo_EmInc)
+    lo_Em.Save()
+    Dim lo_Py As New clsPy(md_PayDate, md_PayDate.AddDays(-13), md_PayDate, lo_Em.Id)
+    For Each lo_Inc As clsPyInc In lo_Py.IncAL
+      If lo_Inc.IdCoInc = RegularWagesId() Then lo_Inc.Hours = 40D
+      If lo_Inc.IdCoInc = li_IdPiece Then lo_Inc.Hours = 100D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    Return New clsPy(lo_Py.Id, True)
+  End Function
+
+  ''' <summary>
+  ''' The pay stub sent by email (and the check summary, from the same lines) gives the regular wages
+  ''' their hours and rate and the piece work its pieces and rate, and totals both.
+  ''' </summary>
+  <Fact>
+  Public Sub EmailedPayStubGivesTheHourlyAndPieceIncomesTheirHoursAndRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Py As clsPy = HourlyAndPiecePay()
+    Dim ls_Body As String = CStr(GetType(RenbeTix.clsRpCK_Email).GetMethod("PayrollBody", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {lo_Py, New clsEm(lo_Py.IdEm, True)}))
+    For Each ls_Cell As String In {">40.00<", ">15.00<", ">100.00<", ">0.50<", ">40.00/100.00<"}
+      Assert.Contains(ls_Cell, ls_Body)
+    Next
   End Sub
 
   ''' <summary>

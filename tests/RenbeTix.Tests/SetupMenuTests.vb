@@ -281,6 +281,27 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The employee window's Incomes tab shows an hourly income's rate (the regular wages at the
+  ''' company's 5.15), not its empty amount.
+  ''' </summary>
+  <Fact>
+  Public Sub TheEmployeeWindowsIncomesShowTheRegularWagesRate()
+    StartWithCompany("Juniper Flats Nursery")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      Dim lo_Item As ListViewItem = lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Regular Hourly Wages")
+      Assert.Equal("5.15", lo_Item.SubItems(1).Text)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
   ''' <summary>Selects the one item of a pick list (frmEmFacSel, frmRcFacSel...) whose title is given, then OK.</summary>
   Private Shared Sub PickAndOK(ByVal ao_List As ListBox, ByVal ao_OK As Button, ByVal as_Title As String)
     ao_List.ClearSelected()
@@ -648,6 +669,36 @@ Public Class SetupMenuTests
     Assert.Equal(0D, CDec(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "Basis"))))
     Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "MaritalStatus"))))
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Tax, "ExemptionsA"))))
+  End Sub
+
+  ''' <summary>
+  ''' A 1099-INT recipient's Deductions tab: Add lists the company's 1099-INT deductions, and the one
+  ''' picked is saved with the recipient.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsDeductionIsAddedFromTheCompanysDeductionList()
+    StartWithCompany("Heron Bay Consulting")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRcSel = RenbeTix.frmRcSel.DefInstance
+      lo_Sel.cboFormType.SelectedIndex = 2
+      lo_Sel.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      lo_Mod.txtLastName.Text = "Achterberg"
+      ClickTab(lo_Mod.tbs, lo_Mod.tabDeductions)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Investment Expense"))
+        lo_Mod.btnDedAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed AndAlso lo_Pick.Error Is Nothing, "Ded: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id INNER JOIN aRc ON aRcTax.IdRc = aRc.Id WHERE aCoTax.Title = 'Investment Expense' AND aRc.LastName = 'Achterberg'")))
+    End Using
   End Sub
 
   ''' <summary>A menu item whose handler shows a modal form: the action fills the form and presses its OK.</summary>
