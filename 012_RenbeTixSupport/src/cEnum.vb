@@ -3051,7 +3051,7 @@ Public Class cEnum
         Never = 56
         New_ = 57
         NEW_BLANK = 58
-        New_or_Edit = 59
+        New_or_Edit = Active
         NEW_RECORD = 6
         NewRec = Active
         NO_CHANGE = 60
@@ -3079,7 +3079,7 @@ Public Class cEnum
         ToInsert = 82
         Unchanged = 83
         Update = 84
-        Used = 85
+        Used = Active
         VALID = Active
         vb_N06_APPROVED = 87
         vb_N06_Authorize = Active
@@ -3407,10 +3407,10 @@ Public Class cEnum
     End Enum
 
     Public Enum DateFormat
-        MM_DD_YY = 1
+        MM_DD_YY = 0
         MM_DD_YYYY = 2
-        YMD = 3
-        YYYY_MM_DD = 4
+        YMD = 4
+        YYYY_MM_DD = 3
     End Enum
 
     Public Enum DedAnchorLine

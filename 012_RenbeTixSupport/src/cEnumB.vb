@@ -3552,8 +3552,8 @@ Public Class cEnumB
     DedOnlyDebit = 9016
     DedOnlyCredit = 9017
     NetPay = 9018
-    AdjustByLine = 9019
-    AdjustToCheck = 9020
+    AdjustByLine = AdjByFile
+    AdjustToCheck = AdjByEm
     AllBenefitAmount = 9021
     AllBenefitContributory = 9022
     AllCmpCalcs = 9023
@@ -3935,11 +3935,11 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExDelim
-    comma = 1
-    other = 2
-    semicolon = 3
-    space = 4
-    tab = 5
+    comma = ppExpandExport.DelimiterComma
+    other = ppExpandExport.DelimiterOther
+    semicolon = ppExpandExport.DelimiterSemicolon
+    space = ppExpandExport.DelimiterSpace
+    tab = ppExpandExport.DelimiterTab
   End Enum
 
   Public Enum ExDistributeOne
@@ -3947,7 +3947,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExNameFormat
-    naf_LastFirstMiddle = 1
+    naf_LastFirstMiddle = cEnum.FormatName.LastFirstM
   End Enum
 
   Public Enum ExPayerType

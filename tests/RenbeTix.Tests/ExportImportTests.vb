@@ -414,7 +414,7 @@ Public Class ExportImportTests
     SetupMenuTests.CloseWindows()
     ' Columns: job code, account, pay date, debit, credit, payroll item, check number, name.
     Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
-    For Each ls_Date As String In {"06/16/06", "06/30/06"}
+    For Each ls_Date As String In {"06/16/2006", "06/30/2006"}
       Dim la_Pay = la_Rows.Where(Function(r) r(2) = ls_Date).ToList()
       Assert.Contains(la_Pay, Function(r) r(3) = "800.00" And r(5) = "Regular Hourly Wages")
       Assert.Contains(la_Pay, Function(r) r(3) = "49.60" And r(5) = "Social Security - Company")
@@ -422,6 +422,36 @@ Public Class ExportImportTests
       Assert.Contains(la_Pay, Function(r) r(4) = "615.51" And r(5) = "Net Pay")
       Assert.Equal(la_Pay.Sum(Function(r) Val(r(3))), la_Pay.Sum(Function(r) Val(r(4))), 2)
     Next
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export's File Format Setup (Setup > File Format) saves the delimiter, the date format
+  ''' and the name format chosen in it, and the export writes its file in them.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToUniversalExportInTheFileFormatItsSetupSaves()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Alder Row Press")), "payroll.dat")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Format As New RenbeTix.frmExFileFormat_Expand(cEnumB.ExCategory.Payroll, New N06S.clsEx(cEnumB.ExIdentifier.Expand), System.Drawing.Point.Empty)
+      lo_Format.Show()
+      Application.DoEvents()
+      lo_Format.cboDelimiter.SelectedItem = lo_Format.cboDelimiter.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Semicolon")
+      lo_Format.cboPayDate.SelectedItem = "YYYY/MM/DD"
+      lo_Format.cboFullName.SelectedItem = lo_Format.cboFullName.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Last First M.")
+      lo_Format.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(";"c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
+    Assert.Contains(la_Rows, Function(r) r(2) = "2006/06/30" And r(3) = "800.00" And r(5) = "Regular Hourly Wages" And r(7) = "Okafor Ada .")
   End Sub
 
   ''' <summary>
