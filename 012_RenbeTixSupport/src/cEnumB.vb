@@ -777,11 +777,11 @@ Public Class cEnumB
     e_FEIN_RightSpace = 9
     e_Right9 = 10
     NoValue = 11
-    OriginatorACH = 12
-    OriginatorACHWithPrefix = 13
-    OriginatorFEINWithLeadingNine = 14
-    OriginatorFEINWithLeadingOne = 15
-    OriginatorFEINWithLeadingSpace = 16
+    OriginatorACH = e_ACH
+    OriginatorACHWithPrefix = e_FEIN_LeftSpace
+    OriginatorFEINWithLeadingNine = e_Right9
+    OriginatorFEINWithLeadingOne = e_FEIN_Right1
+    OriginatorFEINWithLeadingSpace = e_FEIN_RightSpace
   End Enum
 
   ''' <summary>

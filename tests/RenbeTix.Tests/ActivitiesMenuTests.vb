@@ -865,6 +865,59 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Setup > Direct Deposit Originators > Modify > Advanced: the immediate origin option picked
+  ''' there (the federal EIN with a leading '1') is the one Process Direct Deposit writes in the
+  ''' file header.
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositFileHeaderTakesTheOriginOptionItsOriginatorSaves()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_DD As New clsEmDD(ao_Em.Id)
+          lo_DD.ListPosition = 1
+          lo_DD.BankACH = "041000124"
+          lo_DD.Account = "7000" & ao_Em.Id
+          lo_DD.Calculation = cEnum.DDCalculation.Amount
+          lo_DD.Rate = -1
+          lo_DD.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_DD.Save()
+        End Sub)
+      Dim lo_Org As New clsDDOrg
+      lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+      lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+      lo_Org.OriginatorACH = "041000124"
+      lo_Org.OriginatorFEIN = "31-1234567"
+      lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+      lo_Org.DestinationACH = "041000124"
+      lo_Org.DDFileSpec = ls_File
+      lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+      Dim lo_Mod As New RenbeTix.frmDDOrgMod(New clsDDOrg(RenbeTix.modMain.go_Program.Connection, lo_Org.Id), Drawing.Point.Empty)
+      lo_Mod.Show()
+      Application.DoEvents()
+      Using lo_Adv As New SetupMenuTests.OnForm(Of RenbeTix.frmDDOrgModAdv)(Sub(f)
+                                                                              f.rdoFEIN_Right1.Checked = True
+                                                                              f.btnOK.PerformClick()
+                                                                            End Sub)
+        lo_Mod.btnAdvanced.PerformClick()
+      End Using
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+      Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+      lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      OpenForm(Of RenbeTix.frmDDProcess)().btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Equal("1311234567", File.ReadAllLines(ls_File)(0).Substring(13, 10))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' An originator for the current company writing to as_File, and Activities > Process Direct
   ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
   ''' </summary>
