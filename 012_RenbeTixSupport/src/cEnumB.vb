@@ -3691,8 +3691,8 @@ Public Class cEnumB
     ppReExRegHrs = Pieces
     ppReExSsnOrTin = SSAN
     ppReExSystemDate = SystemDate
-    ppReExTitleAbbreviation = 9157
-    ppReExTitleCustomerReserved = 9158
+    ppReExTitleAbbreviation = ExportAsIs
+    ppReExTitleCustomerReserved = ExportAsSelectedText
     ppReX1099to1220Ext2006ContractNo = ContractTitle
     Pyr_Custom_Desc_0 = Custom0
     Pyr_Custom_Desc_1 = Custom1

@@ -425,8 +425,9 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
-  ''' Universal Export's File Format Setup (Setup > File Format) saves the delimiter, the date format
-  ''' and the name format chosen in it, and the export writes its file in them.
+  ''' Universal Export's File Format Setup (Setup > File Format) saves the delimiter, the date format,
+  ''' the name format and the text for checks with no job chosen in it, and the export writes its
+  ''' file in them.
   ''' </summary>
   <Fact>
   Public Sub ExportsAPayrollToUniversalExportInTheFileFormatItsSetupSaves()
@@ -438,6 +439,8 @@ Public Class ExportImportTests
       lo_Format.cboDelimiter.SelectedItem = lo_Format.cboDelimiter.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Semicolon")
       lo_Format.cboPayDate.SelectedItem = "YYYY/MM/DD"
       lo_Format.cboFullName.SelectedItem = lo_Format.cboFullName.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Last First M.")
+      lo_Format.cmbNoJobs.SelectedItem = lo_Format.cmbNoJobs.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Export As:")
+      lo_Format.txtNoJobs.Text = "NO JOB"
       lo_Format.btnOK.PerformClick()
       Application.DoEvents()
       Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
@@ -451,7 +454,7 @@ Public Class ExportImportTests
     End Using
     SetupMenuTests.CloseWindows()
     Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(";"c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
-    Assert.Contains(la_Rows, Function(r) r(2) = "2006/06/30" And r(3) = "800.00" And r(5) = "Regular Hourly Wages" And r(7) = "Okafor Ada .")
+    Assert.Contains(la_Rows, Function(r) r(0) = "NO JOB" And r(2) = "2006/06/30" And r(3) = "800.00" And r(5) = "Regular Hourly Wages" And r(7) = "Okafor Ada .")
   End Sub
 
   ''' <summary>
