@@ -1140,8 +1140,8 @@ Public Class cEnumB
     Cust_TaxoStor = Charter
     CustomFormat = Custom
     Department = 137
-    Et_Employee = 138
-    Et_Recipient = 139
+    Et_Employee = Employee
+    Et_Recipient = Recipient
     EX_DEDUCTION = 140
     Expand_User = 141
     Family = 142
@@ -1155,8 +1155,8 @@ Public Class cEnumB
     GL_Report_FilePath = 150
     GL_Report_JobCode = 151
     Greenshades_EasyAudit = 152
-    hEmployee = 153
-    hRecipient = 154
+    hEmployee = Employee
+    hRecipient = Recipient
     iQuickBooks = 155
     JobBalanceFile = 156
     Milestone = 157

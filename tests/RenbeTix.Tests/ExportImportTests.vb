@@ -144,6 +144,42 @@ Public Class ExportImportTests
     Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
   End Sub
 
+  ''' <summary>
+  ''' File > Export > Employee Data > Setup opens on the export's file and its "skip any employee
+  ''' without a social security number" choice (on unless cleared); OK keeps them, and the export
+  ''' leaves out an employee with no number.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheEmployeesWithTheSetupItsSetupWindowShowsAndKeeps()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hazel Court Deli")), "employees.xml")
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+    Dim lo_NoSSN As New PrivaDex.Employee()
+    lo_NoSSN.FirstName = "Nell"
+    lo_NoSSN.LastName = "Quimby"
+    lo_NoSSN.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Export As New RenbeTix.frmEx_Employees
+      lo_Export.Show()
+      Application.DoEvents()
+      Using lo_Setup As New SetupMenuTests.OnForm(Of RenbeTix.frmEx_Employees_Setup)(Sub(f)
+                                                                                       Assert.Equal(ls_File, f.txtFile.Text)
+                                                                                       Assert.True(f.chkSkipNoSSAN.Checked)
+                                                                                       f.btnOK.PerformClick()
+                                                                                     End Sub)
+        lo_Export.btnSetup.PerformClick()
+        Assert.True(lo_Setup.Done AndAlso lo_Setup.Error Is Nothing, If(lo_Setup.Error Is Nothing, "", lo_Setup.Error.Message))
+      End Using
+      For i As Integer = 0 To lo_Export.lst.Items.Count - 1
+        lo_Export.lst.SetSelected(i, True)
+      Next
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+    Assert.DoesNotContain("Quimby", File.ReadAllText(ls_File))
+  End Sub
+
   <Fact>
   Public Sub ImportsATimesheetFileMadeByHand()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Bike Repair")
