@@ -792,7 +792,7 @@ Public Class cEnumB
     Solvino = 1
     Nemesis = 2
     Database = 3
-    NoSource = 4
+    NoSource = Unknown
     ' The setup program stores a source under these names and compares it under the ones above.
     SrcNemesis = Nemesis
     SrcSolvino = Solvino

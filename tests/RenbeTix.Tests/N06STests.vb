@@ -66,6 +66,28 @@ Public Class N06STests
     Return lo_Old.JETCommonFileSpec
   End Function
 
+  ''' <summary>
+  ''' The transfer wizard's program page picks the older program whose data it detects: with only
+  ''' last year's RenbeTix Payroll Plus found (its registry key), Payroll Plus is the one chosen.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferWizardPicksTheOlderProgramItDetects()
+    Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\RenbeTix\2005\").Close()
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Ctl(Of Button)(lo_Wizard, "btnNext").PerformClick()     ' Welcome
+      Assert.True(Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Nemesis").Checked)
+    Finally
+      If Not lo_Wizard.IsDisposed Then lo_Wizard.Dispose()
+      Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\RenbeTix\2005")
+    End Try
+  End Sub
+
   <Fact>
   Public Sub TransferWizardMovesLastYearToANewJetCommonDatabaseAndConvertsTheCompany()
     Dim ls_OldCoFile As String = Nothing
