@@ -49,7 +49,7 @@ Public Class cEnumB
     DeviceLot = Recipient
     Dp = 16
     EmployeesOrRecipients = 17
-    Entity = 18
+    Entity = Recipient
     J1 = 19
     J2 = 20
     J3 = 21
@@ -57,7 +57,7 @@ Public Class cEnumB
     Job2 = 23
     Job3 = 24
     JobCategories = 25
-    JobNumber = 26
+    JobNumber = JobCode
     PayID = 27
     ppbCHJ2 = 28
     ppbCHJ3 = 29

@@ -494,6 +494,25 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Universal Export's Setup lists the breakouts added to it by name: "Job Code" added from the
+  ''' available list shows as "Job Code" and leaves the available list.
+  ''' </summary>
+  <Fact>
+  Public Sub UniversalExportSetupListsTheJobCodeBreakoutAddedToIt()
+    UtilitiesMenuTests.PaidCompany("Rowan Hill Press")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Job Code")
+      lo_Setup.btnAdd.PerformClick()
+      Assert.Contains("Job Code", lo_Setup.lstBreakout.Items.Cast(Of RenbeTix.clsRpBreakout)().Select(Function(b) b.TabTitle.Trim()))
+      Assert.DoesNotContain("Job Code", lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+      lo_Setup.Close()
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Universal Export writes the employer's Medicare the pay holds, 6.53 on 450.00 of wages (1.45 %),
   ''' and the pay balances at its gross and the employer's taxes.
   ''' </summary>

@@ -339,6 +339,37 @@ Public Class ReportsTests
     Assert.True(lo_Rows.Last.Key)
   End Sub
 
+  ''' <summary>
+  ''' Form 1099 Reports window, Department tab, the Department Overview's Setup lists the report's
+  ''' Recipient breakout by its name.
+  ''' </summary>
+  <Fact>
+  Public Sub TheForm1099DepartmentSetupListsTheRecipientBreakoutByName()
+    NewCompany("Juniper Row Studio")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Dim lo_Failures As New List(Of Exception)
+    Dim la_Listed As String() = Nothing
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDepartment
+      CheckTests.WhenShown(Of RenbeTix.frmRpDP_Department_Setup_1099)(
+        Sub(f)
+          la_Listed = f.lstBreakout.Items.Cast(Of cListItem)().Select(Function(i) i.Display.Trim()).ToArray()
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDP_DepartmentOverview, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_Sel.Close()
+    End Using
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal({"Recipient"}, la_Listed)
+  End Sub
+
   <Fact>
   Public Sub TheRetirementPlanSummarySetupOffersTheCompanysNameFormatAndSavesItOnOK()
     NewCompany("Birch Lane Bakery")
