@@ -3051,7 +3051,7 @@ Public Class cEnum
         Never = 56
         New_ = 57
         NEW_BLANK = 58
-        New_or_Edit = 59
+        New_or_Edit = Active
         NEW_RECORD = Active
         NewRec = Active
         NO_CHANGE = Active
@@ -3079,7 +3079,7 @@ Public Class cEnum
         ToInsert = 82
         Unchanged = 83
         Update = Active
-        Used = 85
+        Used = Active
         VALID = Active
         vb_N06_APPROVED = 87
         vb_N06_Authorize = Active

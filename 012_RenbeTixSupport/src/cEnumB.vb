@@ -49,7 +49,7 @@ Public Class cEnumB
     DeviceLot = Recipient
     Dp = 16
     EmployeesOrRecipients = 17
-    Entity = 18
+    Entity = Recipient
     J1 = 19
     J2 = 20
     J3 = 21
@@ -57,7 +57,7 @@ Public Class cEnumB
     Job2 = 23
     Job3 = 24
     JobCategories = 25
-    JobNumber = 26
+    JobNumber = JobCode
     PayID = 27
     ppbCHJ2 = 28
     ppbCHJ3 = 29
@@ -777,11 +777,11 @@ Public Class cEnumB
     e_FEIN_RightSpace = 9
     e_Right9 = 10
     NoValue = 11
-    OriginatorACH = 12
-    OriginatorACHWithPrefix = 13
-    OriginatorFEINWithLeadingNine = 14
-    OriginatorFEINWithLeadingOne = 15
-    OriginatorFEINWithLeadingSpace = 16
+    OriginatorACH = e_ACH
+    OriginatorACHWithPrefix = e_FEIN_LeftSpace
+    OriginatorFEINWithLeadingNine = e_Right9
+    OriginatorFEINWithLeadingOne = e_FEIN_Right1
+    OriginatorFEINWithLeadingSpace = e_FEIN_RightSpace
   End Enum
 
   ''' <summary>
@@ -792,7 +792,7 @@ Public Class cEnumB
     Solvino = 1
     Nemesis = 2
     Database = 3
-    NoSource = 4
+    NoSource = Unknown
     ' The setup program stores a source under these names and compares it under the ones above.
     SrcNemesis = Nemesis
     SrcSolvino = Solvino
@@ -1140,8 +1140,8 @@ Public Class cEnumB
     Cust_TaxoStor = Charter
     CustomFormat = Custom
     Department = 137
-    Et_Employee = 138
-    Et_Recipient = 139
+    Et_Employee = Employee
+    Et_Recipient = Recipient
     EX_DEDUCTION = 140
     Expand_User = 141
     Family = 142
@@ -1155,8 +1155,8 @@ Public Class cEnumB
     GL_Report_FilePath = 150
     GL_Report_JobCode = 151
     Greenshades_EasyAudit = 152
-    hEmployee = 153
-    hRecipient = 154
+    hEmployee = Employee
+    hRecipient = Recipient
     iQuickBooks = 155
     JobBalanceFile = 156
     Milestone = 157
@@ -3552,8 +3552,8 @@ Public Class cEnumB
     DedOnlyDebit = 9016
     DedOnlyCredit = 9017
     NetPay = 9018
-    AdjustByLine = 9019
-    AdjustToCheck = 9020
+    AdjustByLine = AdjByFile
+    AdjustToCheck = AdjByEm
     AllBenefitAmount = 9021
     AllBenefitContributory = 9022
     AllCmpCalcs = 9023
@@ -3691,8 +3691,8 @@ Public Class cEnumB
     ppReExRegHrs = Pieces
     ppReExSsnOrTin = SSAN
     ppReExSystemDate = SystemDate
-    ppReExTitleAbbreviation = 9157
-    ppReExTitleCustomerReserved = 9158
+    ppReExTitleAbbreviation = ExportAsIs
+    ppReExTitleCustomerReserved = ExportAsSelectedText
     ppReX1099to1220Ext2006ContractNo = ContractTitle
     Pyr_Custom_Desc_0 = Custom0
     Pyr_Custom_Desc_1 = Custom1
@@ -3935,11 +3935,11 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExDelim
-    comma = 1
-    other = 2
-    semicolon = 3
-    space = 4
-    tab = 5
+    comma = ppExpandExport.DelimiterComma
+    other = ppExpandExport.DelimiterOther
+    semicolon = ppExpandExport.DelimiterSemicolon
+    space = ppExpandExport.DelimiterSpace
+    tab = ppExpandExport.DelimiterTab
   End Enum
 
   Public Enum ExDistributeOne
@@ -3947,7 +3947,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExNameFormat
-    naf_LastFirstMiddle = 1
+    naf_LastFirstMiddle = cEnum.FormatName.LastFirstM
   End Enum
 
   Public Enum ExPayerType

@@ -349,6 +349,42 @@ Public Class ExportImportTests
     Assert.Equal("123456789", CStr(lo_Table.Rows(0)("SSAN")).Replace("-", ""))
   End Sub
 
+  ''' <summary>
+  ''' File > Export > Employee Data > Setup opens on the export's file and its "skip any employee
+  ''' without a social security number" choice (on unless cleared); OK keeps them, and the export
+  ''' leaves out an employee with no number.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheEmployeesWithTheSetupItsSetupWindowShowsAndKeeps()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hazel Court Deli")), "employees.xml")
+    Call New N06S.clsEx(cEnumB.ExIdentifier.Employee).SaveSetting("File Spec", ls_File)
+    Dim lo_NoSSN As New PrivaDex.Employee()
+    lo_NoSSN.FirstName = "Nell"
+    lo_NoSSN.LastName = "Quimby"
+    lo_NoSSN.Save()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Export As New RenbeTix.frmEx_Employees
+      lo_Export.Show()
+      Application.DoEvents()
+      Using lo_Setup As New SetupMenuTests.OnForm(Of RenbeTix.frmEx_Employees_Setup)(Sub(f)
+                                                                                       Assert.Equal(ls_File, f.txtFile.Text)
+                                                                                       Assert.True(f.chkSkipNoSSAN.Checked)
+                                                                                       f.btnOK.PerformClick()
+                                                                                     End Sub)
+        lo_Export.btnSetup.PerformClick()
+        Assert.True(lo_Setup.Done AndAlso lo_Setup.Error Is Nothing, If(lo_Setup.Error Is Nothing, "", lo_Setup.Error.Message))
+      End Using
+      For i As Integer = 0 To lo_Export.lst.Items.Count - 1
+        lo_Export.lst.SetSelected(i, True)
+      Next
+      lo_Export.btnExport.PerformClick()
+      Application.DoEvents()
+      lo_Export.Close()
+    End Using
+    Assert.Contains("Okafor", File.ReadAllText(ls_File))
+    Assert.DoesNotContain("Quimby", File.ReadAllText(ls_File))
+  End Sub
+
   <Fact>
   Public Sub ImportsATimesheetFileMadeByHand()
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Bike Repair")
@@ -627,6 +663,58 @@ Public Class ExportImportTests
       Assert.Contains(la_Pay, Function(r) r(4) = "615.51" And r(5) = "Net Pay")
       Assert.Equal(la_Pay.Sum(Function(r) Val(r(3))), la_Pay.Sum(Function(r) Val(r(4))), 2)
     Next
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export's File Format Setup (Setup > File Format) saves the delimiter, the date format,
+  ''' the name format and the text for checks with no job chosen in it, and the export writes its
+  ''' file in them.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToUniversalExportInTheFileFormatItsSetupSaves()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Alder Row Press")), "payroll.dat")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Format As New RenbeTix.frmExFileFormat_Expand(cEnumB.ExCategory.Payroll, New N06S.clsEx(cEnumB.ExIdentifier.Expand), System.Drawing.Point.Empty)
+      lo_Format.Show()
+      Application.DoEvents()
+      lo_Format.cboDelimiter.SelectedItem = lo_Format.cboDelimiter.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Semicolon")
+      lo_Format.cboPayDate.SelectedItem = "YYYY/MM/DD"
+      lo_Format.cboFullName.SelectedItem = lo_Format.cboFullName.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Last First M.")
+      lo_Format.cmbNoJobs.SelectedItem = lo_Format.cmbNoJobs.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Export As:")
+      lo_Format.txtNoJobs.Text = "NO JOB"
+      lo_Format.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(";"c).Select(Function(f) f.Trim(""""c)).ToArray()).ToList()
+    Assert.Contains(la_Rows, Function(r) r(0) = "NO JOB" And r(2) = "2006/06/30" And r(3) = "800.00" And r(5) = "Regular Hourly Wages" And r(7) = "Okafor Ada .")
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export's Setup lists the breakouts added to it by name: "Job Code" added from the
+  ''' available list shows as "Job Code" and leaves the available list.
+  ''' </summary>
+  <Fact>
+  Public Sub UniversalExportSetupListsTheJobCodeBreakoutAddedToIt()
+    UtilitiesMenuTests.PaidCompany("Rowan Hill Press")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Job Code")
+      lo_Setup.btnAdd.PerformClick()
+      Assert.Contains("Job Code", lo_Setup.lstBreakout.Items.Cast(Of RenbeTix.clsRpBreakout)().Select(Function(b) b.TabTitle.Trim()))
+      Assert.DoesNotContain("Job Code", lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+      lo_Setup.Close()
+    End Using
   End Sub
 
   ''' <summary>
