@@ -3028,12 +3028,12 @@ Public Class cEnum
         [Error] = 37
         Error_1 = 38
         Existing = 39
-        Extension = 40
+        Extension = Voided
         ExtensionVoid = 41
         Final = Active
         HasChanged = 43
         Hidden = 44
-        Historical = 45
+        Historical = VoidAndModify
         Holidays = 46
         Inac = 2
         InActiveDeleted = Blank
@@ -3089,9 +3089,9 @@ Public Class cEnum
         vb_N06_OPEN = 92
         vb_N06_Printing = 93
         Void = 7
-        VoidAndEdit = 94
+        VoidAndEdit = VoidAndModify
         VoidAndReEdit = 95
-        VoidAndUpdate = 96
+        VoidAndUpdate = Deleted
         Working = 97
         Zero = 98
         _Historical = Active

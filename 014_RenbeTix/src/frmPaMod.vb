@@ -312,13 +312,15 @@ Partial Public Class frmPaMod
             Next
 
             If mo_Pa.Status = cEnum.Status.Deleted Then
-                ' A deleted record moves its check number and switches into the void fields. A
-                ' check number of -1 means none and is shown as "None".
+                ' A record opened by Void and Modify moves its check number and switches into the
+                ' void fields. A check number of -1 means none and is shown as "None". Save then
+                ' stores the old row as void and the edited payment as a new active copy.
                 mo_Pa.VoidCheckNumber = mo_Pa.CheckNumber
                 mo_Pa.CheckNumber = -1
 
                 mo_Pa.VoidSwitches = mo_Pa.Switches
                 mo_Pa.Switches = "00"
+                mo_Pa.Status = cEnum.Status.ExtensionVoid
             End If
         End If
 

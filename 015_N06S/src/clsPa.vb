@@ -751,8 +751,8 @@ Public Class clsPa
 
             'Other status 
         Else
-            ' Void is never stored as such. The same row is rewritten as Extension with the check
-            ' number and switches that VoidOnly set aside.
+            ' The same row is rewritten as Extension (the voided status) with the check number and
+            ' switches that VoidOnly set aside.
             If me_Status = Support.cEnum.Status.Void Then
                 me_Status = Support.cEnum.Status.Extension
                 mi_CheckNumber = mi_VoidCheckNumber

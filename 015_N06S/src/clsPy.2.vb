@@ -37,7 +37,7 @@ Partial Public Class clsPy
                     lo_Dr("Switches") = cGen.BitSet(ms_Switches, cEnum.PySwitches.IsDeleted)   'Turns *Record Deleted* switch on
                 End If
             End If
-            lo_Dr("Status") = me_Status
+            lo_Dr("Status") = cEnum.Status.Voided
             lo_Da.Update(lo_Dt)
             lb_VoidAndModify = True
             li_OldId = mi_Id
@@ -52,7 +52,7 @@ Partial Public Class clsPy
                 mi_CheckNumber = -1
                 ms_Switches = "00"
             End If
-            me_Status = cEnum.Status.Pending
+            me_Status = cEnum.Status.Active
             For Each lo_Inc As clsPyInc In mo_IncAL
                 lo_Inc.Id = 0
                 lo_Inc.IdPy = 0
@@ -74,7 +74,7 @@ Partial Public Class clsPy
                 lo_Jb.IdPy = 0
             Next
         ElseIf me_Status = cEnum.Status.VoidAndReEdit Then
-            me_Status = cEnum.Status.Active
+            me_Status = cEnum.Status.Voided
             mi_CheckNumber = mi_VoidCheckNumber
             ms_Switches = ms_VoidSwitches
         End If

@@ -318,6 +318,87 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Form 1099 Data for a new MISC recipient: a 500.00 payment with check number
+  ''' 1001 is saved, then the pay date's list with it chosen and frmPaSelExisting answered with
+  ''' ao_Action.
+  ''' </summary>
+  Private Shared Sub OpenSavedForm1099PaymentWithCheck(ByVal ao_Action As Action(Of RenbeTix.frmPaSelExisting))
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+    lo_Sel.dtpPayDate.Value = md_PayDate
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstToBePaid.SetSelected(0, True)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+    EnterForm1099Amount(lo_Mod, 10)
+    lo_Mod.txtCheckNumber.Text = "1001"
+    lo_Mod.btnOK.PerformClick()
+    Application.DoEvents()
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstWithRecords.SetSelected(0, True)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmPaSelExisting)(ao_Action, lo_Failures)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+  End Sub
+
+  ''' <summary>Types hours at 50.00 and their amount into the first compensation row of frmPaMod's grid.</summary>
+  Private Shared Sub EnterForm1099Amount(ByVal ao_Mod As RenbeTix.frmPaMod, ByVal ai_Hours As Integer)
+    Dim li_Row As Integer = Enumerable.Range(0, ao_Mod.grdCmp.Rows).First(Function(r) ao_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+    ao_Mod.grdCmp.Row(li_Row).Cell(1).Text = CStr(ai_Hours)
+    ao_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+    ao_Mod.grdCmp.Row(li_Row).Cell(3).Text = CStr(ai_Hours * 50)
+    Invoke(ao_Mod, "grdCmp_EditComplete", li_Row, 3)
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Enter Form 1099 Data > a saved payment with a check number > Void, answered Yes:
+  ''' the payment is stored void (the status the void register reads) under its check number.
+  ''' </summary>
+  <Fact>
+  Public Sub AVoidedForm1099PaymentIsStoredVoid()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      OpenSavedForm1099PaymentWithCheck(Sub(f) f.btnVoid.PerformClick())
+      Assert.Equal(CInt(cEnumB.RecordStatus.Void), CInt(Scalar("SELECT Status FROM aPa")))
+      Assert.Equal(1001, CInt(Scalar("SELECT CheckNumber FROM aPa")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Enter Form 1099 Data > a saved 500.00 payment with a check number > Void and
+  ''' Modify: frmPaMod shows the year to date with the payment once, 300.00 typed and OK keep the
+  ''' old payment as a void under its check number and save a new active payment of 300.00.
+  ''' </summary>
+  <Fact>
+  Public Sub AVoidedAndModifiedForm1099PaymentKeepsTheVoidAndSavesANewActivePayment()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      OpenSavedForm1099PaymentWithCheck(Sub(f) f.btnVoidAndModify.PerformClick())
+      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+      Assert.Equal("500.00", lo_Mod.lblSumCmpYTD.Text)
+      EnterForm1099Amount(lo_Mod, 6)
+      Assert.Equal("300.00", lo_Mod.lblSumCmpYTD.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(CInt(cEnumB.RecordStatus.Void), CInt(Scalar("SELECT Status FROM aPa WHERE CheckNumber = ?", 1001)))
+      Assert.Equal(500D, CDec(Scalar("SELECT GrossPay FROM aPa WHERE CheckNumber = ?", 1001)))
+      Assert.Equal(CInt(cEnum.Status.Active), CInt(Scalar("SELECT Status FROM aPa WHERE CheckNumber = ?", -1)))
+      Assert.Equal(300D, CDec(Scalar("SELECT GrossPay FROM aPa WHERE CheckNumber = ?", -1)))
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPa")))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Enter Payroll Data > a saved pay > Modify (frmPySelExisting): frmPyMod shows the
   ''' year to date with the 600.00 pay once, 30 hours instead of 40 and OK save the pay as 450.00, and
   ''' it stays an active pay that the pay date's list still shows.
@@ -370,6 +451,74 @@ Public Class ActivitiesMenuTests
       Invoke(lo_Sel, "Fill")
       Assert.Equal(1, lo_Sel.lstWithRecords.Items.Count)
       Assert.Equal(CInt(cEnum.Status.Deleted), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", la_Ids(0))))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Enter Payroll Data for two employees with check number 1001 typed for the first, then the pay
+  ''' date's list with the first pay chosen and frmPySelExisting answered with ao_Action.
+  ''' </summary>
+  Private Shared Function OpenSavedPayWithCheck(ByVal ao_Action As Action(Of RenbeTix.frmPySelExisting)) As Integer()
+    Dim la_Ids As Integer() = EnterPayrollForTwo(ao_Typed:=Sub(f) If f.txtEmployee.Text.Contains("Alvarez") Then f.txtCheckNumber.Text = "1001")
+    Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstWithRecords.SetSelected(0, True)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmPySelExisting)(ao_Action, lo_Failures)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Return la_Ids
+  End Function
+
+  ''' <summary>
+  ''' Activities > Enter Payroll Data > a saved pay with a check number > Void (frmPySelExisting),
+  ''' answered Yes: the pay is stored void (the status the check and void registers read) under its
+  ''' check number, and the pay date's list shows only the other pay.
+  ''' </summary>
+  <Fact>
+  Public Sub AVoidedPayIsStoredVoidAndLeavesThePayDatesList()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim la_Ids As Integer() = OpenSavedPayWithCheck(Sub(f) f.btnVoid.PerformClick())
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(1, lo_Sel.lstWithRecords.Items.Count)
+      Assert.Equal(CInt(cEnumB.RecordStatus.Void), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(1001, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPy")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Activities > Enter Payroll Data > a saved 600.00 pay with a check number > Void and Modify:
+  ''' frmPyMod shows the year to date with the pay once, 30 hours instead of 40 and OK keep the old
+  ''' pay as a void under its check number and save a new active pay of 450.00 with no check number.
+  ''' </summary>
+  <Fact>
+  Public Sub AVoidedAndModifiedPayKeepsTheVoidAndSavesANewActivePay()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim la_Ids As Integer() = OpenSavedPayWithCheck(Sub(f) f.btnVoidAndModify.PerformClick())
+      Dim lo_Mod As RenbeTix.frmPyMod = OpenForm(Of RenbeTix.frmPyMod)()
+      Assert.Contains("Alvarez", lo_Mod.txtEmployee.Text)
+      Assert.Equal("600.00", lo_Mod.lblSumIncYTD.Text)
+      EnterHours(lo_Mod, 30D)
+      Assert.Equal("450.00", lo_Mod.lblSumIncYTD.Text)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      Invoke(lo_Sel, "Fill")
+      Assert.Equal(2, lo_Sel.lstWithRecords.Items.Count)
+      Assert.Equal(CInt(cEnumB.RecordStatus.Void), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(600D, CDec(Scalar("SELECT GrossPay FROM aPy WHERE Id = ?", la_Ids(0))))
+      Assert.Equal(1001, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", la_Ids(0))))
+      Dim li_IdEm As Integer = CInt(Scalar("SELECT IdEm FROM aPy WHERE Id = ?", la_Ids(0)))
+      Dim li_New As Integer = CInt(Scalar("SELECT Id FROM aPy WHERE IdEm = ? AND Id <> ?", li_IdEm, la_Ids(0)))
+      Assert.Equal(CInt(cEnum.Status.Active), CInt(Scalar("SELECT Status FROM aPy WHERE Id = ?", li_New)))
+      Assert.Equal(450D, CDec(Scalar("SELECT GrossPay FROM aPy WHERE Id = ?", li_New)))
+      Assert.Equal(-1, CInt(Scalar("SELECT CheckNumber FROM aPy WHERE Id = ?", li_New)))
     End Using
   End Sub
 
