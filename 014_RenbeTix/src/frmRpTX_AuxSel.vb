@@ -33,7 +33,7 @@ Partial Public Class frmRpTX_AuxSel
         With lst
             .DisplayMember = "Display"
             .Items.Add(New cListItem(clsRpController.GetTitle(cEnumR.RpIdentifier.TX_Due_by_Payer, "", 0), False, cEnumR.RpIdentifier.TX_Due_by_Payer))
-            ' The second argument is True only for the sales and purchases summaries. It becomes
+            ' The second argument is True only for the two subject wage summaries. It becomes
             ' the item's Flag, which decides whether Setup is enabled.
             .Items.Add(New cListItem(clsRpController.GetTitle(cEnumR.RpIdentifier.TX_Sales_Summary, "", 0), True, cEnumR.RpIdentifier.TX_Sales_Summary))
             .Items.Add(New cListItem(clsRpController.GetTitle(cEnumR.RpIdentifier.TX_Purchases_Summary, "", 0), True, cEnumR.RpIdentifier.TX_Purchases_Summary))

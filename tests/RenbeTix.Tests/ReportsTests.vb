@@ -653,11 +653,11 @@ Public Class ReportsTests
     CompanyWithTwoPayrolls()
     RenbeTix.modMain.fMain.mnuMode.PerformClick()
     Application.DoEvents()
-    ' Form 1099 Reports window (its Report Stacks tab), Add: the summary income report and the check
-    ' register, picked by the titles the report tree shows, added, a name, then OK.
+    ' Form 1099 Reports window (its Report Stacks tab), Add: Form 941, the summary income report and the
+    ' check register, picked by the titles the report tree shows, added, a name, then OK.
     Dim lo_Failures As New List(Of Exception)
     CheckTests.WhenShown(Of RenbeTix.frmRpStackMod)(Sub(f)
-                                                     For Each la_Pick As String() In {New String() {"Payroll Summary Reports", "Summary Report - Income"}, New String() {"Payroll Pay Date Reports", "Check Register Report"}}
+                                                     For Each la_Pick As String() In {New String() {"Payroll Tax Reports", "Form 941 Employer's Quarterly Federal Tax Return"}, New String() {"Payroll Summary Reports", "Summary Report - Income"}, New String() {"Payroll Pay Date Reports", "Check Register Report"}}
                                                        f.tre.SelectedNode = f.tre.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = la_Pick(0)).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = la_Pick(1))
                                                        f.btnAdd.PerformClick()
                                                      Next
@@ -674,7 +674,8 @@ Public Class ReportsTests
       lo_Sel.btnStackAdd.PerformClick()
       Application.DoEvents()
       Assert.Empty(lo_Failures)
-      Assert.Equal(2, lo_Sel.lstStack.Items.Count)
+      Assert.Equal("Form 941 Employer's Quarterly Federal Tax Return", CType(lo_Sel.lstStack.Items(0), RenbeTix.clsRpStackItem).Title)
+      Assert.Equal(3, lo_Sel.lstStack.Items.Count)
       CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
                                                     f.rdoRange.Checked = True
                                                     f.dtpStart.Value = #1/1/2026#
@@ -687,7 +688,7 @@ Public Class ReportsTests
       Assert.Empty(lo_Watch.Messages)
       lo_Sel.Close()
     End Using
-    ' The stack ran the summary, then the check register, which printed last.
+    ' The stack ran Form 941 and the summary, then the check register, which printed last.
     Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
     Assert.Equal(cEnumR.RpIdentifier.PD_CheckRegister, lo_Rp.Identifier)
     Assert.True(lo_Rp.IsStacked)

@@ -1080,6 +1080,96 @@ Public Class TaxReportsTests
     Assert.Empty(lo_Failures)
   End Sub
 
+  ''' <summary>Runs the list's selected report with OK over the first quarter the dates window asks.</summary>
+  Private Shared Sub RunFromList(ByVal ao_OK As Button)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      ao_OK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(#3/31/2006#, RenbeTix.modMain.go_RpController.DateEnd)
+  End Sub
+
+  <Fact>
+  Public Sub TheLocalTaxReportsAreTitledAndEachRunsOverTheQuarterAsked()
+    StartWithCompany("Canton Tile")
+    For Each ls_Title As String In {"Canton Schools", "Akron Schools"}
+      Dim lo_Tax As New N06S.clsCoDed(cEnum.TaxDed.LocalTax)
+      lo_Tax.Title = ls_Title
+      lo_Tax.Abbreviation = ls_Title.Split(" "c)(0)
+      lo_Tax.Calculation = cEnum.DedCalculation.OH_School
+      lo_Tax.Rate0 = 1.5D
+      lo_Tax.Save()
+    Next
+    Dim li_Canton As Integer = ActivitiesMenuTests.CoDed("Canton Schools")
+    Dim lc_Tax As Decimal = PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "Canton").SelectMany(Function(p) p.DedAL.Cast(Of N06S.clsPyDed)()).Where(Function(d) d.IdCoDed = li_Canton).Sum(Function(d) d.Amount)
+    Assert.True(lc_Tax > 0)
+
+    ' Reports > Tax Reports > Local Tax Reports, All Local Taxes: the combined report, then each tax's three reports.
+    RenbeTix.modMain.fMain.mnuRpTX_LocalReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_LocalSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_LocalSel)().Single()
+    Assert.Equal({"Combined Local Tax Report", " ", "Canton Schools Withholding Report", "Canton Schools by Employee Report", "Canton Schools by Employee Report with Addresses",
+                  " ", "Akron Schools Withholding Report", "Akron Schools by Employee Report", "Akron Schools by Employee Report with Addresses"},
+                 lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display).ToArray())
+    For Each li_Row As Integer In {0, 2, 3, 4}
+      lo_Sel.lst.SelectedIndex = li_Row
+      RunFromList(lo_Sel.btnOK)
+      Assert.Equal(CType(lo_Sel.lst.SelectedItem, cListItem).Display.Replace(" with Addresses", ""), RenbeTix.modMain.go_RpController.Title)
+      Assert.Equal(1, DrawPages())
+      Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+      Application.DoEvents()
+    Next
+    ' The by-employee report (with addresses, the last run) totals the employee's Canton tax.
+    Dim lo_Totals As Object = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_LocalByEmployeeWithAddress), "mo_RowDataAL").Cast(Of Object)().Last()
+    Assert.Equal(lc_Tax, FieldOf(Of Decimal)(lo_Totals, "Amount"))
+    lo_Sel.Close()
+  End Sub
+
+  <Fact>
+  Public Sub TheAuxiliaryTaxReportsAreTitledAndEachRunsOverTheQuarterAsked()
+    StartWithCompany("Gannet Diner")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1)
+
+    ' Reports > Tax Reports > Auxiliary Tax Reports: the four auxiliary reports; the by-employee one then lists the employees to pick.
+    RenbeTix.modMain.fMain.mnuRpTX_AuxReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_AuxSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_AuxSel)().Single()
+    Assert.Equal({"Social Security and Medicare Recap Report", "Subject Wages Summary Report", "Subject Wages Summary by Employee Report", "Excess Tips Report"},
+                 lo_Sel.lst.Items.Cast(Of cListItem)().Select(Function(i) i.Display).ToArray())
+    For li_Row As Integer = 0 To 3
+      lo_Sel.lst.SelectedIndex = li_Row
+      RunFromList(lo_Sel.btnOK)
+      Assert.Equal(CType(lo_Sel.lst.SelectedItem, cListItem).Display, RenbeTix.modMain.go_RpController.Title)
+      If li_Row = 2 Then
+        Application.OpenForms.OfType(Of RenbeTix.frmRpEmSel)().Single().Close()
+      Else
+        Assert.True(DrawPages() > 0)
+        Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+      End If
+      Application.DoEvents()
+    Next
+    ' Setup of the subject wage summary: the auxiliary report setup.
+    Dim ls_Caption As String = ""
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup)(Sub(f)
+                                                             ls_Caption = f.Text
+                                                             f.btnCancel.PerformClick()
+                                                           End Sub, lo_Failures)
+    lo_Sel.lst.SelectedIndex = 1
+    lo_Sel.btnSetup.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("Auxiliary Report Setup", ls_Caption)
+    lo_Sel.Close()
+  End Sub
+
   ''' <summary>A recipient of form MISC paid 1,500.00 nonemployee compensation at the end of each of the first two quarters, then Switch Mode into 1099 mode.
   ''' With a rate, the company's federal income tax (or the tax of the anchor given) is withheld at that percentage. For another form type, the company first gets a compensation of that form in its default box with the report code given (as its Setup compensation list adds one) and the recipient, who starts with its form's first compensation, is given it (as the recipient's Compensations Add does) and paid that.</summary>
   Friend Shared Sub PayRecipientIn1099Mode(ByVal as_Last As String, ByVal as_SSAN As String, Optional ByVal ae_FormType As cEnum.Form1099Type = cEnum.Form1099Type.MISC, Optional ByVal ai_ReportCode As Integer = 0, Optional ByVal ac_FedRate As Decimal = 0, Optional ByVal ae_TaxAnchor As cEnum.TaxAnchor = cEnum.TaxAnchor.Fed)
