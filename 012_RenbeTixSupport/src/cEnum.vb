@@ -1590,9 +1590,9 @@ Public Class cEnum
         Accounts_Payable_Adjustment = 503
         AccountTip = DpoLine
         AccountTipRefund = DpoLineRefund
-        AdjustmentCredit = 506
-        AdjustmentDebit = 507
-        Adjustments = 508
+        AdjustmentCredit = RoundingCredit
+        AdjustmentDebit = RoundingDebit
+        Adjustments = RoundingDebit
         Advance = NonMonetary
         AGENCY_LIABILITY = DpoAmount
         Amount = DpoAmount
@@ -1629,7 +1629,7 @@ Public Class cEnum
         CoDed = CoDeduction
         CoDposCheckingDefault = DpoAmount
         Company = 544
-        CompanyDeduction = 545
+        CompanyDeduction = Deduction
         CompanyIncomeAmount = 546
         CompanyTax = 547
         CoTaxEr = CoDed
@@ -1662,7 +1662,7 @@ Public Class cEnum
         Employee_Paid_Incomes = 575
         Employee_Payroll_Additions = 576
         Employee_Payroll_Deductions = 577
-        EmployeeDeduction = 578
+        EmployeeDeduction = Tax
         EmployeeDefault = 579
         EMPLOYER_DED = CoDeduction
         EMPLOYER_DEDUCTION = CoDeduction
@@ -1770,7 +1770,7 @@ Public Class cEnum
         Refunds = DpoLineRefund
         ReportableCompensations = Compensation
         ReportableTaxes = Tax
-        ReverseAdjustments = 686
+        ReverseAdjustments = RoundingCredit
         Rounding = 687
         RoundingOffset = 688
         Spacer = 689
@@ -3438,7 +3438,7 @@ Public Class cEnum
     End Enum
 
     Public Enum Deduction
-        DeduCompany = 1
+        DeduCompany = DedPayer.Company
         Employee_Contribution_Deferred = 2
         Employee_Contribution_Percent = 3
         Employee_ContributionGross_Percent = 4

@@ -1120,7 +1120,7 @@ Public Class cEnumB
     ADP = 115
     AutoProfitCenter = 116
     AX_Basic = Expand
-    C_StoreBooks_GL = 118
+    C_StoreBooks_GL = CMiSolutions
     Charter2000 = Charter
     CharterGL = Charter
     CheckPeachtree = Business
@@ -1161,7 +1161,7 @@ Public Class cEnumB
     JobBalanceFile = 156
     Milestone = 157
     Money = MicrosoftMoney
-    MS_IIF = 159
+    MS_IIF = CMiSolutions
     OpenPayroll = 160
     OpenProduction = 161
     Pay_Bank_ACH = Business

@@ -850,6 +850,72 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' C-Store Books' payroll accounts typed in its Setup's account window (each row through the C-Store
+  ''' Books dialog its Accounts button opens) are the ones its export writes: the 800.00 pay's wages
+  ''' and employer taxes debited, its withholding, employer taxes and net pay credited, balanced, none
+  ''' missing.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollToCStoreBooksOnTheAccountsItsSetupSaves()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Cedar Gap Fuel")), "glexport.txt")
+    RenbeTix.modMain.fMain.mnuExportPayroll.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmExSel = RenbeTix.modMain.fMain.MdiChildren.OfType(Of RenbeTix.frmExSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "C-Store Books")
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
+      Sub(f)
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
+          Sub(a)
+            ' Each row's account is its side and title, e.g. "C Social Security".
+            For Each lo_Item As ListViewItem In a.lsv.Items
+              lo_Item.Selected = True
+              Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
+              If {cEnum.ExFamily.NetPay, cEnum.ExFamily.Adjustments, cEnum.ExFamily.ReverseAdjustments}.Contains(CType(CInt(lo_Item.SubItems(1).Text), cEnum.ExFamily)) Then
+                CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                                Assert.StartsWith("C-Store Books", d.Text)
+                                                                                d.txtAccount.Text = ls_Account
+                                                                                d.btnOK.PerformClick()
+                                                                              End Sub, lo_Failures)
+              Else
+                CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(Sub(d)
+                                                                               Assert.StartsWith("C-Store Books", d.Text)
+                                                                               For li_Row As Integer = 0 To d.grd.Rows - 1
+                                                                                 d.grd.Row(li_Row).Cell(1).Text = ls_Account
+                                                                               Next
+                                                                               d.btnOK.PerformClick()
+                                                                             End Sub, lo_Failures)
+              End If
+              a.btnAccounts.PerformClick()
+            Next
+            a.btnClose.PerformClick()
+          End Sub, lo_Failures)
+        f.btnPy.PerformClick()
+        f.btnOK.PerformClick()
+      End Sub, lo_Failures)
+    lo_Sel.btnSetup.PerformClick()
+    Assert.Empty(lo_Failures)
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("C-Store Books")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+    ' Job, account, date, debit, credit, title, check, name: each line on its side's account.
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
+    Assert.Equal({"D Regular Hourly Wages", "D Social Security - Company", "D Medicare - Company", "D Federal Unemployment Insurance"},
+                 la_Rows.Where(Function(r) r(3) <> "").Select(Function(r) r(1)).ToArray())
+    Assert.All(la_Rows, Sub(r) Assert.Equal(If(r(3) <> "", "D ", "C ") & r(5), r(1)))
+    Assert.Equal(867.6, la_Rows.Sum(Function(r) Val(r(3))), 2)
+    Assert.Equal(867.6, la_Rows.Sum(Function(r) Val(r(4))), 2)
+  End Sub
+
+  ''' <summary>
   ''' Comp-U-Floor's and Juris's Setup, from File > Export > Payroll Data: Comp-U-Floor's closes on
   ''' OK with the company and store numbers typed in it, Juris's opens on its payroll accounts; each
   ''' shows what was typed in it when it opens again.
