@@ -2030,7 +2030,7 @@ Public Class cEnum
         NonEmployeeComp = MISC_NonEmployeeCompensation
         NonQualifiedDeferred = 291
         NonTaxableDistributions = DIV_NonDividend
-        NoValue = 293
+        NoValue = NoBox
         NSF = 294
         OrdinaryDividends = DIV_OrdinaryDividends
         Other = NONE
@@ -3132,7 +3132,7 @@ Public Class cEnum
         FTA_FederalTaxAdjustmets = FedAdd
         GamblingWinnings = FedBackup
         IEX_InvestmentExpanse = 301
-        NoAnchor = 1015
+        NoAnchor = DpoLineAnchor.NoAnchor
         NYC = FedBackup
         PaPeriodResults = Fed
         PEA_PayrollEarlyWythdrawalPenalty = 300
@@ -3160,7 +3160,7 @@ Public Class cEnum
         Amount = Fixed
         Auto1 = 8
         Auto2 = 9
-        CheckNumber = 10
+        CheckNumber = Fixed
         DeductionOnlyAmount = 11
         Enterable = Variable
         eSAI = Fixed
@@ -3172,15 +3172,15 @@ Public Class cEnum
         FicaEmployer = 18
         FixedAmount = 5
         Flat_Dollars = 19
-        FlatAmount = 20
+        FlatAmount = Hourly
         FlatRate = 21
         HourlyRate = 6
-        hoursPerDollarGross = 22
+        hoursPerDollarGross = Variable
         Imported = 23
         InverseAmount = 24
         InversePercent = 25
-        NoValue = 26
-        NumberOfHour = 27
+        NoValue = Percent
+        NumberOfHour = Percent
         OPA = 28
         OverFixed = 29
         OverPercent = 30

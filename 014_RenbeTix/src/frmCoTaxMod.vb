@@ -193,7 +193,7 @@ Partial Public Class frmCoTaxMod
                 txtRate.Text = Format(mo_CoTax.Basis, "0.00")
             Case cEnum.TaxCalculation.FlatAmount, cEnum.TaxCalculation.NumberOfHour
                 lblRate.Text = "Rate:"
-                txtRate.Text = Format(mo_CoTax.Basis, "0.00####")
+                txtRate.Text = Format(mo_CoTax.Rate, "0.00####")
         End Select
     End Sub
     '---------------------------------------------------------------------------------------

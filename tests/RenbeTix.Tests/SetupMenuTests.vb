@@ -1462,4 +1462,48 @@ Public Class SetupMenuTests
     Assert.Equal(12D, lo_Py.DedAL.Cast(Of N06S.clsPyDed)().Single(Function(d) d.IdCoDed = li_Union).Amount)
   End Sub
 
+  ''' <summary>
+  ''' 1099 mode, Setup > Company > Form 1099 Taxes: Modify on the Federal Income Tax shows its percent
+  ''' and 25 % rate, and a changed rate is saved where the payment takes it; Add saves a new tax.
+  ''' </summary>
+  <Fact>
+  Public Sub TheCompany1099TaxWindowShowsAndSavesTheFederalRateAndAddsATax()
+    StartWithCompany("Juniper Ridge Leasing")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    lo_Main.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      lo_Main.mnuSetup1099Tax.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoRp)
+      Assert.True(lo_List.Visible)
+      lo_List.lst.SelectedIndex = lo_List.lst.Items.Cast(Of RenbeTix.Support.cListItem)().ToList().FindIndex(Function(i) i.Display.Trim() = "Federal Income Tax")
+      Dim ls_Shown As String = ""
+      Using lo_On As New OnForm(Of RenbeTix.frmCoTaxMod)(Sub(f)
+                                                           ls_Shown = f.cboCalculation.Text & " " & f.lblRate.Text & " " & f.txtRate.Text
+                                                           f.txtRate.Text = "20"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_List.btnModify.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Fed: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal("Percent of Compensation Rate: 25.00", ls_Shown)
+      Dim li_Fed As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Title = 'Federal Income Tax'"))
+      Assert.Equal(20D, New N06S.clsPaTax(li_Fed, 0, True).Rate)
+
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCoTaxMod)(Sub(f)
+                                                           f.txtTitle.Text = "County Levy"
+                                                           f.txtRate.Text = "1.5"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Add: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Equal(li_Count + 1, lo_List.lst.Items.Count)
+      Assert.Equal(1.5D, CDec(ActivitiesMenuTests.Scalar("SELECT Rate FROM aCoTax WHERE Title = 'County Levy'")))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
