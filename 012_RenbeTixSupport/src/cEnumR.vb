@@ -1212,10 +1212,10 @@ Public Class cEnumR
 		FR_V_941 = CON_US_Form941
 		FR_W2Form = TX_US_FormW2
 		FR_W2Transm = TX_US_FormW3
-		FUTA_ExemptList = 30410
-		FUTA_Form940 = 30411
-		FUTA_Form940EZ = 30412
-		FUTA_WageList = 30413
+		FUTA_ExemptList = TX_US_Form940_ExemptList
+		FUTA_Form940 = TX_US_Form940
+		FUTA_Form940EZ = TX_US_Form940EZ
+		FUTA_WageList = TX_US_Form940_WageList
 		Future302 = 302
 		FutureAccRec = SM_User2
 		FuturePayables = SM_User2_1099
@@ -2257,7 +2257,7 @@ Public Class cEnumR
 		rpTX_Form1099NEC_Sel = 1633
 		rpTX_Form1099R_Sel = TX_US_Form1099R
 		rpTX_FormW2_Sel = TX_US_FormW2
-		rpTX_FUTA = 1636
+		rpTX_FUTA = TX_US_FUTA
 		RpTX_GA_DOL4NII = 1637
 		RpTX_HI_UCB6 = 1638
 		RpTX_IA_655300 = 1639
@@ -2878,11 +2878,11 @@ Public Class cEnumR
 		TX_Form1099INT = 1163
 		TX_Form1099MISC = 1164
 		TX_Form1099R = 1165
-		TX_Form940 = 1167
+		TX_Form940 = TX_US_Form940
 		TX_Form940_Exempt = 1168
 		TX_Form940_New = 1169
 		TX_Form940_Wages = 1170
-		TX_Form940EZ = 1171
+		TX_Form940EZ = TX_US_Form940EZ
 		TX_Form940EZ_New = 1172
 		TX_Form940Schedule_ChgQrtr = 1173
 		TX_Form940Schedule_DetYear = 1174

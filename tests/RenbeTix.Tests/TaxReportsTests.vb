@@ -1558,6 +1558,57 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub TheFUTAReportsWindowsFormsAndListsAreTitledAndForm940HasTheYearsFUTAWages()
+    StartWithCompany("Copperbeech Dairy")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #5/12/2006#})
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Run As Func(Of RenbeTix.Controls.ReportButton, Boolean, String) =
+      Function(ao_Button, ab_AsksDates)
+        If ab_AsksDates Then CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                                            f.rdoAnnual.Checked = True
+                                                                            f.btnOK.PerformClick()
+                                                                          End Sub, lo_Failures)
+        CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()
+        Application.DoEvents()
+        Assert.Empty(lo_Failures)
+        Assert.True(DrawPages() >= 1)
+        Dim lo_Report As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible)
+        Assert.Equal(RenbeTix.modMain.go_RpController.Title, lo_Report.ppv.Document.DocumentName)
+        lo_Report.Close()
+        Application.DoEvents()
+        Return RenbeTix.modMain.go_RpController.Title
+      End Function
+
+    ' Reports window, Tax tab, FUTA Reports...: the FUTA window; its Form 940 Setup asks the 940's questions.
+    RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+    lo_Sel.tbs.SelectedTab = lo_Sel.tabTax
+    CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lo_Sel.rpbTX_FUTA), Button).PerformClick()
+    Application.DoEvents()
+    Dim lo_FUTA As RenbeTix.frmRpTX_FUTA = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_FUTA)().Single()
+    Dim lb_Questions As Boolean = False
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form940_Setup)(Sub(f)
+                                                              lb_Questions = f.grp940.Visible
+                                                              f.btnCancel.PerformClick()
+                                                            End Sub, lo_Failures)
+    GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_FUTA.rpb940, {Nothing, Nothing})
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.True(lb_Questions)
+
+    ' Each button's report runs, prints and is titled; Form 940 holds the year's FUTA wages.
+    Assert.Equal("Form 940 Employer's Annual Federal Unemployment (FUTA) Tax Return", lo_Run(lo_FUTA.rpb940, True))
+    Assert.Equal(1600D, RenbeTix.clsRpTX_Form940.mc_TotalPayments)
+    Assert.Equal(SumOfPays(lo_Pys, True, cEnum.DedAnchor.FUTA), RenbeTix.clsRpTX_Form940.mc_TaxableWages)
+    Assert.Equal("Form 940-EZ Employer's Annual Federal Unemployment (FUTA) Tax Return", lo_Run(lo_FUTA.rpb940EZ, False))
+    Assert.Equal("Federal Unemployment (FUTA) Wage List", lo_Run(lo_FUTA.rpbWageList, True))
+    Assert.Equal("Federal Unemployment (FUTA) Exempt List", lo_Run(lo_FUTA.rpbExemptList, True))
+    lo_FUTA.Close()
+    lo_Sel.Close()
+  End Sub
+
+  <Fact>
   Public Sub TheMissouriWageFileHoldsTheEmployeesQuarterWages()
     StartWithCompany("Riverbend Mercantile")
     AddStateUI("MO", "Missouri")
