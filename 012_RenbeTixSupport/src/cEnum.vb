@@ -3497,7 +3497,7 @@ Public Class cEnum
     End Enum
 
     Public Enum enumPyStatus
-        psModified = 1
+        psModified = Status.Modified
         psPaid = Status.Active
     End Enum
 
@@ -3849,9 +3849,9 @@ Public Class cEnum
     End Enum
 
     Public Enum TmStatus
-        Reg = 1
-        Posted = 2
-        Posting = 3
+        Reg = Status.Processed
+        Posted = Status.Active
+        Posting = Status.Processed
     End Enum
 
     Public Enum UseEarn

@@ -140,7 +140,7 @@ Partial Public Class clsPy
         End If
 
         'If not paybytime the record will have a status of reg which has a value of 1, yet
-        'time records will have a status of reg which has a value of 10.  Using a status of 1 thru the code causes
+        'time records will have a status of reg which has a value of 11 (Processed).  Using a status of 1 thru the code causes
         'all time records to be seen as eligible no matter what the time status is
         If mb_PayByTime AndAlso me_Status <> cEnum.Status.Pending Then
             lo_Cmd.CommandText = "UPDATE aTm SET Status = " & cEnum.TmStatus.Reg & " WHERE IdPy = " & CStr(mi_Id)

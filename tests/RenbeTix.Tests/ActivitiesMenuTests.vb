@@ -390,7 +390,8 @@ Public Class ActivitiesMenuTests
   ''' Activities > Enter Timesheet Data: frmTmSel lists both employees; Enter opens the company's
   ''' timesheet mode (A, hours by day) where a week of hours is typed in day by day and saved;
   ''' Process (frmTmProcess) turns the week into a payroll for each, calculated and saved, and marks
-  ''' the timesheet entries processed.
+  ''' the timesheet entries processed. The first pay opened in Enter Payroll Data and saved keeps its
+  ''' week processed, so processing the week again for the next pay date makes no second pay.
   ''' </summary>
   <Fact>
   Public Sub TimesheetWeekBecomesAPayroll()
@@ -440,6 +441,32 @@ Public Class ActivitiesMenuTests
       Assert.Equal(600D, lo_PyB.GrossPay)
       Assert.Equal(600D - 37.2D - 8.7D - 65.77D, lo_PyA.NetPay)
       Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM aTm WHERE IdPy = 0 OR IdPy IS NULL OR Status <> ?", CInt(cEnum.Status.Processed))))
+
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_PySel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_PySel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_PySel, "Fill")
+      Dim lo_Again As New RenbeTix.frmPyMod(New ArrayList From {lo_PySel.lstWithRecords.Items(0)}, md_PayDate, md_PayDate, md_PayDate)
+      RenbeTix.modMain.go_FormStack.Push(lo_PySel)
+      lo_Again.Show()
+      lo_Again.FirstTry()
+      Application.DoEvents()
+      lo_Again.btnOK.PerformClick()
+      Application.DoEvents()
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataTime)
+      lo_Sel = OpenForm(Of RenbeTix.frmTmSel)()
+      lo_Sel.lst.SetSelected(0, True)
+      lo_Sel.lst.SetSelected(1, True)
+      lo_Sel.btnProcess.PerformClick()
+      Application.DoEvents()
+      lo_Process = OpenForm(Of RenbeTix.frmTmProcess)()
+      lo_Process.dtpStart.Value = md_PayDate.AddDays(-4)
+      lo_Process.dtpEnd.Value = md_PayDate
+      lo_Process.dtpPayDate.Value = md_PayDate.AddDays(7)
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aPy")))
     End Using
   End Sub
 

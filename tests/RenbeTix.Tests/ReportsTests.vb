@@ -1276,6 +1276,40 @@ Public Class ReportsTests
     Assert.True(CDec(lo_T.GetField("FedWH").GetValue(lo_Row)) > 0)
   End Sub
 
+  ''' <summary>
+  ''' Timesheet Summary with "Employees with Unprocessed Data" chosen in its setup lists the employee
+  ''' whose time card is entered, and with "Employees with Processed Data" the one whose card Process
+  ''' Timesheets marked processed.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetSummaryListsTheEmployeesWithUnprocessedOrWithProcessedTimeCards()
+    NewCompany("Aspen Row Nursery")
+    For Each ls_Last As String In {"Okafor", "Lindqvist"}
+      Dim lo_Em As New N06S.clsEm(ls_Last.Substring(0, 3), 0, "OH")
+      lo_Em.Name.Last = ls_Last
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.Save()
+      Dim lo_Tm As New RenbeTix.clsTm(lo_Em.Id, N06S.TGeneral.ppTmMode.A_Mode)
+      lo_Tm.PunchIn = PayDate1
+      lo_Tm.Hours = 8D
+      If ls_Last = "Lindqvist" Then lo_Tm.Status = cEnum.Status.Processed
+      lo_Tm.Save()
+    Next
+    For Each ls_Last As String In {"Okafor", "Lindqvist"}
+      Dim lo_Setup As New RenbeTix.frmRpTM_Summary_Setup
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.cboInclude.SelectedIndex = If(ls_Last = "Okafor", 2, 3)
+      lo_Setup.btnOK.PerformClick()
+      Generate(cEnumR.RpIdentifier.TM_Summary, PayDate1, PayDate1)
+      Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpTM_Summary).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+      Dim ls_Names As String = String.Join("|", lo_List.Cast(Of Object)().Select(Function(r) CStr(r.GetType().GetField("Name").GetValue(r))))
+      Assert.Contains(ls_Last, ls_Names)
+      Assert.DoesNotContain(If(ls_Last = "Okafor", "Lindqvist", "Okafor"), ls_Names)
+    Next
+  End Sub
+
   ''' <summary>Clicks a report button's Run button (a ReportButton of frmRpSel / frmRpSel1099).</summary>
   Private Shared Sub ClickRun(ByVal ao_Button As RenbeTix.Controls.ReportButton)
     CType(GetType(RenbeTix.Controls.ReportButton).GetProperty("btnRun", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ao_Button), Button).PerformClick()

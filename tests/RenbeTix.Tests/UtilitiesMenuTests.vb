@@ -460,6 +460,41 @@ Public Class UtilitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The tech window's Time action removes the timesheet entries of modified pays only: an entry
+  ''' paid in an active pay stays.
+  ''' </summary>
+  <Fact>
+  Public Sub TechSupportsTimeActionKeepsTheEntriesOfActivePays()
+    PaidCompany("Cedar Gate Bakery")
+    Dim lo_Conn As OleDbConnection = RenbeTix.modMain.go_Company.Connection
+    Dim lo_Tm As New RenbeTix.clsTm(CInt(New OleDbCommand("SELECT Id FROM aEm", lo_Conn).ExecuteScalar()), N06S.TGeneral.ppTmMode.A_Mode)
+    lo_Tm.PunchIn = FirstPay
+    lo_Tm.Hours = 8D
+    lo_Tm.IdPy = CInt(New OleDbCommand("SELECT MIN(Id) FROM aPy", lo_Conn).ExecuteScalar())
+    lo_Tm.Save()
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      lo_Main.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmCoSel.DefInstance.btnTech.PerformClick()
+      Application.DoEvents()
+      Dim lo_Tech As RenbeTix.frmTechSupport = Application.OpenForms.OfType(Of RenbeTix.frmTechSupport)().Single()
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabAction
+      GetType(RenbeTix.frmTechSupport).GetMethod("tbs_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("btnRun_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+        .Invoke(lo_Tech.rpbAction_Time, {Nothing, EventArgs.Empty})
+      Application.DoEvents()
+      Assert.Contains("Timesheet Data: Timesheet data associated with modified payroll records removed", lo_Watch.Messages)
+      lo_Tech.Close()
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+    End Using
+    Assert.Equal(1, CInt(New OleDbCommand("SELECT COUNT(*) FROM aTm", RenbeTix.modMain.go_Company.Connection).ExecuteScalar()))
+  End Sub
+
+  ''' <summary>
   ''' The tech window's Washington State IIF update checks the company's paid pays (two here; their net
   ''' pays match their incomes less the employee's deductions, so none is changed).
   ''' </summary>
