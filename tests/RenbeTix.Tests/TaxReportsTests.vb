@@ -1608,6 +1608,138 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
+  ''' <summary>The open report window's File button: the report sent to a comma-delimited file without heading, quotes or totals; the file's lines.</summary>
+  Private Shared Function SendReportToFile() As String()
+    Dim ls_File As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N") & ".csv")
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(Sub(f)
+                                                    f.txtFile.Text = ls_File
+                                                    f.cboDelimiter.SelectedIndex = cEnumB.RpDelimiter.Comma
+                                                    f.chkHeading.Checked = False
+                                                    f.chkTotals.Checked = False
+                                                    f.chkQuotes.Checked = False
+                                                    f.btnFile.PerformClick()
+                                                    f.Close()
+                                                  End Sub, lo_Failures)
+    Dim lo_Report As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible)
+    Using lo_Watch As New DialogWatch
+      lo_Report.btnFile.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages, Function(m) m.StartsWith("Report to File: The report file has been created"))
+    End Using
+    Assert.Empty(lo_Failures)
+    lo_Report.Close()
+    Application.DoEvents()
+    Return File.ReadAllLines(ls_File)
+  End Function
+
+  <Fact>
+  Public Sub TheFUTAWageAndExemptListsAreSentToAFile()
+    StartWithCompany("Copperbeech Dairy")
+    PayEmployee("101", "Okafor", "212-45-6789", 30D, New Date() {#1/13/2006#, #2/10/2006#})
+    ' Reports > Tax Reports > FUTA Reports > FUTA Wage List, then Exempt List, for the year; the report window's File button.
+    RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_WageList, True)
+    Assert.Single(SendReportToFile(), Function(l) l.StartsWith("212-45-6789,") AndAlso l.EndsWith(",2400.00,0.00,0.00,2400.00"))
+    RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_ExemptList, True)
+    Assert.All(SendReportToFile(), Sub(l) Assert.StartsWith("212-45-6789,", l))
+  End Sub
+
+  <Fact>
+  Public Sub TaxStatusLiabilityAndAuxiliaryReportsAreSentToAFile()
+    StartWithCompany("Harbor Lane Bakery")
+    Dim lc_Taxes As Decimal = 0
+    For Each lo_Py As N06S.clsPy In PayEmployee("101", "Okafor", "212-45-6789", 20D, Quarter1)
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        lc_Taxes += lo_Ded.Amount
+      Next
+    Next
+    Dim lo_Amount As Func(Of String, Integer, Decimal) = Function(l, i) Decimal.Parse(l.Split(","c).Reverse().ElementAt(i), Globalization.CultureInfo.InvariantCulture)
+    ' Reports > Tax Reports > Tax Status, File...: each tax's liability line (its year's total next to last) and deposit line.
+    RenbeTix.modMain.fMain.mnuRpTX_Status.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(lc_Taxes, SendReportToFile().Where(Function(l) Not l.StartsWith("Deposits,")).Sum(Function(l) lo_Amount(l, 1)))
+    ' Tax Liability by Deposit Type, the first quarter: each deposit type's liability.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_LiabilityByDeposit.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(lc_Taxes, SendReportToFile().Sum(Function(l) lo_Amount(l, 0)))
+    ' Auxiliary Tax Reports > Social Security and Medicare Recap Report, the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_AuxReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_AuxSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_AuxSel)().Single()
+    lo_Sel.lst.SelectedIndex = 0
+    RunFromList(lo_Sel.btnOK)
+    Assert.NotEmpty(SendReportToFile())
+    lo_Sel.Close()
+  End Sub
+
+  <Fact>
+  Public Sub TheStateWageListAndWithholdingReportsAreSentToAFile()
+    StartWithCompany("Lockkeeper Mills")
+    AddStateUI("OH", "Ohio")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "OH UI")
+    ' Reports > Tax Reports > State Tax Reports: Ohio's generic wage list and withholding report over the first quarter, each sent to a file.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    For Each le_Id As cEnumR.RpIdentifier In {cEnumR.RpIdentifier.TX_StateWageList, cEnumR.RpIdentifier.TX_StateWH}
+      lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = le_Id)
+      RunFromList(lo_Sel.btnOK)
+      Assert.NotEmpty(SendReportToFile())
+    Next
+    lo_Sel.Close()
+  End Sub
+
+  <Fact>
+  Public Sub Form940sReportWindowSetupAsksThe940sQuestionsAndShowsTheFormAgain()
+    StartWithCompany("Millbrook Cooperage")
+    PayEmployee("101", "Okafor", "123-45-6789", 30D, Quarter1)
+    ' Reports > Tax Reports > FUTA Reports > Form 940, then the report window's Setup button, OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Dim ls_Caption As String = ""
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form940_Setup)(Sub(f)
+                                                              ls_Caption = f.Text & If(f.grp940.Visible, " questions", "")
+                                                              f.btnOK.PerformClick()
+                                                            End Sub, lo_Failures)
+    Dim lo_Report As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible)
+    lo_Report.btnSetup.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(" Form 940 Setup questions", ls_Caption)
+    Assert.False(lo_Report.Visible)
+    Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+  End Sub
+
+  <Fact>
+  Public Sub ConsolidatedReportsForm940And940EZSetupAskTheirOwnQuestions()
+    StartWithCompany("Millbrook Cooperage")
+    ' Reports > Consolidated Reports..., each Form 940 button's Setup link.
+    RenbeTix.modMain.fMain.mnuRpConsolidated.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpCON_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRpCON_Sel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Captions As New List(Of String)
+    For Each lo_Button As RenbeTix.Controls.ReportButton In {lo_Sel.rpbCON_Form940, lo_Sel.rpbCON_Form940EZ}
+      CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form940_Setup)(Sub(f)
+                                                                lo_Captions.Add(f.Text & If(f.grp940.Visible, " 940", "") & If(f.grp940EZ.Visible, " 940-EZ", ""))
+                                                                f.btnCancel.PerformClick()
+                                                              End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Button, {Nothing, Nothing})
+      Application.DoEvents()
+    Next
+    Assert.Empty(lo_Failures)
+    Assert.Equal({" Form 940 Setup 940", " Form 940-EZ Setup 940-EZ"}, lo_Captions)
+    lo_Sel.Close()
+  End Sub
+
   <Fact>
   Public Sub TheMissouriWageFileHoldsTheEmployeesQuarterWages()
     StartWithCompany("Riverbend Mercantile")
