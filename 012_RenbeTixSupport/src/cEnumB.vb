@@ -1912,7 +1912,7 @@ Public Class cEnumB
     NoPermission = 5
     VersionConflict = 6
     Canceled = AlreadyOpen
-    CompanyPasswordRefused = 8
+    CompanyPasswordRefused = BadPassword
     Empty = AlreadyOpen
     Fail = 10
     FileNotFound = Fail
@@ -1923,7 +1923,7 @@ Public Class cEnumB
     NewMasterFileOK = Success
     NoBackup = AlreadyOpen
     NoPeriod = 18
-    NoPrivileges = 19
+    NoPrivileges = PermissionLevel
     Normal = 20
     NormalOK = Success
     NormalOpen = Success

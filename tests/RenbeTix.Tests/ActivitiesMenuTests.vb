@@ -1412,6 +1412,68 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Process Direct Deposit over several companies: a ticked company the user may not
+  ''' open (its permissions saved without Open Company) is logged "No Permission"; once allowed, with
+  ''' company passwords on and its password refused, it is logged "Bad Password".
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositLogNamesACompanyTheUserMayNotOpenAndARefusedPassword()
+    StartWithCompany("Larch Hollow Farm")
+    Dim li_Larch As Integer = RenbeTix.modMain.go_Company.Id
+    RenbeTix.modMain.go_Company.SaveSetting("Program", "Control", cGenB.EncryptString("larch"))
+    ' A second company made by frmCoNew_JET's OK in the same common database becomes the current one.
+    Dim lo_New As New RenbeTix.frmCoNew_JET
+    lo_New.MdiParent = RenbeTix.modMain.fMain
+    RenbeTix.modMain.go_FormStack.Push(lo_New)
+    lo_New.Show()
+    Application.DoEvents()
+    lo_New.txtName.Text = "Juniper Landscaping"
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    SetupMenuTests.CloseWindows()
+    Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, li_Larch, RenbeTix.modMain.go_User.Id)
+    lo_Perm(cEnumB.UserPermission.OpenCompany) = False
+    lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+    Dim lo_Org As New clsDDOrg
+    lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+    lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+    lo_Org.OriginatorACH = "041000124"
+    lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+    lo_Org.DestinationACH = "041000124"
+    lo_Org.DDFileSpec = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      ' The menu's frmDDSel with this originator and only Larch Hollow Farm ticked; its OK, then File.
+      Dim lo_Log As Func(Of String) =
+        Function()
+          MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+          Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+          lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+          lo_Sel.lst.SetItemChecked(lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Larch Hollow Farm"), True)
+          lo_Sel.rdoMany.Checked = True
+          lo_Sel.btnOK.PerformClick()
+          Application.DoEvents()
+          Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+          lo_Process.btnFile.PerformClick()
+          Application.DoEvents()
+          SetupMenuTests.CloseWindows()
+          Return String.Join("|", DirectCast(Field(lo_Process, "ms_Log"), String())) & "|"
+        End Function
+      Assert.Contains("|Larch Hollow Farm|" & vbTab & "No Permission|", lo_Log())
+
+      lo_Perm(cEnumB.UserPermission.OpenCompany) = True
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Required)))
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Company Password", "1")
+      CheckTests.WhenShown(Of RenbeTix.frmMainPassword)(Sub(f) f.btnCancel.PerformClick(), lo_Failures)
+      Assert.Contains("|Larch Hollow Farm|" & vbTab & "Bad Password|", lo_Log())
+      Assert.Empty(lo_Failures)
+      Assert.Equal("Juniper Landscaping", RenbeTix.modMain.go_Company.Name)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' An originator for the current company writing to as_File, and Activities > Process Direct
   ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
   ''' </summary>
