@@ -3719,7 +3719,7 @@ Public Class cEnum
         Restricted = 1
         Unencumbered = 2
         OneCo = 3
-        Permissions = 4
+        Permissions = cEnumB.PasswordOption.Logon
     End Enum
 
     Public Enum ProgramStatus

@@ -1612,19 +1612,10 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
-  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
-  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
-  ''' checking credit (22) of the net.
+  ''' A recipient of form ae_Type whose payments go to a checking account (as the recipient's direct
+  ''' deposit screen saves it), paid 500.00 through Activities > Enter Form 1099 Payment Data.
   ''' </summary>
-  <Theory>
-  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
-  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
-  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
-  <InlineData(cEnum.Form1099Type.R, "PENSION")>
-  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
-    StartWithCompany("Juniper Landscaping")
-    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+  Private Shared Sub PayForm1099ByDirectDeposit(ByVal ae_Type As cEnum.Form1099Type)
     Dim lo_Rc As New clsRc(ae_Type)
     lo_Rc.Name.Last = "Castillo"
     lo_Rc.Name.First = "Rosa"
@@ -1638,25 +1629,42 @@ Public Class ActivitiesMenuTests
     lo_DD.Rate = -1
     lo_DD.TransactionCode = cEnum.DDTransactionCode.ACHCheckingCredit
     lo_DD.Save()
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+    lo_Sel.dtpPayDate.Value = md_PayDate
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstToBePaid.SetSelected(0, True)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+    Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+    lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+    lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+    lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
+    Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+    lo_Mod.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
+  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
+  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
+  ''' checking credit (22) of the net.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
+  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
+  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
+  <InlineData(cEnum.Form1099Type.R, "PENSION")>
+  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
     Using lo_Watch As New DialogWatch
-      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
-      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
-      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
-      lo_Sel.dtpPayDate.Value = md_PayDate
-      Invoke(lo_Sel, "Fill")
-      lo_Sel.lstToBePaid.SetSelected(0, True)
-      lo_Sel.btnEnterData.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
-      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
-      lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
-      lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
-      lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
-      Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
-      lo_Mod.btnOK.PerformClick()
-      Application.DoEvents()
-      Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
-      SetupMenuTests.CloseWindows()
+      PayForm1099ByDirectDeposit(ae_Type)
 
       Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
       Assert.Empty(lo_Watch.Messages)
@@ -1665,6 +1673,30 @@ Public Class ActivitiesMenuTests
       Assert.Equal("88001", ls_Entry.Substring(12, 17).Trim())
       Assert.Equal("0000050000", ls_Entry.Substring(29, 10))
       Assert.Contains("CASTILLO", ls_Entry.Substring(54, 22))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Process Direct Deposit under logon passwords for a user whose rights in the company lack the
+  ''' direct deposit of 1099 payments (EFT): a 1099-INT or 1099-R payment is left out of the file and
+  ''' the log counts it as skipped for lack of permission.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.INT, "INT")>
+  <InlineData(cEnum.Form1099Type.R, "R")>
+  Public Sub Form1099PaymentTheUserMayNotDepositIsLoggedAsSkippedForPermission(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Form As String)
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      PayForm1099ByDirectDeposit(ae_Type)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Logon)))
+      Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, RenbeTix.modMain.go_Company.Id, RenbeTix.modMain.go_User.Id)
+      lo_Perm(cEnumB.UserPermission.EFT) = False
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+
+      Assert.DoesNotContain(ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")), Function(l) l.StartsWith("622"))
+      Assert.Contains(vbTab & "Total Form 1099-" & as_Form & " items skipped because you don't have permission: 1",
+                      DirectCast(Field(Application.OpenForms.OfType(Of RenbeTix.frmDDProcess)().Single(), "ms_Log"), String()))
+      Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
 
