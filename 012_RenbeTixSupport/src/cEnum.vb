@@ -3716,7 +3716,7 @@ Public Class cEnum
     End Enum
 
     Public Enum ProgramAuthorization
-        Restricted = 1
+        Restricted = cEnumB.PasswordOption.Logon
         Unencumbered = 2
         OneCo = 3
         Permissions = cEnumB.PasswordOption.Logon

@@ -1474,6 +1474,38 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Process Direct Deposit under logon passwords for a user whose rights in the company lack the
+  ''' direct deposit of payroll: both employees' deposits are left out of the file and the log
+  ''' counts them as skipped for lack of permission.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollDepositsTheUserMayNotProcessAreLoggedAsSkippedForPermission()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_DD As New clsEmDD(ao_Em.Id)
+          lo_DD.ListPosition = 1
+          lo_DD.BankACH = "041000124"
+          lo_DD.Account = "7000" & ao_Em.Id
+          lo_DD.Calculation = cEnum.DDCalculation.Amount
+          lo_DD.Rate = -1
+          lo_DD.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_DD.Save()
+        End Sub)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Logon)))
+      Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, RenbeTix.modMain.go_Company.Id, RenbeTix.modMain.go_User.Id)
+      lo_Perm(cEnumB.UserPermission.PyProcessDD) = False
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+
+      Assert.DoesNotContain(ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")), Function(l) l.StartsWith("622"))
+      Assert.Contains(vbTab & "Total payroll items skipped because you don't have permission: 2",
+                      DirectCast(Field(Application.OpenForms.OfType(Of RenbeTix.frmDDProcess)().Single(), "ms_Log"), String()))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' An originator for the current company writing to as_File, and Activities > Process Direct
   ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
   ''' </summary>
