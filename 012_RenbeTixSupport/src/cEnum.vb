@@ -3716,10 +3716,10 @@ Public Class cEnum
     End Enum
 
     Public Enum ProgramAuthorization
-        Restricted = 1
+        Restricted = cEnumB.PasswordOption.Logon
         Unencumbered = 2
         OneCo = 3
-        Permissions = 4
+        Permissions = cEnumB.PasswordOption.Logon
     End Enum
 
     Public Enum ProgramStatus

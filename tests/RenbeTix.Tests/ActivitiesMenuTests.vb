@@ -1439,6 +1439,100 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Process Direct Deposit over several companies: a ticked company the user may not
+  ''' open (its permissions saved without Open Company) is logged "No Permission"; once allowed, with
+  ''' company passwords on and its password refused, it is logged "Bad Password".
+  ''' </summary>
+  <Fact>
+  Public Sub DirectDepositLogNamesACompanyTheUserMayNotOpenAndARefusedPassword()
+    StartWithCompany("Larch Hollow Farm")
+    Dim li_Larch As Integer = RenbeTix.modMain.go_Company.Id
+    RenbeTix.modMain.go_Company.SaveSetting("Program", "Control", cGenB.EncryptString("larch"))
+    ' A second company made by frmCoNew_JET's OK in the same common database becomes the current one.
+    Dim lo_New As New RenbeTix.frmCoNew_JET
+    lo_New.MdiParent = RenbeTix.modMain.fMain
+    RenbeTix.modMain.go_FormStack.Push(lo_New)
+    lo_New.Show()
+    Application.DoEvents()
+    lo_New.txtName.Text = "Juniper Landscaping"
+    lo_New.btnOK.PerformClick()
+    Application.DoEvents()
+    SetupMenuTests.CloseWindows()
+    Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, li_Larch, RenbeTix.modMain.go_User.Id)
+    lo_Perm(cEnumB.UserPermission.OpenCompany) = False
+    lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+    Dim lo_Org As New clsDDOrg
+    lo_Org.Status = CType(cEnumA.RecordStatus.Active, cEnum.Status)
+    lo_Org.OriginatorName = "JUNIPER LANDSCAPING".PadRight(23)
+    lo_Org.OriginatorACH = "041000124"
+    lo_Org.DestinationName = "FIRST OHIO BANK".PadRight(23)
+    lo_Org.DestinationACH = "041000124"
+    lo_Org.DDFileSpec = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    lo_Org.Save(RenbeTix.modMain.go_Program.Connection)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      ' The menu's frmDDSel with this originator and only Larch Hollow Farm ticked; its OK, then File.
+      Dim lo_Log As Func(Of String) =
+        Function()
+          MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDD)
+          Dim lo_Sel As RenbeTix.frmDDSel = OpenForm(Of RenbeTix.frmDDSel)()
+          lo_Sel.cboOriginator.SelectedIndex = lo_Sel.cboOriginator.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display.StartsWith("JUNIPER"))
+          lo_Sel.lst.SetItemChecked(lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Larch Hollow Farm"), True)
+          lo_Sel.rdoMany.Checked = True
+          lo_Sel.btnOK.PerformClick()
+          Application.DoEvents()
+          Dim lo_Process As RenbeTix.frmDDProcess = OpenForm(Of RenbeTix.frmDDProcess)()
+          lo_Process.btnFile.PerformClick()
+          Application.DoEvents()
+          SetupMenuTests.CloseWindows()
+          Return String.Join("|", DirectCast(Field(lo_Process, "ms_Log"), String())) & "|"
+        End Function
+      Assert.Contains("|Larch Hollow Farm|" & vbTab & "No Permission|", lo_Log())
+
+      lo_Perm(cEnumB.UserPermission.OpenCompany) = True
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Required)))
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Company Password", "1")
+      CheckTests.WhenShown(Of RenbeTix.frmMainPassword)(Sub(f) f.btnCancel.PerformClick(), lo_Failures)
+      Assert.Contains("|Larch Hollow Farm|" & vbTab & "Bad Password|", lo_Log())
+      Assert.Empty(lo_Failures)
+      Assert.Equal("Juniper Landscaping", RenbeTix.modMain.go_Company.Name)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Process Direct Deposit under logon passwords for a user whose rights in the company lack the
+  ''' direct deposit of payroll: both employees' deposits are left out of the file and the log
+  ''' counts them as skipped for lack of permission.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollDepositsTheUserMayNotProcessAreLoggedAsSkippedForPermission()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo(
+        Sub(ao_Em As clsEm)
+          Dim lo_DD As New clsEmDD(ao_Em.Id)
+          lo_DD.ListPosition = 1
+          lo_DD.BankACH = "041000124"
+          lo_DD.Account = "7000" & ao_Em.Id
+          lo_DD.Calculation = cEnum.DDCalculation.Amount
+          lo_DD.Rate = -1
+          lo_DD.TransactionCode = cEnum.DDTransactionCode.Checking_Deposit
+          lo_DD.Save()
+        End Sub)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Logon)))
+      Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, RenbeTix.modMain.go_Company.Id, RenbeTix.modMain.go_User.Id)
+      lo_Perm(cEnumB.UserPermission.PyProcessDD) = False
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+
+      Assert.DoesNotContain(ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")), Function(l) l.StartsWith("622"))
+      Assert.Contains(vbTab & "Total payroll items skipped because you don't have permission: 2",
+                      DirectCast(Field(Application.OpenForms.OfType(Of RenbeTix.frmDDProcess)().Single(), "ms_Log"), String()))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' An originator for the current company writing to as_File, and Activities > Process Direct
   ''' Deposit run for it as the menu does (frmDDSel, then frmDDProcess's File); the file's lines.
   ''' </summary>
@@ -1577,19 +1671,10 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
-  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
-  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
-  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
-  ''' checking credit (22) of the net.
+  ''' A recipient of form ae_Type whose payments go to a checking account (as the recipient's direct
+  ''' deposit screen saves it), paid 500.00 through Activities > Enter Form 1099 Payment Data.
   ''' </summary>
-  <Theory>
-  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
-  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
-  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
-  <InlineData(cEnum.Form1099Type.R, "PENSION")>
-  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
-    StartWithCompany("Juniper Landscaping")
-    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+  Private Shared Sub PayForm1099ByDirectDeposit(ByVal ae_Type As cEnum.Form1099Type)
     Dim lo_Rc As New clsRc(ae_Type)
     lo_Rc.Name.Last = "Castillo"
     lo_Rc.Name.First = "Rosa"
@@ -1603,25 +1688,42 @@ Public Class ActivitiesMenuTests
     lo_DD.Rate = -1
     lo_DD.TransactionCode = cEnum.DDTransactionCode.ACHCheckingCredit
     lo_DD.Save()
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+    Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+    lo_Sel.dtpPayDate.Value = md_PayDate
+    Invoke(lo_Sel, "Fill")
+    lo_Sel.lstToBePaid.SetSelected(0, True)
+    lo_Sel.btnEnterData.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
+    Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
+    lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
+    lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
+    lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
+    Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
+    lo_Mod.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
+    SetupMenuTests.CloseWindows()
+  End Sub
+
+  ''' <summary>
+  ''' In 1099 mode, a payment entered for a recipient whose whole net goes to a checking account
+  ''' (the recipient's direct deposit list) gets its direct deposit amount from clsPa.Calculate,
+  ''' and Process Direct Deposit writes it in the batch of its form (MISC, DIV, INT or R) as a
+  ''' checking credit (22) of the net.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC, "PAYMENT")>
+  <InlineData(cEnum.Form1099Type.DIV, "DIVIDEND")>
+  <InlineData(cEnum.Form1099Type.INT, "INTEREST")>
+  <InlineData(cEnum.Form1099Type.R, "PENSION")>
+  Public Sub Form1099PaymentIsDirectDepositedInTheBatchOfItsForm(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Batch As String)
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
     Using lo_Watch As New DialogWatch
-      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
-      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
-      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
-      lo_Sel.dtpPayDate.Value = md_PayDate
-      Invoke(lo_Sel, "Fill")
-      lo_Sel.lstToBePaid.SetSelected(0, True)
-      lo_Sel.btnEnterData.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
-      Dim li_Row As Integer = Enumerable.Range(0, lo_Mod.grdCmp.Rows).First(Function(r) lo_Mod.grdCmp.Row(r).Cell(4).Text <> "")
-      lo_Mod.grdCmp.Row(li_Row).Cell(1).Text = "10"
-      lo_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
-      lo_Mod.grdCmp.Row(li_Row).Cell(3).Text = "500"
-      Invoke(lo_Mod, "grdCmp_EditComplete", li_Row, 3)
-      lo_Mod.btnOK.PerformClick()
-      Application.DoEvents()
-      Assert.Equal(500D, CDec(Scalar("SELECT Amount FROM aPaDD")))
-      SetupMenuTests.CloseWindows()
+      PayForm1099ByDirectDeposit(ae_Type)
 
       Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
       Assert.Empty(lo_Watch.Messages)
@@ -1630,6 +1732,30 @@ Public Class ActivitiesMenuTests
       Assert.Equal("88001", ls_Entry.Substring(12, 17).Trim())
       Assert.Equal("0000050000", ls_Entry.Substring(29, 10))
       Assert.Contains("CASTILLO", ls_Entry.Substring(54, 22))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Process Direct Deposit under logon passwords for a user whose rights in the company lack the
+  ''' direct deposit of 1099 payments (EFT): a 1099-INT or 1099-R payment is left out of the file and
+  ''' the log counts it as skipped for lack of permission.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.INT, "INT")>
+  <InlineData(cEnum.Form1099Type.R, "R")>
+  Public Sub Form1099PaymentTheUserMayNotDepositIsLoggedAsSkippedForPermission(ByVal ae_Type As cEnum.Form1099Type, ByVal as_Form As String)
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      PayForm1099ByDirectDeposit(ae_Type)
+      RenbeTix.modMain.go_Program.SaveSetting("Program", "Authorization", CStr(CInt(cEnumB.PasswordOption.Logon)))
+      Dim lo_Perm As New RenbeTix.Common.cPermissions(RenbeTix.modMain.go_Program.Connection, RenbeTix.modMain.go_Company.Id, RenbeTix.modMain.go_User.Id)
+      lo_Perm(cEnumB.UserPermission.EFT) = False
+      lo_Perm.Save(RenbeTix.modMain.go_Program.Connection)
+
+      Assert.DoesNotContain(ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")), Function(l) l.StartsWith("622"))
+      Assert.Contains(vbTab & "Total Form 1099-" & as_Form & " items skipped because you don't have permission: 1",
+                      DirectCast(Field(Application.OpenForms.OfType(Of RenbeTix.frmDDProcess)().Single(), "ms_Log"), String()))
+      Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
 
