@@ -3049,7 +3049,8 @@ Public Class cEnum
         Mod_Lock = 54
         Modify = Active
         Never = 56
-        New_ = 57
+        ' The 1099 Management setup's placed items, which Save keeps.
+        New_ = Active
         NEW_BLANK = 58
         New_or_Edit = Active
         NEW_RECORD = Active

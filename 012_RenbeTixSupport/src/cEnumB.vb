@@ -2650,8 +2650,9 @@ Public Class cEnumB
     Form1099Box = Box1099
     Form1099CoPaidTax = Deduction1099
     Form1099CoTax = Tax1099
-    Form1099Tax = 402
-    Form1099Withholding = 403
+    ' The 1099 Management report's aCoTax taxes and deductions, as its setup places them.
+    Form1099Tax = Tax1099
+    Form1099Withholding = Deduction1099
     General = 404
     Header = 405
     Holiday = LeaveEarned

@@ -1333,7 +1333,7 @@ Public Class clsRpMN_Management
             lb_IsFirst = False
 
          ' Compensation
-         Case cEnumB.RpItemFamily.Form1099Box
+         Case cEnumB.RpItemFamily.Compensation
             lo_Heading.TextAlignment = HorizontalAlignment.Right
             lo_Heading.Width = 110
             lo_Heading.Text = lo_RpItem.Abbreviation
@@ -1689,7 +1689,7 @@ Public Class clsRpMN_Management
                lo_Row.Text(lo_RpItem.ColNumber) = clsRc.GetCustom(CInt(lo_Row1.Item("Id")), lo_RpItem.IdItem)
 
             ' Compensation
-            Case cEnumB.RpItemFamily.Form1099Box
+            Case cEnumB.RpItemFamily.Compensation
                ' Form box amounts run one query per recipient and box on the reused command. A
                ' missing row or a null value leaves the cell blank.
                lo_Command.CommandText = "SELECT Rate, Basis, Calculation FROM aRcCmp WHERE IdRc = " & CStr(lo_Row1.Item("Id")) & " AND IdCoCmp = " & CStr(lo_RpItem.IdItem)

@@ -619,12 +619,12 @@ Partial Public Class frmRpMN_Management_Setup_1099
         lstTax.DisplayMember = "Title"
 
 
-        ' Each tax row becomes one item with family Tax.
+        ' Each tax row becomes one item with family Tax1099.
         While lo_Rs.Read
             Dim lo_Item As New clsRpItem
             lo_Item.Title = CType(lo_Rs("Title"), String)
             lo_Item.Abbreviation = CType(lo_Rs("Abbreviation"), String)
-            lo_Item.Family = RpItemFamily.Tax
+            lo_Item.Family = RpItemFamily.Tax1099
             lo_Item.IdItem = CType(lo_Rs("Id"), Short)
 
             lstTax.Items.Add(lo_Item)
@@ -632,7 +632,7 @@ Partial Public Class frmRpMN_Management_Setup_1099
         lo_Rs.Close()
 
         ' This is the same table with TaxDed set to employee deductions. Each row must get family
-        ' Ded so it is not confused with a tax that has the same Id.
+        ' Deduction1099 so it is not confused with a tax that has the same Id.
         lo_Cmd.CommandText = "SELECT Id, Title, Abbreviation " _
                            & "FROM aCoTax " _
                            & "WHERE Status = " & EmYnCoTax.Active & " " _
@@ -643,12 +643,12 @@ Partial Public Class frmRpMN_Management_Setup_1099
         lstDed.DisplayMember = "Title"
 
 
-        ' Each deduction row becomes one item with family Ded.
+        ' Each deduction row becomes one item with family Deduction1099.
         While lo_Rs.Read
             Dim lo_Item As New clsRpItem
             lo_Item.Title = CType(lo_Rs("Title"), String)
             lo_Item.Abbreviation = CType(lo_Rs("Abbreviation"), String)
-            lo_Item.Family = RpItemFamily.Ded
+            lo_Item.Family = RpItemFamily.Deduction1099
             lo_Item.IdItem = CType(lo_Rs("Id"), Short)
 
             lstDed.Items.Add(lo_Item)

@@ -62,10 +62,10 @@ Partial Public Class frmRpMN_Management_Setup_1099
 		'---NOT'S THE WAY I LIKE TO DO THINGS1, HAD TO HACK------------------------------
 		
 		For Each rpi In go_RpController.RpItemAL
-			' Marks the item currently shown in this box as Changed. FillDropBoxes only places
+			' Marks the item currently shown in this box deleted. FillDropBoxes only places
 			' New_ items, so this is what lets the dropped item replace it.
 			If rpi.Index = drp.RpItem.Index Then
-                rpi.Status = RenbeTix.Support.cEnum.Status.Changed
+                rpi.Status = RenbeTix.Support.cEnum.Status.eDeleted
 				Exit For
 			End If
 		Next
@@ -136,10 +136,10 @@ Partial Public Class frmRpMN_Management_Setup_1099
 		'---NOT'S THE WAY I LIKE TO DO THINGS1, HAD TO HACK------------------------------
 		
 		For Each loRpExist In go_RpController.RpItemAL
-			' The original is marked Changed so it drops out at the next refill. If the drag ends
+			' The original is marked deleted so it drops out at the next refill. If the drag ends
 			' outside any box, nothing re-adds it, so the item is removed from the layout.
 			If loRpExist.Index = loDP.RpItem.Index Then
-                loRpExist.Status = RenbeTix.Support.cEnum.Status.Changed
+                loRpExist.Status = RenbeTix.Support.cEnum.Status.eDeleted
 				Exit For
 			End If
 		Next

@@ -1085,6 +1085,55 @@ Public Class ReportsTests
     Assert.Equal("Weekly", la_User(1)(Array.IndexOf(la_User(0), "Frequency")))
   End Sub
 
+  ''' <summary>
+  ''' Form 1099 Reports window, Management tab, the first user-defined report's Setup: the
+  ''' recipient's compensation dropped on the second column, over the item a new company puts there,
+  ''' and the federal income tax on a third column; the report from its menu item prints one column each.
+  ''' </summary>
+  <Fact>
+  Public Sub CompensationAndTaxChosenInTheForm1099ManagementSetupPrintOneColumnEach()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
+    Dim li_Fed As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed)))
+    Dim la_Abbr As String() = Nothing
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpMN_Management_Setup_1099)(Sub(f)
+                                                                       f.chkActive.Checked = True
+                                                                       f.nudColumns.Value = 3
+                                                                       Dim lo_Cmp As clsRpItem = f.lstCmp.Items.Cast(Of clsRpItem)().Single(Function(i) i.Title = "Nonemployee Compensation")
+                                                                       Dim lo_Tax As clsRpItem = f.lstTax.Items.Cast(Of clsRpItem)().Single(Function(i) i.IdItem = li_Fed)
+                                                                       la_Abbr = {lo_Cmp.Abbreviation, lo_Tax.Abbreviation}
+                                                                       ' Each drag carries a copy of the list's item with the next index, as the list's MouseDown makes it.
+                                                                       Dim li_Index As Integer = 100
+                                                                       For Each lo_Drop As Object() In {New Object() {lo_Cmp, f.drp01}, New Object() {lo_Tax, f.drp02}}
+                                                                         Dim lo_Item As clsRpItem = CType(lo_Drop(0), clsRpItem)
+                                                                         li_Index += 1
+                                                                         Dim lo_Copy As New clsRpItem With {.Abbreviation = lo_Item.Abbreviation, .Family = lo_Item.Family, .IdItem = lo_Item.IdItem, .Index = li_Index}
+                                                                         Dim lo_Args As New DragEventArgs(New DataObject("RpItemFormat", lo_Copy), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                                                                         GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Drop(1), {lo_Args})
+                                                                       Next
+                                                                       f.btnOK.PerformClick()
+                                                                     End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabManagement
+      Application.DoEvents()
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbMN_User0, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_Sel.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim la_Report As String()() = ManagementReport(RenbeTix.modMain.fMain.mnuRp1099MN_User0)
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(cEnumR.RpIdentifier.MN_User01099, RenbeTix.modMain.go_RpController.Identifier)
+    Assert.Equal(New String() {"Name", la_Abbr(0), la_Abbr(1)}, la_Report(0))
+    Assert.Equal(New String() {"Rosa Castillo", "0.00", "10.00"}, la_Report(1).Take(3).ToArray())
+  End Sub
+
   ''' <summary>A management report run from its menu item (over the dates given, where it asks for them): its headings and its one row's cells.</summary>
   Private Shared Function ManagementReport(ByVal ao_Menu As MenuItem, Optional ByVal ad_Start As Date = Nothing, Optional ByVal ad_End As Date = Nothing) As String()()
     Dim lo_Failures As New List(Of Exception)
