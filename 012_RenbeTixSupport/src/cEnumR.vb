@@ -955,7 +955,7 @@ Public Class cEnumR
 		CumulatedMedInc_601 = 601
 		Customers_Active = 12001
 		Customers_All = 12000
-		CustomExport = 30203
+		CustomExport = MC_ExExpand
 		D_DOL_Status = 30204
 		DC_UC30 = TX_DC_UC30
 		DC_UI = 30206
@@ -1655,7 +1655,7 @@ Public Class cEnumR
 		PayrollPPDirectDeposit = 30797
 		PayrollPPWkrsComp = 30798
 		PayrollTotals = 30799
-		PayrollTransactionsTable = 30800
+		PayrollTransactionsTable = MC_ExExpand
 		PayRx1099DateLst = PD_PayDates_1099
 		PayRx1099DetRep = PD_Details_1099
 		PayRx1099RepodRep = PD_Records_1099
@@ -2973,7 +2973,7 @@ Public Class cEnumR
 		TxStatusDeduction = DN_Status
 		Under941 = 31629
 		Under941Sum = 31630
-		Universal_Export_Dept_Job = 31631
+		Universal_Export_Dept_Job = MC_ExExpand
 		UnpaidBillsByDate = 401
 		UnpaidBillsByVendor = 400
 		UserAbbrev = OT_Abbreviations

@@ -718,6 +718,59 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Universal Export with a Department breakout added in its Setup writes each department's wages
+  ''' to the account set up for that department: the June pays in the first department to 5000, a
+  ''' pay in a second department, Shipping, to 5100.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsEachDepartmentsWagesToItsAccountWithADepartmentBreakout()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hazel Dock Supply")), "payroll.dat")
+    Dim lo_Dp As New PrivaDex.Department()
+    lo_Dp.Title = "Shipping"
+    lo_Dp.Abbreviation = "SHIP"
+    lo_Dp.Save()
+    Dim lo_Em As New PrivaDex.Employee()
+    lo_Em.FirstName = "Ben"
+    lo_Em.LastName = "Ito"
+    lo_Em.SSAN = "987654321"
+    lo_Em.Save()
+    Dim lo_Doc As System.Xml.XmlDocument = PrivaDexTests.EmployeeHours("987-65-4321", "30", "15")
+    lo_Doc.SelectSingleNode("//Payroll_Record").AppendChild(lo_Doc.CreateElement("Department_Abbreviation")).InnerText = "SHIP"
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #6/23/2006#, #6/10/2006#, #6/23/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoInc WHERE Title = ?", N06S.modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Title", "Regular Hourly Wages")
+    Dim li_IdCoInc As Integer = CInt(lo_Cmd.ExecuteScalar())
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+      lo_Setup.btnAdd.PerformClick()
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      ' The wages' account for each department, as the Setup's payroll account window saves it.
+      For Each lo_Account In {New With {.IdDp = 1, .Account = "5000"}, New With {.IdDp = lo_Dp.Id, .Account = "5100"}}
+        Dim lo_ExAccount As New N06S.clsExAccount(cEnumB.ExIdentifier.Expand, cEnumB.ExCategory.Payroll, cEnum.ExFamily.Income, li_IdCoInc, "", lo_Account.IdDp, 1, 1, 1)
+        lo_ExAccount.Account = lo_Account.Account
+        lo_ExAccount.Save()
+      Next
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Wages As String() = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()) _
+      .Where(Function(r) r(5) = "Regular Hourly Wages").Select(Function(r) r(2) & " " & r(1) & " " & r(3)).OrderBy(Function(s) s).ToArray()
+    Assert.Equal({"06/16/2006 5000 800.00", "06/23/2006 5100 450.00", "06/30/2006 5000 800.00"}, la_Wages)
+  End Sub
+
+  ''' <summary>
   ''' Universal Export writes the employer's Medicare the pay holds, 6.53 on 450.00 of wages (1.45 %),
   ''' and the pay balances at its gross and the employer's taxes.
   ''' </summary>
