@@ -1586,7 +1586,7 @@ Public Class cEnum
         ' obsolete
         RoundingDebit = 500 ' debit to a rounding account
         RoundingCredit      ' credit to a rounding account 
-        Accounts_Payable = 502
+        Accounts_Payable = NetPay
         Accounts_Payable_Adjustment = 503
         AccountTip = DpoLine
         AccountTipRefund = DpoLineRefund
@@ -1660,13 +1660,13 @@ Public Class cEnum
         EeLiability = 573
         EMCObligations = 574
         Employee_Paid_Incomes = 575
-        Employee_Payroll_Additions = 576
-        Employee_Payroll_Deductions = 577
+        Employee_Payroll_Additions = Income
+        Employee_Payroll_Deductions = Tax
         EmployeeDeduction = 578
         EmployeeDefault = 579
         EMPLOYER_DED = CoDeduction
         EMPLOYER_DEDUCTION = CoDeduction
-        Employer_Payroll_Deductions = 582
+        Employer_Payroll_Deductions = Deduction
         EmployerTaxDeduction = 583
         enuCheckBox = Refunds
         enuChecks = Earnings

@@ -42,7 +42,7 @@ Public Class cEnumB
     CoDepartment = 8
     CoJobCategory = 9
     CoJobClass = 10
-    D = 11
+    D = Department
     Departments = 12
     Detail3 = 13
     DeviceBank = Employee
@@ -1031,7 +1031,7 @@ Public Class cEnumB
     Expand_Personnel = Form1099
     Expense = 34
     Expense_Form1099 = 35
-    Expense_Payroll = 36
+    Expense_Payroll = Payroll
     ExpenseAccount = 37
     ExpImportAccount = Py
     FileFormatD = Payroll
@@ -1118,7 +1118,7 @@ Public Class cEnumB
     Acct_Sage50 = PeachTree
     Acct_Zero = Quicken
     ADP = 115
-    AutoProfitCenter = 116
+    AutoProfitCenter = GeneralLedgerDepartmental
     AX_Basic = Expand
     C_StoreBooks_GL = 118
     Charter2000 = Charter
@@ -1149,11 +1149,11 @@ Public Class cEnumB
     General = 144
     GeneralLedgerDepartmental = 145
     GenericGLSDetail = GenericGLS_Detail
-    GL_Department = 147
+    GL_Department = GeneralLedgerDepartmental
     GL_Peachtree = 148
     GL_Report_Dept = 149
     GL_Report_FilePath = 150
-    GL_Report_JobCode = 151
+    GL_Report_JobCode = GeneralLedgerDepartmental
     Greenshades_EasyAudit = 152
     hEmployee = Employee
     hRecipient = Recipient
@@ -1166,7 +1166,7 @@ Public Class cEnumB
     OpenProduction = 161
     Pay_Bank_ACH = Business
     PayrollDeduction = 163
-    Pd = 164
+    Pd = GeneralLedgerDepartmental
     PD_GeneralLedger1099 = 165
     PD_GeneralLedgerByDept1099 = 166
     Penpay = CMiSolutions
@@ -3951,7 +3951,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExPayerType
-    Employer = 1
+    Employer = DedPayer.Company
   End Enum
 
   Public Enum FormBox1099Misc

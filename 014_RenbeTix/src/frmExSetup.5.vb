@@ -259,7 +259,7 @@ Partial Public Class frmExSetup
         ' Stores the breakouts, then reloads them into the controller.
         go_RpController.Save()
         go_RpController.FillBreakout()
-      Case cEnumB.ExIdentifier.CompUFloor
+      Case cEnumB.ExIdentifier.GL_Report_JobCode
         go_RpController.Save()
         go_RpController.FillBreakout()
       Case cEnumB.ExIdentifier.Money

@@ -409,6 +409,84 @@ Public Class ReportsTests
   End Sub
 
   ''' <summary>
+  ''' Reports window, Pay Date tab, GL by Dept/Job's Setup: the Department breakout added there and
+  ''' OK'd is the one the report breaks its lines out by, each department's wages and net pay on
+  ''' their own lines with the accounts its Setup Accounts gave them, debits and credits balanced.
+  ''' </summary>
+  <Fact>
+  Public Sub TheGeneralLedgerByDepartmentSetupsBreakoutGivesEachDepartmentItsOwnBalancedLines()
+    NewCompany("Birch Lane Bakery")
+    For Each ls_Dp As String In {"Shipping", "Office"}
+      Dim lo_Dp As New N06S.clsCoJob(cEnum.JobType.Department)
+      lo_Dp.Title = ls_Dp
+      lo_Dp.Abbreviation = ls_Dp
+      lo_Dp.Save()
+      Dim lo_Em As New N06S.clsEm(ls_Dp, 0, "OH")
+      lo_Em.Name.Last = ls_Dp & "son"
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.IdDp = lo_Dp.Id
+      lo_Em.Save()
+      Pay(lo_Em.Id, PayDate1, If(ls_Dp = "Shipping", 80D, 40D), 20D)
+    Next
+
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabPayDate
+      CheckTests.WhenShown(Of RenbeTix.frmExSetup)(Sub(f)
+                                                     Assert.Equal("Department", CType(f.lstAvailable.SelectedItem, cListItem).Display)
+                                                     f.btnAdd.PerformClick()
+                                                     ' Setup Accounts: the wages and net pay accounts of each department.
+                                                     CheckTests.WhenShown(Of RenbeTix.frmRpPD_GLDept_Setup)(
+                                                       Sub(s)
+                                                         For Each ls_Item As String In {"Regular Hourly Wages", "Net Pay"}
+                                                           s.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(3).Text = ls_Item).Selected = True
+                                                           CheckTests.WhenShown(Of RenbeTix.frmRpPD_GLDept_SetupFinal)(
+                                                             Sub(a)
+                                                               For li_Row As Integer = 0 To a.grd.Rows - 1
+                                                                 a.grd.Row(li_Row).Cell(1).Text = ls_Item.Substring(0, 3) & "-" & a.grd.Row(li_Row).Cell(0).Text
+                                                               Next
+                                                               a.btnOK.PerformClick()
+                                                             End Sub, lo_Failures)
+                                                           s.btnAccounts.PerformClick()
+                                                         Next
+                                                         s.btnClose.PerformClick()
+                                                       End Sub, lo_Failures)
+                                                     f.btnPy.PerformClick()
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbPD_GeneralLedger_Dept, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+
+    Generate(cEnumR.RpIdentifier.PeriodDepartmental, PayDate1, PayDate1)
+    Dim lo_Lines As New List(Of Tuple(Of cEnum.ExFamily, String, Decimal, Decimal))
+    For Each lo_Row As Object In CType(GetType(RenbeTix.clsRpPD_GLDept).GetField("mo_DataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+      Dim lo_T As Type = lo_Row.GetType
+      Dim la_Break As Array = CType(lo_T.GetField("Break").GetValue(lo_Row), Array)
+      Dim ls_Dp As String = CStr(la_Break.GetValue(0).GetType.GetField("Abbreviation").GetValue(la_Break.GetValue(0)))
+      lo_Lines.Add(Tuple.Create(CType(lo_T.GetField("Family").GetValue(lo_Row), cEnum.ExFamily), ls_Dp & "/" & CStr(lo_T.GetField("Account").GetValue(lo_Row)),
+                                CDec(lo_T.GetField("DebitAmount").GetValue(lo_Row)), CDec(lo_T.GetField("CreditAmount").GetValue(lo_Row))))
+    Next
+    ' The hourly wages, debited by department to the department's account.
+    Dim lo_Wages = lo_Lines.Where(Function(l) l.Item1 = cEnum.ExFamily.Employee_Payroll_Additions).ToList()
+    Assert.Equal({"Office/Reg-Office:800", "Shipping/Reg-Shipping:1600"}, lo_Wages.Select(Function(l) l.Item2 & ":" & l.Item3.ToString("0")).OrderBy(Function(s) s).ToArray)
+    ' Each department's net pay is credited on its own line, to its own account.
+    Assert.Equal({"Office/Net-Office", "Shipping/Net-Shipping"}, lo_Lines.Where(Function(l) l.Item1 = cEnum.ExFamily.Accounts_Payable).Select(Function(l) l.Item2).OrderBy(Function(s) s).ToArray)
+    Dim lo_Detail = lo_Lines.Where(Function(l) l.Item1 <> cEnum.ExFamily.Totals AndAlso l.Item1 <> cEnum.ExFamily.Heading).ToList()
+    Dim lo_Totals = lo_Lines.Single(Function(l) l.Item1 = cEnum.ExFamily.Totals)
+    Assert.True(lo_Totals.Item3 >= 2400D)
+    Assert.Equal(lo_Totals.Item3, lo_Detail.Sum(Function(l) l.Item3))
+    Assert.Equal(lo_Totals.Item3, lo_Detail.Sum(Function(l) l.Item4))
+  End Sub
+
+  ''' <summary>
   ''' The department report's leave earned and used columns give the vacation the pay earned and used,
   ''' and its Total Income Less Fringe leaves out the Fringe Benefits income.
   ''' </summary>
