@@ -1719,6 +1719,83 @@ Public Class TaxReportsTests
   End Sub
 
   <Fact>
+  Public Sub Form940ReportWindowSetupShowsTheFormRecomputed()
+    StartWithCompany("Millbrook Cooperage")
+    PayEmployee("101", "Okafor", "123-45-6789", 30D, Quarter1)
+    ' Reports > Tax Reports > FUTA Reports > Form 940, then Setup: an exempt explanation too long for the form goes on an attachment page.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_FUTA_940.PerformClick()
+    Application.DoEvents()
+    Dim li_Before As Integer = DrawPages()
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form940_Setup)(Sub(f)
+                                                              f.txtExplain.Text = New String("x"c, 90)
+                                                              f.btnOK.PerformClick()
+                                                            End Sub, lo_Failures)
+    Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible).btnSetup.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(li_Before + 1, DrawPages())
+  End Sub
+
+  <Fact>
+  Public Sub Form941ReportWindowSetupShowsTheFormWithItsVoucher()
+    StartWithCompany("Quarry Hill Stoneworks")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1)
+    ' Reports > Tax Reports > Form 941, the first quarter, then the report window's Setup: Include Voucher, OK.
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Dim li_Before As Integer = DrawPages()
+    CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form941_Setup)(Sub(f)
+                                                              f.chkVoucher.Checked = True
+                                                              f.btnOK.PerformClick()
+                                                            End Sub, lo_Failures)
+    Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible).btnSetup.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(li_Before + 1, DrawPages())
+  End Sub
+
+  <Fact>
+  Public Sub Form943ScheduleHAndForm944ReportWindowsSetupAskTheirQuestionsAndShowTheFormAgain()
+    StartWithCompany("Larkspur Farms")
+    PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#})
+    ' Setup's federal type picks the form Reports > Tax Reports > Form 941 opens; the report window's Setup, OK.
+    Dim lo_Failures As New List(Of Exception)
+    Dim lo_Captions As New List(Of String)
+    For Each ls_Type As String In {"1", "2", "3"}
+      RenbeTix.modMain.go_Company.SaveSetting("Federal", "Company Type", ls_Type)
+      RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_Form941)
+      Select Case ls_Type
+        Case "1" : CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form943_Setup)(Sub(f)
+                                                                           lo_Captions.Add(f.Text)
+                                                                           f.btnOK.PerformClick()
+                                                                         End Sub, lo_Failures)
+        Case "2" : CheckTests.WhenShown(Of RenbeTix.frmRpTX_ScheduleH_Setup)(Sub(f)
+                                                                             lo_Captions.Add(f.Text)
+                                                                             f.btnOK.PerformClick()
+                                                                           End Sub, lo_Failures)
+        Case "3" : CheckTests.WhenShown(Of RenbeTix.frmRpTX_Form944_Setup)(Sub(f)
+                                                                           lo_Captions.Add(f.Text)
+                                                                           f.btnOK.PerformClick()
+                                                                         End Sub, lo_Failures)
+      End Select
+      Dim lo_Report As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last(Function(f) f.Visible)
+      lo_Report.btnSetup.PerformClick()
+      Application.DoEvents()
+      Assert.False(lo_Report.Visible)
+      Assert.Contains(Application.OpenForms.OfType(Of RenbeTix.frmReport)(), Function(f) f.Visible)
+    Next
+    Assert.Empty(lo_Failures)
+    Assert.Equal({" Form 943 Setup", " Schedule H Setup", " Form 944 Setup"}, lo_Captions)
+  End Sub
+
+  <Fact>
   Public Sub ConsolidatedReportsForm940And940EZSetupAskTheirOwnQuestions()
     StartWithCompany("Millbrook Cooperage")
     ' Reports > Consolidated Reports..., each Form 940 button's Setup link.
