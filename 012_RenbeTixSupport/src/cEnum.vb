@@ -2560,8 +2560,8 @@ Public Class cEnum
         PiecesHours = Piece
         Piecework = Piece
         PYINC_FIXEDNOE = 99
-        PYINC_HOURS = 100
-        PYINC_NOEINHOURS = 101
+        PYINC_HOURS = Hourly
+        PYINC_NOEINHOURS = HourlyNoCount
         PYINC_RATE = 102
         PYINC_STOCK = 103
         Rate = Hourly

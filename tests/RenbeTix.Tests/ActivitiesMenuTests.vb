@@ -1087,6 +1087,45 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Print Checks > Display for the payroll of two (the first pay's check account set up to
+  ''' print on the first check style), with an element added to the style's stub as the check editor
+  ''' saves it; the report window is closed and its controller returned.
+  ''' </summary>
+  Private Shared Function DisplayedCheck(Optional ByVal ae_StubElement As cEnumB.CkElement = Nothing) As RenbeTix.clsRpController
+    Dim la_Ids As Integer() = EnterPayrollForTwo()
+    Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
+    Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct)
+    lo_Act.BankACH = "041000124"
+    lo_Act.Account = "123456789"
+    lo_Act.LastCheckNumber = 1000
+    lo_Act.PrintSetup.PrinterName = "PDF"
+    lo_Act.PaperSourceKind = RenbeTix.modMain.go_User.PaperSource
+    lo_Act.PaperSourceName = RenbeTix.modMain.go_User.PaperSourceName
+    Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
+    lo_Cmn.Open()
+    lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
+    If ae_StubElement <> Nothing Then
+      Dim lo_Cmd As New OleDbCommand("SELECT MIN(Id) FROM aCkBlock WHERE IdCkStyle = ? AND Identifier = ?", lo_Cmn)
+      lo_Cmd.Parameters.AddWithValue("@IdCkStyle", lo_Act.IdCkStyle)
+      lo_Cmd.Parameters.AddWithValue("@Identifier", CInt(cEnumB.CkBlock.Stub))
+      Dim lo_Element As New RenbeTix.Check.cCkElement(ae_StubElement) With {.IdCkBlock = CInt(lo_Cmd.ExecuteScalar()), .X = 600, .Y = 10}
+      lo_Element.Save(lo_Cmn)
+    End If
+    lo_Cmn.Close()
+    lo_Act.Save()
+
+    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+    Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+    For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+      lo_Item.Selected = True
+    Next
+    lo_Sel.btnCheckDisplay.PerformClick()
+    Application.DoEvents()
+    OpenForm(Of RenbeTix.frmReport)().Dispose()
+    Return RenbeTix.modMain.go_RpController
+  End Function
+
+  ''' <summary>
   ''' Print Checks > Display, with the Federal Status element on the check style's stub (as the check
   ''' editor saves it): the stub prints the employee's federal filing status, so the page carries more
   ''' ink than the same page drawn without that element.
@@ -1095,35 +1134,7 @@ Public Class ActivitiesMenuTests
   Public Sub TheCheckStubsFederalStatusElementPrintsTheEmployeesStatus()
     StartWithCompany("Juniper Landscaping")
     Using lo_Watch As New DialogWatch
-      Dim la_Ids As Integer() = EnterPayrollForTwo()
-      Dim li_IdCkAct As Integer = CInt(Scalar("SELECT IdCkAct FROM aPy WHERE Id = ?", la_Ids(0)))
-      Dim lo_Act As New RenbeTix.Check.cCkAct(RenbeTix.modMain.go_Company.Connection, li_IdCkAct)
-      lo_Act.BankACH = "041000124"
-      lo_Act.Account = "123456789"
-      lo_Act.LastCheckNumber = 1000
-      lo_Act.PrintSetup.PrinterName = "PDF"
-      lo_Act.PaperSourceKind = RenbeTix.modMain.go_User.PaperSource
-      lo_Act.PaperSourceName = RenbeTix.modMain.go_User.PaperSourceName
-      Dim lo_Cmn As OleDbConnection = RenbeTix.modMain.go_Program.Connection
-      lo_Cmn.Open()
-      lo_Act.IdCkStyle = CInt(New OleDbCommand("SELECT MIN(Id) FROM aCkStyle", lo_Cmn).ExecuteScalar())
-      Dim lo_Cmd As New OleDbCommand("SELECT MIN(Id) FROM aCkBlock WHERE IdCkStyle = ? AND Identifier = ?", lo_Cmn)
-      lo_Cmd.Parameters.AddWithValue("@IdCkStyle", lo_Act.IdCkStyle)
-      lo_Cmd.Parameters.AddWithValue("@Identifier", CInt(cEnumB.CkBlock.Stub))
-      Dim lo_Element As New RenbeTix.Check.cCkElement(cEnumB.CkElement.STUB_FedStatus) With {.IdCkBlock = CInt(lo_Cmd.ExecuteScalar()), .X = 600, .Y = 10}
-      lo_Element.Save(lo_Cmn)
-      lo_Cmn.Close()
-      lo_Act.Save()
-
-      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
-      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
-      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
-        lo_Item.Selected = True
-      Next
-      lo_Sel.btnCheckDisplay.PerformClick()
-      Application.DoEvents()
-      OpenForm(Of RenbeTix.frmReport)().Dispose()
-      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      Dim lo_Rp As RenbeTix.clsRpController = DisplayedCheck(cEnumB.CkElement.STUB_FedStatus)
       Dim lo_With As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
       For Each lo_Block As RenbeTix.Check.cCkBlock In lo_Rp.CkStyle.BlockAL
         lo_Block.ElementAL.Remove(lo_Block.ElementAL.Cast(Of RenbeTix.Check.cCkElement)().FirstOrDefault(Function(e) e.Identifier = cEnumB.CkElement.STUB_FedStatus))
@@ -1131,6 +1142,28 @@ Public Class ActivitiesMenuTests
       Dim lo_Without As Drawing.Bitmap = ReportsTests.DrawPages(lo_Rp)(0)
       Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
       Assert.True(TaxFormsTests.CountInk(lo_With, lo_Page) > TaxFormsTests.CountInk(lo_Without, lo_Page), "the Federal Status element prints nothing")
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Print Checks > Display: the stub's income box prints the hourly regular wages' hours and rate
+  ''' (and the hours total), so the check drawn for 40 hours carries more ink than the same check
+  ''' drawn for 4 hours at the same amount.
+  ''' </summary>
+  <Fact>
+  Public Sub TheCheckStubsIncomeBoxPrintsTheHourlyWagesHours()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Rp As RenbeTix.clsRpController = DisplayedCheck()
+      Dim lo_Page As New Drawing.Rectangle(0, 0, 850, 1100)
+      Dim li_Forty As Integer = TaxFormsTests.CountInk(ReportsTests.DrawPages(lo_Rp)(0), lo_Page)
+      Dim lo_CkItem As Object = GetType(RenbeTix.clsRpCK_Check).GetField("mo_CkItem", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+      Dim lo_Py As clsPy = CType(lo_CkItem.GetType.GetField("CkData").GetValue(lo_CkItem), clsPy)
+      Dim lo_Regular As clsPyInc = lo_Py.IncAL.Cast(Of clsPyInc)().First(Function(i) i.IdCoInc = RegularWagesId())
+      Assert.True(lo_Regular.Hours >= 30D)
+      lo_Regular.Hours = 4D
+      Assert.True(li_Forty > TaxFormsTests.CountInk(ReportsTests.DrawPages(lo_Rp)(0), lo_Page), "the stub prints no hours for the hourly wages")
       Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
