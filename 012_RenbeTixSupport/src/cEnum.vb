@@ -2539,7 +2539,7 @@ Public Class cEnum
         kPercentageOfPayBasis = 80
         Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
-        LvMgmt = 83
+        LvMgmt = HourlyNoCount
         MilesProrated = 84
         None = Piece
         OneRateByMultiHrs = 85
@@ -2609,7 +2609,7 @@ Public Class cEnum
         Deposit = 14
         Division = 15
         Dp = 16
-        eDepartment = 17
+        eDepartment = Department
         J1 = 18
         J2 = 19
         J3 = 20
@@ -2709,7 +2709,7 @@ Public Class cEnum
         EarnedAccrued = Earn
         EarnHours = Use
         Earnings = Earn
-        eEarn = 14
+        eEarn = Earn
         Paid = Earn
         Taken = Use
         Used = Use

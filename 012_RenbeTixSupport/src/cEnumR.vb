@@ -2799,7 +2799,7 @@ Public Class cEnumR
 		TimeMetricsSummary = TM_Summary
 		Timesheet = 31574
 		TimesheetPaRecord = 31575
-		TimesheetPyRecord = 31576
+		TimesheetPyRecord = TS_PyRecord
 		TM_941Report = TX_US_Form941
 		TM_943Report = TX_US_Form943
 		TM_944Report = TX_US_Form944

@@ -431,6 +431,75 @@ Public Class ReportsTests
   End Sub
 
   ''' <summary>
+  ''' Payroll Details, drawn for a pay of 40 h regular wages and 8 h of Vacation Pay: the vacation pay's
+  ''' hours print (in its row and the hours total), so the page carries more ink than the same report
+  ''' drawn with the vacation pay at 1 hour.
+  ''' </summary>
+  <Fact>
+  Public Sub PayrollDetailsPrintsTheVacationPayHours()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.IncAL.Add(New N06S.clsEmInc(lo_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.VacationPay)))))
+    lo_Em.Save()
+    Dim lo_Py As New N06S.clsPy(PayDate1, PayDate1.AddDays(-13), PayDate1, lo_Em.Id)
+    lo_Py.PayByJob = False
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = 40D : lo_Inc.Rate = 20D
+      If lo_Inc.Anchor = cEnum.IncAnchor.VacationPay Then lo_Inc.Hours = 8D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    ' Reports > Pay Distribution > Details with the pay picked.
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.PayrollAnalysisDetailList, "**", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = PayDate1
+    lo_Rp.DateEnd = PayDate1
+    lo_Rp.Items.Add(New cListItem("", lo_Em.Id, lo_Py.Id))
+    lo_Rp.IdItem = lo_Em.Id
+    lo_Rp.Generate()
+    Dim lo_Page As New Rectangle(0, 0, 850, 1100)
+    Dim li_Eight As Integer = TaxFormsTests.CountInk(DrawPages(lo_Rp)(0), lo_Page)
+    Dim lo_Drawn As N06S.clsPy = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Details), "mo_RpDataAL").Cast(Of N06S.clsPy)().Single()
+    Dim lo_Vacation As N06S.clsPyInc = lo_Drawn.IncAL.Cast(Of N06S.clsPyInc)().Single(Function(i) i.Anchor = cEnum.IncAnchor.VacationPay)
+    Assert.Equal(8D, lo_Vacation.Hours)
+    lo_Vacation.Hours = 1D
+    Assert.True(li_Eight > TaxFormsTests.CountInk(DrawPages(lo_Rp)(0), lo_Page), "Payroll Details prints no hours for the vacation pay")
+  End Sub
+
+  ''' <summary>
+  ''' The pay record the payroll window's Print button draws (its report identifier, over the pay) gives
+  ''' the vacation the pay earned as earned leave (title, earn calculation and rate), so its page differs
+  ''' from the same record drawn with that line taken as leave used.
+  ''' </summary>
+  <Fact>
+  Public Sub ThePayRecordPrintsTheLeaveEarnedAsEarned()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.LvAL.Add(New N06S.clsEmLv(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoLv WHERE Title = 'Vacation Leave'"))))
+    lo_Em.Save()
+    Dim lo_Py As N06S.clsPy = Pay(lo_Em.Id, PayDate1, 40D, 20D, 4D, 0D)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TimesheetPyRecord, "**", 0, Nothing)
+      Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+      lo_Rp.Generate(lo_Py)
+      Dim lo_Page As New Rectangle(0, 0, 850, 1100)
+      Dim li_Earned As Integer = DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page))
+      Assert.Empty(lo_Watch.Messages)
+      Assert.True(li_Earned > 0, "the pay record prints nothing")
+      Dim lo_Earned As N06S.clsPyLv = lo_Py.LvAL.Cast(Of N06S.clsPyLv)().Single(Function(l) l.UseEarn = cEnum.LvUseEarn.Earn)
+      lo_Earned.UseEarn = cEnum.LvUseEarn.Use
+      Assert.NotEqual(li_Earned, DrawPages(lo_Rp).Sum(Function(b) TaxFormsTests.CountInk(b, lo_Page)))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' The department report's setup offers an hours item for the hourly incomes and a pieces item for the
   ''' piece work, and none for an amount such as the bonus.
   ''' </summary>
