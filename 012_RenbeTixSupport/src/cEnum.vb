@@ -148,7 +148,7 @@ Public Class cEnum
         IncreaseByPercent = Hourly
         MarginalYield = Fixed
         MedCompSelfEmp = 40
-        Mileage = 41
+        Mileage = PercentOfSales
         Miles = 42
         MinimumAdditional = Variable
         Monthly = Variable

@@ -1169,6 +1169,35 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' The 1099 payment's summary sent by email (and the printed summary, from the same lines): a
+  ''' compensation the Setup window set to Percent of Sales gives its sales and rate, and the sales total.
+  ''' </summary>
+  <Fact>
+  Public Sub EmailedPaymentSummaryGivesTheSalesCompensationItsSalesAndRate()
+    StartWithCompany("Juniper Landscaping")
+    Dim li_IdCoCmp As Integer = CInt(Scalar("SELECT Id FROM aCoCmp WHERE Title = 'Nonemployee Compensation'"))
+    Dim lo_CoCmp As New clsCoCmp(li_IdCoCmp)
+    lo_CoCmp.Calculation = cEnum.CmpCalculation.PercentOfSales
+    lo_CoCmp.Save()
+    Dim lo_Rc As New clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Lindqvist"
+    lo_Rc.Name.First = "Rolf"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    Dim lo_Pa As New clsPa(md_PayDate, md_PayDate.AddDays(-13), md_PayDate, lo_Rc.Id)
+    Dim lo_Cmp As clsPaCmp = lo_Pa.CmpAL.Cast(Of clsPaCmp)().Single(Function(c) c.IdCoCmp = li_IdCoCmp)
+    lo_Cmp.Hours = 1234D
+    lo_Cmp.Rate = 10D
+    lo_Pa.Calculate(True)
+    lo_Pa.Save()
+    lo_Pa = New clsPa(lo_Pa.Id, True)
+    Dim ls_Body As String = CStr(GetType(RenbeTix.clsRpCK_Email).GetMethod("Form1099Body", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {lo_Pa, New clsRc(lo_Rc.Id)}))
+    For Each ls_Cell As String In {">1234.00<", ">10.00<"}
+      Assert.Contains(ls_Cell, ls_Body)
+    Next
+  End Sub
+
+  ''' <summary>
   ''' Activities > Process Direct Deposit: with both employees' net pay going to a checking account
   ''' (as the employee's direct deposit screen saves it) and an originator set up, frmDDSel picks the
   ''' originator for the current company and frmDDProcess writes the ACH file: a file header, one
