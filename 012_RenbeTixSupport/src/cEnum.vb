@@ -3333,7 +3333,7 @@ Public Class cEnum
 
     Public Enum CalculationType
         RegularHours = 1
-        SalaryDeduction = 2
+        SalaryDeduction = IncCalculation.Salary
     End Enum
 
     Public Enum CheckStatus

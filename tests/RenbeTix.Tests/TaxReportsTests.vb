@@ -394,6 +394,56 @@ Public Class TaxReportsTests
     Assert.Equal({"123-45-6789", "234-56-7890", "Totals:"}, lo_Rows.Select(Function(r) r.SSAN).ToArray())
   End Sub
 
+  ''' <summary>
+  ''' The state unemployment wage list's hours (the hours Washington's wage file takes): an employee
+  ''' paid 40 hours of regular wages and 100 pieces of piece work worked 40 hours; the pieces are not hours.
+  ''' </summary>
+  <Fact>
+  Public Sub TheStateWageListsHoursLeaveOutThePieces()
+    StartWithCompany("Lockkeeper Mills")
+    AddStateUI("OH", "Ohio")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "123-45-6789"
+    lo_Em.DedAL.Add(New N06S.clsEmDed(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoDed WHERE Abbreviation = 'OH UI'"))))
+    Dim lo_Piece As New N06S.clsEmInc(lo_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.PieceWork))))
+    lo_Piece.Rate = 0.5D
+    lo_Em.IncAL.Add(lo_Piece)
+    lo_Em.Save()
+    Dim lo_Py As New N06S.clsPy(Quarter1(0), Quarter1(0).AddDays(-6), Quarter1(0), lo_Em.Id)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Anchor = cEnum.IncAnchor.RegularWages Then lo_Inc.Hours = 40D : lo_Inc.Rate = 20D
+      If lo_Inc.Anchor = cEnum.IncAnchor.PieceWork Then lo_Inc.Hours = 100D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+    Assert.Equal(850D, lo_Py.GrossPay)
+
+    ' Reports > Tax Reports > State Tax Reports > OH Unemployment Insurance Wage List over the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWageList)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      lo_Sel.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim lo_Row As RenbeTix.clsRpTX_StateWageList.RpDataType = RenbeTix.clsRpTX_StateWageList.mo_RpDataAL.Cast(Of RenbeTix.clsRpTX_StateWageList.RpDataType)().First()
+    Assert.Equal({850D, 40D}, {lo_Row.TotalWages, lo_Row.Hours})
+    Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+    lo_Sel.Close()
+  End Sub
+
   <Fact>
   Public Sub TheStateWageListAndWithholdingReportsAskTheirDatesAndGiveTheQuartersWagesAndTax()
     StartWithCompany("Lockkeeper Mills")
