@@ -2500,7 +2500,7 @@ Public Class cEnum
         Days = 47
         [Decimal] = Hourly
         DeptProjects = Piece
-        Difference = 50
+        Difference = Variable
         Duration = 51
         eAmount = 52
         Earning = Hourly

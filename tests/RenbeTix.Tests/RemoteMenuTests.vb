@@ -175,6 +175,51 @@ Public Class RemoteMenuTests
     Assert.Equal("Week 23", lo_Set.PyDoc.SelectSingleNode("//Header/Title").InnerText)
   End Sub
 
+  ''' <summary>
+  ''' A payroll set posted, filled in by the client (a bonus of 250.00 for the employee) and handed in
+  ''' complete, then processed from frmRmPayrollSel's Process through frmRmPayrollProcess's OK: the saved
+  ''' pay holds the bonus (a variable income takes the amount the client gave).
+  ''' </summary>
+  <Fact>
+  Public Sub AProcessedPayrollSetPaysTheBonusTheClientEntered()
+    AddCustomer("moss5", "opal-7")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Menu As RenbeTix.frmRmMenu = OpenMenu("Hazel Row Farm", lo_Watch)
+      Dim li_Bonus As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Title = 'Bonus'"))
+      Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+      lo_Em.Name.Last = "Okafor"
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.SSAN = "123-45-6789"
+      If Not lo_Em.IncAL.Cast(Of N06S.clsEmInc)().Any(Function(i) i.IdCoInc = li_Bonus) Then lo_Em.IncAL.Add(New N06S.clsEmInc(lo_Em.Id, li_Bonus))
+      lo_Em.Save()
+      SignIn(lo_Menu, "moss5", "opal-7")
+      Dim lo_Sel As RenbeTix.frmRmPayrollSel = PostPayrollSet(lo_Menu, "Week 23")
+
+      ' the client's filled-in set, handed in complete
+      Dim lo_Guid As New Guid(RenbeTix.modMain.go_Company.GetSetting("Identification", "Remote GUID", ""))
+      Dim lo_Posted As Proxy.cPySet = cRmBase.Service.PySet_ProcessById(CInt(cRmBase.Service.PySetList_GetByCoGUID(lo_Guid).Tables(0).Rows(0)("Id")), "Hazel Row Farm")
+      lo_Posted.PyDoc.SelectSingleNode("//PayrollRecords/Record/Inc[IdCoInc='" & li_Bonus & "']/Amount").InnerText = "250"
+      Dim lo_Filled As New Proxy.cPySet With {.CoGUID = lo_Guid, .CoName = lo_Posted.CoName, .CustomerNo = lo_Posted.CustomerNo,
+        .PayDate = lo_Posted.PayDate, .Title = "Week 23 filled", .Availability = Proxy.Availability.Unlocked,
+        .Status = Proxy.Status.Complete, .PyDoc = lo_Posted.PyDoc}
+      Assert.Equal(Proxy.Result.AddedOK, cRmBase.Service.PySet_PostNew(lo_Filled))
+
+      ' the company's sets, listed again when the menu's link opens the window anew
+      lo_Sel.Close()
+      Application.DoEvents()
+      ClickLink(lo_Menu.lnkPayrollSet)
+      lo_Sel = Application.OpenForms.OfType(Of RenbeTix.frmRmPayrollSel)().Single()
+      lo_Sel.lsvPy.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(2).Text = "Week 23 filled").Selected = True
+      lo_Sel.btnPyProcess.PerformClick()
+      Application.DoEvents()
+      Dim lo_Process As RenbeTix.frmRmPayrollProcess = Application.OpenForms.OfType(Of RenbeTix.frmRmPayrollProcess)().Single()
+      lo_Process.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(250D, CDec(ActivitiesMenuTests.Scalar("SELECT Amount FROM aPyInc INNER JOIN aPy ON aPy.Id = aPyInc.IdPy WHERE aPy.IdEm = ? AND aPyInc.IdCoInc = ?", lo_Em.Id, li_Bonus)))
+    End Using
+  End Sub
+
   <Fact>
   Public Sub TheBillingReportListsTheMonthsBillsOfTheSignedInCustomer()
     AddCustomer("moss4", "opal-7")
