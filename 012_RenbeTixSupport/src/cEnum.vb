@@ -148,7 +148,7 @@ Public Class cEnum
         IncreaseByPercent = Hourly
         MarginalYield = Fixed
         MedCompSelfEmp = 40
-        Mileage = 41
+        Mileage = PercentOfSales
         Miles = 42
         MinimumAdditional = Variable
         Monthly = Variable
@@ -2500,7 +2500,7 @@ Public Class cEnum
         Days = 47
         [Decimal] = Hourly
         DeptProjects = Piece
-        Difference = 50
+        Difference = Variable
         Duration = 51
         eAmount = 52
         Earning = Hourly
@@ -2539,7 +2539,7 @@ Public Class cEnum
         kPercentageOfPayBasis = 80
         Lv = PercentOfSales
         Lv_Earn_PayAtCurrentLvRate = HourlyNoCount
-        LvMgmt = 83
+        LvMgmt = HourlyNoCount
         MilesProrated = 84
         None = Piece
         OneRateByMultiHrs = 85
@@ -2560,8 +2560,8 @@ Public Class cEnum
         PiecesHours = Piece
         Piecework = Piece
         PYINC_FIXEDNOE = 99
-        PYINC_HOURS = 100
-        PYINC_NOEINHOURS = 101
+        PYINC_HOURS = Hourly
+        PYINC_NOEINHOURS = HourlyNoCount
         PYINC_RATE = 102
         PYINC_STOCK = 103
         Rate = Hourly
@@ -2609,7 +2609,7 @@ Public Class cEnum
         Deposit = 14
         Division = 15
         Dp = 16
-        eDepartment = 17
+        eDepartment = Department
         J1 = 18
         J2 = 19
         J3 = 20
@@ -2709,7 +2709,7 @@ Public Class cEnum
         EarnedAccrued = Earn
         EarnHours = Use
         Earnings = Earn
-        eEarn = 14
+        eEarn = Earn
         Paid = Earn
         Taken = Use
         Used = Use
@@ -3334,7 +3334,7 @@ Public Class cEnum
 
     Public Enum CalculationType
         RegularHours = 1
-        SalaryDeduction = 2
+        SalaryDeduction = IncCalculation.Salary
     End Enum
 
     Public Enum CheckStatus
