@@ -1022,7 +1022,7 @@ Public Class cEnumB
     Deposits = TaxDeposit
     DpoDed = DeductionPayment
     DpoTax = TaxDeposit
-    Employee = 27
+    Employee = Payroll
     Employee_Payroll_Deductions = 28
     Employees = 29
     EX_EMPLOYEE = 30
@@ -1150,9 +1150,9 @@ Public Class cEnumB
     GeneralLedgerDepartmental = 145
     GenericGLSDetail = GenericGLS_Detail
     GL_Department = GeneralLedgerDepartmental
-    GL_Peachtree = 148
+    GL_Peachtree = GeneralLedger
     GL_Report_Dept = 149
-    GL_Report_FilePath = 150
+    GL_Report_FilePath = GeneralLedger
     GL_Report_JobCode = GeneralLedgerDepartmental
     Greenshades_EasyAudit = 152
     hEmployee = Employee
@@ -1165,7 +1165,7 @@ Public Class cEnumB
     OpenPayroll = 160
     OpenProduction = 161
     Pay_Bank_ACH = Business
-    PayrollDeduction = 163
+    PayrollDeduction = GeneralLedger
     Pd = GeneralLedgerDepartmental
     PD_GeneralLedger1099 = 165
     PD_GeneralLedgerByDept1099 = 166

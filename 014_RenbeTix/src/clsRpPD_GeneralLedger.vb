@@ -176,7 +176,7 @@ Public Class clsRpPD_GeneralLedger
             .Family = cEnum.ExFamily.EmployeeDeduction
             .IdItem = li_Ctr
             .Description = clsCoDed.GetTitle(li_Ctr)
-            .Account = lo_Ex.GetAccount(cEnumB.ExIdentifier.PayrollDeduction, cEnumB.ExCategory.Employee, cEnum.ExFamily.EmployeeDeduction, li_Ctr)
+            .Account = lo_Ex.GetAccount(cEnumB.ExIdentifier.PayrollDeduction, cEnumB.ExCategory.Employee, cEnum.ExFamily.CoDeduction, li_Ctr)
             .DebitOrCredit = cEnumB.DebitOrCredit.Debit
             .DebitAmount = lo_Py.DedData(li_Ctr).Amount
           End With

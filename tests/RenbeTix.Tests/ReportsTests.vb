@@ -487,6 +487,68 @@ Public Class ReportsTests
   End Sub
 
   ''' <summary>
+  ''' The General Ledger report (Reports, Pay Date tab) prints an 800.00 pay's wages, the company's
+  ''' taxes, the deductions and the net pay on the accounts typed in its Setup Accounts, balanced.
+  ''' </summary>
+  <Fact>
+  Public Sub TheGeneralLedgerReportPutsThePayOnTheAccountsItsSetupSaved()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    Pay(lo_Em.Id, PayDate1, 40D, 20D)
+
+    Dim lo_Accounts As New Dictionary(Of String, String)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabPayDate
+      CheckTests.WhenShown(Of RenbeTix.frmExSetup)(Sub(f)
+                                                     CheckTests.WhenShown(Of RenbeTix.frmExAccounts)(
+                                                       Sub(a)
+                                                         For li_Row As Integer = 0 To a.grd.Rows - 1
+                                                           a.grd.Row(li_Row).Cell(3).Text = "GL" & (li_Row + 1)
+                                                           lo_Accounts(a.grd.Row(li_Row).Cell(2).Text & ":" & a.grd.Row(li_Row).Cell(1).Text) = "GL" & (li_Row + 1)
+                                                         Next
+                                                         a.btnOK.PerformClick()
+                                                       End Sub, lo_Failures)
+                                                     f.btnPy.PerformClick()
+                                                     f.btnOK.PerformClick()
+                                                   End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbPD_GeneralLedger, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+
+    Generate(cEnumR.RpIdentifier.PD_GeneralLedger, PayDate1, PayDate1)
+    Dim lo_Lines As New List(Of Tuple(Of String, String, Decimal, Decimal))
+    Dim lo_Totals As Tuple(Of String, String, Decimal, Decimal) = Nothing
+    For Each lo_Row As Object In CType(GetType(RenbeTix.clsRpPD_GeneralLedger).GetField("mo_DataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+      Dim lo_T As Type = lo_Row.GetType
+      Dim lo_Line = Tuple.Create(CType(lo_T.GetField("DebitOrCredit").GetValue(lo_Row), cEnumB.DebitOrCredit).ToString & ":" & CStr(lo_T.GetField("Description").GetValue(lo_Row)),
+                                 CStr(lo_T.GetField("Account").GetValue(lo_Row)), CDec(lo_T.GetField("DebitAmount").GetValue(lo_Row)), CDec(lo_T.GetField("CreditAmount").GetValue(lo_Row)))
+      If lo_Line.Item1.StartsWith("Debit:") OrElse lo_Line.Item1.StartsWith("Credit:") Then lo_Lines.Add(lo_Line)
+      If lo_Line.Item1.EndsWith(":Totals:") Then lo_Totals = lo_Line
+    Next
+    ' Each line is on the account typed for its item and side.
+    For Each lo_Line In lo_Lines
+      Assert.Equal(lo_Accounts(lo_Line.Item1), lo_Line.Item2)
+    Next
+    Assert.Equal(800D, lo_Lines.Single(Function(l) l.Item1 = "Debit:Regular Hourly Wages").Item3)
+    Assert.Contains("Credit:Net Pay", lo_Lines.Select(Function(l) l.Item1))
+    Assert.Contains("Debit:Social Security - Company", lo_Lines.Select(Function(l) l.Item1))
+    Assert.True(lo_Lines.Where(Function(l) l.Item1.StartsWith("Credit:") AndAlso l.Item1 <> "Credit:Net Pay").Count > 1)
+    Assert.Equal(lo_Totals.Item3, lo_Lines.Sum(Function(l) l.Item3))
+    Assert.Equal(lo_Totals.Item3, lo_Lines.Sum(Function(l) l.Item4))
+  End Sub
+
+  ''' <summary>
   ''' The department report's leave earned and used columns give the vacation the pay earned and used,
   ''' and its Total Income Less Fringe leaves out the Fringe Benefits income.
   ''' </summary>
