@@ -1667,7 +1667,7 @@ Public Class cEnum
         EMPLOYER_DED = CoDeduction
         EMPLOYER_DEDUCTION = CoDeduction
         Employer_Payroll_Deductions = Deduction
-        EmployerTaxDeduction = 583
+        EmployerTaxDeduction = Tax
         enuCheckBox = Refunds
         enuChecks = Earnings
         enuChecksManual = Net

@@ -771,6 +771,57 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Universal Export, with a Department breakout added in its Setup and each item's account saved as
+  ''' the Setup's payroll account window saves it, writes every line of an 800.00 pay on its account,
+  ''' the taxes' and deductions' credits too (saved under EmployeeDeduction), balanced.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayrollsDeductionCreditsToUniversalExportOnTheAccountsItsSetupSaves()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Spruce Bend Tile")), "payroll.dat")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+      lo_Setup.btnAdd.PerformClick()
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      ' Each item's account in the first department, under the family the Setup's payroll account
+      ' window lists it in: its side and title, e.g. "C Federal Income Tax".
+      Dim lo_Items As New List(Of Tuple(Of cEnum.ExFamily, Integer, String))
+      lo_Items.Add(Tuple.Create(cEnum.ExFamily.NetPay, 1, "C Net Pay"))
+      For Each lo_List In {Tuple.Create(cEnum.ExFamily.Income, "D ", "SELECT Id, Title FROM aCoInc"),
+                           Tuple.Create(cEnum.ExFamily.CompanyDeduction, "D ", "SELECT Id, Title FROM aCoDed WHERE Payer = " & CInt(cEnum.DedPayer.Company)),
+                           Tuple.Create(cEnum.ExFamily.EmployeeDeduction, "C ", "SELECT Id, Title FROM aCoDed")}
+        Using lo_Reader = New System.Data.OleDb.OleDbCommand(lo_List.Item3, N06S.modMain.go_Company.Connection).ExecuteReader()
+          While lo_Reader.Read()
+            lo_Items.Add(Tuple.Create(lo_List.Item1, CInt(lo_Reader("Id")), lo_List.Item2 & CStr(lo_Reader("Title"))))
+          End While
+        End Using
+      Next
+      For Each lo_Item In lo_Items
+        Dim lo_ExAccount As New N06S.clsExAccount(cEnumB.ExIdentifier.Expand, cEnumB.ExCategory.Payroll, lo_Item.Item1, lo_Item.Item2, "", 1, 1, 1, 1)
+        lo_ExAccount.Account = lo_Item.Item3
+        lo_ExAccount.Save()
+      Next
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    ' Job, account, date, debit, credit, title, check, name: each line on its side's account.
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
+    Assert.Contains(la_Rows, Function(r) r(1) = "C Federal Income Tax" And r(4) = "123.29")
+    Assert.All(la_Rows, Sub(r) Assert.Equal(If(r(3) <> "", "D ", "C ") & r(5), r(1)))
+    Assert.Equal(la_Rows.Sum(Function(r) Val(r(3))), la_Rows.Sum(Function(r) Val(r(4))), 2)
+  End Sub
+
+  ''' <summary>
   ''' Universal Export writes the employer's Medicare the pay holds, 6.53 on 450.00 of wages (1.45 %),
   ''' and the pay balances at its gross and the employer's taxes.
   ''' </summary>
