@@ -1111,7 +1111,10 @@ Public Class clsEx
                         Case cEnum.ExFamily.Tax
                             lo_Cmd.CommandText = "SELECT Title FROM aCoTax WHERE Id = " & CStr(ai_IdItem)
                             lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, ai_IdItem, CStr(lo_Cmd.ExecuteScalar), ms_CreditText)
-                        Case cEnum.ExFamily.Liability : lo_Cmd.CommandText = "SELECT Title FROM aCoCmp WHERE Id = ?" : lo_Cmd.Parameters.AddWithValue("?", ai_IdItem) : lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, ai_IdItem, CStr(lo_Cmd.ExecuteScalar), ms_CreditText)
+                        Case cEnum.ExFamily.Liability
+                            lo_Cmd.CommandText = "SELECT Title FROM aCoCmp WHERE Id = ?"
+                            lo_Cmd.Parameters.AddWithValue("?", ai_IdItem)
+                            lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, ai_IdItem, CStr(lo_Cmd.ExecuteScalar), ms_CreditText)
                         Case cEnum.ExFamily.CharterNoDepartment : lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, 1, "No Department", ms_DebitText)
                         Case cEnum.ExFamily.CharterNoJobCode : lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, 1, "No Job Code", ms_DebitText)
                         Case cEnum.ExFamily.CharterNoJobClass : lo_MissingAccount = New clsExMissingAccount(ae_Category, ae_Family, 1, "No Job Class", ms_DebitText)

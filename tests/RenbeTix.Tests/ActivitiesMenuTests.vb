@@ -328,16 +328,9 @@ Public Class ActivitiesMenuTests
     lo_Rc.Name.First = "Rosa"
     lo_Rc.Name.Middle = ""
     lo_Rc.Save()
-    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuMode)
-    MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
-    Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
-    lo_Sel.dtpPayDate.Value = md_PayDate
-    Invoke(lo_Sel, "Fill")
-    lo_Sel.lstToBePaid.SetSelected(0, True)
-    lo_Sel.btnEnterData.PerformClick()
-    Application.DoEvents()
-    Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
-    EnterForm1099Amount(lo_Mod, 10)
+    Dim lo_Mod As RenbeTix.frmPaMod = OpenNewPayment(md_PayDate)
+    Dim lo_Sel As RenbeTix.frmPaSel = Application.OpenForms.OfType(Of RenbeTix.frmPaSel)().Single()
+    TypePayment(lo_Mod, 500D)
     lo_Mod.txtCheckNumber.Text = "1001"
     lo_Mod.btnOK.PerformClick()
     Application.DoEvents()
@@ -348,15 +341,6 @@ Public Class ActivitiesMenuTests
     lo_Sel.btnEnterData.PerformClick()
     Application.DoEvents()
     Assert.Empty(lo_Failures)
-  End Sub
-
-  ''' <summary>Types hours at 50.00 and their amount into the first compensation row of frmPaMod's grid.</summary>
-  Private Shared Sub EnterForm1099Amount(ByVal ao_Mod As RenbeTix.frmPaMod, ByVal ai_Hours As Integer)
-    Dim li_Row As Integer = Enumerable.Range(0, ao_Mod.grdCmp.Rows).First(Function(r) ao_Mod.grdCmp.Row(r).Cell(4).Text <> "")
-    ao_Mod.grdCmp.Row(li_Row).Cell(1).Text = CStr(ai_Hours)
-    ao_Mod.grdCmp.Row(li_Row).Cell(2).Text = "50"
-    ao_Mod.grdCmp.Row(li_Row).Cell(3).Text = CStr(ai_Hours * 50)
-    Invoke(ao_Mod, "grdCmp_EditComplete", li_Row, 3)
   End Sub
 
   ''' <summary>
@@ -385,7 +369,7 @@ Public Class ActivitiesMenuTests
       OpenSavedForm1099PaymentWithCheck(Sub(f) f.btnVoidAndModify.PerformClick())
       Dim lo_Mod As RenbeTix.frmPaMod = OpenForm(Of RenbeTix.frmPaMod)()
       Assert.Equal("500.00", lo_Mod.lblSumCmpYTD.Text)
-      EnterForm1099Amount(lo_Mod, 6)
+      TypePayment(lo_Mod, 300D)
       Assert.Equal("300.00", lo_Mod.lblSumCmpYTD.Text)
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()

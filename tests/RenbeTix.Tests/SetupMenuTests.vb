@@ -457,14 +457,8 @@ Public Class SetupMenuTests
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuMode.PerformClick()
       Application.DoEvents()
-      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
-      Application.DoEvents()
-      RenbeTix.frmRcSel.DefInstance.cboFormType.SelectedIndex = 3
-      RenbeTix.frmRcSel.DefInstance.btnAdd.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(3, "Achterberg")
       lo_Mod.txtFirstName.Text = "Wendell"
-      lo_Mod.txtLastName.Text = "Achterberg"
       ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
       Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "OH Income Tax"))
         lo_Mod.btnTaxAdd.PerformClick()
@@ -681,14 +675,7 @@ Public Class SetupMenuTests
     Using lo_Watch As New DialogWatch
       RenbeTix.modMain.fMain.mnuMode.PerformClick()
       Application.DoEvents()
-      RenbeTix.modMain.fMain.mnuSetupRcSelection.PerformClick()
-      Application.DoEvents()
-      Dim lo_Sel As RenbeTix.frmRcSel = RenbeTix.frmRcSel.DefInstance
-      lo_Sel.cboFormType.SelectedIndex = 2
-      lo_Sel.btnAdd.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmRcMod = Application.OpenForms.OfType(Of RenbeTix.frmRcMod)().Single()
-      lo_Mod.txtLastName.Text = "Achterberg"
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(2, "Achterberg")
       ClickTab(lo_Mod.tbs, lo_Mod.tabDeductions)
       Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Investment Expense"))
         lo_Mod.btnDedAdd.PerformClick()
