@@ -1630,9 +1630,9 @@ Public Class cEnumB
     FrmPrev = 7
     GlublInv = 8
     InvList = 9
-    InvoiceForm = InvList
+    InvoiceForm = 10
     ItmMnt = 11
-    ListForm = InvList
+    ListForm = 12
     SetupForm = 13
   End Enum
 

@@ -308,27 +308,46 @@ Public Class PeltaNoTests
   End Sub
 
   ''' <summary>
-  ''' The invoice list (Activities > Invoicing) in the running main program: its Company Options,
-  ''' then Cancel, go back to the invoice list.
+  ''' Activities > Create Invoice > Options... > OK opens the company's Invoice Setup; a master item
+  ''' added there (Add..., the item, Add, OK) is on the next invoice at its price.
   ''' </summary>
   <Fact>
-  Public Sub CompanyOptionsOpenedFromTheInvoiceListGoBackToIt()
-    SetupMenuTests.StartWithCompany("Lakeside Invoicing")
-    SetupMenuTests.CloseWindows()
+  Public Sub TheInvoiceListsOptionsOpenTheInvoiceSetupWhoseNewItemIsInvoiced()
     Using New DialogWatch()
-      Dim lo_List As New PeltaNo.frmInvList(0, 0)
-      lo_List.Show()
-      Application.DoEvents()
-      Press(lo_List, "btnCoSetup")
-      Dim lo_Options As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Visible AndAlso (TypeOf f Is PeltaNo.frmCoInvOpt OrElse TypeOf f Is PeltaNo.frmCoOptUseDef))
-      Press(lo_Options, "btnCancel")
-      Assert.True(Application.OpenForms.OfType(Of PeltaNo.frmInvList)().Any(Function(f) f.Visible))
-      Assert.False(Application.OpenForms.OfType(Of PeltaNo.frmCoInvSetup)().Any(Function(f) f.Visible))
+      MainProgramTests.StartMain()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim lo_Mas As New N06S.clsMasInvItm
+        lo_Mas.Title = "Quarterly Filing"
+        lo_Mas.Status = cEnum.Status.Active
+        lo_Mas.Calc = cEnumB.InvCalc.FixedCount
+        lo_Mas.Rate = 30D
+        lo_Mas.FixedCount = 1D
+        lo_Mas.Save(N06S.modMain.go_Program.Connection)
+
+        ' Activities > Create Invoice... (the main window loads the module from its own folder).
+        Dim lo_List As New PeltaNo.frmInvList(0, 0)
+        lo_List.Show()
+        Application.DoEvents()
+        Press(lo_List, "btnCoSetup")
+        Press(Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Visible AndAlso (TypeOf f Is PeltaNo.frmCoInvOpt OrElse TypeOf f Is PeltaNo.frmCoOptUseDef)), "btnOK")
+        Press(Application.OpenForms.OfType(Of PeltaNo.frmCoInvSetup)().Single(Function(f) f.Visible), "btnAdd")
+        Dim lo_Add As PeltaNo.frmCoItmAdd = Application.OpenForms.OfType(Of PeltaNo.frmCoItmAdd)().Single(Function(f) f.Visible)
+        N06STests.Ctl(Of ListView)(lo_Add, "LvMst").Items.Cast(Of ListViewItem)().Single(Function(r) r.Text = "Quarterly Filing").Selected = True
+        Press(lo_Add, "btnAddR")
+        Press(lo_Add, "btnOK")
+        Dim lo_Setup As PeltaNo.frmCoInvSetup = Application.OpenForms.OfType(Of PeltaNo.frmCoInvSetup)().Single(Function(f) f.Visible)
+        Assert.Contains("Quarterly Filing", N06STests.Ctl(Of ListView)(lo_Setup, "LvCo").Items.Cast(Of ListViewItem)().Select(Function(r) r.Text))
+
+        Dim lo_Form As New PeltaNo.frmCoInvoice(NewInvoice(), 0)
+        lo_Form.Show()
+        Application.DoEvents()
+        Assert.Equal("30.00", N06STests.Ctl(Of ListView)(lo_Form, "Lsv").Items.Cast(Of ListViewItem)().Single(Function(r) r.Text = "Quarterly Filing").SubItems(3).Text)
+      Finally
+        SetupMenuTests.CloseWindows()
+        lo_Co.Close()
+      End Try
     End Using
-    For Each lo_Form As Form In Application.OpenForms.OfType(Of PeltaNo.frmInvList)().ToList()
-      lo_Form.Dispose()
-    Next
-    SetupMenuTests.CloseWindows()
   End Sub
 
   Private Shared Sub Press(ByVal ao_Form As Form, ByVal as_Button As String)
