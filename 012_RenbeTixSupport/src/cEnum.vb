@@ -1309,7 +1309,7 @@ Public Class cEnum
         StTax = StateWH
         SuiTx = 1035
         TaxDeposits2 = MA_HLTH
-        Taxes = 1037
+        Taxes = Form941
         TotalDeposits = None
         UiTax = State
         UnemploymentInsurance = StateUI
