@@ -881,7 +881,7 @@ Partial Public Class frmPaMod
                             Me.Close()
 
                         Case PayrollSequence.VoidReDo
-                            mo_Pa.VoidAndModify()
+                            mo_Pa.VoidOnly()
                             Me.Close()
 
                         Case Else

@@ -358,6 +358,35 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Activities > Enter Form 1099 Data > a saved 500.00 payment with check number 1001 > Modify >
+  ''' Delete, the delete choice's Void: the payment is stored void with its amount and check number,
+  ''' and a payment on the next pay date counts nothing of it in its year to date.
+  ''' </summary>
+  <Fact>
+  Public Sub AForm1099PaymentIsVoidedThroughItsWindowsDeleteChoice()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      OpenSavedForm1099PaymentWithCheck(Sub(f) f.btnModify.PerformClick())
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPaModDelete)(Sub(f) f.btnVoid.PerformClick(), lo_Failures)
+      OpenForm(Of RenbeTix.frmPaMod)().btnDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal(CInt(cEnumB.RecordStatus.Void), CInt(Scalar("SELECT Status FROM aPa")))
+      Assert.Equal(1001, CInt(Scalar("SELECT CheckNumber FROM aPa")))
+      Assert.Equal(500D, CDec(Scalar("SELECT GrossPay FROM aPa")))
+      Dim lo_Sel As RenbeTix.frmPaSel = OpenForm(Of RenbeTix.frmPaSel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate.AddDays(14)
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Assert.Equal("0.00", OpenForm(Of RenbeTix.frmPaMod)().lblSumCmpYTD.Text)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Activities > Enter Form 1099 Data > a saved 500.00 payment with a check number > Void and
   ''' Modify: frmPaMod shows the year to date with the payment once, 300.00 typed and OK keep the
   ''' old payment as a void under its check number and save a new active payment of 300.00.
