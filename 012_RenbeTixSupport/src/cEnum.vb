@@ -2122,7 +2122,7 @@ Public Class cEnum
         Miscellaneous = MISC
         NEC = MISC
         NORMAL = MISC
-        NoValue = 51
+        NoValue = MISC Or DIV Or INT Or R
         Pension = R
         RB_BasicRent = 53
         RETIREMENT = R

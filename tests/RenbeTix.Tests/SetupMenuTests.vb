@@ -1493,4 +1493,39 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' 1099 mode, Setup > Company > Form 1099 Taxes > Add saves a new tax; Recipients > Taxes > Add
+  ''' offers it to a new 1099-INT and a new 1099-R recipient, who keep it.
+  ''' </summary>
+  <Fact>
+  Public Sub ANewCompany1099TaxIsOfferedToIntAndRRecipients()
+    StartWithCompany("Heron Bay Consulting")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetup1099Tax.PerformClick()
+      Application.DoEvents()
+      Using lo_On As New OnForm(Of RenbeTix.frmCoTaxMod)(Sub(f)
+                                                           f.txtTitle.Text = "County Levy"
+                                                           f.txtRate.Text = "1.5"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoRp).btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Add: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      For Each li_FormType As Integer In {2, 3}
+        Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(li_FormType, "Achterberg")
+        ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+        Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "County Levy"))
+          lo_Mod.btnTaxAdd.PerformClick()
+          Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed AndAlso lo_Pick.Error Is Nothing, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+        End Using
+        lo_Mod.btnOK.PerformClick()
+        Application.DoEvents()
+      Next
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'County Levy'")))
+  End Sub
+
 End Class
