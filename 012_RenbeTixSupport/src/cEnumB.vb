@@ -3136,8 +3136,8 @@ Public Class cEnumB
     Remarks = 113
     TaxDeductions = 10
     ThirteenthMonth_Frequency = 114
-    TotalIncomeUc = 115
-    TotalIncomeWdf = 116
+    TotalIncomeUc = TotalIncomeLessReimbursemnts
+    TotalIncomeWdf = TotalIncomeLessFringe
     TotalTax = 8
   End Enum
 

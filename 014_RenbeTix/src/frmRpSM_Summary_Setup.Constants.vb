@@ -3,8 +3,8 @@ Partial Public Class frmRpSM_Summary_Setup
     ' IdItem of the "other" items, as clsRpSM_Summary reads them: 1-12 the totals, 100-103 the
     ' check number and the pay and period dates.
     Private Const cv_OtherIdIncomeTotal As Integer = 1
-    Private Const cv_OtherIdIncLessReimbursements As Integer = 2
-    Private Const cv_OtherIdIncLessBenefits As Integer = 3
+    Private Const cv_OtherIdIncLessReimbursements As Integer = 3
+    Private Const cv_OtherIdIncLessBenefits As Integer = 2
     Private Const cv_OtherIdNetPay As Integer = 4
     Private Const cv_OtherIdHoursTotal As Integer = 5
     Private Const cv_OtherIdPiecesTotal As Integer = 6

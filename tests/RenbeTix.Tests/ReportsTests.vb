@@ -285,6 +285,47 @@ Public Class ReportsTests
     Assert.Equal(New Decimal() {850D, 830D, 40D}, SummaryRows().Last)
   End Sub
 
+  ''' <summary>
+  ''' Reports window, Pay Date tab, the Summary's Setup: Total Income Less Fringe Benefits and Less
+  ''' Reimbursements dropped on two columns and OK'd print under their heading, a pay of 1,021.00 with
+  ''' 30.00 fringe benefits and 50.00 reimbursements giving 991.00 and 971.00.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSummarySetupsTotalIncomeLessFringeAndLessReimbursementsPrintUnderTheirHeadings()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    AddFringeAndReimbursements(lo_Em)
+    lo_Em.Save()
+    Pay(lo_Em.Id, PayDate1, 40D, 23.525D, an_Fringe:=30D, an_Reimbursed:=50D)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabPayDate
+      CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup)(Sub(f)
+                                                               DropOn(f.lstOther, "Total Income Less Fringe Benefits", f.drp01)
+                                                               DropOn(f.lstOther, "Total Income Less Reimbursements", f.drp02)
+                                                               f.btnOK.PerformClick()
+                                                             End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbPD_Summary, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim lo_Items As List(Of clsRpItem) = Generate(cEnumR.RpIdentifier.PD_Summary, PayDate1, PayDate1).RpItemAL.Cast(Of clsRpItem)().ToList()
+    Dim la_Totals As Decimal() = SummaryRows().Last
+    For Each lo_Col As KeyValuePair(Of Integer, Decimal) In {New KeyValuePair(Of Integer, Decimal)(1, 991D), New KeyValuePair(Of Integer, Decimal)(2, 971D)}
+      Dim li_Item As Integer = lo_Items.FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = lo_Col.Key)
+      Assert.Equal("Tot Inc", lo_Items(li_Item).Abbreviation)
+      Assert.Equal(lo_Col.Value, la_Totals(li_Item))
+    Next
+  End Sub
+
   ''' <summary>The department report's rows (by breakout, totals last) as whether each is the totals row and the amounts of its cells.</summary>
   Private Shared Function DepartmentRows() As List(Of KeyValuePair(Of Boolean, Decimal()))
     Dim lo_List As ArrayList = CType(GetType(RenbeTix.clsRpDP_Department).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
@@ -569,6 +610,7 @@ Public Class ReportsTests
     Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, PayDate1, PayDate1)
     Assert.Equal(New Decimal() {4D, 2D, 800D}, DepartmentRows().Last.Value)
   End Sub
+
 
   ''' <summary>
   ''' Payroll Details, drawn for a pay of 40 h regular wages and 8 h of Vacation Pay: the vacation pay's
