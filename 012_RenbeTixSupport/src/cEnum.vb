@@ -2582,8 +2582,8 @@ Public Class cEnum
         UserDefinedProgramming = PercentOfSales
         VacationHours = 120
         Variable_Amount = 4
-        WageHourRate = 121
-        WageHourSalary = 122
+        WageHourRate = Hourly
+        WageHourSalary = Salary
         Weeks = 123
         HourlyRate = 1
         Hourly_NotCounted = 7

@@ -4054,7 +4054,7 @@ Public Class cEnumB
 
   Public Enum PyIncRc
     Fringe = ReportCode.FringeBenefit
-    Gross = 2
+    Gross = ReportCode.Reimbursement
   End Enum
 
   Public Enum RcPaStatus
@@ -4139,7 +4139,7 @@ Public Class cEnumB
     Nonemployee_Comp = 16
     OtherIncome = 17
     SSTaxGross = 18
-    TaxGross = 19
+    TaxGross = IdItem.TotalIncomeLessReimb
   End Enum
 
   ''' <summary>

@@ -611,6 +611,59 @@ Public Class ReportsTests
     Assert.Equal(New Decimal() {4D, 2D, 800D}, DepartmentRows().Last.Value)
   End Sub
 
+  ''' <summary>
+  ''' Reports window, Department tab, the Department report's Setup: a Department breakout, Total Income
+  ''' Less Fringe Benefits, Less Reimbursements and Total Hours dropped on three columns and OK'd print
+  ''' under their headings, a 40-hour pay of 1,021.00 with 30.00 fringe benefits and 50.00
+  ''' reimbursements giving 991.00, 971.00 and 40.00.
+  ''' </summary>
+  <Fact>
+  Public Sub TheDepartmentSetupsTotalIncomeLessFringeLessReimbursementsAndTotalHoursPrintUnderTheirHeadings()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Dp As New N06S.clsCoJob(cEnum.JobType.Department)
+    lo_Dp.Title = "Shipping"
+    lo_Dp.Abbreviation = "Shipping"
+    lo_Dp.Save()
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.IdDp = lo_Dp.Id
+    AddFringeAndReimbursements(lo_Em)
+    lo_Em.Save()
+    Pay(lo_Em.Id, PayDate1, 40D, 23.525D, an_Fringe:=30D, an_Reimbursed:=50D)
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnToolPayReports.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpSel = Application.OpenForms.OfType(Of RenbeTix.frmRpSel)().Single()
+      lo_Sel.tbs.SelectedTab = lo_Sel.tabDepartment
+      CheckTests.WhenShown(Of RenbeTix.frmRpDP_Department_Setup)(
+        Sub(f)
+          CheckTests.WhenShown(Of RenbeTix.frmRpDP_Breakout_Setup)(Sub(b)
+                                                                     b.btnAdd.PerformClick()
+                                                                     b.btnOK.PerformClick()
+                                                                   End Sub, lo_Failures)
+          f.GetType.GetMethod("LinkLabel1_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, Nothing})
+          DropOn(f.lstOther, "Total Income Less Fringe Benefits", f.drp01)
+          DropOn(f.lstOther, "Total Income Less Reimbursements", f.drp02)
+          DropOn(f.lstOther, "Total Hours", f.drp03)
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Sel.rpbDP_DepartmentOverview, {Nothing, Nothing})
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      lo_Sel.Close()
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim lo_Items As List(Of clsRpItem) = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, PayDate1, PayDate1).RpItemAL.Cast(Of clsRpItem)().ToList()
+    Dim la_Totals As Decimal() = DepartmentRows().Last.Value
+    For Each la_Col As String() In {New String() {"1", "Tot Inc", "991"}, New String() {"2", "Tot Inc", "971"}, New String() {"3", "Tot Hrs", "40"}}
+      Dim li_Item As Integer = lo_Items.FindIndex(Function(i) i.LinNumber = 0 AndAlso i.ColNumber = CInt(la_Col(0)))
+      Assert.Equal(la_Col(1), lo_Items(li_Item).Abbreviation)
+      Assert.Equal(CDec(la_Col(2)), la_Totals(li_Item))
+    Next
+  End Sub
 
   ''' <summary>
   ''' Payroll Details, drawn for a pay of 40 h regular wages and 8 h of Vacation Pay: the vacation pay's
