@@ -3073,7 +3073,7 @@ Public Class cEnum
         STATUS_NORMAL = 75
         StillEqual = 76
         System = 77
-        Terminated = 78
+        Terminated = Archived
         TimeDistributed = 79
         ToDelete = 80
         Toggled = 81

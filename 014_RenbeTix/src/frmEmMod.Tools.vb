@@ -175,7 +175,7 @@ Partial Public Class frmEmMod
             l_clsEmInc = New clsEmInc(mo_Em.Id, loo_Item.Id)
             lb_NotOnList = True
 
-            ' Only an active entry counts as already present, so an income that was terminated
+            ' Only an active entry counts as already present, so an income that was deleted
             ' earlier can be added again as a new entry.
             For Each l_OneIncome As clsEmInc In mo_Em.IncAL
                 If l_OneIncome.IdCoInc = loo_Item.Id Then
@@ -413,7 +413,7 @@ Partial Public Class frmEmMod
             l_Command.Connection = go_Company.Connection
             For Each loo_Item As ListViewItem In lsvInc.SelectedItems
                 ' Other employees' rows are deleted from the database right away. This employee's
-                ' incomes are only marked Terminated below, and are written when the form is
+                ' incomes are only marked Delete below, and are deleted when the form is
                 ' saved.
                 l_Command.CommandText = "DELETE FROM aEmInc WHERE IdCoInc = " & CInt(loo_Item.SubItems(2).Text) & " AND IdEm <> " & mo_Em.Id
                 l_Command.ExecuteNonQuery()
@@ -423,11 +423,11 @@ Partial Public Class frmEmMod
         For Each loo_Item As ListViewItem In lsvInc.SelectedItems
             li_IdCoInc = CInt(loo_Item.SubItems(2).Text)
             For Each l_clsEmInc In mo_Em.IncAL
-                If l_clsEmInc.IdCoInc = li_IdCoInc Then l_clsEmInc.Status = cEnum.Status.Terminated : mb_DirtyIncomes = True
+                If l_clsEmInc.IdCoInc = li_IdCoInc Then l_clsEmInc.Status = cEnum.Status.Delete : mb_DirtyIncomes = True
             Next
         Next
 
-        ' Terminated incomes stay in IncAL and are written back on save.
+        ' Deleted incomes stay in IncAL and are deleted from the database on save.
         RefillIncomes()
         mb_DirtyIncomes = True
 
@@ -462,7 +462,7 @@ Partial Public Class frmEmMod
             l_clsEmDed = New clsEmDed(mo_Em.Id, loo_Item.Id)
             lb_NotOnList = True
 
-            ' Only an active entry counts as already present, so a terminated tax can be added
+            ' Only an active entry counts as already present, so a deleted tax can be added
             ' again as a new entry.
             For Each l_OneTax As clsEmDed In mo_Em.DedAL
                 If l_OneTax.IdCoDed = loo_Item.Id Then
@@ -594,21 +594,21 @@ Partial Public Class frmEmMod
                                 ' Each income keeps its taxes as bits in Flags, indexed by the
                                 ' tax's IdCoDed, so removing an income tax clears that bit on
                                 ' every income of this employee before the tax itself is
-                                ' terminated.
+                                ' deleted.
                                 l_clsEmInc.Flags = cGen.BitReset(l_clsEmInc.Flags, li_IdCoDed)
                             Next
-                            l_clsEmDed.Status = cEnum.Status.Terminated
+                            l_clsEmDed.Status = cEnum.Status.Delete
                             ' For income taxes, choosing all employees only shows this message and
                             ' blocks the bulk delete below; this employee's tax is still
-                            ' terminated.
+                            ' deleted.
                             If l_frm.rdoAll.Checked Then MessageBox.Show("Income taxes must be deleted from other employees individually", "Delete From All Employees", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : lb_CanDeleteThisTax = False
                         Case cEnum.DedAnchor.FICA_EE, cEnum.DedAnchor.FUTA_ER, cEnum.DedAnchor.Medicare_EE, cEnum.DedAnchor.SUI_ER
                             'Must Warn User
                             If MessageBox.Show("Deleting " & l_clsEmDed.Title & " will almost certainly cause problems that will be difficult or impossible to correct.  Are you absulutely " & _
                                                 " certain you want to continue?", "Deleting Critical Tax", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.Yes Then _
-                                l_clsEmDed.Status = cEnum.Status.Terminated
+                                l_clsEmDed.Status = cEnum.Status.Delete
                         Case Else
-                            l_clsEmDed.Status = cEnum.Status.Terminated
+                            l_clsEmDed.Status = cEnum.Status.Delete
                     End Select
                 End If
             Next
@@ -620,7 +620,7 @@ Partial Public Class frmEmMod
             End If
         Next
 
-        ' Terminated taxes stay in DedAL and are written back on save.
+        ' Deleted taxes stay in DedAL and are deleted from the database on save.
         RefillTaxes()
         mb_DirtyTaxes = True
 

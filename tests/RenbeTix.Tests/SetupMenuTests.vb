@@ -341,6 +341,71 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Federal Income Tax'")))
   End Sub
 
+  ''' <summary>
+  ''' Employee window, Modify: OH Income Tax deleted on the Taxes tab and Overtime Hourly Wages on the
+  ''' Incomes tab (this employee only) are gone when she is opened again from the Archived list, as
+  ''' Archived, and from her next pay.
+  ''' </summary>
+  <Fact>
+  Public Sub ATaxAndAnIncomeDeletedOnTheirTabsAreGoneAndAnArchivedEmployeeReopensArchived()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Marisol"
+      lo_Mod.txtLastName.Text = "Quintero"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "OH Income Tax").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+      lo_Mod.btnTaxDelete.PerformClick()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Overtime Hourly Wages").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+      lo_Mod.btnIncDelete.PerformClick()
+      lo_Mod.cboStatus.SelectedIndex = 2
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      RenbeTix.frmEmSel.DefInstance.btnArchive.PerformClick()
+      Application.DoEvents()
+      Dim lo_Archived As RenbeTix.frmEmSelInactive = Application.OpenForms.OfType(Of RenbeTix.frmEmSelInactive)().Single()
+      Assert.Equal(1, lo_Archived.lst.Items.Count)
+      lo_Archived.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      Assert.Equal("Archived", lo_Mod.cboStatus.Text)
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      Assert.DoesNotContain("OH Income Tax", lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      Assert.DoesNotContain("Overtime Hourly Wages", lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Quintero'"))
+    Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True)
+    Assert.DoesNotContain(lo_Py.DedAL.Cast(Of N06S.clsPyDed)(), Function(d) d.IdCoDed = ActivitiesMenuTests.CoDed("OH Income Tax"))
+    Assert.DoesNotContain(lo_Py.IncAL.Cast(Of N06S.clsPyInc)(), Function(i) i.Anchor = cEnum.IncAnchor.Overtime)
+  End Sub
+
   <Fact>
   Public Sub AnEmployeeWithIncomesTaxesDeductionsAndLeaveIsAddedFoundChangedAndSaved()
     StartWithCompany("Tamarack Lumber")
