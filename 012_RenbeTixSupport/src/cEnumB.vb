@@ -4115,9 +4115,9 @@ Public Class cEnumB
   End Enum
 
   Public Enum Switches
-    TaxFederal = 1
-    TaxLocal = 2
-    TaxState = 3
+    TaxFederal = EmSwitches.WithholdFederal
+    TaxLocal = EmSwitches.WithholdLocal
+    TaxState = EmSwitches.WithholdState
   End Enum
 
   Public Enum YtdItem

@@ -1362,6 +1362,47 @@ Public Class SetupMenuTests
   End Sub
 
   ''' <summary>
+  ''' The employee window's Taxes tab shows the Withhold Federal, State and Local boxes a new employee
+  ''' starts with; Local unticked there and saved reopens so, and her OH income tax is still withheld.
+  ''' </summary>
+  <Fact>
+  Public Sub TheTaxesTabShowsTheWithholdBoxesAsSavedAndKeepsTheStateTaxWithheld()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Marisol"
+      lo_Mod.txtLastName.Text = "Quintero"
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Assert.Equal({True, True, True}, {lo_Mod.chkTaxFederal.Checked, lo_Mod.chkTaxState.Checked, lo_Mod.chkTaxLocal.Checked})
+      lo_Mod.chkTaxLocal.Checked = False
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Assert.Equal({True, True, False}, {lo_Mod.chkTaxFederal.Checked, lo_Mod.chkTaxState.Checked, lo_Mod.chkTaxLocal.Checked})
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Quintero'"))
+    Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True)
+    Assert.True(lo_Py.DedAL.Cast(Of N06S.clsPyDed)().Single(Function(d) d.IdCoDed = ActivitiesMenuTests.CoDed("OH Income Tax")).Amount > 0D)
+  End Sub
+
+  ''' <summary>
   ''' The employee window's Pay page: Semimonthly chosen and saved opens again as Semimonthly, and her
   ''' pay runs on 24 periods a year.
   ''' </summary>
