@@ -282,7 +282,7 @@ Public Class cEnum
 		ChkPrenote = CheckingDepositPrenote
 		CKSaving_PC22 = CheckingDeposit
 		CKSaving_PC23 = CheckingDepositPrenote
-		CorporateCheckingDebit = CheckingPayment
+		CorporateCheckingDebit = Checking_Debit
 		Create = 89
 		Demand_Credit = CheckingDeposit
 		DemandCredit = CheckingDeposit

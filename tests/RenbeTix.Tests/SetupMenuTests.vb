@@ -926,6 +926,52 @@ Public Class SetupMenuTests
     Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'Millwrights Local 12' AND aCoDpoLine.Title = 'Union Dues'")))
   End Sub
 
+  ''' <summary>
+  ''' Deposit Type List, Modify on the built-in FUTA Tax: its title changed and a line item added are
+  ''' saved, and Modify opens them again.
+  ''' </summary>
+  <Fact>
+  Public Sub ABuiltInDepositTypesTitleAndAddedLineItemAreSavedAndReopened()
+    StartWithCompany("Tamarack Mill Supply")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      Using lo_Line As New OnForm(Of RenbeTix.frmCoDpoLineMod)(Sub(f)
+                                                                  f.txtTitle.Text = "FUTA Penalty"
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub),
+            lo_Dpo As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                             f.txtTitle.Text = "FUTA Tax Quarterly"
+                                                             ClickTab(f.tbs, f.tabLineItems)
+                                                             f.btnAdd.PerformClick()
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                           ClickTab(f.tbs, f.tbsTax)
+                                                                           f.lstTax.SelectedIndex = f.lstTax.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "FUTA Tax")
+                                                                           f.btnModify.PerformClick()
+                                                                           f.btnOK.PerformClick()
+                                                                         End Sub, lo_Watch)
+        Assert.True(lo_Dpo.Done AndAlso Not lo_Dpo.Failed AndAlso lo_Dpo.Error Is Nothing, "Dpo: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_Dpo.Error Is Nothing, "", lo_Dpo.Error.ToString()))
+        Assert.True(lo_Line.Done AndAlso Not lo_Line.Failed AndAlso lo_Line.Error Is Nothing, "Line: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Dim ls_Lines As String = Nothing
+      Using lo_Again As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                               ClickTab(f.tbs, f.tabLineItems)
+                                                               ls_Lines = String.Join("|", f.lsv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+                                                               f.btnCancel.PerformClick()
+                                                             End Sub)
+        ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                           ClickTab(f.tbs, f.tbsTax)
+                                                                           f.lstTax.SelectedIndex = f.lstTax.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "FUTA Tax Quarterly")
+                                                                           f.btnModify.PerformClick()
+                                                                           f.btnCancel.PerformClick()
+                                                                         End Sub, lo_Watch)
+        Assert.True(lo_Again.Done AndAlso lo_Again.Error Is Nothing)
+      End Using
+      Assert.Contains("FUTA Penalty", ls_Lines)
+    End Using
+  End Sub
+
   <Fact>
   Public Sub LeaveTypeAndForm1099CompensationListsAddAnItemWithTheirDefaultMethods()
     StartWithCompany("Larkspur Field Surveys")
