@@ -282,7 +282,7 @@ Public Class cEnum
 		ChkPrenote = CheckingDepositPrenote
 		CKSaving_PC22 = CheckingDeposit
 		CKSaving_PC23 = CheckingDepositPrenote
-		CorporateCheckingDebit = CheckingPayment
+		CorporateCheckingDebit = Checking_Debit
 		Create = 89
 		Demand_Credit = CheckingDeposit
 		DemandCredit = CheckingDeposit
@@ -3073,7 +3073,7 @@ Public Class cEnum
         STATUS_NORMAL = 75
         StillEqual = 76
         System = 77
-        Terminated = 78
+        Terminated = Archived
         TimeDistributed = 79
         ToDelete = 80
         Toggled = 81

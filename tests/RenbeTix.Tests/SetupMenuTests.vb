@@ -341,6 +341,71 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Federal Income Tax'")))
   End Sub
 
+  ''' <summary>
+  ''' Employee window, Modify: OH Income Tax deleted on the Taxes tab and Overtime Hourly Wages on the
+  ''' Incomes tab (this employee only) are gone when she is opened again from the Archived list, as
+  ''' Archived, and from her next pay.
+  ''' </summary>
+  <Fact>
+  Public Sub ATaxAndAnIncomeDeletedOnTheirTabsAreGoneAndAnArchivedEmployeeReopensArchived()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Marisol"
+      lo_Mod.txtLastName.Text = "Quintero"
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "OH Income Tax").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+      lo_Mod.btnTaxDelete.PerformClick()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Overtime Hourly Wages").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f) f.btnOK.PerformClick(), lo_Failures)
+      lo_Mod.btnIncDelete.PerformClick()
+      lo_Mod.cboStatus.SelectedIndex = 2
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      RenbeTix.frmEmSel.DefInstance.btnArchive.PerformClick()
+      Application.DoEvents()
+      Dim lo_Archived As RenbeTix.frmEmSelInactive = Application.OpenForms.OfType(Of RenbeTix.frmEmSelInactive)().Single()
+      Assert.Equal(1, lo_Archived.lst.Items.Count)
+      lo_Archived.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      Assert.Equal("Archived", lo_Mod.cboStatus.Text)
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabIncomes
+      Application.DoEvents()
+      Assert.DoesNotContain("OH Income Tax", lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      Assert.DoesNotContain("Overtime Hourly Wages", lo_Mod.lsvInc.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+    End Using
+    Assert.Empty(lo_Failures)
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Quintero'"))
+    Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True)
+    Assert.DoesNotContain(lo_Py.DedAL.Cast(Of N06S.clsPyDed)(), Function(d) d.IdCoDed = ActivitiesMenuTests.CoDed("OH Income Tax"))
+    Assert.DoesNotContain(lo_Py.IncAL.Cast(Of N06S.clsPyInc)(), Function(i) i.Anchor = cEnum.IncAnchor.Overtime)
+  End Sub
+
   <Fact>
   Public Sub AnEmployeeWithIncomesTaxesDeductionsAndLeaveIsAddedFoundChangedAndSaved()
     StartWithCompany("Tamarack Lumber")
@@ -861,6 +926,52 @@ Public Class SetupMenuTests
     Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.Title = 'Millwrights Local 12' AND aCoDpoLine.Title = 'Union Dues'")))
   End Sub
 
+  ''' <summary>
+  ''' Deposit Type List, Modify on the built-in FUTA Tax: its title changed and a line item added are
+  ''' saved, and Modify opens them again.
+  ''' </summary>
+  <Fact>
+  Public Sub ABuiltInDepositTypesTitleAndAddedLineItemAreSavedAndReopened()
+    StartWithCompany("Tamarack Mill Supply")
+    Dim lo_Main = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      Using lo_Line As New OnForm(Of RenbeTix.frmCoDpoLineMod)(Sub(f)
+                                                                  f.txtTitle.Text = "FUTA Penalty"
+                                                                  f.btnOK.PerformClick()
+                                                                End Sub),
+            lo_Dpo As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                             f.txtTitle.Text = "FUTA Tax Quarterly"
+                                                             ClickTab(f.tbs, f.tabLineItems)
+                                                             f.btnAdd.PerformClick()
+                                                             f.btnOK.PerformClick()
+                                                           End Sub)
+        ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                           ClickTab(f.tbs, f.tbsTax)
+                                                                           f.lstTax.SelectedIndex = f.lstTax.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "FUTA Tax")
+                                                                           f.btnModify.PerformClick()
+                                                                           f.btnOK.PerformClick()
+                                                                         End Sub, lo_Watch)
+        Assert.True(lo_Dpo.Done AndAlso Not lo_Dpo.Failed AndAlso lo_Dpo.Error Is Nothing, "Dpo: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_Dpo.Error Is Nothing, "", lo_Dpo.Error.ToString()))
+        Assert.True(lo_Line.Done AndAlso Not lo_Line.Failed AndAlso lo_Line.Error Is Nothing, "Line: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      Dim ls_Lines As String = Nothing
+      Using lo_Again As New OnForm(Of RenbeTix.frmCoDpoMod)(Sub(f)
+                                                               ClickTab(f.tbs, f.tabLineItems)
+                                                               ls_Lines = String.Join("|", f.lsv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+                                                               f.btnCancel.PerformClick()
+                                                             End Sub)
+        ClickAndFill(Of RenbeTix.frmCoDpoSel)(lo_Main.mnuSetupCoDpoList, Sub(f)
+                                                                           ClickTab(f.tbs, f.tbsTax)
+                                                                           f.lstTax.SelectedIndex = f.lstTax.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "FUTA Tax Quarterly")
+                                                                           f.btnModify.PerformClick()
+                                                                           f.btnCancel.PerformClick()
+                                                                         End Sub, lo_Watch)
+        Assert.True(lo_Again.Done AndAlso lo_Again.Error Is Nothing)
+      End Using
+      Assert.Contains("FUTA Penalty", ls_Lines)
+    End Using
+  End Sub
+
   <Fact>
   Public Sub LeaveTypeAndForm1099CompensationListsAddAnItemWithTheirDefaultMethods()
     StartWithCompany("Larkspur Field Surveys")
@@ -1294,6 +1405,47 @@ Public Class SetupMenuTests
     Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.MaritalStatus" & ls_From, "Federal Income Tax", li_IdEm)))
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.ExemptionsA" & ls_From, "Federal Income Tax", li_IdEm)))
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT aEmDed.ExemptionsA" & ls_From, "OH Income Tax", li_IdEm)))
+  End Sub
+
+  ''' <summary>
+  ''' The employee window's Taxes tab shows the Withhold Federal, State and Local boxes a new employee
+  ''' starts with; Local unticked there and saved reopens so, and her OH income tax is still withheld.
+  ''' </summary>
+  <Fact>
+  Public Sub TheTaxesTabShowsTheWithholdBoxesAsSavedAndKeepsTheStateTaxWithheld()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.txtFirstName.Text = "Marisol"
+      lo_Mod.txtLastName.Text = "Quintero"
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Assert.Equal({True, True, True}, {lo_Mod.chkTaxFederal.Checked, lo_Mod.chkTaxState.Checked, lo_Mod.chkTaxLocal.Checked})
+      lo_Mod.chkTaxLocal.Checked = False
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      lo_Mod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      Assert.Equal({True, True, False}, {lo_Mod.chkTaxFederal.Checked, lo_Mod.chkTaxState.Checked, lo_Mod.chkTaxLocal.Checked})
+      lo_Mod.btnCancel.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Dim li_IdEm As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm WHERE LastName = 'Quintero'"))
+    Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(li_IdEm, #1/13/2006#, 40D), True)
+    Assert.True(lo_Py.DedAL.Cast(Of N06S.clsPyDed)().Single(Function(d) d.IdCoDed = ActivitiesMenuTests.CoDed("OH Income Tax")).Amount > 0D)
   End Sub
 
   ''' <summary>
