@@ -1630,7 +1630,7 @@ Public Class cEnum
         CoDposCheckingDefault = DpoAmount
         Company = 544
         CompanyDeduction = Deduction
-        CompanyIncomeAmount = 546
+        CompanyIncomeAmount = NonMonetary
         CompanyTax = 547
         CoTaxEr = CoDed
         Credit = 549
@@ -3777,7 +3777,7 @@ Public Class cEnum
     End Enum
 
     Public Enum Report
-        PayRetroLevel5 = 1
+        PayRetroLevel5 = ReportCode.NonMonetary
     End Enum
 
     Public Enum ReportCodes

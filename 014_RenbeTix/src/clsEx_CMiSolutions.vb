@@ -1586,6 +1586,7 @@ Public Class clsEx_CMiSolutions
             'Non-monetary.
             If lo_PyInc.Amount <> 0 And lo_PyInc.NonMonetary Then
                 md_TotalJobCredit += lo_RowData.Amount
+                md_TotalCredit += lo_RowData.Amount
                 mo_RowDataNonMonetaryAL.Add(lo_RowData)
             End If
 

@@ -1042,6 +1042,35 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Fills every row of a Setup's payroll account window (C-Store Books' or Universal Export's, as
+  ''' as_Title names it) through the dialog its Accounts button opens: each row's account is its side
+  ''' and title, e.g. "C Social Security".
+  ''' </summary>
+  Private Shared Sub FillEveryAccount(ByVal ao_Window As RenbeTix.frmExAccountSetup_CMi, ByVal as_Title As String, ByVal ao_Failures As List(Of Exception))
+    For Each lo_Item As ListViewItem In ao_Window.lsv.Items
+      lo_Item.Selected = True
+      Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
+      If {cEnum.ExFamily.NetPay, cEnum.ExFamily.Adjustments, cEnum.ExFamily.ReverseAdjustments}.Contains(CType(CInt(lo_Item.SubItems(1).Text), cEnum.ExFamily)) Then
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                        Assert.StartsWith(as_Title, d.Text)
+                                                                        d.txtAccount.Text = ls_Account
+                                                                        d.btnOK.PerformClick()
+                                                                      End Sub, ao_Failures)
+      Else
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(Sub(d)
+                                                                       Assert.StartsWith(as_Title, d.Text)
+                                                                       For li_Row As Integer = 0 To d.grd.Rows - 1
+                                                                         d.grd.Row(li_Row).Cell(1).Text = ls_Account
+                                                                       Next
+                                                                       d.btnOK.PerformClick()
+                                                                     End Sub, ao_Failures)
+      End If
+      ao_Window.btnAccounts.PerformClick()
+    Next
+    ao_Window.btnClose.PerformClick()
+  End Sub
+
+  ''' <summary>
   ''' C-Store Books' payroll accounts typed in its Setup's account window (each row through the C-Store
   ''' Books dialog its Accounts button opens) are the ones its export writes: the 800.00 pay's wages
   ''' and employer taxes debited, its withholding, employer taxes and net pay credited, balanced, none
@@ -1057,31 +1086,7 @@ Public Class ExportImportTests
     Dim lo_Failures As New List(Of Exception)
     CheckTests.WhenShown(Of RenbeTix.frmExSetup)(
       Sub(f)
-        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
-          Sub(a)
-            ' Each row's account is its side and title, e.g. "C Social Security".
-            For Each lo_Item As ListViewItem In a.lsv.Items
-              lo_Item.Selected = True
-              Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
-              If {cEnum.ExFamily.NetPay, cEnum.ExFamily.Adjustments, cEnum.ExFamily.ReverseAdjustments}.Contains(CType(CInt(lo_Item.SubItems(1).Text), cEnum.ExFamily)) Then
-                CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
-                                                                                Assert.StartsWith("C-Store Books", d.Text)
-                                                                                d.txtAccount.Text = ls_Account
-                                                                                d.btnOK.PerformClick()
-                                                                              End Sub, lo_Failures)
-              Else
-                CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(Sub(d)
-                                                                               Assert.StartsWith("C-Store Books", d.Text)
-                                                                               For li_Row As Integer = 0 To d.grd.Rows - 1
-                                                                                 d.grd.Row(li_Row).Cell(1).Text = ls_Account
-                                                                               Next
-                                                                               d.btnOK.PerformClick()
-                                                                             End Sub, lo_Failures)
-              End If
-              a.btnAccounts.PerformClick()
-            Next
-            a.btnClose.PerformClick()
-          End Sub, lo_Failures)
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a) FillEveryAccount(a, "C-Store Books", lo_Failures), lo_Failures)
         f.btnPy.PerformClick()
         f.btnOK.PerformClick()
       End Sub, lo_Failures)
@@ -1105,6 +1110,66 @@ Public Class ExportImportTests
     Assert.All(la_Rows, Sub(r) Assert.Equal(If(r(3) <> "", "D ", "C ") & r(5), r(1)))
     Assert.Equal(867.6, la_Rows.Sum(Function(r) Val(r(3))), 2)
     Assert.Equal(867.6, la_Rows.Sum(Function(r) Val(r(4))), 2)
+  End Sub
+
+  ''' <summary>
+  ''' The Fringe Benefits pay (800.00 of wages and 100.00 non-monetary) exported to C-Store Books and
+  ''' to Universal Export (Department breakout) once every row of their Setup's payroll account window
+  ''' is filled: the 100.00 credit goes on the account typed for the Fringe Benefits credit row,
+  ''' balanced, with no rounding lines and no missing account.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsTheFringeBenefitsCreditToCStoreBooksAndUniversalExportOnTheAccountsTheirSetupSaves()
+    Dim ls_Folder As String = Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Maple Ford Fuel"))
+    Dim lo_Em As New N06S.clsEm(CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aEm")))
+    lo_Em.IncAL.Add(New N06S.clsEmInc(lo_Em.Id, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoInc WHERE Anchor = ?", CInt(cEnum.IncAnchor.FringeBenefits)))))
+    lo_Em.Save()
+    Dim lo_Doc As New Xml.XmlDocument
+    lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+      "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours><Income_Rate>20</Income_Rate></Income_Hourly>" & _
+      "<Income_Amount><Income_Abbreviation>Benefits</Income_Abbreviation><Income_Amount>100</Income_Amount></Income_Amount></Payroll_Record></Pay>")
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #7/14/2006#, #7/1/2006#, #7/14/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+
+    For Each lo_Format In {New With {.Id = cEnumB.ExIdentifier.CMiSolutions, .Title = "C-Store Books"},
+                           New With {.Id = cEnumB.ExIdentifier.Expand, .Title = "Universal Export"}}
+      Dim ls_File As String = Path.Combine(ls_Folder, lo_Format.Title & ".txt")
+      Dim lo_Failures As New List(Of Exception)
+      Using lo_Watch As New DialogWatch
+        Dim lo_Setup As New RenbeTix.frmExSetup(lo_Format.Id)
+        lo_Setup.Show()
+        Application.DoEvents()
+        If lo_Format.Id = cEnumB.ExIdentifier.Expand Then
+          ' Its breakout list: the blank line it opens with removed, Department added.
+          lo_Setup.btnRemove.PerformClick()
+          lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+          lo_Setup.btnAdd.PerformClick()
+        End If
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a) FillEveryAccount(a, lo_Format.Title, lo_Failures), lo_Failures)
+        lo_Setup.btnPy.PerformClick()
+        lo_Setup.btnOK.PerformClick()
+        Application.DoEvents()
+        Dim lo_Form As New RenbeTix.frmExFile(lo_Format.Id)
+        lo_Form.Show()
+        Application.DoEvents()
+        lo_Form.txtFile.Text = ls_File
+        lo_Form.rdoItemsAll.Checked = True
+        lo_Form.dtpStart.Value = #7/1/2006#
+        lo_Form.dtpEnd.Value = #7/31/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      Assert.Empty(lo_Failures)
+      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+      Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+      SetupMenuTests.CloseWindows()
+      ' Job, account, date, debit, credit, title, check, name: each line on its side's account.
+      Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
+      Assert.Contains(la_Rows, Function(r) r(1) = "C Fringe Benefits" And r(4) = "100.00")
+      Assert.DoesNotContain(la_Rows, Function(r) r(1).EndsWith("Adjustment for Rounding"))
+      Assert.All(la_Rows, Sub(r) Assert.Equal(If(r(3) <> "", "D ", "C ") & r(5), r(1)))
+      Assert.Equal(la_Rows.Sum(Function(r) Val(r(3))), la_Rows.Sum(Function(r) Val(r(4))), 2)
+    Next
   End Sub
 
   ''' <summary>
