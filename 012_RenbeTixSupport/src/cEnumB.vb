@@ -1255,7 +1255,7 @@ Public Class cEnumB
     JobCodeSum = UseJ1Title
     Line = 53
     None = 0
-    ppmCheckJob = 54
+    ppmCheckJob = dp
     QBOL = 55
   End Enum
 
@@ -3944,7 +3944,7 @@ Public Class cEnumB
   End Enum
 
   Public Enum ExDistributeOne
-    EqualsOneJob = 1
+    EqualsOneJob = ExFamily.NetPay
   End Enum
 
   Public Enum ExNameFormat

@@ -1173,6 +1173,64 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Universal Export with a Department breakout: the Net Pay account typed in its Setup's payroll
+  ''' account window, in the one-job dialog that picks Shipping for it, carries the net pay of every
+  ''' pay, Okafor's two in the first department and Ito's in Shipping.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsEachDepartmentsNetPayOnTheNetPayAccountItsSetupSaves()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Linden Quay Supply")), "payroll.dat")
+    Dim lo_Dp As New PrivaDex.Department()
+    lo_Dp.Title = "Shipping"
+    lo_Dp.Abbreviation = "SHIP"
+    lo_Dp.Save()
+    Dim lo_Em As New PrivaDex.Employee()
+    lo_Em.FirstName = "Ben"
+    lo_Em.LastName = "Ito"
+    lo_Em.SSAN = "987654321"
+    lo_Em.Save()
+    Dim lo_Doc As System.Xml.XmlDocument = PrivaDexTests.EmployeeHours("987-65-4321", "30", "15")
+    lo_Doc.SelectSingleNode("//Payroll_Record").AppendChild(lo_Doc.CreateElement("Department_Abbreviation")).InnerText = "SHIP"
+    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #6/23/2006#, #6/10/2006#, #6/23/2006#, _
+      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+      lo_Setup.btnAdd.PerformClick()
+      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
+        Sub(a)
+          a.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(3).Text = "Net Pay").Selected = True
+          CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                          d.cboUseJob.SelectedItem = d.cboUseJob.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Shipping")
+                                                                          d.txtAccount.Text = "1010 Payroll Cash"
+                                                                          d.btnOK.PerformClick()
+                                                                        End Sub, lo_Failures)
+          a.btnAccounts.PerformClick()
+          a.btnClose.PerformClick()
+        End Sub, lo_Failures)
+      lo_Setup.btnPy.PerformClick()
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Empty(lo_Failures)
+    Dim la_NetPay As String() = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()) _
+      .Where(Function(r) r(5) = "Net Pay").Select(Function(r) r(2) & " " & r(1)).OrderBy(Function(s) s).ToArray()
+    Assert.Equal({"06/16/2006 1010 Payroll Cash", "06/23/2006 1010 Payroll Cash", "06/30/2006 1010 Payroll Cash"}, la_NetPay)
+  End Sub
+
+  ''' <summary>
   ''' Comp-U-Floor's and Juris's Setup, from File > Export > Payroll Data: Comp-U-Floor's closes on
   ''' OK with the company and store numbers typed in it, Juris's opens on its payroll accounts; each
   ''' shows what was typed in it when it opens again.
