@@ -168,13 +168,15 @@ Public Class ReportsTests
   <Fact>
   Public Sub DepositReportsFederalSubtotalHoldsThePaysFederalTaxes()
     Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
-    ' Reports > Pay Distribution > Deposit over the second pay: federal income tax, both shares of social security and Medicare.
+    ' Reports > Pay Distribution > Deposit over the second pay: federal income tax, both shares of social security and Medicare,
+    ' under the 941 deposit type's title.
     Generate(cEnumR.RpIdentifier.PD_Deposit, PayDate2, PayDate2)
     Dim la_Federal As cEnum.DedAnchor() = {cEnum.DedAnchor.Fed, cEnum.DedAnchor.FICA_E, cEnum.DedAnchor.FICA_C, cEnum.DedAnchor.Medicare_E, cEnum.DedAnchor.Medicare_C}
     Dim lc_Taxes As Decimal = la_Py(1).DedAL.Cast(Of N06S.clsPyDed)().Where(Function(d) la_Federal.Contains(d.Anchor)).Sum(Function(d) d.Amount)
     Dim lo_Subtotal As Object = CType(GetType(RenbeTix.clsRpPD_Deposit).GetField("mo_RpDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList) _
       .Cast(Of Object)().First(Function(r) CInt(r.GetType.GetField("LineType").GetValue(r)) = 3)
     Assert.Equal(lc_Taxes, CDec(lo_Subtotal.GetType.GetField("Amount").GetValue(lo_Subtotal)))
+    Assert.Equal("Form 941 Taxes", CStr(lo_Subtotal.GetType.GetField("Name").GetValue(lo_Subtotal)))
   End Sub
 
   <Fact>
