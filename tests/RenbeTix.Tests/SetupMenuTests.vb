@@ -341,6 +341,26 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Federal Income Tax'")))
   End Sub
 
+  ''' <summary>A new company whose address state is Ohio, with Ohio's taxes added.</summary>
+  Private Shared Sub StartWithOhioCompany()
+    StartWithCompany("Sandusky Bay Marine")
+    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
+    RenbeTix.modMain.go_Company.AddState("OH")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+  End Sub
+
+  ''' <summary>Setup > Employees > Add: the new employee's window, named Marisol Quintero, not yet saved.</summary>
+  Private Shared Function AddEmployeeInWindow() As RenbeTix.frmEmMod
+    RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+    Application.DoEvents()
+    RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
+    Application.DoEvents()
+    Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+    lo_Mod.txtFirstName.Text = "Marisol"
+    lo_Mod.txtLastName.Text = "Quintero"
+    Return lo_Mod
+  End Function
+
   ''' <summary>
   ''' Employee window, Modify: OH Income Tax deleted on the Taxes tab and Overtime Hourly Wages on the
   ''' Incomes tab (this employee only) are gone when she is opened again from the Archived list, as
@@ -348,19 +368,10 @@ Public Class SetupMenuTests
   ''' </summary>
   <Fact>
   Public Sub ATaxAndAnIncomeDeletedOnTheirTabsAreGoneAndAnArchivedEmployeeReopensArchived()
-    StartWithCompany("Sandusky Bay Marine")
-    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
-    RenbeTix.modMain.go_Company.AddState("OH")
-    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    StartWithOhioCompany()
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
-      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
-      Application.DoEvents()
-      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
-      lo_Mod.txtFirstName.Text = "Marisol"
-      lo_Mod.txtLastName.Text = "Quintero"
+      Dim lo_Mod As RenbeTix.frmEmMod = AddEmployeeInWindow()
       lo_Mod.btnOK.PerformClick()
       Application.DoEvents()
 
@@ -1375,18 +1386,9 @@ Public Class SetupMenuTests
   ''' </summary>
   <Fact>
   Public Sub TheStatusPageSavesTheEmployeesFilingStatusAndExemptions()
-    StartWithCompany("Sandusky Bay Marine")
-    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
-    RenbeTix.modMain.go_Company.AddState("OH")
-    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    StartWithOhioCompany()
     Using lo_Watch As New DialogWatch
-      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
-      Application.DoEvents()
-      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
-      lo_Mod.txtFirstName.Text = "Marisol"
-      lo_Mod.txtLastName.Text = "Quintero"
+      Dim lo_Mod As RenbeTix.frmEmMod = AddEmployeeInWindow()
       lo_Mod.tbs.SelectedTab = lo_Mod.tabStatus
       Application.DoEvents()
       Assert.True(lo_Mod.grpStatusFederal.Enabled)
@@ -1413,18 +1415,9 @@ Public Class SetupMenuTests
   ''' </summary>
   <Fact>
   Public Sub TheTaxesTabShowsTheWithholdBoxesAsSavedAndKeepsTheStateTaxWithheld()
-    StartWithCompany("Sandusky Bay Marine")
-    RenbeTix.modMain.go_Company.SaveSetting("Address", "State", "OH")
-    RenbeTix.modMain.go_Company.AddState("OH")
-    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OH")
+    StartWithOhioCompany()
     Using lo_Watch As New DialogWatch
-      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
-      Application.DoEvents()
-      RenbeTix.frmEmSel.DefInstance.btnAdd.PerformClick()
-      Application.DoEvents()
-      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
-      lo_Mod.txtFirstName.Text = "Marisol"
-      lo_Mod.txtLastName.Text = "Quintero"
+      Dim lo_Mod As RenbeTix.frmEmMod = AddEmployeeInWindow()
       lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
       Application.DoEvents()
       Assert.Equal({True, True, True}, {lo_Mod.chkTaxFederal.Checked, lo_Mod.chkTaxState.Checked, lo_Mod.chkTaxLocal.Checked})
