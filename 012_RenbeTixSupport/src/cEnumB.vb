@@ -58,7 +58,7 @@ Public Class cEnumB
     Job3 = 24
     JobCategories = 25
     JobNumber = JobCode
-    PayID = 27
+    PayID = JobCode
     ppbCHJ2 = JobClass
     ppbCHJ3 = JobCategory
     ppbDepartment = Department

@@ -699,32 +699,32 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
-  ''' Universal Export's Setup lists the breakouts added to it by name: "Job Code" added from the
-  ''' available list shows as "Job Code" and leaves the available list.
+  ''' Universal Export's Setup lists its breakouts by name: it opens on the one it seeds, "Job Code",
+  ''' which the available list then leaves out; removed, Job Code is offered again, and added back it
+  ''' shows as "Job Code" once more.
   ''' </summary>
   <Fact>
-  Public Sub UniversalExportSetupListsTheJobCodeBreakoutAddedToIt()
+  Public Sub UniversalExportSetupListsTheJobCodeBreakoutItSeedsAndItsAddedBack()
     UtilitiesMenuTests.PaidCompany("Rowan Hill Press")
     Using lo_Watch As New DialogWatch
       Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
       lo_Setup.Show()
       Application.DoEvents()
+      Assert.Equal({"Job Code"}, lo_Setup.lstBreakout.Items.Cast(Of RenbeTix.clsRpBreakout)().Select(Function(b) b.TabTitle.Trim()).ToArray())
+      Assert.DoesNotContain("Job Code", lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
+      lo_Setup.btnRemove.PerformClick()
       lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Job Code")
       lo_Setup.btnAdd.PerformClick()
-      Assert.Contains("Job Code", lo_Setup.lstBreakout.Items.Cast(Of RenbeTix.clsRpBreakout)().Select(Function(b) b.TabTitle.Trim()))
+      Assert.Equal({"Job Code"}, lo_Setup.lstBreakout.Items.Cast(Of RenbeTix.clsRpBreakout)().Select(Function(b) b.TabTitle.Trim()).ToArray())
       Assert.DoesNotContain("Job Code", lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Select(Function(i) i.Display))
       lo_Setup.Close()
     End Using
   End Sub
 
   ''' <summary>
-  ''' Universal Export with a Department breakout added in its Setup writes each department's wages
-  ''' to the account set up for that department: the June pays in the first department to 5000, a
-  ''' pay in a second department, Shipping, to 5100.
+  ''' A second department, Shipping (SHIP), and Ben Ito's 450.00 pay of 6/23/2006 in it.
   ''' </summary>
-  <Fact>
-  Public Sub ExportsEachDepartmentsWagesToItsAccountWithADepartmentBreakout()
-    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hazel Dock Supply")), "payroll.dat")
+  Private Shared Function PayInShipping() As PrivaDex.Department
     Dim lo_Dp As New PrivaDex.Department()
     lo_Dp.Title = "Shipping"
     lo_Dp.Abbreviation = "SHIP"
@@ -738,6 +738,18 @@ Public Class ExportImportTests
     lo_Doc.SelectSingleNode("//Payroll_Record").AppendChild(lo_Doc.CreateElement("Department_Abbreviation")).InnerText = "SHIP"
     Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #6/23/2006#, #6/10/2006#, #6/23/2006#, _
       PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Return lo_Dp
+  End Function
+
+  ''' <summary>
+  ''' Universal Export with a Department breakout added in its Setup writes each department's wages
+  ''' to the account set up for that department: the June pays in the first department to 5000, a
+  ''' pay in a second department, Shipping, to 5100.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsEachDepartmentsWagesToItsAccountWithADepartmentBreakout()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Hazel Dock Supply")), "payroll.dat")
+    Dim lo_Dp As PrivaDex.Department = PayInShipping()
     Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoInc WHERE Title = ?", N06S.modMain.go_Company.Connection)
     lo_Cmd.Parameters.AddWithValue("@Title", "Regular Hourly Wages")
     Dim li_IdCoInc As Integer = CInt(lo_Cmd.ExecuteScalar())
@@ -1140,7 +1152,7 @@ Public Class ExportImportTests
         lo_Setup.Show()
         Application.DoEvents()
         If lo_Format.Id = cEnumB.ExIdentifier.Expand Then
-          ' Its breakout list: the blank line it opens with removed, Department added.
+          ' Its breakout list: the Job Code line it opens with removed, Department added.
           lo_Setup.btnRemove.PerformClick()
           lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
           lo_Setup.btnAdd.PerformClick()
@@ -1180,19 +1192,7 @@ Public Class ExportImportTests
   <Fact>
   Public Sub ExportsEachDepartmentsNetPayOnTheNetPayAccountItsSetupSaves()
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Linden Quay Supply")), "payroll.dat")
-    Dim lo_Dp As New PrivaDex.Department()
-    lo_Dp.Title = "Shipping"
-    lo_Dp.Abbreviation = "SHIP"
-    lo_Dp.Save()
-    Dim lo_Em As New PrivaDex.Employee()
-    lo_Em.FirstName = "Ben"
-    lo_Em.LastName = "Ito"
-    lo_Em.SSAN = "987654321"
-    lo_Em.Save()
-    Dim lo_Doc As System.Xml.XmlDocument = PrivaDexTests.EmployeeHours("987-65-4321", "30", "15")
-    lo_Doc.SelectSingleNode("//Payroll_Record").AppendChild(lo_Doc.CreateElement("Department_Abbreviation")).InnerText = "SHIP"
-    Assert.True(CBool(PrivaDex.Payroll.PayEmployees(lo_Doc, #6/23/2006#, #6/10/2006#, #6/23/2006#, _
-      PrivaDex.ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    PayInShipping()
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
       Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
@@ -1228,6 +1228,78 @@ Public Class ExportImportTests
     Dim la_NetPay As String() = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()) _
       .Where(Function(r) r(5) = "Net Pay").Select(Function(r) r(2) & " " & r(1)).OrderBy(Function(s) s).ToArray()
     Assert.Equal({"06/16/2006 1010 Payroll Cash", "06/23/2006 1010 Payroll Cash", "06/30/2006 1010 Payroll Cash"}, la_NetPay)
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export, with Department added beside the Job Code breakout its Setup seeds: each row
+  ''' of its payroll account window is set through the "Job Codes:" list and then an account for each
+  ''' department, and a pay in each of two departments exports on the accounts typed for its
+  ''' department, balanced, with none missing.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsEachDepartmentsLinesOnTheAccountsItsSetupSavesUnderTheSeededJobCodeBreakout()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Alder Row Supply")), "payroll.dat")
+    PayInShipping()
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+      lo_Setup.btnAdd.PerformClick()
+      ' Each row's account is its side and title, with " SHIP" for the Shipping department.
+      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
+        Sub(a)
+          For Each lo_Item As ListViewItem In a.lsv.Items
+            lo_Item.Selected = True
+            Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
+            If {cEnum.ExFamily.NetPay, cEnum.ExFamily.Adjustments, cEnum.ExFamily.ReverseAdjustments}.Contains(CType(CInt(lo_Item.SubItems(1).Text), cEnum.ExFamily)) Then
+              CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                              d.txtAccount.Text = ls_Account
+                                                                              d.btnOK.PerformClick()
+                                                                            End Sub, lo_Failures)
+            Else
+              CheckTests.WhenShown(Of RenbeTix.frmExAccount2nd_Expand)(
+                Sub(j)
+                  Assert.Equal("Job Codes:", j.lblList.Text)
+                  j.lst.SelectedItem = j.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = 1)
+                  CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(
+                    Sub(d)
+                      Assert.Equal(2, d.grd.Rows)
+                      For li_Row As Integer = 0 To d.grd.Rows - 1
+                        d.grd.Row(li_Row).Cell(1).Text = ls_Account & If(d.grd.Row(li_Row).Cell(0).Text = "Shipping", " SHIP", "")
+                      Next
+                      d.btnOK.PerformClick()
+                    End Sub, lo_Failures)
+                  j.btnAccounts.PerformClick()
+                  j.btnClose.PerformClick()
+                End Sub, lo_Failures)
+            End If
+            a.btnAccounts.PerformClick()
+          Next
+          a.btnClose.PerformClick()
+        End Sub, lo_Failures)
+      lo_Setup.btnPy.PerformClick()
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Empty(lo_Failures)
+    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+    ' Job, account, date, debit, credit, title, check, name: each line on its side's account, Ito's in Shipping.
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
+    Assert.Contains(la_Rows, Function(r) r(1) = "D Regular Hourly Wages SHIP" And r(3) = "450.00")
+    Assert.All(la_Rows, Sub(r) Assert.Equal(If(r(3) <> "", "D ", "C ") & r(5) & If(r(7).Contains("Ito") And r(5) <> "Net Pay", " SHIP", ""), r(1)))
+    Assert.Equal(la_Rows.Sum(Function(r) Val(r(3))), la_Rows.Sum(Function(r) Val(r(4))), 2)
   End Sub
 
   ''' <summary>
