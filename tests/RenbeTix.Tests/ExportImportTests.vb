@@ -1056,9 +1056,11 @@ Public Class ExportImportTests
   ''' <summary>
   ''' Fills every row of a Setup's payroll account window (C-Store Books' or Universal Export's, as
   ''' as_Title names it) through the dialog its Accounts button opens: each row's account is its side
-  ''' and title, e.g. "C Social Security".
+  ''' and title, e.g. "C Social Security", with " SHIP" for a Shipping department. With
+  ''' ab_JobCodeLevel, the rows other than net pay and rounding reach that dialog through the "Job
+  ''' Codes:" list, from job code 1.
   ''' </summary>
-  Private Shared Sub FillEveryAccount(ByVal ao_Window As RenbeTix.frmExAccountSetup_CMi, ByVal as_Title As String, ByVal ao_Failures As List(Of Exception))
+  Private Shared Sub FillEveryAccount(ByVal ao_Window As RenbeTix.frmExAccountSetup_CMi, ByVal as_Title As String, ByVal ao_Failures As List(Of Exception), Optional ByVal ab_JobCodeLevel As Boolean = False)
     For Each lo_Item As ListViewItem In ao_Window.lsv.Items
       lo_Item.Selected = True
       Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
@@ -1069,13 +1071,24 @@ Public Class ExportImportTests
                                                                         d.btnOK.PerformClick()
                                                                       End Sub, ao_Failures)
       Else
-        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(Sub(d)
-                                                                       Assert.StartsWith(as_Title, d.Text)
-                                                                       For li_Row As Integer = 0 To d.grd.Rows - 1
-                                                                         d.grd.Row(li_Row).Cell(1).Text = ls_Account
-                                                                       Next
-                                                                       d.btnOK.PerformClick()
-                                                                     End Sub, ao_Failures)
+        Dim lo_Final As Action = Sub() CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(Sub(d)
+                                                                                                 Assert.StartsWith(as_Title, d.Text)
+                                                                                                 For li_Row As Integer = 0 To d.grd.Rows - 1
+                                                                                                   d.grd.Row(li_Row).Cell(1).Text = ls_Account & If(d.grd.Row(li_Row).Cell(0).Text = "Shipping", " SHIP", "")
+                                                                                                 Next
+                                                                                                 d.btnOK.PerformClick()
+                                                                                               End Sub, ao_Failures)
+        If ab_JobCodeLevel Then
+          CheckTests.WhenShown(Of RenbeTix.frmExAccount2nd_Expand)(Sub(j)
+                                                                     Assert.Equal("Job Codes:", j.lblList.Text)
+                                                                     j.lst.SelectedItem = j.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = 1)
+                                                                     lo_Final()
+                                                                     j.btnAccounts.PerformClick()
+                                                                     j.btnClose.PerformClick()
+                                                                   End Sub, ao_Failures)
+        Else
+          lo_Final()
+        End If
       End If
       ao_Window.btnAccounts.PerformClick()
     Next
@@ -1247,38 +1260,7 @@ Public Class ExportImportTests
       Application.DoEvents()
       lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
       lo_Setup.btnAdd.PerformClick()
-      ' Each row's account is its side and title, with " SHIP" for the Shipping department.
-      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
-        Sub(a)
-          For Each lo_Item As ListViewItem In a.lsv.Items
-            lo_Item.Selected = True
-            Dim ls_Account As String = lo_Item.SubItems(4).Text.Substring(0, 1) & " " & lo_Item.SubItems(3).Text
-            If {cEnum.ExFamily.NetPay, cEnum.ExFamily.Adjustments, cEnum.ExFamily.ReverseAdjustments}.Contains(CType(CInt(lo_Item.SubItems(1).Text), cEnum.ExFamily)) Then
-              CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
-                                                                              d.txtAccount.Text = ls_Account
-                                                                              d.btnOK.PerformClick()
-                                                                            End Sub, lo_Failures)
-            Else
-              CheckTests.WhenShown(Of RenbeTix.frmExAccount2nd_Expand)(
-                Sub(j)
-                  Assert.Equal("Job Codes:", j.lblList.Text)
-                  j.lst.SelectedItem = j.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = 1)
-                  CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupFinal_CMi)(
-                    Sub(d)
-                      Assert.Equal(2, d.grd.Rows)
-                      For li_Row As Integer = 0 To d.grd.Rows - 1
-                        d.grd.Row(li_Row).Cell(1).Text = ls_Account & If(d.grd.Row(li_Row).Cell(0).Text = "Shipping", " SHIP", "")
-                      Next
-                      d.btnOK.PerformClick()
-                    End Sub, lo_Failures)
-                  j.btnAccounts.PerformClick()
-                  j.btnClose.PerformClick()
-                End Sub, lo_Failures)
-            End If
-            a.btnAccounts.PerformClick()
-          Next
-          a.btnClose.PerformClick()
-        End Sub, lo_Failures)
+      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a) FillEveryAccount(a, "Universal Export", lo_Failures, True), lo_Failures)
       lo_Setup.btnPy.PerformClick()
       lo_Setup.btnOK.PerformClick()
       Application.DoEvents()
