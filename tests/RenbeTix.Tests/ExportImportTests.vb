@@ -120,8 +120,7 @@ Public Class ExportImportTests
         lo_Form.btnCreate.PerformClick()
         Application.DoEvents()
       End Using
-      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-      Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+      Assert.Empty(ExportLogMissing())
       SetupMenuTests.CloseWindows()
 
       Dim la_Lines As String() = File.ReadAllLines(ls_File)
@@ -202,8 +201,7 @@ Public Class ExportImportTests
           lo_Form.btnCreate.PerformClick()
           Application.DoEvents()
         End Using
-        Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Dim la_Missing = CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList).Cast(Of N06S.clsExMissingAccount)().Select(Function(m) m.Description)
+        Dim la_Missing = ExportLogMissing().Cast(Of N06S.clsExMissingAccount)().Select(Function(m) m.Description)
         SetupMenuTests.CloseWindows()
         Dim la_Lines As String() = File.ReadAllLines(ls_File)
         If ld_End.Month = 8 Then
@@ -587,8 +585,7 @@ Public Class ExportImportTests
         Application.DoEvents()
       End Using
       If li_Run = 1 Then
-        Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Assert.NotEmpty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+        Assert.NotEmpty(ExportLogMissing())
         ' The log the preview shows lists the missing accounts on its page.
         Assert.True(ReportsTests.Inked(ReportsTests.DrawPages(RenbeTix.modMain.go_RpController)(0)))
       End If
@@ -720,6 +717,12 @@ Public Class ExportImportTests
       lo_Setup.Close()
     End Using
   End Sub
+
+  ''' <summary>The missing accounts the last export logged.</summary>
+  Private Shared Function ExportLogMissing() As ArrayList
+    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    Return CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList)
+  End Function
 
   ''' <summary>
   ''' A second department, Shipping (SHIP), and Ben Ito's 450.00 pay of 6/23/2006 in it.
@@ -1126,8 +1129,7 @@ Public Class ExportImportTests
       lo_Form.btnCreate.PerformClick()
       Application.DoEvents()
     End Using
-    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-    Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+    Assert.Empty(ExportLogMissing())
     ' Job, account, date, debit, credit, title, check, name: each line on its side's account.
     Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
     Assert.Equal({"D Regular Hourly Wages", "D Social Security - Company", "D Medicare - Company", "D Federal Unemployment Insurance"},
@@ -1185,8 +1187,7 @@ Public Class ExportImportTests
         Application.DoEvents()
       End Using
       Assert.Empty(lo_Failures)
-      Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-      Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+      Assert.Empty(ExportLogMissing())
       SetupMenuTests.CloseWindows()
       ' Job, account, date, debit, credit, title, check, name: each line on its side's account.
       Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
@@ -1198,13 +1199,12 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
-  ''' Universal Export with a Department breakout: the Net Pay account typed in its Setup's payroll
-  ''' account window, in the one-job dialog that picks Shipping for it, carries the net pay of every
-  ''' pay, Okafor's two in the first department and Ito's in Shipping.
+  ''' A paid company (as_Company) with Ito's pay in Shipping (PayInShipping), exported to Universal
+  ''' Export for June once its Setup has Department added beside its Job Code line and its payroll
+  ''' account window has gone through ao_Accounts; returns the export file.
   ''' </summary>
-  <Fact>
-  Public Sub ExportsEachDepartmentsNetPayOnTheNetPayAccountItsSetupSaves()
-    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Linden Quay Supply")), "payroll.dat")
+  Private Shared Function ExportJuneByDepartment(ByVal as_Company As String, ByVal ao_Accounts As Action(Of RenbeTix.frmExAccountSetup_CMi, List(Of Exception))) As String
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany(as_Company)), "payroll.dat")
     PayInShipping()
     Dim lo_Failures As New List(Of Exception)
     Using lo_Watch As New DialogWatch
@@ -1213,17 +1213,7 @@ Public Class ExportImportTests
       Application.DoEvents()
       lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
       lo_Setup.btnAdd.PerformClick()
-      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(
-        Sub(a)
-          a.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(3).Text = "Net Pay").Selected = True
-          CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
-                                                                          d.cboUseJob.SelectedItem = d.cboUseJob.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Shipping")
-                                                                          d.txtAccount.Text = "1010 Payroll Cash"
-                                                                          d.btnOK.PerformClick()
-                                                                        End Sub, lo_Failures)
-          a.btnAccounts.PerformClick()
-          a.btnClose.PerformClick()
-        End Sub, lo_Failures)
+      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a) ao_Accounts(a, lo_Failures), lo_Failures)
       lo_Setup.btnPy.PerformClick()
       lo_Setup.btnOK.PerformClick()
       Application.DoEvents()
@@ -1238,6 +1228,27 @@ Public Class ExportImportTests
     End Using
     SetupMenuTests.CloseWindows()
     Assert.Empty(lo_Failures)
+    Return ls_File
+  End Function
+
+  ''' <summary>
+  ''' Universal Export with a Department breakout: the Net Pay account typed in its Setup's payroll
+  ''' account window, in the one-job dialog that picks Shipping for it, carries the net pay of every
+  ''' pay, Okafor's two in the first department and Ito's in Shipping.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsEachDepartmentsNetPayOnTheNetPayAccountItsSetupSaves()
+    Dim ls_File As String = ExportJuneByDepartment("Linden Quay Supply",
+      Sub(a, ao_Failures)
+        a.lsv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(3).Text = "Net Pay").Selected = True
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                        d.cboUseJob.SelectedItem = d.cboUseJob.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Shipping")
+                                                                        d.txtAccount.Text = "1010 Payroll Cash"
+                                                                        d.btnOK.PerformClick()
+                                                                      End Sub, ao_Failures)
+        a.btnAccounts.PerformClick()
+        a.btnClose.PerformClick()
+      End Sub)
     Dim la_NetPay As String() = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(f) f.Trim(""""c)).ToArray()) _
       .Where(Function(r) r(5) = "Net Pay").Select(Function(r) r(2) & " " & r(1)).OrderBy(Function(s) s).ToArray()
     Assert.Equal({"06/16/2006 1010 Payroll Cash", "06/23/2006 1010 Payroll Cash", "06/30/2006 1010 Payroll Cash"}, la_NetPay)
@@ -1251,32 +1262,8 @@ Public Class ExportImportTests
   ''' </summary>
   <Fact>
   Public Sub ExportsEachDepartmentsLinesOnTheAccountsItsSetupSavesUnderTheSeededJobCodeBreakout()
-    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Alder Row Supply")), "payroll.dat")
-    PayInShipping()
-    Dim lo_Failures As New List(Of Exception)
-    Using lo_Watch As New DialogWatch
-      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
-      lo_Setup.Show()
-      Application.DoEvents()
-      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
-      lo_Setup.btnAdd.PerformClick()
-      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a) FillEveryAccount(a, "Universal Export", lo_Failures, True), lo_Failures)
-      lo_Setup.btnPy.PerformClick()
-      lo_Setup.btnOK.PerformClick()
-      Application.DoEvents()
-      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.Expand)
-      lo_Form.Show()
-      Application.DoEvents()
-      lo_Form.txtFile.Text = ls_File
-      lo_Form.dtpStart.Value = #6/1/2006#
-      lo_Form.dtpEnd.Value = #6/30/2006#
-      lo_Form.btnCreate.PerformClick()
-      Application.DoEvents()
-    End Using
-    SetupMenuTests.CloseWindows()
-    Assert.Empty(lo_Failures)
-    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-    Assert.Empty(CType(lo_Log.GetType().GetField("MissingAL").GetValue(lo_Log), ArrayList))
+    Dim ls_File As String = ExportJuneByDepartment("Alder Row Supply", Sub(a, ao_Failures) FillEveryAccount(a, "Universal Export", ao_Failures, True))
+    Assert.Empty(ExportLogMissing())
     ' Job, account, date, debit, credit, title, check, name: each line on its side's account, Ito's in Shipping.
     Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c).Select(Function(x) x.Trim(""""c)).ToArray()).ToList()
     Assert.Contains(la_Rows, Function(r) r(1) = "D Regular Hourly Wages SHIP" And r(3) = "450.00")
