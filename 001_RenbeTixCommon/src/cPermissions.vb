@@ -114,7 +114,7 @@ Public Class cPermissions
         lo_Adapter.Update(lo_DataTable)
         If .mi_Id = 0 Then
           ' a new record - get its new id
-          ls_Sql = "SELECT MAX(Id) AS IdNew FROM aPermissions"
+          ls_Sql = "SELECT @@IDENTITY AS IdNew"
           Dim lo_Cmd As New OleDb.OleDbCommand(ls_Sql, ao_CmnCNN)
           .mi_Id = CType(lo_Cmd.ExecuteScalar(), Integer)
         End If
