@@ -46,6 +46,7 @@ Public Class cProgram
         lo_Regkey.SetValue("SQL Password Option", Persisted.SQLPasswordOption)
         lo_Regkey.SetValue("SQL UserName", Persisted.SQLUserName)
         lo_Regkey.SetValue("SQL Password", Persisted.SQLPassword)
+        lo_Regkey.Close()
 
     End Sub
     '  *********************************************************
@@ -91,6 +92,7 @@ Public Class cProgram
         Catch ex
             MsgBox(ex.ToString)
         Finally
+            If li_FileIn IsNot Nothing Then li_FileIn.Close()
             li_FileIn = Nothing
             lo_Serializer = Nothing
         End Try
@@ -211,6 +213,7 @@ Public Class cProgram
             lo_Cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            Throw
         Finally
             If mo_Connection.State = ConnectionState.Open Then mo_Connection.Close()
         End Try
@@ -241,6 +244,7 @@ Public Class cProgram
             lo_Cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            Throw
         Finally
             If mo_Connection.State = ConnectionState.Open Then mo_Connection.Close()
         End Try
@@ -253,17 +257,20 @@ Public Class cProgram
 
         Dim lo_Cmd As OleDbCommand
 
-        mo_Connection.Open()
-        lo_Cmd = New OleDbCommand
-        lo_Cmd.Connection = mo_Connection
+        Try
+            mo_Connection.Open()
+            lo_Cmd = New OleDbCommand
+            lo_Cmd.Connection = mo_Connection
 
-        lo_Cmd.CommandText = "SELECT COUNT(*) FROM aCompany WHERE Status = " _
-             & cEnum.CompanyStatus.Active
+            lo_Cmd.CommandText = "SELECT COUNT(*) FROM aCompany WHERE Status = " _
+                 & cEnum.CompanyStatus.Active
 
-        Dim li_Result As Integer = lo_Cmd.ExecuteScalar
-        mo_Connection.Close()
+            Dim li_Result As Integer = lo_Cmd.ExecuteScalar
 
-        Return li_Result
+            Return li_Result
+        Finally
+            If mo_Connection.State = ConnectionState.Open Then mo_Connection.Close()
+        End Try
 
     End Function
 
