@@ -98,6 +98,7 @@ Public Class cUser
             ' their type defaults, not the values set by the parameterless constructor.
             While lo_DR.Read()
                 mi_Id = lo_DR("Id")
+                If IsDBNull(lo_DR("ListPosition")) = False Then mi_ListPosition = lo_DR("ListPosition")
                 Name.Last = lo_DR("LastName")
                 ' IsDBNull here uses column positions, not names. It assumes SELECT * returns
                 ' FirstName as column 3 and MiddleName as column 4. Reordering the table's columns
@@ -160,6 +161,7 @@ Public Class cUser
         Dim lo_CmnDT As System.Data.DataTable
         Dim lo_CmnDR As System.Data.DataRow
 
+        Try
         ao_CmnCNN.Open()
         lo_CmnCMD = New System.Data.OleDb.OleDbCommand
         lo_CmnCMD.Connection = ao_CmnCNN
@@ -211,7 +213,9 @@ Public Class cUser
             lo_CmnCMD.CommandText = "SELECT @@IDENTITY as IdNew FROM aUser"
             mi_Id = lo_CmnCMD.ExecuteScalar()
         End If
-        If ao_CmnCNN.State = ConnectionState.Open Then ao_CmnCNN.Close()
+        Finally
+            If ao_CmnCNN.State = ConnectionState.Open Then ao_CmnCNN.Close()
+        End Try
     End Sub
 
     ' ----- Return a Formated Person Name -----
@@ -222,15 +226,18 @@ Public Class cUser
 
         ' The connection must be closed on entry. If no row has this Id, Read returns False and
         ' reading the columns throws.
-        ao_CmnCNN.Open()
-        lo_CmnCMD = New System.Data.OleDb.OleDbCommand
-        lo_CmnCMD.Connection = ao_CmnCNN
-        lo_CmnCMD.CommandText = "SELECT FirstName, MiddleName, LastName FROM aUser WHERE Id = " & ai_Id
-        lo_DR = lo_CmnCMD.ExecuteReader
-        lo_DR.Read()
-        ls_Name = cGen.FormatName(ae_Format, lo_DR("FirstName"), lo_DR("MiddleName"), lo_DR("LastName"), "", "")
-        lo_DR.Close()
-        If ao_CmnCNN.State = ConnectionState.Open Then ao_CmnCNN.Close()
+        Try
+            ao_CmnCNN.Open()
+            lo_CmnCMD = New System.Data.OleDb.OleDbCommand
+            lo_CmnCMD.Connection = ao_CmnCNN
+            lo_CmnCMD.CommandText = "SELECT FirstName, MiddleName, LastName FROM aUser WHERE Id = " & ai_Id
+            lo_DR = lo_CmnCMD.ExecuteReader
+            lo_DR.Read()
+            ls_Name = cGen.FormatName(ae_Format, lo_DR("FirstName"), lo_DR("MiddleName"), lo_DR("LastName"), "", "")
+        Finally
+            If lo_DR IsNot Nothing Then lo_DR.Close()
+            If ao_CmnCNN.State = ConnectionState.Open Then ao_CmnCNN.Close()
+        End Try
         Return ls_Name
     End Function
 
