@@ -672,7 +672,7 @@ Public Class clsForm940
 
       .DrawLine(Pen1, lf_X + 595, lf_Y + 15 + (PCT_7 * 20), lf_X + 765, lf_Y + 15 + (PCT_7 * 20))
       .DrawString("5", FontB, Brush1, lf_X + 5, lf_Y + 17 + (PCT_7 * 20))
-      .DrawString("Enter the amount from Part I, line 6:", Font1, Brush1, lf_X + 36, lf_Y + 20 + (PCT_7 * 20))
+      .DrawString("Enter the amount from Part I, line 7:", Font1, Brush1, lf_X + 36, lf_Y + 20 + (PCT_7 * 20))
       clsFormSupport.DrawDottedLine(ao_Graphics, lf_X + 240, lf_X + 590, lf_Y + 17 + (PCT_7 * 20))
       .DrawString("5", FontB, Brush1, lf_X + 605, lf_Y + 17 + (PCT_7 * 20))
 
