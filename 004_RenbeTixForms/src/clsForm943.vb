@@ -21,8 +21,8 @@ Public Class clsForm943
         ' changes its spacing.
         Dim lf_QuartLine As Single = 12.5
 
-        Dim lo_Font As Font
-        Dim lo_Font2 As Font
+        Dim lo_Font As Font = Nothing
+        Dim lo_Font2 As Font = Nothing
         Dim lo_pen As Pen
         Dim lo_Pen2 As Pen
         Dim lo_BlackPen As Pen
@@ -56,24 +56,24 @@ Public Class clsForm943
             .DrawLine(lo_pen, x1 + (640), y1, x1 + (640), (y1 + 50))
             .DrawLine(lo_pen, x1 + (640), (y1 + lf_HalfLine), (x1 + 760), (y1 + lf_HalfLine))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Form", lo_Font, lo_Brush, x1, y1 + 13)
-            lo_Font = New Font("Arial", 22, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 22, FontStyle.Bold))
             .DrawString("943", lo_Font, lo_Brush, x1 + 31, y1 - 5)
-            lo_Font = New Font("Arial", 6, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 6, FontStyle.Regular))
             .DrawString("Department of the Treasury", lo_Font, lo_Brush, x1, y1 + 27)
             .DrawString("Internal Revenue Service", lo_Font, lo_Brush, x1, y1 + 37)
-            lo_Font = New Font("Arial", 11, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 11, FontStyle.Bold))
             .DrawString("Employer's Annual Federal Tax Return for Agricultural Employees", lo_Font, lo_Brush, x1 + (135), y1)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (150), (y1 + 31), 9)
-            lo_Font = New Font("Arial", 8, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
             .DrawString("See the separate Instructions for Form 943 for information on completing this return.", lo_Font, lo_Brush, x1 + (170), y1 + (31))
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("OMB No. 1545-0035", lo_Font, lo_Brush, x1 + (655), y1 + (4))
-            lo_Font = New Font("Arial", 20, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 20, FontStyle.Bold))
             .DrawString(as_Year, lo_Font, lo_Brush, x1 + (665), (y1 + lf_HalfLine) + (2))
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
-            lo_Font2 = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
+            SetFont(lo_Font2, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Enter state code", lo_Font, lo_Brush, x1, y1 + (55))
             .DrawString("for state in which", lo_Font, lo_Brush, x1, y1 + (66))
             .DrawString("deposits were", lo_Font, lo_Brush, x1, y1 + (77))
@@ -102,7 +102,7 @@ Public Class clsForm943
 
             .FillPolygon(lo_Brush, lo_triangle)
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("If you do not have", lo_Font, lo_Brush, x1, y1 + (157))
             .DrawString("to file returns in the", lo_Font, lo_Brush, x1, y1 + (168))
             .DrawString("future, check", lo_Font, lo_Brush, x1, y1 + (179))
@@ -127,7 +127,7 @@ Public Class clsForm943
             .DrawLine(lo_pen, x1 + (565), y1 + (182), (x1 + 565) + (lf_QuartLine), y1 + (182))
             .DrawLine(lo_pen, x1 + (565) + (lf_QuartLine), y1 + (182), (x1 + 565) + (lf_QuartLine), (y1 + 182) - (lf_QuartLine))
 
-            lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 6.5, FontStyle.Regular))
             ' The labels sit two half lines (about 33.3) apart, at 84, 117.3 and 150.7. The left
             ' column starts at x 137 and the right at x 418.
             .DrawString("Name (as distinguished from trade name)", lo_Font, lo_Brush, x1 + (137), y1 + (84))
@@ -147,7 +147,7 @@ Public Class clsForm943
             For li_i = 0 To 5
                 .DrawLine(lo_pen, x1 + (640), (y1 + 50) + (lf_HalfLine) + ((lf_HalfLine * li_i)), x1 + (760), (y1 + 50) + (lf_HalfLine) + ((lf_HalfLine * li_i)))
             Next
-            lo_Font = New Font("Arial", 8, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
             .DrawString("T", lo_Font, lo_Brush, x1 + (660), y1 + (52))
             .DrawString("FF", lo_Font, lo_Brush, x1 + (660), y1 + (52) + (lf_HalfLine))
             .DrawString("FD", lo_Font, lo_Brush, x1 + (660), y1 + (52) + (lf_HalfLine * 2))
@@ -155,7 +155,7 @@ Public Class clsForm943
             .DrawString("I", lo_Font, lo_Brush, x1 + (660), y1 + (52) + (lf_HalfLine * 4))
             .DrawString("T", lo_Font, lo_Brush, x1 + (660), y1 + (52) + (lf_HalfLine * 5))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("If address is different", lo_Font, lo_Brush, x1 + (592), y1 + (160))
             .DrawString("from prior return,", lo_Font, lo_Brush, x1 + (592), y1 + (160) + (lf_QuartLine))
             .DrawString("check here.", lo_Font, lo_Brush, x1 + (592), y1 + (160) + (lf_QuartLine * 2))
@@ -172,8 +172,8 @@ Public Class clsForm943
             .DrawLine(lo_pen, x1 + (630), (y1 + 200), (x1 + 630), y1 + (200) + (lf_HalfLine * 13))
             .DrawLine(lo_pen, x1 + (730), (y1 + 200) + (lf_HalfLine), (x1 + 730), y1 + (200) + (lf_HalfLine * 13))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
-            lo_Font2 = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
+            SetFont(lo_Font2, New Font("Arial", 9, FontStyle.Regular))
 
             .DrawString("1", lo_Font, lo_Brush, x1 + (10), (y1 + 200) + (2))
             .DrawString("Number of agricultural employees employed in the pay period that includes March 12, " + as_Year, lo_Font2, lo_Brush, x1 + (30), (y1 + 200) + (2))
@@ -317,8 +317,8 @@ Public Class clsForm943
             .DrawString("Form 943-A.", lo_Font2, lo_Brush, x1 + (392), (y1 + 200) + (lf_HalfLine * 14) + (3))
 
             .FillEllipse(lo_Brush, x1 + (2), (y1 + 200) + (lf_HalfLine * 15) + 5, 6, 6)
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
-            lo_Font2 = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
+            SetFont(lo_Font2, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Semiweekly schedule depositors:", lo_Font, lo_Brush, x1 + (10), (y1 + 200) + (lf_HalfLine * 15) + (3))
             .DrawString("Complete Form 943-A and check here", lo_Font2, lo_Brush, x1 + (168), (y1 + 200) + (lf_HalfLine * 15) + (3))
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (342), (y1 + 200) + (lf_HalfLine * 15) + (2), 9)
@@ -330,8 +330,8 @@ Public Class clsForm943
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (730), (y1 + 200) + (lf_HalfLine * 15) + (2), 9)
             .DrawRectangle(lo_pen, x1 + (748), (y1 + 200) + (lf_HalfLine * 15) + (2), 12, 12)
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
-            lo_Font2 = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
+            SetFont(lo_Font2, New Font("Arial", 9, FontStyle.Regular))
             .DrawRectangle(lo_BlackPen, x1, (y1 + 200) + (lf_HalfLine * 16), 760, (lf_HalfLine * 7))
             .DrawLine(lo_pen, x1, (y1 + 200) + (lf_HalfLine * 17), (x1 + 760), (y1 + 200) + (lf_HalfLine * 17))
             .DrawString("15 Monthly Summary of Federal Tax Liability. (Do not", lo_Font, lo_Brush, x1 + (5), (y1 + 200) + (lf_HalfLine * 16) + (2))
@@ -368,13 +368,13 @@ Public Class clsForm943
                 .DrawLine(lo_pen, x1 + (640), y1 + 200 + (lf_HalfLine * 18) + (lf_HalfLine * li_i), (x1 + 760), (y1 + 200) + (lf_HalfLine * 18) + (lf_HalfLine * li_i))
             Next
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Tax liability for month", lo_Font, lo_Brush, x1 + (130), (y1 + 200) + (lf_HalfLine * 17) + (3))
             .DrawString("Tax liability for month", lo_Font, lo_Brush, x1 + (390), (y1 + 200) + (lf_HalfLine * 17) + (3))
             .DrawString("Tax liability for month", lo_Font, lo_Brush, x1 + (648), (y1 + 200) + (lf_HalfLine * 17) + (3))
 
-            lo_Font = New Font("Arial", 8, FontStyle.Bold)
-            lo_Font2 = New Font("Arial", 8, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
+            SetFont(lo_Font2, New Font("Arial", 8, FontStyle.Regular))
             .DrawString("A", lo_Font, lo_Brush, x1 + (5), (y1 + 200) + (lf_HalfLine * 18) + (3))
             .DrawString("January", lo_Font2, lo_Brush, x1 + (20), (y1 + 200) + (lf_HalfLine * 18) + (3))
             clsFormSupport.DrawDottedLine(ao_Graphics, x1 + (80), x1 + (120), (y1 + 200) + (lf_HalfLine * 18) + (2))
@@ -444,24 +444,24 @@ Public Class clsForm943
             ' The vertical at x 70 runs through both bands. It separates the "Third Party
             ' Designee" and "Sign Here" titles from their fields.
             .DrawLine(lo_pen, x1 + (70), (y1 + 200) + (lf_HalfLine * 23), (x1 + 70), (y1 + 200) + (lf_HalfLine * 29.5F))
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
-            lo_Font2 = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
+            SetFont(lo_Font2, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Third", lo_Font, lo_Brush, (x1 - 2), (y1 + 200) + (lf_HalfLine * 23) + 2)
             .DrawString("Party", lo_Font, lo_Brush, (x1 - 2), (y1 + 200) + (lf_HalfLine * 23) + (17))
             .DrawString("Designee", lo_Font, lo_Brush, (x1 - 2), (y1 + 200) + (lf_HalfLine * 23) + (32))
 
             .DrawString("Do you want to allow another person to discuss this return with the IRS (see separate instructions)?", lo_Font2, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 23) + (3))
             .DrawRectangle(lo_pen, x1 + (536), (y1 + 200) + (lf_HalfLine * 23) + (3), 11, 11)
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Yes.", lo_Font, lo_Brush, x1 + (555), (y1 + 200) + (lf_HalfLine * 23) + (3))
-            lo_Font2 = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font2, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Complete the following.", lo_Font2, lo_Brush, x1 + (580), (y1 + 200) + (lf_HalfLine * 23) + (3))
 
             .DrawRectangle(lo_pen, x1 + (728), (y1 + 200) + (lf_HalfLine * 23) + (3), 11, 11)
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("No.", lo_Font, lo_Brush, x1 + (743), (y1 + 200) + (lf_HalfLine * 23) + (3))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Designee's", lo_Font, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 23) + (24))
             .DrawString("Name", lo_Font, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 23) + (37))
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (125), (y1 + 200) + (lf_HalfLine * 23) + (37), 8)
@@ -469,10 +469,10 @@ Public Class clsForm943
             .DrawString("no.", lo_Font, lo_Brush, x1 + (335), (y1 + 200) + (lf_HalfLine * 23) + (37))
 
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (365), (y1 + 200) + (lf_HalfLine * 23) + (37), 8)
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("(           )", lo_Font, lo_Brush, x1 + (385), (y1 + 200) + (lf_HalfLine * 23) + (37))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Personal identification", lo_Font, lo_Brush, x1 + (545), (y1 + 200) + (lf_HalfLine * 23) + (24))
             .DrawString("number (PIN)", lo_Font, lo_Brush, x1 + (545), (y1 + 200) + (lf_HalfLine * 23) + (37))
             ' This triangle is positioned from y1 + 100, unlike its neighbours. 100 + 31 × 16.67
@@ -487,14 +487,14 @@ Public Class clsForm943
                 .DrawLine(lo_pen, x1 + 660 + (li_i * 20), (y1 + 200) + (lf_HalfLine * 23) + (27), x1 + 660 + (li_i * 20), (y1 + 200) + (lf_HalfLine * 24) + (27))
             Next
 
-            lo_Font = New Font("Arial", 6.9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 6.9, FontStyle.Regular))
             .DrawString("Under penalties of perjury, I declare that I have examined this return, including accompanying schedules and statements, and to the best of my knowledge", lo_Font, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 26) + 2)
             .DrawString("and belief, it is true, correct, and complete.", lo_Font, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 26) + 14)
-            lo_Font = New Font("Arial", 14, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 14, FontStyle.Bold))
             .DrawString("Sign", lo_Font, lo_Brush, x1 - 2, (y1 + 200) + (lf_HalfLine * 26) + 10)
             .DrawString("Here", lo_Font, lo_Brush, x1 - 2, (y1 + 200) + (lf_HalfLine * 26) + 33)
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("Signature", lo_Font, lo_Brush, x1 + (80), (y1 + 200) + (lf_HalfLine * 28) + (10))
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 132, y1 + 200 + (lf_HalfLine * 28) + (10), 7)
             .DrawString("Print Your", lo_Font, lo_Brush, x1 + (340), (y1 + 200) + (lf_HalfLine * 28))
@@ -506,15 +506,15 @@ Public Class clsForm943
             ' The bottom rule is at 29.5 half lines (about 491.7). The footer text at 29 half
             ' lines + 15 (about 498.3) sits just below it.
             .DrawLine(lo_pen, x1, (y1 + 200) + (lf_HalfLine * 29.5F), x1 + (760), (y1 + 200) + (lf_HalfLine * 29.5F))
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("For Privacy Act and Paperwork Reduction Act Notice, see the separate instructions.", lo_Font, lo_Brush, x1, (y1 + 200) + (lf_HalfLine * 29) + (15))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Cat. No. 11252K", lo_Font, lo_Brush, x1 + 585, (y1 + 200) + (lf_HalfLine * 29) + (15))
             .DrawString("Form", lo_Font, lo_Brush, x1 + 672, y1 + 200 + (lf_HalfLine * 29) + (15))
-            lo_Font = New Font("Arial", 10, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 10, FontStyle.Bold))
             .DrawString("943", lo_Font, lo_Brush, x1 + (700), (y1 + 200) + (lf_HalfLine * 29) + (11))
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("(" + as_Year + ")", lo_Font, lo_Brush, x1 + (730), (y1 + 200) + (lf_HalfLine * 29) + (15))
 
             ' When the flag is False, nothing is drawn below the footer. Nothing else on the page
@@ -526,7 +526,7 @@ Public Class clsForm943
                 ' arrows sit in the row above, at 30 half lines + 5.
                 .DrawLine(lo_Pen2, x1, (y1 + 200) + (lf_HalfLine * 31.5F), (x1 + 760), (y1 + 200) + (lf_HalfLine * 31.5F))
 
-                lo_Font = New Font("Arial", 10, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 10, FontStyle.Bold))
                 .DrawString("DETACH HERE", lo_Font, lo_Brush, x1 + 462, y1 + 200 + (lf_HalfLine * 30) + 5)
                 clsFormSupport.DrawTriangleDown(ao_Graphics, x1 + (450), (y1 + 200) + (lf_HalfLine * 30) + (6), 9)
                 clsFormSupport.DrawTriangleDown(ao_Graphics, x1 + (569), (y1 + 200) + (lf_HalfLine * 30) + (6), 9)
@@ -539,39 +539,39 @@ Public Class clsForm943
                 .DrawLine(lo_pen, x1 + (15), (y1 + 200) + (lf_HalfLine * 41), (x1 + 745), (y1 + 200) + (lf_HalfLine * 41))
                 .DrawLine(lo_pen, x1 + (15), (y1 + 200) + (lf_HalfLine * 47), (x1 + 745), (y1 + 200) + (lf_HalfLine * 47))
 
-                lo_Font = New Font("Arial", 7, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
                 .DrawString("Form", lo_Font, lo_Brush, x1 + (15), (y1 + 200) + (lf_HalfLine * 34))
-                lo_Font = New Font("Arial", 22, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 22, FontStyle.Bold))
                 .DrawString("943-V", lo_Font, lo_Brush, x1 + (42), (y1 + 200) + (lf_HalfLine * 32) + (12))
-                lo_Font = New Font("Arial", 6, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 6, FontStyle.Regular))
                 .DrawString("Department of the Treasury", lo_Font, lo_Brush, x1 + (15), (y1 + 200) + (lf_HalfLine * 34) + (12))
                 .DrawString("Internal Revenue Service", lo_Font, lo_Brush, x1 + (15), (y1 + 200) + (lf_HalfLine * 34) + (22))
 
                 ' The verticals at 135 and 628 split the voucher header into a form-number block,
                 ' a title area and a year cell.
                 .DrawLine(lo_pen, x1 + (135), (y1 + 200) + (lf_HalfLine * 33), (x1 + 135), (y1 + 200) + (lf_HalfLine * 36))
-                lo_Font = New Font("Arial", 13, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 13, FontStyle.Bold))
                 .DrawString("Payment Voucher", lo_Font, lo_Brush, x1 + (310), (y1 + 200) + (lf_HalfLine * 32) + (12))
 
-                lo_Font = New Font("Arial", 8, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
                 clsFormSupport.DrawTriangle(ao_Graphics, x1 + (220), y1 + 200 + (lf_HalfLine * 35) + (2), 9)
                 .DrawString("Use this voucher when making a payment with your return.", lo_Font, lo_Brush, x1 + (235), (y1 + 200) + (lf_HalfLine * 35) + (2))
 
                 .DrawLine(lo_pen, x1 + (628), (y1 + 200) + (lf_HalfLine * 33), (x1 + 628), (y1 + 200) + (lf_HalfLine * 36))
-                lo_Font = New Font("Arial", 22, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 22, FontStyle.Bold))
                 .DrawString(as_Year, lo_Font, lo_Brush, x1 + (655), (y1 + 200) + (lf_HalfLine * 33) + (7))
 
-                lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 7.5, FontStyle.Bold))
                 .DrawString("Do not send cash and do not staple your payment to this voucher.", lo_Font, lo_Brush, x1 + 15, y1 + 200 + (lf_HalfLine * 36) + 2)
-                lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 7.5, FontStyle.Regular))
                 .DrawString("Make your check or money order payable to the ''United States Treasury.'' Be sure", lo_Font, lo_Brush, x1 + 360, y1 + 200 + (lf_HalfLine * 36) + 3)
                 ' Visual Basic escapes a double quote only as "". Each '' here prints as two
                 ' apostrophes, which serve as quote marks. as_Year is inserted unparsed.
                 .DrawString("to enter your employer identification number (EIN), ''Form 943,'' and ''" + as_Year + "'' on your payment.", lo_Font, lo_Brush, x1 + 15, y1 + 200 + (lf_HalfLine * 36) + 15)
 
-                lo_Font = New Font("Arial", 8, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
                 .DrawString("1", lo_Font, lo_Brush, x1 + (15), (y1 + 200) + (lf_HalfLine * 38) + (3))
-                lo_Font = New Font("Arial", 8, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 8, FontStyle.Regular))
                 .DrawString("Enter your employer identification number (EIN).", lo_Font, lo_Brush, x1 + (28), (y1 + 200) + (lf_HalfLine * 38) + (3))
 
                 .DrawLine(lo_Pen2, x1 + (90), (y1 + 200) + (lf_HalfLine * 40), (x1 + 90), (y1 + 200) + (lf_HalfLine * 41))
@@ -588,19 +588,19 @@ Public Class clsForm943
                 .DrawLine(lo_pen, x1 + (695), (y1 + 200) + (lf_HalfLine * 38), (x1 + 695), (y1 + 200) + (lf_HalfLine * 41))
 
 
-                lo_Font = New Font("Arial", 8, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
                 .DrawString("2", lo_Font, lo_Brush, x1 + (320), (y1 + 200) + (lf_HalfLine * 38) + (3))
-                lo_Font = New Font("Arial", 9, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
                 .DrawString("Enter the amount of your payment", lo_Font, lo_Brush, x1 + (320), (y1 + 200) + (lf_HalfLine * 39) + (2))
                 clsFormSupport.DrawTriangle(ao_Graphics, x1 + (540), (y1 + 200) + (lf_HalfLine * 39) + (2), 9)
-                lo_Font = New Font("Arial", 7, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
                 .DrawString("Dollars", lo_Font, lo_Brush, x1 + (613), (y1 + 200) + (lf_HalfLine * 38) + (3))
                 .DrawString("Cents", lo_Font, lo_Brush, x1 + (705), (y1 + 200) + (lf_HalfLine * 38) + (3))
 
                 .DrawLine(lo_pen, x1 + (310), (y1 + 200) + (lf_HalfLine * 41), (x1 + 310), (y1 + 200) + (lf_HalfLine * 47))
-                lo_Font = New Font("Arial", 7, FontStyle.Bold)
+                SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
                 .DrawString("3", lo_Font, lo_Brush, x1 + (315), (y1 + 200) + (lf_HalfLine * 41) + (3))
-                lo_Font = New Font("Arial", 7, FontStyle.Regular)
+                SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
                 .DrawString("Enter your business name (individual name for sole proprietors).", lo_Font, lo_Brush, x1 + (325), (y1 + 200) + (lf_HalfLine * 41) + (3))
                 ' The name and address rules are two half lines apart, at 43 and 45. Each caption
                 ' sits 3 units below the top of its field.
@@ -613,6 +613,13 @@ Public Class clsForm943
 
             End If
         End With
+
+        lo_Font.Dispose()
+        lo_Font2.Dispose()
+        lo_pen.Dispose()
+        lo_Pen2.Dispose()
+        lo_BlackPen.Dispose()
+        lo_Brush.Dispose()
 
     End Sub
 
@@ -628,7 +635,7 @@ Public Class clsForm943
         ' This sets the line spacing of the 9-point instruction paragraphs.
         Dim lf_QuartLine As Single = 13.6
 
-        Dim lo_Font As Font
+        Dim lo_Font As Font = Nothing
         Dim lo_pen As Pen
         Dim lo_BlackPen As Pen
 
@@ -646,37 +653,37 @@ Public Class clsForm943
             .DrawLine(lo_pen, x1 + 120, y1, x1 + 120, y1 + (lf_HalfLine * 4))
             .DrawLine(lo_pen, x1, y1 + (lf_HalfLine * 4), x1 + 730, (y1 + (lf_HalfLine * 4)))
             .DrawLine(lo_pen, x1 + (620), y1, x1 + (620), (y1) + (lf_HalfLine * 4))
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Form", lo_Font, lo_Brush, x1, y1 + (10))
 
-            lo_Font = New Font("Arial", 20, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 20, FontStyle.Bold))
             .DrawString("943-A", lo_Font, lo_Brush, x1 + (25), y1 - 5)
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("(Rev. June 2006)", lo_Font, lo_Brush, x1, (y1 + (28)))
 
-            lo_Font = New Font("Arial", 6, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 6, FontStyle.Regular))
             .DrawString("Department of the Treasury", lo_Font, lo_Brush, x1, (y1 + (45)))
             .DrawString("Internal Revenue Service", lo_Font, lo_Brush, x1, (y1 + (55)))
 
-            lo_Font = New Font("Arial", 12, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 12, FontStyle.Bold))
             .DrawString("Agricultural Employer's Record of", lo_Font, lo_Brush, x1 + (222), (y1 - 2))
             .DrawString("Fedeal Tax Liability", lo_Font, lo_Brush, x1 + (282), (y1 + (20)))
 
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + (315), y1 + (52), 8)
-            lo_Font = New Font("Arial", 8, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Bold))
             .DrawString("File with Form 943.", lo_Font, lo_Brush, x1 + (328), (y1 + (52)))
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("OMB No. 1545-0035", lo_Font, lo_Brush, x1 + (630), (y1 + (25)))
 
-            lo_Font = New Font("Arial", 8, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Regular))
             .DrawString("Name (as shown on Form 943)", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 4) + 3))
-            lo_Font = New Font("Arial", 8, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 8, FontStyle.Regular))
             .DrawString("Employer identification number (EIN)", lo_Font, lo_Brush, x1 + (500), (y1 + (lf_HalfLine * 4) + 3))
 
             .DrawLine(lo_pen, x1, y1 + (lf_HalfLine * 7), x1 + 730, y1 + (lf_HalfLine * 7))
             .DrawLine(lo_pen, x1 + 490, y1 + (lf_HalfLine * 4), x1 + 490, y1 + (lf_HalfLine * 7))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("You must complete this form if you are required to deposit on a semiweekly schedule, or if your tax liability during any month", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 7) + 3))
             .DrawString("is $100,000 or more. Show tax liability here, not deposits. (The IRS gets deposit data from FTD coupons or EFTPS.)", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 7) + 3 + 16))
 
@@ -695,7 +702,7 @@ Public Class clsForm943
             .DrawLine(lo_BlackPen, x1 + 230, (y1 + (lf_HalfLine * 28)), (x1 + 230), (y1 + (lf_HalfLine * 28)) + (lf_HalfLine * 18))
             .DrawLine(lo_BlackPen, x1 + 470, (y1 + (lf_HalfLine * 28)), (x1 + 470), (y1 + (lf_HalfLine * 28)) + (lf_HalfLine * 18))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("January  Tax Liability", lo_Font, lo_Brush, x1 + 50, (y1 + (lf_HalfLine * 9)) + 3)
             .DrawString("February Tax Liability", lo_Font, lo_Brush, x1 + 280, (y1 + (lf_HalfLine * 9)) + 3)
             .DrawString("March Tax Liability", lo_Font, lo_Brush, x1 + 550, (y1 + (lf_HalfLine * 9)) + 3)
@@ -704,7 +711,7 @@ Public Class clsForm943
             .DrawString("May Tax Liability", lo_Font, lo_Brush, x1 + (297), (y1 + (lf_HalfLine * 28)) + 3)
             .DrawString("June Tax Liability", lo_Font, lo_Brush, x1 + (545), (y1 + (lf_HalfLine * 28)) + 3)
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
 
             .DrawString("A Total Liability for month", lo_Font, lo_Brush, x1, y1 + (lf_HalfLine * 26) + 3)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 132, y1 + (lf_HalfLine * 26) + 3, 8)
@@ -720,7 +727,7 @@ Public Class clsForm943
             .DrawString("F Total Liability for month", lo_Font, lo_Brush, x1 + 473, y1 + (lf_HalfLine * 45) + 3)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 605, y1 + (lf_HalfLine * 45) + 3, 8)
 
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             ' Each month column has two day/amount pairs: a day cell at 0–20 with amounts at
             ' 20–120, then a day cell at 120–140 with amounts at 140–230. The same offsets apply
             ' from 230 and 470. Days 1–15 fill the left pair and days 16–31 the right.
@@ -831,12 +838,12 @@ Public Class clsForm943
                 .DrawString(CStr(li_i), lo_Font, lo_Brush, x1 + 602, (y1 + (lf_HalfLine * 29)) + ((lf_HalfLine * (li_i - 16))) + 3)
             Next
 
-            lo_Font = New Font("Arial", 14, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 14, FontStyle.Bold))
             .DrawString("General Instructions", lo_Font, lo_Brush, x1, ((y1 + (lf_HalfLine * 46)) + 3))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("Purpose of form.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48)) - 2))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Use this form to report your tax liablity", lo_Font, lo_Brush, x1 + 105, (y1 + ((lf_HalfLine * 48)) - 2))
             .DrawString("(federal income tax withheld plus both employee and", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine)) - 2))
             .DrawString("employer social security and Medicare taxes minus any", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 2)) - 2))
@@ -848,9 +855,9 @@ Public Class clsForm943
             .DrawString("Taxes on wages paid to nonfarm workers are reported on", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 8)) - 2))
             .DrawString("Form 941, Employer's QUARTERLY Federal Tax Return or", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 9)) - 2))
             .DrawString("Form 944, Employer's ANNUAL Federal Tax Return.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 10)) - 2))
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("Caution.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 11)) + 2))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Form 943-A is used by the IRS to determine if you", lo_Font, lo_Brush, x1 + 60, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 11)) + 2))
             .DrawString("have timely deposited your Form 943 tax liabilities. If you are", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 12)) + 2))
             .DrawString("a semiweekly schedule depositor and fail to properly", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 48) + (lf_QuartLine * 13)) + 2))
@@ -861,9 +868,9 @@ Public Class clsForm943
             .DrawString("be able to process your return and will have to contact you", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + lf_QuartLine) - 12))
             .DrawString("for the missing information", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 2)) - 12))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("Who must file.", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 3)) - 7))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Semiweekly schedule depositors are required", lo_Font, lo_Brush, x1 + 465, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 3)) - 7))
             .DrawString("to complete and file Form 943-A with Form 943, Employer's", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 4)) - 7))
             .DrawString("Annual Tax Return for Agricultural Employees. Monthly", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 5)) - 7))
@@ -873,9 +880,9 @@ Public Class clsForm943
             .DrawString("943-A. Do not file this form if uyou are a monthly schedule", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 9)) - 7))
             .DrawString("depositor for the entire year or if your net taxes for the year", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 10)) - 7))
             .DrawString("(line 11, Form 943) are less than $2,500.", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 11)) - 7))
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("Note.", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 12)) - 2))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("If you use this form, do not complete line 15 on Form", lo_Font, lo_Brush, x1 + 410, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 12)) - 2))
             .DrawString("943.", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 47) + (lf_QuartLine * 13)) - 2))
 
@@ -883,20 +890,25 @@ Public Class clsForm943
             ' 4 units below it.
             .DrawLine(lo_pen, x1, (y1 + ((lf_HalfLine * 59)) + 9), x1 + 730, (y1 + ((lf_HalfLine * 59)) + 9))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("For Privacy Act and Paperwork REduction Act Notice, see the separate Instructions for Form 943.", lo_Font, lo_Brush, x1, ((y1 + (lf_HalfLine * 59)) + 13))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Cat. No. 17030C", lo_Font, lo_Brush, x1 + 510, ((y1 + (lf_HalfLine * 59)) + 13))
             .DrawString("Form", lo_Font, lo_Brush, x1 + 600, ((y1 + (lf_HalfLine * 59)) + 13))
 
-            lo_Font = New Font("Arial", 10, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 10, FontStyle.Bold))
             .DrawString("943-A", lo_Font, lo_Brush, x1 + 627, ((y1 + (lf_HalfLine * 59)) + 9))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("(Rev. 6-2006)", lo_Font, lo_Brush, x1 + 670, ((y1 + (lf_HalfLine * 59)) + 13))
 
         End With
+
+        lo_Font.Dispose()
+        lo_pen.Dispose()
+        lo_BlackPen.Dispose()
+        lo_Brush.Dispose()
 
     End Sub
 
@@ -910,7 +922,7 @@ Public Class clsForm943
         Dim lf_HalfLine As Single = 16.66667
         Dim lf_QuartLine As Single = 13.6
 
-        Dim lo_Font As Font
+        Dim lo_Font As Font = Nothing
         Dim lo_pen As Pen
         Dim lo_BlackPen As Pen
 
@@ -925,10 +937,10 @@ Public Class clsForm943
 
         With ao_Graphics
 
-            lo_Font = New Font("Arial", 7, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Regular))
             .DrawString("Form 943-A (Rev. 6-2006)", lo_Font, lo_Brush, x1, (y1 + 2))
             .DrawString("Page", lo_Font, lo_Brush, x1 + 695, (y1 + 2))
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("2", lo_Font, lo_Brush, x1 + 720, (y1 - 1))
 
             ' The loop runs 0 to 38 and draws 39 rules, from 1 to 39 half lines. The last rule
@@ -945,7 +957,7 @@ Public Class clsForm943
             .DrawLine(lo_BlackPen, x1 + 230, (y1 + (lf_HalfLine * 20)), (x1 + 230), (y1 + (lf_HalfLine * 20)) + (lf_HalfLine * 18))
             .DrawLine(lo_BlackPen, x1 + 470, (y1 + (lf_HalfLine * 20)), (x1 + 470), (y1 + (lf_HalfLine * 20)) + (lf_HalfLine * 18))
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("July Tax Liability", lo_Font, lo_Brush, x1 + 60, (y1 + (lf_HalfLine) + 3))
             .DrawString("August Tax Liability", lo_Font, lo_Brush, x1 + 285, (y1 + (lf_HalfLine) + 3))
             .DrawString("September Tax Liability", lo_Font, lo_Brush, x1 + 530, (y1 + (lf_HalfLine) + 3))
@@ -954,7 +966,7 @@ Public Class clsForm943
             .DrawString("November Tax Liability", lo_Font, lo_Brush, x1 + 277, (y1 + ((lf_HalfLine * 20)) + 3))
             .DrawString("December Tax Liability", lo_Font, lo_Brush, x1 + 525, (y1 + ((lf_HalfLine * 20)) + 3))
 
-            lo_Font = New Font("Arial", 7, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
             .DrawString("G Total Liability for month", lo_Font, lo_Brush, x1, y1 + (lf_HalfLine * 18) + 3)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 132, y1 + (lf_HalfLine * 18) + 3, 8)
 
@@ -973,7 +985,7 @@ Public Class clsForm943
             .DrawString("L Total Liability for month", lo_Font, lo_Brush, x1 + 473, y1 + (lf_HalfLine * 37) + 3)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 605, y1 + (lf_HalfLine * 37) + 3, 8)
 
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
 
             .DrawLine(lo_pen, x1 + 20, y1 + (lf_HalfLine * 2), x1 + 20, y1 + (lf_HalfLine * 18))
             .DrawLine(lo_pen, x1 + 120, y1 + (lf_HalfLine * 2), x1 + 120, y1 + (lf_HalfLine * 18))
@@ -1078,16 +1090,16 @@ Public Class clsForm943
                 .DrawString(CStr(li_i), lo_Font, lo_Brush, x1 + 602, (y1 + (lf_HalfLine * 21)) + ((lf_HalfLine * (li_i - 16))) + 3)
             Next
 
-            lo_Font = New Font("Arial", 8.5, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 8.5, FontStyle.Bold))
             .DrawString("M Total tax liability for year (add lines A through L)", lo_Font, lo_Brush, x1, y1 + (lf_HalfLine * 38) + 3)
             ' This leader runs from 320 to 490 and ends at the arrow pointing into the 490–730
             ' entry area on row 38.
             clsFormSupport.DrawDottedLine(ao_Graphics, x1 + 320, x1 + 490, (y1 + (lf_HalfLine * 38)) + 3)
             clsFormSupport.DrawTriangle(ao_Graphics, x1 + 490, ((y1 + (lf_HalfLine * 38)) + 3), 8)
-            lo_Font = New Font("Arial", 14, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 14, FontStyle.Bold))
             .DrawString("Specific Instructions", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 40)) - 7)
 
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("The total tax liability for the year (line M) must equal net", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 42)) - 12)
             .DrawString("taxes on Form 943 (line 11).", lo_Font, lo_Brush, x1, (y1 + (lf_HalfLine * 42) + lf_QuartLine) - 12)
             ' The offset changes from -12 to -7 here. This adds a 5-unit gap that starts a new
@@ -1096,45 +1108,45 @@ Public Class clsForm943
             .DrawString("the year. Report your tax liabilities on this form", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 3)) - 7)
             .DrawString("corresponding to the dates of each wage payment,", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 4)) - 7)
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             ' The bold "not" and the following "to" are placed at hand-measured x positions just
             ' after the preceding regular text. Changing the font size or wording means
             ' re-measuring them, as with the other inline bold words below.
             .DrawString("not", lo_Font, lo_Brush, x1 + 290, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 4)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("to", lo_Font, lo_Brush, x1 + 313, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 4)) - 7)
             .DrawString("when payroll liabilities are accrued. Enter the monthly totals", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 5)) - 7)
             .DrawString("on lines", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 6)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("A, B, C, D, E, F, G, H, I, J, K,", lo_Font, lo_Brush, x1 + 45, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 6)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("and", lo_Font, lo_Brush, x1 + 213, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 6)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("L.", lo_Font, lo_Brush, x1 + 238, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 6)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Enter the total", lo_Font, lo_Brush, x1 + 253, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 6)) - 7)
             .DrawString("for the year on line", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 7)) - 7)
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             .DrawString("M.", lo_Font, lo_Brush, x1 + 110, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 7)) - 7)
             .DrawString("Example.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 8)) - 2)
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Employer F is a semiweekly schedule depositor.", lo_Font, lo_Brush, x1 + 60, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 8)) - 2)
             .DrawString("Employer F accumulated a tax liability of $3,000 on its", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 9)) - 2)
             .DrawString("January 11 and January 25 paydays. In the January column,", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 10)) - 2)
             .DrawString("Employer F must enter $3,000 on lines 11 and 25.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 11)) - 2)
             .DrawString("   See", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 12)) + 3)
-            lo_Font = New Font("Arial", 9, FontStyle.Italic)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Italic))
             .DrawString("Deposit Requirements", lo_Font, lo_Brush, x1 + 38, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 12)) + 3)
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("in Pub. 51 (Circular A),", lo_Font, lo_Brush, x1 + 175, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 12)) + 3)
             .DrawString("Agricultural Employer's Tax Guide, for more information.", lo_Font, lo_Brush, x1, (y1 + ((lf_HalfLine * 42)) + (lf_QuartLine * 13)) + 3)
 
 
-            lo_Font = New Font("Arial", 9, FontStyle.Bold)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Bold))
             ' This is the top of the right-hand column, level with "Specific Instructions" at 40
             ' half lines - 7. Its lines use the same 13.6 spacing as the left column.
             .DrawString("Adjustments.", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 40)) - 7))
-            lo_Font = New Font("Arial", 9, FontStyle.Regular)
+            SetFont(lo_Font, New Font("Arial", 9, FontStyle.Regular))
             .DrawString("Semiweekly schedule depositors must take", lo_Font, lo_Brush, x1 + 455, (y1 + ((lf_HalfLine * 40)) - 7))
             .DrawString("into account on Form 943-A adjustments to correct prior", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 40) + (lf_QuartLine)) - 7))
             .DrawString("year returns (reported on line 8 of Form 943). If the", lo_Font, lo_Brush, x1 + 372, (y1 + ((lf_HalfLine * 40) + (lf_QuartLine * 2)) - 7))
@@ -1162,6 +1174,19 @@ Public Class clsForm943
 
         End With
 
+        lo_Font.Dispose()
+        lo_pen.Dispose()
+        lo_BlackPen.Dispose()
+        lo_Brush.Dispose()
+
+    End Sub
+
+    ''' <summary>
+    ''' Disposes the font currently held in ao_Font, if any, and stores ao_New in its place.
+    ''' </summary>
+    Private Shared Sub SetFont(ByRef ao_Font As Font, ByVal ao_New As Font)
+        If ao_Font IsNot Nothing Then ao_Font.Dispose()
+        ao_Font = ao_New
     End Sub
 
 End Class
