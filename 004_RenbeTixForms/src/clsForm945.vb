@@ -33,29 +33,36 @@ Public Class clsForm945
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Form", lo_Font, lo_Brush, lf_Left, lf_Top + 15)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 24, Drawing.FontStyle.Bold)
             .DrawString("945", lo_Font, lo_Brush, lf_Left + 25, lf_Top - 7)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, Drawing.FontStyle.Regular)
             .DrawString("Department of the Treasury", lo_Font, lo_Brush, lf_Left, lf_Top + 45)
             .DrawString("Internal Revenue Service", lo_Font, lo_Brush, lf_Left, lf_Top + 55)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 13, Drawing.FontStyle.Bold)
             .DrawString("Annual Return of Withheld Federal Income Tax", lo_Font, lo_Brush, lf_Left + 155, lf_Top)
 
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 225, lf_Top + 23, 8)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             .DrawString("For withholding reported on Forms 1099 and W-2G", lo_Font, lo_Brush, lf_Left + 240, lf_Top + 23)
 
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 117, lf_Top + 36, 7)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.3, Drawing.FontStyle.Bold)
             .DrawString("See separate instructions. For more information on income tax withholding, See Pub 15 (Circ E) and Pub. 15-A.", lo_Font, lo_Brush, lf_Left + 125, lf_Top + 37)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             .DrawString("Please type or print", lo_Font, lo_Brush, lf_Left + 315, lf_Top + 52)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("OMB No. 1545-1430", lo_Font, lo_Brush, lf_Left + 625, lf_Top)
             .DrawLine(lo_Pen, lf_Left + 610, lf_Top + li_LineSpace, lf_Left + 730, lf_Top + li_LineSpace)
@@ -64,6 +71,7 @@ Public Class clsForm945
             lo_Path.AddString("20", New Drawing.FontFamily("Arial"), Drawing.FontStyle.Regular, 29, New Drawing.Point(CInt(lf_Left + 631), CInt(lf_Top + 26)), Drawing.StringFormat.GenericDefault)
             .DrawPath(lo_Pen, lo_Path)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 22, Drawing.FontStyle.Bold)
             .DrawString(as_Year.Substring(2, 2), lo_Font, lo_Brush, lf_Left + 665, lf_Top + 25)
             ' ========================================================================================
@@ -88,6 +96,7 @@ Public Class clsForm945
             .DrawLine(lo_Pen, lf_Left + 542 + li_LineSpace, lf_Top + (li_LineSpace * 12.5F), lf_Left + 542 + li_LineSpace, lf_Top + (li_LineSpace * 11.5F))
 
             ' Draw strings within the file
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
             .DrawString("Name (as distinguished from trade name)", lo_Font, lo_Brush, lf_Left + 140, lf_Top + (li_LineSpace * 5) + 3)
             .DrawString("Calendar year", lo_Font, lo_Brush, lf_Left + 410, lf_Top + (li_LineSpace * 5) + 3)
@@ -96,15 +105,18 @@ Public Class clsForm945
             .DrawString("Address (number and street)", lo_Font, lo_Brush, lf_Left + 140, lf_Top + (li_LineSpace * 9) + 3)
             .DrawString("City, State, and ZIP code", lo_Font, lo_Brush, lf_Left + 410, lf_Top + (li_LineSpace * 9) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Regular)
             .DrawString("Enter state code", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5))
             .DrawString("for state in", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5) + li_Spacing)
             .DrawString("which deposits", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5) + (li_Spacing * 2))
             .DrawString("were made", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5) + (li_Spacing * 3))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             .DrawString("only", lo_Font, lo_Brush, lf_Left + 60, lf_Top + (li_LineSpace * 5) + (li_Spacing * 3))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Regular)
             .DrawString("if different from", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5) + (li_Spacing * 4))
             .DrawString("state in address", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 5) + (li_Spacing * 5))
@@ -142,15 +154,19 @@ Public Class clsForm945
             ' Draw horizontal line
             .DrawLine(lo_Pen, lf_Left, lf_Top + (li_LineSpace * 15), lf_Left + 730, lf_Top + (li_LineSpace * 15))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             .DrawString("A", lo_Font, lo_Brush, lf_Left + 5, lf_Top + (li_LineSpace * 16) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
             .DrawString("If you", lo_Font, lo_Brush, lf_Left + 25, lf_Top + (li_LineSpace * 16) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             .DrawString("do not have to file", lo_Font, lo_Brush, lf_Left + 60, lf_Top + (li_LineSpace * 16) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
             .DrawString("returns in the future, check here", lo_Font, lo_Brush, lf_Left + 172, lf_Top + (li_LineSpace * 16) + 3)
 
@@ -182,6 +198,7 @@ Public Class clsForm945
             .DrawLine(lo_Pen, lf_Left + 700, lf_Top + (li_LineSpace * 18), lf_Left + 700, lf_Top + (li_LineSpace * 30))
 
             ' Draw strings within the file
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
 
@@ -269,6 +286,8 @@ Public Class clsForm945
 
             ' 8 MONTHLY SUMMARY
             ' ========================================================================================
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
 
@@ -300,11 +319,14 @@ Public Class clsForm945
                 .DrawLine(lo_Pen, lf_Left + 620, lf_Top + (li_LineSpace * 40) + (li_LineSpace * li_Loop), lf_Left + 730, lf_Top + (li_LineSpace * 40) + (li_LineSpace * li_Loop))
             Next
 
+            lo_Font1.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("Tax liability for month", lo_Font1, lo_Brush, lf_Left + 124, lf_Top + (li_LineSpace * 39) + 3)
             .DrawString("Tax liability for month", lo_Font1, lo_Brush, lf_Left + 374, lf_Top + (li_LineSpace * 39) + 3)
             .DrawString("Tax liability for month", lo_Font1, lo_Brush, lf_Left + 624, lf_Top + (li_LineSpace * 39) + 3)
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 8, Drawing.FontStyle.Regular)
 
@@ -367,25 +389,31 @@ Public Class clsForm945
             ' ========================================================================================
             .DrawLine(lo_Pen, lf_Left + 60, lf_Top + (li_LineSpace * 45), lf_Left + 60, lf_Top + (li_LineSpace * 54))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             .DrawString("Third", lo_Font, lo_Brush, lf_Left - 2, lf_Top + (li_LineSpace * 45) + 7)
             .DrawString("Party", lo_Font, lo_Brush, lf_Left - 2, lf_Top + (li_LineSpace * 45) + 27)
             .DrawString("Designee", lo_Font, lo_Brush, lf_Left - 2, lf_Top + (li_LineSpace * 45) + 47)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Do you want to allow another person to discuss this return with the IRS (see separate instructions)?", lo_Font, lo_Brush, lf_Left + 65, lf_Top + (li_LineSpace * 45) + 3)
             .DrawRectangle(lo_Pen, lf_Left + 536, lf_Top + (li_LineSpace * 45) + 3, 11, 11)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("Yes.", lo_Font, lo_Brush, lf_Left + 555, lf_Top + (li_LineSpace * 45) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Complete the following.", lo_Font, lo_Brush, lf_Left + 580, lf_Top + (li_LineSpace * 45) + 3)
             .DrawRectangle(lo_Pen, lf_Left + 698, lf_Top + (li_LineSpace * 45) + 3, 11, 11)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("No.", lo_Font, lo_Brush, lf_Left + 713, lf_Top + (li_LineSpace * 45) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("Designee's", lo_Font, lo_Brush, lf_Left + 65, lf_Top + (li_LineSpace * 46) + 24)
             .DrawString("Name", lo_Font, lo_Brush, lf_Left + 64, lf_Top + (li_LineSpace * 46) + 37)
@@ -395,9 +423,11 @@ Public Class clsForm945
             .DrawString("no.", lo_Font, lo_Brush, lf_Left + 335, lf_Top + (li_LineSpace * 46) + 37)
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 365, lf_Top + (li_LineSpace * 46) + 37, 8)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("(           )", lo_Font, lo_Brush, lf_Left + 385, lf_Top + (li_LineSpace * 46) + 37)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Personal identification", lo_Font, lo_Brush, lf_Left + 515, lf_Top + (li_LineSpace * 46) + 24)
             .DrawString("number (PIN)", lo_Font, lo_Brush, lf_Left + 515, lf_Top + (li_LineSpace * 46) + 37)
@@ -414,14 +444,17 @@ Public Class clsForm945
             ' ========================================================================================
             .DrawLine(lo_Pen, lf_Left, lf_Top + (li_LineSpace * 49), lf_Left + 730, lf_Top + (li_LineSpace * 49))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.9, Drawing.FontStyle.Regular)
             .DrawString("Under penalties of perjury, I declare that I have examined this return, Including accompanying schedules and statements, and to the best of my knowledge", lo_Font, lo_Brush, lf_Left + 65, lf_Top + (li_LineSpace * 49) + 2)
             .DrawString("and belief, it is true, correct, and complete.", lo_Font, lo_Brush, lf_Left + 65, lf_Top + (li_LineSpace * 49) + 14)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 14, Drawing.FontStyle.Bold)
             .DrawString("Sign", lo_Font, lo_Brush, lf_Left - 2, lf_Top + (li_LineSpace * 50) + 2)
             .DrawString("Here", lo_Font, lo_Brush, lf_Left - 2, lf_Top + (li_LineSpace * 50) + 25)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("Signature", lo_Font, lo_Brush, lf_Left + 65, lf_Top + (li_LineSpace * 52) + 19)
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 122, lf_Top + (li_LineSpace * 52) + 19, 7)
@@ -436,18 +469,28 @@ Public Class clsForm945
 
             ' FOOTER
             ' ========================================================================================
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("For Privacy Act and Paperwork Reduction Act Notice, see separate instructions.", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 54) + 5)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Cat. No. 14584B", lo_Font, lo_Brush, lf_Left + 470, lf_Top + (li_LineSpace * 54) + 5)
             .DrawString("Form", lo_Font, lo_Brush, lf_Left + 649, lf_Top + (li_LineSpace * 54) + 5)
 
+            lo_Font1.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             .DrawString("945", lo_Font1, lo_Brush, lf_Left + 674, lf_Top + (li_LineSpace * 54) + 2)
             .DrawString("(" & as_Year & ")", lo_Font, lo_Brush, lf_Left + 700, lf_Top + (li_LineSpace * 54) + 5)
 
         End With
+        lo_Font.Dispose()
+        lo_Font1.Dispose()
+        lo_Path.Dispose()
+        lo_Brush.Dispose()
+        lo_SolidBorderPen.Dispose()
+        lo_DashedPen.Dispose()
+        lo_Pen.Dispose()
     End Sub
 
     Public Shared Sub DrawForm945V(ByVal ao_Graphics As Drawing.Graphics, ByVal ao_Offset As Drawing.Point, ByVal as_Year As String)
@@ -485,10 +528,12 @@ Public Class clsForm945
 
 
             ' =================================================================================
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold)
             .DrawString("Purpose of Form", lo_BoldFont, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 4) + 8)
 
             lo_Font = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             Dim lf_Y As Single = lf_Top + (lf_LineSpace * 4) + 27
             Dim lf_Spacing As Single = 15
@@ -503,10 +548,13 @@ Public Class clsForm945
             .DrawString("make a payment with that return, please provide Form", lo_Font, lo_Brush, lf_Left, lf_Y + (lf_Spacing * 6) + 4)
             .DrawString("945-V to the return preparer.", lo_Font, lo_Brush, lf_Left, lf_Y + (lf_Spacing * 7) + 4)
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold)
             .DrawString("Making Payments With Form 945", lo_BoldFont, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 14) - 5)
 
             lf_Y = lf_Top + (lf_LineSpace * 14) + 20
+            lo_Font.Dispose()
+            lo_BoldFont.Dispose()
             lo_Font = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
             lo_BoldFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             lo_BoldIt_Font = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
@@ -541,6 +589,7 @@ Public Class clsForm945
             .DrawString("payment voucher to make federal tax deposits.", lo_Font, lo_Brush, lf_Left, lf_Y + (lf_Spacing * 4))
 
             lf_Y = lf_Top + (lf_LineSpace * 29)
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 10, Drawing.FontStyle.Italic)
 
             .DrawString("Caution:", lo_BoldFont, lo_Brush, lf_Left, lf_Y)
@@ -549,10 +598,13 @@ Public Class clsForm945
             .DrawString("penalty. See Deposit Penalties in Section 11 of", lo_Font, lo_Brush, lf_Left, lf_Y + (lf_Spacing * 2))
             .DrawString("Pub. 15 (Circular E).", lo_Font, lo_Brush, lf_Left, lf_Y + (lf_Spacing * 3))
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold)
             .DrawString("Specific Instructions", lo_BoldFont, lo_Brush, lf_Left + 380, lf_Top + (lf_LineSpace * 4) + 8)
 
             lf_Y = lf_Top + (lf_LineSpace * 4) + 27
+            lo_BoldFont.Dispose()
+            lo_Font.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
             .DrawString("Box 1 - Employer identification number (EIN).", lo_BoldFont, lo_Brush, lf_Left + 380, lf_Y)
@@ -597,6 +649,7 @@ Public Class clsForm945
             ' =================================================================================
 
             ' =================================================================================
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             clsFormSupport.DrawTriangleDown(ao_Graphics, lf_Left + 210, lf_Top + (lf_LineSpace * 43), 9)
             .DrawString("Detach Here And Mail With Your Payment and Return", lo_BoldFont, lo_Brush, lf_Left + 225, lf_Top + (lf_LineSpace * 43) + 1)
@@ -619,9 +672,11 @@ Public Class clsForm945
             .DrawLine(lo_Pen, lf_Left + 610, lf_Top + (lf_LineSpace * 46), lf_Left + 730, lf_Top + (lf_LineSpace * 46))
 
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 14, Drawing.FontStyle.Bold)
             .DrawString("Form 945-V", lo_BoldFont, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 45))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, Drawing.FontStyle.Regular)
             .DrawString("Department of the Treasury", lo_Font, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 47) - 5)
             .DrawString("Internal Revenue Service", lo_Font, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 47) + 5)
@@ -630,30 +685,38 @@ Public Class clsForm945
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 200, lf_Top + (lf_LineSpace * 47), 8)
 
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             .DrawString("Use This voucher when making a payment with Form 945.", lo_BoldFont, lo_Brush, lf_Left + 215, lf_Top + (lf_LineSpace * 47))
 
             ' OMB # 1545-1430
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("OMB No. 1545-1430", lo_Font, lo_Brush, lf_Left + 620, lf_Top + (lf_LineSpace * 45))
 
 
             ' Draw text in a graphics path
-            lo_Path.AddString("20", New Drawing.FontFamily("Arial"), Drawing.FontStyle.Regular, 29, New Drawing.Point(CInt(lf_Left + 631), CInt(lf_Top + (lf_LineSpace * 46))), Drawing.StringFormat.GenericDefault)
+            Using lo_FontFamily As New Drawing.FontFamily("Arial")
+                lo_Path.AddString("20", lo_FontFamily, Drawing.FontStyle.Regular, 29, New Drawing.Point(CInt(lf_Left + 631), CInt(lf_Top + (lf_LineSpace * 46))), Drawing.StringFormat.GenericDefault)
+            End Using
             .DrawPath(lo_Pen, lo_Path)
 
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 22, Drawing.FontStyle.Bold)
             .DrawString(as_Year.Substring(2, 2), lo_Font, lo_Brush, lf_Left + 665, lf_Top + (lf_LineSpace * 46))
             ' =================================================================================
 
             ' =================================================================================
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("1", lo_BoldFont, lo_Brush, lf_Left, lf_Top + (lf_LineSpace * 48) + 3)
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
             .DrawString("Enter your employer identification number (EIN)", lo_Font, lo_Brush, lf_Left + 15, lf_Top + (lf_LineSpace * 48) + 3)
             .DrawString("2", lo_BoldFont, lo_Brush, lf_Left + 225, lf_Top + (lf_LineSpace * 48) + 3)
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             .DrawString("Enter the amount of your payment.", lo_BoldFont, lo_Brush, lf_Left + 240, lf_Top + (lf_LineSpace * 48) + 10)
 
@@ -688,6 +751,7 @@ Public Class clsForm945
             ' Draw horizontal lines
             .DrawLine(lo_Pen, lf_Left, lf_Top + (lf_LineSpace * 57), lf_Left + 730, lf_Top + (lf_LineSpace * 57))
 
+            lo_BoldFont.Dispose()
             lo_BoldFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Bold)
             .DrawString("3", lo_BoldFont, lo_Brush, lf_Left + 225, lf_Top + (lf_LineSpace * 51) + 3)
 
@@ -696,6 +760,15 @@ Public Class clsForm945
             .DrawString("Enter your city, state, and ZIP code", lo_Font, lo_Brush, lf_Left + 240, lf_Top + (lf_LineSpace * 55) + 3)
 
         End With
+        lo_Font.Dispose()
+        lo_BoldFont.Dispose()
+        lo_It_Font.Dispose()
+        lo_BoldIt_Font.Dispose()
+        lo_Path.Dispose()
+        lo_Brush.Dispose()
+        lo_SolidBorderPen.Dispose()
+        lo_DashedPen.Dispose()
+        lo_Pen.Dispose()
     End Sub
 
     Public Shared Sub DrawForm945A_Page1(ByVal ao_Graphics As Drawing.Graphics, ByVal ao_Offset As Drawing.Point)
@@ -731,27 +804,32 @@ Public Class clsForm945
 
             .DrawString("(Rev. August 2003)", lo_Font, lo_Brush, lf_Left, lf_Top + 27)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, Drawing.FontStyle.Regular)
             .DrawString("Department of the Treasury", lo_Font, lo_Brush, lf_Left, lf_Top + 46)
             .DrawString("Internal Revenue Service", lo_Font, lo_Brush, lf_Left, lf_Top + 56)
 
+            lo_Font1.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 13, Drawing.FontStyle.Bold)
             .DrawString("Annual Record of Federal Tax Liability", lo_Font1, lo_Brush, lf_Left + 205, lf_Top + li_LineSpace - 5)
 
 
             clsFormSupport.DrawTriangle(ao_Graphics, lf_Left + 292, lf_Top + (li_LineSpace * 2) + 5, 8)
 
+            lo_Font1.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             .DrawString("File with Form 945 or CT-1.", lo_Font1, lo_Brush, lf_Left + 310, lf_Top + (li_LineSpace * 2) + 5)
 
             .DrawLine(lo_Pen, lf_Left + 620, lf_Top, lf_Left + 620, lf_Top + (li_LineSpace * 4))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("OMB No. 1545-1430", lo_Font, lo_Brush, lf_Left + 630, lf_Top + li_LineSpace + 10)
 
             ' Draw a horizontal line
             .DrawLine(lo_Pen, lf_Left, lf_Top + (li_LineSpace * 4), lf_Left + 730, lf_Top + (li_LineSpace * 4))
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
             .DrawString("Name as shown on Form 945 or CT-1", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 4) + 3)
             .DrawLine(lo_Pen, lf_Left + 490, lf_Top + (li_LineSpace * 4), lf_Left + 490, lf_Top + (li_LineSpace * 7))
@@ -770,6 +848,8 @@ Public Class clsForm945
             .DrawLine(lo_SolidBorderPen, lf_Left + 230, lf_Top + (li_LineSpace * 7), lf_Left + 230, lf_Top + (li_LineSpace * 43))
             .DrawLine(lo_SolidBorderPen, lf_Left + 470, lf_Top + (li_LineSpace * 7), lf_Left + 470, lf_Top + (li_LineSpace * 43))
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             lo_Font2 = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
@@ -942,6 +1022,8 @@ Public Class clsForm945
 
             ' =================================================================================
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 
@@ -950,6 +1032,13 @@ Public Class clsForm945
             .DrawString("945-A", lo_Font1, lo_Brush, lf_Left + 625, lf_Top + (li_LineSpace * 43) + 2)
             .DrawString("(Rev. 8-2003)", lo_Font, lo_Brush, lf_Left + 670, lf_Top + (li_LineSpace * 43) + 5)
         End With
+        lo_Font.Dispose()
+        lo_Font1.Dispose()
+        lo_Font2.Dispose()
+        lo_Brush.Dispose()
+        lo_SolidBorderPen.Dispose()
+        lo_DashedPen.Dispose()
+        lo_Pen.Dispose()
 
     End Sub
 
@@ -981,6 +1070,7 @@ Public Class clsForm945
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Form 945-A (Rev. 8-2003)", lo_Font, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 3) + 3)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             .DrawString("Page", lo_Font, lo_Brush, lf_Left + 695, lf_Top + (li_LineSpace * 3) + 2)
 
@@ -997,6 +1087,8 @@ Public Class clsForm945
             .DrawLine(lo_SolidBorderPen, lf_Left + 230, lf_Top + (li_LineSpace * 4), lf_Left + 230, lf_Top + (li_LineSpace * 40))
             .DrawLine(lo_SolidBorderPen, lf_Left + 470, lf_Top + (li_LineSpace * 4), lf_Left + 470, lf_Top + (li_LineSpace * 40))
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             lo_Font2 = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
@@ -1164,6 +1256,8 @@ Public Class clsForm945
 
             ' =================================================================================
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 9, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
             .DrawString("(M)", lo_Font1, lo_Brush, lf_Left, lf_Top + (li_LineSpace * 40) + 3)
@@ -1182,6 +1276,8 @@ Public Class clsForm945
             ' Draw horizontal lines
             .DrawLine(lo_Pen, lf_Left, lf_Top + (li_LineSpace * 42), lf_Left + 730, lf_Top + (li_LineSpace * 42))
 
+            lo_Font1.Dispose()
+            lo_Font.Dispose()
             lo_Font1 = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
             lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 
@@ -1189,6 +1285,13 @@ Public Class clsForm945
             .DrawString("945-A", lo_Font1, lo_Brush, lf_Left + 625, lf_Top + (li_LineSpace * 42) + 2)
             .DrawString("(Rev. 8-2003)", lo_Font, lo_Brush, lf_Left + 670, lf_Top + (li_LineSpace * 42) + 5)
         End With
+        lo_Font.Dispose()
+        lo_Font1.Dispose()
+        lo_Font2.Dispose()
+        lo_Brush.Dispose()
+        lo_SolidBorderPen.Dispose()
+        lo_DashedPen.Dispose()
+        lo_Pen.Dispose()
 
     End Sub
 
