@@ -11,6 +11,7 @@ Public Class clsFormSupport
         Dim lo_Brush As Brush = New SolidBrush(Color.Black)
 
         ao_Graphics.FillPolygon(lo_Brush, laPoints)
+        lo_Brush.Dispose()
     End Sub
 
     Public Shared Sub DrawHashedRectangle(ByVal ao_Graphics As Graphics, ByVal Xul As Integer, ByVal Yul As Integer, ByVal Xlr As Integer, ByVal Ylr As Integer)
@@ -40,6 +41,7 @@ Public Class clsFormSupport
             ao_Graphics.DrawLine(lo_Pen, X1, Y1, x2, Y)
             X += 4
         End While
+        lo_Pen.Dispose()
     End Sub
 
     Public Shared Sub DrawDottedLine(ByVal ao_Graphics As Graphics, ByVal ar_XStart As Single, ByVal ar_XEnd As Single, ByVal ar_Y As Single)
@@ -53,6 +55,8 @@ Public Class clsFormSupport
             ao_Graphics.DrawString(".", lo_Font, lo_Brush, lr_X, ar_Y + 2)
             lr_X += 17
         End While
+        lo_Font.Dispose()
+        lo_Brush.Dispose()
     End Sub
 
     Public Shared Sub DrawTriangleDown(ByVal ao_Graphics As Graphics, ByVal X As Integer, ByVal Y As Integer, ByVal ai_Size As Integer)
@@ -64,6 +68,7 @@ Public Class clsFormSupport
         Dim lo_Brush As Brush = New SolidBrush(Color.Black)
 
         ao_Graphics.FillPolygon(lo_Brush, laPoints)
+        lo_Brush.Dispose()
     End Sub
 
     Public Shared Sub DrawCapsule(ByVal ao_Graphics As Graphics, ByVal X As Single, ByVal Y As Single, ByVal ab_Fill As Boolean)
@@ -87,6 +92,8 @@ Public Class clsFormSupport
                 .DrawLine(lo_Pen, X - 1, Y + 15, X + 7, Y + 7)
             End If
         End With
+        lo_Pen.Dispose()
+        lo_Brush.Dispose()
     End Sub
 
     Public Shared Sub DrawArrow(ByVal ao_Graphics As Graphics, ByVal ao_Brush As Brush, ByVal x As Single, ByVal y As Single)
