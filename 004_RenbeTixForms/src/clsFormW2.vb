@@ -39,25 +39,30 @@ Public Class clsFormW2
 			.DrawString("OMB No. 1545-0008", lo_font, lo_brush, lf_left + 282, lf_top + 17)
 
 			' 2 column probe
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 			.DrawString("Safe, accurate,", lo_font, lo_brush, lf_left + 420, lf_top + 4)
 			.DrawString("FAST! Use", lo_font, lo_brush, lf_left + 420, lf_top + 16)
 			' lo_font is reassigned between calls, and each DrawString uses the last
 			' assignment, so reordering these lines changes which text is bold.
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Regular)
 			.DrawString("Visit the IRS Web Site", lo_font, lo_brush, lf_left + 625, lf_top + 4)
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 			.DrawString("at www.irs.gov.", lo_font, lo_brush, lf_left + 625, lf_top + 16)
 			' No width or height is given, so the image prints at the size its own resolution
 			' implies, placed between "FAST! Use" at 420 and the web text at 625.
 			.DrawImage(ao_frmImages.picEFile.Image, lf_left + 508, lf_top + 2)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Regular)
 			' Placed 22 right of the 582 column on row 12, on the same line as the "12a" label
 			' from the grid.
 			.DrawString("See instructions for box 12", lo_font, lo_brush, lf_left + 582 + 22, lf_top + (lf_vertical_step * 12) + 3)
 
 			' Draw highlight boxes
+			lo_pen.Dispose()
 			lo_pen = New Drawing.Pen(Drawing.Color.Black, 3)
 			' The heavy border spans rows 2 to 4 from the 412 column line to 749, enclosing
 			' boxes 1 and 2.
@@ -68,17 +73,24 @@ Public Class clsFormW2
 			' Width 170 is exactly the gap between the 412 and 582 column lines, so this heavy
 			' border encloses only box 9, rows 10 to 12.
 			.DrawRectangle(lo_pen, lf_left + 412, lf_top + (lf_vertical_step * 10), 170, lf_vertical_step * 2)
+			lo_pen.Dispose()
 			lo_pen = New Drawing.Pen(Drawing.Color.Black)
 
 			' Instruction for employee
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
 			' The caption lines sit at row 25 + 37 and + 50, under the title block that the
 			' grid draws from + 2 to about + 23.
 			.DrawString("Copy B to Be Filed with Employee's FEDERAL Tax Return.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 37)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Regular)
 			.DrawString("This information is being furnished to the Internal Revenue Service.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 50)
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
+			ao_frmImages.Dispose()
 
 		End With
 
@@ -138,6 +150,7 @@ Public Class clsFormW2
 			.DrawString("Safe, accurate,", lo_font, lo_brush, lf_left + 545, lf_top + (lf_vertical_step * 25) + 24)
 			.DrawString("FAST! Use", lo_font, lo_brush, lf_left + 545, lf_top + (lf_vertical_step * 25) + 36)
 			.DrawImage(ao_frmImages.picEFile.Image, lf_left + 620, lf_top + (lf_vertical_step * 25) + 25)
+			ao_frmImages.Dispose()
 
 		End With
 	End Sub
@@ -484,14 +497,17 @@ Public Class clsFormW2
 			' caller placing copies on a sheet has to leave roughly 60 more units under each
 			' box for it and for each copy's caption.
 			.DrawString("Form", lo_big_bold_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 23)
+			lo_big_bold_font.Dispose()
 			lo_big_bold_font = New Drawing.Font("Arial", 24, FontStyle.Bold)
 			.DrawString("W-2", lo_big_bold_font, lo_brush, lf_left + 30, lf_top + (lf_vertical_step * 25) + 2)
 			' If the font family named here is not installed, the Font constructor substitutes
 			' a default family instead of failing. The year still prints, but not in that
 			' face.
+			lo_big_bold_font.Dispose()
 			lo_big_bold_font = New Drawing.Font("RenbeTix OCR", 26, FontStyle.Regular)
 			' as_Year is printed exactly as passed; nothing here checks its length or content.
 			.DrawString(as_Year, lo_big_bold_font, lo_brush, lf_left + 350, lf_top + (lf_vertical_step * 25) + 5)
+			lo_big_bold_font.Dispose()
 			lo_big_bold_font = New Drawing.Font("Arial", 10, FontStyle.Bold)
 			.DrawString("Wage and Tax", lo_big_bold_font, lo_brush, lf_left + 100, lf_top + (lf_vertical_step * 25) + 3)
 			.DrawString("Statement", lo_big_bold_font, lo_brush, lf_left + 100, lf_top + (lf_vertical_step * 25) + 20)
@@ -503,6 +519,14 @@ Public Class clsFormW2
 			' width includes some padding. MeasureString works in the same page unit the
 			' Graphics draws in, so this holds for any caller unit.
 			.DrawString(ls_text, lo_font, lo_brush, lf_left + 750 + 5 - .MeasureString(ls_text, lo_font).Width, lf_top + (lf_vertical_step * 25) + 3)
+			lo_font.Dispose()
+			lo_big_bold_font.Dispose()
+			lo_little_font.Dispose()
+			lo_small_font.Dispose()
+			lo_tiny_font.Dispose()
+			lo_solid_pen.Dispose()
+			lo_dot_pen.Dispose()
+			lo_brush.Dispose()
 
 		End With
 
@@ -615,6 +639,11 @@ Public Class clsFormW2
 			.DrawString("(Also see", lo_font, lo_brush, lf_left + 105, lf_top)
 			.DrawString("Instructions for Employee", lo_italic_font, lo_brush, lf_left + 168, lf_top)
 			.DrawString("on back of Copy C.)", lo_font, lo_brush, lf_left + 105, lf_top + (lf_vertical_step * 1))
+			lo_font.Dispose()
+			lo_italic_font.Dispose()
+			lo_bold_font.Dispose()
+			lo_big_font.Dispose()
+			lo_brush.Dispose()
 
 		End With
 	End Sub
@@ -780,6 +809,11 @@ Public Class clsFormW2
 			' continues at F. Adding or moving codes here means changing where that page
 			' begins.
 			.DrawString("(continued on back of Copy 2)", lo_italic_font, lo_brush, lf_left + 200, lf_top)
+			lo_font.Dispose()
+			lo_italic_font.Dispose()
+			lo_bold_font.Dispose()
+			lo_big_font.Dispose()
+			lo_brush.Dispose()
 
 		End With
 	End Sub
@@ -951,6 +985,12 @@ Public Class clsFormW2
 			.DrawString("there is a question about your work record and/or earnings", lo_italic_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 4))
 			.DrawString("in a particular year. Review the information shown on your", lo_italic_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 5))
 			.DrawString("annual (for workers over 25) Social Security Statement.", lo_italic_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 6))
+			lo_font.Dispose()
+			lo_italic_font.Dispose()
+			lo_bold_font.Dispose()
+			lo_bolditalic_font.Dispose()
+			lo_big_font.Dispose()
+			lo_brush.Dispose()
 
 		End With
 	End Sub
@@ -1104,6 +1144,13 @@ Public Class clsFormW2
 			.DrawString("send Forms W-2 and W-3 to this address. Instead, see", lo_font, lo_brush, lf_left + 28, lf_top + (lf_vertical_step * 9))
 			.DrawString("Where to file", lo_italic_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 10))
 			.DrawString("in the Instructions for Forms W-2 and W-3.", lo_font, lo_brush, lf_left + 85, lf_top + (lf_vertical_step * 10))
+			lo_font.Dispose()
+			lo_bold_font.Dispose()
+			lo_italic_font.Dispose()
+			lo_bolditalic_font.Dispose()
+			lo_big_font.Dispose()
+			lo_brush.Dispose()
+			lo_pen.Dispose()
 
 		End With
 	End Sub
@@ -1384,6 +1431,7 @@ Public Class clsFormW2
 			' "Form" sits at row 25 + 15. The Copy A caption lines drawn afterwards start at +
 			' 25, below this title block.
 			.DrawString("Form", lo_big_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 15)
+			lo_big_font.Dispose()
 			lo_big_font = New Drawing.Font("Arial", 18, FontStyle.Regular)
 			.DrawString("W-2", lo_big_font, lo_brush, lf_left + 30, lf_top + (lf_vertical_step * 25) + 2)
 
@@ -1400,6 +1448,7 @@ Public Class clsFormW2
 				.DrawString(ls_text, lo_big_font, lo_brush, lf_left + 390 + (li_Index * 20), lf_top + (lf_vertical_step * 25) + 2)
 			Next
 
+			lo_big_font.Dispose()
 			lo_big_font = New Drawing.Font("Arial", 10, FontStyle.Bold)
 			.DrawString("Wage and Tax", lo_big_font, lo_brush, lf_left + 100, lf_top + (lf_vertical_step * 25) + 1)
 			.DrawString("Statement", lo_big_font, lo_brush, lf_left + 100, lf_top + (lf_vertical_step * 25) + 13)
@@ -1407,6 +1456,13 @@ Public Class clsFormW2
 			' Department of the treasury
 			ls_text = "Department of the Treasury - Internal Revenue Service"
 			.DrawString(ls_text, lo_font, lo_brush, lf_left + 750 + 5 - .MeasureString(ls_text, lo_font).Width, lf_top + (lf_vertical_step * 25) + 3)
+			lo_font.Dispose()
+			lo_small_font.Dispose()
+			lo_stamp_font.Dispose()
+			lo_big_font.Dispose()
+			lo_pen.Dispose()
+			lo_dot_pen.Dispose()
+			lo_brush.Dispose()
 
 		End With
 	End Sub
@@ -1440,12 +1496,14 @@ Public Class clsFormW2
 				Case "B"
 					.DrawString("Copy B to Be Filed With Employee's", lo_font, lo_brush, lf_left + 2, lf_top)
 					.DrawString("Federal Tax Return", lo_font, lo_brush, lf_left + 2, lf_top + 11)
+					lo_font.Dispose()
 					lo_font = New Drawing.Font("Arial", 6, FontStyle.Regular)
 					.DrawString("This information is being furnished to the Internal Revenue Service", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 19) + 15)
 
 				Case "C"
 					.DrawString("Copy C For Employee's Records", lo_font, lo_brush, lf_left + 2, lf_top)
 					.DrawString("(See Notice on Back)", lo_font, lo_brush, lf_left + 2, lf_top + 11)
+					lo_font.Dispose()
 					lo_font = New Drawing.Font("Arial", 6, FontStyle.Regular)
 					' The two 6-point lines sit 7 units apart, 15 and 22 below row 19, the box
 					' bottom. They are longer than the copy B notice, so they are split to
@@ -1463,6 +1521,9 @@ Public Class clsFormW2
 					.DrawString("Employer's State, Local or File Copy", lo_font, lo_brush, lf_left + 2, lf_top + 4)
 
 			End Select
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 
 
 		End With
