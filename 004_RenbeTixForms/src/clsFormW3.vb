@@ -63,6 +63,7 @@ Public Class clsFormW3
 
 			.DrawString("b", laf_ArialTextBold, lbr_Brush, X + 5, Y + (lf_RowMartin * 2) + 3)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Regular)
 
 			.DrawString("Kind", laf_NewFont, lbr_Brush, X + 20, Y + (lf_RowMartin * 2) + 16)
@@ -70,6 +71,7 @@ Public Class clsFormW3
 			.DrawString("Payer", laf_NewFont, lbr_Brush, X + 20, Y + (lf_RowMartin * 2) + 42)
 
 			clsFormSupport.DrawTriangle(ao_Graphics, X + 60, Y + (lf_RowMartin * 2) + 15, 30)
+			laf_NewFont.Dispose()
 
 			laf_NewFont = New System.Drawing.Font("Arial", 6, System.Drawing.FontStyle.Regular)
 
@@ -264,6 +266,7 @@ Public Class clsFormW3
 			.DrawString("For Official Use Only", laf_ArialText, lbr_Brush, X + 538 + 16, _
 			 Y + (lf_RowMartin * 24) + 3)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Regular)
 
 			' This is placed at a fixed Y + 445, not on a row multiple. That is about row 26.7,
@@ -301,13 +304,16 @@ Public Class clsFormW3
 
 			.DrawString("Form", laf_ArialText, lbr_Brush, X, Y + 24)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 18, System.Drawing.FontStyle.Regular)
 			.DrawString("W-3", laf_NewFont, lbr_Brush, X + 28, Y + 11)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 12.7F, System.Drawing.FontStyle.Bold)
 
 			.DrawString("Transmittal of Wage and Tax Statements", laf_NewFont, lbr_Brush, X + 80, Y + 16)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 24, System.Drawing.FontStyle.Regular)
 
 			' The digits are drawn one at a time, 27 units apart, starting at X + 435. For
@@ -315,6 +321,7 @@ Public Class clsFormW3
 			For li_Index = 0 To 3
 				.DrawString(as_Year.Substring(li_Index, 1), laf_NewFont, lbr_Brush, X + 435 + (li_Index * 27), Y + 2)
 			Next
+			laf_NewFont.Dispose()
 
 			laf_NewFont = New System.Drawing.Font("Arial", 6, System.Drawing.FontStyle.Regular)
 
@@ -324,8 +331,10 @@ Public Class clsFormW3
 
 			' These fonts are swapped for 9-point versions here, so the footer and instruction
 			' text come out larger than the box labels.
+			laf_ArialTextBold.Dispose()
 			laf_ArialTextBold = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Bold)
 
+			laf_ArialText.Dispose()
 			laf_ArialText = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Regular)
 
 			.DrawString("Send this entire page with the entire Copy A page of Form(s) W-2 to the Social Security Administration.", laf_ArialTextBold, lbr_Brush, _
@@ -338,6 +347,7 @@ Public Class clsFormW3
 			.DrawString("send any payment (cash, checks, money orders, etc.) with Forms W-2 and W-3.", _
 			 laf_ArialText, lbr_Brush, X + 45, Y + 71)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 14, System.Drawing.FontStyle.Bold)
 
 			.DrawString("An Item To Note", laf_NewFont, lbr_Brush, X, Y + 104)
@@ -408,6 +418,7 @@ Public Class clsFormW3
 			.DrawString("Wilkes-Barre, PA 18769-0001", laf_ArialTextBold, lbr_Brush, X + 50, Y + 205)
 
 			.DrawString("Note:", laf_ArialTextBold, lbr_Brush, X, Y + 235)
+			laf_NewFont.Dispose()
 
 			laf_NewFont = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Italic)
 
@@ -420,9 +431,11 @@ Public Class clsFormW3
 
 			.DrawString("the address and change the ZIP code to ''18702-7997.'' See", laf_NewFont, lbr_Brush, X, Y + 278)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic)
 
 			.DrawString("Circular E, (Pub 15), ", laf_NewFont, lbr_Brush, X, Y + 292)
+			laf_NewFont.Dispose()
 
 			laf_NewFont = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Italic)
 
@@ -438,6 +451,7 @@ Public Class clsFormW3
 
 			.DrawString("above.", laf_ArialText, lbr_Brush, X, Y + 352)
 
+			laf_NewFont.Dispose()
 			laf_NewFont = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Bold)
 
 			' X still includes the 370 shift, so this line starts 170 units right of the left
@@ -445,7 +459,13 @@ Public Class clsFormW3
 			.DrawString("For Privacy Act and Paperwork Reduction Act Notice, see back of Copy D of Form W-2.", laf_NewFont, lbr_Brush, _
 			 X - 200, Y + 405)
 
+			laf_NewFont.Dispose()
 		End With
+
+		laf_ArialText.Dispose()
+		laf_ArialTextBold.Dispose()
+		lp_Line.Dispose()
+		lbr_Brush.Dispose()
 
 	End Sub
 End Class
