@@ -616,7 +616,7 @@ Public Class clsScheduleH
             .DrawString("15", lo_Font, lb_Fill, li_Left + 435, li_Top + (li_line * 13) + 3)
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             .DrawString("Contributions paid to your state unemployment fund (see page H-4)", lo_Font, lb_Fill, li_Left + 30, li_Top + (li_line * 13) + 3)
-            clsFormSupport.DrawDottedLine(ao_Graphics, li_Left + 430, li_Left + 420, li_Top + (li_line * 13) + 3)
+            clsFormSupport.DrawDottedLine(ao_Graphics, li_Left + 420, li_Left + 430, li_Top + (li_line * 13) + 3)
             .DrawLine(lo_Pen, li_Left + 430, li_Top + (li_line * 14), li_Left + 580, li_Top + (li_line * 14))
             .DrawLine(lo_Pen, li_Left + 430, li_Top + (li_line * 13), li_Left + 430, li_Top + (li_line * 14))
             .DrawLine(lo_Pen, li_Left + 460, li_Top + (li_line * 13), li_Left + 460, li_Top + (li_line * 14))
