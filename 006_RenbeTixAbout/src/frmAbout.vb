@@ -35,7 +35,9 @@ Public Class frmAbout
             End If
             ' The label becomes the measured text width plus 15 pixels, so the SQL note placed
             ' after it follows any edition name.
-            l_Width = lblEdition.CreateGraphics.MeasureString(lblEdition.Text, lblEdition.Font).Width()
+            Using l_Graphics As Graphics = lblEdition.CreateGraphics
+                l_Width = l_Graphics.MeasureString(lblEdition.Text, lblEdition.Font).Width()
+            End Using
             lblEdition.Width = CInt(l_Width) + 15
             lblSQLIsAvailable.Left = lblEdition.Left + lblEdition.Width
             lblSQLIsAvailable.Visible = .SQLIsAvailable
