@@ -236,9 +236,9 @@ Public Class cCkBlock
             Return me_Identifier
         End Get
         Set(ByVal Value As CkBlock)
-            ' SetBase is not called here, so the base dimensions stay those of the identifier set
-            ' at construction.
+            ' SetBase is called here, so the base dimensions follow the identifier just set.
             me_Identifier = Value
+            SetBase()
         End Set
     End Property
 
