@@ -116,6 +116,7 @@ Public Class cCkStyle
       Dim lo_Data As cCkBlock
 
       ao_CNN.Open()
+      Try
       ' With Id 0 the query returns no rows, but it still gives the table schema for NewRow and
       ' for the command builder.
       ls_SQL = "SELECT TOP 1 * FROM aCkStyle " & _
@@ -161,7 +162,9 @@ Public Class cCkStyle
          End If
       Next
 
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Sub
 
    ''' <summary>
