@@ -685,18 +685,22 @@ Partial Public Class frmCkEdit_BlockEdit
     End Sub
 
     Private Sub pnl_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles pnl.DragEnter
-        ' Any dragged data is accepted for copy.
-        e.Effect = DragDropEffects.Copy
+        ' Only a dragged element is accepted for copy.
+        If e.Data.GetDataPresent(CkElementFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub pnl_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles pnl.DragDrop
         Dim lo_CkElement As New cCkElement
 
         lo_CkElement = CType(e.Data.GetData(CkElementFormat.Name), cCkElement)
-        ' e.X and e.Y are screen coordinates, so the form and panel offsets are subtracted before
-        ' the element is placed.
-        lo_CkElement.X = e.X - Left - pnl.Left - 10
-        lo_CkElement.Y = e.Y - Top - pnl.Top - 25
+        ' e.X and e.Y are screen coordinates, so the form and panel offsets are subtracted and the
+        ' pixel offset is scaled to block units before the element is placed.
+        lo_CkElement.X = CInt((e.X - Left - pnl.Left - 10) * 1.2F)
+        lo_CkElement.Y = CInt((e.Y - Top - pnl.Top - 25) * 1.2F)
         mo_CkBlock.ElementAL.Add(lo_CkElement)
 
         CreateElementLabel(lo_CkElement)
@@ -719,7 +723,7 @@ Partial Public Class frmCkEdit_BlockEdit
                 If lo_Label.Selected Then
                     pnl.Controls.Remove(lo_Label)
                     For Each lo_Element In mo_CkBlock.ElementAL
-                        If lo_Element.Index = lo_Label.Index Then
+                        If lo_Element.Index = lo_Label.Index AndAlso lo_Element.Status = Support.cEnum.Status.Maintained Then
                             lo_Element.Status = Support.cEnum.Status.Deleted
                             ' Clears the selection text, zeroes and disables the spin boxes, and
                             ' disables Delete now that the element is gone.
@@ -794,6 +798,8 @@ Partial Public Class frmCkEdit_BlockEdit
         If mb_IsMICR = True Then
             e.Graphics.DrawString("A00123123A <000000000<  23423-2344A", lo_Font, lo_Brush, 166.66666F, pnlMICR.Height - 20.833332F)
         End If
+        lo_Brush.Dispose()
+        lo_Font.Dispose()
 
     End Sub
 
