@@ -73,7 +73,7 @@ Partial Class frmCkEdit_BlockLayout
         '
         'btnAdd
         '
-        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAdd.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnAdd.Location = New System.Drawing.Point(276, 104)
         Me.btnAdd.Name = "btnAdd"
