@@ -41,12 +41,11 @@ Public Class frmCkEdit_BlockLayout
 
         mo_CkStyle.Title = txtTitle.Text
         mo_CkStyle.IsMICR = chkMICR.Checked
-        ' HasMessage is rebuilt at save time from every block in BlockAL, whatever each block's
-        ' Status.
+        ' HasMessage is rebuilt at save time from every active block in BlockAL.
         mo_CkStyle.HasMessage = False
 
         For Each lo_Block In mo_CkStyle.BlockAL
-            If lo_Block.Identifier = cEnumB.CkBlock.Message Then
+            If lo_Block.Identifier = cEnumB.CkBlock.Message And lo_Block.Status = cEnum.Status.Active Then
                 mo_CkStyle.HasMessage = True
             End If
         Next
@@ -103,6 +102,7 @@ Public Class frmCkEdit_BlockLayout
             lo_Block = New cCkBlock(CType(CType(lo_Form.lst.SelectedItem, cListItem).Id, cEnumB.CkBlock))
             If li_Slot = -1 Then
                 MessageBox.Show("There is not enough room on the check to add this block.  You must delete an existing block or rearrange the blocks to make room.", "No Room", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                lo_Form.Dispose()
                 Exit Sub
             End If
             ' Check, CheckBuisZFold and CheckHandwritten each count as the one allowed check.
@@ -112,6 +112,7 @@ Public Class frmCkEdit_BlockLayout
                 Case cEnumB.CkBlock.Check, cEnumB.CkBlock.CheckBuisZFold
                     If lb_Check Then
                         MessageBox.Show("There is already a check in the layout.  You can only have one check block.", "Too Many Checks", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        lo_Form.Dispose()
                         Exit Sub
                     End If
                 Case cEnumB.CkBlock.Stub
@@ -330,6 +331,7 @@ Public Class frmCkEdit_BlockLayout
                 Case cEnumB.CkBlock.CheckHandwritten
                     If lb_Check Then
                         MessageBox.Show("There is already a check in the layout.  You can only have one check block.", "Too Many Checks", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        lo_Form.Dispose()
                         Exit Sub
                     End If
                     lo_Element = New cCkElement(cEnumB.CkElement.CODACCOUNTNO)
@@ -484,6 +486,7 @@ Public Class frmCkEdit_BlockLayout
         If lb_Selected Then
             lo_Form = New frmCkEdit_BlockEdit(lo_Block, chkMICR.Checked)
             lo_Form.ShowDialog()
+            lo_Form.Dispose()
         End If
     End Sub
 
@@ -527,6 +530,7 @@ Public Class frmCkEdit_BlockLayout
         ' The two dotted lines split the 286-pixel panel into the three page slots.
         e.Graphics.DrawLine(lo_Pen, 0, 91, pnl.Width, 91)
         e.Graphics.DrawLine(lo_Pen, 0, 182, pnl.Width, 182)
+        lo_Pen.Dispose()
     End Sub
 
 
@@ -540,6 +544,9 @@ Public Class frmCkEdit_BlockLayout
     Private Sub CreateBlockLabels()
         'Purpose:       add a BlockLabel to the panel control for each active block in the object
 
+        Do While pnl.Controls.Count > 0
+            pnl.Controls(0).Dispose()
+        Loop
         pnl.Controls.Clear()
 
         ' Index numbers every block in BlockAL from 1 in list order, deleted ones included, so a
@@ -670,6 +677,7 @@ Public Class frmCkEdit_BlockLayout
         mo_CkStyle.Title = txtTitle.Text
         lo_Form = New frmCkEdit_BlockLayoutAdv(mo_CkStyle)
         lo_Form.ShowDialog()
+        lo_Form.Dispose()
 
     End Sub
 
