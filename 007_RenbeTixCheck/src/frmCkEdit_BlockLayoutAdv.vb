@@ -25,11 +25,21 @@ Public Class frmCkEdit_BlockLayoutAdv
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' CInt throws on empty or non-numeric text, which ends this handler, so slots already
-        ' assigned by earlier lines keep their new values and the form stays open.
-        mo_CkStyle.Slot0 = CInt(txtBlock0.Text)
-        mo_CkStyle.Slot1 = CInt(txtBlock1.Text)
-        mo_CkStyle.Slot2 = CInt(txtBlock2.Text)
+        ' All three boxes are converted before any slot is assigned; if any conversion fails,
+        ' no slot changes and the form stays open.
+        Dim li_Slot0, li_Slot1, li_Slot2 As Integer
+        Try
+            li_Slot0 = CInt(txtBlock0.Text)
+            li_Slot1 = CInt(txtBlock1.Text)
+            li_Slot2 = CInt(txtBlock2.Text)
+        Catch ex As InvalidCastException
+            Exit Sub
+        Catch ex As OverflowException
+            Exit Sub
+        End Try
+        mo_CkStyle.Slot0 = li_Slot0
+        mo_CkStyle.Slot1 = li_Slot1
+        mo_CkStyle.Slot2 = li_Slot2
         Me.Close()
 
     End Sub
