@@ -166,6 +166,9 @@ Public Class frmCkEdit_StyleSel
                                 "Unable to export the check style", "Export Check Style", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
+                If Not IsNothing(fs) Then
+                    fs.Close()
+                End If
                 ' The shared connection is closed on both success and failure.
                 If (fo_Program.Connection.State = ConnectionState.Open) Then
                     fo_Program.Connection.Close()
