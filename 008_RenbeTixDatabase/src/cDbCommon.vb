@@ -140,22 +140,22 @@ Public Class cDbCommon
                 ls_CNN = "Provider=SQLOLEDB.1;"
                 ls_CNN &= "Persist Security Info=False;"
                 ls_CNN &= "Persist Security Info=False;"
-                ls_CNN &= "User ID=" & ao_SQLSetup.UserName & ";"
-                ls_CNN &= "Password=" & ao_SQLSetup.Password
+                ls_CNN &= "User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & """;"
+                ls_CNN &= "Password=""" & Replace(ao_SQLSetup.Password, """", """""") & """"
                 ls_CNN &= ";Data Source=" & ao_SQLSetup.ServerName
             End If
 
             '     Open
-            Dim lo_CNN As OleDbConnection
-            lo_CNN = New OleDbConnection(ls_CNN)
-            lo_CNN.Open()
+            Using lo_CNN As New OleDbConnection(ls_CNN)
+                lo_CNN.Open()
 
-            Dim ls_Db As String
-            Dim lo_Cmd As OleDbCommand
-            ' This name and the Initial Catalog added below must stay the same.
-            ls_Db = "CREATE DATABASE N06"
-            lo_Cmd = New OleDbCommand(ls_Db, lo_CNN)
-            lo_Cmd.ExecuteNonQuery()
+                Dim ls_Db As String
+                Dim lo_Cmd As OleDbCommand
+                ' This name and the Initial Catalog added below must stay the same.
+                ls_Db = "CREATE DATABASE N06"
+                lo_Cmd = New OleDbCommand(ls_Db, lo_CNN)
+                lo_Cmd.ExecuteNonQuery()
+            End Using
 
             '     Open
             ls_CNN &= ";Initial Catalog=N06"
@@ -325,9 +325,8 @@ Public Class cDbCommon
             ' ControlText is VARCHAR(16), so the encrypted default has to fit in 16 characters or
             ' the insert fails.
             ls_SQL &= "'" & cGenB.EncryptString("Password") & "', "
-            ' The date is written as text in the current culture's format, so the database has to
-            ' be able to read that format.
-            ls_SQL &= "'" & Now() & "', "
+            ' The date is passed as a parameter, so the database reads no culture-specific text.
+            ls_SQL &= "?, "
             ls_SQL &= "'" & ls_PrinterName & "', "
             ls_SQL &= "0, "
             ls_SQL &= "'Auto Select', "
@@ -338,6 +337,7 @@ Public Class cDbCommon
             ls_SQL &= "0)"
 
             lo_Cmd = New OleDbCommand(ls_SQL, lo_CNN)
+            lo_Cmd.Parameters.Add("?", OleDbType.Date).Value = Now()
             lo_Cmd.ExecuteNonQuery()
 
             '     aPermissions
@@ -1299,7 +1299,7 @@ Public Class cDbCommon
                     lio_Row("IdMaster") = CInt(cEnumB.InvTitles.BBF)
                     lio_Row("KeyWord") = "Balance Brought Forward"
                     lio_Row("ListPosition") = 2
-                    lio_Row("Calc") = cEnumB.InvCalc.GeneralCredit
+                    lio_Row("Calc") = cEnumB.InvCalc.BBF
                     lio_Row("Rate") = 0
                     lio_Row("Amount") = 0
                     lio_Row("FixedCount") = 0
@@ -1768,7 +1768,7 @@ Public Class cDbCommon
         loCkStyle.Anchor = cEnumB.CkStyleAnchor.Y
         loCkStyle.Title = "No 877 One Stub"
         loCkStyle.RecordType = cEnum.RecordType.Payroll
-        loCkStyle.SStyle = "PS876"
+        loCkStyle.SStyle = "PS877"
         loCkStyle.Slot0 = 0
         loCkStyle.Slot1 = 350
         loCkStyle.Slot2 = 700
@@ -2535,27 +2535,29 @@ Public Class cDbCommon
     Public Shared Sub CreateEmptyDB(ByVal ao_FileSpec As String)
 
         Dim loAsm As Assembly = System.Reflection.Assembly.GetExecutingAssembly
+        Dim lb_Created As Boolean = False
         Try
 
 
             ' A missing resource makes GetManifestResourceStream return Nothing, the reader then
             ' throws, and no file is written.
-            Dim loBinR As New System.IO.BinaryReader(loAsm.GetManifestResourceStream("RenbeTix.Database.Empty.mdb"))
-
             Dim lb_ByteA() As Byte
-            ' Reads the whole resource in one call; CInt limits its length to the Int32 range.
-            lb_ByteA = loBinR.ReadBytes(CInt(loBinR.BaseStream.Length))
+            Using loBinR As New System.IO.BinaryReader(loAsm.GetManifestResourceStream("RenbeTix.Database.Empty.mdb"))
+                ' Reads the whole resource in one call; CInt limits its length to the Int32 range.
+                lb_ByteA = loBinR.ReadBytes(CInt(loBinR.BaseStream.Length))
+            End Using
 
             ' CreateNew never overwrites; an existing file raises an IOException that the Catch
             ' swallows.
-            Dim loFS As New System.IO.FileStream(ao_FileSpec, IO.FileMode.CreateNew)
-
-            Dim loBinW As New BinaryWriter(loFS)
-            loBinW.Write(lb_ByteA)
-            loBinW.Close()
-            loFS.Close()
+            Using loFS As New System.IO.FileStream(ao_FileSpec, IO.FileMode.CreateNew)
+                lb_Created = True
+                Dim loBinW As New BinaryWriter(loFS)
+                loBinW.Write(lb_ByteA)
+                loBinW.Close()
+            End Using
 
         Catch ex As Exception
+            If lb_Created Then File.Delete(ao_FileSpec)
 
         End Try
 
