@@ -459,9 +459,10 @@ Partial Public Class cDbCompany
             Fix_CoIncFlags(ao_CNN, lai_IdCoDed, lae_PatternType)
 
         Catch ex As Exception
-            ' Errors are shown in a message box and not rethrown. The caller cannot tell whether
-            ' the deduction was added.
+            ' Errors are shown in a message box and then rethrown, so the caller can tell that
+            ' the deduction was not added.
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
 
