@@ -16,8 +16,8 @@ Partial Public Class cDbCompany
   ''' <summary>
   ''' Adds one aCoDed row for the given special-purpose anchor (920 to 927) with its default codes,
   ''' then sets its income-tax W2 flags. The Id, the DPO line and the flags are fetched before the
-  ''' Try, so a failure there reaches the caller. A failure in the insert is only shown in a message
-  ''' box, and the sub then returns normally.
+  ''' Try, so a failure there reaches the caller. A failure in the insert is shown in a message
+  ''' box and then rethrown to the caller.
   ''' </summary>
   Private Shared Sub FillCoDed_OddSetupDeds(ByRef ao_CNN As OleDbConnection, ByVal ae_Anchor As DedAnchor)
     Dim ai_Id As Integer
@@ -427,9 +427,10 @@ Partial Public Class cDbCompany
       Fix_CoIncFlags(ao_CNN, ai_Id, DedPatternType.MONADIC)
 
     Catch ex As Exception
-      ' The full exception text, stack included, goes to a message box. Nothing is rethrown or
-      ' returned, so the caller cannot tell that the row was not stored.
+      ' The full exception text, stack included, goes to a message box. It is then rethrown,
+      ' so the caller can tell that the row was not stored.
       MsgBox(ex.ToString)
+      Throw
     End Try
   End Sub
 #End Region    '  OddSetup Document  (Section 125 Cafeteria Plan, Fsa-Dcap, Garnishment, Advanced Wages, Advancd Tips)
@@ -615,9 +616,10 @@ Partial Public Class cDbCompany
       Fix_CoIncFlags(ao_CNN, ai_Id, DedPatternType.MONADIC)
 
     Catch ex As Exception
-      ' The full exception text goes to a message box and nothing is rethrown, so the caller
-      ' cannot tell that the row was not stored.
+      ' The full exception text goes to a message box and is then rethrown, so the caller
+      ' can tell that the row was not stored.
       MsgBox(ex.ToString)
+      Throw
     End Try
   End Sub
 #End Region    '  Other
