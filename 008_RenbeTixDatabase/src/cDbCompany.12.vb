@@ -88,7 +88,6 @@ Partial Public Class cDbCompany
 
             Select Case ae_Anchor
                 Case DedAnchor.Anchor90_WithholdingTax
-                    mi_IdStateWH = li_Id
 
                     ldr_Row("Id") = li_Id
                     ldr_Row("IdCoDpoLine") = li_IdCoDpoLine
@@ -217,7 +216,6 @@ Partial Public Class cDbCompany
                     ldr_Row("ModCodeE") = DedModCodeE.Protected
 
                 Case DedAnchor.Anchor93_UnempInsemp
-                    mi_IdStateUI = li_Id
 
                     ldr_Row("Id") = li_Id
                     ldr_Row("IdCoDpoLine") = li_IdCoDpoLine
@@ -335,6 +333,10 @@ Partial Public Class cDbCompany
             ' rows pending in the table.
             ldt_Data.Rows.Add(ldr_Row)
             ldar_Adapter.Update(ldt_Data)
+
+            ' The shared Ids are set only once the row has been written.
+            If ae_Anchor = DedAnchor.Anchor90_WithholdingTax Then mi_IdStateWH = li_Id
+            If ae_Anchor = DedAnchor.Anchor93_UnempInsemp Then mi_IdStateUI = li_Id
 
             ' The flags are fixed only after the insert succeeds. Both calls use le_PatternType
             ' from the first Select, not the PatternType stored on the row.
