@@ -53,8 +53,8 @@ Partial Public Class cDbCompany
     Dim li_Id As Integer
     Dim ls_Sql As String
 
-    ' Any exception in this block, including a connection failure or a non-numeric Id, is caught
-    ' and li_Id stays 0. Callers therefore see the same result for a failure as for "not found".
+    ' Any exception in this block, including a connection failure or a non-numeric Id, is passed
+    ' on to the caller, so a failure is kept distinct from "not found".
     Try
       ls_Sql = "SELECT Id " & _
              "FROM aCoDpo " & _
@@ -65,7 +65,7 @@ Partial Public Class cDbCompany
       lo_Cmd.Parameters.AddWithValue("@TaxState", If(as_TaxState, ""))
       li_Id = CInt(lo_Cmd.ExecuteScalar)
     Catch ex As Exception
-
+      Throw
     End Try
 
     Find_IdCoDpo = li_Id
