@@ -13,7 +13,7 @@ Partial Public Class cDbCompany
 #Region " FillCoCmp - Convert - Dividend "
     ''' <summary>
     ''' Inserts one default aCoCmp row for the dividend category chosen by ae_Anchor. Any exception
-    ''' is shown in a message box and not rethrown, so the caller goes on with its next row.
+    ''' is shown in a message box and then rethrown to the caller.
     ''' </summary>
     Private Sub FillCoCmp_DIV(ByRef ao_CNN As OleDbConnection, ByVal ae_Anchor As cEnum.CmpAnchor)
         Try
@@ -166,8 +166,9 @@ Partial Public Class cDbCompany
             lo_Tbl.Rows.Add(lo_Row)                                                 ' Add the row
             lo_Dap.Update(lo_Tbl)                                                   ' Update dataabase - Save the data
         Catch ex As Exception
-            ' ex.ToString includes the stack trace. Nothing is rethrown.
+            ' ex.ToString includes the stack trace. The exception is then rethrown.
             MsgBox(ex.ToString)
+            Throw
         End Try
     End Sub
 #End Region
@@ -175,7 +176,7 @@ Partial Public Class cDbCompany
 #Region " FillCoCmp - Convert - Interest "
     ''' <summary>
     ''' This follows the same insert pattern as FillCoCmp_DIV for the interest categories. Both rows
-    ''' get FormType eINT, and errors are swallowed the same way.
+    ''' get FormType eINT, and errors are shown and rethrown the same way.
     ''' </summary>
     Private Sub FillCoCmp_INT(ByRef ao_CNN As OleDbConnection, ByVal ae_Anchor As cEnum.CmpAnchor)
         Try
@@ -228,6 +229,7 @@ Partial Public Class cDbCompany
             lo_Dap.Update(lo_Tbl)                                                   ' Update dataabase - Save the data
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         End Try
     End Sub
 #End Region
