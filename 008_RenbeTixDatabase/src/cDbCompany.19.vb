@@ -1732,7 +1732,7 @@ Partial Public Class cDbCompany
         lr_RPITM_ROW.Item("RpIdentifier") = cEnumR.RpIdentifier.FiscalDeductions_350
         lr_RPITM_ROW.Item("Family") = cEnumB.RpItemFamily.Blank
         lr_RPITM_ROW.Item("IdItem") = 0
-        lr_RPITM_ROW.Item("LinNumber") = 1
+        lr_RPITM_ROW.Item("LinNumber") = 0
         lr_RPITM_ROW.Item("ColNumber") = 6
         lt_RPITM_TMP.Rows.Add(lr_RPITM_ROW)
 
