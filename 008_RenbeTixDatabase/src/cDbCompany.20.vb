@@ -181,10 +181,10 @@ Partial Public Class cDbCompany
 
             loDa.Fill(loDt)
             For Each loRow In loDt.Rows
-                ' CDate on a null DateHired or DateTerminated throws before the Update at 173
-                ' runs, so then no employee gets a value. Conversion failures are swallowed
-                ' below.
-                loRow.Item("MonthlyEmployment") = Support.cGenB.MonthlyEmploymentStatus(CDate(loRow.Item("DateHired")), CBool(loRow.Item("IsTerminated")), CDate(loRow.Item("DateTerminated")))
+                ' A null DateTerminated is read as 1/1/1753, the "no date" value. CDate on a null
+                ' DateHired throws before the Update at 173 runs, so then no employee gets a
+                ' value. Conversion failures are swallowed below.
+                loRow.Item("MonthlyEmployment") = Support.cGenB.MonthlyEmploymentStatus(CDate(loRow.Item("DateHired")), CBool(loRow.Item("IsTerminated")), CDate(IIf(IsDBNull(loRow.Item("DateTerminated")), #1/1/1753#, loRow.Item("DateTerminated"))))
             Next
 
             loDa.Update(loDt)
@@ -221,9 +221,9 @@ Partial Public Class cDbCompany
                 ' Rows are already filled into loDT, so the same command can be reused for the
                 ' per-row UPDATE.
                 liId = loRow.Item("Id")
+                If IsDBNull(loRow.Item("Switches")) Then Continue For
                 lsSwitches = loRow.Item("Switches")
-                ' Bits 5 and 6 are cleared. A null Switches value throws here and ends the
-                ' loop, and rows written before it stay updated.
+                ' Bits 5 and 6 are cleared. Rows with a null Switches value are skipped.
                 lsSwitches = Support.cGen.BitReset(lsSwitches, 5)
                 lsSwitches = Support.cGen.BitReset(lsSwitches, 6)
                 loCmd.CommandText = "UPDATE aEm SET Switches = ? WHERE Id = ?"
@@ -372,12 +372,15 @@ Partial Public Class cDbCompany
                     Dim loRdr As System.Data.OleDb.OleDbDataReader = loCmd.ExecuteReader
                     ' If an employee has several matching rows, the values from the last row
                     ' read are the ones copied.
-                    While loRdr.Read
-                        liExemptionsA = CType(loRdr.Item("ExemptionsA"), Integer)
-                        liExemptionsB = CType(loRdr.Item("ExemptionsB"), Integer)
-                        lb_Found = True
-                    End While
-                    loRdr.Close()
+                    Try
+                        While loRdr.Read
+                            liExemptionsA = CType(loRdr.Item("ExemptionsA"), Integer)
+                            liExemptionsB = CType(loRdr.Item("ExemptionsB"), Integer)
+                            lb_Found = True
+                        End While
+                    Finally
+                        loRdr.Close()
+                    End Try
 
                     ' if the record was found then the employee exists and needs updating
                     If lb_Found Then
