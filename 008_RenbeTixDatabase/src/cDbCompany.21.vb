@@ -244,7 +244,7 @@ Partial Public Class cDbCompany
     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
     ' No transaction is used, so an exception keeps the rows already written and drops the rest.
-    ' The empty Catch hides it and the cursor is still reset.
+    ' The Catch resets the cursor and passes the exception on to the caller.
     Try
 
       Dim lo_Cmd As OleDbCommand
@@ -423,6 +423,8 @@ Partial Public Class cDbCompany
       End If
 
     Catch ex As Exception
+      System.Windows.Forms.Cursor.Current = Cursors.Default
+      Throw
     End Try
 
     System.Windows.Forms.Cursor.Current = Cursors.Default
