@@ -609,7 +609,6 @@ Partial Public Class cDbCompany
                 FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__MN_UI_ER_OTHER, as_State)
                 FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__UI_ER_PCT, as_State)
                 FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__UI_ER_ADD_PCT, as_State)
-                FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__UI_LB_AMOUNT, as_State)
                 FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__UI_LB_PCT, as_State)
                 FillCoDpoLine(ao_CNN, DpoLineAnchor.DPO__UI_LB_AMOUNT, as_State)
                 FillCoDed_StateTaxes(ao_CNN, DedAnchor.DED__STATEWH__UI, as_State)
