@@ -373,7 +373,7 @@ Partial Public Class cDbCompany
 
   ''' <summary>
   ''' Adds the four default leave types to aCoLv in one Update, with ListPosition 1 to 4. Any error
-  ''' is shown in a message box and not rethrown, so the caller carries on as if it succeeded.
+  ''' is shown in a message box and then rethrown, so the caller does not carry on.
   ''' </summary>
   Private Shared Sub FillLvType(ByRef ao_CNN As OleDbConnection)
     Dim Ol_CmdB As OleDbCommandBuilder, Ol_Dr As DataRow, Ol_Da As OleDbDataAdapter
@@ -463,6 +463,7 @@ Partial Public Class cDbCompany
 
     Catch Ex As Exception
       MsgBox(Ex.ToString)
+      Throw
 
     End Try
 
