@@ -830,9 +830,10 @@ Partial Public Class cDbCompany
             lo_DA.Update(lo_DT)
 
         Catch ex As Exception
-            ' Any failure is shown to the user in a message box and not rethrown. The caller
-            ' returns normally and cannot tell whether the line was saved.
+            ' Any failure is shown to the user in a message box and then rethrown, so the caller
+            ' can tell that the line was not saved.
             MsgBox(ex.ToString)
+            Throw
         End Try
 
     End Sub
