@@ -546,8 +546,9 @@ Partial Public Class cDbCompany
             Fix_CoIncFlags(ao_CNN, li_Id, le_PatternType)
         Catch ex As Exception
             ' Any exception from the fill, the row setup, the update or the flag step ends here.
-            ' It is shown to the user and not rethrown.
+            ' It is shown to the user and then rethrown to the caller.
             MsgBox(ex.ToString)
+            Throw
         End Try
     End Sub
 #End Region
