@@ -122,6 +122,7 @@ Partial Public Class cDbCompany
 
       Catch ex As Exception
          MessageBox.Show(ex.ToString)
+         Return cEnumB.NewCoStatus.JetFileCreateFailure
       Finally
          If lo_Connection.State = ConnectionState.Open Then lo_Connection.Close()
       End Try
@@ -160,6 +161,7 @@ Partial Public Class cDbCompany
       Next
 
 
+      Dim lo_Cn As OleDbConnection = Nothing
       Try
          Dim ls_ConnectString As String
 
@@ -181,7 +183,7 @@ Partial Public Class cDbCompany
          End If
 
 
-         Dim lo_Cn As New OleDbConnection(ls_ConnectString)
+         lo_Cn = New OleDbConnection(ls_ConnectString)
          lo_Cn.Open()
 
          Dim ls_SQL As String
@@ -217,6 +219,8 @@ Partial Public Class cDbCompany
       Catch ex As Exception
          MessageBox.Show(ex.ToString)
          Return cEnumB.NewCoStatus.DatabaseError
+      Finally
+         If lo_Cn IsNot Nothing Then lo_Cn.Dispose()
       End Try
 
    End Function
