@@ -84,6 +84,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * DEPARTMENT OF INDUSTRIAL RELATIONS
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Times New Roman", 10, FontStyle.Bold)
 
                     lf_X = lf_OffsetFormX + 280
@@ -93,6 +94,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * UNEMPLOYMENT COMPENSATION AGENCY
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Times New Roman", 8, FontStyle.Bold)
 
                     lf_X = lf_OffsetFormX + 302
@@ -102,6 +104,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * MONTGOMERY, ALABAMA 36131
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 8, FontStyle.Regular)
 
                     lf_X = lf_OffsetFormX + 340
@@ -111,6 +114,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * PAGE 1
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 12, FontStyle.Bold)
 
                     ' PAGE 1 sits at the left margin above the report title. All header text
@@ -122,6 +126,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * QUARTERLY CONTRIBUTION REPORT UC-CR4
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 14, FontStyle.Bold)
 
                     lf_X = lf_OffsetFormX + 210
@@ -131,6 +136,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * Read the enclosed instructions before completing this report. Return page 1 (Contribution Report) and page 2 (Wage
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 9, FontStyle.Regular)
 
                     lf_X = lf_OffsetFormX + 85
@@ -152,6 +158,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * PAGE 2 MUST BE RETURNED WITH PAGE 1
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 18, FontStyle.Bold)
 
                     lf_X = lf_OffsetFormX + 155
@@ -163,6 +170,7 @@ Public Class AL_CR4
                     ' **********************************************
                     ' * This is to certify that the information in this report is true and correct to the best of my knowledge
                     ' **********************************************
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 7, FontStyle.Bold Or FontStyle.Italic)
 
                     lf_X = lf_OffsetFormX + 62
@@ -211,6 +219,7 @@ Public Class AL_CR4
                     ' labels at x 460 start just past this divider at 456.
                     .DrawLine(lo_Pen, lf_X + 400, lf_Y, lf_X + 400, lf_Y + 52)
 
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 6.5!, FontStyle.Italic)
 
                     ' Cell labels are inset 2 units from the box's left edge at 56. The bottom
@@ -230,6 +239,7 @@ Public Class AL_CR4
                     lf_X = lf_OffsetFormX + 460
                     lf_Y = lf_OffsetFormY + 521 + 26 + 1
                     .DrawString("DATE", lo_Font1, lo_Brush, lf_X, lf_Y)
+                    lo_Font1.Dispose()
 
 
                     ' * --------------------------------------------------------------------------------------
@@ -527,6 +537,7 @@ Public Class AL_CR4
 
 
                     ' *--------------------------------------------------------------------------------------
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 6.5!, FontStyle.Regular)
 
                     lf_X = lf_OffsetFormX + 565
@@ -536,6 +547,7 @@ Public Class AL_CR4
                     lf_X = lf_OffsetFormX + 565
                     lf_Y = lf_OffsetFormY + 860
                     .DrawString("period which includes the 12th of each month (see instructions)", lo_Font1, lo_Brush, lf_X, lf_Y)
+                    lo_Font1.Dispose()
 
 
                     lo_Font1 = New Font("Arial", 7, FontStyle.Regular)
@@ -567,6 +579,7 @@ Public Class AL_CR4
                     .DrawString("MO.", lo_Font1, lo_Brush, lf_X, lf_Y)
 
                     ' *-------------------------------------------------------------------------------
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 7, FontStyle.Bold)
 
                     lf_X = lf_OffsetFormX + 699
@@ -598,6 +611,7 @@ Public Class AL_CR4
                     .DrawString("WAGES WERE PAID", lo_Font1, lo_Brush, lf_X, lf_Y)
                     ' *-------------------------------------------------------------------------------
 
+                    lo_Font1.Dispose()
                     lo_Font1 = New Font("Arial", 9, FontStyle.Bold Or FontStyle.Italic)
 
                     ' The two downward triangles at x 550 and 800 bracket the "DO NOT WRITE
@@ -619,6 +633,8 @@ Public Class AL_CR4
                     ' The rule spans 800 units from x 25 and marks the bottom of the fillable
                     ' area. The last amount row is at y 998, above it.
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 800, lf_Y)
+                    lo_Font1.Dispose()
+                    lo_Font2.Dispose()
                     ' *-------------------------------------------------------------------------------------------
 
             End Select
@@ -893,9 +909,13 @@ Public Class AL_CR4
                     lf_X = lf_OffsetDataX + 650 - lo_Size.Width
                     lf_Y = lf_OffsetDataY + 961
                     .DrawString(ls_Temp, lo_Font1, lo_Brush, lf_X, lf_Y)
+                    lo_Font1.Dispose()
+                    lo_Font2.Dispose()
 
 
             End Select
         End With
+        lo_Pen.Dispose()
+        lo_Brush.Dispose()
     End Sub
 End Class
