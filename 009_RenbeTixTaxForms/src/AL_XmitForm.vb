@@ -106,6 +106,7 @@ Public Class AL_XmitForm
                     _rect.Y = _formY + 80 - _HeadFoot
                     .DrawString("for Quarterly Wage Reporting", _formFont, _brush, _rect.X, _rect.Y)
 
+                    _formFont.Dispose()
                     _formFont = New Font("Times New Roman", 9, FontStyle.Bold)
                     _boldFont = New Font("Times New Roman", 9, FontStyle.Bold Or FontStyle.Underline)
 
@@ -128,8 +129,8 @@ Public Class AL_XmitForm
                     ' is inset 3 on each side (755 - 6 = 749). A 22-high shaded title band sits
                     ' inside the inner top edge, closed off by a rule at +25.
                     .DrawRectangle(_pen, _rect.X, _rect.Y, 755, 196)
-                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 190)
                     .FillRectangle(_shadeBrush, _rect.X + 3, _rect.Y + 3, 749, 22)
+                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 190)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 25, _rect.X + 755 - 3, _rect.Y + 25)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 86, _rect.X + 755 - 3, _rect.Y + 86)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 143, _rect.X + 755 - 3, _rect.Y + 143)
@@ -197,8 +198,8 @@ Public Class AL_XmitForm
                     _rect.Y = _formY + 365
 
                     .DrawRectangle(_pen, _rect.X, _rect.Y, 755, 242)
-                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 236)
                     .FillRectangle(_shadeBrush, _rect.X + 3, _rect.Y + 3, 749, 22)
+                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 236)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 25, _rect.X + 755 - 3, _rect.Y + 25)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 80, _rect.X + 755 - 3, _rect.Y + 80)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 138, _rect.X + 755 - 3, _rect.Y + 138)
@@ -307,8 +308,8 @@ Public Class AL_XmitForm
                     _rect.X = _formX + 55
                     _rect.Y = _formY + 623
                     .DrawRectangle(_pen, _rect.X, _rect.Y, 755, 200)
-                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 194)
                     .FillRectangle(_shadeBrush, _rect.X + 3, _rect.Y + 3, 749, 22)
+                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 194)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 25, _rect.X + 755 - 3, _rect.Y + 25)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 112, _rect.X + 755 - 3, _rect.Y + 112)
 
@@ -391,8 +392,8 @@ Public Class AL_XmitForm
                     _rect.X = _formX + 55
                     _rect.Y = _formY + 842
                     .DrawRectangle(_pen, _rect.X, _rect.Y, 755, 144)
-                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 138)
                     .FillRectangle(_shadeBrush, _rect.X + 3, _rect.Y + 3, 749, 22)
+                    .DrawRectangle(_pen, _rect.X + 3, _rect.Y + 3, 749, 138)
                     .DrawLine(_pen, _rect.X + 3, _rect.Y + 25, _rect.X + 755 - 3, _rect.Y + 25)
                     ' These are row rules at 50, 73, 96 and 119 below the box top, 23 apart, above
                     ' the inner bottom at 141. This gives a header row and four 23-high firm rows,
@@ -426,6 +427,8 @@ Public Class AL_XmitForm
                     _rect.X = _formX + 650
                     _rect.Y = _formY + 892 - _HeadFoot
                     .DrawString("GROSS WAGES", _boldFont, _brush, _rect.X, _rect.Y)
+                    _formFont.Dispose()
+                    _boldFont.Dispose()
 
             End Select
 
@@ -607,6 +610,10 @@ Public Class AL_XmitForm
 
         End With
 
+        _pen.Dispose()
+        _brush.Dispose()
+        _shadeBrush.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -689,6 +696,10 @@ Public Class AL_XmitForm
             Next
 
         End With
+
+        _p.Dispose()
+        _b.Dispose()
+        _formFont.Dispose()
 
     End Sub
 
