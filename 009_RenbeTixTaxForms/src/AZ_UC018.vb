@@ -43,7 +43,7 @@ Public Class AZ_UC018
     End If
     Dim lo_Color As Drawing.Color = Drawing.Color.FromArgb(255, li_Shade, li_Shade, li_Shade) 'Color used to shade area
     Dim lo_Pen As New Drawing.Pen(Drawing.Color.Black)
-    Dim lo_Font As Drawing.Font
+    Dim lo_Font As Drawing.Font = Nothing
     Dim lo_PreprintedBrush As Drawing.Brush = New Drawing.SolidBrush(Drawing.Color.Black)
     Dim lo_ShadeBrush As Drawing.Brush = New Drawing.SolidBrush(lo_Color)
     Dim ls_Text As String
@@ -68,7 +68,7 @@ Public Class AZ_UC018
     Select Case ao_Control.PrintOption
       Case FormSupport.PrintOption.FormOnly, FormSupport.PrintOption.FormAndData
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 40
         li_Y = li_FormY + 60
         lo_Graphic.DrawString("ARIZONA DEPARTMENT OF ECONOMIC SECURITY", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -81,17 +81,17 @@ Public Class AZ_UC018
         li_Y = li_FormY + 88
         lo_Graphic.DrawString("PHOENIX, AZ 85072-2027", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.3!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.3!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 100
         li_Y = li_FormY + 115
         lo_Graphic.DrawString("Business Name and Address", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 5, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 5, Drawing.FontStyle.Regular))
         li_X = li_FormX + 712
         li_Y = li_FormY + 41
         lo_Graphic.DrawString("REPORT UC-018 (01/05) PAGE 1", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.8!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.8!, Drawing.FontStyle.Regular))
 
         ls_Text = "ARIZONA ACCOUNT NUMBER"
         ' These labels are right-aligned to end at X 678, so longer text starts further left. A
@@ -135,30 +135,30 @@ Public Class AZ_UC018
         ' RotateTransform(90) uses rotated coordinates, so no unrotated drawing may be inserted
         ' between the two calls.
         lo_Graphic.RotateTransform(-90)
-        lo_Font = New Drawing.Font("Arial", 12.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 12.5!, Drawing.FontStyle.Bold))
         ' In the rotated frame the first argument is the negated page Y and the second is the page
         ' X. So (-li_FormY - 790, li_FormX + 55) lands at page (li_FormX + 55, li_FormY + 790).
         ' Because the text reads upward, "PLEASE" at 790 sits below "RETURN ORIGINAL" at 711.
         lo_Graphic.DrawString("PLEASE", lo_Font, lo_PreprintedBrush, -li_FormY - 790, li_FormX + 55)
 
-        lo_Font = New Drawing.Font("Arial", 12.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 12.5!, Drawing.FontStyle.Regular))
         lo_Graphic.DrawString("RETURN ORIGINAL", lo_Font, lo_PreprintedBrush, -li_FormY - 711, li_FormX + 55)
         ' This undoes the rotation so that the rest of the form and the whole data pass draw
         ' unrotated. The surface belongs to the caller, so leaving it rotated would also affect
         ' later drawing outside this routine.
         lo_Graphic.RotateTransform(90)
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold))
         li_X = li_FormX + 108
         li_Y = li_FormY + 291
         lo_Graphic.DrawString("UNEMPLOYMENT TAX AND WAGE REPORT", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold))
         li_X = li_FormX + 108
         li_Y = li_FormY + 317
         lo_Graphic.DrawString("A. NUMBER OF EMPLOYEES -", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Regular))
         li_X = li_FormX + 300
         li_Y = li_FormY + 317
         lo_Graphic.DrawString("Report for each", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -190,12 +190,12 @@ Public Class AZ_UC018
         li_X = li_FormX + 298
         lo_Graphic.DrawRectangle(lo_Pen, li_X, li_Y, 89, 32)
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Bold))
         li_X = li_FormX + 425
         li_Y = li_FormY + 317
         lo_Graphic.DrawString("B. WAGES -", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 8.8!, System.Drawing.FontStyle.Regular))
         li_X = li_FormX + 505
         li_Y = li_FormY + 317
         lo_Graphic.DrawString("On the attached UC-20, list all employees in Social", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -220,29 +220,29 @@ Public Class AZ_UC018
         li_Y = li_FormY + 377
         lo_Graphic.DrawString("", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.8!, System.Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.8!, System.Drawing.FontStyle.Bold))
         li_X = li_FormX + 108
         li_Y = li_FormY + 428
         lo_Graphic.DrawString("C. WAGE SUMMARY -", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.8!, System.Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.8!, System.Drawing.FontStyle.Regular))
         li_X = li_FormX + 222
         li_Y = li_FormY + 428
         lo_Graphic.DrawString("Computation of payment due.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.0!, System.Drawing.FontStyle.Italic)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.0!, System.Drawing.FontStyle.Italic))
         li_X = li_FormX + 108
         li_Y = li_FormY + 442
         lo_Graphic.DrawString("( See instructions for assistance)", lo_Font, lo_PreprintedBrush, li_X, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 460
         lo_Graphic.DrawString("1.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("TOTAL WAGES PAID IN QUARTER", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 472
         lo_Graphic.DrawString("From Section B. Wage Listing", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -258,14 +258,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 487
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 490
         lo_Graphic.DrawString("2.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("SUBTRACT EXCESS WAGES", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 502
         lo_Graphic.DrawString("Cannot exceed Line 1 - See instructions", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -279,14 +279,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 514
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 530
         lo_Graphic.DrawString("3.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("TAXABLE WAGES PAID", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 542
         lo_Graphic.DrawString("Up to $7000 per Employee - Line 1 minus line 2", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -300,14 +300,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 554
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 560
         lo_Graphic.DrawString("4.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("TAX DUE", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 572
         lo_Graphic.DrawString("Line 3 X Tax Rate of", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -328,14 +328,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 593
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 603
         lo_Graphic.DrawString("5.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("ADD INTEREST DUE", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 615
         lo_Graphic.DrawString("1% of Tax Due for each month payment is late", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -349,14 +349,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 632
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 640
         lo_Graphic.DrawString("6.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("ADD PENALTY FOR LATE REPORT", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 652
         lo_Graphic.DrawString("0.10% of Line 1 ($35 min / $200 max)", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -370,14 +370,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 659
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 683
         lo_Graphic.DrawString("7.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("ADD JOB TRAINING TAX DUE", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 695
         lo_Graphic.DrawString("0.10% of Line 3", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -391,14 +391,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 712
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 724
         lo_Graphic.DrawString("8.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("TOTAL PAYMENT DUE", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 736
         lo_Graphic.DrawString("If the sum of lines 4 & 7 is equal to or less than", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -415,14 +415,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 752
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 775
         lo_Graphic.DrawString("9.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("SUBTRACT ANY CREDIT BALANCE", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 787
         lo_Graphic.DrawString("If a balance is listed, subtract from Line 8.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -436,14 +436,14 @@ Public Class AZ_UC018
         li_Y = li_FormY + 792
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 130
         li_Y = li_FormY + 816
         lo_Graphic.DrawString("10.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Bold))
         li_X = li_FormX + 156
         lo_Graphic.DrawString("AMOUNT PAID", lo_Font, lo_PreprintedBrush, li_X, li_Y)
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 156
         li_Y = li_FormY + 828
         lo_Graphic.DrawString("Make check payable to DES-Unemployment Tax", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -457,7 +457,7 @@ Public Class AZ_UC018
         li_Y = li_FormY + 832
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X + 40, li_Y)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, System.Drawing.FontStyle.Bold)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, System.Drawing.FontStyle.Bold))
         li_X = li_FormX + 233
         li_Y = li_FormY + 865
         lo_Graphic.DrawString("LIEN MAY BE FILED WITHOUT FURTHER NOTICE ON DELINQUENT TAXES.", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -482,7 +482,7 @@ Public Class AZ_UC018
         li_Y = li_FormY + 894
         lo_Graphic.DrawLine(lo_Pen, li_X, li_Y, li_X, li_Y + 89)
 
-        lo_Font = New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular)
+        lo_Font = SwapFont(lo_Font, New Drawing.Font("Arial", 7.5!, Drawing.FontStyle.Regular))
         li_X = li_FormX + 110
         li_Y = li_FormY + 908
         lo_Graphic.DrawString("Signature:", lo_Font, lo_PreprintedBrush, li_X, li_Y)
@@ -617,7 +617,7 @@ Public Class AZ_UC018
         ' and the cents fall on either side of the pre-printed dot. For example, 12345.678 becomes
         ' "12345.68", giving "12345" and "68", and 0 gives "0" and "00". The text must be numeric:
         ' empty text makes CDec raise an InvalidCastException.
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -633,7 +633,7 @@ Public Class AZ_UC018
 
         'Line 2
         ls_Text = ao_Data.SelectSingleNode("//UIData/ExcessWages").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -646,7 +646,7 @@ Public Class AZ_UC018
 
         'Line 3
         ls_Text = ao_Data.SelectSingleNode("//UIData/TaxableWages").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -672,7 +672,7 @@ Public Class AZ_UC018
 
         li_Y = li_DataY + 576
         ls_Text = ao_Data.SelectSingleNode("//UIData/TaxDue").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -684,7 +684,7 @@ Public Class AZ_UC018
 
         'Line 5
         ls_Text = ao_Data.SelectSingleNode("//UIData/Interest").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -697,7 +697,7 @@ Public Class AZ_UC018
 
         'Line 6
         ls_Text = ao_Data.SelectSingleNode("//UIData/Penalty").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -710,7 +710,7 @@ Public Class AZ_UC018
 
         'Line 7
         ls_Text = ao_Data.SelectSingleNode("//UIData/JobTrainingTax").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -723,7 +723,7 @@ Public Class AZ_UC018
 
         'Line 8
         ls_Text = ao_Data.SelectSingleNode("//UIData/PaymentDue").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -736,7 +736,7 @@ Public Class AZ_UC018
 
         'Line 9
         ls_Text = ao_Data.SelectSingleNode("//UIData/Credit").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -749,7 +749,7 @@ Public Class AZ_UC018
 
         'Line 10
         ls_Text = ao_Data.SelectSingleNode("//UIData/AmountPaid").InnerText
-        ls_Text = Format(CDec(ls_Text), "0.00")
+        ls_Text = CDec(ls_Text).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         li_Pos = ls_Text.IndexOf(".")
         ls_Euro1 = ls_Text.Substring(0, li_Pos)
         lo_Size = lo_Graphic.MeasureString(ls_Euro1, ao_BodyFont)
@@ -787,8 +787,17 @@ Public Class AZ_UC018
 
 
     End Select
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    lo_Pen.Dispose()
+    lo_PreprintedBrush.Dispose()
+    lo_ShadeBrush.Dispose()
     ' This only clears the local reference. The Graphics surface belongs to ao_Control and is not
     ' disposed here.
     lo_Graphic = Nothing
   End Sub
+
+  Private Shared Function SwapFont(ByVal ao_Old As Drawing.Font, ByVal ao_New As Drawing.Font) As Drawing.Font
+    If ao_Old IsNot Nothing Then ao_Old.Dispose()
+    Return ao_New
+  End Function
 End Class
