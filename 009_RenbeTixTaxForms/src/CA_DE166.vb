@@ -102,16 +102,20 @@ Public Class CA_DE166
                     lr_Left = lr_FormX + 50
                     lr_Top = lr_FormY + 25
                     lo_Surface.DrawImage(loImage, lr_Left, lr_Top, 180, 60)
+                    loImage.Dispose()
                     loImage = New Bitmap(loForm.picCA_State_Seal.Image)
                     loImage.MakeTransparent(Color.White)
                     lr_Left = lr_FormX + 730
                     lr_Top = lr_FormY + 18
                     lo_Surface.DrawImage(loImage, lr_Left, lr_Top, 70, 70)
+                    loImage.Dispose()
+                    loForm.Dispose()
 
                     lr_Left = lr_FormX + 50
                     lr_Top = lr_FormY + 91
                     lo_Surface.DrawLine(loPen, lr_Left, lr_Top, lr_Left + 760, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 12, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 265
@@ -143,6 +147,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 264 - lr_DriftY
                     lo_Surface.DrawString("Sacramento, CA 94230-6204", loFont, loBrush, lr_Left, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 10, FontStyle.Bold)
                     lr_Left = lr_FormX + 445
                     lr_Top = lr_FormY + 216 - lr_DriftY
@@ -164,6 +169,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 264 - lr_DriftY
                     lo_Surface.DrawString("Sacramento, CA 95814", loFont, loBrush, lr_Left, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 10, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 50
@@ -187,6 +193,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 297
                     lo_Surface.DrawLine(loPen, lr_Left, lr_Top, lr_Left, lr_Top + 210)
 
+                    loFont.Dispose()
                     loFont = New Font("Arial", 7.5, FontStyle.Regular)
 
                     lr_Left = lr_FormX + 47
@@ -242,6 +249,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 434 - lr_DriftY
                     lo_Surface.DrawString("CONTACT FOR TECHNICAL INFORMATION REGARDING FILE.", loFont, loBrush, lr_Left, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 10, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 50
@@ -260,6 +268,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 552
                     PrintBlock(ao_Control.Surface, lr_Left, lr_Top, 2)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 10, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 50
@@ -330,12 +339,14 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 916 - lr_DriftY
                     lo_Surface.DrawString("3 1/2'' DISKETTE", loFont, loBrush, lr_Left, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 10, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 50
                     lr_Top = lr_FormY + 956 - lr_DriftY
                     lo_Surface.DrawString("PART IV - DECLARATION", loBoldFont, loBrush, lr_Left, lr_Top)
 
+                    loFont.Dispose()
                     loFont = New Font("Arial", 10, FontStyle.Regular)
 
                     lr_Left = lr_FormX + 50
@@ -367,6 +378,7 @@ Public Class CA_DE166
                     lr_Top = lr_FormY + 1006
                     lo_Surface.DrawLine(loPen, lr_Left, lr_Top, lr_Left + 100, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 8, FontStyle.Regular)
 
                     lr_Left = lr_FormX + 50
@@ -399,6 +411,7 @@ Public Class CA_DE166
                 Case FormSupport.PrintOption.DataOnly,
                      FormSupport.PrintOption.FormAndData
 
+                    loFont.Dispose()
                     loFont = New Font("Arial", 10, FontStyle.Regular)
 
                     lr_Left = lr_DataX + 60
@@ -536,6 +549,7 @@ Public Class CA_DE166
                     ' file-ID lines.
                     lo_Surface.DrawString("Inventory: " & ls_Data, loFont, loBrush, lr_Left, lr_Top)
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 8, FontStyle.Regular)
 
                     ' The footer uses the form offset, not the data offset, so it stays on the
@@ -559,6 +573,7 @@ Public Class CA_DE166
                 Case FormSupport.PrintOption.FormOnly,
                      FormSupport.PrintOption.FormAndData
 
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 12, FontStyle.Bold)
 
                     lr_Left = lr_FormX + 200
@@ -607,6 +622,7 @@ Public Class CA_DE166
             ' printed. The data modes print the filled-in version at the same spot.
             If ao_Control.PrintOption = FormSupport.PrintOption.FormOnly Then
 
+                loBoldFont.Dispose()
                 loBoldFont = New Font("Arial", 8, FontStyle.Regular)
 
                 lr_Left = lr_FormX + 400
@@ -622,6 +638,7 @@ Public Class CA_DE166
                 Case FormSupport.PrintOption.DataOnly,
                      FormSupport.PrintOption.FormAndData
 
+                    loFont.Dispose()
                     loFont = New Font("Arial", 10, FontStyle.Regular)
 
                     Dim loPage As System.Xml.XmlNode
@@ -638,27 +655,32 @@ Public Class CA_DE166
                     li_Row = 0
                     li_Bloc = 0
 
-                    loXmlNodeList = loPage.SelectNodes("Firm")
-                    For Each loFirmNode In loXmlNodeList
+                    If Not IsNothing(loPage) Then
 
-                        ' Firms fill a two-column grid: two per row, columns 380 apart, rows 290
-                        ' apart to match the blocks. The fifth firm (index 4) goes to row 2,
-                        ' column 0, at data Y 134 + 580 = 714.
-                        lr_Left = lr_DataX + 50 + (li_Bloc * 380)
-                        lr_Top = lr_DataY + 134 + (li_Row * 290)
-                        PrintFirm(ao_Control.Surface, lr_Left, lr_Top, loFirmNode)
+                        loXmlNodeList = loPage.SelectNodes("Firm")
+                        For Each loFirmNode In loXmlNodeList
 
-                        li_Bloc += 1
+                            ' Firms fill a two-column grid: two per row, columns 380 apart, rows 290
+                            ' apart to match the blocks. The fifth firm (index 4) goes to row 2,
+                            ' column 0, at data Y 134 + 580 = 714.
+                            lr_Left = lr_DataX + 50 + (li_Bloc * 380)
+                            lr_Top = lr_DataY + 134 + (li_Row * 290)
+                            PrintFirm(ao_Control.Surface, lr_Left, lr_Top, loFirmNode)
 
-                        ' The column wraps after the second firm, so each row takes exactly two
-                        ' firms.
-                        If li_Bloc > 1 Then
-                            li_Bloc = 0
-                            li_Row += 1
-                        End If
+                            li_Bloc += 1
 
-                    Next
+                            ' The column wraps after the second firm, so each row takes exactly two
+                            ' firms.
+                            If li_Bloc > 1 Then
+                                li_Bloc = 0
+                                li_Row += 1
+                            End If
 
+                        Next
+
+                    End If
+
+                    loBoldFont.Dispose()
                     loBoldFont = New Font("Arial", 8, FontStyle.Regular)
 
                     lr_Left = lr_FormX + 400
@@ -676,6 +698,10 @@ Public Class CA_DE166
 
         ' This only drops the local reference. The Graphics belongs to ao_Control and is not
         ' disposed here.
+        loPen.Dispose()
+        loBrush.Dispose()
+        loFont.Dispose()
+        loBoldFont.Dispose()
         lo_Surface = Nothing
 
     End Sub
@@ -735,6 +761,10 @@ Public Class CA_DE166
             .DrawString("$", loFont, loBrush, ar_X + 8, ar_Y + 242)
 
         End With
+
+        loPen.Dispose()
+        loBrush.Dispose()
+        loFont.Dispose()
 
     End Sub
 
@@ -805,6 +835,9 @@ Public Class CA_DE166
             .DrawString(ls_Data, loFont, loBrush, x, y)
 
         End With
+
+        loBrush.Dispose()
+        loFont.Dispose()
 
     End Sub
 
