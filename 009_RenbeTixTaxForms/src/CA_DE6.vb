@@ -44,7 +44,7 @@ Public Class CA_DE6
 
     Dim lo_Brush As Brush
     Dim lo_Font As Font
-    Dim lo_DataFont As Font
+    Dim lo_DataFont As Font = Nothing
     Dim lo_Pen As Pen
     Dim lo_BoxPen As Pen
 
@@ -123,10 +123,12 @@ Public Class CA_DE6
 
           lf_X = lf_FormOffsetX + 105
           lf_Y = lf_FormOffsetY + lf_LineSpace * 59 - lf_Descent
+          If lo_DataFont IsNot Nothing Then lo_DataFont.Dispose()
           lo_DataFont = New Font("Arial", 7, FontStyle.Italic)
           .DrawString("I declare that the information herein is correct to the best of my knowledge and belief.", lo_DataFont, lo_Brush, lf_X, lf_Y)
 
 
+          If lo_DataFont IsNot Nothing Then lo_DataFont.Dispose()
           lo_DataFont = New Font("Arial", 7, FontStyle.Regular)
           'sign
           lf_X = lf_FormOffsetX + 105
@@ -302,6 +304,7 @@ Public Class CA_DE6
             If ao_Control.PrintOption = PrintOption.FormAndData Then
               lf_X = lf_DataOffsetX + 530 - lf_Margin
               lf_Y = lf_DataOffsetY + lf_LineSpace * 22 - lf_Descent + 4
+              If lo_DataFont IsNot Nothing Then lo_DataFont.Dispose()
               lo_DataFont = New Font("Courier New", 7, FontStyle.Regular)
               .DrawString("No Payroll", lo_DataFont, lo_Brush, lf_X, lf_Y)
             End If
@@ -315,6 +318,7 @@ Public Class CA_DE6
             If ao_Control.PrintOption = PrintOption.FormAndData Then
               lf_X = lf_DataOffsetX + 640 - lf_Margin
               lf_Y = lf_DataOffsetY + lf_LineSpace * 22 - lf_Descent + 4
+              If lo_DataFont IsNot Nothing Then lo_DataFont.Dispose()
               lo_DataFont = New Font("Courier New", 7, FontStyle.Regular)
               .DrawString("Final Return", lo_DataFont, lo_Brush, lf_X, lf_Y)
             End If
@@ -546,6 +550,11 @@ Public Class CA_DE6
       lf_Y = lf_DataOffsetY + lf_LineSpace * 60 - 15
       .DrawString(ls_Temp, lo_Font, lo_Brush, lf_X, lf_Y)
     End With
+    lo_Pen.Dispose()
+    lo_BoxPen.Dispose()
+    lo_Brush.Dispose()
+    lo_Font.Dispose()
+    If lo_DataFont IsNot Nothing Then lo_DataFont.Dispose()
   End Sub
 
 End Class
