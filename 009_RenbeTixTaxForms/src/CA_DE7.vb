@@ -212,6 +212,7 @@ Public Class CA_DE7
 
         ' The smaller font lets "WAGES UP TO $" fit beside the line label. The wage base itself is
         ' printed after it in the data section.
+        loLabelFont.Dispose()
         loLabelFont = New Font("Courier New", 8, FontStyle.Regular)
         .DrawString( _
                 "WAGES UP TO $", _
@@ -233,6 +234,7 @@ Public Class CA_DE7
                 lnFormLeft + 60 - lnColumnRight, _
                 lnFormTop + (lnCaseWidth * 39) - lnLineBase)
 
+        loLabelFont.Dispose()
         loLabelFont = New Font("Courier New", 8, FontStyle.Regular)
         .DrawString( _
                 "WAGES UP TO $", _
@@ -274,6 +276,7 @@ Public Class CA_DE7
 #Region " Certificaiton "
 
         ' The certification block is positioned from lnFormLeft alone, without lnColumnRight.
+        loLabelFont.Dispose()
         loLabelFont = New Font("Arial", 7, FontStyle.Italic)
         .DrawString( _
                 "I declare the information herein is correct to the best of my knowledge and belief.", _
@@ -282,6 +285,7 @@ Public Class CA_DE7
                 lnFormLeft + 60, _
                 lnFormTop + (lnCaseWidth * 60) - lnLineBase)
 
+        loLabelFont.Dispose()
         loLabelFont = New Font("Arial", 7, FontStyle.Regular)
         .DrawString( _
                 "Preparer's", _
@@ -517,6 +521,7 @@ Public Class CA_DE7
         ' The wage base is printed as given, without the blanking of separators used for the
         ' amounts.
         lsText = ao_Data.SelectSingleNode("//Data/UIWagebase").InnerText
+        If loLabelFont IsNot Nothing Then loLabelFont.Dispose()
         loLabelFont = New Font("Courier New", 8, FontStyle.Regular)
 
         ' Display it 2 characters to the left.
@@ -610,6 +615,7 @@ Public Class CA_DE7
 #Region "SDI TAXABLE Wages"
 
         lsText = ao_Data.SelectSingleNode("//Data/SDIWagebase").InnerText
+        If loLabelFont IsNot Nothing Then loLabelFont.Dispose()
         loLabelFont = New Font("Courier New", 8, FontStyle.Regular)
 
         ' Display 2 characters to the left.
@@ -750,6 +756,12 @@ Public Class CA_DE7
 #End Region
 
     End With
+
+    If loLabelFont IsNot Nothing Then loLabelFont.Dispose()
+    loLineFont.Dispose()
+    loPenThin.Dispose()
+    loPenDash.Dispose()
+    loBrush.Dispose()
 
   End Sub
 
