@@ -127,6 +127,7 @@ Public Class CA_DE88ALL
                                     25, _
                                     25)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 400 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 5 - lr_YIndent
@@ -140,24 +141,29 @@ Public Class CA_DE88ALL
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 9 - lr_YIndent
           lo_Graphic.DrawString("M", lo_Font, lo_Brush, lr_XoffSet, lr_YoffSet)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 7, System.Drawing.FontStyle.Regular)
           ' "tly" is drawn in 7-point type at the position just used for "M", making "Mtly". It
           ' must stay directly after that draw because it reuses the same coordinates.
           lo_Graphic.DrawString("tly", lo_Font, lo_Brush, lr_XoffSet + 12, lr_YoffSet + 6)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 400 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 11 - lr_YIndent
           lo_Graphic.DrawString("Q", lo_Font, lo_Brush, lr_XoffSet, lr_YoffSet)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 7, System.Drawing.FontStyle.Regular)
           lo_Graphic.DrawString("tly", lo_Font, lo_Brush, lr_XoffSet + 12, lr_YoffSet + 6)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 60 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 11 - lr_YIndent
           lo_Graphic.DrawString(Description.Approval, lo_Font, lo_Brush, lr_XoffSet, lr_YoffSet)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 170 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 15 - lr_YIndent
@@ -191,11 +197,13 @@ Public Class CA_DE88ALL
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 17 - lr_YIndent
           lo_Graphic.DrawString("TOT", lo_Font, lo_Brush, lr_XoffSet, lr_YoffSet)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Arial", 16, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 570 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 17 - lr_YIndent - 4
           lo_Graphic.DrawString("$", lo_Font, lo_Brush, lr_XoffSet, lr_YoffSet)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 8, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 50 - lr_XIndent
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 20 - lr_YIndent
@@ -213,6 +221,7 @@ Public Class CA_DE88ALL
                               lr_XoffSet + 320, _
                               lr_YoffSet - 5)
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Arial", 7, System.Drawing.FontStyle.Regular)
           lr_XoffSet = lr_XoffSet0 + 600 - lr_XIndent + 2
           lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 21 - lr_YIndent + 2
@@ -223,6 +232,7 @@ Public Class CA_DE88ALL
       ' The account code uses the form offset, not DataOffset, and is skipped entirely for
       ' DataOnly and DataWithLabel. With FormAndData it is "00880198" followed by the 8-digit
       ' account.
+      If lo_Font IsNot Nothing Then lo_Font.Dispose()
       lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
       lr_XoffSet = lr_XoffSet0 + 210 - lr_XIndent
       lr_YoffSet = lr_YoffSet0 + lr_CharHeight * 18 - lr_YIndent
@@ -237,6 +247,7 @@ Public Class CA_DE88ALL
 
         Case FormSupport.PrintOption.FormAndData
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Bold)
           ' With nine cells at 610, 630 … 770, a dot at 740 falls between the 7th and 8th cells,
           ' just before the two cents digits.
@@ -252,6 +263,7 @@ Public Class CA_DE88ALL
            FormSupport.PrintOption.DataWithLabel, _
            FormSupport.PrintOption.FormAndData
 
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New System.Drawing.Font("Courier New", 12, System.Drawing.FontStyle.Regular)
 
           Dim lc_Work As String
@@ -433,6 +445,10 @@ Public Class CA_DE88ALL
 
       End Select
 
+      If lo_Font IsNot Nothing Then lo_Font.Dispose()
+      lo_Pen.Dispose()
+      lo_PenD.Dispose()
+      lo_Brush.Dispose()
       lo_Graphic = Nothing
 
     End With
