@@ -1045,6 +1045,7 @@ Public Class DC_UC30
                     Dim lo_FormImages As New frmImages
                     Dim lo_Image As System.Drawing.Bitmap = _
                         New System.Drawing.Bitmap(lo_FormImages.picDC_UC30.Image)
+                    lo_FormImages.Dispose()
                     lo_Image.MakeTransparent(Color.White)
                     Dim lf_X, lf_Y As Single
 
@@ -1071,6 +1072,7 @@ Public Class DC_UC30
                     ' Only the header is boxed here, from 123 to 279; the wage grid has its own
                     ' box below.
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 745, 156)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.0!, FontStyle.Regular)
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 109
@@ -1121,15 +1123,18 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 570
                     lf_Y = lf_YForm + 246
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 225, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 55
                     lf_Y = lf_YForm + 124
                     .DrawString("FORM ID:", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 104
                     lf_Y = lf_YForm + 147
                     .DrawString("DOES-UC30", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 257
                     lf_Y = lf_YForm + 128
@@ -1137,15 +1142,18 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 336
                     lf_Y = lf_YForm + 147
                     .DrawString("AND WAGE REPORT", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 630
                     lf_Y = lf_YForm + 128
                     .DrawString("POSTMARK DATE", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.4!, FontStyle.Regular)
                     lf_X = lf_XForm + 615
                     lf_Y = lf_YForm + 163
                     .DrawString("(DO NOT USE THIS SPACE)", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 55
                     lf_Y = lf_YForm + 180
@@ -1169,6 +1177,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 248
                     .DrawString("THIS REPORT DUE:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 47
                     lf_Y = lf_YForm + 284
@@ -1219,6 +1228,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 334
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X, lf_Y + 642)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 73
                     lf_Y = lf_YForm + 311
@@ -1233,6 +1243,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 319
                     .DrawString("PAID THIS QUARTER", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Regular)
                     lf_X = lf_XForm + 70
                     lf_Y = lf_YForm + 337
@@ -1264,42 +1275,50 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 977
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 446, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.0!, FontStyle.Regular)
                     lf_X = lf_XForm + 387
                     lf_Y = lf_YForm + 951
                     .DrawString("TOTAL WAGES THIS PAGE", lo_Font, lo_Brush, lf_X, lf_Y)
 
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 999
                     .DrawString("NOTE:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 91
                     lf_Y = lf_YForm + 999
                     .DrawString("All employers with more then 25 employees are encouraged to file wage reports electronically. However,", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 695
                     lf_Y = lf_YForm + 999
                     .DrawString("employers with:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 91
                     lf_Y = lf_YForm + 1015
                     .DrawString("250", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 116
                     lf_Y = lf_YForm + 1015
                     .DrawString("or more employees", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 222
                     lf_Y = lf_YForm + 1015
                     .DrawString("MUST FILE", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 292
                     lf_Y = lf_YForm + 1015
@@ -1313,14 +1332,18 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 1045
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 748, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 390
                     lf_Y = lf_YForm + 1047
                     .DrawString("Page 2", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 670
                     lf_Y = lf_YForm + 1047
                     .DrawString("uc30p1.frm rev 02/06", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
+                    lo_Image.Dispose()
 
             End Select
 
@@ -1518,5 +1541,9 @@ Public Class DC_UC30
                     .DrawString(lsTempData3, ao_BodyFont, lo_Brush, lf_X, lf_Y)
             End Select
         End With
+        lo_Pen.Dispose()
+        lo_BorderPen.Dispose()
+        lo_Brush.Dispose()
+        lo_FillBrush.Dispose()
     End Sub
 End Class
