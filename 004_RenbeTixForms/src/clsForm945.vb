@@ -68,7 +68,9 @@ Public Class clsForm945
             .DrawLine(lo_Pen, lf_Left + 610, lf_Top + li_LineSpace, lf_Left + 730, lf_Top + li_LineSpace)
 
             ' Draw text in a graphics path
-            lo_Path.AddString("20", New Drawing.FontFamily("Arial"), Drawing.FontStyle.Regular, 29, New Drawing.Point(CInt(lf_Left + 631), CInt(lf_Top + 26)), Drawing.StringFormat.GenericDefault)
+            Using lo_FontFamily As New Drawing.FontFamily("Arial")
+                lo_Path.AddString("20", lo_FontFamily, Drawing.FontStyle.Regular, 29, New Drawing.Point(CInt(lf_Left + 631), CInt(lf_Top + 26)), Drawing.StringFormat.GenericDefault)
+            End Using
             .DrawPath(lo_Pen, lo_Path)
 
             lo_Font.Dispose()
