@@ -174,12 +174,15 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "DELETE FROM aCkStyle " & _
                            "WHERE Id = " & CStr(mi_Id)
       lo_CMD.ExecuteNonQuery()
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Sub
 
    Public Shared Function FindId(ByVal ao_CNN As OleDb.OleDbConnection, _
@@ -187,6 +190,7 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "SELECT Id FROM aCkStyle " & _
@@ -201,7 +205,9 @@ Public Class cCkStyle
       Else
          FindId = 0
       End If
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Function
 
    Public Shared Function GetIsMICRFromId(ByVal ao_CNN As OleDb.OleDbConnection, _
@@ -209,13 +215,16 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "SELECT IsMICR FROM aCkStyle " & _
                            "WHERE Id = " & CStr(ai_Id)
       ' If no row matches, Nothing converts to False.
       GetIsMICRFromId = lo_CMD.ExecuteScalar
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Function
 #End Region
 
