@@ -101,6 +101,7 @@ Public Class DC_UC30
                     Dim lo_FormImages As New frmImages
                     Dim lo_Image As System.Drawing.Bitmap = _
                         New System.Drawing.Bitmap(lo_FormImages.picDC_UC30.Image)
+                    lo_FormImages.Dispose()
                     ' The Bitmap constructor makes a copy, so MakeTransparent changes only this
                     ' bitmap and not the image held by the picture box. Turning white transparent
                     ' keeps the logo's background from blanking out anything drawn underneath it.
@@ -130,6 +131,7 @@ Public Class DC_UC30
                     ' On page 1 the outer box runs 935 units down from 123 to 1058 and encloses
                     ' the whole form. Later pages box only the 156-unit header.
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 745, 935)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.0!, FontStyle.Regular)
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 109
@@ -188,15 +190,18 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 570
                     lf_Y = lf_YForm + 246
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 225, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 55
                     lf_Y = lf_YForm + 124
                     .DrawString("FORM ID:", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 104
                     lf_Y = lf_YForm + 147
                     .DrawString("DOES-UC30", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 257
                     lf_Y = lf_YForm + 128
@@ -204,15 +209,18 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 336
                     lf_Y = lf_YForm + 147
                     .DrawString("AND WAGE REPORT", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 630
                     lf_Y = lf_YForm + 128
                     .DrawString("POSTMARK DATE", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.4!, FontStyle.Regular)
                     lf_X = lf_XForm + 615
                     lf_Y = lf_YForm + 163
                     .DrawString("(DO NOT USE THIS SPACE)", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 55
                     lf_Y = lf_YForm + 180
@@ -236,6 +244,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 248
                     .DrawString("THIS REPORT DUE:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     ' Under a −90° rotation, a point (a, b) passed to DrawString lands on the page
                     ' at (b, −a). That is why the coordinates are passed swapped and the Y is
@@ -262,11 +271,13 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 321
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 745, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 304
                     lf_Y = lf_YForm + 305
                     .DrawString("SEE  INSTRUCTIONS  ON  PAGE  3", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 342
@@ -283,6 +294,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 635
                     lf_Y = lf_YForm + 325
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X, lf_Y + 30)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 518
                     lf_Y = lf_YForm + 325
@@ -294,6 +306,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 325
                     .DrawString("3rd Month", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 368
@@ -308,6 +321,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 379
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 95, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 97
                     lf_Y = lf_YForm + 390
@@ -337,11 +351,13 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 410
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 620, 15)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 62
                     lf_Y = lf_YForm + 411
                     .DrawString("RATED  EMPLOYERS  COMPLETE  ITEMS  3  THROUGH  10  -SELF  INSURED  EMPLOYERS  SKIP  TO  ITEM  11", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 433
@@ -356,14 +372,17 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 444
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 95, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 459
                     .DrawString("4.  TAXABLE WAGES (", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 195
                     lf_Y = lf_YForm + 460
                     .DrawString("Subtract", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Regular)
                     lf_X = lf_XForm + 245
                     lf_Y = lf_YForm + 460
@@ -371,6 +390,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 350
                     lf_Y = lf_YForm + 470
                     .DrawLine(lo_BorderPen, lf_X, lf_Y, lf_X + 295, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 677
                     lf_Y = lf_YForm + 459
@@ -379,14 +399,17 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 470
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 95, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 481
                     .DrawString("5.  CONTRIBUTION DUE (", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 211
                     lf_Y = lf_YForm + 482
                     .DrawString("Multiply", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.4!, FontStyle.Regular)
                     lf_X = lf_XForm + 257
                     lf_Y = lf_YForm + 483
@@ -394,6 +417,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 380
                     lf_Y = lf_YForm + 492
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 42, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 424
                     lf_Y = lf_YForm + 482
@@ -408,30 +432,37 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 492
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 102, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 503
                     .DrawString("6.", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 85
                     lf_Y = lf_YForm + 503
                     .DrawString("PLUS", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 119
                     lf_Y = lf_YForm + 503
                     .DrawString("ADMIN. ASSESSMENT DUE (", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 281
                     lf_Y = lf_YForm + 504
                     .DrawString("Multiply", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.4!, FontStyle.Regular)
                     lf_X = lf_XForm + 326
                     lf_Y = lf_YForm + 505
                     .DrawString("ITEM 4 by two tenths of one percent (", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 500
                     lf_Y = lf_YForm + 504
                     .DrawString("0.2", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 519
                     lf_Y = lf_YForm + 504
@@ -443,14 +474,17 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 514
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 102, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 524
                     .DrawString("7.", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 85
                     lf_Y = lf_YForm + 524
                     .DrawString("PLUS", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 119
                     lf_Y = lf_YForm + 524
@@ -465,14 +499,17 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 535
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 102, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 545
                     .DrawString("8.", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 85
                     lf_Y = lf_YForm + 545
                     .DrawString("PLUS", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 119
                     lf_Y = lf_YForm + 545
@@ -487,14 +524,17 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 556
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 102, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 68
                     lf_Y = lf_YForm + 566
                     .DrawString("9.", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 85
                     lf_Y = lf_YForm + 566
                     .DrawString("MINUS", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 126
                     lf_Y = lf_YForm + 566
@@ -509,22 +549,27 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 577
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 102, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 61
                     lf_Y = lf_YForm + 588
                     .DrawString("10.", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 85
                     lf_Y = lf_YForm + 588
                     .DrawString("EQUALS", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 136
                     lf_Y = lf_YForm + 588
                     .DrawString("TOTAL REMITTANCE AMOUNT", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 310
                     lf_Y = lf_YForm + 589
                     .DrawString("(Make check or money order payable to", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.0!, FontStyle.Bold)
                     lf_X = lf_XForm + 500
                     lf_Y = lf_YForm + 588
@@ -532,6 +577,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 560
                     lf_Y = lf_YForm + 598
                     .DrawLine(lo_BorderPen, lf_X, lf_Y, lf_X + 90, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 677
                     lf_Y = lf_YForm + 587
@@ -549,11 +595,13 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 633
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 745, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 345
                     lf_Y = lf_YForm + 616
                     .DrawString("STATUS CHANGES", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 61
                     lf_Y = lf_YForm + 642
@@ -572,6 +620,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 427
                     lf_Y = lf_YForm + 658
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X, lf_Y + 163)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 86
                     lf_Y = lf_YForm + 666
@@ -614,6 +663,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 801
                     .DrawString("NEW FEIN:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 61
                     lf_Y = lf_YForm + 832
@@ -624,11 +674,13 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 619
                     lf_Y = lf_YForm + 847
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 110, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 624
                     lf_Y = lf_YForm + 847
                     .DrawString("Month     Day    Year", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 90
                     lf_Y = lf_YForm + 867
@@ -642,11 +694,13 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 619
                     lf_Y = lf_YForm + 882
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 110, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.3!, FontStyle.Regular)
                     lf_X = lf_XForm + 622
                     lf_Y = lf_YForm + 882
                     .DrawString("Month     Day    Year", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.7!, FontStyle.Regular)
                     lf_X = lf_XForm + 61
                     lf_Y = lf_YForm + 895
@@ -664,6 +718,7 @@ Public Class DC_UC30
                     lf_X = lf_XForm + 50
                     lf_Y = lf_YForm + 961
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 745, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 355
                     lf_Y = lf_YForm + 944
@@ -689,6 +744,7 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 999
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X, lf_Y + 27)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 55
                     lf_Y = lf_YForm + 1003
@@ -706,14 +762,18 @@ Public Class DC_UC30
                     lf_Y = lf_YForm + 1003
                     .DrawString("DATE:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10.5!, FontStyle.Regular)
                     lf_X = lf_XForm + 370
                     lf_Y = lf_YForm + 1065
                     .DrawString("Page 1", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8.5!, FontStyle.Bold)
                     lf_X = lf_XForm + 670
                     lf_Y = lf_YForm + 1060
                     .DrawString("uc30p1.frm rev 02/06", lo_Font, lo_Brush, lf_X, lf_Y)
+                    lo_Font.Dispose()
+                    lo_Image.Dispose()
 
             End Select
 
@@ -987,6 +1047,10 @@ Public Class DC_UC30
                     .DrawString(lsData, ao_BodyFont, lo_Brush, lf_X, lf_Y)
             End Select
         End With
+        lo_Pen.Dispose()
+        lo_BorderPen.Dispose()
+        lo_Brush.Dispose()
+        lo_FillBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Draws one wage-list page: the repeated header, a grid of up to 26 employee rows, and a page
