@@ -56,6 +56,7 @@ Public Class frmCkEdit_StyleSel
 
         Dim frm As New frmCkEdit_StyleNew
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModify.Click
@@ -249,6 +250,7 @@ Public Class frmCkEdit_StyleSel
                             oImportStyle.Title = fr.txtName.Text
                             bNameAlreadyExists = False  ' No need to overwrite
                         End If
+                        fr.Dispose()
 
                     Else
                         Dim fr As New frmCkEdit_ImportOverwrite
@@ -265,6 +267,7 @@ Public Class frmCkEdit_StyleSel
                                 bNameAlreadyExists = False  ' No need to overwrite
                             End If
                         End If
+                        fr.Dispose()
                     End If
                 End If
                 If Not bNameAlreadyExists Then
