@@ -169,6 +169,8 @@ Public Class FormSupport
 			ao_Surface.DrawString(".", lo_Font, lo_Brush, lr_StartX, ar_Y + 1)
 			lr_StartX = lr_StartX + 16
 		Loop
+		lo_Font.Dispose()
+		lo_Brush.Dispose()
 	End Sub
 	''' <summary>
 	''' Fills a right-pointing arrow whose tip is at (X, Y): 16 wide and 12 high overall, with a
@@ -228,6 +230,7 @@ Public Class FormSupport
 
 		Dim lo_Brush As Brush = New SolidBrush(Color.Black)
 		ao_Surface.FillPolygon(lo_Brush, lo_Polygon)
+		lo_Brush.Dispose()
 	End Sub
 
 	Public Shared Sub DrawTriangleDown(ByVal ao_Surface As Graphics, ByVal X As Single, ByVal Y As Single, ByVal ai_Size As Integer, Optional ByVal ai_Color As Integer = 0)
@@ -248,6 +251,7 @@ Public Class FormSupport
 
 		Dim lo_Brush As Brush = New SolidBrush(lo_Color)
 		ao_Surface.FillPolygon(lo_Brush, lo_Polygon)
+		lo_Brush.Dispose()
 	End Sub
 	Public Shared Sub DrawTriangleUp(ByVal ao_Surface As Graphics, ByVal X As Single, ByVal Y As Single, ByVal ai_Size As Integer)
 		Dim lo_Polygon(2) As Point
@@ -261,6 +265,7 @@ Public Class FormSupport
 
 		Dim lo_Brush As Brush = New SolidBrush(Color.Black)
 		ao_Surface.FillPolygon(lo_Brush, lo_Polygon)
+		lo_Brush.Dispose()
 
 	End Sub
 
@@ -291,6 +296,8 @@ Public Class FormSupport
 		End If
 		' Only the local reference is cleared. The caller's Graphics is left open.
 		lo_Surface = Nothing
+		lo_Pen.Dispose()
+		lo_Brush.Dispose()
 
 
 	End Sub
