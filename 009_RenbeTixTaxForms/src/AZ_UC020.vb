@@ -244,10 +244,8 @@ Public Class AZ_UC020
                lc_Wages = CDec(lo_Emp.SelectSingleNode("UIWages").InnerText)
                ' Dollars are right-aligned against x = 700 by measuring their width, and cents
                ' start at 720, so amounts line up on the decimal point. For example, 1234.5
-               ' becomes "1234.50", which is drawn as "1234" ending at 700 and "50" at 720. The
-               ' split assumes the current culture writes "." as the decimal separator,
-               ' otherwise IndexOf returns -1.
-               ls_Data = Format(lc_Wages, "0.00")
+               ' becomes "1234.50", which is drawn as "1234" ending at 700 and "50" at 720.
+               ls_Data = lc_Wages.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                ln_Dec = ls_Data.IndexOf(".")
                ls_Temp = ls_Data.Substring(0, ln_Dec)
                lo_Size = lo_Surface.MeasureString(ls_Temp, ao_BodyFont)
@@ -262,7 +260,7 @@ Public Class AZ_UC020
             ' The page total is read from the page node's own UIWages value, not summed from
             ' the rows above. It is drawn in the same dollar and cent columns.
             lc_Wages = CDec(lo_Page.SelectSingleNode("UIWages").InnerText)
-            ls_Data = Format(lc_Wages, "0.00")
+            ls_Data = lc_Wages.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
             ln_Dec = ls_Data.IndexOf(".")
             ls_Temp = ls_Data.Substring(0, ln_Dec)
             lo_Size = lo_Surface.MeasureString(ls_Temp, ao_BodyFont)
