@@ -1002,10 +1002,8 @@ Public Class IA_655300
 					' Each amount is reformatted to two decimals and split at the point. Dollars
 					' end just left of the rule at 623 and cents start just right of it. Example:
 					' "1234.5" becomes "1234.50"; "1234" is right-aligned to 620 and "50" starts
-					' at 630. Format follows the current culture, so the split needs "." as the
-					' decimal separator; otherwise IndexOf gives -1 and Substring throws. Empty or
-					' non-numeric text makes CDec throw.
-					ls_Data = Format(CDec(ls_Data), "0.00")
+					' at 630. Empty or non-numeric text makes CDec throw.
+					ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 					li_X = ls_Data.IndexOf(".")
 					ls_Dollars = ls_Data.Substring(0, li_X)
 					lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1015,7 +1013,7 @@ Public Class IA_655300
 					ls_Data = lo_Item.SelectSingleNode("UITaxableWages").InnerText
 					' Taxable wages use the same split against the rule at 774: dollars
 					' right-aligned to 770, cents from 780.
-					ls_Data = Format(CDec(ls_Data), "0.00")
+					ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 					li_X = ls_Data.IndexOf(".")
 					ls_Dollars = ls_Data.Substring(0, li_X)
 					lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1032,7 +1030,7 @@ Public Class IA_655300
 				' itself, not from a sum of the rows drawn above. They use the same dollars and
 				' cents split as the rows.
 				ls_Data = lo_Level.SelectSingleNode("UIWages").InnerText
-				ls_Data = Format(CDec(ls_Data), "0.00")
+				ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 				li_X = ls_Data.IndexOf(".")
 				ls_Dollars = ls_Data.Substring(0, li_X)
 				lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1040,7 +1038,7 @@ Public Class IA_655300
 				lo_Form.DrawString(ls_Dollars, ao_BodyFont, lo_BlackBrush, lf_Left + (620 - lf_DollarWidth), lf_Y)
 				lo_Form.DrawString(ls_Cents, ao_BodyFont, lo_BlackBrush, lf_Left + 630, lf_Y)
 				ls_Data = lo_Level.SelectSingleNode("UITaxableWages").InnerText
-				ls_Data = Format(CDec(ls_Data), "0.00")
+				ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 				li_X = ls_Data.IndexOf(".")
 				ls_Dollars = ls_Data.Substring(0, li_X)
 				lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1441,7 +1439,7 @@ Public Class IA_655300
 						lo_Form.DrawString(ls_Data, ao_BodyFont, lo_BlackBrush, lf_X, lf_Y)
 					End If
 					ls_Data = lo_Item.SelectSingleNode("UIWages").InnerText
-					ls_Data = Format(CDec(ls_Data), "0.00")
+					ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 					li_X = ls_Data.IndexOf(".")
 					ls_Dollars = ls_Data.Substring(0, li_X)
 					lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1449,7 +1447,7 @@ Public Class IA_655300
 					lo_Form.DrawString(ls_Dollars, ao_BodyFont, lo_BlackBrush, lf_Left + (620 - lf_DollarWidth), lf_Y)
 					lo_Form.DrawString(ls_Cents, ao_BodyFont, lo_BlackBrush, lf_Left + 630, lf_Y)
 					ls_Data = lo_Item.SelectSingleNode("UITaxableWages").InnerText
-					ls_Data = Format(CDec(ls_Data), "0.00")
+					ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 					li_X = ls_Data.IndexOf(".")
 					ls_Dollars = ls_Data.Substring(0, li_X)
 					lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1465,7 +1463,7 @@ Public Class IA_655300
 				' As on page one, totals are read from the page node, not summed from the rows,
 				' and land inside the totals box at 986.
 				ls_Data = lo_Form1Level.SelectSingleNode("UIWages").InnerText
-				ls_Data = Format(CDec(ls_Data), "0.00")
+				ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 				li_X = ls_Data.IndexOf(".")
 				ls_Dollars = ls_Data.Substring(0, li_X)
 				lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
@@ -1473,7 +1471,7 @@ Public Class IA_655300
 				lo_Form.DrawString(ls_Dollars, ao_BodyFont, lo_BlackBrush, lf_Left + (620 - lf_DollarWidth), lf_Y)
 				lo_Form.DrawString(ls_Cents, ao_BodyFont, lo_BlackBrush, lf_Left + 630, lf_Y)
 				ls_Data = lo_Form1Level.SelectSingleNode("UITaxableWages").InnerText
-				ls_Data = Format(CDec(ls_Data), "0.00")
+				ls_Data = CDec(ls_Data).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 				li_X = ls_Data.IndexOf(".")
 				ls_Dollars = ls_Data.Substring(0, li_X)
 				lf_DollarWidth = lo_Form.MeasureString(ls_Dollars, ao_BodyFont).Width
