@@ -139,17 +139,23 @@ Public Class clsFormW2
 			.DrawString("See instructions for box 12", lo_font, lo_brush, lf_left + 582 + 22, lf_top + (lf_vertical_step * 12) + 3)
 
 			' Instruction for employee
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
+			lo_pen.Dispose()
 			lo_pen = New Drawing.Pen(Drawing.Color.Black)
 			.DrawString("Copy C For EMPLOYEE'S RECORDS. See Notice to", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 37)
 			.DrawString("Employee on back of Copy B.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 50)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 			' The e-file prompt sits under the box at row 25 + 24 and + 36, left of the image
 			' at 620.
 			.DrawString("Safe, accurate,", lo_font, lo_brush, lf_left + 545, lf_top + (lf_vertical_step * 25) + 24)
 			.DrawString("FAST! Use", lo_font, lo_brush, lf_left + 545, lf_top + (lf_vertical_step * 25) + 36)
 			.DrawImage(ao_frmImages.picEFile.Image, lf_left + 620, lf_top + (lf_vertical_step * 25) + 25)
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 			ao_frmImages.Dispose()
 
 		End With
@@ -192,13 +198,19 @@ Public Class clsFormW2
 			.DrawString("See instructions for box 12", lo_font, lo_brush, lf_left + 582 + 22, lf_top + (lf_vertical_step * 12) + 3)
 
 			' Instruction for employee
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
+			lo_pen.Dispose()
 			lo_pen = New Drawing.Pen(Drawing.Color.Black)
 			.DrawString("Copy D For Employer.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 37)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 			.DrawString("For Privacy Act and Paperwork Reduction", lo_font, lo_brush, lf_left + 550, lf_top + (lf_vertical_step * 25) + 20)
 			.DrawString("Act Notice, see back of Copy D.", lo_font, lo_brush, lf_left + 598, lf_top + (lf_vertical_step * 25) + 32)
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 
 		End With
 	End Sub
@@ -232,15 +244,20 @@ Public Class clsFormW2
 
 			.DrawString("22222", lo_font, lo_brush, lf_left + 180, lf_top + 10)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Regular)
 
 			' OMB Number
 			.DrawLine(lo_pen, lf_left + 251, lf_top, lf_left + 251, lf_top + (lf_vertical_step * 2))
 			.DrawString("OMB No. 1545-0008", lo_font, lo_brush, lf_left + 335, lf_top + 17)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
 			' Instruction for employee
 			.DrawString("Copy 1 For State, City or Local Tax Department.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 37)
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 
 
 		End With
@@ -276,9 +293,13 @@ Public Class clsFormW2
 			.DrawString("OMB No. 1545-0008", lo_font, lo_brush, lf_left + 282, lf_top + 17)
 
 			' Instruction for employee
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
 			.DrawString("Copy 2 To Be Filed With Employee's State, City or Local", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 37)
 			.DrawString("Income Tax Return.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 50)
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 		End With
 	End Sub
 
@@ -1182,14 +1203,17 @@ Public Class clsFormW2
 
 			Dim lo_font As Drawing.Font = New Drawing.Font("Arial", 14, FontStyle.Bold)
 			.DrawString("22222", lo_font, lo_brush, lf_left + 165, lf_top + 7)
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Regular)
 			.DrawString("Void", lo_font, lo_brush, lf_left + 260, lf_top + 13)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Regular)
 			.DrawString("For Official Use Only", lo_font, lo_brush, lf_left + 340, lf_top + 5)
 			.DrawString("OMB No. 1545-0008", lo_font, lo_brush, lf_left + 340, lf_top + 17)
 
 			Call clsFormSupport.DrawTriangle(ao_Graphics, lf_left + 445, lf_top + 5, 6)
+			lo_font.Dispose()
 		End With
 
 		Call DrawFormW2_CopyA_Core(ao_Graphics, ao_Offset, as_Year)
@@ -1204,6 +1228,7 @@ Public Class clsFormW2
 
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 			.DrawString("Copy A for Social Security Administration", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 26)
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Regular)
 
 			' The wording is broken by where the copy sits. A copy whose top is above 500 (say
@@ -1218,6 +1243,7 @@ Public Class clsFormW2
 				.DrawString("Form W-3 to the Social Security Administration; photocopies are not acceptable.", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 25) + 36)
 			End If
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 7, FontStyle.Bold)
 
 			' Instruction for employee
@@ -1230,6 +1256,7 @@ Public Class clsFormW2
 
 
 			' OMB number
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 12, FontStyle.Regular)
 			.DrawString("0 0 0 0 / 1 1 5 6", lo_font, lo_brush, lf_left + 365, lf_top + (lf_vertical_step * 25) + 28)
 
@@ -1237,9 +1264,13 @@ Public Class clsFormW2
 			' Only a copy whose top is above 200, the upper copy of the sheet, gets this
 			' warning. It prints 63 units below the box bottom, under the other footer lines.
 			If lf_top < 200 Then
+				lo_font.Dispose()
 				lo_font = New Drawing.Font("Arial", 11.5, FontStyle.Bold)
 				.DrawString("Do Not Cut, Fold, or Staple on This Page", lo_font, lo_brush, lf_left + 240, lf_top + (lf_vertical_step * 25) + 63)
 			End If
+			lo_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 		End With
 	End Sub
 
@@ -1556,6 +1587,7 @@ Public Class clsFormW2
 			' the OMB text at 340.
 			.DrawString(as_Year, lo_font, lo_brush, lf_left + 282, lf_top + 5)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 6, FontStyle.Regular)
 			.DrawString("OMB No.", lo_font, lo_brush, lf_left + 340, lf_top + 3)
 			.DrawString("1545-0008", lo_font, lo_brush, lf_left + 340, lf_top + 12)
@@ -1666,8 +1698,13 @@ Public Class clsFormW2
 			' 280 units.
 			.DrawString("Dept. of the Treasury - IRS", lo_font, lo_brush, lf_left + 280, lf_top + (lf_vertical_step * 19) + 2)
 
+			lo_font.Dispose()
 			lo_font = New Drawing.Font("Arial", 8, FontStyle.Bold)
 			.DrawString("Form W-2 Wage and Tax Statement", lo_font, lo_brush, lf_left, lf_top + (lf_vertical_step * 19) + 2)
+			lo_font.Dispose()
+			lo_small_font.Dispose()
+			lo_pen.Dispose()
+			lo_brush.Dispose()
 
 		End With
 		Return
