@@ -465,6 +465,43 @@ Public Class TaxFormsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Under a culture with a decimal comma the report classes write the amounts with
+  ''' Format(value, "0.00"), as "4500,00"; the forms still draw them split into dollars and cents.
+  ''' </summary>
+  <Theory>
+  <InlineData("AZ_UC018", 0)>
+  <InlineData("AZ_UC020", 1)>
+  <InlineData("IA_655300", 1)>
+  <InlineData("IA_655300", 2)>
+  Public Sub FormsDrawAmountsUnderADecimalCommaCulture(ByVal as_Form As String, ByVal ai_Page As Integer)
+    Dim lo_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Try
+      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+      Dim lo_Data As XmlDocument = StateReport()
+      For Each lo_Node As XmlNode In lo_Data.SelectNodes("//*[not(*)]")
+        If System.Text.RegularExpressions.Regex.IsMatch(lo_Node.InnerText, "^\d+\.\d+$") Then
+          lo_Node.InnerText = Format(Decimal.Parse(lo_Node.InnerText, Globalization.CultureInfo.InvariantCulture), "0.00")
+        End If
+      Next
+      Assert.True(DrawPage(as_Form, "Print", ai_Page, FormSupport.PrintOption.FormAndData, lo_Data) > 100)
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = lo_Culture
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The shaded title band of the first section of the Alabama transmittal lies inside the inner
+  ''' frame, whose top line and left edge stay black over it.
+  ''' </summary>
+  <Fact>
+  Public Sub ALXmitFormInnerFrameShowsOverTheTitleBand()
+    Using lo_Page As Bitmap = RenderPage("AL_XmitForm", "Print", 1, FormSupport.PrintOption.FormOnly, New XmlDocument())
+      Assert.True(lo_Page.GetPixel(400, 153).R < 100, "top line " & lo_Page.GetPixel(400, 153).ToString())
+      Assert.True(lo_Page.GetPixel(58, 165).R < 100, "left edge " & lo_Page.GetPixel(58, 165).ToString())
+    End Using
+  End Sub
+
   ' Schedule B's amount field of a day: months 235 apart from Y 290, four columns of eight days
   ' 155 apart from X 80, rows 27 apart; the data is drawn 2 left and 17 up from the offsets.
   Private Shared Function DayCell(ByVal ai_Month As Integer, ByVal ai_Day As Integer) As Rectangle
