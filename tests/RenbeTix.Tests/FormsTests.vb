@@ -75,4 +75,50 @@ Public Class FormsTests
     End Using
   End Sub
 
+
+  ''' <summary>
+  ''' Form 940 page 2, Part II line 5 takes the amount from Part I, line 7 (the total page 1 says
+  ''' goes there): the label on the page is that text in the 9-point font at its place.
+  ''' </summary>
+  <Fact>
+  Public Sub Form940Line5PointsToPartILine7()
+    Using lo_Page As New Bitmap(850, 1100), lo_Label As New Bitmap(850, 1100)
+      Using lo_Graphics As Graphics = Graphics.FromImage(lo_Page)
+        lo_Graphics.Clear(Color.White)
+        clsForm940.DrawForm940_Page2(lo_Graphics, New Point(0, 0), "2006")
+      End Using
+      Using lo_Graphics As Graphics = Graphics.FromImage(lo_Label), lo_Font As New Font("Arial", 9, FontStyle.Regular)
+        lo_Graphics.Clear(Color.White)
+        ' Page 2 origin (15, 6); the label sits at x + 36, y + 20 + 20 rows of 16.66667.
+        lo_Graphics.DrawString("Enter the amount from Part I, line 7:", lo_Font, Brushes.Black, 15 + 36, 6 + 20 + (16.66667F * 20))
+      End Using
+
+      ' The label's line, up to where its dotted leader starts at x 255.
+      Dim li_Differ As Integer
+      For li_X As Integer = 48 To 245
+        For li_Y As Integer = 357 To 375
+          If lo_Page.GetPixel(li_X, li_Y).ToArgb <> lo_Label.GetPixel(li_X, li_Y).ToArgb Then li_Differ += 1
+        Next
+      Next
+      Assert.True(DarkPixels(lo_Label, New Rectangle(48, 357, 198, 19)) > 100)
+      Assert.Equal(0, li_Differ)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Schedule H page 2, line 15 has its dotted leader between the end of its text and the
+  ''' entry box at x 465.
+  ''' </summary>
+  <Fact>
+  Public Sub ScheduleHLine15HasItsDottedLeader()
+    Using lo_Page As New Bitmap(850, 1100)
+      Using lo_Graphics As Graphics = Graphics.FromImage(lo_Page)
+        lo_Graphics.Clear(Color.White)
+        clsScheduleH.DrawScheduleH_Page2(lo_Graphics, New Point(0, 0), "2006")
+      End Using
+      ' Row 13 (y 15 + 13 rows of 16.66667), right of the text ending near x 430.
+      Assert.True(DarkPixels(lo_Page, New Rectangle(434, 232, 29, 17)) > 0)
+    End Using
+  End Sub
+
 End Class
