@@ -231,6 +231,9 @@ Public Class CheckTests
             Assert.Equal(15, lo_OfferedMICR.Count)
             Assert.DoesNotContain("", lo_OfferedMICR.Select(Function(i) i.Display))
             DropElement(f, cEnumB.CkElement.Payee, 100, 40)
+            ' The dropped element is selected; its spin boxes show the drop point in block units.
+            Assert.Equal(120D, Ctl(Of NumericUpDown)(f, "nudX").Value)
+            Assert.Equal(48D, Ctl(Of NumericUpDown)(f, "nudY").Value)
             DropElement(f, CType(lo_Offered.Single(Function(i) i.Display = "Bank Name and Address").Id, cEnumB.CkElement), 300, 40)
             DropElement(f, CType(lo_OfferedMICR.Single(Function(i) i.Display = "Signature Line").Id, cEnumB.CkElement), 300, 120)
             Dim lo_Elements As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
@@ -243,6 +246,19 @@ Public Class CheckTests
               ClickLabel(lo_Label)
               Ctl(Of Button)(f, "btnDelete").PerformClick()
             Next
+            Ctl(Of Button)(f, "btnOK").PerformClick()
+          End Sub, lo_Failures)
+        Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
+        Assert.Empty(lo_Failures)
+
+        ' Reopened, the check block takes the bank name again and loses it again.
+        ClickLabel(lo_BlockLabels(0))
+        WhenShown(Of frmCkEdit_BlockEdit)(
+          Sub(f)
+            Dim lo_Before As List(Of Label) = Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel")
+            DropElement(f, CType(Offered(f, "lstPrime").Single(Function(i) i.Display = "Bank Name and Address").Id, cEnumB.CkElement), 300, 40)
+            ClickLabel(Labels(Ctl(Of Panel)(f, "pnl"), "ElementLabel").Except(lo_Before).Single())
+            Ctl(Of Button)(f, "btnDelete").PerformClick()
             Ctl(Of Button)(f, "btnOK").PerformClick()
           End Sub, lo_Failures)
         Ctl(Of Button)(lo_Layout, "btnModify").PerformClick()
@@ -284,6 +300,8 @@ Public Class CheckTests
         Dim lo_Item As cListItem = ItemNamed(Ctl(Of ListBox)(lo_Sel, "lst").Items, "Check And Stub")
         Dim lo_Style As New cCkStyle(lo_Program.Connection, lo_Item.Id)
         Assert.Equal(cEnum.RecordType.User, lo_Style.RecordType)
+        ' The message block was added and deleted again.
+        Assert.False(lo_Style.HasMessage)
         Dim lo_Blocks As List(Of cCkBlock) = lo_Style.BlockAL.Cast(Of cCkBlock).ToList()
         Assert.Equal({CInt(cEnumB.CkBlock.Check), CInt(cEnumB.CkBlock.Stub)}, lo_Blocks.Select(Function(b) CInt(b.Identifier)))
         Assert.Equal({0, 1}, lo_Blocks.Select(Function(b) b.Slot))
@@ -297,6 +315,31 @@ Public Class CheckTests
     Finally
       lo_Primary.Close()
     End Try
+  End Sub
+
+  ''' <summary>
+  ''' A style as Export writes it to XML and Import reads it back: each block read back has the
+  ''' geometry of its own kind, by which the block editor and the check printer draw it.
+  ''' </summary>
+  <Fact>
+  Public Sub BlocksOfAStyleReadBackFromItsExportKeepTheGeometryOfTheirKind()
+    Dim lo_Program As cProgram = NewProgram()
+    Dim lo_Serializer As New Xml.Serialization.XmlSerializer(GetType(cCkStyle))
+    Dim lo_Kinds As New List(Of cEnumB.CkBlock)
+    For Each lo_Item As cListItem In cGenB.StyleNames(lo_Program.Connection, True)
+      Dim lo_Style As New cCkStyle(lo_Program.Connection, lo_Item.Id)
+      Dim lo_Read As cCkStyle
+      Using lo_Stream As New IO.MemoryStream
+        lo_Serializer.Serialize(lo_Stream, lo_Style)
+        lo_Stream.Position = 0
+        lo_Read = CType(lo_Serializer.Deserialize(lo_Stream), cCkStyle)
+      End Using
+      Dim lo_Geometry As Func(Of cCkBlock, Object) =
+        Function(b) Tuple.Create(b.Identifier, b.BaseLeft, b.BaseTop, b.BaseWidth, b.BaseHeight, b.BaseRight, b.BasePerf)
+      Assert.Equal(lo_Style.BlockAL.Cast(Of cCkBlock).Select(lo_Geometry), lo_Read.BlockAL.Cast(Of cCkBlock).Select(lo_Geometry))
+      lo_Kinds.AddRange(lo_Read.BlockAL.Cast(Of cCkBlock).Select(Function(b) b.Identifier))
+    Next
+    Assert.Contains(cEnumB.CkBlock.ZCheck, lo_Kinds)
   End Sub
 
   ''' <summary>
