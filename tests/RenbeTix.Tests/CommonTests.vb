@@ -1,3 +1,4 @@
+Imports System.Data.OleDb
 Imports System.IO
 Imports System.Windows.Forms
 Imports RenbeTix.Common
@@ -68,6 +69,30 @@ Public Class CommonTests
     Assert.Equal(1.46, lo_Program.DbVersion)
     lo_Program.SaveSetting("Program", "Version", "3.06.0103")
     Assert.Equal(3.06, lo_Program.DbVersion)
+  End Sub
+
+  ''' <summary>A user loaded and saved again keeps the place in the user list stored for it.</summary>
+  <Fact>
+  Public Sub AUserSavedAgainKeepsItsListPosition()
+    Dim lo_Program As New cProgram
+
+    lo_Program.Persisted.JETCommonFolder = NewCommonFolder()
+    Assert.True(lo_Program.SetCmnConnection())
+    Dim lo_CMD As New OleDbCommand("UPDATE aUser SET ListPosition = ? WHERE Id = ?", lo_Program.Connection)
+    lo_CMD.Parameters.AddWithValue("@ListPosition", 5)
+    lo_CMD.Parameters.AddWithValue("@Id", 1)
+    lo_Program.Connection.Open()
+    Assert.Equal(1, lo_CMD.ExecuteNonQuery())
+    lo_Program.Connection.Close()
+
+    Dim lo_User As New cUser(1, lo_Program.Connection)
+    lo_User.Save(lo_Program.Connection)
+
+    lo_CMD = New OleDbCommand("SELECT ListPosition FROM aUser WHERE Id = ?", lo_Program.Connection)
+    lo_CMD.Parameters.AddWithValue("@Id", 1)
+    lo_Program.Connection.Open()
+    Assert.Equal(5, CInt(lo_CMD.ExecuteScalar()))
+    lo_Program.Connection.Close()
   End Sub
 
   <Fact>
