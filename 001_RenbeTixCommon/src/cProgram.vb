@@ -115,7 +115,7 @@ Public Class cProgram
               "Data Source =" & Persisted.SQLServer & ";Initial Catalog = N06"
             Else
                 ls_ConStr = "Provider=SQLOLEDB.1;Persist Security Info=False;" & _
-                  "User ID=" & Persisted.SQLUserName & ";Password=" & Persisted.SQLPassword & ";" & _
+                  "User ID=""" & Replace(Persisted.SQLUserName, """", """""") & """;Password=""" & Replace(Persisted.SQLPassword, """", """""") & """;" & _
                   "Data Source=" & Persisted.SQLServer & ";Initial Catalog = N06"
             End If
         Else

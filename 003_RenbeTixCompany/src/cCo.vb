@@ -190,7 +190,7 @@ Public Class cCo
                "Data Source=" & ms_SQLServer & ";Initial Catalog = " & as_Database
       Else
         Return "Provider=SQLOLEDB.1;Persist Security Info=False;" & _
-               "User ID=" & ms_SQLUserName & ";Password=" & ms_SQLPassword & ";" & _
+               "User ID=""" & Replace(ms_SQLUserName, """", """""") & """;Password=""" & Replace(ms_SQLPassword, """", """""") & """;" & _
                "Data Source=" & ms_SQLServer & ";Initial Catalog = " & as_Database
       End If
     Else

@@ -177,9 +177,9 @@ Partial Public Class cDbCompany
             ' *** User ID and Password ***
             ls_ConnectString = "Provider=SQLOLEDB.1;" & _
                "Persist Security Info=False;" & _
-               "User ID=" & ao_SQLSetup.UserName & _
-               ";Password=" & ao_SQLSetup.Password & _
-               ";Data Source=" & ao_SQLSetup.ServerName & ";"
+               "User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & _
+               """;Password=""" & Replace(ao_SQLSetup.Password, """", """""") & _
+               """;Data Source=" & ao_SQLSetup.ServerName & ";"
          End If
 
 

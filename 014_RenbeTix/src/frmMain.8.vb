@@ -372,8 +372,8 @@ Partial Public Class frmMain
 
                         Else
                             ls_ConnectionString = "Provider=SQLOLEDB.1;Persist Security Info=False;" & _
-                              "User ID=" & go_Program.Persisted.SQLUserName & ";" & _
-                              "Password=" & go_Program.Persisted.SQLPassword & ";" & _
+                              "User ID=""" & Replace(go_Program.Persisted.SQLUserName, """", """""") & """;" & _
+                              "Password=""" & Replace(go_Program.Persisted.SQLPassword, """", """""") & """;" & _
                               "Data Source=" & go_Program.Persisted.SQLServer
                         End If
 

@@ -23,7 +23,7 @@ Public Class clsConNemesis_Support
             If ao_SQLSetup.PasswordOption = True Then
                 l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Integrated Security=SSPI;Persist Security Info=False;Data Source=" & ao_SQLSetup.ServerName
             Else
-                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=" & ao_SQLSetup.UserName & ";Password=" & ao_SQLSetup.Password & ";Data Source=" & ao_SQLSetup.ServerName
+                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & """;Password=""" & Replace(ao_SQLSetup.Password, """", """""") & """;Data Source=" & ao_SQLSetup.ServerName
             End If
 
             'open the connection
@@ -137,7 +137,7 @@ Public Class clsConNemesis_Support
             If ao_SQLSetup.PasswordOption = True Then
                 l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Integrated Security=SSPI;Persist Security Info=False;Data Source=" & ao_SQLSetup.ServerName
             Else
-                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=" & ao_SQLSetup.UserName & ";Password=" & ao_SQLSetup.Password & ";Data Source=" & ao_SQLSetup.ServerName
+                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & """;Password=""" & Replace(ao_SQLSetup.Password, """", """""") & """;Data Source=" & ao_SQLSetup.ServerName
             End If
 
             'open the connection
@@ -213,7 +213,7 @@ Public Class clsConNemesis_Support
             If ao_SQLSetup.PasswordOption = True Then
                 l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Integrated Security=SSPI;Persist Security Info=False;Data Source=" & ao_SQLSetup.ServerName
             Else
-                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=" & ao_SQLSetup.UserName & ";Password=" & ao_SQLSetup.Password & ";Data Source=" & ao_SQLSetup.ServerName
+                l_ConString = "Provider=SQLOLEDB.1;Persist Security Info=False;Persist Security Info=False;User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & """;Password=""" & Replace(ao_SQLSetup.Password, """", """""") & """;Data Source=" & ao_SQLSetup.ServerName
             End If
 
             'open the connection
