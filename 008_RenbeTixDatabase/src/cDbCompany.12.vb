@@ -344,9 +344,10 @@ Partial Public Class cDbCompany
             Fix_CoDedFlags(ao_CNN, li_Id, le_PatternType)
 
         Catch ex As Exception
-            ' Any failure is shown to the user and not passed on. The caller gets no signal, and
-            ' the flag fixes are skipped when the insert throws.
+            ' Any failure is shown to the user and then passed on to the caller. The flag fixes
+            ' are skipped when the insert throws.
             MsgBox(ex.ToString)
+            Throw
         End Try
 
     End Sub

@@ -2720,10 +2720,11 @@ Partial Public Class cDbCompany
 			Fix_CoDedFlags(ao_CNN, ll_Id, le_PatternType)
 
 		Catch ex As Exception
-			' The exception is shown and then swallowed. The caller gets no sign of whether the
-			' row was added. Errors from Find_NextIdCoDed and Find_IdCoDpoLine, which run before
-			' the Try, are not caught here and reach the caller.
+			' The exception is shown and then rethrown to the caller. Errors from Find_NextIdCoDed
+			' and Find_IdCoDpoLine, which run before the Try, are not caught here and reach the
+			' caller.
 			MsgBox(ex.ToString)
+			Throw
 		End Try
 
 	End Sub

@@ -56,9 +56,9 @@ Partial Public Class cDbCompany
             lo_DA.Update(lo_DT)
 
         Catch ex As Exception
-            ' The error is shown, not rethrown, so the caller carries on as if the insert had
-            ' worked.
+            ' The error is shown and then rethrown, so the caller does not carry on.
             MsgBox(ex.ToString())
+            Throw
         End Try
 
     End Sub
@@ -66,8 +66,8 @@ Partial Public Class cDbCompany
 
 #Region " a3Co "
     ''' <summary>
-    ''' Adds one row of default invoice options to aCoInvOpt; errors are only shown in a message
-    ''' box.
+    ''' Adds one row of default invoice options to aCoInvOpt; errors are shown in a message box
+    ''' and then rethrown.
     ''' </summary>
     Private Shared Sub FillCoInvOpt(ByRef ao_CNN As OleDbConnection)
         Try
@@ -136,6 +136,7 @@ Partial Public Class cDbCompany
 
         Catch ex As Exception
             MsgBox(ex.ToString())
+            Throw
         End Try
 
     End Sub

@@ -491,7 +491,7 @@ Partial Public Class cDbCompany
 
   ''' <summary>
   ''' Adds two check account rows to aCkAct: a "&lt;None&gt;" placeholder at ListPosition 0 and the
-  ''' payroll checking account at ListPosition 1. Errors are shown in a message box and not
+  ''' payroll checking account at ListPosition 1. Errors are shown in a message box and then
   ''' rethrown.
   ''' </summary>
   Private Shared Sub FillCkAct(ByRef ao_CNN As OleDbConnection)
@@ -617,6 +617,7 @@ Partial Public Class cDbCompany
 
     Catch Ex As Exception
       MsgBox(Ex.ToString)
+      Throw
 
     End Try
 
