@@ -91,6 +91,11 @@ Public Class DatabaseTests
     Assert.Equal(0, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aDefInvItmSetup WHERE IdMaster NOT IN (SELECT Id FROM aMasterBillItem)")))
     Assert.True(CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aDefInvItmSetup")) > 0)
     Assert.Equal(1, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aInvOpt")))
+    ' The Balance Brought Forward default line figures as its master billing item does.
+    Dim lo_BBF As DataRow = New OleDbDataAdapter("SELECT aDefInvItmSetup.Calc, aMasterBillItem.Calc FROM aDefInvItmSetup INNER JOIN aMasterBillItem ON aDefInvItmSetup.IdMaster = aMasterBillItem.Id WHERE aMasterBillItem.Title = 'Balance Brought Forward'", lo_CNN).FillTable().Rows.Cast(Of DataRow).Single()
+    Assert.Equal(CInt(lo_BBF(1)), CInt(lo_BBF(0)))
+    ' Each check style has its own style code.
+    Assert.Equal(CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aCkStyle")), CInt(Scalar(lo_CNN, "SELECT COUNT(DISTINCT SStyle) FROM aCkStyle")))
     lo_CNN.Close()
 
     Dim lo_Styles As ArrayList = cGenB.StyleNames(lo_CNN, True)
@@ -200,6 +205,9 @@ Public Class DatabaseTests
       Assert.Equal(16, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aCoCustom")))
       Assert.True(CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aRpController")) > 0)
       Assert.True(CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aRpItem")) > 0)
+      ' Report 350's blank cell closes its first line (line 0, column 6); line 1 has no column 6.
+      Assert.Equal(1, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aRpItem WHERE RpIdentifier = 350 AND LinNumber = 0 AND ColNumber = 6")))
+      Assert.Equal(0, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aRpItem WHERE RpIdentifier = 350 AND LinNumber = 1 AND ColNumber = 6")))
 
       ' The payroll checking account loads as the program loads it and carries the options a new
       ' account gets.
@@ -229,6 +237,40 @@ Public Class DatabaseTests
     Assert.True(File.Exists(Path.Combine(ls_Folder, "Acme.D06")))
     Assert.Equal(Enumerable.Range(1, 73), lo_Steps)
     AssertCompanyDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_FileSpec, "Acme's Shop")
+
+    ' Minnesota's taxes added to the company give its unemployment payee one LB amount line.
+    Using lo_CNN As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_FileSpec)
+      lo_CNN.Open()
+      cDbCompany.AddStateTaxes(lo_CNN, "MN")
+      Assert.Equal(1, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aCoDpoLine INNER JOIN aCoDpo ON aCoDpoLine.IdCoDpo = aCoDpo.Id WHERE aCoDpo.TaxState = 'MN' AND aCoDpoLine.Anchor = " & CInt(cEnum.DpoLineAnchor.DPO__UI_LB_AMOUNT))))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The 5.01.02 and 5.01.04 update steps on the employees of a company: one not terminated (no
+  ''' termination date) and with no switches, and one with the POI check bits (5 and 6) set.
+  ''' </summary>
+  <Fact>
+  Public Sub UpdateStepsFillEveryEmployeesMonthsAndClearEveryEmployeesCheckBits()
+    Dim ls_FileSpec As String = NewFolder() & "\Acme"
+    Assert.Equal(cEnumB.NewCoStatus.NoError, New cDbCompany().CreateJet("Acme Shop", "6.0", ls_FileSpec))
+    Using lo_CNN As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_FileSpec)
+      lo_CNN.Open()
+      For Each lo_Switches As Object In {DBNull.Value, "FF"}
+        Dim lo_Cmd As New OleDbCommand("INSERT INTO aEm (DateHired, IsTerminated, DateTerminated, Switches) VALUES (?, ?, NULL, ?)", lo_CNN)
+        lo_Cmd.Parameters.AddWithValue("@DateHired", #1/2/2005#)
+        lo_Cmd.Parameters.AddWithValue("@IsTerminated", False)
+        lo_Cmd.Parameters.AddWithValue("@Switches", lo_Switches)
+        lo_Cmd.ExecuteNonQuery()
+      Next
+
+      cDbCompany.Update_05_0102_SetEmployees(lo_CNN)
+      cDbCompany.Update_05_0104(lo_CNN)
+
+      ' Hired last year and not terminated: employed every month of the year.
+      Assert.Equal(2, CInt(Scalar(lo_CNN, "SELECT COUNT(*) FROM aEm WHERE MonthlyEmployment = 'FFFF'")))
+      Assert.Equal("F9", CStr(Scalar(lo_CNN, "SELECT Switches FROM aEm WHERE Switches IS NOT NULL")))
+    End Using
   End Sub
 
   <Fact>
