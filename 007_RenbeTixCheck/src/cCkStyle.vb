@@ -116,6 +116,7 @@ Public Class cCkStyle
       Dim lo_Data As cCkBlock
 
       ao_CNN.Open()
+      Try
       ' With Id 0 the query returns no rows, but it still gives the table schema for NewRow and
       ' for the command builder.
       ls_SQL = "SELECT TOP 1 * FROM aCkStyle " & _
@@ -161,7 +162,9 @@ Public Class cCkStyle
          End If
       Next
 
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Sub
 
    ''' <summary>
@@ -171,12 +174,15 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "DELETE FROM aCkStyle " & _
                            "WHERE Id = " & CStr(mi_Id)
       lo_CMD.ExecuteNonQuery()
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Sub
 
    Public Shared Function FindId(ByVal ao_CNN As OleDb.OleDbConnection, _
@@ -184,6 +190,7 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "SELECT Id FROM aCkStyle " & _
@@ -198,7 +205,9 @@ Public Class cCkStyle
       Else
          FindId = 0
       End If
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Function
 
    Public Shared Function GetIsMICRFromId(ByVal ao_CNN As OleDb.OleDbConnection, _
@@ -206,13 +215,16 @@ Public Class cCkStyle
       Dim lo_CMD As OleDb.OleDbCommand
 
       ao_CNN.Open()
+      Try
       lo_CMD = New OleDb.OleDbCommand
       lo_CMD.Connection = ao_CNN
       lo_CMD.CommandText = "SELECT IsMICR FROM aCkStyle " & _
                            "WHERE Id = " & CStr(ai_Id)
       ' If no row matches, Nothing converts to False.
       GetIsMICRFromId = lo_CMD.ExecuteScalar
-      ao_CNN.Close()
+      Finally
+         ao_CNN.Close()
+      End Try
    End Function
 #End Region
 

@@ -88,7 +88,6 @@ Partial Public Class cDbCompany
 
             Select Case ae_Anchor
                 Case DedAnchor.Anchor90_WithholdingTax
-                    mi_IdStateWH = li_Id
 
                     ldr_Row("Id") = li_Id
                     ldr_Row("IdCoDpoLine") = li_IdCoDpoLine
@@ -217,7 +216,6 @@ Partial Public Class cDbCompany
                     ldr_Row("ModCodeE") = DedModCodeE.Protected
 
                 Case DedAnchor.Anchor93_UnempInsemp
-                    mi_IdStateUI = li_Id
 
                     ldr_Row("Id") = li_Id
                     ldr_Row("IdCoDpoLine") = li_IdCoDpoLine
@@ -336,15 +334,20 @@ Partial Public Class cDbCompany
             ldt_Data.Rows.Add(ldr_Row)
             ldar_Adapter.Update(ldt_Data)
 
+            ' The shared Ids are set only once the row has been written.
+            If ae_Anchor = DedAnchor.Anchor90_WithholdingTax Then mi_IdStateWH = li_Id
+            If ae_Anchor = DedAnchor.Anchor93_UnempInsemp Then mi_IdStateUI = li_Id
+
             ' The flags are fixed only after the insert succeeds. Both calls use le_PatternType
             ' from the first Select, not the PatternType stored on the row.
             Fix_CoIncFlags(ao_CNN, li_Id, le_PatternType)
             Fix_CoDedFlags(ao_CNN, li_Id, le_PatternType)
 
         Catch ex As Exception
-            ' Any failure is shown to the user and not passed on. The caller gets no signal, and
-            ' the flag fixes are skipped when the insert throws.
+            ' Any failure is shown to the user and then passed on to the caller. The flag fixes
+            ' are skipped when the insert throws.
             MsgBox(ex.ToString)
+            Throw
         End Try
 
     End Sub

@@ -373,7 +373,7 @@ Partial Public Class cDbCompany
 
   ''' <summary>
   ''' Adds the four default leave types to aCoLv in one Update, with ListPosition 1 to 4. Any error
-  ''' is shown in a message box and not rethrown, so the caller carries on as if it succeeded.
+  ''' is shown in a message box and then rethrown, so the caller does not carry on.
   ''' </summary>
   Private Shared Sub FillLvType(ByRef ao_CNN As OleDbConnection)
     Dim Ol_CmdB As OleDbCommandBuilder, Ol_Dr As DataRow, Ol_Da As OleDbDataAdapter
@@ -463,6 +463,7 @@ Partial Public Class cDbCompany
 
     Catch Ex As Exception
       MsgBox(Ex.ToString)
+      Throw
 
     End Try
 
@@ -490,7 +491,7 @@ Partial Public Class cDbCompany
 
   ''' <summary>
   ''' Adds two check account rows to aCkAct: a "&lt;None&gt;" placeholder at ListPosition 0 and the
-  ''' payroll checking account at ListPosition 1. Errors are shown in a message box and not
+  ''' payroll checking account at ListPosition 1. Errors are shown in a message box and then
   ''' rethrown.
   ''' </summary>
   Private Shared Sub FillCkAct(ByRef ao_CNN As OleDbConnection)
@@ -616,6 +617,7 @@ Partial Public Class cDbCompany
 
     Catch Ex As Exception
       MsgBox(Ex.ToString)
+      Throw
 
     End Try
 

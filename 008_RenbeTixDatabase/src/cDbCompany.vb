@@ -122,6 +122,7 @@ Partial Public Class cDbCompany
 
       Catch ex As Exception
          MessageBox.Show(ex.ToString)
+         Return cEnumB.NewCoStatus.JetFileCreateFailure
       Finally
          If lo_Connection.State = ConnectionState.Open Then lo_Connection.Close()
       End Try
@@ -160,6 +161,7 @@ Partial Public Class cDbCompany
       Next
 
 
+      Dim lo_Cn As OleDbConnection = Nothing
       Try
          Dim ls_ConnectString As String
 
@@ -175,13 +177,13 @@ Partial Public Class cDbCompany
             ' *** User ID and Password ***
             ls_ConnectString = "Provider=SQLOLEDB.1;" & _
                "Persist Security Info=False;" & _
-               "User ID=" & ao_SQLSetup.UserName & _
-               ";Password=" & ao_SQLSetup.Password & _
-               ";Data Source=" & ao_SQLSetup.ServerName & ";"
+               "User ID=""" & Replace(ao_SQLSetup.UserName, """", """""") & _
+               """;Password=""" & Replace(ao_SQLSetup.Password, """", """""") & _
+               """;Data Source=" & ao_SQLSetup.ServerName & ";"
          End If
 
 
-         Dim lo_Cn As New OleDbConnection(ls_ConnectString)
+         lo_Cn = New OleDbConnection(ls_ConnectString)
          lo_Cn.Open()
 
          Dim ls_SQL As String
@@ -217,6 +219,8 @@ Partial Public Class cDbCompany
       Catch ex As Exception
          MessageBox.Show(ex.ToString)
          Return cEnumB.NewCoStatus.DatabaseError
+      Finally
+         If lo_Cn IsNot Nothing Then lo_Cn.Dispose()
       End Try
 
    End Function
