@@ -75,7 +75,6 @@ Public Class FormsTests
     End Using
   End Sub
 
-
   ''' <summary>
   ''' Form 940 page 2, Part II line 5 takes the amount from Part I, line 7 (the total page 1 says
   ''' goes there): the label on the page is that text in the 9-point font at its place.
