@@ -92,9 +92,11 @@ Public Class FL_UCT6
                 lo_Font = New Font("Arial", 12, FontStyle.Bold)
                 lf_X = l_X + 322 : lf_Y = l_Y + 60
                 g.DrawString("Employer's Quarterly Report", lo_Font, lo_Brush, lf_X, lf_Y)
+                lo_Font.Dispose()
 
         End Select
 
+        lo_Black.Dispose() : lo_BoldBlack.Dispose() : lo_LtBlack.Dispose() : lo_Brush.Dispose()
         g = Nothing
 
     End Sub
