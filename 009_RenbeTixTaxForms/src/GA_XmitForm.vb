@@ -77,11 +77,13 @@ Public Class GA_XmitForm
                 lf_X = l_X + 230 : lf_Y = l_Y + 80
                 g.DrawString("MAGNETIC MEDIA TRANSMITTAL INFORMATION", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 380 : lf_Y = l_Y + 100
                 ' The date is the day of printing, not a value read from the data.
                 g.DrawString(Format(Today, "MM/dd/yyyy"), lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 50 : lf_Y = l_Y + 150
                 g.DrawString("TRANSMITTER:", lo_Font, lo_Brush, lf_X, lf_Y)
@@ -92,6 +94,7 @@ Public Class GA_XmitForm
                 lf_X = l_X + 50 : lf_Y = l_Y + 270
                 g.DrawString("MEDIA:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Regular)
                 lf_X = l_X + 200 : lf_Y = l_Y + 270
                 g.DrawString("Media Type:", lo_Font, lo_Brush, lf_X, lf_Y)
@@ -99,10 +102,12 @@ Public Class GA_XmitForm
                 lf_X = l_X + 200 : lf_Y = l_Y + 285
                 g.DrawString("Test Media:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 50 : lf_Y = l_Y + 315
                 g.DrawString("SUMMARY:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Regular)
                 lf_X = l_X + 200 : lf_Y = l_Y + 315
                 g.DrawString("Total Employers:", lo_Font, lo_Brush, lf_X, lf_Y)
@@ -113,10 +118,12 @@ Public Class GA_XmitForm
                 lf_X = l_X + 200 : lf_Y = l_Y + 345
                 g.DrawString("Includes N Records:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 50 : lf_Y = l_Y + 375
                 g.DrawString("MAIL TO:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Regular)
                 lf_X = l_X + 200 : lf_Y = l_Y + 375
                 g.DrawString("Georgia Department of Labor", lo_Font, lo_Brush, lf_X, lf_Y)
@@ -142,6 +149,7 @@ Public Class GA_XmitForm
                 lf_X = l_X + 500 : lf_Y = l_Y + 405
                 g.DrawString("Email: magneticmedia@dol.state.ga.us", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 50 : lf_Y = l_Y + 470
                 ' Column X positions 50, 350, 450, 550 and 650 are repeated in the row loop
@@ -160,6 +168,7 @@ Public Class GA_XmitForm
 
                 lf_X = l_X + 650 : lf_Y = l_Y + 470
                 g.DrawString("Wages", lo_Font, lo_Brush, lf_X, lf_Y)
+                lo_Font.Dispose()
 
         End Select
 
@@ -265,6 +274,9 @@ Public Class GA_XmitForm
 
         End Select
 
+        lo_Black.Dispose()
+        lo_Brush.Dispose()
+
         ' This clears the local reference only; it does not dispose the surface.
         g = Nothing
 
@@ -316,6 +328,7 @@ Public Class GA_XmitForm
                 lf_X = l_X + 230 : lf_Y = l_Y + 80
                 g.DrawString("MAGNETIC MEDIA TRANSMITTAL INFORMATION", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 10, FontStyle.Bold)
                 lf_X = l_X + 50 : lf_Y = l_Y + 110
                 ' These column positions match page 1 and the row loop below, so keep all
@@ -333,6 +346,7 @@ Public Class GA_XmitForm
 
                 lf_X = l_X + 650 : lf_Y = l_Y + 110
                 g.DrawString("Wages", lo_Font, lo_Brush, lf_X, lf_Y)
+                lo_Font.Dispose()
 
         End Select
 
@@ -378,6 +392,9 @@ Public Class GA_XmitForm
                 Next
 
         End Select
+
+        lo_Black.Dispose()
+        lo_Brush.Dispose()
 
         g = Nothing
 
