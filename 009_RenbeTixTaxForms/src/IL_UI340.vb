@@ -72,7 +72,7 @@ Public Class IL_UI340
     Dim lo_BrushM As Brush
 
     Dim lo_FontSmallBold As Font
-    Dim lo_Font As Font
+    Dim lo_Font As Font = Nothing
 
     Dim lo_Nodes As XmlNodeList
     Dim lo_Node As XmlNode
@@ -122,44 +122,44 @@ Public Class IL_UI340
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 690)
 
           'Illinois Department of Employment Security
-          lo_Font = New Font("Arial", 6.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 164
           lf_YTo = lf_YFrom + 56
           .DrawString("STATE OF ILLINOIS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.5, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.5, FontStyle.Bold))
           lf_XTo = lf_XFrom + 252
           lf_YTo = lf_YFrom + 56
           .DrawString("Department of Employment Security", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.5, FontStyle.Regular))
           lf_XTo = lf_XFrom + 164
           lf_YTo = lf_YFrom + 68
           .DrawString("33 South State Street, Chicago, IL 60603-2802", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 8.4, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 8.4, FontStyle.Bold))
           lf_XTo = lf_XFrom + 445
           lf_YTo = lf_YFrom + 56
           .DrawString("EMPLOYER'S CONTRIBUTION AND WAGE REPORT", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.5, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.5, FontStyle.Bold))
           lf_XTo = lf_XFrom + 904
           lf_YTo = lf_YFrom + 56
           .DrawString("Page No. 1 of _______ Pages", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.5, FontStyle.Regular))
           lf_XTo = lf_XFrom + 773
           lf_YTo = lf_YFrom + 68
           .DrawString("Do Not include wage corrections for a prior quarter in this report.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.5, FontStyle.Bold))
           lf_XTo = lf_XFrom + 328
           lf_YTo = lf_YFrom + 79
           ' This notice is drawn in magenta, which is the only use of lo_BrushM.
           .DrawString("(Employers with 250 or more employees in the previous calendar year must file via magnetic media.)", lo_Font, lo_BrushM, lf_XTo, lf_YTo)
 
           'Print the Agency's data information
-          lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.5, FontStyle.Regular))
           lf_XTo = lf_XFrom + 164
           lf_YTo = lf_YFrom + 120
           .DrawString("Name", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -175,7 +175,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 209
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.8, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.8, FontStyle.Regular))
           lf_XTo = lf_XFrom + 155
           lf_YTo = lf_YFrom + 248
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
@@ -214,7 +214,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 235
           .DrawString("(SEE 6A)", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6, FontStyle.Regular))
           lf_XTo = lf_XFrom + 155
           lf_YTo = lf_YFrom + 271
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
@@ -233,11 +233,11 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 295
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.8, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.8, FontStyle.Bold))
           lf_XTo = lf_XFrom + 164
           lf_YTo = lf_YFrom + 273
           .DrawString("CHANGE IN STATUS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 6.1, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.1, FontStyle.Regular))
           lf_XTo = lf_XFrom + 164
           lf_YTo = lf_YFrom + 283
           .DrawString("If a change has occurred in the status of your business, complete form UI-50A.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -246,15 +246,15 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 341
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 298
           .DrawString("1.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 5.7, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Bold))
           lf_XTo = lf_XFrom + 175
           lf_YTo = lf_YFrom + 298
           .DrawString("ENTER THE TOTAL NUMBER OF COVERED WORKERS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 389
           lf_YTo = lf_YFrom + 298
           .DrawString("(full and part time) who performed services during or received", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -262,7 +262,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 307
           .DrawString("pay for the payroll period including the 12th of each month of the quarter. If none, enter ''0''", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.3, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.3, FontStyle.Regular))
           lf_XTo = lf_XFrom + 175
           lf_YTo = lf_YFrom + 325
           .DrawString("1st Month ___________", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -280,7 +280,7 @@ Public Class IL_UI340
           lf_XTo = lf_XFrom + 473
           lf_YTo = lf_YFrom + 341
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 260)
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 353
           .DrawString("2.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -292,11 +292,11 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 389
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 250
           lf_YTo = lf_YFrom + 367
           .DrawString("IMPORTANT -- SEE INSTRUCTIONS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 377
           .DrawString("3.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -308,7 +308,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 413
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 401
           .DrawString("4.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -320,7 +320,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 437
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 175
           lf_YTo = lf_YFrom + 415
           .DrawString("Use this space if TOTAL WAGES (line 2) are less than $50,000 this quarter", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -335,7 +335,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 461
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 175
           lf_YTo = lf_YFrom + 439
           .DrawString("Use this space if TOTAL WAGES (line 2) are $50,000 or more this quarter", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -350,7 +350,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 485
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 157
           lf_YTo = lf_YFrom + 473
           .DrawString("6A.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -362,7 +362,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 509
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 157
           lf_YTo = lf_YFrom + 497
           .DrawString("6B.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -374,7 +374,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 533
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 157
           lf_YTo = lf_YFrom + 521
           .DrawString("6C.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -386,7 +386,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 557
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 157
           lf_YTo = lf_YFrom + 545
           .DrawString("6D.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -398,14 +398,14 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 602
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 458, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 559
           .DrawString("7.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
           lf_XTo = lf_XFrom + 175
           lf_YTo = lf_YFrom + 559
           .DrawString("TOTAL PAYMENT DUE", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 6.1, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.1, FontStyle.Bold))
           lf_XTo = lf_XFrom + 284
           lf_YTo = lf_YFrom + 561
           .DrawString("MAKE CHECK PAYABLE TO:", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -413,12 +413,12 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 571
           .DrawString("DIRECTOR OF EMPLOYMENT SECURITY", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 5.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 5.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 231
           lf_YTo = lf_YFrom + 588
           .DrawString("(If Less than $2.00 -- Send Report Only)", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.4, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.4, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 608
           .DrawString("I hereby certify that the information contained in this", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -460,7 +460,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 745
           .DrawLine(lo_DashN, lf_XTo, lf_YTo, lf_XTo + 181, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.4, FontStyle.Italic)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.4, FontStyle.Italic))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 750
           .DrawString("This report MUST be signed by owner, partner, officer or authorized agent within the employing enterprise.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -476,7 +476,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 783
           .DrawLine(lo_PenN, lf_XTo, lf_YTo, lf_XTo + 864, lf_YTo)
 
-          lo_Font = New Font("Arial", 6, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6, FontStyle.Regular))
           lf_XTo = lf_XFrom + 162
           lf_YTo = lf_YFrom + 788
           .DrawString("UI-3/40 (Rev. 01/04)", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -518,7 +518,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 169
           .DrawLine(lo_DashN, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 615)
 
-          lo_Font = New Font("Arial", 6.2, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.2, FontStyle.Bold))
           lf_XTo = lf_XFrom + 625
           lf_YTo = lf_YFrom + 110
           .DrawString("Worker's Social Security", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -569,7 +569,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 172
           .DrawString("Cents", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.2, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.2, FontStyle.Regular))
           lf_XTo = lf_XFrom + 618
           lf_YTo = lf_YFrom + 771
           .DrawString("11.  TOTAL WAGES FOR THIS QUARTER", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -582,7 +582,7 @@ Public Class IL_UI340
           ' grid at 614 + 418.
           .DrawRectangle(lo_PenW, lf_XTo, lf_YTo, 120, 16)
 
-          lo_Font = New Font("Arial", 6.2, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.2, FontStyle.Regular))
           lf_XTo = lf_XFrom + 660
           lf_YTo = lf_YFrom + 786
           .DrawString("If more space is needed to list workers, use continuation sheets, Form UI-40A", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -759,7 +759,7 @@ Public Class IL_UI340
             ' top of the total.
             lf_YTo = lf_YData + 189 + CSng(li_Idx * 15.7)
 
-            ls_First = lo_Node.SelectSingleNode("SSAN").InnerText
+            ls_First = lo_Node.SelectSingleNode("SSAN").InnerText.Trim
             ' The SSN prints only when the trimmed value is exactly 11 characters, in the pattern
             ' AAA-BB-CCCC. The three pieces are taken at positions 0, 4 and 7, which skips the two
             ' separators. Any other length leaves the three SSN columns blank while the name and
@@ -818,6 +818,13 @@ Public Class IL_UI340
 
     End With
 
+    lo_PenN.Dispose()
+    lo_PenW.Dispose()
+    lo_DashN.Dispose()
+    lo_BrushB.Dispose()
+    lo_BrushM.Dispose()
+    lo_FontSmallBold.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
 
   End Sub
 
@@ -848,7 +855,7 @@ Public Class IL_UI340
     Dim lo_BrushB As Brush
 
     Dim lo_FontSmallBold As Font
-    Dim lo_Font As Font
+    Dim lo_Font As Font = Nothing
 
     Dim lf_ZeroHeight As Single
     Dim lo_Nodes As XmlNodeList
@@ -885,7 +892,7 @@ Public Class IL_UI340
 
           'Illinois Department of Employment Security
 
-          lo_Font = New Font("Arial", 6.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 48
           lf_YTo = lf_YFrom + 70
           .DrawString("UI-40A (Rev 5/98)", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -896,7 +903,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 90
           .DrawString("Stock No. 4292", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 7.4, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.4, FontStyle.Bold))
           lf_XTo = lf_XFrom + 395
           lf_YTo = lf_YFrom + 70
           .DrawString("ILLINOIS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -907,11 +914,11 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 94
           .DrawString("CONTINUATION SHEET", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.7, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.7, FontStyle.Regular))
           lf_XTo = lf_XFrom + 610
           lf_YTo = lf_YFrom + 80
           .DrawString("Department of Employment Security", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
-          lo_Font = New Font("Arial", 7.4, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.4, FontStyle.Bold))
           lf_XTo = lf_XFrom + 651
           lf_YTo = lf_YFrom + 92
           .DrawString("REVENUE BUREAU", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -921,7 +928,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 120
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 750, lf_YTo)
 
-          lo_Font = New Font("Arial", 7.4, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.4, FontStyle.Bold))
           lf_XTo = lf_XFrom + 50
           lf_YTo = lf_YFrom + 130
           .DrawString("ACCOUNT NUMBER", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -938,7 +945,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 120
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 163)
 
-          lo_Font = New Font("Arial", 7, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
           lf_XTo = lf_XFrom + 114
           lf_YTo = lf_YFrom + 240
           .DrawString("Enter here employer's name, address and Illinois Unemployment", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -950,7 +957,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 156
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 297, lf_YTo)
 
-          lo_Font = New Font("Arial", 6.4, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.4, FontStyle.Regular))
           lf_XTo = lf_XFrom + 500
           lf_YTo = lf_YFrom + 125
           .DrawString("Date", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -967,7 +974,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 120
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 36)
 
-          lo_Font = New Font("Arial", 6.4, FontStyle.Regular)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 6.4, FontStyle.Regular))
           lf_XTo = lf_XFrom + 670
           lf_YTo = lf_YFrom + 125
           .DrawString("Page", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -976,7 +983,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 135
           .DrawString("Number", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 7, FontStyle.Bold Or FontStyle.Italic)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7, FontStyle.Bold Or FontStyle.Italic))
           lf_XTo = lf_XFrom + 500
           lf_YTo = lf_YFrom + 176
           .DrawString("READ INSTRUCTIONS", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -984,7 +991,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 200
           .DrawString("Double space if possible.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
 
-          lo_Font = New Font("Arial", 7, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
           lf_XTo = lf_XFrom + 500
           lf_YTo = lf_YFrom + 236
           .DrawString("FORM UI-3/40 MUST accompany this form.", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -996,7 +1003,7 @@ Public Class IL_UI340
           lf_XTo = lf_XFrom + 685
           lf_YTo = lf_YFrom + 228
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo + 106, lf_YTo)
-          lo_Font = New Font("Arial", 7, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7, FontStyle.Bold))
           lf_XTo = lf_XFrom + 705
           lf_YTo = lf_YFrom + 162
           .DrawString("PLANT CODE", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -1015,7 +1022,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 282
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 670)
 
-          lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.5, FontStyle.Bold))
           lf_XTo = lf_XFrom + 80
           lf_YTo = lf_YFrom + 288
           .DrawString("Workers Social Security", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -1097,7 +1104,7 @@ Public Class IL_UI340
           lf_YTo = lf_YFrom + 951
           .DrawLine(lo_PenW, lf_XTo, lf_YTo, lf_XTo, lf_YTo + 38)
 
-          lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
+          lo_Font = NextFont(lo_Font, New Font("Arial", 7.5, FontStyle.Bold))
           lf_XTo = lf_XFrom + 50
           lf_YTo = lf_YFrom + 972
           .DrawString("11. Total Wages Listed on this Page ____________________________________", lo_Font, lo_BrushB, lf_XTo, lf_YTo)
@@ -1180,7 +1187,7 @@ Public Class IL_UI340
             ' prints at about 891, above the line-11 rule at 951.
             lf_YTo = lf_YData + 361 + CSng(li_Idx * 33.1)
 
-            ls_First = lo_Node.SelectSingleNode("SSAN").InnerText
+            ls_First = lo_Node.SelectSingleNode("SSAN").InnerText.Trim
             ' The SSN rule is the same as on page 1: exactly 11 characters when trimmed, pieces
             ' taken at 0, 4 and 7. Here they are drawn in the body font rather than the small bold
             ' font.
@@ -1236,6 +1243,18 @@ Public Class IL_UI340
 
     End With
 
+    lo_PenN.Dispose()
+    lo_PenW.Dispose()
+    lo_PenS.Dispose()
+    lo_BrushB.Dispose()
+    lo_FontSmallBold.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+
   End Sub
+
+  Private Shared Function NextFont(ByVal ao_Old As Font, ByVal ao_New As Font) As Font
+    If ao_Old IsNot Nothing Then ao_Old.Dispose()
+    Return ao_New
+  End Function
 
 End Class
