@@ -98,6 +98,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 50
         lo_Graphics.DrawString("Kentucky Form UI-3 (Front)", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Arial", 10, FontStyle.Regular)
         lds_X = ldc_Form + 100
         lds_Y = lds_Form + 100
@@ -126,6 +127,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 400
         FormSupport.DrawTriangleDown(ao_Control.Surface, lds_X, lds_Y, 12, 0)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Arial", 10, FontStyle.Regular)
         lds_X = ldc_Form + 390
         lds_Y = lds_Form + 719
@@ -144,16 +146,19 @@ Public Class KY_UI3
       Case FormSupport.PrintOption.FormOnly, FormSupport.PrintOption.FormAndData
 
         ' All form labels start below the cut line at 736, so they land on the mailed part.
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 11, FontStyle.Bold)
         lds_X = ldc_Form + 131
         lds_Y = lds_Form + 751
         lo_Graphics.DrawString("Employer's Quarterly Unemployment Wage and Tax Report", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Arial", 16, FontStyle.Bold)
         lds_X = ldc_Form + 75
         lds_Y = lds_Form + 760
         lo_Graphics.DrawString("UI-3", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 77
         lds_Y = lds_Form + 808
@@ -171,57 +176,69 @@ Public Class KY_UI3
         lds_Y = lds_Form + 858
         lo_Graphics.DrawString("Due Date", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 270
         lds_Y = lds_Form + 805
         lo_Graphics.DrawString("Rate", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 7, FontStyle.Regular)
         lds_X = ldc_Form + 260
         lds_Y = lds_Form + 792
         lo_Graphics.DrawString("Number of Employees", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 324
         lds_Y = lds_Form + 814
         ' The ordinal suffix is drawn in 6 point, 2 units higher than the 8 point digit, to look
         ' like a superscript. The same pattern is used for 2nd and 3rd.
         lo_Graphics.DrawString("1", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 6, FontStyle.Regular)
         lds_X = ldc_Form + 332
         lds_Y = lds_Form + 812
         lo_Graphics.DrawString("st", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 342
         lds_Y = lds_Form + 814
         lo_Graphics.DrawString("Mo.", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 324
         lds_Y = lds_Form + 846
         lo_Graphics.DrawString("2", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 6, FontStyle.Regular)
         lds_X = ldc_Form + 332
         lds_Y = lds_Form + 844
         lo_Graphics.DrawString("nd", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 342
         lds_Y = lds_Form + 846
         lo_Graphics.DrawString("Mo.", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 324
         lds_Y = lds_Form + 879
         lo_Graphics.DrawString("3", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 6, FontStyle.Regular)
         lds_X = ldc_Form + 332
         lds_Y = lds_Form + 877
         lo_Graphics.DrawString("rd", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 342
         lds_Y = lds_Form + 879
         lo_Graphics.DrawString("Mo.", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("OCRA", 10, FontStyle.Regular)
         lds_X = ldc_Form + 96
         lds_Y = lds_Form + 995
@@ -235,6 +252,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 1032
         lo_Graphics.DrawLine(lo_PenInk, lds_X, lds_Y, lds_X, lds_Y + 50)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8.5, FontStyle.Bold)
         lds_X = ldc_Form + 250
         lds_Y = lds_Form + 997
@@ -246,6 +264,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 1031
         lo_Graphics.DrawString("Frankfort, KY 40602-2003", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 6, FontStyle.Regular)
         lds_X = ldc_Form + 365
         lds_Y = lds_Form + 1070
@@ -253,6 +272,7 @@ Public Class KY_UI3
         ' Description.
         lo_Graphics.DrawString("UI-3 (R. 5/99)", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
         lds_X = ldc_Form + 650
         lds_Y = lds_Form + 765
@@ -261,6 +281,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 765
         lo_Graphics.DrawString("Cents", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 7, FontStyle.Regular)
         ' Numbered labels 1 to 7 step down by 32 units from 793. Labels 8 and 9 are set more
         ' tightly at 1012 and 1049, and the amounts that follow use matching positions.
@@ -343,10 +364,12 @@ Public Class KY_UI3
         lds_X = ldc_Form + 488
         lds_Y = lds_Form + 1022
         lo_Graphics.DrawString("Due", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 7, FontStyle.Bold Or FontStyle.Italic)
         lds_X = ldc_Form + 505
         lds_Y = lds_Form + 1022
         lo_Graphics.DrawString("or", lo_Font, lo_BrushInk, lds_X, lds_Y)
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 7, FontStyle.Regular)
         lds_X = ldc_Form + 488
         lds_Y = lds_Form + 1032
@@ -518,6 +541,12 @@ Public Class KY_UI3
 
     End Select
 
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    lo_BrushInk.Dispose()
+    lo_PenInk.Dispose()
+    lo_PenLine.Dispose()
+    lo_PenShadow.Dispose()
+
     ' Only the local reference is cleared. The surface belongs to ao_Control and is not disposed
     ' here.
     lo_Graphics = Nothing
@@ -577,6 +606,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 400
         FormSupport.DrawTriangleDown(ao_Control.Surface, lds_X, lds_Y, 12, 0)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Arial", 10, FontStyle.Regular)
         lds_X = ldc_Form + 390
         lds_Y = lds_Form + 719
@@ -586,6 +616,7 @@ Public Class KY_UI3
         lds_Y = lds_Form + 736
         lo_Graphics.DrawLine(lo_PenLine, lds_X, lds_Y, lds_X + 850, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 9, FontStyle.Regular)
         lds_X = ldc_Form + 70
         lds_Y = lds_Form + 755
@@ -599,6 +630,7 @@ Public Class KY_UI3
         ' drawn.
         lo_Graphics.DrawString("Total Number of Pages in This Report ____________", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+        lo_Font.Dispose()
         lo_Font = New Font("OCRA", 10, FontStyle.Regular)
         lds_X = ldc_Form + 88
         lds_Y = lds_Form + 995
@@ -614,6 +646,7 @@ Public Class KY_UI3
 
         ' Each rule is 316 units long starting at 182. The caption text sits 3 units below its
         ' rule.
+        lo_Font.Dispose()
         lo_Font = New Font("Times New Roman", 7, FontStyle.Regular)
         lds_X = ldc_Form + 182
         lds_Y = lds_Form + 1032
@@ -713,7 +746,6 @@ Public Class KY_UI3
         lo_Graphics.DrawString(ls_Data, ao_BodyFont, lo_BrushInk, lds_X, lds_Y)
 
 
-    End Select
     ls_Data = ao_Data.SelectSingleNode("//GrandTotals/UIWages").InnerText.Replace(".", "")
     lds_TextSize = lo_Graphics.MeasureString(ls_Data, ao_BodyFont)
     lds_X = (ldc_Data + 800) - lds_TextSize.Width
@@ -732,6 +764,14 @@ Public Class KY_UI3
     lds_X = ldc_Data + 190
     lds_Y = lds_Data + 1049
     lo_Graphics.DrawString(ls_Data, ao_BodyFont, lo_BrushInk, lds_X, lds_Y)
+
+    End Select
+
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    lo_BrushInk.Dispose()
+    lo_PenInk.Dispose()
+    lo_PenLine.Dispose()
+    lo_PenShadow.Dispose()
 
     lo_Graphics = Nothing
 
@@ -778,6 +818,7 @@ Public Class KY_UI3
     lo_Graphics.DrawString("Continued", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
 
+    lo_Font.Dispose()
     lo_Font = New Font("Times New Roman", 9, FontStyle.Regular)
     lds_X = ldc_Form + 70
     lds_Y = lds_Form + 100
@@ -793,6 +834,7 @@ Public Class KY_UI3
     ' This short rule under the page-count heading is where the count printed at 770 falls.
     lo_Graphics.DrawLine(lo_PenShadow, lds_X, lds_Y, lds_X + 50, lds_Y)
 
+    lo_Font.Dispose()
     lo_Font = New Font("Times New Roman", 8, FontStyle.Bold)
     lds_X = ldc_Form + 140
     lds_Y = lds_Form + 130
@@ -815,6 +857,7 @@ Public Class KY_UI3
     lds_Y = lds_Form + 1000
     lo_Graphics.DrawString("Total for All Pages", lo_Font, lo_BrushInk, lds_X, lds_Y)
 
+    lo_Font.Dispose()
     lo_Font = New Font("Courier New", 10, FontStyle.Regular)
     ls_Data = ao_Data.SelectSingleNode("//CompanyIdentification/StateAccountUI").InnerText.ToUpper
     lds_X = ldc_Data + 170
@@ -879,6 +922,11 @@ Public Class KY_UI3
     lds_X = (ldc_Data + 800) - lds_TextSize.Width
     lds_Y = lds_Data + 1020
     lo_Graphics.DrawString(ls_Data, ao_BodyFont, lo_BrushInk, lds_X, lds_Y)
+
+    lo_Font.Dispose()
+    lo_BrushInk.Dispose()
+    lo_PenInk.Dispose()
+    lo_PenShadow.Dispose()
 
     lo_Graphics = Nothing
 
