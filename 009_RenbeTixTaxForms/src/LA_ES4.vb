@@ -173,6 +173,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 86
                   .DrawString("1. EMPLOYER NAME, DBA & ADDRESS", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Regular)
                   '***************
                   H = HORZ_FORM_OFFSET + 391
@@ -182,6 +183,7 @@ Public Class LA_ES4
                   ' changes its style.
                   .DrawString("MAIL OR FAX TO:", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 490
@@ -235,6 +237,7 @@ Public Class LA_ES4
                   .DrawLine(B0, H, V, H, V + 60)
 
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 28
@@ -253,6 +256,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 187
                   .DrawString("6. Year/Quarter", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 9, FontStyle.Regular)
                   '***************
                   H = HORZ_FORM_OFFSET + 630
@@ -293,6 +297,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 230
                   .DrawLine(B0, H, V, H, V + 325)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 28
@@ -305,6 +310,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 241
                   .DrawString("9. EMPLOYEE NAME", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 10, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 610
@@ -380,6 +386,7 @@ Public Class LA_ES4
                   ' fields and the employer address.
                   .DrawLine(B0D, H, V, H + 774, V)
                   '***************
+                  FASubnote.Dispose()
                   FASubnote = New Font("Arial", 8, FontStyle.Regular)
                   H = HORZ_FORM_OFFSET + 40
                   V = VERT_FORM_OFFSET + 658
@@ -434,6 +441,7 @@ Public Class LA_ES4
                   .DrawLine(B5, H, V, H, V + 55)
 
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 699
@@ -510,6 +518,7 @@ Public Class LA_ES4
                   .DrawLine(B5, H, V, H, V + 90)
 
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 833
@@ -546,6 +555,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 953
                   .DrawLine(B5, H, V, H + 194, V)
                   '***************
+                  FAText.Dispose()
                   FAText = New Font("Arial", 8, FontStyle.Regular)
                   H = HORZ_FORM_OFFSET + 339
                   V = VERT_FORM_OFFSET + 762
@@ -579,6 +589,7 @@ Public Class LA_ES4
                   .DrawString("(NO CASH OR CHANGE)", FAText, Brushes.Black, H, V)
 
                   '***************
+                  FAText.Dispose()
                   FAText = New Font("Arial", 8, FontStyle.Regular)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 937
@@ -598,6 +609,7 @@ Public Class LA_ES4
                   .DrawLine(B5, H, V, H + 580, V)
 
                   '***************
+                  FAText.Dispose()
                   FAText = New Font("Arial", 8, FontStyle.Regular)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 999
@@ -621,6 +633,14 @@ Public Class LA_ES4
                   H = HORZ_FORM_OFFSET + 692
                   V = VERT_FORM_OFFSET + 1032
                   .DrawString("LDOL ES-4c/web", FABold, Brushes.Black, H, V)
+
+                  FANumeric.Dispose()
+                  FAHeading.Dispose()
+                  FABold.Dispose()
+                  FASubnote.Dispose()
+                  FAText.Dispose()
+                  FASideText.Dispose()
+                  FAMonthNo.Dispose()
 
                End With
 
@@ -897,6 +917,10 @@ Public Class LA_ES4
 
       End With
 
+      B0.Dispose()
+      B5.Dispose()
+      B0D.Dispose()
+
    End Sub
 
    ''' <summary>
@@ -1002,12 +1026,14 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 223
                   .DrawString("1. EMPLOYER NAME, DBA & ADDRESS", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Regular)
                   '***************
                   H = HORZ_FORM_OFFSET + 386
                   V = VERT_FORM_OFFSET + 190
                   .DrawString("MAIL OR FAX TO:", FAHeading, Brushes.Black, H, V)
 
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   H = HORZ_FORM_OFFSET + 484
                   V = VERT_FORM_OFFSET + 190
@@ -1058,6 +1084,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 310
                   .DrawLine(B0, H, V, H, V + 50)
 
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 322
@@ -1107,6 +1134,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 360
                   .DrawLine(B0, H, V, H, V + 528)
 
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   H = HORZ_FORM_OFFSET + 28
                   V = VERT_FORM_OFFSET + 371
@@ -1118,6 +1146,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 371
                   .DrawString("9. EMPLOYEE NAME", FAHeading, Brushes.Black, H, V)
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 9, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 607
@@ -1160,6 +1189,7 @@ Public Class LA_ES4
                   V = VERT_FORM_OFFSET + 904
                   .DrawString("page", FAText, Brushes.Black, H, V)
                   '***************
+                  FAText.Dispose()
                   FAText = New Font("Arial", 8.5, FontStyle.Regular)
                   H = HORZ_FORM_OFFSET + 26
                   V = VERT_FORM_OFFSET + 930
@@ -1169,6 +1199,7 @@ Public Class LA_ES4
                   .DrawString("sum total on Line 11 of the Employer's Quarterly Wage Report.", FAText, Brushes.Black, H, V)
 
                   '***************
+                  FAHeading.Dispose()
                   FAHeading = New Font("Arial", 8, FontStyle.Bold)
                   '***************
                   H = HORZ_FORM_OFFSET + 26
@@ -1179,6 +1210,10 @@ Public Class LA_ES4
                   H = HORZ_FORM_OFFSET + 26
                   V = VERT_FORM_OFFSET + 999
                   .DrawString("REV. 1/05", FAHeading, Brushes.Black, H, V)
+
+                  FANumeric.Dispose()
+                  FAHeading.Dispose()
+                  FAText.Dispose()
 
                End With
          End Select
@@ -1310,6 +1345,10 @@ Public Class LA_ES4
          End Select
 
       End With
+
+      B0.Dispose()
+      B5.Dispose()
+      B0D.Dispose()
 
    End Sub
 
