@@ -69,7 +69,7 @@ Public Class MA_1700HI
          ' already on the page or drawn with labels.
          Case FormSupport.PrintOption.FormOnly, FormSupport.PrintOption.FormAndData
 
-            lo_Font = New Font("Arial", 12, FontStyle.Bold)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 12, FontStyle.Bold))
             lf_XX = lo_FormOffset.X + 50
             lf_YY = lo_FormOffset.Y + 50
             lo_Surface.DrawString("Massachusetts Form 1700-HI", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -77,7 +77,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 70
             lo_Surface.DrawString("Health Insurance Quarterly Contribution Report", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 10)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 10))
             lf_XX = lo_FormOffset.X + 100
             lf_YY = lo_FormOffset.Y + 130
             lo_Surface.DrawString("The form (in the bottom 1/3 of the page) must be", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -98,7 +98,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 400
             FormSupport.DrawTriangleDown(ao_Control.Surface, lf_XX, lf_YY, 12, 0)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 283
             lf_YY = lo_FormOffset.Y + 717
             lo_Surface.DrawString("(Please detach here and return bottom portion)", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -141,7 +141,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 756
             lo_Surface.DrawLine(lo_Pen, lf_XX, lf_YY, lf_XX, lf_YY + 260)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 50
             lf_YY = lo_FormOffset.Y + 764
             lo_Surface.DrawString("QTR END:", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -178,11 +178,11 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 785
             lo_Surface.DrawLine(lo_Pen, lf_XX, lf_YY, lf_XX, lf_YY + 158)
 
-            lo_Font = New Font("Arial", 6.7, FontStyle.Underline)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 6.7, FontStyle.Underline))
             lf_XX = lo_FormOffset.X + 46
             lf_YY = lo_FormOffset.Y + 788
             lo_Surface.DrawString("1.Indicate # of employees who worked each month of the quarter and calculate average.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
-            lo_Font = New Font("Arial", 6.7, FontStyle.Regular)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 6.7, FontStyle.Regular))
             lf_XX = lo_FormOffset.X + 50
             lf_YY = lo_FormOffset.Y + 800
             lo_Surface.DrawString("1st MO:", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -196,21 +196,21 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 800
             lo_Surface.DrawString("AVERAGE:", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 46
             lf_YY = lo_FormOffset.Y + 845
             lo_Surface.DrawString("2. If the average is less than 6,", lo_Font, lo_TextBrush, lf_XX, lf_YY)
-            lo_Font = New Font("Arial", 8, FontStyle.Underline)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8, FontStyle.Underline))
             lf_XX = lo_FormOffset.X + 210
             lf_YY = lo_FormOffset.Y + 845
             lo_Surface.DrawString("DO NOT PAY THIS CONTRIBUTION.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 59
             lf_YY = lo_FormOffset.Y + 857
             lo_Surface.DrawString("Complete items 2A and 9 and return this report.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 46
             lf_YY = lo_FormOffset.Y + 886
             lo_Surface.DrawString("2A.Do you plan to employ six or more in", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -229,7 +229,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 905 + 3
             lo_Surface.DrawLine(lo_BoldPen, lf_XX, lf_YY, lf_XX + 7, lf_YY - 3)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 314
             lf_YY = lo_FormOffset.Y + 887
             lo_Surface.DrawRectangle(lo_Pen, lf_XX, lf_YY, 40, 31)
@@ -278,7 +278,7 @@ Public Class MA_1700HI
             lo_Surface.DrawLine(lo_Pen, lf_XX, lf_YY, lf_XX + 268, lf_YY)
 
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 435
             lf_YY = lo_FormOffset.Y + 793
             lo_Surface.DrawString("3.Gross wages.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -291,7 +291,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 793
             lo_Surface.DrawString(".00", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 435
             lf_YY = lo_FormOffset.Y + 818
             lo_Surface.DrawString("4.Excess wages.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -302,7 +302,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 818
             lo_Surface.DrawString(".00", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 435
             lf_YY = lo_FormOffset.Y + 842
             lo_Surface.DrawString("5.Wages subject to contribution", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -316,7 +316,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 854
             lo_Surface.DrawString(".00", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 435
             lf_YY = lo_FormOffset.Y + 875
             lo_Surface.DrawString("6.Multiply Item 5 by", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -335,7 +335,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 895
             lo_Surface.DrawString(".00", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 435
             lf_YY = lo_FormOffset.Y + 923
             lo_Surface.DrawString("7.Credit Amount.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -343,7 +343,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 923
             lo_Surface.DrawString("$", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 538
             lf_YY = lo_FormOffset.Y + 949
             lo_Surface.DrawString("8. Payment Due.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -354,7 +354,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 949
             lo_Surface.DrawString(".00", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 538
             lf_YY = lo_FormOffset.Y + 982
             lo_Surface.DrawString("9.", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -365,7 +365,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 997
             lo_Surface.DrawString("Date", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8.5, FontStyle.Regular)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8.5, FontStyle.Regular))
             lf_XX = lo_FormOffset.X + 530
             lf_YY = lo_FormOffset.Y + 1024
             lo_Surface.DrawString("Mail to :", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -379,7 +379,7 @@ Public Class MA_1700HI
             lf_YY = lo_FormOffset.Y + 1052
             lo_Surface.DrawString("Boston MA 02241-3438", lo_Font, lo_TextBrush, lf_XX, lf_YY)
 
-            lo_Font = New Font("Arial", 8)
+            lo_Font = ReplaceFont(lo_Font, New Font("Arial", 8))
             lf_XX = lo_FormOffset.X + 40
             lf_YY = lo_FormOffset.Y + 1060
             lo_Surface.DrawString("Form 1700-HI  Rev 08/05", lo_Font, lo_TextBrush, lf_XX, lf_YY)
@@ -594,5 +594,15 @@ Public Class MA_1700HI
       ' This only drops the local reference. The Graphics belongs to ao_Control and is not
       ' disposed here.
       lo_Surface = Nothing
+      If lo_Font IsNot Nothing Then lo_Font.Dispose()
+      lo_TextBrush.Dispose()
+      lo_BoldPen.Dispose()
+      lo_DotPen.Dispose()
+      lo_Pen.Dispose()
    End Sub     'Print
+
+   Private Shared Function ReplaceFont(ByVal ao_Old As Font, ByVal ao_New As Font) As Font
+      If ao_Old IsNot Nothing Then ao_Old.Dispose()
+      Return ao_New
+   End Function
 End Class        'MA_1700HI
