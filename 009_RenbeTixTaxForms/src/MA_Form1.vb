@@ -17,7 +17,7 @@ Public Class MA_Form1
         FormInfo.Abbreviation = "MA"
         FormInfo.Agency = "Division of Unemployment Assistance"
         FormInfo.Number = "Form 1"
-        FormInfo.Title = "Unemployment Insrance Contribution Report"
+        FormInfo.Title = "Unemployment Insurance Contribution Report"
         FormInfo.Revision = "Rev. 05/05"
         FormInfo.RevisionAlt = FormInfo.Revision
         FormInfo.Sequence = ""
@@ -258,7 +258,7 @@ Public Class MA_Form1
                 ' of the text. For example, an edge at 800 and a text 120 wide give a start at
                 ' 680.
                 lf = lf_OffsetX + 800
-                lf = lf - ao_Control.Surface.MeasureString(ls_s1, ao_BodyFont).Width
+                lf = lf - ao_Control.Surface.MeasureString(ls_s1, lx_Font).Width
                 ly = lf_OffsetY + 177
                 ao_Control.Surface.DrawString(ls_s1, lx_Font, lx_Brush, lf, ly)
 
@@ -1630,12 +1630,12 @@ Public Class MA_Form1
 
                 lf_Gov_X1 = lf_OffsetX + 425
                 lf_Gov_Y1 = lf_OffsetY + 918
-                ao_Control.Surface.DrawLine(lx_Pen2, lf_Gov_X1, lf_Gov_Y1, 550, 920)
+                ao_Control.Surface.DrawLine(lx_Pen2, lf_Gov_X1, lf_Gov_Y1, lf_OffsetX + 550, lf_OffsetY + 943)
 
 
                 lf_Gov_X1 = lf_OffsetX + 466
                 lf_Gov_Y1 = lf_OffsetY + 949
-                ao_Control.Surface.DrawLine(lx_Pen2, lf_Gov_X1, lf_Gov_Y1, 532, 972)
+                ao_Control.Surface.DrawLine(lx_Pen2, lf_Gov_X1, lf_Gov_Y1, lf_OffsetX + 532, lf_OffsetY + 995)
 
                 ' Footer -------------------------------------------
                 lf_Gov_X1 = lf_OffsetX + 55   ' +0.0171 Inch
