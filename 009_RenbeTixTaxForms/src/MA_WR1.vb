@@ -95,18 +95,20 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 25
         lf_YY = lf_Y0 + 20
         ao_Control.Surface.DrawImage(lb_Image, lf_XX, lf_YY, 70, 70)
+        lb_Image.Dispose()
+        lo_Images.Dispose()
 
         lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Regular)
         lf_XX = lf_X0 + 368
         lf_YY = lf_Y0 + 45
         ao_Control.Surface.DrawString("Form WR-1", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
         lf_XX = lf_X0 + 200
         lf_YY = lf_Y0 + 68
         ao_Control.Surface.DrawString("Employer's Quarterly Report of Wages Paid", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 18
         ' The revision label is taken from Description(), so changing Revision there updates both
         ' page layouts.
@@ -114,7 +116,7 @@ Public Class MA_WR1
 
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 33
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX + 90, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 8.5, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8.5, FontStyle.Bold)
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 36
         ao_Control.Surface.DrawString("Massachusetts", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -135,7 +137,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 97
         ao_Control.Surface.DrawLine(lb_Pen3, lf_XX, lf_YY, lf_XX + 800, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 116
         ao_Control.Surface.DrawString("For calendar quarter/year", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 140 : lf_YY = lf_Y0 + 127
@@ -160,11 +162,11 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 38 : lf_YY = lf_Y0 + 192
         ao_Control.Surface.DrawString("Amending previously-filed Form WR-1", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 211
         ao_Control.Surface.DrawString("Mail to:", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 60 : lf_YY = lf_Y0 + 211
         ao_Control.Surface.DrawString("DOR Wage Reporting Unit, PO Box", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -174,7 +176,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 240
         ao_Control.Surface.DrawString("Do not send any money with this form.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 259
         ao_Control.Surface.DrawString("This form may be reproduced.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -182,12 +184,12 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 235 : lf_YY = lf_Y0 + 120
         ao_Control.Surface.DrawRectangle(lb_Pen3, lf_XX, lf_YY, 372, 146)
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
         lf_XX = lf_X0 + 240 : lf_YY = lf_Y0 + 125
         ao_Control.Surface.DrawString("Name and address:", lf_Font, lb_Brush, lf_XX, lf_YY)
 
       
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 615 : lf_YY = lf_Y0 + 116
         ao_Control.Surface.DrawString("Total number of pages:", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -210,7 +212,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 619 : lf_YY = lf_Y0 + 232
         ao_Control.Surface.DrawString("Total wages reported", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
         lf_XX = lf_X0 + 619 : lf_YY = lf_Y0 + 252
         ao_Control.Surface.DrawString("$", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -218,7 +220,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 271
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX + 800, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7.8, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7.8, FontStyle.Bold)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 273
         ao_Control.Surface.DrawString("Complete all fields below in full for each employee. Form WR-1 is due by the last day of the month following the end of the quarter.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -251,11 +253,11 @@ Public Class MA_WR1
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX, lf_YY + 697)
 
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 48 : lf_YY = lf_Y0 + 291
         ao_Control.Surface.DrawString("Employee Social Security Number", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 40 : lf_YY = lf_Y0 + 309
         ' These sample digits label the 3-2-4 grouping of the three SSN boxes, matching the split
         ' used for each employee row.
@@ -266,13 +268,13 @@ Public Class MA_WR1
         ao_Control.Surface.DrawString("6789", lf_Font, lb_Brush, lf_XX, lf_YY)
 
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 285 : lf_YY = lf_Y0 + 291
         ao_Control.Surface.DrawString("Name of employee", lf_Font, lb_Brush, lf_XX, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 375 : lf_YY = lf_Y0 + 291
         ao_Control.Surface.DrawString("(please print or type)", lf_Font, lb_Brush, lf_XX, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 470 : lf_YY = lf_Y0 + 291
         ao_Control.Surface.DrawString("List only one employee per line.", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 278 : lf_YY = lf_Y0 + 309
@@ -290,7 +292,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 792 : lf_YY = lf_Y0 + 309
         ao_Control.Surface.DrawString("Cents", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 992
         ao_Control.Surface.DrawString("If you need more space, use form WR-2", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -306,14 +308,14 @@ Public Class MA_WR1
         ao_Control.Surface.DrawString("reported on this page:", lf_Font, lb_Brush, lf_XX, lf_YY)
 
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 1010
         ao_Control.Surface.DrawString("I declare that I have examined this report and to the best of my knowledge and belief it is true, correct and complete.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 1024
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX + 800, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 1027
         ao_Control.Surface.DrawString("Signature", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 365 : lf_YY = lf_Y0 + 1027
@@ -324,6 +326,7 @@ Public Class MA_WR1
 
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 1058
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX + 800, lf_YY)
+        lf_Font.Dispose()
 
     End Select
 
@@ -500,6 +503,10 @@ Public Class MA_WR1
 
     End Select
 
+    lb_Pen.Dispose()
+    lb_Pen3.Dispose()
+    lb_Brush.Dispose()
+
   End Sub
 
   ''' <summary>
@@ -550,13 +557,15 @@ Public Class MA_WR1
         lf_YY = lf_Y0 + 35
 
         ao_Control.Surface.DrawImage(lb_Image, lf_XX, lf_YY, 70, 70)
+        lb_Image.Dispose()
+        lo_Images.Dispose()
 
         lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Regular)
         lf_XX = lf_X0 + 368
         lf_YY = lf_Y0 + 40
         ao_Control.Surface.DrawString("Form WR-2", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 15, FontStyle.Bold)
         lf_XX = lf_X0 + 308
         lf_YY = lf_Y0 + 61
         ao_Control.Surface.DrawString("Continuation Sheet for", lf_Font, lb_Brush, lf_XX, lf_YY)
@@ -564,13 +573,13 @@ Public Class MA_WR1
         lf_YY = lf_Y0 + 82
         ao_Control.Surface.DrawString("Employer's Quarterly Report of Wages Paid", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 34
         ao_Control.Surface.DrawString(Description().Revision, lf_Font, lb_Brush, lf_XX, lf_YY)
 
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 49
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX + 90, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 8.5, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8.5, FontStyle.Bold)
         lf_XX = lf_X0 + 730 : lf_YY = lf_Y0 + 52
         ao_Control.Surface.DrawString("Massachusetts", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -613,11 +622,11 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 783 : lf_YY = lf_Y0 + 203 - 10
         ao_Control.Surface.DrawLine(lb_Pen, lf_XX, lf_YY, lf_XX, lf_YY + 807)
 
-        lf_Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 117
         ao_Control.Surface.DrawString("Please print or type.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 25 : lf_YY = lf_Y0 + 138
         ao_Control.Surface.DrawString("Name of employer", lf_Font, lb_Brush, lf_XX, lf_YY)
 
@@ -627,11 +636,11 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 725 : lf_YY = lf_Y0 + 138
         ao_Control.Surface.DrawString("Page number", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 48 : lf_YY = lf_Y0 + 171
         ao_Control.Surface.DrawString("Employee Social Security Number", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 40 : lf_YY = lf_Y0 + 190
         ao_Control.Surface.DrawString("123", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 100 : lf_YY = lf_Y0 + 190
@@ -640,13 +649,13 @@ Public Class MA_WR1
         ao_Control.Surface.DrawString("6789", lf_Font, lb_Brush, lf_XX, lf_YY)
 
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 360 : lf_YY = lf_Y0 + 171
         ao_Control.Surface.DrawString("Name of employee", lf_Font, lb_Brush, lf_XX, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 450 : lf_YY = lf_Y0 + 171
         ao_Control.Surface.DrawString("(please print or type)", lf_Font, lb_Brush, lf_XX, lf_YY)
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
         lf_XX = lf_X0 + 278 : lf_YY = lf_Y0 + 190
         ao_Control.Surface.DrawString("Last name", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 425 : lf_YY = lf_Y0 + 190
@@ -662,7 +671,7 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 792 : lf_YY = lf_Y0 + 190
         ao_Control.Surface.DrawString("Cents", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 7, FontStyle.Regular)
         lf_XX = lf_X0 + 242 : lf_YY = lf_Y0 + 974
         ao_Control.Surface.DrawString("Total number of employees", lf_Font, lb_Brush, lf_XX, lf_YY)
         lf_XX = lf_X0 + 242 : lf_YY = lf_Y0 + 985
@@ -674,12 +683,13 @@ Public Class MA_WR1
         lf_XX = lf_X0 + 565 : lf_YY = lf_Y0 + 985
         ao_Control.Surface.DrawString("reported on this page:", lf_Font, lb_Brush, lf_XX, lf_YY)
 
-        lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
+        lf_Font.Dispose() : lf_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
         lf_XX = lf_X0 + 290 : lf_YY = lf_Y0 + 1005
         ao_Control.Surface.DrawString("Attach to Employer's Quarterly Report Form WR-1.", lf_Font, lb_Brush, lf_XX, lf_YY)
 
         lf_XX = lf_X0 + 342 : lf_YY = lf_Y0 + 1025
         ao_Control.Surface.DrawString("This form may be reproduced.", lf_Font, lb_Brush, lf_XX, lf_YY)
+        lf_Font.Dispose()
 
     End Select
 
@@ -773,6 +783,10 @@ Public Class MA_WR1
         ao_Control.Surface.DrawString(lx_Value, ao_BodyFont, lb_Brush, lf_X1 + 790, lf_YY)
 
     End Select
+
+    lb_Pen.Dispose()
+    lb_Pen3.Dispose()
+    lb_Brush.Dispose()
 
   End Sub
 
