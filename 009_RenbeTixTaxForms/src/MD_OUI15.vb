@@ -43,7 +43,7 @@ Public Class MD_OUI15
         Dim lo_Surface As Graphics = ao_Control.Surface
         Dim lo_Pen As New Pen(Color.Black)
         Dim lo_Brush As Brush = New SolidBrush(Color.Black)
-        Dim lo_Font As Font
+        Dim lo_Font As Font = Nothing
         Dim lo_FontSm As Font = New Font("Arial", 7, FontStyle.Regular)
 
         Dim ls_Data As String
@@ -71,6 +71,7 @@ Public Class MD_OUI15
                 lo_Surface.DrawString("Maryland Unemployment Insurance Quarterly Contribution Report", lo_Font, lo_Brush, lf_X, lf_Y)
 
                 ' Phoney Account Number 
+                lo_Font.Dispose()
                 lo_Font = New Font("Courier New", 12, FontStyle.Regular)
                 lf_X = lfX0 + 50
                 lf_Y = lfY0 + 42
@@ -161,17 +162,20 @@ Public Class MD_OUI15
                 lo_Surface.DrawString("Signature and date", lo_FontSm, lo_Brush, lf_X, lf_Y)
 
                 ' Mailing address
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 13, FontStyle.Bold)
                 lf_X = lfXd + 30
                 lf_Y = lfYd + 950
                 lo_Surface.DrawString("Mail to:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 13, FontStyle.Regular)
                 lf_X = lfXd + 105
                 lf_Y = lfYd + 950
                 lo_Surface.DrawString("Office of Unemployment Insurance, PO Box 17291, Baltimore, Maryland 21297-0365", lo_Font, lo_Brush, lf_X, lf_Y)
 
                 ' Form revision
+                lo_Font.Dispose()
                 lo_Font = New Font("Arial", 12, FontStyle.Regular)
                 lf_X = lfXd + 30
                 lf_Y = lfYd + 1040
@@ -189,7 +193,9 @@ Public Class MD_OUI15
         '*** Print data
         Select Case ao_Control.PrintOption
             Case PrintOption.DataOnly, PrintOption.DataWithLabel, PrintOption.FormAndData
+                If lo_Font IsNot Nothing Then lo_Font.Dispose()
                 lo_Font = New Font("Courier New", 12, FontStyle.Regular)
+                lo_FontSm.Dispose()
                 lo_FontSm = New Font("Arial", 7, FontStyle.Regular)
                 ' One line feed is the height of "X" in the 12 point Courier data font, and the
                 ' address lines below are spaced by it.
@@ -425,6 +431,10 @@ Public Class MD_OUI15
         End Select
 
         ' Cleanup
+        If lo_Font IsNot Nothing Then lo_Font.Dispose()
+        lo_FontSm.Dispose()
+        lo_Pen.Dispose()
+        lo_Brush.Dispose()
         lo_Surface = Nothing
 
     End Sub
