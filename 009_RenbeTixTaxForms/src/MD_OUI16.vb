@@ -87,6 +87,7 @@ Public Class MD_OUI16
             lo_Graphics.DrawString("Maryland Unemployment Insurance Quarterly Employment Report", lo_Font, lo_Brush, lf_TextX, lf_TextY)
 
 
+            lo_Font.Dispose()
             lo_Font = New Font("Courier New", 12, FontStyle.Regular)
 
             lf_TextX = lf_FormX + 50
@@ -97,6 +98,7 @@ Public Class MD_OUI16
             lf_TextY = lf_FormY + 75
             lo_Graphics.FillRectangle(lo_Brush, lf_TextX, lf_TextY, 40, 40)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 12, FontStyle.Regular)
 
             lf_TextX = lf_DataX + 30
@@ -121,6 +123,7 @@ Public Class MD_OUI16
             '===============================================================
             'Print the detail lines if any
             '===============================================================
+            If lo_Font IsNot Nothing Then lo_Font.Dispose()
             lo_Font = New Font("Courier New", 12, FontStyle.Regular)
 
             '---------------------------------------------------------------------
@@ -253,6 +256,11 @@ Public Class MD_OUI16
             lo_Graphics.DrawString(ls_Get, lo_Font, lo_Brush, lf_TextX, lf_TextY)
 
       End Select
+
+      If lo_Font IsNot Nothing Then lo_Font.Dispose()
+      lo_Pen.Dispose()
+      lo_ThickPen.Dispose()
+      lo_Brush.Dispose()
 
       '------------------------------------------------------------------------
       'Free the GDI+ Graphics object...
