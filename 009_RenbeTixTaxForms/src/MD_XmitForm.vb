@@ -126,6 +126,7 @@ Public Class MD_XmitForm
 
             lo_Graphics.DrawLine(lo_Pen, lf_TextX, lf_TextY + 154, lf_TextX + 800, lf_TextY + 154)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Times New Roman", 12, FontStyle.Regular)
             ' Labels step 19 units from 142. Data values below use the same rows 2 units lower
             ' (144, 182, 201, 220, 239, 258, 277).
@@ -218,6 +219,7 @@ Public Class MD_XmitForm
             lf_TextY = lf_FormY + 498
             lo_Graphics.DrawRectangle(lo_Pen, lf_TextX, lf_TextY, 800, 70)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Times New Roman", 10, FontStyle.Regular)
             lf_TextX = lf_FormX + 30
             lf_TextY = lf_FormY + 500
@@ -253,6 +255,7 @@ Public Class MD_XmitForm
             lf_TextY = lf_FormY + 586
             lo_Graphics.DrawLine(lo_Pen, lf_TextX, lf_TextY, lf_TextX, lf_TextY + 212)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Times New Roman", 12, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
             lf_TextX = lf_FormX + 210
             lf_TextY = lf_FormY + 588
@@ -271,6 +274,7 @@ Public Class MD_XmitForm
             lf_TextX = lf_FormX + 746
             lf_TextY = lf_FormY + 607
             lo_Graphics.DrawString("MEDIA", lo_Font, lo_Brush, lf_TextX, lf_TextY)
+            lo_Font.Dispose()
 
       End Select
 
@@ -370,6 +374,9 @@ Public Class MD_XmitForm
       'Free the GDI+ Graphics object...
       '------------------------------------------------------------------------
       lo_Graphics = Nothing
+      lo_Pen.Dispose()
+      lo_Brush.Dispose()
+      lo_Highlight.Dispose()
 
    End Sub
    ''' <summary>
@@ -430,6 +437,7 @@ Public Class MD_XmitForm
       ' The header sits Y_ADJUSTMENT (3) above the shifted origin, at FormOffset.Y + 37.
       lf_TextY = lf_FormY + 50 - Y_ADJUSTMENT
       lo_Graphics.DrawString(Description.Title & " - Continued", lo_Font, lo_Brush, lf_TextX, lf_TextY)
+      lo_Font.Dispose()
 
       '---------------------------------------------------------------------
       'Print the detail lines if any
@@ -471,6 +479,8 @@ Public Class MD_XmitForm
       'Free the GDI+ Graphics object...
       '------------------------------------------------------------------------
       lo_Graphics = Nothing
+      lo_Pen.Dispose()
+      lo_Brush.Dispose()
 
    End Sub
 End Class
