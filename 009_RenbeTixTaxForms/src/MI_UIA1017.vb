@@ -131,6 +131,7 @@ Public Class MI_UIA1017
             lf_TextX = lf_FormX + 270
             lf_TextY = lf_FormY + 1064
             lo_Graphics.DrawString("Telephone:", lo_Font, lo_Brush, lf_TextX, lf_TextY)
+            lo_Font.Dispose()
 
       End Select
 
@@ -336,11 +337,15 @@ Public Class MI_UIA1017
                lf_TextY = lf_DataY + 1060
                lo_Graphics.DrawString(ls_Get, lo_Font, lo_Brush, lf_TextX, lf_TextY)
             End If
+            lo_Font.Dispose()
       End Select
 
       '------------------------------------------------------------------------
       'Free the GDI+ Graphics object...
       '------------------------------------------------------------------------
+      lo_Pen.Dispose()
+      lo_ThickPen.Dispose()
+      lo_Brush.Dispose()
       lo_Graphics = Nothing
 
    End Sub
