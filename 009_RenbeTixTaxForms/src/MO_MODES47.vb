@@ -91,7 +91,7 @@ Public Class MO_MODES47
         lPen_Wide.Width = 4
         Dim lBrush As New SolidBrush(Color.Black)
         Dim lBrush_OBG As New SolidBrush(lc_OBG)
-        Dim lFont As Font
+        Dim lFont As Font = Nothing
         ' This 8-point font keeps the body font's name and style. It is used for the dates, the
         ' signatory fields and the preparer fields, where the body font would be too large.
         Dim lFont_Small As New Font(ao_BodyFont.Name, 8, ao_BodyFont.Style)
@@ -123,17 +123,17 @@ Public Class MO_MODES47
                     .DrawLine(lPen_Med, lf_X + 10, lf_Y - 10, lf_X + 10, lf_Y + 10)
 
     '           BOID BOX - LEFT
-                    lFont = New Font("Times New Roman", 21, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Times New Roman", 21, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 140
                     lf_Y = lf_PageOffsetY + 29
                     .DrawString("MISSOURI", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 7.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 7.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 88
                     lf_Y = lf_PageOffsetY + 60
                     .DrawString("Missouri Department of Labor and Industrial Relations", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 8.8, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8.8, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 105
                     lf_Y = lf_PageOffsetY + 75
                     .DrawString("DIVISION OF EMPLOYMENT SECURITY", lFont, lBrush, lf_X, lf_Y)
@@ -141,7 +141,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 90
                     .DrawString("QUARTERLY CONTRIBUTION AND WAGE REPORT", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 8, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 115
                     lf_Y = lf_PageOffsetY + 108
                     .DrawString("PLEASE TYPE OR PRINT THIS REPORT", lFont, lBrush, lf_X, lf_Y)
@@ -151,7 +151,7 @@ Public Class MO_MODES47
                     .DrawString("XYN", lFont, lBrush, lf_X, lf_Y)
 
     '           BOID BOX - LEFT
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 52
                     lf_Y = lf_PageOffsetY + 126
                     .DrawString("1. EMPLOYER NAME AND ADDRESS", lFont, lBrush, lf_X, lf_Y)
@@ -162,7 +162,7 @@ Public Class MO_MODES47
                     .DrawLine(lPen_Med, lf_X + 10, lf_Y - 10, lf_X + 10, lf_Y + 10)
 
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 60
                     lf_Y = lf_PageOffsetY + 322
                     .DrawString("15. FEDERAL ID NUMBER", lFont, lBrush, lf_X, lf_Y)
@@ -175,7 +175,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 336
                     .DrawRectangle(lPen, lf_X, lf_Y, 340, 186)
 
-                    lFont = New Font("Arial", 7, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 7, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 106
                     lf_Y = lf_PageOffsetY + 340
                     .DrawString("RETURN THIS PAGE WITH REMITTANCE TO:", lFont, lBrush, lf_X, lf_Y)
@@ -193,7 +193,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 400
                     .DrawString("(MAKE CHECK PAYABLE TO DIVISION OF EMPLOYMENT SECURITY)", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 6, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 6, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 42
                     lf_Y = lf_PageOffsetY + 430
                     .DrawString("THIS REPORT IS DUE BY", lFont, lBrush, lf_X, lf_Y)
@@ -221,7 +221,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 491
                     .DrawRectangle(lPen, lf_X, lf_Y, 21, 15)
 
-                    lFont = New Font("Arial", 6, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 6, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 75
                     lf_Y = lf_PageOffsetY + 480
                     .DrawString("CHECK HERE IF YOU HAVE SOLD OR DISCONTINUED YOUR", lFont, lBrush, lf_X, lf_Y)
@@ -229,7 +229,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 495
                     .DrawString("BUSINESS/EMPLOYMENT OR IF REQUESTING AN ADDRESS CHANGE", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 75
                     lf_Y = lf_PageOffsetY + 510
                     .DrawString("If checked, complete the 'Report on Change of Business Operations'", lFont, lBrush, lf_X, lf_Y)
@@ -238,7 +238,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 76
                     .DrawRectangle(lPen, lf_X, lf_Y, 412, 526)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 78
                     .DrawString("2. MISSOURI EMPLOYER ACCOUNT NO.", lFont, lBrush, lf_X, lf_Y)
@@ -257,7 +257,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 108
                     .DrawLine(lPen_Med, lf_X, lf_Y, lf_X + 83, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 740
                     lf_Y = lf_PageOffsetY + 81
                     .DrawString("AUDIT BLOCK", lFont, lBrush, lf_X, lf_Y)
@@ -265,7 +265,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 93
                     .DrawString("(DO NOT USE)", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 110
                     .DrawString("3. CALENDAR QUARTER", lFont, lBrush, lf_X, lf_Y)
@@ -274,7 +274,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 139
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 732
                     lf_Y = lf_PageOffsetY + 113
                     .DrawString("Date", lFont, lBrush, lf_X, lf_Y)
@@ -286,7 +286,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 139
                     .DrawLine(lPen, lf_X, lf_Y, lf_X, lf_Y + 413)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 149
                     .DrawString("4. TOTAL WAGES PAID", lFont, lBrush, lf_X, lf_Y)
@@ -294,7 +294,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 170
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 171
                     .DrawString("5. WAGES PAID IN EXCESS", lFont, lBrush, lf_X, lf_Y)
@@ -308,7 +308,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 216
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 219
                     .DrawString("6. TAXABLE WAGES", lFont, lBrush, lf_X, lf_Y)
@@ -319,7 +319,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 244
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 248
                     .DrawString("7. CONTRIBUTIONS DUE", lFont, lBrush, lf_X, lf_Y)
@@ -333,7 +333,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 290
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 732
                     lf_Y = lf_PageOffsetY + 248
                     .DrawString("Due", lFont, lBrush, lf_X, lf_Y)
@@ -341,7 +341,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 276
                     .DrawString("Pd", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 294
                     .DrawString("8. INTEREST ASSESSMENT DUE", lFont, lBrush, lf_X, lf_Y)
@@ -352,7 +352,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 320
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 732
                     lf_Y = lf_PageOffsetY + 293
                     .DrawString("Over", lFont, lBrush, lf_X, lf_Y)
@@ -360,7 +360,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 307
                     .DrawString("Under", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 325
                     .DrawString("9. INTEREST CHARGES", lFont, lBrush, lf_X, lf_Y)
@@ -374,7 +374,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 365
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 732
                     lf_Y = lf_PageOffsetY + 325
                     .DrawString("Adj/Cr.", lFont, lBrush, lf_X, lf_Y)
@@ -382,7 +382,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 337
                     .DrawString("Applied", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 368
                     .DrawString("10. LATE REPORT PENALTY", lFont, lBrush, lf_X, lf_Y)
@@ -399,7 +399,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 424
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 430
                     .DrawString("11. OUTSTANDING AMOUNTS AS", lFont, lBrush, lf_X, lf_Y)
@@ -410,7 +410,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 456
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 462
                     .DrawString("12. ADJUSTMENT", lFont, lBrush, lf_X, lf_Y)
@@ -427,7 +427,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 522
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 532
                     .DrawString("13. TOTAL PAYMENT", lFont, lBrush, lf_X, lf_Y)
@@ -435,7 +435,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 553
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 412, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 401
                     lf_Y = lf_PageOffsetY + 557
                     .DrawString("14 FOR EACH MONTH, ENTER THE NUMBER OF COVERED WORKERS WHO WORKED OR", lFont, lBrush, lf_X, lf_Y)
@@ -443,7 +443,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 569
                     .DrawString("RECEIVED PAY FOR THE PERIOD WHICH INCLUDES THE 12TH OF THE MONTH", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 7.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 7.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 436
                     lf_Y = lf_PageOffsetY + 588
                     .DrawString("1st", lFont, lBrush, lf_X, lf_Y)
@@ -465,7 +465,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 599
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 60, lf_Y)
 
-                    lFont = New Font("Arial", 5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5, FontStyle.Regular))
 
                     ' The worker grid starts at 61, leaving the shaded strip from 40 to 61 to its
                     ' left.
@@ -557,7 +557,7 @@ Public Class MO_MODES47
                     ' Letters are stacked 21 units apart, with a 40-unit gap where one word ends
                     ' and the next begins. Moving one letter means moving the rest of its word to
                     ' keep the spacing even.
-                    lFont = New Font("Times New Roman", 12, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Times New Roman", 12, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 42
                     lf_Y = lf_PageOffsetY + 590
                     .DrawString("S", lFont, lBrush, lf_X, lf_Y)
@@ -606,7 +606,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 923
                     .DrawString("E", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 252
                     lf_Y = lf_PageOffsetY + 541
                     .DrawString("DATE", lFont, lBrush, lf_X, lf_Y)
@@ -643,7 +643,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 617
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 103, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 62
                     lf_Y = lf_PageOffsetY + 623
                     .DrawString("By signing above, I certify that the information contained in this report,", lFont, lBrush, lf_X, lf_Y)
@@ -651,7 +651,7 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 636
                     .DrawString("including name and address in Item 1 is true and correct.", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 5.7, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5.7, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 405
                     lf_Y = lf_PageOffsetY + 605
                     .DrawString("NAME AND ADDRESS OF PREPARER IF OTHER THAN TAXPAYER", lFont, lBrush, lf_X, lf_Y)
@@ -674,17 +674,17 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 650
                     .DrawLine(lPen, lf_X, lf_Y, lf_X + 340, lf_Y)
 
-                    lFont = New Font("Arial", 6.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 6.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 62
                     lf_Y = lf_PageOffsetY + 975
                     .DrawString("20. PAGE", lFont, lBrush, lf_X, lf_Y)
-                    lFont = New Font("Arial", 8, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 130
                     lf_Y = lf_PageOffsetY + 974
                     ' On page 1 the page number "1" is part of the form artwork, so DataOnly
                     ' output on page 1 has no page number printed.
                     .DrawString("1", lFont, lBrush, lf_X, lf_Y)
-                    lFont = New Font("Arial", 6.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 6.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 160
                     lf_Y = lf_PageOffsetY + 974
                     .DrawString("OF", lFont, lBrush, lf_X, lf_Y)
@@ -695,12 +695,12 @@ Public Class MO_MODES47
                     lf_Y = lf_PageOffsetY + 976
                     .DrawString("TOTAL THIS PAGE", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 4.5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 4.5, FontStyle.Regular))
                     lf_X = lf_PageOffsetX + 745
                     lf_Y = lf_PageOffsetY + 975
                     .DrawString("MODES-4-7 (12-02) AI", lFont, lBrush, lf_X, lf_Y)
 
-                    lFont = New Font("Arial", 8, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Bold))
                     lf_X = lf_PageOffsetX + 790
                     lf_Y = lf_PageOffsetY + 982
                     .DrawString("IHE", lFont, lBrush, lf_X, lf_Y)
@@ -998,6 +998,14 @@ Public Class MO_MODES47
 
         End With
 
+        If lFont IsNot Nothing Then lFont.Dispose()
+        lFont_Small.Dispose()
+        lPen.Dispose()
+        lPen_Med.Dispose()
+        lPen_Wide.Dispose()
+        lBrush.Dispose()
+        lBrush_OBG.Dispose()
+
 
     End Sub
 
@@ -1036,7 +1044,7 @@ Public Class MO_MODES47
         lPen_Wide.Width = 4
         Dim lBrush As New SolidBrush(Color.Black)
         Dim lBrush_OBG As New SolidBrush(lc_OBG)
-        Dim lFont As Font
+        Dim lFont As Font = Nothing
         Dim lFont_Small As New Font(ao_BodyFont.Name, 8, ao_BodyFont.Style)
 
         Dim ls_Temp As String
@@ -1061,32 +1069,34 @@ Public Class MO_MODES47
                     ' The seal is scaled to 65 by 65 at the left of the heading, next to the text
                     ' that starts at 125.
                     .DrawImage(lb_State_Seal, lf_PageOffsetX + 50, lf_PageOffsetY + 45, 65, 65)
+                    lb_State_Seal.Dispose()
+                    lo_Form.Dispose()
 
-                    lFont = New Font("Arial", 9, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 9, FontStyle.Regular))
                     .DrawString("MISSOURI DEPARTMENT OF LABOR AND INDUSTRIAL RELATIONS", lFont, lBrush, lf_PageOffsetX + 125, lf_PageOffsetY + 47)
                     .DrawString("DIVISIION OF EMPLOYMENT SECURITY", lFont, lBrush, lf_PageOffsetX + 125, lf_PageOffsetY + 60)
                     .DrawString("P.O. Box 888", lFont, lBrush, lf_PageOffsetX + 720, lf_PageOffsetY + 62)
                     .DrawString("Jefferson City, MO 65102-0888", lFont, lBrush, lf_PageOffsetX + 619, lf_PageOffsetY + 78)
 
-                    lFont = New Font("Arial", 12, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 12, FontStyle.Bold))
                     .DrawString("Missouri Quarterly Wage Report", lFont, lBrush, lf_PageOffsetX + 125, lf_PageOffsetY + 78)
                     .DrawString("CONTINUATION SHEET", lFont, lBrush, lf_PageOffsetX + 125, lf_PageOffsetY + 99)
 
                     .DrawLine(lPen, lf_PageOffsetX + 55, lf_PageOffsetY + 121, lf_PageOffsetX + 55 + 736, lf_PageOffsetY + 121)
                     .DrawLine(lPen, lf_PageOffsetX + 55, lf_PageOffsetY + 124, lf_PageOffsetX + 55 + 736, lf_PageOffsetY + 124)
 
-                    lFont = New Font("Arial", 8, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Regular))
                     .DrawString("Print in this space employer's name and account number as shown on", lFont, lBrush, lf_PageOffsetX + 57, lf_PageOffsetY + 125)
                     .DrawString("Form MODES-4", lFont, lBrush, lf_PageOffsetX + 57, lf_PageOffsetY + 140)
-                    lFont = New Font("Arial", 8, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Bold))
                     .DrawString("Missouri Quarterly Contribution and Wage Report", lFont, lBrush, lf_PageOffsetX + 57 + 86, lf_PageOffsetY + 140)
 
                     .DrawLine(lPen, lf_PageOffsetX + 449, lf_PageOffsetY + 124, lf_PageOffsetX + 449, lf_PageOffsetY + 225)
 
-                    lFont = New Font("Arial", 8, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Regular))
                     .DrawString("Calendar Quarter/Year", lFont, lBrush, lf_PageOffsetX + 450, lf_PageOffsetY + 125)
 
-                    lFont = New Font("Arial", 10, FontStyle.Bold)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 10, FontStyle.Bold))
                     .DrawString("Type or print in ink", lFont, lBrush, lf_PageOffsetX + 620, lf_PageOffsetY + 174)
 
                     .DrawRectangle(lPen, lf_PageOffsetX + 57, lf_PageOffsetY + 225, 736, 701)
@@ -1114,7 +1124,7 @@ Public Class MO_MODES47
 
                     .DrawLine(lPen, lf_PageOffsetX + 712, lf_PageOffsetY + 225, lf_PageOffsetX + 712, lf_PageOffsetY + 225 + 732)
 
-                    lFont = New Font("Arial", 5, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 5, FontStyle.Regular))
                     .DrawString("16. Social Security Number", lFont, lBrush, lf_PageOffsetX + 111, lf_PageOffsetY + 230)
                     .DrawString("First", lFont, lBrush, lf_PageOffsetX + 254, lf_PageOffsetY + 226)
                     .DrawString("Initial", lFont, lBrush, lf_PageOffsetX + 252, lf_PageOffsetY + 235)
@@ -1125,19 +1135,19 @@ Public Class MO_MODES47
                     .DrawString("19. Probationary", lFont, lBrush, lf_PageOffsetX + 729, lf_PageOffsetY + 230)
 
 
-                    lFont = New Font("Arial", 7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 7, FontStyle.Regular))
                     .DrawString("20. PAGE", lFont, lBrush, lf_PageOffsetX + 60, lf_PageOffsetY + 936)
                     .DrawString("OF", lFont, lBrush, lf_PageOffsetX + 160, lf_PageOffsetY + 936)
                     .DrawString("PAGES", lFont, lBrush, lf_PageOffsetX + 238, lf_PageOffsetY + 936)
                     .DrawString("TOTAL THIS PAGE", lFont, lBrush, lf_PageOffsetX + 485, lf_PageOffsetY + 936)
 
 
-                    lFont = New Font("Arial", 8, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 8, FontStyle.Regular))
                     .DrawString("Be sure that each page carries employer's name, account number, page number and calendar quarter and year.", lFont, lBrush, lf_PageOffsetX + 150, lf_PageOffsetY + 961)
                     .DrawString("Return the original completed form to the Division of Employment Security, P.O. Box 888, Jefferson City, MO 65102-0888.", lFont, lBrush, lf_PageOffsetX + 125, lf_PageOffsetY + 977)
                     .DrawString("Retain copy for your file.", lFont, lBrush, lf_PageOffsetX + 368, lf_PageOffsetY + 993)
 
-                    lFont = New Font("Arial", 7, FontStyle.Regular)
+                    lFont = ReplaceFont(lFont, New Font("Arial", 7, FontStyle.Regular))
                     .DrawString("MODES-10B (12-99) AI", lFont, lBrush, lf_PageOffsetX + 690, lf_PageOffsetY + 1005)
                     .DrawString("Cont.", lFont, lBrush, lf_PageOffsetX + 770, lf_PageOffsetY + 1020)
 
@@ -1236,8 +1246,24 @@ Public Class MO_MODES47
 
         End With
 
+        If lFont IsNot Nothing Then lFont.Dispose()
+        lFont_Small.Dispose()
+        lPen.Dispose()
+        lPen_Med.Dispose()
+        lPen_Wide.Dispose()
+        lBrush.Dispose()
+        lBrush_OBG.Dispose()
+
 
     End Sub
+
+    ''' <summary>
+    ''' Releases the font that is no longer needed and returns the one that takes its place.
+    ''' </summary>
+    Private Shared Function ReplaceFont(ByVal ao_Old As Font, ByVal ao_New As Font) As Font
+        If ao_Old IsNot Nothing Then ao_Old.Dispose()
+        Return ao_New
+    End Function
 
 #End Region
 
