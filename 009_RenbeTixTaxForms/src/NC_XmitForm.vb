@@ -97,6 +97,7 @@ Public Class NC_XmitForm
 
                     lf_X = FormOffset.X + 41
                     lf_Y = FormOffset.Y + 58
+                    lo_BoldFont.Dispose()
                     lo_BoldFont = New Font("Times New Roman", 10, FontStyle.Bold Or FontStyle.Underline)
                     Surface.DrawString("REMITTER INFORMATION:", lo_BoldFont, lo_Brush, lf_X, lf_Y)
 
@@ -181,6 +182,7 @@ Public Class NC_XmitForm
 
                     lf_X = FormOffset.X + 41
                     lf_Y = FormOffset.Y + 310
+                    lo_BoldFont.Dispose()
                     lo_BoldFont = New Font("Times New Roman", 10, FontStyle.Bold Or FontStyle.Underline)
                     Surface.DrawString("RECORD LAYOUT:", lo_BoldFont, lo_Brush, lf_X, lf_Y)
 
@@ -205,6 +207,7 @@ Public Class NC_XmitForm
 
                     lf_X = FormOffset.X + 41
                     lf_Y = FormOffset.Y + 375
+                    lo_BoldFont.Dispose()
                     lo_BoldFont = New Font("Times New Roman", 10, FontStyle.Bold Or FontStyle.Underline)
                     Surface.DrawString("TAPES:", lo_BoldFont, lo_Brush, lf_X, lf_Y)
 
@@ -229,6 +232,7 @@ Public Class NC_XmitForm
 
                     lf_X = FormOffset.X + 41
                     lf_Y = FormOffset.Y + 439
+                    lo_BoldFont.Dispose()
                     lo_BoldFont = New Font("Times New Roman", 10, FontStyle.Bold Or FontStyle.Underline)
                     Surface.DrawString("NCUI 101 RECORDS:", lo_BoldFont, lo_Brush, lf_X, lf_Y)
 
@@ -249,6 +253,7 @@ Public Class NC_XmitForm
 
                     lf_X = FormOffset.X + 41
                     lf_Y = FormOffset.Y + 495
+                    lo_BoldFont.Dispose()
                     lo_BoldFont = New Font("Times New Roman", 10, FontStyle.Bold)
                     Surface.DrawString("List the account number for all employers included on the tape(s) and/or diskette(s) using additional sheet(s) if needed.", lo_BoldFont, lo_Brush, lf_X, lf_Y)
 
@@ -272,6 +277,7 @@ Public Class NC_XmitForm
 
                     ' Data is drawn in Arial. The font is switched only after the form pass,
                     ' so the form labels keep Times New Roman.
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Regular)
 
                     ' Values start 30 to the right of their fill-in lines (240 + 30 = 270).
@@ -371,6 +377,11 @@ Public Class NC_XmitForm
         ' Only clears the local reference. The Graphics object is not disposed here and stays
         ' with the caller.
         Surface = Nothing
+
+        lo_Font.Dispose()
+        If lo_BoldFont IsNot Nothing Then lo_BoldFont.Dispose()
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
 
     End Sub
 
