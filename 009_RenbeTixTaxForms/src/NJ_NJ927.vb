@@ -57,7 +57,7 @@ Public Class NJ_NJ927
         Dim lf_DataTop As Single
         Dim lo_Date As Date
         Dim lo_Brush As Brush
-        Dim lo_Font As Font
+        Dim lo_Font As Font = Nothing
         Dim lo_Pen As Pen
         Dim lo_DashPen As Pen
         Dim ls_BarCodeLine As String
@@ -106,6 +106,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 50
                     .DrawString("New Jersey Form NJ-927 (Front)", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Regular)
                     lf_X = lf_Left + 100
                     lf_Y = lf_Top + 100
@@ -134,6 +135,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 400
                     FormSupport.DrawTriangleDown(ao_Control.Surface, lf_X, lf_Y, 12, 0)
                     '-- Cut Line
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Regular)
                     lf_X = lf_Left + 390
                     lf_Y = lf_Top + 680
@@ -149,11 +151,13 @@ Public Class NJ_NJ927
                     '
                     ' Form Heading
                     '
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 20, FontStyle.Bold)
                     lf_X = lf_Left + 39
                     lf_Y = lf_Top + 721
                     .DrawString("State Of New Jersey", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Bold)
                     lf_X = lf_Left + 80
                     lf_Y = lf_Top + 756
@@ -163,6 +167,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 775
                     .DrawString("NJ-927", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8, FontStyle.Bold)
                     lf_X = lf_Left + 42
                     lf_Y = lf_Top + 794
@@ -173,6 +178,7 @@ Public Class NJ_NJ927
                     .DrawString("Report Due:", lo_Font, lo_Brush, lf_X, lf_Y)
                     '-- Make Check Payable To:
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 8, FontStyle.Bold)
                     lf_X = lf_Left + 27
                     lf_Y = lf_Top + 944
@@ -182,6 +188,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 956
                     .DrawString("Payable to:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Bold)
                     lf_X = lf_Left + 27
                     lf_Y = lf_Top + 978
@@ -195,6 +202,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 998
                     .DrawString("velope window.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 11, FontStyle.Bold)
                     lf_X = lf_Left + 123
                     lf_Y = lf_Top + 947
@@ -217,6 +225,7 @@ Public Class NJ_NJ927
                     .FillRectangle(lo_Brush, lf_X, lf_Y, 21, 17)
 
                     '-- Wages for the Quarter
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 352
                     lf_Y = lf_Top + 724
@@ -231,11 +240,13 @@ Public Class NJ_NJ927
                     .DrawString("Subject to UI, DI, WF & HC", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Excess Wages
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 352
                     lf_Y = lf_Top + 759
                     .DrawString("2.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 363
                     lf_Y = lf_Top + 759
@@ -250,11 +261,13 @@ Public Class NJ_NJ927
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 67, 19)
 
                     '-- Taxable Wages UI, WF & HC
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 352
                     lf_Y = lf_Top + 790
                     .DrawString("3.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 363
                     lf_Y = lf_Top + 790
@@ -265,11 +278,13 @@ Public Class NJ_NJ927
                     .DrawString("HC. Line 1 Minus Line 2", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Taxable Wages Subject to DI
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 352
                     lf_Y = lf_Top + 816
                     .DrawString("4.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 363
                     lf_Y = lf_Top + 816
@@ -284,11 +299,13 @@ Public Class NJ_NJ927
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 67, 19)
 
                     '-- Total UI WF HC Contributions
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 352
                     lf_Y = lf_Top + 846
                     .DrawString("5.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 363
                     lf_Y = lf_Top + 846
@@ -307,11 +324,13 @@ Public Class NJ_NJ927
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 49, 19)
 
                     '-- Total DI Contributions
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 381
                     lf_Y = lf_Top + 880
                     .DrawString("6.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 392
                     lf_Y = lf_Top + 880
@@ -326,11 +345,13 @@ Public Class NJ_NJ927
                     .DrawRectangle(lo_Pen, lf_X, lf_Y, 49, 19)
 
                     '-- Total GIT Withheld
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 381
                     lf_Y = lf_Top + 910
                     .DrawString("7.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 392
                     lf_Y = lf_Top + 910
@@ -341,38 +362,45 @@ Public Class NJ_NJ927
                     .DrawString("(From Line 4 on Back)", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Total Liability
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 381
                     lf_Y = lf_Top + 940
                     .DrawString("8.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 392
                     lf_Y = lf_Top + 940
                     .DrawString("Total Liability", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Bold)
                     lf_X = lf_Left + 392
                     lf_Y = lf_Top + 950
                     .DrawString("(Add Lines 5, 6, & 7)", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Total Payments & Credits
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 381
                     lf_Y = lf_Top + 975
                     .DrawString("9.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 392
                     lf_Y = lf_Top + 975
                     .DrawString("Total Payments & Credits", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Overpayment
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 381
                     lf_Y = lf_Top + 993
                     .DrawString("10.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 402
                     lf_Y = lf_Top + 996
@@ -387,11 +415,13 @@ Public Class NJ_NJ927
                     .DrawString("Refund", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Balanace Due
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 469
                     lf_Y = lf_Top + 1033
                     .DrawString("11.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 5.9, FontStyle.Regular)
                     lf_X = lf_Left + 491
                     lf_Y = lf_Top + 1033
@@ -549,12 +579,14 @@ Public Class NJ_NJ927
                     ' Add checksum after the State Account Number
                     ls_BarCodeLine = ls_BarCodeLine.Substring(0, 17) & ls_Character & ls_BarCodeLine.Substring(17)
                     '
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New Font("OCRA", 10, FontStyle.Regular)
                     lf_X = lf_DataLeft + 112
                     lf_Y = lf_DataTop + 1045
                     .DrawString(ls_BarCodeLine, lo_Font, lo_Brush, lf_X, lf_Y)
 
                     '-- Wages
+                    lo_Font.Dispose()
                     lo_Font = New Font(ao_BodyFont.Name, 7, FontStyle.Regular)
                     ' The wage base is printed with a currency sign and grouping, so 12345 prints
                     ' as "$12,345.00". CDec throws on an empty or non-numeric value.
@@ -565,6 +597,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_DataTop + 763
                     .DrawString(ls_LineText, lo_Font, lo_Brush, lf_X, lf_Y)
                     '-- Type of State Disibility Plan
+                    lo_Font.Dispose()
                     lo_Font = New Font(ao_BodyFont.Name, 7, FontStyle.Regular)
                     ' The node name is spelled DisabiltyPlan, and the data must use that exact
                     ' spelling. The text is printed as supplied.
@@ -573,6 +606,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_DataTop + 820
                     .DrawString(ls_LineText, lo_Font, lo_Brush, lf_X, lf_Y)
                     '-- Combine Rate
+                    lo_Font.Dispose()
                     lo_Font = New Font(ao_BodyFont.Name, 6, FontStyle.Regular)
                     ' The stored rate is divided by 100 and printed to six places, so 3.5 prints
                     ' as "0.035000". ldb_Wages holds a rate here, not wages.
@@ -584,6 +618,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_DataTop + 851
                     .DrawString(ls_LineText, lo_Font, lo_Brush, lf_X, lf_Y)
                     '-- DI Rate
+                    lo_Font.Dispose()
                     lo_Font = New Font(ao_BodyFont.Name, 6, FontStyle.Regular)
                     ' This uses the same conversion as the combined rate: 1.25 prints as
                     ' "0.012500".
@@ -698,6 +733,11 @@ Public Class NJ_NJ927
 
         End With
 
+        lo_Pen.Dispose()
+        lo_DashPen.Dispose()
+        lo_Brush.Dispose()
+        If lo_Font IsNot Nothing Then lo_Font.Dispose()
+
     End Sub
     '-- End                                                            --'
 #End Region
@@ -718,7 +758,7 @@ Public Class NJ_NJ927
         Dim lf_DataLeft As Single
         Dim lf_DataTop As Single
         Dim lo_Brush As Brush
-        Dim lo_Font As Font
+        Dim lo_Font As Font = Nothing
         Dim lo_Pen As Pen
         Dim lo_DashPen As Pen
         Dim ls_LineText As String
@@ -760,6 +800,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 400
                     FormSupport.DrawTriangleDown(ao_Control.Surface, lf_X, lf_Y, 12, 0)
                     '-- Cut Line
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Regular)
                     lf_X = lf_Left + 390
                     lf_Y = lf_Top + 680
@@ -771,6 +812,7 @@ Public Class NJ_NJ927
                     '
                     ' Form Heading
                     '
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_Left + 37
                     lf_Y = lf_Top + 725
@@ -778,6 +820,7 @@ Public Class NJ_NJ927
 
                     '-- Cerify Signature Line
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 7, FontStyle.Regular)
                     lf_X = lf_Left + 37
                     lf_Y = lf_Top + 760
@@ -791,6 +834,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 815
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 323, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 41
                     lf_Y = lf_Top + 818
@@ -804,6 +848,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 874
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 323, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 41
                     lf_Y = lf_Top + 877
@@ -817,6 +862,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 910
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 323, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 41
                     lf_Y = lf_Top + 913
@@ -830,6 +876,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 948
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 323, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 41
                     lf_Y = lf_Top + 951
@@ -843,6 +890,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 986
                     .DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 323, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 41
                     lf_Y = lf_Top + 988
@@ -859,6 +907,7 @@ Public Class NJ_NJ927
                     '
                     ' Number of Employee's
                     '
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 418
                     lf_Y = lf_Top + 750
@@ -874,11 +923,13 @@ Public Class NJ_NJ927
                     .DrawString("day of each month.", lo_Font, lo_Brush, lf_X, lf_Y)
 
                     ' A single large brace groups the three monthly labels that follow.
+                    lo_Font.Dispose()
                     lo_Font = New Font("Times New Roman", 70, FontStyle.Bold)
                     lf_X = lf_Left + 542
                     lf_Y = lf_Top + 719
                     .DrawString("{", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 593
                     lf_Y = lf_Top + 742
@@ -892,6 +943,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 742 + 70
                     .DrawString("3rd", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 450
                     lf_Y = lf_Top + 845
@@ -912,11 +964,13 @@ Public Class NJ_NJ927
 
                     ' Gross Income Tax Withheld
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 10, FontStyle.Bold)
                     lf_X = lf_Left + 530
                     lf_Y = lf_Top + 895
                     .DrawString("GROSS INCOME TAX WITHHELD", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_Left + 413
                     lf_Y = lf_Top + 928
@@ -946,6 +1000,7 @@ Public Class NJ_NJ927
                     lf_Y = lf_Top + 1033
                     .DrawString("4.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+                    lo_Font.Dispose()
                     lo_Font = New Font("Arial", 6, FontStyle.Regular)
                     lf_X = lf_Left + 443
                     lf_Y = lf_Top + 1028
@@ -1086,6 +1141,11 @@ Public Class NJ_NJ927
             End Select
 
         End With
+
+        lo_Pen.Dispose()
+        lo_DashPen.Dispose()
+        lo_Brush.Dispose()
+        If lo_Font IsNot Nothing Then lo_Font.Dispose()
 
     End Sub
     '-- End                                                            --'
