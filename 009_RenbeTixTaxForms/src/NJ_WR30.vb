@@ -52,6 +52,7 @@ Public Class NJ_WR30
 
     ' Variables
     Dim ls_Font As New Drawing.Font("Courier New", 12, Drawing.FontStyle.Regular)
+    Try
     Dim ls_Text As String
     Dim lf_DX, lf_DY As Single
 
@@ -261,6 +262,12 @@ Public Class NJ_WR30
 
     ' Release surface
     surface = Nothing
+
+    Finally
+      ls_Font.Dispose()
+      brush.Dispose()
+      pen.Dispose()
+    End Try
 
   End Sub
 #End Region
