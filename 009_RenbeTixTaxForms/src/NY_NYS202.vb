@@ -104,6 +104,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 62
                     lao_DrawString.DrawString("New York State Department of Taxation and Finance",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 18, FontStyle.Bold)
                     lf_X = lf_XF + 690
                     lf_Y = lf_YF + 62
@@ -112,11 +113,13 @@ Public Class NY_NYS202
                     ' printed header.
                     lao_DrawString.DrawString(Description.Number,
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Regular)
                     lf_X = lf_XF + 780
                     lf_Y = lf_YF + 90
                     lao_DrawString.DrawString("(" & Description.Revision & ")",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 14, FontStyle.Bold)
                     lf_X = lf_XF + 90
                     lf_Y = lf_YF + 92
@@ -133,6 +136,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 146
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_XF + 356
                     lf_Y = lf_YF + 134
@@ -143,11 +147,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 180
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 150
                     lao_DrawString.DrawString("1",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 150
@@ -157,11 +163,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 146
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 34)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 490
                     lf_Y = lf_YF + 150
                     lao_DrawString.DrawString("2",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 502
                     lf_Y = lf_YF + 150
@@ -172,11 +180,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 213
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 183
                     lao_DrawString.DrawString("3",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 183
@@ -186,6 +196,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 180
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 33)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 420
                     lf_Y = lf_YF + 183
@@ -195,6 +206,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 180
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 33)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 652
                     lf_Y = lf_YF + 183
@@ -204,6 +216,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 180
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 33)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 727
                     lf_Y = lf_YF + 183
@@ -214,11 +227,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 246
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 216
                     lao_DrawString.DrawString("4",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 216
@@ -228,6 +243,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 213
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 33)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 551
                     lf_Y = lf_YF + 216
@@ -243,6 +259,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 263
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_XF + 341
                     lf_Y = lf_YF + 250
@@ -264,11 +281,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 296
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 326, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 267
                     lao_DrawString.DrawString("5",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 267
@@ -282,11 +301,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 330
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 326, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 300
                     lao_DrawString.DrawString("6",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 300
@@ -307,11 +328,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 363
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 326, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 333
                     lao_DrawString.DrawString("7",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 333
@@ -330,11 +353,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 396
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 326, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 366
                     lao_DrawString.DrawString("8",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 366
@@ -345,11 +370,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 445
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 326, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 399
                     lao_DrawString.DrawString("9",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 399
@@ -369,16 +396,19 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 424
                     lao_DrawString.DrawRectangle(lao_Pen, lf_X, lf_Y, 32, 16)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 39
                     lf_Y = lf_YF + 450
                     lao_DrawString.DrawString("10",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 450
                     lao_DrawString.DrawString("Check box for return of media",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7, FontStyle.Italic)
                     lf_X = lf_XF + 205
                     lf_Y = lf_YF + 450
@@ -396,11 +426,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 459
                     lao_DrawString.DrawRectangle(lao_Pen, lf_X, lf_Y, 33, 16)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 375
                     lf_Y = lf_YF + 267
                     lao_DrawString.DrawString("11",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 389
                     lf_Y = lf_YF + 267
@@ -414,12 +446,14 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 295
                     lao_DrawString.DrawString("number order.",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Italic)
                     lf_X = lf_XF + 465
                     lf_Y = lf_YF + 295
                     lao_DrawString.DrawString("(Attach additional sheets if necessary.)",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 432
                     lf_Y = lf_YF + 333
@@ -446,6 +480,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 530
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_XF + 395
                     lf_Y = lf_YF + 517
@@ -456,11 +491,13 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 563
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 533
                     lao_DrawString.DrawString("12",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 533
@@ -472,11 +509,13 @@ Public Class NY_NYS202
                     ' 12 and 14 from items 13 and 15.
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X, lf_Y + 216)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Bold)
                     lf_X = lf_XF + 487
                     lf_Y = lf_YF + 533
                     lao_DrawString.DrawString("13",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 7.5, FontStyle.Regular)
                     lf_X = lf_XF + 507
                     lf_Y = lf_YF + 533
@@ -487,6 +526,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 746
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Bold)
                     lf_X = lf_XF + 43
                     lf_Y = lf_YF + 569
@@ -496,6 +536,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 569
                     lao_DrawString.DrawString("Diskette or CD-ROM submission",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Regular)
                     lf_X = lf_XF + 57
                     lf_Y = lf_YF + 582
@@ -536,6 +577,7 @@ Public Class NY_NYS202
                     lao_DrawString.DrawString("Diskette or CD-ROM file name = NYWRFED.RPT",
                         lao_Font, lao_Brush, lf_X, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Bold)
                     lf_X = lf_XF + 487
                     lf_Y = lf_YF + 569
@@ -545,6 +587,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 569
                     lao_DrawString.DrawString("Tape submission",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Italic)
                     lf_X = lf_XF + 606
                     lf_Y = lf_YF + 569
@@ -554,6 +597,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 582
                     lao_DrawString.DrawString("number for all labeled tapes)",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Regular)
                     lf_X = lf_XF + 507
                     lf_Y = lf_YF + 598
@@ -636,17 +680,20 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 762
                     lao_DrawString.DrawLine(lao_Pen, lf_X, lf_Y, lf_X + 783, lf_Y)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_XF + 395
                     lf_Y = lf_YF + 749
                     lao_DrawString.DrawString("Labels",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Bold)
                     lf_X = lf_XF + 37
                     lf_Y = lf_YF + 770
                     lao_DrawString.DrawString("Each tape, diskette, or CD-ROM must be externally identified with a stick-on label.",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 9, FontStyle.Regular)
                     lf_X = lf_XF + 530
                     lf_Y = lf_YF + 770
@@ -725,6 +772,7 @@ Public Class NY_NYS202
                     lf_Y = lf_YF + 930
                     lao_DrawString.DrawRectangle(lao_Pen2, lf_X, lf_Y, 524, 32)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Bold Or FontStyle.Italic)
                     lf_X = lf_XF + 65
                     lf_Y = lf_YF + 940
@@ -735,6 +783,7 @@ Public Class NY_NYS202
                     lao_DrawString.DrawString("use only",
                         lao_Font, lao_Brush, lf_X, lf_Y - lf_Fudge)
 
+                    lao_Font.Dispose()
                     lao_Font = New Font("Arial", 8, FontStyle.Regular)
                     lf_X = lf_XF + 150
                     lf_Y = lf_YF + 930
@@ -770,6 +819,7 @@ Public Class NY_NYS202
                     lf_X = lf_XF + 421
                     lf_Y = lf_YF + 950
                     lao_DrawString.FillRectangle(lao_Brush, lf_X, lf_Y, 5, 12)
+                    lao_Font.Dispose()
             End Select
         End With
 
@@ -907,6 +957,10 @@ Public Class NY_NYS202
             End Select
         End With
 
+        lao_Pen.Dispose()
+        lao_Pen2.Dispose()
+        lao_Brush.Dispose()
+
         ' The Graphics belongs to ao_Control. Setting the local to Nothing only drops this
         ' reference and does not dispose the surface.
         lao_DrawString = Nothing
@@ -980,6 +1034,10 @@ Public Class NY_NYS202
             Next
 
         End With
+
+        lao_Font.Dispose()
+        lao_Pen.Dispose()
+        lao_Brush.Dispose()
 
         ' Only the local reference is cleared; the surface stays owned by ao_Control.
         lao_DrawString = Nothing
