@@ -120,6 +120,7 @@ Public Class NY_NYS45
             ' Description.Number; the two must be changed together.
             lo_Graphic.DrawString("NYS-45-MN", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 158
             lf_y = lf_Top + 14
@@ -127,6 +128,7 @@ Public Class NY_NYS45
             ' to Revision.
             lo_Graphic.DrawString(Description.Revision, lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold)
             lf_x = lf_Left + 215
             lf_y = lf_Top - 2
@@ -169,6 +171,7 @@ Public Class NY_NYS45
             ' only when the form artwork is drawn.
             lx_Barcode.DrawOnCanvas(ao_Control.Surface, New PointF(lf_x, lf_y), 2.6)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 674
             lf_y = lf_Top + 42
@@ -181,11 +184,13 @@ Public Class NY_NYS45
             lf_y = lf_Top + 5
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_x, lf_y, 13, 13)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left
             lf_y = lf_Top + 34
             lo_Graphic.DrawString("Reference these numbers in all correspondence:", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left
             lf_y = lf_Top + 56
@@ -201,22 +206,27 @@ Public Class NY_NYS45
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("identification number", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
             lf_x = lf_Left + 362
             lf_y = lf_Top + 39
             lo_Graphic.DrawString("Mark an", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Bold Or FontStyle.Italic)
             lf_x = lf_Left + 402
             lf_y = lf_Top + 39
             lo_Graphic.DrawString("X", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
             lf_x = lf_Left + 411
             lf_y = lf_Top + 39
             lo_Graphic.DrawString("in only", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
             lf_x = lf_Left + 443
             lf_y = lf_Top + 39
             lo_Graphic.DrawString("one", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
             lf_x = lf_Left + 465
             lf_y = lf_Top + 39
@@ -228,6 +238,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 63
             lo_Graphic.DrawString("for each quarter) and enter the tax year.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Regular)
             lf_x = lf_Left + 362
             lf_y = lf_Top + 81
@@ -264,6 +275,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 91
             lo_Graphic.DrawString("year", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 395
             lf_y = lf_Top + 98
@@ -278,44 +290,53 @@ Public Class NY_NYS45
             lf_y = lf_Top + 98
             lo_Graphic.DrawString("4", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
             lf_x = lf_Left + 606
             lf_y = lf_Top + 98
             lo_Graphic.DrawString("Y   Y", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left
             lf_y = lf_Top + 118
             lo_Graphic.DrawString("Employer legal name:", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 2, lf_Top + 151, lf_Left + 297, lf_Top + 151)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 375
             lf_y = lf_Top + 119
             lo_Graphic.DrawString("If", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 386
             lf_y = lf_Top + 119
             lo_Graphic.DrawString("seasonal employer,", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 491
             lf_y = lf_Top + 119
             lo_Graphic.DrawString("mark an", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold Or FontStyle.Italic)
             lf_x = lf_Left + 534
             lf_y = lf_Top + 119
             lo_Graphic.DrawString("X", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 544
             lf_y = lf_Top + 119
             lo_Graphic.DrawString("in the box", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_Left + 599, lf_Top + 128, lf_Left + 617, lf_Top + 128)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 35
             lf_y = lf_Top + 155
             lo_Graphic.DrawString("Number of employees", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left
             lf_y = lf_Top + 168
@@ -327,10 +348,12 @@ Public Class NY_NYS45
             lf_y = lf_Top + 190
             lo_Graphic.DrawString("week that includes the", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 98
             lf_y = lf_Top + 190
             lo_Graphic.DrawString("12th", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 120
             lf_y = lf_Top + 190
@@ -373,10 +396,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackPen, lf_x + 135, lf_y, lf_x + 145, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_x + 145, lf_y, lf_x + 145, lf_y + 121)   'vert
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 672
             lf_y = lf_Top + 68
             lo_Graphic.DrawString("For office use only", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 692
             lf_y = lf_Top + 78
@@ -405,6 +430,7 @@ Public Class NY_NYS45
                 lo_Graphic.DrawLine(lo_BlackPen, lf_x + (li_Ctr * 19), lf_y, lf_x + (li_Ctr * 19), lf_y + 23)
             Next
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left + 644
             lf_y = lf_Top + 172
@@ -443,11 +469,13 @@ Public Class NY_NYS45
 
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left, lf_Top + 205, lf_Left + 792, lf_Top + 205)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left
             lf_y = lf_Top + 213
             lo_Graphic.DrawString("Part A - Unemployment insurance (UI) information", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Regular)
             For li_Ctr = 0 To 2
                 lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 154, lf_Top + 238 + (li_Ctr * 34), 168, 23)
@@ -467,10 +495,12 @@ Public Class NY_NYS45
                 lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 330, lf_Top + 437 + (li_Ctr * 34), 34, 23)
             Next
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 241
             lo_Graphic.DrawString("1.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 241
@@ -480,10 +510,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("quarter", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 40, lf_y + 10, lf_x + 130, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 265
             lo_Graphic.DrawString("2.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 265
@@ -496,28 +528,34 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("$8,500 since January 1", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 105, lf_y + 10, lf_x + 130, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 308
             lo_Graphic.DrawString("3.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 308
             lo_Graphic.DrawString("Wages subject to contribution", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 318
             lo_Graphic.DrawString("(subtract line 2 from line 1)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 120, lf_y + 10, lf_x + 130, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 330
             lo_Graphic.DrawString("4.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 330
             lo_Graphic.DrawString("UI contributions due", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 341
@@ -528,29 +566,35 @@ Public Class NY_NYS45
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 71, lf_Top + 346, 16, 16)
             lo_Graphic.DrawEllipse(lo_BlackPen, lf_Left + 92, lf_Top + 359, 2, 2)
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 102, lf_Top + 346, 50, 16)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 153
             lf_y = lf_Top + 351
             lo_Graphic.DrawString("%", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 370
             lo_Graphic.DrawString("5.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 370
             lo_Graphic.DrawString("Re-employment service fund", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 381
             lo_Graphic.DrawString("(multiply line 3 x .00075)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 113, lf_y + 10, lf_x + 142, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 405
             lo_Graphic.DrawString("6.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 405
@@ -559,34 +603,41 @@ Public Class NY_NYS45
             lf_y = lf_Top + 415
             lo_Graphic.DrawString("interest", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 450
             lo_Graphic.DrawString("7.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 450
             lo_Graphic.DrawString("Total of lines 4, 5, and 6", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 113, lf_y + 10, lf_x + 142, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 485
             lo_Graphic.DrawString("8.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 485
             lo_Graphic.DrawString("Enter UI previously overpaid", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 130, lf_y + 10, lf_x + 142, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 505
             lo_Graphic.DrawString("9.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 505
             lo_Graphic.DrawString("Total UI amounts due", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic)
             lf_x = lf_Left + 117
             lf_y = lf_Top + 505
@@ -596,14 +647,17 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("is greater than line 8, enter difference)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 137, lf_y + 10, lf_x + 142, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 534
             lo_Graphic.DrawString("10.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 531
             lo_Graphic.DrawString("Total UI overpaid", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic)
             lf_x = lf_Left + 96
             lf_y = lf_Top + 531
@@ -616,10 +670,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("and mark box 11 below)*", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 97, lf_y + 10, lf_x + 142, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 575
             lo_Graphic.DrawString("11.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 575
@@ -630,11 +686,13 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 65, lf_y + 10, lf_x + 142, lf_y + 10)
 
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 213
             lo_Graphic.DrawString("Part B - Withholding tax (WT) information", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Regular)
             For li_Ctr = 0 To 4
                 lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 552, lf_Top + 238 + (li_Ctr * 34), 152, 23)
@@ -647,10 +705,12 @@ Public Class NY_NYS45
                 lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 712, lf_Top + 407 + (li_Ctr * 34), 34, 23)
             Next
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 241
             lo_Graphic.DrawString("12.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 241
@@ -660,10 +720,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("tax withheld", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 60, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 275
             lo_Graphic.DrawString("13.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 275
@@ -673,10 +735,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("tax withheld", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 60, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 309
             lo_Graphic.DrawString("14.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 309
@@ -686,28 +750,34 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("tax withheld", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 60, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 343
             lo_Graphic.DrawString("15.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 343
             lo_Graphic.DrawString("Total tax withheld", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 353
             lo_Graphic.DrawString("(add lines 12, 13, and 14)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 120, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 377
             lo_Graphic.DrawString("16.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 377
             lo_Graphic.DrawString("WT credit from", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 473
             lf_y = lf_Top + 377
@@ -715,20 +785,24 @@ Public Class NY_NYS45
             lf_x = lf_Left + 405
             lf_y = lf_Top + 387
             lo_Graphic.DrawString("quarter's", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 451
             lf_y = lf_Top + 387
             lo_Graphic.DrawString("return", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 480
             lf_y = lf_Top + 387
             lo_Graphic.DrawString("(see instr.)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_Left + 405 + 128, lf_y + 10, lf_Left + 405 + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 411
             lo_Graphic.DrawString("17.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 411
@@ -738,20 +812,24 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("for quarter", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 55, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 442
             lo_Graphic.DrawString("18.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 442
             lo_Graphic.DrawString("Total payments", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 452
             lo_Graphic.DrawString("(add lines 16 and 17)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 95, lf_y + 10, lf_x + 140, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 476
@@ -759,6 +837,7 @@ Public Class NY_NYS45
             lf_x = lf_Left + 405
             lf_y = lf_Top + 476
             lo_Graphic.DrawString("Total WT amount due", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic)
             lf_x = lf_Left + 505
             lf_y = lf_Top + 476
@@ -767,14 +846,17 @@ Public Class NY_NYS45
             lf_y = lf_Top + 486
             lo_Graphic.DrawString("is greater than line 18, enter difference)", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 388
             lf_y = lf_Top + 507
             lo_Graphic.DrawString("20.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 507
             lo_Graphic.DrawString("Total WT overpaid", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic)
             lf_x = lf_Left + 487
             lf_y = lf_Top + 507
@@ -786,10 +868,12 @@ Public Class NY_NYS45
             lf_y = lf_Top + 527
             lo_Graphic.DrawString("here and mark an X in 20a or 20b)*", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 380
             lf_y = lf_Top + 542
             lo_Graphic.DrawString("20a.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 405
             lf_y = lf_Top + 542
@@ -799,15 +883,18 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("liabilites and/or refund", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 100, lf_y + 10, lf_x + 130, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 12, FontStyle.Bold)
             lf_x = lf_Left + 565
             lf_y = lf_Top + 543
             lo_Graphic.DrawString("or", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 600
             lf_y = lf_Top + 542
             lo_Graphic.DrawString("20b.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 625
             lf_y = lf_Top + 542
@@ -817,10 +904,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("withholding tax", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 70, lf_y + 10, lf_x + 100, lf_y + 10)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 275
             lf_y = lf_Top + 588
             lo_Graphic.DrawString("21. Total payment due", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 395
             lf_y = lf_Top + 590
@@ -828,6 +917,7 @@ Public Class NY_NYS45
             lf_x = lf_Left + 296
             lf_y = lf_Top + 603
             lo_Graphic.DrawString("remittance payable to", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 393
             lf_y = lf_Top + 603
@@ -838,27 +928,32 @@ Public Class NY_NYS45
             lo_Graphic.DrawEllipse(lo_BlackPenThick, lf_Left + 707, lf_Top + 607, 1, 1)
             lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 712, lf_Top + 590, 34, 23)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold)
             lf_x = lf_Left + 98
             lf_y = lf_Top + 620
             lo_Graphic.DrawString("* An overpayment of either tax cannot be used to offset the amount due on the other tax.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 90
             lf_y = lf_Top + 636
             lo_Graphic.DrawString("Complete Parts D and E on back of form, if required. This is a scannable form; please file the original.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left, lf_Top + 654, lf_Left + 782, lf_Top + 654)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 232
             lf_y = lf_Top + 655
             lo_Graphic.DrawString("Part C - Employee wage and withholding information", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left, lf_Top + 670, 782, 60)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 675
             lo_Graphic.DrawString("Quarterly employee/payee wage reporting information", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Italic)
             lf_x = lf_Left + 330
             lf_y = lf_Top + 675
@@ -866,10 +961,12 @@ Public Class NY_NYS45
             lf_x = lf_Left + 5
             lf_y = lf_Top + 692
             lo_Graphic.DrawString("reporting other wages,", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold Or FontStyle.Italic)
             lf_x = lf_Left + 135
             lf_y = lf_Top + 692
             lo_Graphic.DrawString("do not", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Italic)
             lf_x = lf_Left + 180
             lf_y = lf_Top + 692
@@ -877,10 +974,12 @@ Public Class NY_NYS45
 
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 535, lf_Top + 670, lf_Left + 535, lf_Top + 730)   'vert
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left, lf_Top + 712, lf_Left + 782, lf_Top + 712)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 540
             lf_y = lf_Top + 673
             lo_Graphic.DrawString("Annual wage and withholding totals", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Regular)
             lf_x = lf_Left + 540
             lf_y = lf_Top + 690
@@ -889,28 +988,34 @@ Public Class NY_NYS45
             lf_y = lf_Top + 700
             lo_Graphic.DrawString("filing for the calendar year, complete columns d and e.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 10
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("a", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 20
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("Social security number", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 150, lf_Top + 712, lf_Left + 150, lf_Top + 730)   'vert
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 170
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("b", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 180
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("Last name, first name, middle initial", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 380, lf_Top + 712, lf_Left + 380, lf_Top + 730)   'vert
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 400
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("c", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left + 410
             lf_y = lf_Top + 712
@@ -918,22 +1023,27 @@ Public Class NY_NYS45
             lf_x = lf_Left + 410
             lf_y = lf_Top + 719
             lo_Graphic.DrawString("wages paid this quarter", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 548
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("d", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left + 558
             lf_y = lf_Top + 712
             lo_Graphic.DrawString("Gross wages or distribution", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Italic)
             lf_x = lf_Left + 573
             lf_y = lf_Top + 719
             lo_Graphic.DrawString("(see instructions)", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 690
             lf_y = lf_Top + 715
             lo_Graphic.DrawString("e", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left + 700
             lf_y = lf_Top + 717
@@ -967,10 +1077,12 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 760, lf_Top + 730, lf_Left + 760, lf_Top + 930)   'vert
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 782, lf_Top + 730, lf_Left + 782, lf_Top + 930)   'vert
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 15
             lf_y = lf_Top + 917
             lo_Graphic.DrawString("Totals", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic)
             lf_x = lf_Left + 53
             lf_y = lf_Top + 919
@@ -986,29 +1098,35 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackPenThick, lf_Left + 535, lf_Top + 896, lf_Left + 782, lf_Top + 896)   'horz
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left, lf_Top + 930, 782, 48)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 935
             lo_Graphic.DrawString("Sign your return:", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 100
             lf_y = lf_Top + 935
             lo_Graphic.DrawString("I certify that the information on this return and any attachments is to the best of my knowledge and belief true, correct, and complete.", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left, lf_Top + 953, lf_Left + 782, lf_Top + 953)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 955
             lo_Graphic.DrawString("Taxpayer's signature", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 360, lf_Top + 953, lf_Left + 360, lf_Top + 978)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 365
             lf_y = lf_Top + 955
             lo_Graphic.DrawString("Signer's name", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Italic)
             lf_x = lf_Left + 430
             lf_y = lf_Top + 955
             lo_Graphic.DrawString("(please print)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 583, lf_Top + 953, lf_Left + 583, lf_Top + 978)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 588
             lf_y = lf_Top + 955
@@ -1017,6 +1135,7 @@ Public Class NY_NYS45
             lf_x = lf_Left + 8
             lf_y = lf_Top + 1000
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_x, lf_y, 13, 13)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 45
             lf_y = lf_Top + 980
@@ -1031,6 +1150,7 @@ Public Class NY_NYS45
         ' skips the account numbers, quarter, year, company name and tax rate, but still
         ' prints the seasonal mark, counts, amounts, employees and signer.
         If ao_Control.PrintOption = PrintOption.FormAndData Or ao_Control.PrintOption = PrintOption.DataOnly Or ao_Control.PrintOption = PrintOption.DataWithLabel Then
+            If Not lo_Font Is Nothing Then lo_Font.Dispose()
             lo_Font = New Font("Courier New", 12, FontStyle.Regular)
             lo_FontTiny = New Font("Courier New", 10, FontStyle.Regular)
 
@@ -1616,6 +1736,12 @@ Public Class NY_NYS45
             End If
 
         End If
+        lo_BlackPen.Dispose()
+        lo_BlackPenThick.Dispose()
+        lo_BlackDash.Dispose()
+        lo_BlackBrush.Dispose()
+        If Not lo_Font Is Nothing Then lo_Font.Dispose()
+        If Not lo_FontTiny Is Nothing Then lo_FontTiny.Dispose()
         ' Only clears the local reference; the Graphics belongs to ao_Control and is not
         ' disposed here.
         lo_Graphic = Nothing
@@ -1692,6 +1818,7 @@ Public Class NY_NYS45
             lx_Barcode.AutoSize = True
             lx_Barcode.DrawOnCanvas(ao_Control.Surface, New PointF(lf_x, lf_y), 2.6)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 669
             lf_y = lf_Top + 41
@@ -1702,27 +1829,33 @@ Public Class NY_NYS45
             lf_y = lf_Top + 13
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_x, lf_y, 13, 13)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold)
             lf_x = lf_Left + 258
             lf_y = lf_Top + 42
             lo_Graphic.DrawString("Part D - Form NYS-1 Corrections/additions", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 3
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("Use Part D", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 67
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("only", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 97
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("for corrections/additions for the quarter being reported in Part B of", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 470
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("this", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 495
             lf_y = lf_Top + 70
@@ -1735,24 +1868,29 @@ Public Class NY_NYS45
             lf_x = lf_Left + 3
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("Form(s) NYS-1, complete", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 149
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("only", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 180
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("columns c and d. Lines 12 through 15 on the front of this return", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 535
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("must", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 568
             lf_y = lf_Top + 100
             lo_Graphic.DrawString("reflect these corrections/additions.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 3, lf_Top + 117, 751, 50)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 84
             lf_y = lf_Top + 120
@@ -1782,6 +1920,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 131
             lo_Graphic.DrawString("Correct", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 17
             lf_y = lf_Top + 142
@@ -1842,15 +1981,18 @@ Public Class NY_NYS45
                 lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 695, lf_Extend, 35, 23)
             Next
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold)
             lf_x = lf_Left + 265
             lf_y = lf_Top + 392
             lo_Graphic.DrawString("Part E - Change of business information", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 432
             lo_Graphic.DrawString("22.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 28
             lf_y = lf_Top + 432
@@ -1869,6 +2011,7 @@ Public Class NY_NYS45
 
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 570, lf_Top + 559, lf_Left + 780, lf_Top + 559)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 400
             lf_y = lf_Top + 449
@@ -1883,27 +2026,33 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("attn:", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 478, lf_Top + 486, 13, 8)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 497
             lf_y = lf_Top + 482
             lo_Graphic.DrawString("(if applicable, mark", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic Or FontStyle.Bold)
             lf_x = lf_Left + 581
             lf_y = lf_Top + 482
             lo_Graphic.DrawString("either", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 610
             lf_y = lf_Top + 482
             lo_Graphic.DrawString("box", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic Or FontStyle.Bold)
             lf_x = lf_Left + 629
             lf_y = lf_Top + 482
             lo_Graphic.DrawString("and", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 653
             lf_y = lf_Top + 482
             lo_Graphic.DrawString("enter name)", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 400
             lf_y = lf_Top + 516
@@ -1919,6 +2068,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 549
             lo_Graphic.DrawString("ZIP code", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6.5, FontStyle.Regular)
             lf_x = lf_Left + 392
             lf_y = lf_Top + 589
@@ -1929,32 +2079,39 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 235, lf_y + 10, lf_x + 300, lf_y + 10)
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 713, lf_Top + 595, 18, 18)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 620
             lo_Graphic.DrawString("23.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 28
             lf_y = lf_Top + 620
             lo_Graphic.DrawString("If you", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 58
             lf_y = lf_Top + 620
             lo_Graphic.DrawString("permanently ceased paying wages,", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 251
             lf_y = lf_Top + 620
             lo_Graphic.DrawString("enter the date (MMDDYY) of the final payroll", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Italic)
             lf_x = lf_Left + 38
             lf_y = lf_Top + 638
             lo_Graphic.DrawString("(see", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 62
             lf_y = lf_Top + 638
             lo_Graphic.DrawString("Note", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Italic)
             lf_x = lf_Left + 88
             lf_y = lf_Top + 638
@@ -1963,10 +2120,12 @@ Public Class NY_NYS45
 
             lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 537, lf_Top + 625, 100, 23)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 668
             lo_Graphic.DrawString("24.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 28
             lf_y = lf_Top + 668
@@ -1980,14 +2139,17 @@ Public Class NY_NYS45
             lf_y = lf_Top + 668
             lo_Graphic.DrawString("No", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 28
             lf_y = lf_Top + 701
             lo_Graphic.DrawString("If", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Italic)
             lf_x = lf_Left + 37
             lf_y = lf_Top + 701
             lo_Graphic.DrawString("Yes,", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 62
             lf_y = lf_Top + 701
@@ -2004,20 +2166,24 @@ Public Class NY_NYS45
             lf_y = lf_Top + 701
             lo_Graphic.DrawString("Part", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 732
             lo_Graphic.DrawString("Note:", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 35
             lf_y = lf_Top + 732
             lo_Graphic.DrawString("Complete Form DTF-95,", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Italic)
             lf_x = lf_Left + 165
             lf_y = lf_Top + 732
             lo_Graphic.DrawString("Business Tax Account Update,", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 328
             lf_y = lf_Top + 732
@@ -2047,6 +2213,7 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 639, lf_Top + 805, lf_Left + 639, lf_Top + 838)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 340, lf_Top + 838, lf_Left + 340, lf_Top + 871)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 574, lf_Top + 838, lf_Left + 574, lf_Top + 871)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 812
@@ -2058,6 +2225,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 840
             lo_Graphic.DrawString("use", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 100
             lf_y = lf_Top + 807
@@ -2071,10 +2239,12 @@ Public Class NY_NYS45
             lf_x = lf_Left + 550
             lf_y = lf_Top + 807
             lo_Graphic.DrawString("Mark an", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold Or FontStyle.Italic)
             lf_x = lf_Left + 587
             lf_y = lf_Top + 807
             lo_Graphic.DrawString("X", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 597
             lf_y = lf_Top + 807
@@ -2089,11 +2259,13 @@ Public Class NY_NYS45
             lf_x = lf_Left + 100
             lf_y = lf_Top + 840
             lo_Graphic.DrawString("Preparer's firm name", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic)
             lf_x = lf_Left + 195
             lf_y = lf_Top + 840
             lo_Graphic.DrawString("(or yours, if self-employed)", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 345
             lf_y = lf_Top + 840
@@ -2109,20 +2281,24 @@ Public Class NY_NYS45
 
             lo_Graphic.DrawRectangle(lo_BlackPenThick, lf_Left + 570, lf_Top + 892, 150, 23)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Bold)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 873
             lo_Graphic.DrawString("Payroll service name", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Regular)
             lf_x = lf_Left + 535
             lf_y = lf_Top + 873
             lo_Graphic.DrawString("Payroll service's EIN", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 913
             lo_Graphic.DrawString("Checklist for mailing:", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_Left + 20, lf_Top + 930, 6, 6)
             lf_x = lf_Left + 30
@@ -2140,11 +2316,13 @@ Public Class NY_NYS45
             lf_x = lf_Left + 30
             lf_y = lf_Top + 967
             lo_Graphic.DrawString("Make remittance payable to", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Bold Or FontStyle.Italic)
             lf_x = lf_Left + 171
             lf_y = lf_Top + 967
             lo_Graphic.DrawString("NYS Employment Taxes", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Bold)
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_Left + 20, lf_Top + 982, 6, 6)
             lf_x = lf_Left + 30
@@ -2155,10 +2333,12 @@ Public Class NY_NYS45
             lf_y = lf_Top + 993
             lo_Graphic.DrawString("Need help or forms? Call 1 800 972-1233", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular)
             lf_x = lf_Left + 408
             lf_y = lf_Top + 916
             lo_Graphic.DrawString("Mail to:", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold)
             lf_x = lf_Left + 408
             lf_y = lf_Top + 930
@@ -2174,11 +2354,13 @@ Public Class NY_NYS45
             lf_y = lf_Top + 950
             lo_Graphic.FillEllipse(lo_BlackBrush, lf_x, lf_y, 13, 13)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold)
             lf_x = lf_Left + 0
             lf_y = lf_Top + 1025
             lo_Graphic.DrawString(Description.Number, lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular)
             lf_x = lf_Left + 70
             lf_y = lf_Top + 1025
@@ -2192,6 +2374,7 @@ Public Class NY_NYS45
         ' withholding number depends on FormAndData versus DataWithLabel, as on the front
         ' page.
         If ao_Control.PrintOption = PrintOption.FormAndData Or ao_Control.PrintOption = PrintOption.DataOnly Or ao_Control.PrintOption = PrintOption.DataWithLabel Then
+            If Not lo_Font Is Nothing Then lo_Font.Dispose()
             lo_Font = New Font("Courier New", 12, FontStyle.Regular)
             ' The 10-point font is used only for the preparer firm and address, so their
             ' truncated texts fit the narrower cells.
@@ -2318,6 +2501,12 @@ Public Class NY_NYS45
 
         End If
 
+        lo_BlackPen.Dispose()
+        lo_BlackPenThick.Dispose()
+        lo_BlackDash.Dispose()
+        lo_BlackBrush.Dispose()
+        If Not lo_Font Is Nothing Then lo_Font.Dispose()
+        If Not lo_FontFriend Is Nothing Then lo_FontFriend.Dispose()
         lo_Graphic = Nothing
 
     End Sub
@@ -2369,6 +2558,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 0
             lo_Graphic.DrawString("NYS-45-ATT-MN", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 124
             lf_y = lf_Top + 20
@@ -2401,12 +2591,14 @@ Public Class NY_NYS45
             lx_Barcode.AutoSize = True
             lx_Barcode.DrawOnCanvas(ao_Control.Surface, New PointF(lf_x, lf_y), 2.6)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 638
             lf_y = lf_Top + 47
             lo_Graphic.DrawString(ls_Print, lo_Font, lo_BlackBrush, lf_x, lf_y)
 
             'Quadrant 3
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 11.5, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 165
             lf_y = lf_Top + 0
@@ -2416,11 +2608,13 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("And Unemployment Insurance Return-Attachment", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
             'Quadrant 2
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 4
             lf_y = lf_Top + 80
             lo_Graphic.DrawString("Withholding identification number:", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8.5, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 4
             lf_y = lf_Top + 125
@@ -2429,36 +2623,44 @@ Public Class NY_NYS45
             ' company name at y 150, between the two.
             lo_Graphic.DrawLine(lo_BlackPen, lf_x, lf_y + 46, lf_x + 300, lf_y + 46)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 455
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("Mark an", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
             lf_x = lf_Left + 502
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("X", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 515
             lf_y = lf_Top + 70
             lo_Graphic.DrawString("in the applicable box(es):", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 455
             lf_y = lf_Top + 87
             lo_Graphic.DrawString("A.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 475
             lf_y = lf_Top + 87
             lo_Graphic.DrawString("Original", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 580
             lf_y = lf_Top + 87
             lo_Graphic.DrawString("or", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 605
             lf_y = lf_Top + 87
             lo_Graphic.DrawString("Amended return", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 460
             lf_y = lf_Top + 119
@@ -2495,6 +2697,7 @@ Public Class NY_NYS45
             lf_y = lf_Top + 129
             lo_Graphic.DrawString("year", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 495
             lf_y = lf_Top + 136
@@ -2508,25 +2711,30 @@ Public Class NY_NYS45
             lf_x = lf_Left + 680
             lf_y = lf_Top + 136
             lo_Graphic.DrawString("4", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7.5, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 726
             lf_y = lf_Top + 136
             lo_Graphic.DrawString("Y   Y", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 455
             lf_y = lf_Top + 157
             lo_Graphic.DrawString("B.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8.5, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 475
             lf_y = lf_Top + 158
             lo_Graphic.DrawString("Other wages only reported on this page", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackDash, lf_x + 220, lf_y + 14, lf_x + 230, lf_y + 14)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 455
             lf_y = lf_Top + 190
             lo_Graphic.DrawString("C.", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8.5, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 475
             lf_y = lf_Top + 191
@@ -2539,15 +2747,18 @@ Public Class NY_NYS45
             ' column headings a to e below it.
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 5, lf_Top + 268, lf_Left + 755, lf_Top + 268) 'make blank box
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 75
             lf_y = lf_Top + 230
             lo_Graphic.DrawString("Quarterly employee/payee wage reporting information", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 525
             lf_y = lf_Top + 213
             lo_Graphic.DrawString("Annual wage and withholding totals", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 525
             lf_y = lf_Top + 233
@@ -2559,28 +2770,34 @@ Public Class NY_NYS45
             lf_y = lf_Top + 253
             lo_Graphic.DrawString("complete columns d and e.", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 8
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("a", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 18
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("Social security number", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 163
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("b", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 173
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("Last name, first name, middle initial", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 360
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("c", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 370
             lf_y = lf_Top + 270
@@ -2589,10 +2806,12 @@ Public Class NY_NYS45
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("wages paid this quarter", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 525
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("d", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 535
             lf_y = lf_Top + 270
@@ -2600,15 +2819,18 @@ Public Class NY_NYS45
             lf_x = lf_Left + 535
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("distribution", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Italic, GraphicsUnit.Point)
             lf_x = lf_Left + 590
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("(see instr.)", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 675
             lf_y = lf_Top + 280
             lo_Graphic.DrawString("e", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 685
             lf_y = lf_Top + 270
@@ -2646,6 +2868,7 @@ Public Class NY_NYS45
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 755, lf_Top + 293, lf_Left + 755, lf_Top + 325 + lf_Extend)         'tax withheld
 
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 5
             lf_y = lf_Top + 845
@@ -2657,6 +2880,7 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("of", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_x + 20, lf_y + 11, lf_x + 55, lf_y + 11)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 160
             lf_y = lf_Top + 843
@@ -2677,15 +2901,18 @@ Public Class NY_NYS45
             ' The contact box is 33.5 high, the same as the row pitch; the data block prints
             ' the contact name and telephone at y 921 inside it.
             lo_Graphic.DrawRectangle(lo_BlackPen, lf_Left + 50, lf_Top + 905, 705, 33.5F)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 50
             lf_y = lf_Top + 907
             lo_Graphic.DrawString("Contact information", lo_Font, lo_BlackBrush, lf_x, lf_y)
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 7, FontStyle.Italic, GraphicsUnit.Point)
             lf_x = lf_Left + 62
             lf_y = lf_Top + 917
             lo_Graphic.DrawString("(see instructions)", lo_Font, lo_BlackBrush, lf_x, lf_y)
             lo_Graphic.DrawLine(lo_BlackPen, lf_Left + 150, lf_Top + 905, lf_Left + 150, lf_Top + 905 + 33.5F)   'letter box divider
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 152
             lf_y = lf_Top + 907
@@ -2696,12 +2923,14 @@ Public Class NY_NYS45
             lo_Graphic.DrawString("Daytime telephone number", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Italic, GraphicsUnit.Point)
             lf_x = lf_Left + 10
             lf_y = lf_Top + 963
             lo_Graphic.DrawString("For office use only", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
             'Office Use Only Boxes
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 10
             lf_y = lf_Top + 970
@@ -2714,6 +2943,7 @@ Public Class NY_NYS45
             Next
 
             'received date
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 6, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 120
             lf_y = lf_Top + 970
@@ -2724,11 +2954,13 @@ Public Class NY_NYS45
             Next
 
             'MailTo box
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
             lf_x = lf_Left + 247
             lf_y = lf_Top + 963
             lo_Graphic.DrawString("Mail to:", lo_Font, lo_BlackBrush, lf_x, lf_y)
 
+            lo_Font.Dispose()
             lo_Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
             lf_x = lf_Left + 295
             lf_y = lf_Top + 963
@@ -2750,6 +2982,7 @@ Public Class NY_NYS45
         ' data mode here, unlike the front page, where DataOnly skips them.
         If ao_Control.PrintOption = PrintOption.FormAndData Or ao_Control.PrintOption = PrintOption.DataOnly Or ao_Control.PrintOption = PrintOption.DataWithLabel Then
 
+            If Not lo_Font Is Nothing Then lo_Font.Dispose()
             lo_Font = New Font("Courier New", 12, FontStyle.Regular)
 
             ' Print page 3 is attachment page 1, so the page node, the page number and the
@@ -3017,6 +3250,11 @@ Public Class NY_NYS45
 
         End If
 
+        lo_BlackPen.Dispose()
+        lo_BlackPenThick.Dispose()
+        lo_BlackDash.Dispose()
+        lo_BlackBrush.Dispose()
+        If Not lo_Font Is Nothing Then lo_Font.Dispose()
         lo_Graphic = Nothing
     End Sub
 
