@@ -134,6 +134,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 425
       .DrawLine(lo_PenD, ll_x, ll_y, ll_x + 900, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 12
       ll_y = lf_OffsetY + 22
@@ -154,10 +155,12 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 77
       .DrawString("marked on or before", lo_Font, lo_Brush, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 14, FontStyle.Bold)
       ll_x = lf_OffsetX + 200
       ll_y = lf_OffsetY + 10
       .DrawString("Employer's Contribution Report", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 227
       ll_y = lf_OffsetY + 37
@@ -178,6 +181,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 87
       .DrawString("telephone by calling toll free 1-866-448-2829", lo_Font, lo_Brush, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 10)
       ll_x = lf_OffsetX + 34
       ll_y = lf_OffsetY + 110
@@ -210,11 +214,13 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 68
       .DrawLine(lo_Pen, ll_x, ll_y, ll_x, lf_OffsetY + 131)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 9, FontStyle.Bold)
       ll_x = lf_OffsetX + 607
       ll_y = lf_OffsetY + 9
       .DrawString("DO NOT WRITE IN THIS SPACE", lo_Font, lo_Brush, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 589
       ll_y = lf_OffsetY + 26
@@ -259,6 +265,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 198
       .DrawLine(lo_Pen, ll_x, ll_y, ll_x, lf_OffsetY + 230)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 9, FontStyle.Regular)
       ll_x = lf_OffsetX + 25
       ll_y = lf_OffsetY + 186
@@ -270,6 +277,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 215
       .DrawString("%", lo_Font, lo_Brush, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 145
       ll_y = lf_OffsetY + 184
@@ -285,6 +293,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 367
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 62, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 6, FontStyle.Bold)
       ll_x = lf_OffsetX + 5
       ll_y = lf_OffsetY + 243
@@ -332,6 +341,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 406
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 6, FontStyle.Bold)
       ll_x = lf_OffsetX + 452
       ll_y = lf_OffsetY + 245
@@ -366,6 +376,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 388
       FormSupport.DrawArrowX(ao_Control.Surface, lo_Pen, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 9)
       ll_x = lf_OffsetX + 19
       ll_y = lf_OffsetY + 379
@@ -374,6 +385,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 393
       .DrawString("COPY", lo_Font, lo_Brush, ll_x, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 92
       ll_y = lf_OffsetY + 367
@@ -409,6 +421,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 182
       .DrawLine(lo_Pen, ll_x, ll_y, ll_x, lf_OffsetY + 406)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 6)
       ll_x = lf_OffsetX + 752
       ll_y = lf_OffsetY + 185
@@ -419,6 +432,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 220
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 184
@@ -429,6 +443,7 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 526
       ll_y = lf_OffsetY + 193
       .DrawString("WAGES PAID", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 538
       ll_y = lf_OffsetY + 205
@@ -442,6 +457,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 257
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 222
@@ -452,6 +468,7 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 541
       ll_y = lf_OffsetY + 231
       .DrawString("WAGES", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 533
       ll_y = lf_OffsetY + 241
@@ -465,6 +482,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 307
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 260
@@ -475,6 +493,7 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 549
       ll_y = lf_OffsetY + 269
       .DrawString("DUE", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 520
       ll_y = lf_OffsetY + 279
@@ -485,6 +504,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 340
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 309
@@ -495,6 +515,7 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 549
       ll_y = lf_OffsetY + 318
       .DrawString("DUE", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 517
       ll_y = lf_OffsetY + 328
@@ -505,6 +526,7 @@ Public Class OH_JFS66111
       ll_y = lf_OffsetY + 374
       .DrawLine(lo_Pen, ll_x, ll_y, lf_OffsetX + 838, ll_y)
 
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 343
@@ -515,12 +537,14 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 549
       ll_y = lf_OffsetY + 352
       .DrawString("DUE", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 517
       ll_y = lf_OffsetY + 362
       .DrawString("See instructions on reverse", lo_Font, lo_Brush, ll_x, ll_y)
 
       'TOTAL AMOUNT DUE
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 7)
       ll_x = lf_OffsetX + 505
       ll_y = lf_OffsetY + 376
@@ -531,12 +555,14 @@ Public Class OH_JFS66111
       ll_x = lf_OffsetX + 526
       ll_y = lf_OffsetY + 385
       .DrawString("AMOUNT DUE", lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
       lo_Font = New Font("Arial", 5)
       ll_x = lf_OffsetX + 517
       ll_y = lf_OffsetY + 395
       .DrawString("sum of items 12, 13 and 14", lo_Font, lo_Brush, ll_x, ll_y)
 
       'Line height of the data font
+      lo_Font.Dispose()
       lo_Font = New Font("Courier New", 10)
       ' The height is measured with the 10 point data font and later spaces the address lines.
       ' It must be taken before the font is switched to 12 point.
@@ -661,6 +687,7 @@ Public Class OH_JFS66111
 
 
       'Yellow 
+      lo_Font.Dispose()
       lo_Font = New Font(ls_FontName, 12)
 
       'Account Number
@@ -724,6 +751,7 @@ Public Class OH_JFS66111
       .DrawString(ls_Data, lo_Font, lo_Brush, ll_x, ll_y)
 
       'OCR-A version, yellow line, OCR - A font
+      lo_Font.Dispose()
       lo_Font = New Font("RenbeTix OCR", 12)
       ll_x = lf_x + 241
       ll_y = lf_y + 150
@@ -748,6 +776,10 @@ Public Class OH_JFS66111
       ' The doubled string is drawn in one call, so both copies appear on the same line,
       ' starting at x + 241.
       .DrawString(ls_Data, lo_Font, lo_Brush, ll_x, ll_y)
+      lo_Font.Dispose()
+      lo_Pen.Dispose()
+      lo_PenD.Dispose()
+      lo_Brush.Dispose()
 
     End With
   End Sub
