@@ -113,6 +113,8 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 33
 				lf_Y = lf_FromTop + 42
 				lo_Form.DrawImage(lo_Header, lf_X, lf_Y, 65, 75)
+				lo_Header.Dispose()
+				lo_Images.Dispose()
 
 				' Title
 				lo_SectionFont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold)
@@ -123,6 +125,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 40
 				lo_Form.FillRectangle(lo_GrayBrush, lf_X, lf_Y, 365, 10)
 				lo_Form.DrawRectangle(lo_ThinLine, lf_X, lf_Y, 365, 10)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7.5, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 98
 				lf_Y = lf_FromTop + 66
@@ -136,23 +139,28 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 98
 				lf_Y = lf_FromTop + 103
 				lo_Form.DrawString("Telephone (515) 281-5339", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 441
 				lf_Y = lf_FromTop + 51
 				lo_Form.DrawString("65-5300 (2006)", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 570
 				lf_Y = lf_FromTop + 59
 				lo_Form.DrawString("13. Page ________ of ________", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 36
 				lf_Y = lf_FromTop + 118
 				lo_Form.DrawString("Payment Computation", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 188
 				lf_Y = lf_FromTop + 118
 				lo_Form.DrawString("(If no wages this quarter, see instructions)", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 39
 				lf_Y = lf_FromTop + 139
@@ -299,10 +307,12 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 31
 				lf_Y = lf_FromTop + 139 + (lf_Row * 14)
 				lo_Form.DrawString("12.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
 				lf_X = lf_FromLeft + 55
 				lf_Y = lf_FromTop + 139 + (lf_Row * 14)
 				lo_Form.DrawString("Amount Paid.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 150
 				lf_Y = lf_FromTop + 151 + (lf_Row * 14)
@@ -315,10 +325,12 @@ Public Class IA_655300
 				lo_Form.DrawLine(lo_ThinLine, lf_X, lf_Y, lf_X + 160, lf_Y)
 
 				' 14. Account Number
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 474
 				lf_Y = lf_FromTop + 137
 				lo_Form.DrawString("14.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 5.6, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 499
 				lf_Y = lf_FromTop + 143
@@ -352,11 +364,13 @@ Public Class IA_655300
 				lo_Form.DrawString("Total Rate:", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
 				' Employer name and address
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 475
 				lf_Y = lf_FromTop + 296
 				lo_Form.DrawString("Employer Name & Address", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9.5, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 31
 				lf_Y = lf_FromTop + 405
@@ -370,6 +384,7 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 31
 				lf_Y = lf_FromTop + 466
 				lo_Form.DrawString("Payroll Listing", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 150
 				lf_Y = lf_FromTop + 466
@@ -427,6 +442,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 723
 				lo_Form.DrawLine(lo_ThickLine, lf_X, lf_Y, lf_X + 300, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9.7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 31
 				lf_Y = lf_FromTop + 492
@@ -443,12 +459,14 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 666
 				lf_Y = lf_FromTop + 492
 				lo_Form.DrawString("19. Taxable Wages Paid", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 368
 				lf_Y = lf_FromTop + 710
 				lo_Form.DrawString("20. Totals for This Page", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
 				' Bottom section
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9.5, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 31
 				lf_Y = lf_FromTop + 750
@@ -469,6 +487,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 874
 				lo_Form.DrawLine(lo_ThinLine, lf_X, lf_Y, lf_X + 478, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 37
 				lf_Y = lf_FromTop + 769
@@ -483,6 +502,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 780
 				lo_Form.DrawRectangle(lo_MediumLine, lf_X, lf_Y, 33, 18)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 173
 				lf_Y = lf_FromTop + 769
@@ -512,6 +532,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 769
 				lo_Form.DrawString("3rd Month", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 38
 				lf_Y = lf_FromTop + 802
@@ -546,6 +567,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 889
 				lo_Form.DrawString("telephone number at right.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 173
 				lf_Y = lf_FromTop + 802
@@ -553,6 +575,7 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 190
 				lf_Y = lf_FromTop + 814
 				lo_Form.DrawString("such as bonus, executive pay, severance pay,", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Italic)
 				lf_X = lf_FromLeft + 390
 				lf_Y = lf_FromTop + 814
@@ -560,10 +583,12 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 430
 				lf_Y = lf_FromTop + 821
 				lo_Form.DrawLine(lo_ThinDashLine, lf_X, lf_Y, lf_X + 55, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 490
 				lf_Y = lf_FromTop + 814
 				lo_Form.DrawString("$", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 
 				lf_X = lf_FromLeft + 173
@@ -636,6 +661,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 857
 				lo_Form.DrawString("worksite closing", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 190
 				lf_Y = lf_FromTop + 876
@@ -648,10 +674,12 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 759
 				lo_Form.FillRectangle(lo_GrayBrush, lf_X, lf_Y, 152, 151)
 				lo_Form.DrawRectangle(lo_ThinLine, lf_X, lf_Y, 152, 151)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.8, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 680
 				lf_Y = lf_FromTop + 763
 				lo_Form.DrawString("DEPARTMENT USE ONLY", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.3, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 682
 				lf_Y = lf_FromTop + 773
@@ -661,6 +689,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 910
 				lo_Form.FillRectangle(lo_GrayBrush, lf_X, lf_Y, 777, 30)
 				lo_Form.DrawRectangle(lo_ThinLine, lf_X, lf_Y, 777, 30)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 36
 				lf_Y = lf_FromTop + 910
@@ -720,27 +749,33 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 910
 				lo_Form.DrawString("LD", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 36
 				lf_Y = lf_FromTop + 950
 				lo_Form.DrawString("26.If there are any", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.8, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
 				lf_X = lf_FromLeft + 112
 				lf_Y = lf_FromTop + 950
 				lo_Form.DrawString("CHANGES", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 164
 				lf_Y = lf_FromTop + 950
 				lo_Form.DrawString("in your", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.8, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
 				lf_X = lf_FromLeft + 194
 				lf_Y = lf_FromTop + 950
 				lo_Form.DrawString("FEDERAL ID NUMBER, ACCOUNT NAME, ADDRESS, OR OWNERSHIP,", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 515
 				lf_Y = lf_FromTop + 950
 				lo_Form.DrawString("please complete and return the", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6.8, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 642
 				lf_Y = lf_FromTop + 949
@@ -762,10 +797,12 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 988
 				lo_Form.DrawLine(lo_ThinLine, lf_X, lf_Y, lf_X, lf_Y + 75)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 8, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 38
 				lf_Y = lf_FromTop + 964
 				lo_Form.DrawString("I CERTIFY that this report is true and correct and that no part of the contribution was deducted from any employee's wages.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 8, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 38
 				lf_Y = lf_FromTop + 989
@@ -785,6 +822,7 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 420
 				lf_Y = lf_FromTop + 1039
 				lo_Form.DrawString("Date", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 
 			Case Else
 		End Select
@@ -968,7 +1006,7 @@ Public Class IA_655300
 				' box receives a mark; the cartridge box is never marked.
 				If CBool(ao_Data.SelectSingleNode("//OtherData/FilingByDiskette").InnerText) Then
 					lf_X = lf_Left + 509
-					lf_Y = lf_FromTop + 464
+					lf_Y = lf_Top + 464
 					lo_Form.DrawString("X", ao_BodyFont, lo_BlackBrush, lf_X, lf_Y)
 				End If
 
@@ -1148,6 +1186,13 @@ Public Class IA_655300
 			Case Else
 		End Select
 
+		lo_ThinLine.Dispose()
+		lo_ThinDashLine.Dispose()
+		lo_MediumLine.Dispose()
+		lo_ThickLine.Dispose()
+		lo_BlackBrush.Dispose()
+		lo_GrayBrush.Dispose()
+
 		' Only the local reference is cleared. The Graphics belongs to ao_Control and is not
 		' disposed here.
 		lo_Form = Nothing
@@ -1233,6 +1278,8 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 36
 				lf_Y = lf_FromTop + 45
 				lo_Form.DrawImage(lo_Header, lf_X, lf_Y, 51, 74)
+				lo_Header.Dispose()
+				lo_Images.Dispose()
 
 				' Title
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
@@ -1242,6 +1289,7 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 389
 				lf_Y = lf_FromTop + 45
 				lo_Form.DrawString("60-0103 (2004)", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 7.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 92
 				lf_Y = lf_FromTop + 60
@@ -1257,6 +1305,7 @@ Public Class IA_655300
 				lo_Form.DrawString("Telephone (515) 281-5339", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
 				' Employer name and address
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 40
 				lf_Y = lf_FromTop + 119
@@ -1272,11 +1321,13 @@ Public Class IA_655300
 					lo_Form.DrawLine(lo_ThinLine, lf_X, lf_Y, lf_X + 503, lf_Y)
 				Next
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 616
 				lf_Y = lf_FromTop + 75
 				lo_Form.DrawString("Page _________ of ________", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 8.5, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 609
 				lf_Y = lf_FromTop + 119
@@ -1325,6 +1376,7 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 986
 				lo_Form.DrawRectangle(lo_ThickLine, lf_X, lf_Y, 293, 25)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 9.7, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 50
 				lf_Y = lf_FromTop + 318
@@ -1341,16 +1393,19 @@ Public Class IA_655300
 				lf_X = lf_FromLeft + 674
 				lf_Y = lf_FromTop + 318
 				lo_Form.DrawString("Taxable Wages Paid", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 6, Drawing.FontStyle.Regular)
 				lf_X = lf_FromLeft + 40
 				lf_Y = lf_FromTop + 988
 				lo_Form.DrawString("This form is available at no cost to the public from Iowa Workforce Development.", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 11, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 358
 				lf_Y = lf_FromTop + 995
 				lo_Form.DrawString("Totals for This Page", lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
 
+				lo_SectionFont.Dispose()
 				lo_SectionFont = New Drawing.Font("Arial", 10, Drawing.FontStyle.Bold)
 				lf_X = lf_FromLeft + 40
 				lf_Y = lf_FromTop + 1023
@@ -1360,6 +1415,8 @@ Public Class IA_655300
 				lf_Y = lf_FromTop + 1038
 				lo_Form.DrawString("PREPARED ORIGINAL TO IOWA WORKFORCE DEVELOPMENT. KEEP A PHOTOCOPY FOR YOUR FILES.", _
 				  lo_SectionFont, lo_BlackBrush, lf_X, lf_Y)
+				lo_SectionFont.Dispose()
+
 			Case Else
 		End Select
 
@@ -1481,6 +1538,13 @@ Public Class IA_655300
 
 			Case Else
 		End Select
+
+		lo_ThinLine.Dispose()
+		lo_ThinDashLine.Dispose()
+		lo_MediumLine.Dispose()
+		lo_ThickLine.Dispose()
+		lo_BlackBrush.Dispose()
+		lo_GrayBrush.Dispose()
 
 		' As on page one, only the local reference is cleared. The Graphics stays with ao_Control.
 		lo_Form = Nothing
