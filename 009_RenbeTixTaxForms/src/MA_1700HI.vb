@@ -15,7 +15,7 @@ Public Class MA_1700HI
       lo_FormInfo.Abbreviation = "MA"
       lo_FormInfo.Agency = "Division of Unemployment Assistance"
       lo_FormInfo.Number = "Form 1700-HI"
-      lo_FormInfo.Title = "Health Insrance Contribution Report"
+      lo_FormInfo.Title = "Health Insurance Contribution Report"
       lo_FormInfo.Revision = "Rev 08/05"
       lo_FormInfo.RevisionAlt = lo_FormInfo.Revision
       lo_FormInfo.Sequence = ""
