@@ -502,6 +502,16 @@ Public Class TaxFormsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The back page of the Kentucky report printed as a blank form draws the form alone, so it
+  ''' needs no data and carries none of the report's totals, title or telephone.
+  ''' </summary>
+  <Fact>
+  Public Sub KYUI3BackPageOnABlankFormDrawsNoData()
+    Dim ln_Blank As Integer = DrawPage("KY_UI3", "Print", 1, FormSupport.PrintOption.FormOnly, New XmlDocument())
+    Assert.Equal(ln_Blank, DrawPage("KY_UI3", "Print", 1, FormSupport.PrintOption.FormOnly, StateReport()))
+  End Sub
+
   ' Schedule B's amount field of a day: months 235 apart from Y 290, four columns of eight days
   ' 155 apart from X 80, rows 27 apart; the data is drawn 2 left and 17 up from the offsets.
   Private Shared Function DayCell(ByVal ai_Month As Integer, ByVal ai_Day As Integer) As Rectangle
