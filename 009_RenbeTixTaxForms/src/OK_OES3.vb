@@ -40,6 +40,12 @@ Public Class OK_OES3
       End If
    End Sub
 
+   ' Releases the font being replaced and returns its successor.
+   Private Shared Function NextFont(ByVal ao_Old As Font, ByVal ao_New As Font) As Font
+      If ao_Old IsNot Nothing Then ao_Old.Dispose()
+      Return ao_New
+   End Function
+
 #Region " Page 1 Procedures "
    ''' <summary>
    ''' Draws page 1 onto ao_Control.Surface: the form artwork, the data, or both, depending on
@@ -58,7 +64,7 @@ Public Class OK_OES3
       Dim lint_Detail As Integer
 
       Dim lobj_Barcode As BarcodeProfessional
-      Dim hFont As System.Drawing.Font
+      Dim hFont As System.Drawing.Font = Nothing
       Dim lo_Brush As System.Drawing.Brush
       Dim lo_Pen, Thick_Pen As System.Drawing.Pen
 
@@ -99,30 +105,30 @@ Public Class OK_OES3
             Case PrintOption.FormOnly, PrintOption.FormAndData
 
                'line 2
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Bold))
                Col = lsng_Left + 55 : Row = lsng_Top + (cell_step * 2)
                .DrawString("DO NOT STAPLE OR SUBMIT COPIES", hFont, lo_Brush, Col, Row)
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Regular))
                Col = lsng_Left + 692 : Row = lsng_Top + (cell_step * 2)
                .DrawString("OES-3 Rev 07/04", hFont, lo_Brush, Col, Row)
 
                'line 3
-               hFont = New System.Drawing.Font("Arial", 10.1, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 10.1, Fontstyle.Bold))
                Col = lsng_Left + 240 : Row = lsng_Top + (cell_step * 3)
                .DrawString("OKLAHOMA EMPLOYMENT SECURITY COMMISSION", hFont, lo_Brush, Col, Row)
 
                'line 4
-               hFont = New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular))
                Col = lsng_Left + 260 : Row = lsng_Top + (cell_step * 4)
                .DrawString("Cashier:  P O Box 52004  Oklahoma City, OK  73152-2004", hFont, lo_Brush, Col, Row)
 
                'line 5
-               hFont = New System.Drawing.Font("Arial", 8.3, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.3, Fontstyle.Bold))
                Col = lsng_Left + 270 : Row = lsng_Top + (cell_step * 5)
                .DrawString("EMPLOYERS QUARTERLY CONTRIBUTION REPORT", hFont, lo_Brush, Col, Row)
 
                'line 6
-               hFont = New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular))
                Col = lsng_Left + 210 : Row = lsng_Top + (cell_step * 6)
                .DrawString("To  File by  Diskette  or  Obtain  Form  Instructions  Visit:  www.oesc.state.ok.us", hFont, lo_Brush, Col, Row)
 
@@ -143,7 +149,7 @@ Public Class OK_OES3
                .FillRectangle(lo_Brush, Col + 20, Row, 5, 25)
 
                'line 7
-               hFont = New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular))
                Col = lsng_Left + 62 : Row = lsng_Top + (cell_step * 7)
                .DrawString("Cartridge / Diskette Submitted", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 662 : Row = lsng_Top + (cell_step * 7)
@@ -152,7 +158,7 @@ Public Class OK_OES3
                .DrawString("Of", hFont, lo_Brush, Col, Row)
 
                'line 9
-               hFont = New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular))
                Col = lsng_Left + 62 : Row = lsng_Top + (cell_step * 9)
                .DrawString("1. Social Security No", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 192 : Row = lsng_Top + (cell_step * 9)
@@ -167,7 +173,7 @@ Public Class OK_OES3
                .DrawString("4. Taxable Wage PD", hFont, lo_Brush, Col, Row)
 
                ' PAGE TOTALS   row 30
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 346 : Row = lsng_Top + (cell_step * 30)
                .DrawString("PAGE TOTALS", hFont, lo_Brush, Col, Row)
 
@@ -180,7 +186,7 @@ Public Class OK_OES3
                .DrawLine(Thick_Pen, Col, Row, Col, Row + 290)   'Vertical line 310
 
                ' 13. <----row 32---->
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 32)
                .DrawString("13. Monthly count of all full and part-time", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 33)
@@ -190,7 +196,7 @@ Public Class OK_OES3
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 35)
                .DrawString("period that includes the 12th of the month.", hFont, lo_Brush, Col, Row)
 
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 37)
                .DrawString("Month 1", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 130 : Row = lsng_Top + (cell_step * 37)
@@ -199,28 +205,28 @@ Public Class OK_OES3
                .DrawString("Month 3", hFont, lo_Brush, Col, Row)
 
                ' Okla row 39
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 39)
                .DrawString("Oklahoma Acct #", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 200 : Row = lsng_Top + (cell_step * 39)
                .DrawString("Qtr / Yr", hFont, lo_Brush, Col, Row)
 
                ' Fed I.D. row 41
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 41)
                .DrawString("Federal I.D. #", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 200 : Row = lsng_Top + (cell_step * 41)
                .DrawString("Due Date", hFont, lo_Brush, Col, Row)
 
                ' Taxable Amt row 44
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 44)
                .DrawString("Taxable Amount For", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 120 : Row = lsng_Top + (cell_step * 45)
                .DrawString("IS", hFont, lo_Brush, Col, Row)
 
                ' < --line 5-->
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 320 : Row = lsng_Top + (cell_step * 32)
                .DrawString("5.", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 340 : Row = lsng_Top + (cell_step * 32)
@@ -269,12 +275,12 @@ Public Class OK_OES3
                .DrawString("PAY THIS AMOUNT", hFont, lo_Brush, Col, Row)
 
                ' Make Check row 48
-               hFont = New System.Drawing.Font("Arial", 9.5!, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 9.5!, Fontstyle.Bold))
                Col = lsng_Left + 315 : Row = lsng_Top + (cell_step * 48)
                .DrawString("MAKE CHECK PAYABLE TO: Oklahoma Employment Security Commission", hFont, lo_Brush, Col, Row)
 
                ' Company Name top=49,51,53
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 49)
                .DrawString("Company Name", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 51)
@@ -310,18 +316,19 @@ Public Class OK_OES3
                lobj_Barcode.AddChecksum = False
                lobj_Barcode.AutoSize = True
                lobj_Barcode.DrawOnCanvas(ao_Control.Surface, New PointF(Col, Row), 2.07)
+               lobj_Barcode.Dispose()
 
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 163 : Row = lsng_Top + (cell_step * 59) + 4
                ' The caption goes at row 59 + 4 because DisplayCode is False.
                .DrawString(ls_Code, hFont, lo_Brush, Col, Row)
 
                ' I certify row 56-60
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Regular))
                Col = lsng_Left + 440 : Row = lsng_Top + (cell_step * 56)
                .DrawString("I certify this report is correct and that no contribution is paid by any employee", hFont, lo_Brush, Col, Row)
 
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 440 : Row = lsng_Top + (cell_step * 58)
                .DrawString("Signature", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 500 : Row = lsng_Top + (cell_step * 58) + 11
@@ -343,7 +350,7 @@ Public Class OK_OES3
                .DrawLine(lo_Pen, Col, Row, Col + 145, Row)
 
                ' Box row 60 Thick
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 340 : Row = lsng_Top + (cell_step * 60)
                .DrawString("FDN", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 50 : Row = lsng_Top + (cell_step * 60) + 13
@@ -358,7 +365,7 @@ Public Class OK_OES3
                .FillRectangle(lo_Brush, Col - 5, Row - 25, 5, 25)    'vertical
 
                ' Auxilliary row 61
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Regular))
                Col = lsng_Left + 220 : Row = lsng_Top + (cell_step * 61)
                .DrawString("Auxilliary aids and services are available, upon request, to individuals with disabilities.", hFont, lo_Brush, Col, Row)
 
@@ -377,7 +384,7 @@ Public Class OK_OES3
                Dim ln_Page, ln_Deatil As XmlNode
 
                'diskette mark, page and page count
-               hFont = New System.Drawing.Font("Courier New", 11, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Courier New", 11, Fontstyle.Regular))
                ' CBool on the text accepts True, False or a numeric string. Any other text throws
                ' InvalidCastException, which stops all data printing for the page.
                If CBool(ao_Data.SelectSingleNode("//UIData/Disk").InnerText) Then
@@ -640,6 +647,10 @@ Public Class OK_OES3
          End Select
 
       End With
+      If hFont IsNot Nothing Then hFont.Dispose()
+      Thick_Pen.Dispose()
+      lo_Pen.Dispose()
+      lo_Brush.Dispose()
    End Sub
 
 #End Region
@@ -660,7 +671,7 @@ Public Class OK_OES3
       Dim lint_Detail As Integer
 
       Dim lobj_Barcode As BarcodeProfessional
-      Dim hFont As System.Drawing.Font
+      Dim hFont As System.Drawing.Font = Nothing
       Dim lo_Brush As System.Drawing.Brush
       Dim lo_Pen, Thick_Pen As System.Drawing.Pen
 
@@ -691,30 +702,30 @@ Public Class OK_OES3
             Case PrintOption.FormOnly, PrintOption.FormAndData
 
                'line 2
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Bold))
                Col = lsng_Left + 55 : Row = lsng_Top + (cell_step * 2)
                .DrawString("DO NOT STAPLE OR SUBMIT COPIES", hFont, lo_Brush, Col, Row)
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Regular))
                Col = lsng_Left + 692 : Row = lsng_Top + (cell_step * 2)
                .DrawString("OES-3A Rev 10/04", hFont, lo_Brush, Col, Row)
 
                'line 3
-               hFont = New System.Drawing.Font("Arial", 10.1, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 10.1, Fontstyle.Bold))
                Col = lsng_Left + 240 : Row = lsng_Top + (cell_step * 3)
                .DrawString("OKLAHOMA EMPLOYMENT SECURITY COMMISSION", hFont, lo_Brush, Col, Row)
 
                'line 4
-               hFont = New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular))
                Col = lsng_Left + 260 : Row = lsng_Top + (cell_step * 4)
                .DrawString("Cashier:  P O Box 52004  Oklahoma City, OK  73152-2004", hFont, lo_Brush, Col, Row)
 
                'line 5
-               hFont = New System.Drawing.Font("Arial", 8.3, Fontstyle.Bold)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.3, Fontstyle.Bold))
                Col = lsng_Left + 270 : Row = lsng_Top + (cell_step * 5)
                .DrawString("EMPLOYERS QUARTERLY CONTRIBUTION REPORT", hFont, lo_Brush, Col, Row)
 
                'line 6
-               hFont = New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8.5, Fontstyle.Regular))
                Col = lsng_Left + 210 : Row = lsng_Top + (cell_step * 6)
                .DrawString("To  File by  Diskette  or  Obtain  Form  Instructions  Visit:  www.oesc.state.ok.us", hFont, lo_Brush, Col, Row)
 
@@ -729,14 +740,14 @@ Public Class OK_OES3
                .FillRectangle(lo_Brush, Col + 20, Row, 5, 25)
 
                'line 7
-               hFont = New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular))
                Col = lsng_Left + 662 : Row = lsng_Top + (cell_step * 7)
                .DrawString("Page", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 735 : Row = lsng_Top + (cell_step * 7)
                .DrawString("Of", hFont, lo_Brush, Col, Row)
 
                'line 9
-               hFont = New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7.5, Fontstyle.Regular))
                Col = lsng_Left + 62 : Row = lsng_Top + (cell_step * 9)
                .DrawString("1. Social Security No", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 192 : Row = lsng_Top + (cell_step * 9)
@@ -751,7 +762,7 @@ Public Class OK_OES3
                .DrawString("4. Taxable Wage PD", hFont, lo_Brush, Col, Row)
 
                ' PAGE TOTALS   row 47
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 346 : Row = lsng_Top + (cell_step * 47)
                .DrawString("PAGE TOTALS", hFont, lo_Brush, Col, Row)
 
@@ -759,7 +770,7 @@ Public Class OK_OES3
                .DrawLine(Thick_Pen, Col, Row, Col + 730, Row)   'hashmark line
 
                ' Company Name top=49,51,53
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 49)
                .DrawString("Company Name", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 60 : Row = lsng_Top + (cell_step * 51)
@@ -800,13 +811,14 @@ Public Class OK_OES3
                lobj_Barcode.AddChecksum = False
                lobj_Barcode.AutoSize = True
                lobj_Barcode.DrawOnCanvas(ao_Control.Surface, New PointF(Col, Row), 2.07)
+               lobj_Barcode.Dispose()
 
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 163 : Row = lsng_Top + (cell_step * 59) + 4
                .DrawString(ls_Code, hFont, lo_Brush, Col, Row)
 
                ' Box row 60 
-               hFont = New System.Drawing.Font("Arial", 8, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 8, Fontstyle.Regular))
                Col = lsng_Left + 340 : Row = lsng_Top + (cell_step * 60)
                .DrawString("FDN", hFont, lo_Brush, Col, Row)
                Col = lsng_Left + 50 : Row = lsng_Top + (cell_step * 60) + 13
@@ -819,7 +831,7 @@ Public Class OK_OES3
                .FillRectangle(lo_Brush, Col - 5, Row - 25, 5, 25)     'vertical
 
                ' Auxilliary row 61
-               hFont = New System.Drawing.Font("Arial", 7, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Arial", 7, Fontstyle.Regular))
                Col = lsng_Left + 220 : Row = lsng_Top + (cell_step * 61)
                .DrawString("Auxilliary aids and services are available, upon request, to individuals with disabilities.", hFont, lo_Brush, Col, Row)
 
@@ -836,7 +848,7 @@ Public Class OK_OES3
                Dim ln_Page, ln_Detail As XmlNode
 
                'PAGE
-               hFont = New System.Drawing.Font("Courier New", 11, Fontstyle.Regular)
+               hFont = NextFont(hFont, New System.Drawing.Font("Courier New", 11, Fontstyle.Regular))
                Col = lsng_Width + 730 : Row = lsng_Height + (cell_step * 7)
                ' The Integer page number is converted implicitly to String.
                ls_Item = ai_Page
@@ -962,6 +974,10 @@ Public Class OK_OES3
          End Select
 
       End With
+      If hFont IsNot Nothing Then hFont.Dispose()
+      Thick_Pen.Dispose()
+      lo_Pen.Dispose()
+      lo_Brush.Dispose()
    End Sub
 #End Region
 
