@@ -82,6 +82,7 @@ Public Class SC_UCE120
             Select Case ao_Control.PrintOption
                 Case FormSupport.PrintOption.FormAndData
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.5, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 300
                     ln_LineY = ln_OffsetY + 0
@@ -91,6 +92,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 10
                     lo_GraphicsContext.DrawString("P.O. BOX 7103       COLUMBIA, SC 29202", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 55
                     ln_LineY = ln_OffsetY + 13
@@ -100,11 +102,13 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 23
                     lo_GraphicsContext.DrawString("REV. 5/94", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 8.7, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 235
                     ln_LineY = ln_OffsetY + 25
                     lo_GraphicsContext.DrawString("EMPLOYER QUARTERLY CONTRIBUTION AND WAGE REPORTS", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 8.6, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 162
                     ln_LineY = ln_OffsetY + 74
@@ -118,26 +122,31 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 74
                     lo_GraphicsContext.DrawString("3. QUARTER ENDING DATE", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.3, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 478
                     ln_LineY = ln_OffsetY + 122
                     lo_GraphicsContext.DrawString("4. TOTAL NO. PAGES", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 5.2, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 476
                     ln_LineY = ln_OffsetY + 131
                     lo_GraphicsContext.DrawString("(Including Continuation Sheets)", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.8, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 655
                     ln_LineY = ln_OffsetY + 124
                     lo_GraphicsContext.DrawString("5. TOTAL NO. OF EMPLOYEES", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.4, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 50
                     ln_LineY = ln_OffsetY + 185
                     lo_GraphicsContext.DrawString("6. EMPLOYEE'S SOCIAL SECURITY NUMBER", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.8, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 367
                     ln_LineY = ln_OffsetY + 190
@@ -147,6 +156,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 190
                     lo_GraphicsContext.DrawString("8. TOTAL WAGES", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.8, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 50
                     ln_LineY = ln_OffsetY + 599
@@ -164,21 +174,25 @@ Public Class SC_UCE120
                     ln_LeftX = ln_OffsetX + 0
                     ln_LineY = ln_OffsetY + 660
                     lo_GraphicsContext.DrawLine(lo_PenBlackDotted, ln_LeftX, ln_LineY, ln_LeftX + 850, ln_LineY)
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 400
                     ln_LineY = ln_OffsetY + 662
                     lo_GraphicsContext.DrawString("Cut", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.5, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 41
                     ln_LineY = ln_OffsetY + 672
                     lo_GraphicsContext.DrawString("FORM UCE-101", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.5, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 41
                     ln_LineY = ln_OffsetY + 682
                     lo_GraphicsContext.DrawString("Name, Address", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.3, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 368
                     ln_LineY = ln_OffsetY + 685
@@ -192,6 +206,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 685
                     lo_GraphicsContext.DrawString("CURRENT F.E.I.N.", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
 
                     ' Rotating by -90 degrees maps a drawing point (x, y) to page point (y,
@@ -208,6 +223,7 @@ Public Class SC_UCE120
                     ' stay paired.
                     ao_Control.Surface.RotateTransform(90)
                     'Box 1
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.5, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 43
                     ln_LineY = ln_OffsetY + 868
@@ -241,6 +257,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 901
                     lo_GraphicsContext.DrawString("MONTH 3", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.3, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 40
                     ln_LineY = ln_OffsetY + 947
@@ -254,6 +271,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 948
                     lo_GraphicsContext.DrawString("DATE", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.1, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 43
                     ln_LineY = ln_OffsetY + 971
@@ -280,6 +298,7 @@ Public Class SC_UCE120
                     lo_GraphicsContext.DrawString("DEDUCTED FROM THE EMPLOYEE'S WAGES.", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
                     'Box 2
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.1, FontStyle.Regular)
                     ln_LeftX = ln_OffsetX + 355
                     ln_LineY = ln_OffsetY + 739
@@ -453,6 +472,7 @@ Public Class SC_UCE120
                     lo_BC.AddChecksum = False
                     lo_BC.AutoSize = True
                     lo_BC.DrawOnCanvas(ao_Control.Surface, New PointF(ln_LeftX, ln_LineY), 1.4)
+                    lo_BC.Dispose()
 
                     ' Total pages and the employee count are printed as given in GrandTotals
                     ' and are not recalculated from the page elements.
@@ -754,6 +774,7 @@ Public Class SC_UCE120
 
                     ' The scan line uses its own OCR font at 12 pt instead of the body font.
                     ' The field spacing depends on that font's glyph widths.
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New Font("RenbeTix OCR", 12, FontStyle.Regular)
                     ln_LeftX = ln_DataOffsetX + 180
                     ln_LineY = ln_DataOffsetY + 1040
@@ -930,6 +951,7 @@ Public Class SC_UCE120
                 ' data is drawn for FormAndData and DataWithLabel.
                 Case FormSupport.PrintOption.FormAndData
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 6.5, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 300
                     ln_LineY = ln_OffsetY + 0
@@ -939,6 +961,7 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 10
                     lo_GraphicsContext.DrawString("P.O. BOX 7103       COLUMBIA, SC 29202", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 43
                     ln_LineY = ln_OffsetY + 11
@@ -948,11 +971,13 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 21
                     lo_GraphicsContext.DrawString("REV. 6/93", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 8.7, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 280
                     ln_LineY = ln_OffsetY + 29
                     lo_GraphicsContext.DrawString("EMPLOYER QUARTERLY CONTINUATION SHEET", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 8.6, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 162
                     ln_LineY = ln_OffsetY + 74
@@ -970,11 +995,13 @@ Public Class SC_UCE120
                     ln_LineY = ln_OffsetY + 124
                     lo_GraphicsContext.DrawString("PAGE NUMBER", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 7.2, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 45
                     ln_LineY = ln_OffsetY + 185
                     lo_GraphicsContext.DrawString("6. EMPLOYEE'S SOCIAL SECURITY NUMBER", lo_Font, lo_Brush, ln_LeftX, ln_LineY)
 
+                    If lo_Font IsNot Nothing Then lo_Font.Dispose()
                     lo_Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
                     ln_LeftX = ln_OffsetX + 350
                     ln_LineY = ln_OffsetY + 187
@@ -1061,6 +1088,11 @@ Public Class SC_UCE120
             lo_GraphicsContext.DrawString(ls_Text, ao_BodyFont, lo_Brush, ln_LeftX, ln_LineY)
 
         End If
+
+        If lo_Font IsNot Nothing Then lo_Font.Dispose()
+        lo_PenBlack.Dispose()
+        lo_PenBlackDotted.Dispose()
+        lo_Brush.Dispose()
 
         ' This only clears the local reference. The surface belongs to ao_Control and is left
         ' open for the caller.
