@@ -138,12 +138,14 @@ Public Class TN_LB0851
           lo_Surface.DrawString("TENNESSEE DEPARTMENT OF LABOR AND WORKFORCE DEVELOPMENT WAGE REPORT", _
                                 lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8.2, FontStyle.Regular)
           lf_X = lf_foX + 195
           lf_Y = lf_foY + 37
           lo_Surface.DrawString("EMPLOYMENT SECURITY DIVISION / BUREAU OF UNEMPLOYMENT INSURANCE", _
                                 lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 18, FontStyle.Bold)
           lf_X = lf_foX + 720
           lf_Y = lf_foY + 25
@@ -174,6 +176,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 59
           lo_Surface.DrawLine(lo_PenFine, lf_X, lf_Y, lf_X, lf_Y + 50)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_foX + 122
           lf_Y = lf_foY + 60
@@ -201,6 +204,8 @@ Public Class TN_LB0851
           lf_X = lf_foX + 107
           lf_Y = lf_foY + 121
           lo_Surface.DrawImage(lo_Image, lf_X, lf_Y, 59, 59)
+          lo_Image.Dispose()
+          lo_Frm.Dispose()
 
           ' A thick corner mark: a vertical stroke of 30 joined at its foot by a horizontal stroke
           ' of 42.
@@ -213,11 +218,13 @@ Public Class TN_LB0851
 
           ' If this font family is not installed, System.Drawing substitutes another family and
           ' the digits no longer print in this face.
+          lo_Font.Dispose()
           lo_Font = New Font("RenbeTix OCR", 12, FontStyle.Bold)
           lf_X = lf_foX + 306
           lf_Y = lf_foY + 171
           lo_Surface.DrawString("1100", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8, FontStyle.Bold)
           lf_X = lf_foX + 490
           lf_Y = lf_foY + 121
@@ -239,6 +246,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 121
           lo_Surface.DrawLine(lo_PenBold, lf_X, lf_Y, lf_X + 250, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_foX + 690
           lf_Y = lf_foY + 110
@@ -252,6 +260,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 217
           lo_Surface.DrawLine(lo_PenBold, lf_X, lf_Y, lf_X + 322, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_foX + 649
           lf_Y = lf_foY + 206
@@ -259,6 +268,7 @@ Public Class TN_LB0851
 
           '  Employer Identification
           '-----------------------------------------------------------------------------------------
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Bold)
           lf_X = lf_foX + 95
           lf_Y = lf_foY + 200
@@ -299,16 +309,19 @@ Public Class TN_LB0851
 
           '  Employer Signature
           '-----------------------------------------------------------------------------------------
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 11.8, FontStyle.Bold)
           lf_X = lf_foX + 80
           lf_Y = lf_foY + 488
           lo_Surface.DrawString("PLEASE SUBMIT ORIGINALS ONLY (NO PHOTOCOPIES)", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8, FontStyle.Regular)
           lf_X = lf_foX + 80
           lf_Y = lf_foY + 513
           lo_Surface.DrawString("I certify that the information on this report is true and correct.", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8.2, FontStyle.Regular)
           lf_X = lf_foX + 80
           lf_Y = lf_foY + 541
@@ -339,10 +352,12 @@ Public Class TN_LB0851
 
           '  Column headings
           '-----------------------------------------------------------------------------------------
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8, FontStyle.Bold)
           lf_X = lf_foX + 648
           lf_Y = lf_foY + 495
           lo_Surface.DrawString("TOTAL WAGES", lo_Font, lo_Brush, lf_X, lf_Y)
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
           lf_X = lf_foX + 582
           lf_Y = lf_foY + 510
@@ -351,6 +366,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 510
           lo_Surface.DrawString("CENTS", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8, FontStyle.Bold)
           lf_X = lf_foX + 66
           lf_Y = lf_foY + 612
@@ -368,6 +384,7 @@ Public Class TN_LB0851
           lf_X = lf_foX + 616
           lf_Y = lf_foY + 601
           lo_Surface.DrawString("TOTAL WAGES PAID THIS QTR", lo_Font, lo_Brush, lf_X, lf_Y)
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
           lf_X = lf_foX + 608
           lf_Y = lf_foY + 613
@@ -379,6 +396,7 @@ Public Class TN_LB0851
           '  Column totals
           '-----------------------------------------------------------------------------------------
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.2, FontStyle.Regular)
           lf_X = lf_foX + 97
           lf_Y = lf_foY + 973
@@ -401,6 +419,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 1060
           lo_Surface.DrawString("TAPE", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 6.5, FontStyle.Bold)
           lf_X = lf_foX + 26
           lf_Y = lf_foY + 1065
@@ -515,6 +534,7 @@ Public Class TN_LB0851
 
           If mb_IsMagMedia Then
             If CBool(ao_Data.SelectSingleNode("//MagMediaValid").InnerText) Then
+              lc_Company = ao_Data.SelectSingleNode("//Company" + CStr(ai_Page + 1))
               ls_Data = lc_Company.SelectSingleNode("TotalWages").InnerText.ToUpper
               lf_X = lf_doX + 510
               lf_Y = lf_doY + 555
@@ -597,22 +617,27 @@ Public Class TN_LB0851
             '---------------------------------------------------------------------------------------
             ls_Data = lc_Previous.SelectSingleNode("UIWages").InnerText
             lf_X = lf_doX + 535
-            ' The vertical position uses the form offset while the horizontal position uses the
-            ' data offset, so changing DataOffset.Y does not move this total. The same mix applies
-            ' to the employee count and to the continuation page totals.
-            lf_Y = lf_foY + 1023
+            ' Both positions use the data offset, so the total moves with the other data.
+            lf_Y = lf_doY + 1023
             lo_Surface.DrawString(ls_Data, ao_BodyFont, lo_Brush, lf_X, lf_Y)
 
             ' The employee count comes from the grand totals for the whole report, not from the
             ' rows on this page.
             ls_Data = ao_Data.SelectSingleNode("//GrandTotals/EmployeeCount").InnerText
             lf_X = lf_doX + 130
-            lf_Y = lf_foY + 1023
+            lf_Y = lf_doY + 1023
             lo_Surface.DrawString(ls_Data, ao_BodyFont, lo_Brush, lf_X, lf_Y)
           End If
       End Select
 
     End With
+
+    lo_PenFine.Dispose()
+    lo_PenBold.Dispose()
+    lo_PenLine.Dispose()
+    lo_Brush.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    If lo_FontWagesData IsNot Nothing Then lo_FontWagesData.Dispose()
 
     ' The Graphics belongs to ao_Control and is not disposed here. Only the local reference is
     ' cleared.
@@ -686,6 +711,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 48
           lo_Surface.DrawLine(lo_PenFine, lf_X, lf_Y, lf_X, lf_Y + 50)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_foX + 500
           lf_Y = lf_foY + 49
@@ -694,6 +720,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 49
           lo_Surface.DrawString("STATE ACCOUNT NUMBER", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.7, FontStyle.Bold)
           lf_X = lf_foX + 66
           lf_Y = lf_foY + 111
@@ -711,6 +738,7 @@ Public Class TN_LB0851
           lf_X = lf_foX + 616
           lf_Y = lf_foY + 100
           lo_Surface.DrawString("TOTAL WAGES PAID THIS QTR", lo_Font, lo_Brush, lf_X, lf_Y)
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
           lf_X = lf_foX + 608
           lf_Y = lf_foY + 112
@@ -719,6 +747,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 112
           lo_Surface.DrawString("CENTS", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.7, FontStyle.Bold)
           lf_X = lf_foX + 590
           lf_Y = lf_foY + 990
@@ -793,13 +822,19 @@ Public Class TN_LB0851
               ls_Data = lc_Previous.SelectSingleNode("UIWages").InnerText
               lf_X = lf_doX + 535
               ' Continuation page totals sit at 1030, lower than the 1023 used on the first page.
-              lf_Y = lf_foY + 1030
+              lf_Y = lf_doY + 1030
               lo_Surface.DrawString(ls_Data, ao_BodyFont, lo_Brush, lf_X, lf_Y)
             End If
 
       End Select
 
     End With
+
+    lo_PenFine.Dispose()
+    lo_PenLine.Dispose()
+    lo_Brush.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    If lo_FontWagesData IsNot Nothing Then lo_FontWagesData.Dispose()
 
     lo_Surface = Nothing
 
@@ -858,6 +893,7 @@ Public Class TN_LB0851
 
           ' Later continuation pages carry a different code from the first page, in the same OCR
           ' font.
+          lo_Font.Dispose()
           lo_Font = New Font("RenbeTix OCR", 12, FontStyle.Bold)
           lf_X = lf_foX + 155
           lf_Y = lf_foY + 66
@@ -874,6 +910,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 48
           lo_Surface.DrawLine(lo_PenFine, lf_X, lf_Y, lf_X, lf_Y + 50)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_foX + 500
           lf_Y = lf_foY + 49
@@ -882,6 +919,7 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 49
           lo_Surface.DrawString("STATE ACCOUNT NUMBER", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.7, FontStyle.Bold)
           lf_X = lf_foX + 66
           lf_Y = lf_foY + 111
@@ -899,6 +937,7 @@ Public Class TN_LB0851
           lf_X = lf_foX + 616
           lf_Y = lf_foY + 100
           lo_Surface.DrawString("TOTAL WAGES PAID THIS QTR", lo_Font, lo_Brush, lf_X, lf_Y)
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.5, FontStyle.Regular)
           lf_X = lf_foX + 608
           lf_Y = lf_foY + 112
@@ -907,11 +946,13 @@ Public Class TN_LB0851
           lf_Y = lf_foY + 112
           lo_Surface.DrawString("CENTS", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 7.7, FontStyle.Bold)
           lf_X = lf_foX + 590
           lf_Y = lf_foY + 990
           lo_Surface.DrawString("TOTAL WAGES THIS PAGE", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 6.5, FontStyle.Bold)
           lf_X = lf_foX + 26
           lf_Y = lf_foY + 1065
@@ -987,13 +1028,19 @@ Public Class TN_LB0851
               '---------------------------------------------------------------------------------------
               ls_Data = lc_Previous.SelectSingleNode("UIWages").InnerText
               lf_X = lf_doX + 535
-              lf_Y = lf_foY + 1030
+              lf_Y = lf_doY + 1030
               lo_Surface.DrawString(ls_Data, ao_BodyFont, lo_Brush, lf_X, lf_Y)
             End If
 
       End Select
 
     End With
+
+    lo_PenFine.Dispose()
+    lo_PenLine.Dispose()
+    lo_Brush.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    If lo_FontWagesData IsNot Nothing Then lo_FontWagesData.Dispose()
 
     lo_Surface = Nothing
 
