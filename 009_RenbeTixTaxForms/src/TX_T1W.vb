@@ -43,7 +43,7 @@ Public Class TX_T1W
     Dim ls_Temp As String               'Temporary string accumulator
     Dim lf_X, lf_Y As Single            'Temporary x,y coordinates
     Dim lo_SizeF As SizeF                'Temporary Sizef (for right justifications)
-    Dim lf_Font As Font                 'Temporary font
+    Dim lf_Font As Font = Nothing       'Temporary font
 
     Dim lo_Graphics As Graphics = ao_Control.Surface
     ' FormAndData matches both Select Case blocks, so the form is drawn first and the data on top
@@ -52,7 +52,7 @@ Public Class TX_T1W
     Select Case ao_Control.PrintOption
       Case PrintOption.FormOnly, PrintOption.FormAndData
 
-        lf_Font = New Font("Times New Roman", 9.7, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.7, FontStyle.Bold))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 50
         lo_Graphics.DrawString("Cashier - Magnetic Media", lf_Font, lo_Brush, lf_X, lf_Y)
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 65
@@ -61,10 +61,10 @@ Public Class TX_T1W
         lo_Graphics.DrawString("P.O. Box 149037", lf_Font, lo_Brush, lf_X, lf_Y)
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 95
         lo_Graphics.DrawString("Austin TX 78714-9037", lf_Font, lo_Brush, lf_X, lf_Y)
-        lf_Font = New Font("Times New Roman", 12, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 12, FontStyle.Bold))
         lf_X = lf_Xo + 251 : lf_Y = lf_Yo + 55
         lo_Graphics.DrawString("MAGNETIC MEDIA TRANSMITTAL", lf_Font, lo_Brush, lf_X, lf_Y)
-        lf_Font = New Font("Times New Roman", 9, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9, FontStyle.Bold))
         lf_X = lf_Xo + 269 : lf_Y = lf_Yo + 75
         lo_Graphics.DrawString("(See Instructions and Label Example on Back)", lf_Font, lo_Brush, lf_X, lf_Y)
 
@@ -117,10 +117,10 @@ Public Class TX_T1W
 
         'Print the static information
         '============================
-        lf_Font = New Font("Times New Roman", 9.4, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.4, FontStyle.Bold))
         lf_X = lf_Xo + 570 : lf_Y = lf_Yo + 181
         lo_Graphics.DrawString("For TWC Use Only", lf_Font, lo_Brush, lf_X, lf_Y)     'Question 1
-        lf_Font = New Font("Times New Roman", 9.4, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.4, FontStyle.Regular))
         lf_X = lf_Xo + 570 : lf_Y = lf_Yo + 196
         lo_Graphics.DrawString("Date Received:", lf_Font, lo_Brush, lf_X, lf_Y)       'Question 1a
         lf_X = lf_Xo + 672 : lf_Y = lf_Yo + 210
@@ -135,27 +135,27 @@ Public Class TX_T1W
         lo_Graphics.DrawLine(lo_Pen, lf_X, lf_Y, lf_X + 123, lf_Y)                    'Question 1c line
         lf_X = lf_Xo + 570 : lf_Y = lf_Yo + 244
         lo_Graphics.DrawString("Postmark Date:", lf_Font, lo_Brush, lf_X, lf_Y)       'Question 1d
-        lf_Font = New Font("Times New Roman", 9.4, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.4, FontStyle.Bold))
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 286
         lo_Graphics.DrawString("3.  Quarter Reporting (Q/YYYY):", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 3
 
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 326
         lo_Graphics.DrawString("2. Name, mailing address and telephone of person to contact if TWC has problems with", lf_Font, lo_Brush, lf_X, lf_Y)    'Question 2
         lf_X = lf_Xo + 63 : lf_Y = lf_Yo + 341
         lo_Graphics.DrawString("this magnetic media file:", lf_Font, lo_Brush, lf_X, lf_Y)    'Question 2
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 327
         lo_Graphics.DrawString("4.  Type of Reporting Media:", lf_Font, lo_Brush, lf_X, lf_Y)     'Question 4
-        lf_Font = New Font("Arial", 9.4, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Arial", 9.4, FontStyle.Regular))
         lf_X = lf_Xo + 572 : lf_Y = lf_Yo + 342
         lo_Graphics.DrawString("(Volume ID of Tape or Diskette/CD", lf_Font, lo_Brush, lf_X, lf_Y)    'Question 4
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 357
         lo_Graphics.DrawString("Filename)", lf_Font, lo_Brush, lf_X, lf_Y)    'Question 4
 
-        lf_Font = New Font("Times New Roman", 8.4, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 8.4, FontStyle.Regular))
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 386
         lo_Graphics.DrawString("_____ Cartridge Tape __________________", lf_Font, lo_Brush, lf_X, lf_Y)     'Question 4a
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 415
@@ -163,14 +163,14 @@ Public Class TX_T1W
         lf_X = lf_Xo + 568 : lf_Y = lf_Yo + 444
         lo_Graphics.DrawString("_____ CD-R _________________________", lf_Font, lo_Brush, lf_X, lf_Y)     'Question 4c
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 458
         lo_Graphics.DrawString("5.", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 5
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 78 : lf_Y = lf_Yo + 458
         lo_Graphics.DrawString("Type of Data:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 5
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 505
         lo_Graphics.DrawString("(a)", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 5
         lf_X = lf_Xo + 75 : lf_Y = lf_Yo + 505
@@ -204,7 +204,7 @@ Public Class TX_T1W
 
 
         'Question 6
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 437 : lf_Y = lf_Yo + 458
         lo_Graphics.DrawString("6.  Entity Reporting:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
         lf_X = lf_Xo + 437 : lf_Y = lf_Yo + 490
@@ -215,15 +215,15 @@ Public Class TX_T1W
         lo_Graphics.DrawString("reported on paper.", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
 
         'Do part for single entity
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 461 : lf_Y = lf_Yo + 555
         lo_Graphics.DrawString("For", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 484 : lf_Y = lf_Yo + 555
         lo_Graphics.DrawString("Single", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 524 : lf_Y = lf_Yo + 555
         lo_Graphics.DrawString("entity reporting:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
 
@@ -239,13 +239,13 @@ Public Class TX_T1W
         lo_Graphics.DrawString("Total Employees Reported: ___________________", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
 
         'Do part for multiple entity
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 455 : lf_Y = lf_Yo + 744
         lo_Graphics.DrawString("For", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 478 : lf_Y = lf_Yo + 744
         lo_Graphics.DrawString("Multiple", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 530 : lf_Y = lf_Yo + 744
         lo_Graphics.DrawString("entity reporting:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 6
         lf_X = lf_Xo + 481 : lf_Y = lf_Yo + 779
@@ -261,14 +261,14 @@ Public Class TX_T1W
 
 
         'Question 7
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 666
         lo_Graphics.DrawString("7.", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 7
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 134 : lf_Y = lf_Yo + 682
         lo_Graphics.DrawString("FOR SERVICE AGENTS ONLY", lf_Font, lo_Brush, lf_X, lf_Y)
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 730
         lo_Graphics.DrawString("Method of Payment:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 7
         lf_X = lf_Xo + 202 : lf_Y = lf_Yo + 730
@@ -287,13 +287,13 @@ Public Class TX_T1W
         lo_Graphics.DrawString("Total Number of Accounts: ___________________", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 7
 
         'Question 8
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 892
         lo_Graphics.DrawString("8.", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 8
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Bold))
         lf_X = lf_Xo + 75 : lf_Y = lf_Yo + 892
         lo_Graphics.DrawString("Data Format:", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 8
-        lf_Font = New Font("Times New Roman", 9.2, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.2, FontStyle.Regular))
         lf_X = lf_Xo + 75 : lf_Y = lf_Yo + 907
         lo_Graphics.DrawString("Check one of the following", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 8
 
@@ -315,7 +315,7 @@ Public Class TX_T1W
         lf_X = lf_Xo + 518 : lf_Y = lf_Yo + 907
         lo_Graphics.DrawString("TWC Diskette (80-byte)", lf_Font, lo_Brush, lf_X, lf_Y)      'Question 8
 
-        lf_Font = New Font("Times New Roman", 9.2, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.2, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 935
         lo_Graphics.DrawString("9.  I certify that the information contained in the report(s) being submitted via the attached magnetic media is true and correct.", lf_Font, lo_Brush, lf_X, lf_Y)      'Section 9
         lf_X = lf_Xo + 75 : lf_Y = lf_Yo + 950
@@ -338,7 +338,7 @@ Public Class TX_T1W
         lf_X = lf_Xo + 712 : lf_Y = lf_Yo + 1011
         lo_Graphics.DrawString("Date", lf_Font, lo_Brush, lf_X, lf_Y)      'Section 9
 
-        lf_Font = New Font("Times New Roman", 9.8, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.8, FontStyle.Regular))
         lf_X = lf_Xo + 50 : lf_Y = lf_Yo + 1055
         lo_Graphics.DrawString("T1W", lf_Font, lo_Brush, lf_X, lf_Y)      'Footer
         Exit Select
@@ -347,7 +347,7 @@ Public Class TX_T1W
     Select Case ao_Control.PrintOption
       Case PrintOption.DataOnly, PrintOption.FormAndData
 
-        lf_Font = New Font("Arial", 10, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Arial", 10, FontStyle.Regular))
         lf_X = lf_Xd + 765 : lf_Y = lf_Yd + 286
         ' SelectSingleNode returns Nothing when the element is absent, and reading InnerText then
         ' throws, so every path used below must exist in the document. Quarter and Year are joined
@@ -376,12 +376,12 @@ Public Class TX_T1W
         ls_Temp = ao_Data.SelectSingleNode("//Submitter/Telephone").InnerText
         lo_Graphics.DrawString(ls_Temp, lf_Font, lo_Brush, lf_X, lf_Y)      'Contact telephone
 
-        'Check for tape or diskette format
+        'Check for diskette or CD-R media
         '=================================
         If ao_Data.SelectSingleNode("//Setup/Media").InnerText = "Disk" Then
           lf_Y = lf_Yd + 410           'diskette
         Else
-          lf_Y = lf_Yd + 438           'tape
+          lf_Y = lf_Yd + 438           'CD-R
         End If
         lf_X = lf_Xd + 580
         lo_Graphics.DrawString("X", lf_Font, lo_Brush, lf_X, lf_Y)      'Media mark
@@ -430,6 +430,12 @@ Public Class TX_T1W
         Exit Select
     End Select
 
+    lf_Font = SwapFont(lf_Font, Nothing)
+    lo_Pen.Dispose()
+    lo_Pen3.Dispose()
+    lo_Brush.Dispose()
+    lo_Brush215.Dispose()
+
     ' This only drops the local reference; the Surface still belongs to ao_Control and is not
     ' disposed here.
     lo_Graphics = Nothing
@@ -462,13 +468,13 @@ Public Class TX_T1W
     Dim ls_Temp As String                     'Temporary string accumulator
     Dim lf_X, lf_Y As Single                  'Temporary x,y coordinates
     Dim lo_SizeF As SizeF                'Temporary Sizef (for right justifications)
-    Dim lf_Font As Font                       'Temporary font
+    Dim lf_Font As Font = Nothing             'Temporary font
 
     Dim lo_Graphics As Graphics = ao_Control.Surface
     Select Case ao_Control.PrintOption
       Case PrintOption.FormOnly, PrintOption.FormAndData
 
-        lf_Font = New Font("Times New Roman", 9.7, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.7, FontStyle.Bold))
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 70
         lo_Graphics.DrawString("Controller Department", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 85
@@ -478,20 +484,20 @@ Public Class TX_T1W
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 115
         lo_Graphics.DrawString("Austin TX 78714-9037", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
 
-        lf_Font = New Font("Times New Roman", 12, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 12, FontStyle.Bold))
         lf_X = lf_Xo + 302 : lf_Y = lf_Yo + 100
         lo_Graphics.DrawString("MAGNETIC MEDIA TRANSMITTAL", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
         lf_X = lf_Xo + 335 : lf_Y = lf_Yo + 120
         lo_Graphics.DrawString("CONTINUATION FORM", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
 
-        lf_Font = New Font("Times New Roman", 9.7, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.7, FontStyle.Bold))
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 160
         lo_Graphics.DrawString("Quarter Reporting (Q/YYYY) _____________________", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 178
         lo_Graphics.DrawString("Page _______ of _______", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
 
         'Do the account grid
-        lf_Font = New Font("Times New Roman", 9.4, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9.4, FontStyle.Regular))
         lf_X = lf_Xo + 80 : lf_Y = lf_Yo + 210
         lo_Graphics.DrawString("Listed accounts must be in employer account number order", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
         lf_X = lf_Xo + 74 : lf_Y = lf_Yo + 226
@@ -513,7 +519,7 @@ Public Class TX_T1W
         lo_Graphics.DrawLine(lo_Pen, lf_X, lf_Y, lf_X, lf_Y + 756)        'Vertical lines
 
         'Column headers
-        lf_Font = New Font("Times New Roman", 8, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 8, FontStyle.Bold))
         lf_X = lf_Xo + 90 : lf_Y = lf_Yo + 227
         lo_Graphics.DrawString("Employer Account", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
         lf_X = lf_Xo + 115 : lf_Y = lf_Yo + 238
@@ -525,7 +531,7 @@ Public Class TX_T1W
         lf_X = lf_Xo + 658 : lf_Y = lf_Yo + 232
         lo_Graphics.DrawString("Total Employment", lf_Font, lo_Brush, lf_X, lf_Y)     'Control
 
-        lf_Font = New Font("Times New Roman", 9, FontStyle.Bold)
+        lf_Font = SwapFont(lf_Font, New Font("Times New Roman", 9, FontStyle.Bold))
         lf_X = lf_Xo + 90 : lf_Y = lf_Yo + 1040
         lo_Graphics.DrawString("T3W", lf_Font, lo_Brush, lf_X, lf_Y)     'Index
 
@@ -535,7 +541,7 @@ Public Class TX_T1W
     Select Case ao_Control.PrintOption
       Case PrintOption.DataOnly, PrintOption.FormAndData
 
-        lf_Font = New Font("Arial", 10, FontStyle.Regular)
+        lf_Font = SwapFont(lf_Font, New Font("Arial", 10, FontStyle.Regular))
         lf_X = lf_Xd + 280 : lf_Y = lf_Yd + 158
         ls_Temp = ao_Data.SelectSingleNode("//Setup/Quarter").InnerText
         ls_Temp = ls_Temp & "/" & ao_Data.SelectSingleNode("//Setup/Year").InnerText
@@ -598,8 +604,20 @@ Public Class TX_T1W
 
         Exit Select
     End Select
+    lf_Font = SwapFont(lf_Font, Nothing)
+    lo_Pen.Dispose()
+    lo_Brush.Dispose()
+    lo_Brush215.Dispose()
     lo_Graphics = Nothing
 
   End Sub
+
+  ''' <summary>
+  ''' Disposes the previous font, if any, and returns the next one.
+  ''' </summary>
+  Private Shared Function SwapFont(ByVal ao_Old As Font, ByVal ao_New As Font) As Font
+    If ao_Old IsNot Nothing Then ao_Old.Dispose()
+    Return ao_New
+  End Function
 
 End Class
