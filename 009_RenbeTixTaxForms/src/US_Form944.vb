@@ -1049,7 +1049,7 @@ Public Class US_Form944
 					Dim lf_Width As Single
 
 					' The node must exist and hold a number. InnerText on a node SelectSingleNode
-					' did not find raises NullReferenceException, and CDec raises
+					' did not find raises NullReferenceException, and CDec in FormatAmount raises
 					' InvalidCastException for empty or non-numeric text. The same holds for every
 					' amount read without an IsNothing test.
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalWages").InnerText
@@ -1060,9 +1060,8 @@ Public Class US_Form944
 					' just right of it. For example, 1234.5 gives "1234.50": "1234" ends at X 750,
 					' "50" starts at X 760, and the square sits at 753 to 757 when FormOffset and
 					' DataOffset are equal. A value of -12.5 gives "(12" and "50)".
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
-					' The split requires the formatted text to contain "." as its decimal point.
-					' If IndexOf returned -1, Substring(0, -1) would throw.
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
+					' FormatAmount always gives "." as the decimal point.
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1073,7 +1072,7 @@ Public Class US_Form944
 					.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 760, lf_PY)
 
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalIncomeTaxWithheld").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1090,7 +1089,7 @@ Public Class US_Form944
 
 					Else
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxableSocialSecurityWages").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1103,7 +1102,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 375 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 385, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxOnSocialSecurityWages").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1115,7 +1114,7 @@ Public Class US_Form944
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 585, lf_PY)
 
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxableSocialSecurityTips").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1125,7 +1124,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 375 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 385, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxOnSocialSecurityTips").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1135,7 +1134,7 @@ Public Class US_Form944
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 585, lf_PY)
 
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxableMedicareWagesTips").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1145,7 +1144,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 375 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 385, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TaxOnMedicareWagesTips").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1155,7 +1154,7 @@ Public Class US_Form944
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 585, lf_PY)
 
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalSocialSecurityMedTaxes").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1168,7 +1167,7 @@ Public Class US_Form944
 					End If
 
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalTaxesBeforeAdjustmentsAmt").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1180,7 +1179,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/FractionsOfCentsAdjustment").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1197,7 +1196,7 @@ Public Class US_Form944
 					' read.
 					If IsNothing(ao_Data.SelectSingleNode("//ReturnData/IRS944/WithheldIncomeTaxAdjustment")) = False Then
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/WithheldIncomeTaxAdjustment").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1212,7 +1211,7 @@ Public Class US_Form944
 					'================================================================
 					If IsNothing(ao_Data.SelectSingleNode("//ReturnData/IRS944/PriorYearAdjSSMedicareTaxes")) = False Then
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/PriorYearAdjSSMedicareTaxes").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1226,7 +1225,7 @@ Public Class US_Form944
 
 					If IsNothing(ao_Data.SelectSingleNode("//ReturnData/IRS944/SpecialAdditionsFederalIncomeTax")) = False Then
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/SpecialAdditionsFederalIncomeTax").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1240,7 +1239,7 @@ Public Class US_Form944
 
 					If IsNothing(ao_Data.SelectSingleNode("//ReturnData/IRS944/SpecialAdditionsSocialSecurityMedicare")) = False Then
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/SpecialAdditionsSocialSecurityMedicare").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1254,7 +1253,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalAdjustmentsAmount").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1266,7 +1265,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalTax").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1278,7 +1277,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/AdvanceEarnedIncomeCreditPymts").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1290,7 +1289,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/NetTaxes").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1302,7 +1301,7 @@ Public Class US_Form944
 
 					'================================================================
 					ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalDepositsForYear").InnerText
-					ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+					ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 					li_Pos = ls_String.IndexOf(".")
 					ls_Whole = ls_String.Substring(0, li_Pos)
 					lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1320,7 +1319,7 @@ Public Class US_Form944
 						' "0.00;[0.00]" is never reached here. A zero balance prints as "0" and
 						' "00".
 						If CDec(ls_String) >= 0 Then
-							ls_String = Format(CDec(ls_String), "0.00;[0.00]")
+							ls_String = FormatAmount(ls_String, "0.00;[0.00]")
 							li_Pos = ls_String.IndexOf(".")
 							ls_Whole = ls_String.Substring(0, li_Pos)
 							lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1338,7 +1337,7 @@ Public Class US_Form944
 					If IsNothing(ao_Data.SelectSingleNode(ls_String)) = False Then
 						ls_String = ao_Data.SelectSingleNode(ls_String).InnerText
 						If CDec(ls_String) > 0 Then
-							ls_String = Format(CDec(ls_String), "0.00;[0.00]")
+							ls_String = FormatAmount(ls_String, "0.00;[0.00]")
 							li_Pos = ls_String.IndexOf(".")
 							ls_Whole = ls_String.Substring(0, li_Pos)
 							lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -1383,6 +1382,12 @@ Public Class US_Form944
 			End Select
 
 		End With
+
+		larg_BlackLine.Dispose()
+		larg_BlackText.Dispose()
+		larg_DarkBG.Dispose()
+		larg_LightBG.Dispose()
+		larg_WhiteText.Dispose()
 
 	End Sub
 
@@ -1885,6 +1890,8 @@ Public Class US_Form944
 					lf_PY = lf_Form_OffsetY + 692
 					' The mark is scaled to 62 by 77 units, whatever the image's own size.
 					.DrawImage(lbit_Scale, lf_PX, lf_PY, 62, 77)
+					lbit_Scale.Dispose()
+					lfrm_Temp.Dispose()
 
 					larg_NormalFont = New System.Drawing.Font("Arial", 9.5, FontStyle.Bold)
 					lf_PX = lf_Form_OffsetX + 120
@@ -2107,7 +2114,7 @@ Public Class US_Form944
 						lf_PY = lf_Data_OffsetY + 172
 						.DrawString("X", larg_DataFont, larg_BlackText, lf_PX, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month1Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2120,7 +2127,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 259 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 269, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month2Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2130,7 +2137,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 259 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 269, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month3Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2140,7 +2147,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 259 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 269, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month4Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2150,7 +2157,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 428 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 438, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month5Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2160,7 +2167,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 428 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 438, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month6Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2170,7 +2177,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 428 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 438, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month7Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2180,7 +2187,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 600 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 610, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month8Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2190,7 +2197,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 600 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 610, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month9Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2200,7 +2207,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 600 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 610, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month10Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2210,7 +2217,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 763 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 773, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month11Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2220,7 +2227,7 @@ Public Class US_Form944
 						.DrawString(ls_Whole, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 763 - lf_Width, lf_PY)
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 773, lf_PY)
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/Month12Liability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2231,7 +2238,7 @@ Public Class US_Form944
 						.DrawString(ls_String, larg_DataFont, larg_BlackText, lf_Data_OffsetX + 773, lf_PY)
 
 						ls_String = ao_Data.SelectSingleNode("//ReturnData/IRS944/TotalAnnualLiability").InnerText
-						ls_String = Format(CDec(ls_String), "0.00;(0.00)")
+						ls_String = FormatAmount(ls_String, "0.00;(0.00)")
 						li_Pos = ls_String.IndexOf(".")
 						ls_Whole = ls_String.Substring(0, li_Pos)
 						lsize_Temp = .MeasureString(ls_Whole, larg_DataFont)
@@ -2404,6 +2411,12 @@ Public Class US_Form944
 			End Select
 
 		End With
+
+		larg_BlackLine.Dispose()
+		larg_BlackText.Dispose()
+		larg_DarkBG.Dispose()
+		larg_LightBG.Dispose()
+		larg_WhiteText.Dispose()
 
 	End Sub
 
@@ -2817,7 +2830,7 @@ Public Class US_Form944
 							' the Dollars column (590 to 730) and cents start at 740 in the Cents
 							' column, so the divider at 730 takes the place of the decimal point.
 							If CDec(ls_String) >= 0 Then
-								ls_String = Format(CDec(ls_String), "0.00;[0.00]")
+								ls_String = FormatAmount(ls_String, "0.00;[0.00]")
 								Dim li_Dec As Integer = ls_String.IndexOf(".")
 								Dim ls_Whole As String = ls_String.Substring(0, li_Dec)
 								Dim lsize_Temp As SizeF = .MeasureString(ls_Whole, larg_NumberFont)
@@ -2836,6 +2849,25 @@ Public Class US_Form944
 
 		End With
 
+		larg_GraphicsPath.Dispose()
+		larg_BlackLine.Dispose()
+		larg_BlackDotLine.Dispose()
+		larg_BlackDashLine.Dispose()
+		larg_BlackBoldLine.Dispose()
+		larg_BlackText.Dispose()
+		larg_GrayBG.Dispose()
+		larg_ScriptFont.Dispose()
+		larg_BoldFont.Dispose()
+
 	End Sub
+
+	'==================================================================
+	Private Shared Function FormatAmount(ByVal as_Value As String, ByVal as_Format As String) As String
+
+		' Amounts are read in the current culture, as clsRpTX_Form944 writes them, and the result
+		' always has "." as its decimal point.
+		Return CDec(as_Value).ToString(as_Format, System.Globalization.CultureInfo.InvariantCulture)
+
+	End Function
 
 End Class
