@@ -83,6 +83,7 @@ Public Class VA_FC20
           lo_Graphics.DrawString("VIRGINIA EMPLOYMENT COMMISSION", lo_Font, lo_Brush, lf_X, lf_Y)
 
           ' Form title
+          lo_Font.Dispose()
           lo_Font = New Font("Times New Roman", 8, FontStyle.Regular)
           lf_X = lf_TransX + 95
           lf_Y = lf_TransY + 55
@@ -94,6 +95,7 @@ Public Class VA_FC20
           lo_Graphics.DrawRectangle(lo_Pen, lf_X, lf_Y, 440, 44)
 
           ' VEC return address
+          lo_Font.Dispose()
           lo_Font = New Font("Times New Roman", 8.7, FontStyle.Regular)
           lf_X = lf_TransX + 386
           lf_Y = lf_TransY + 41
@@ -118,6 +120,7 @@ Public Class VA_FC20
           lf_X = lf_TransX + 55
           lf_Y = lf_TransY + 85
           lo_Graphics.DrawImage(lo_Bitmap, lf_X, lf_Y, 80, 80)
+          lo_Bitmap.Dispose()
 
           ' Workforce logo
           lo_Bitmap = New Bitmap(lo_Image.picVA_Workforce.Image)
@@ -125,8 +128,11 @@ Public Class VA_FC20
           lf_X = lf_TransX + 180
           lf_Y = lf_TransY + 85
           lo_Graphics.DrawImage(lo_Bitmap, lf_X, lf_Y, 175, 80)
+          lo_Bitmap.Dispose()
+          lo_Image.Dispose()
 
           ' EMPLOYER'S NAME AND ADDRESS box
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Regular)
           lf_X = lf_TransX + 55
           lf_Y = lf_TransY + 182
@@ -137,11 +143,13 @@ Public Class VA_FC20
           lo_Graphics.DrawRectangle(lo_Pen, lf_X, lf_Y, 306, 131)
 
           ' Instruction for supplying quarter and year
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 10, FontStyle.Bold)
           lf_X = lf_TransX + 55
           lf_Y = lf_TransY + 340
           lo_Graphics.DrawString("TAX REPORT FOR QUARTER ENDING:", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Bold)
           lf_X = lf_TransX + 340
           lf_Y = lf_TransY + 342
@@ -152,6 +160,7 @@ Public Class VA_FC20
           lo_Graphics.DrawRectangle(lo_Pen, lf_X, lf_Y, 211, 24)
 
           ' Instruction for supplying due date
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 10, FontStyle.Bold)
           lf_X = lf_TransX + 566
           lf_Y = lf_TransY + 340
@@ -216,6 +225,7 @@ Public Class VA_FC20
           lf_X = lf_TransX + 745
           lo_Graphics.DrawLine(lo_Pen, lf_X, lf_Y + 40, lf_X, lf_Y + 60)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Bold)
           lf_Y = lf_TransY + 403
           lf_X = lf_TransX + 60
@@ -239,6 +249,7 @@ Public Class VA_FC20
           lf_X = lf_TransX + 751
           lo_Graphics.DrawString("3rd Month", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Regular)
           lf_X = lf_TransX + 60
           lf_Y = lf_TransY + 443
@@ -342,11 +353,13 @@ Public Class VA_FC20
           lo_Graphics.DrawString("blank.", lo_Font, lo_Brush, lf_X, lf_Y)
 
           ' Certification
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Bold)
           lf_X = lf_TransX + 390
           lf_Y = lf_TransY + 825
           lo_Graphics.DrawString("CERTIFICATION", lo_Font, lo_Brush, lf_X, lf_Y)
 
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 8, FontStyle.Regular)
           lf_X = lf_TransX + 55
           lf_Y = lf_TransY + 840
@@ -362,6 +375,7 @@ Public Class VA_FC20
           lo_Graphics.DrawString("in addition to the unpaid taxes or reimburseable payments.", lo_Font, lo_Brush, lf_X, lf_Y)
 
           ' Sign line and title
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Regular)
           lf_X = lf_TransX + 55
           lf_Y = lf_TransY + 922
@@ -399,6 +413,7 @@ Public Class VA_FC20
           lo_Graphics.DrawString("Bookkeeper's telephone number", lo_Font, lo_Brush, lf_X, lf_Y)
 
           ' Fine print
+          lo_Font.Dispose()
           lo_Font = New Font("Times New Roman", 8.5, FontStyle.Italic)
           lf_X = lf_TransX + 310
           lf_Y = lf_TransY + 1013
@@ -411,6 +426,7 @@ Public Class VA_FC20
           lo_Graphics.DrawString("individuals with disabilities", lo_Font, lo_Brush, lf_X, lf_Y)
 
           ' Form ID
+          lo_Font.Dispose()
           lo_Font = New Font("Arial", 9, FontStyle.Bold)
           lf_X = lf_TransX + 665
           lf_Y = lf_TransY + 1043
@@ -470,11 +486,12 @@ Public Class VA_FC20
           ' year. CDate parses with the current culture, so the XML date text must be in a form
           ' that culture accepts.
           ls_ItemValue = Format(ldt_DateTemp, "MM/dd/yy")
+          If lo_Font IsNot Nothing Then lo_Font.Dispose()
           lo_Font = New Font("Arial", 13, FontStyle.Bold)
-          ' The quarter-ending date is placed from the form offset rather than the data offset, in
-          ' its own bold 13-point font. Changing DataOffset does not move it.
-          lf_X = lf_TransX + 115
-          lf_Y = lf_TransY + 366
+          ' The quarter-ending date is placed from the data offset like the other data, in its own
+          ' bold 13-point font.
+          lf_X = lf_DataX + 115
+          lf_Y = lf_DataY + 366
           lo_Graphics.DrawString(ls_ItemValue, lo_Font, lo_Brush, lf_X, lf_Y)
 
           '***********************************************************************
@@ -655,6 +672,7 @@ Public Class VA_FC20
     lo_Graphics = Nothing
     lo_Brush.Dispose()
     lo_Pen.Dispose()
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
 
   End Sub
 
