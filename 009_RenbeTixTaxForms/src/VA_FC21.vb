@@ -44,6 +44,7 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
                 .DrawString("PAYROLL REPORT", lo_Font, lo_Brush, lnX, lnY)
 
 
+                lo_Font.Dispose()
                 lo_Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
                 lnX = llOriginX + 30 : lnY = llOriginY + 55
                 .DrawString("EMPLOYER NAME AND ANDRESS", lo_Font, lo_Brush, lnX, lnY)
@@ -63,6 +64,7 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
                 lnX = llOriginX + 355 : lnY = llOriginY + 108
                 .DrawString("QTR. ENDING", lo_Font, lo_Brush, lnX, lnY)
 
+                lo_Font.Dispose()
                 lo_Font = New System.Drawing.Font("Arial", 9, FontStyle.Bold)
                 lnX = llOriginX + 355 : lnY = llOriginY + 125
                 .DrawString("Calendar Qtr. Ending, if", lo_Font, lo_Brush, lnX, lnY)
@@ -74,6 +76,7 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
 
                 'Column Headings
 
+                lo_Font.Dispose()
                 lo_Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
                 lnX = llOriginX + 80 : lnY = llOriginY + 167
                 .DrawString("EMPLOYEE SOCIAL SECURITY NO.", lo_Font, lo_Brush, lnX, lnY)
@@ -135,6 +138,7 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
                 lnX = llOriginX + 420 : lnY = llOriginY + 1028
                 .DrawString("B-1 of Tax Return)", lo_Font, lo_Brush, lnX, lnY)
 
+                lo_Font.Dispose()
                 lo_Font = New System.Drawing.Font("Times New Roman", 8.5F, FontStyle.Italic)
                 lnX = llOriginX + 80 : lnY = llOriginY + 1015
                 .DrawString("Equal Opportunity Employer/Program. Auxiliary", lo_Font, lo_Brush, lnX, lnY)
@@ -145,6 +149,7 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
 
                 'Form No. 
 
+                lo_Font.Dispose()
                 lo_Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
                 lnX = llOriginX + 620 : lnY = llOriginY + 1043
                 .DrawString("FORM VEC-FC-21 (2/06)", lo_Font, lo_Brush, lnX, lnY)
@@ -205,8 +210,9 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
                 ' 03/31/06.
                 ld_Date = CDate(ao_Data.SelectSingleNode("//ReportPeriod/EndDate").InnerText)
                 ls_Line = Format(ld_Date, "MM/dd/yy")
+                If lo_Font IsNot Nothing Then lo_Font.Dispose()
                 lo_Font = New Drawing.Font("Arial", 12, FontStyle.Bold)
-                lnX = llOriginX + 482 : lnY = llOriginY + 94
+                lnX = lnDataX + 482 : lnY = lnDataY + 94
                 .DrawString(ls_Line, lo_Font, lo_Brush, lnX, lnY)
 
 
@@ -274,6 +280,11 @@ Public Shared Sub Print(ByVal ao_Control As FormSupport.FormControlType, _
         End Select
 
     End With
+
+    If lo_Font IsNot Nothing Then lo_Font.Dispose()
+    lo_Pen.Dispose()
+    lo_BoldPen.Dispose()
+    lo_Brush.Dispose()
 
 End Sub
 End Class
