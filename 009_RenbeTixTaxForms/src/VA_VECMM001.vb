@@ -153,6 +153,7 @@ Public Class VA_VECMM001
 
                     ' Only the labelling note is bold. The regular font is created again below for
                     ' the form number.
+                    lo_Font.Dispose()
                     lo_Font = New Drawing.Font("Courier New", 11, FontStyle.Bold)
                     lnX = llOriginX + 100 : lnY = llOriginY + 842 - ROW_ADJUST
                     .DrawString("Please externally label your tape/cartridge with your company", lo_Font, lo_Brush, lnX, lnY)
@@ -163,6 +164,7 @@ Public Class VA_VECMM001
                     lnX = llOriginX + 100 : lnY = llOriginY + 910 - ROW_ADJUST
                     .DrawString("multiples, please label them Vol ____ of  ____.", lo_Font, lo_Brush, lnX, lnY)
 
+                    lo_Font.Dispose()
                     lo_Font = New Drawing.Font("Courier New", 11, FontStyle.Regular)
                     lnX = llOriginX + 595 : lnY = llOriginY + 959 - ROW_ADJUST
                     .DrawString("VEC-MM-001(2002)", lo_Font, lo_Brush, lnX, lnY)
@@ -176,6 +178,7 @@ Public Class VA_VECMM001
                 Case FormSupport.PrintOption.DataOnly, FormSupport.PrintOption.FormAndData
 
                     ' Data is printed in Arial 10 so it stands apart from the Courier form text.
+                    lo_Font.Dispose()
                     lo_Font = New Drawing.Font("Arial", 10, FontStyle.Regular)
             
                     Dim ls_Line As String
@@ -263,6 +266,9 @@ Public Class VA_VECMM001
 
         End With
 
+        lo_Font.Dispose()
+        lo_Pen.Dispose()
+        lo_Brush.Dispose()
     End Sub
     ''' <summary>
     ''' Continuation page. It draws the rules and the data whatever PrintOption is set.
@@ -291,6 +297,7 @@ Public Class VA_VECMM001
 
                     lnX = llOriginX + 403 : lnY = llOriginY + 100 - ROW_ADJUST
                     .DrawString("FEDERAL ID:", lo_Font, lo_Brush, lnX, lnY)
+                    lo_Font.Dispose()
 
                     ' There are 25 rule pairs, 33 apart, running from y 140 to 140 + 24 * 33 =
                     ' 932.
@@ -333,7 +340,10 @@ Public Class VA_VECMM001
                     Next
 
 
+            lo_Font.Dispose()
         End With
 
+		lo_Pen.Dispose()
+		lo_Brush.Dispose()
 	End Sub
 End Class
