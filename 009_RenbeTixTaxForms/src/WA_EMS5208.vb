@@ -79,18 +79,22 @@ Public Class WA_EMS5208
           lf_X = lf_OrgX + 108
           lf_Y = lf_OrgY + 39
           .DrawImage(lao_bm, lf_X, lf_Y, 55, 57)
+          lao_bm.Dispose()
+          lao_forms.Dispose()
 
           lao_Font = New Font("Arial", 18, FontStyle.Bold)
           lf_X = lf_OrgX + 177
           lf_Y = lf_OrgY + 50
           .DrawString("Quarterly Tax Report", lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Regular)
           lf_X = lf_OrgX + 183
           lf_Y = lf_OrgY + 78
           .DrawString("Washington State Employment Security Department", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 8, FontStyle.Regular)
           lf_X = lf_OrgX + 440
           lf_Y = lf_OrgY + 62
@@ -102,18 +106,21 @@ Public Class WA_EMS5208
           lf_Y = lf_OrgY + 72
           FormSupport.DrawTriangleDown(ao_Control.Surface, lf_X, lf_Y, 23, 0)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 10, FontStyle.Bold)
           lf_X = lf_OrgX + 105
           lf_Y = lf_OrgY + 100
           .DrawString("USE BLACK INK ONLY AND ALL CAPS", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7, FontStyle.Bold)
           lf_X = lf_OrgX + 107
           lf_Y = lf_OrgY + 117
           .DrawString("ALSO, DO NOT STAPLE ANYTHING TO THIS FORM, YOU MAY USE PAPER CLIPS", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6, FontStyle.Regular)
           lf_X = lf_OrgX + 107
           lf_Y = lf_OrgY + 132
@@ -128,6 +135,7 @@ Public Class WA_EMS5208
           .DrawString("WWW.WA.GOV/ESD/TAX OR CALL THE EMPLOYER HELPLINE TOLL FREE AT 1-888-836-1900. TELETYPEWRITER/TELECOM(TTY), 1-800-833-6388.", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
 
           lf_X = lf_OrgX + 45
@@ -160,6 +168,7 @@ Public Class WA_EMS5208
           .DrawString("6) ES REFERENCE NUMBER", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Bold)
 
           lf_X = lf_OrgX + 595
@@ -179,6 +188,7 @@ Public Class WA_EMS5208
           .DrawString("WITH NAME & ADDRESS COMPLETED", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
 
           lf_X = lf_OrgX + 45
@@ -186,6 +196,7 @@ Public Class WA_EMS5208
           .DrawString("7) PREPARERS INFORMATION", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
 
           lf_X = lf_OrgX + 55
@@ -222,24 +233,28 @@ Public Class WA_EMS5208
           .DrawString("PREPARATION DATE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 45
           lf_Y = lf_OrgY + 429
           .DrawString("8)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 8, FontStyle.Bold)
           lf_X = lf_OrgX + 80
           lf_Y = lf_OrgY + 427
           .DrawString("NO PAYROLL THIS QUARTER", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 5.8, FontStyle.Regular)
           lf_X = lf_OrgX + 250
           lf_Y = lf_OrgY + 428
           .DrawString("COMPLETE #9 AND #10 BELOW AND MAIL OR FILE NO PAYROLL REPORTS VIA TOLL FREE EMPLOYER HELPLINE.", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 5.8, FontStyle.Bold)
           lf_X = lf_OrgX + 705
           lf_Y = lf_OrgY + 428
@@ -251,6 +266,7 @@ Public Class WA_EMS5208
           .DrawLine(lao_Pen, lf_X, lf_Y, _
                     lf_OrgX + 805, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 45
           lf_Y = lf_OrgY + 455
@@ -261,6 +277,7 @@ Public Class WA_EMS5208
           .DrawString("EARNINGS THIS QUARTER", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 45
           lf_Y = lf_OrgY + 556
@@ -271,6 +288,7 @@ Public Class WA_EMS5208
           .DrawString("EXEMPT FROM COVERAGE THIS QUARTER", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 45
           lf_Y = lf_OrgY + 664
@@ -285,6 +303,7 @@ Public Class WA_EMS5208
           .DrawString("WHICH INCLUDES THE 12TH DAY OF THE MONTH", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.2, FontStyle.Regular)
           lf_X = lf_OrgX + 62
           lf_Y = lf_OrgY + 700
@@ -329,12 +348,14 @@ Public Class WA_EMS5208
           .DrawLine(lao_Pen, lf_X, lf_Y, _
                     lf_X, lf_Y + 32)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7, FontStyle.Bold)
           lf_X = lf_OrgX + 107
           lf_Y = lf_OrgY + 821
           .DrawString("OFFICE USE ONLY", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 53
           lf_Y = lf_OrgY + 838
@@ -353,12 +374,14 @@ Public Class WA_EMS5208
           .DrawString("DTO", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 455
           .DrawString("12) TOTAL GROSS WAGES", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 466
@@ -373,12 +396,14 @@ Public Class WA_EMS5208
           .DrawString("QUARTER REPORTABLE TO WASHINGTON STATE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 504
           .DrawString("13) EXCESS WAGES", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 515
@@ -397,6 +422,7 @@ Public Class WA_EMS5208
           .DrawString("SINCE JANUARY 1 (SEE INSTRUCTIONS)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6, FontStyle.Bold)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 555
@@ -425,24 +451,28 @@ Public Class WA_EMS5208
           .DrawString("No", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 573
           .DrawString("14) TAXABLE WAGES", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 584
           .DrawString("SUBTRACT LINE 13 FROM LINE 12", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 607
           .DrawString("15) UI TAX DUE FOR THIS QUARTER", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 618
@@ -453,12 +483,14 @@ Public Class WA_EMS5208
           .DrawString("BY TAX RATE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 659
           .DrawString("16) EMPLOYMENT ADMINISTRATION FUND (EAF)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 670
@@ -469,84 +501,98 @@ Public Class WA_EMS5208
           .DrawString("WAGES (LINE 14) BY", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 10, FontStyle.Bold)
           lf_X = lf_OrgX + 342
           lf_Y = lf_OrgY + 709
           .DrawString("17) TOTAL TAX AMOUNT DUE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 726
           .DrawString("ADD LINES 15 AND 16", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 756
           .DrawString("18) LATE PAYMENT PENALTY", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 767
           .DrawString("(SEE INSTRUCTIONS)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 804
           .DrawString("19) INTEREST", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 815
           .DrawString("(SEE INSTRUCTIONS)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 852
           .DrawString("20) LATE REPORT PENALTY", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 863
           .DrawString("(SEE INSTRUCTIONS)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 896
           .DrawString("21) PRIOR BALANCE OR CREDITS", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 907
           .DrawString("(SEE INSTRUCTIONS)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 345
           lf_Y = lf_OrgY + 944
           .DrawString("22) AMOUNT DUE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6.5, FontStyle.Regular)
           lf_X = lf_OrgX + 365
           lf_Y = lf_OrgY + 955
           .DrawString("ADD LINES 17, 18, 19, 20, AND 21", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 10, FontStyle.Bold)
           lf_X = lf_OrgX + 373
           lf_Y = lf_OrgY + 986
           .DrawString("23) AMOUNT REMITTED", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 5.5, FontStyle.Bold)
           lf_X = lf_OrgX + 373
           lf_Y = lf_OrgY + 1001
@@ -562,6 +608,7 @@ Public Class WA_EMS5208
           FormSupport.DrawTriangleUp(ao_Control.Surface, lf_X, lf_Y, 23)
 
           '---- Bottom instruction ----
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6, FontStyle.Regular)
           lf_X = lf_OrgX + 50
           lf_Y = lf_OrgY + 1065
@@ -576,6 +623,7 @@ Public Class WA_EMS5208
           .DrawString("CC 7540-032-819", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 368
           lf_Y = lf_OrgY + 1030
@@ -598,11 +646,13 @@ Public Class WA_EMS5208
           FormSupport.DrawTriangleUp(ao_Control.Surface, lf_X, lf_Y, 23)
 
           '---- form id
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_OrgX + 380
           lf_Y = lf_OrgY + 1070
           .DrawString("RenbeTixB 1-0906", _
                       lao_Font, lao_White, lf_X, lf_Y)
+          lao_Font.Dispose()
 
 
       End Select
@@ -681,6 +731,7 @@ Public Class WA_EMS5208
           ' The XML rate is a percent and prints as a fraction with four decimals: "2.5" becomes
           ' 0.025 and prints ".0250". A rate of 100 or more prints a leading digit, e.g. "1.0000".
           ls_data = Format(CDec(ls_data) / 100, ".0000")
+          lao_font7.Dispose()
           lao_font7 = New Font(ao_BodyFont.Name, 7, ao_BodyFont.Style)
           lf_X = lf_OrgDataX + 430
           lf_Y = lf_OrgDataY + 628
@@ -689,10 +740,12 @@ Public Class WA_EMS5208
           '---- EAF Rate -----
           ls_data = ao_Data.SelectSingleNode("//UIData/EAFRate").InnerText.ToUpper
           ls_data = Format(CDec(ls_data) / 100, ".0000")
+          lao_font7.Dispose()
           lao_font7 = New Font(ao_BodyFont.Name, 7, ao_BodyFont.Style)
           lf_X = lf_OrgDataX + 457
           lf_Y = lf_OrgDataY + 680
           .DrawString(ls_data, lao_font7, lao_White, lf_X, lf_Y)
+          lao_font7.Dispose()
 
       End Select
 
@@ -922,6 +975,9 @@ Public Class WA_EMS5208
       End Select
 
     End With
+    lao_Pen.Dispose()
+    lao_DashPen.Dispose()
+    lao_White.Dispose()
   End Sub
 #End Region
 
@@ -1001,7 +1057,10 @@ Public Class WA_EMS5208
           lf_X = lf_OrgX + 70
           lf_Y = lf_OrgY + 50
           .DrawImage(lao_bm, lf_X, lf_Y, 50, 33)
+          lao_bm.Dispose()
+          lao_forms.Dispose()
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7.2, FontStyle.Bold)
           lf_X = lf_OrgX + 125
           lf_Y = lf_OrgY + 50
@@ -1016,24 +1075,28 @@ Public Class WA_EMS5208
           .DrawString("Department", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 4.8, FontStyle.Regular)
           lf_X = lf_OrgX + 125
           lf_Y = lf_OrgY + 90
           .DrawString("WASHINGTON STATE", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 17.2, FontStyle.Bold)
           lf_X = lf_OrgX + 210
           lf_Y = lf_OrgY + 62
           .DrawString("Quarterly Wage Detail Report", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 8.5, FontStyle.Regular)
           lf_X = lf_OrgX + 555
           lf_Y = lf_OrgY + 72
           .DrawString("(Form 5208B)", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 8, FontStyle.Regular)
           lf_X = lf_OrgX + 50
           lf_Y = lf_OrgY + 111
@@ -1048,6 +1111,7 @@ Public Class WA_EMS5208
           .DrawString("Do not submit copies - Use originals only", _
                       lao_Font, lao_White, lf_X, lf_Y)
 
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7, FontStyle.Bold)
           '---- QUARTER ENDING DATE ----
           lf_X = lf_OrgX + 588
@@ -1108,6 +1172,7 @@ Public Class WA_EMS5208
 
 
           '---- form footer
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 6, FontStyle.Regular)
           lf_X = lf_OrgX + 25
           lf_Y = lf_OrgY + 985
@@ -1117,6 +1182,7 @@ Public Class WA_EMS5208
           lf_Y = lf_OrgY + 995
           .DrawString("CC 7540-032-820", _
                       lao_Font, lao_White, lf_X, lf_Y)
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 8, FontStyle.Bold)
           lf_X = lf_OrgX + 282
           lf_Y = lf_OrgY + 985
@@ -1127,6 +1193,7 @@ Public Class WA_EMS5208
           .DrawString("must equal line 12 on Quarterly Tax Report", _
                       lao_Font, lao_White, lf_X, lf_Y)
           ' The "$" sits left of the page total, which is right-aligned to 800 at y 1003.
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 12, FontStyle.Bold)
           lf_X = lf_OrgX + 593
           lf_Y = lf_OrgY + 1005
@@ -1148,11 +1215,13 @@ Public Class WA_EMS5208
                     lf_X, lf_Y - 1)
 
           '---- form id
+          lao_Font.Dispose()
           lao_Font = New Font("Arial", 7, FontStyle.Regular)
           lf_X = lf_OrgX + 380
           lf_Y = lf_OrgY + 1065
           .DrawString("RenbeTixB 1-0906", _
                       lao_Font, lao_White, lf_X, lf_Y)
+          lao_Font.Dispose()
 
 
       End Select
@@ -1329,6 +1398,10 @@ Public Class WA_EMS5208
       End Select
 
     End With
+    lao_Pen.Dispose()
+    lao_DashPen.Dispose()
+    lao_ThickPen.Dispose()
+    lao_White.Dispose()
   End Sub
 #End Region
 
