@@ -73,6 +73,7 @@ Public Class WA_IIF
             .DrawString("INSURANCE SERVICES.", lo_Font, lo_Brush, lsngX, lsngY)
 
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 40
             lsngY = lsngFormY + 124
@@ -92,7 +93,10 @@ Public Class WA_IIF
             lsngX = lsngFormX + 410
             lsngY = lsngFormY + 97
             .DrawImage(lo_Img, lsngX, lsngY, 55, 55)
+            lo_Img.Dispose()
+            lo_Form.Dispose()
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 14, FontStyle.Bold)
 
             lsngX = lsngFormX + 480
@@ -107,6 +111,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 151
             .DrawString("(WORKER'S COMPENSATION)", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 36
             lsngY = lsngFormY + 164
@@ -116,6 +121,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 170
             .DrawString("Check here if changes are made on reverse of white copy.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Times New Roman", 16, FontStyle.Bold)
             lsngX = lsngFormX + 56
             lsngY = lsngFormY + 182
@@ -152,6 +158,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 347
             .DrawLine(lo_Pen, lsngX, lsngY, lsngX + 182, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 10, FontStyle.Regular)
             lsngX = lsngFormX + 556
             lsngY = lsngFormY + 225
@@ -169,6 +176,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 258
             .DrawString(":", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 548
             lsngY = lsngFormY + 285
@@ -183,6 +191,7 @@ Public Class WA_IIF
             .DrawString(":", lo_Font, lo_Brush, lsngX, lsngY)
 
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 5.5, FontStyle.Regular)
             lsngX = lsngFormX + 490
             lsngY = lsngFormY + 318
@@ -249,6 +258,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 760
             .DrawLine(lo_Pen, lsngX, lsngY, lsngX + 667, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Bold)
             lsngX = lsngFormX + 45
             lsngY = lsngFormY + 371
@@ -278,6 +288,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 371
             .DrawString("4.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, FontStyle.Bold)
             lsngX = lsngFormX + 475
             lsngY = lsngFormY + 370
@@ -291,11 +302,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 384
             .DrawString("(NEAREST DOLLAR)", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Bold)
             lsngX = lsngFormX + 535
             lsngY = lsngFormY + 371
             .DrawString("5.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, FontStyle.Bold)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 372
@@ -305,16 +318,19 @@ Public Class WA_IIF
             lsngY = lsngFormY + 380
             .DrawString("HOURS/UNITS", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Bold)
             lsngX = lsngFormX + 625
             lsngY = lsngFormY + 380
             .DrawString("X", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Bold)
             lsngX = lsngFormX + 638
             lsngY = lsngFormY + 371
             .DrawString("6.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6, FontStyle.Bold)
             lsngX = lsngFormX + 649
             lsngY = lsngFormY + 370
@@ -328,16 +344,19 @@ Public Class WA_IIF
             lsngY = lsngFormY + 384
             .DrawString("HOUR.UNIT", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Bold)
             lsngX = lsngFormX + 705
             lsngY = lsngFormY + 375
             .DrawString("=", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Bold)
             lsngX = lsngFormX + 715
             lsngY = lsngFormY + 371
             .DrawString("7.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7.5, FontStyle.Bold)
             lsngX = lsngFormX + 745
             lsngY = lsngFormY + 375
@@ -353,11 +372,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 960
             .DrawLine(lo_Pen, lsngX, lsngY, lsngX + 270, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 770
             .DrawString("1.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 765
@@ -371,11 +392,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 771
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 803
             .DrawString("2.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 5.8, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 798
@@ -385,16 +408,19 @@ Public Class WA_IIF
             lsngY = lsngFormY + 808
             .DrawString("(SEE BACK OF CANARY COPY)", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 700
             lsngY = lsngFormY + 803
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 836
             .DrawString("3.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 831
@@ -408,11 +434,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 836
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 869
             .DrawString("4.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 864
@@ -426,11 +454,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 869
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 902
             .DrawString("5.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 897
@@ -444,11 +474,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 902
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 542
             lsngY = lsngFormY + 935
             .DrawString("6.", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 565
             lsngY = lsngFormY + 930
@@ -462,6 +494,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 935
             .DrawString("$", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 11, FontStyle.Regular)
             lsngX = lsngFormX + 560
             lsngY = lsngFormY + 965
@@ -471,11 +504,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 980
             .DrawString("TO LABOR & INDUSTRIES", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.5, FontStyle.Bold)
             lsngX = lsngFormX + 560
             lsngY = lsngFormY + 1005
             .DrawString("For Dept. use only", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 5.5, FontStyle.Regular)
             lsngX = lsngFormX + 560
             lsngY = lsngFormY + 1030
@@ -507,11 +542,13 @@ Public Class WA_IIF
             ' and swapped. With both form offsets zero, x = -895 and y = 30 put the text at page
             ' point (30, 895), reading bottom to top.
             .RotateTransform(-90)
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.5, FontStyle.Bold)
             lsngX = -lsngFormY - 895
             lsngY = lsngFormX + 30
             .DrawString("SIGNATURE - INFORMATION", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 6.2, FontStyle.Regular)
             lsngX = -lsngFormY - 1040
             lsngY = lsngFormX + 30
@@ -520,6 +557,7 @@ Public Class WA_IIF
             ' This cancels the -90 above and must come before any further drawing. Every
             ' coordinate after this point assumes the unrotated frame.
             .RotateTransform(90)
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 53
             lsngY = lsngFormY + 762
@@ -529,11 +567,13 @@ Public Class WA_IIF
             lsngY = lsngFormY + 762
             .DrawString("Preparer's telephone number", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 53
             lsngY = lsngFormY + 795
             .DrawString("Official position", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 7, FontStyle.Regular)
             lsngX = lsngFormX + 330
             lsngY = lsngFormY + 795
@@ -576,6 +616,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 814
             .DrawString("Other", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 53
             lsngY = lsngFormY + 828
@@ -585,6 +626,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 843
             .DrawString("that the information contained in this report and any attachment is true and correct", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 8, FontStyle.Regular)
             lsngX = lsngFormX + 53
             lsngY = lsngFormY + 861
@@ -598,6 +640,7 @@ Public Class WA_IIF
             lsngY = lsngFormY + 861
             .DrawString("Signature", lo_Font, lo_Brush, lsngX, lsngY)
 
+            lo_Font.Dispose()
             lo_Font = New Drawing.Font("Arial", 10, FontStyle.Bold)
             lsngX = lsngFormX + 290
             lsngY = lsngFormY + 875
@@ -819,6 +862,11 @@ Public Class WA_IIF
             Next
 
         End With
+
+        lo_Font.Dispose()
+        lo_Pen.Dispose()
+        lo_Pen2.Dispose()
+        lo_Brush.Dispose()
 
     End Sub
 
