@@ -54,9 +54,9 @@ Public Class cPrBase
 	End Structure
 
 	''' <summary>
-	''' Every node read here must exist. SelectSingleNode returns Nothing for a missing path, and
-	''' reading InnerText then throws. CBool accepts "True"/"False" or a number, and CSng parses
-	''' with the current culture's decimal separator.
+	''' Every node read here but PageHeight must exist. SelectSingleNode returns Nothing for a
+	''' missing path, and reading InnerText then throws. CBool accepts "True"/"False" or a
+	''' number, and CSng parses with the current culture's decimal separator.
 	''' </summary>
 	Friend Sub Initialize()
 		'Capture permissions
@@ -93,6 +93,8 @@ Public Class cPrBase
 			fY = v_TMargin + mu_PrArgs.OffsetY_Form - 14
 			dY = v_TMargin + mu_PrArgs.OffsetY_Data - 14
 		End If
+		Dim lo_PageHeight As System.Xml.XmlNode = mu_PrArgs.RpXML.SelectSingleNode("//Layout/PageHeight")
+		If lo_PageHeight IsNot Nothing Then mr_PageHeight = CSng(lo_PageHeight.InnerText)
 		mr_UsableHeight = mr_PageHeight - _
 		 v_TMargin - CSng(mu_PrArgs.RpXML.SelectSingleNode("//Layout/BottomMargin").InnerText)
 		Dim v_FontName As String
