@@ -26,10 +26,10 @@ Public Class cPrMC_Preview
 		lr_Title = PrintTitle("", "", Format(Now, ms_DateFormat))
 		lr_Vert = dX
 
-		lr_Width = mr_PageWidth / 7
+		lr_Width = mr_UsableWidth / 7
 		la_Col(0) = dX
 		' Column 0 takes two widths for row labels and the others are one width apart, e.g. page
-		' width 700 puts columns 1 to 6 at dX+200 through dX+700.
+		' usable width 700 puts columns 1 to 6 at dX+200 through dX+700, the right margin.
 		la_Col(1) = la_Col(0) + lr_Width + lr_Width
 
 		For li_Col = 2 To 6
