@@ -95,6 +95,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = PrintTitle("", "", "None")
 			lr_XG = dX
 			PrintNoPermission(lr_XG, lr_YG)
+			lo_DashPen.Dispose()
 			Exit Sub
 		End If
 		' Form art layer: labels, boxes and dotted entry lines, all placed from fX/fY.
@@ -104,19 +105,19 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 50
 			lu_Gr.DrawString("FORM 941/C1-ME Loose", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 20, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 20, Drawing.FontStyle.Bold))
 			'Year Field
 			ls_YN = CType(mu_PrArgs.RpXML, XmlNode).SelectSingleNode("//ReportPeriod/Year").InnerText
 			lr_XG = fX + 126
 			lr_YG = fY + 70
 			lu_Gr.DrawString(ls_YN, lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 11, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 11, Drawing.FontStyle.Bold))
 			lr_XG = fX + 120
 			lr_YG = fY + 105
 			lu_Gr.DrawString("QUARTER #", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 8.5, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 8.5, Drawing.FontStyle.Bold))
 			lr_XG = fX + 347
 			lr_YG = fY + 50
 			lu_Gr.DrawString("MAINE REVENUE SERVICES", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -124,7 +125,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 64
 			lu_Gr.DrawString("MAINE DEPARTMENT OF LABOR", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 9.6, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 9.6, Drawing.FontStyle.Bold))
 			lr_XG = fX + 255
 			lr_YG = fY + 82
 			lu_Gr.DrawString("COMBINED FILING FOR INCOME TAX WITHHOLDING", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -149,18 +150,19 @@ Public Class cPrTX_ME_941C1
 			' Drawn at 1.35 times the control's own scale. Changing the factor changes the barcode
 			' width, so the caption position at fX + 646 has to move with it.
 			lo_BC.DrawOnCanvas(mu_PrArgs.Graphics, New Drawing.PointF(lr_XG, lr_YG), 1.35)
+			lo_BC.Dispose()
 
-			lo_Font = New Drawing.Font("Courier New", 12, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Courier New", 12, Drawing.FontStyle.Regular))
 			lr_XG = fX + 646
 			lr_YG = fY + 89
 			lu_Gr.DrawString("*" & ls_PCode & "*", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 12, Drawing.FontStyle.Bold))
 			lr_XG = fX + 782
 			lr_YG = fY + 71
 			lu_Gr.DrawString(ms_RenbeTixVIC, lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 6.5, Drawing.FontStyle.Bold))
 			lr_XG = fX + 64
 			lr_YG = fY + 155
 			lu_Gr.DrawString("Name", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -177,7 +179,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 222
 			lu_Gr.DrawString("ZIP Code", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold))
 			lr_XG = fX + 448
 			lr_YG = fY + 130
 			lu_Gr.DrawString("Withholding", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -198,7 +200,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 207
 			lu_Gr.DrawString("Covered:", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular))
 			lr_XG = fX + 650
 			lr_YG = fY + 205
 			lu_Gr.DrawString("to", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -233,12 +235,12 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 690
 			lu_Gr.DrawLine(mo_Pen, lr_XG, lr_YG, lr_XG + 750, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold Or Drawing.FontStyle.Underline)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold Or Drawing.FontStyle.Underline))
 			lr_XG = fX + 328
 			lr_YG = fY + 235
 			lu_Gr.DrawString("Part One - Income Tax Withholding", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular))
 			lr_XG = fX + 557
 			lr_YG = fY + 249
 			lu_Gr.DrawString("A. Number of payees subject to", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -316,12 +318,12 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 454
 			lu_Gr.DrawLine(mo_Pen, lr_XG, lr_YG, lr_XG + 409, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 8.2, Drawing.FontStyle.Bold))
 			lr_XG = fX + 64
 			lr_YG = fY + 379
 			lu_Gr.DrawString("Office use only:", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7.2, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7.2, Drawing.FontStyle.Bold))
 			lr_XG = fX + 82
 			lr_YG = fY + 396
 			lu_Gr.DrawString("Seasonal Code", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -332,7 +334,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 426
 			lu_Gr.DrawString("to", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular))
 			lr_XG = fX + 177
 			lr_YG = fY + 439
 			lu_Gr.DrawString("MM", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -352,12 +354,12 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 439
 			lu_Gr.DrawString("YY", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 8.4, Drawing.FontStyle.Bold Or Drawing.FontStyle.Underline)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 8.4, Drawing.FontStyle.Bold Or Drawing.FontStyle.Underline))
 			lr_XG = fX + 290
 			lr_YG = fY + 382
 			lu_Gr.DrawString("Part Two - Unemployment Contributions Report", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7.2, Drawing.FontStyle.Bold)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7.2, Drawing.FontStyle.Bold))
 			lr_XG = fX + 516
 			lr_YG = fY + 441
 			lu_Gr.DrawString("1st Month", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -368,12 +370,12 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 441
 			lu_Gr.DrawString("3rd Month", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular))
 			lr_XG = fX + 57
 			lr_YG = fY + 458
 			lu_Gr.DrawString("4.", lo_Font, mo_Brush, lr_XG, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 5.4, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 5.4, Drawing.FontStyle.Regular))
 			lr_XG = fX + 83
 			lr_YG = fY + 458
 			lu_Gr.DrawString("Enter in the space under each month the total of all full-" & _
@@ -383,7 +385,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 468
 			lu_Gr.DrawString("pay reportable for unemployment insurance purposes for the " & _
 																			"payroll period which includes the 12th of each month.", lo_Font, mo_Brush, lr_XG, lr_YG)
-			lo_Font = New Drawing.Font("Arial", 6.2, Drawing.FontStyle.Underline)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 6.2, Drawing.FontStyle.Underline))
 			lr_XG = fX + 83
 			lr_YG = fY + 478
 			lu_Gr.DrawString("If you had no employment in the payroll period, enter zero (" & _
@@ -393,7 +395,7 @@ Public Class cPrTX_ME_941C1
 			lr_YG = fY + 486
 			lu_Gr.DrawLine(lo_DashPen, lr_XG, lr_YG, lr_XG + 155, lr_YG)
 
-			lo_Font = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
+			ReplaceFont(lo_Font, New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular))
 			lr_XG = fX + 486
 			lr_YG = fY + 478
 			lu_Gr.DrawString("4.", lo_Font, mo_Brush, lr_XG, lr_YG)
@@ -412,6 +414,7 @@ Public Class cPrTX_ME_941C1
 			lr_XG = fX + 486
 			lr_YG = fY + 510
 			lu_Gr.DrawString("5.", lo_Font, mo_Brush, lr_XG, lr_YG)
+			lo_Font.Dispose()
 
 		End If
 
@@ -637,8 +640,14 @@ Public Class cPrTX_ME_941C1
 
 		End If
 
+		lo_DashPen.Dispose()
 		' This only drops the local reference; the Graphics object stays with mu_PrArgs.
 		lu_Gr = Nothing
+	End Sub
+
+	Private Sub ReplaceFont(ByRef ao_Font As Drawing.Font, ByVal ao_New As Drawing.Font)
+		If ao_Font IsNot Nothing Then ao_Font.Dispose()
+		ao_Font = ao_New
 	End Sub
 
 	Public Sub Print_Schedule1C1()
