@@ -23,7 +23,7 @@ Public Class cGenB
 Public Shared Function ProperNoun(ByVal as_String As String) As String
     Dim i_Char As Integer
     Dim b_FirstChar As Boolean
-    as_String.Trim()
+    as_String = as_String.Trim()
     b_FirstChar = True
     For i_Char = 1 To as_String.Length
         If b_FirstChar Then
@@ -415,12 +415,13 @@ End Function
 Public Shared Function StyleNames(ByVal ao_CmnCNN As OleDbConnection, _
                 Optional ByVal ab_IncludeHidden As Boolean = True) As ArrayList
     Dim o_Command As OleDbCommand
-    Dim o_Reader As OleDbDataReader
+    Dim o_Reader As OleDbDataReader = Nothing
     Dim a_Styles As New ArrayList
 
     ' The connection must be closed on entry, because Open on an open connection throws. It is
     ' closed again before returning, so the caller gets it back closed.
     ao_CmnCNN.Open()
+    Try
     o_Command = New OleDbCommand
     o_Command.Connection = ao_CmnCNN
     Dim s_SQL As String = "SELECT Id, Title, IsMICR, HasMessage FROM aCkStyle"
@@ -436,10 +437,12 @@ Public Shared Function StyleNames(ByVal ao_CmnCNN As OleDbConnection, _
         a_Styles.Add(New cListItem(CStr(o_Reader("Title")), CBool(o_Reader("IsMicr")), _
                         CBool(o_Reader("HasMessage")), CInt(o_Reader("Id"))))
     End While
-    o_Reader.Close()
+    Finally
+    If o_Reader IsNot Nothing Then o_Reader.Close()
     If ao_CmnCNN.State = ConnectionState.Open Then
         ao_CmnCNN.Close()
     End If
+    End Try
     Return a_Styles
 End Function
 
@@ -499,10 +502,18 @@ Public Shared Function TimeStamp() As String
     Dim ao_UtcOffset As TimeSpan
     do_TimeZone = System.TimeZone.CurrentTimeZone
     ' The offset is taken for the current local time, so it follows daylight saving. An offset
-    ' of -05:00:00 gives its first six characters, "-05:00".
+    ' of -05:00:00 gives "-05:00", and one of 05:30:00 gives "+05:30".
     ao_UtcOffset = do_TimeZone.GetUtcOffset(Now)
+    Dim s_Offset As String
+    If ao_UtcOffset.Ticks < 0 Then
+        s_Offset = "-"
+    Else
+        s_Offset = "+"
+    End If
+    s_Offset &= Math.Abs(ao_UtcOffset.Hours).ToString("00") & ":" & _
+                Math.Abs(ao_UtcOffset.Minutes).ToString("00")
     ' "\T" writes a literal T between the date and the time.
-    Return Format(Now, "yyyy-MM-dd\Thh:mm:ss") & ao_UtcOffset.ToString.Substring(0, 6)
+    Return Format(Now, "yyyy-MM-dd\THH:mm:ss") & s_Offset
 End Function
 
 #End Region
@@ -1173,7 +1184,7 @@ Public Shared Function ManagementItemAsString(ByVal ae_Item As RpManagementItem)
         Case RpManagementItem.JobTitle : Return "Job Title"
         Case RpManagementItem.Contract : Return "Contract"
         Case RpManagementItem.Account : Return "Account"
-        Case RpManagementItem.DateStart : Return "Start State"
+        Case RpManagementItem.DateStart : Return "Start Date"
         Case RpManagementItem.DistributionCodes : Return "Distribution Codes"
         Case RpManagementItem.TelephoneNumber : Return "Telephone Number"
         Case RpManagementItem.FaxNumber : Return "Fax Number"
@@ -1375,7 +1386,7 @@ Public Shared Function DDTrasactionCodeAsString(ByVal ae_TransactionCode As cEnu
         Case cEnum.DDTransactionCode.GeneralLedgerDeposit : Return "General Ledger Deposit (42)"
         Case cEnum.DDTransactionCode.GeneralLedgerDepositPrenote : Return "General Ledger Deposit Prenote (43)"
         Case cEnum.DDTransactionCode.GeneralLedgerPayment : Return "General Ledger Payment (47)"
-        Case cEnum.DDTransactionCode.GeneralLedgerPaymentPrenote : Return "General Ledger Deposit Payment (48)"
+        Case cEnum.DDTransactionCode.GeneralLedgerPaymentPrenote : Return "General Ledger Payment Prenote (48)"
         Case Else : Return "Unknown"
     End Select
 End Function
