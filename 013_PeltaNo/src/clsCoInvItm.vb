@@ -103,13 +103,15 @@ Public Class clsCoInvItm
     ''' </summary>
     Public Sub New(ByVal ao_CNN As System.Data.OleDb.OleDbConnection, ByVal ai_Id As Integer)
 
+        Dim lo_Rdr As System.Data.OleDb.OleDbDataReader = Nothing
+
         Try
 
             Dim lo_Cmd As New System.Data.OleDb.OleDbCommand
             lo_Cmd.Connection = ao_CNN
             lo_Cmd.CommandText = "SELECT * FROM aCoInvItemSetup WHERE Id = " & ai_Id
 
-            Dim lo_Rdr As System.Data.OleDb.OleDbDataReader = lo_Cmd.ExecuteReader
+            lo_Rdr = lo_Cmd.ExecuteReader
 
             lo_Rdr.Read()
 
@@ -141,6 +143,10 @@ Public Class clsCoInvItm
 
         Catch ex As Exception
 
+        Finally
+            If lo_Rdr IsNot Nothing AndAlso Not lo_Rdr.IsClosed Then
+                lo_Rdr.Close()
+            End If
         End Try
 
         Master_Title(go_Program.Connection)
@@ -332,7 +338,7 @@ Public Class clsCoInvItm
             End If
 
         Catch
-
+            Throw
         End Try
     End Sub
 
@@ -376,7 +382,7 @@ Public Class clsCoInvItm
         '/*------------------------------------------------------------
         Me.mb_UseFixedAmt = mo_MasInvItm.UseFixedAmt
         Me.mb_PrintZero = mo_MasInvItm.PrintZero
-        Me.mb_PrintCount = mo_MasInvItm.PrintZero 'dummy
+        Me.mb_PrintCount = mo_MasInvItm.PrintCount
         Me.mb_PrintRate = mo_MasInvItm.PrintRate
         Me.mb_ApplyNeg = mo_MasInvItm.ApplyNeg
         Me.mb_EditTitle = mo_MasInvItm.EditTitle
