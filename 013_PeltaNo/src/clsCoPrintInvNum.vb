@@ -44,6 +44,7 @@ Public Class clsCoPrintInvNum
             ElseIf go_CoInvActivitySort = cEnumB.InvSort.CoRevSeq Then
                 lo_Command.CommandText = "SELECT * FROM aInvoice WHERE Status = " & cEnumB.Status.Active & "  ORDER BY Id DESC"
 
+            ' TotAmtHiLo is the stored "Amount, Ascending" choice (InvSort.AmountAsc), so it sorts up.
             ElseIf go_CoInvActivitySort = cEnumB.InvSort.TotAmtHiLo Then
                 lo_Command.CommandText = "SELECT * FROM aInvoice WHERE Status = " & cEnumB.Status.Active & " ORDER BY InvTotal"
             ElseIf go_CoInvActivitySort = cEnumB.InvSort.TotAmtLoHi Then
@@ -261,11 +262,14 @@ Public Class clsCoPrintInvNum
             ' A row is drawn before this check, so the last row on a page can start just above
             ' PageBottom - 75.
             If Y > go_RpController.PageBottom - 75 Then
-                PArgs.HasMorePages = True
+                PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                 Exit Do
             End If
 
         Loop
+
+        lb_PrintBrush.Dispose()
+        lpn_Lines.Dispose()
 
     End Sub
 
