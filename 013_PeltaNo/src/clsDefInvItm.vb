@@ -207,8 +207,8 @@ Public Class clsDefInvItm
 
     ''' <summary>
     ''' Id 0 inserts a new row; any other Id updates that row. Title, MastStatus, UseKeyWord,
-    ''' DelIndex and IdIndex are not written. Errors are not raised, so the caller cannot tell
-    ''' whether the save worked.
+    ''' DelIndex and IdIndex are not written. Errors are raised to the caller once the connection
+    ''' is closed.
     ''' </summary>
     Public Sub Save(ByVal ao_CNN As OleDb.OleDbConnection)
         Dim lo_AutoCMD As OleDb.OleDbCommandBuilder
@@ -268,6 +268,7 @@ Public Class clsDefInvItm
                 mi_Id = lo_CMD.ExecuteScalar
             End If
         Catch mo_Exception As Exception
+            Throw
         Finally
             If ao_CNN.State = ConnectionState.Open Then
                 ao_CNN.Close()
