@@ -163,8 +163,9 @@ Public Class clsInv
             mb_RefreshCount = False
         Catch lo_Ex As Exception
             MsgBox(lo_Ex.ToString)
+            Throw
         Finally
-            lo_Dr.Close()
+            If Not lo_Dr Is Nothing Then lo_Dr.Close()
         End Try
         ' Reuses the command whose parameter still holds ai_Id, so this query picks up the same
         ' invoice Id. Clearing the parameters before this line would leave the placeholder
