@@ -350,6 +350,7 @@ Public Class clsInvoiceItems
 
 
         Catch lo_Err
+            Throw
         End Try
     End Sub
     ' ----------------------------------------------------------------------------------
@@ -647,9 +648,10 @@ Public Class clsInvoiceItems
         For Each ld_Row In ld_Source.Rows
             lo_Py = New clsPy(ld_Row("Id"), False)
             For Each lo_Inc In lo_Py.IncAL
-                ld_Hours = lo_Inc.Hours
+                ld_Hours += lo_Inc.Hours
             Next
         Next
+        Return ld_Hours
     End Function
     Public Property Id() As Integer
         Get
