@@ -15,11 +15,11 @@ Public Class clsRpInvCont
     Dim mi_Id As Integer
     Dim ms_Title As String
     ''' <summary>
-    ''' ms_State and mi_IdRef are Shared, so every instance reads and writes the same pair. The
-    ''' constructor and the State and IdRef setters change them for all controllers at once.
+    ''' ms_State and mi_IdRef belong to each instance. The constructor and the State and IdRef
+    ''' setters change them for this controller only.
     ''' </summary>
-    Shared ms_State As String = "**"
-    Shared mi_IdRef As Integer
+    Dim ms_State As String = "**"
+    Dim mi_IdRef As Integer
     Dim ms_ButtonText As String
     Dim mb_IsOKtoPrint As Boolean
     Dim mr_PageLeft As Single
@@ -115,8 +115,8 @@ Public Class clsRpInvCont
         lo_Comm.Connection = go_Company.Connection
         lo_Comm.CommandText = _
             "SELECT * FROM aRpController " & _
-            "WHERE Identifier = " & CStr(CInt(InvIdentRL.Form1096Print)) & " OR Identifier = " & _
-            CStr(1) & " AND State = ? AND IdRef = " & CInt(ai_IdRef) & _
+            "WHERE (Identifier = " & CStr(CInt(InvIdentRL.Form1096Print)) & " OR Identifier = " & _
+            CStr(1) & ") AND State = ? AND IdRef = " & CInt(ai_IdRef) & _
             " ORDER BY Identifier, State"
         lo_Comm.Parameters.AddWithValue("State", ms_State)
         Dim lo_R As OleDbDataReader = lo_Comm.ExecuteReader
@@ -597,8 +597,9 @@ Public Class clsRpInvCont
         Dim lo_ad As OleDbDataAdapter
         Dim lo_Comm As New OleDbCommand
         lo_Comm.Connection = go_Company.Connection
-        ' Finds the stored row for the current State and IdRef. When none exists a new row is
-        ' added; otherwise the first one found is updated.
+        ' Finds the shared invoice settings row (Form1096Print, the only one the constructor reads)
+        ' for the current State and IdRef. When none exists a new row is added; otherwise the first
+        ' one found is updated, and it keeps its identifier.
         lo_Comm.CommandText = _
             "SELECT TOP 1 * FROM aRpController " & _
             "WHERE Identifier = " & CStr(CInt(InvIdentRL.Form1096Print)) & " AND State = ?" & _
@@ -626,7 +627,7 @@ Public Class clsRpInvCont
         lo_Row("IdRef") = mi_IdRef
         lo_Row("Title") = ms_Title
         lo_Row("ButtonText") = ms_ButtonText
-        lo_Row("Identifier") = me_Identifier
+        lo_Row("Identifier") = CInt(InvIdentRL.Form1096Print)
 
         lo_Row("TitleFontName") = mo_TitleFont.Name
         lo_Row("TitleFontSize") = mo_TitleFont.Size
@@ -742,6 +743,8 @@ Public Class clsRpInvCont
         End If
 
 
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
         Return CSng(lr_Y + lr_Height)
     End Function
 
@@ -822,29 +825,29 @@ Public Class clsRpInvCont
     Public Shared Function DateToMonthString(ByVal ad_Date As Date) As String
         Select Case Month(ad_Date)
             Case 1
-                Return "January 2006"
+                Return "January " & CStr(Year(ad_Date))
             Case 2
-                Return "February 2006"
+                Return "February " & CStr(Year(ad_Date))
             Case 3
-                Return "March 2006"
+                Return "March " & CStr(Year(ad_Date))
             Case 4
-                Return "April 2006"
+                Return "April " & CStr(Year(ad_Date))
             Case 5
-                Return "May 2006"
+                Return "May " & CStr(Year(ad_Date))
             Case 6
-                Return "June 2006"
+                Return "June " & CStr(Year(ad_Date))
             Case 7
-                Return "July 2006"
+                Return "July " & CStr(Year(ad_Date))
             Case 8
-                Return "August 2006"
+                Return "August " & CStr(Year(ad_Date))
             Case 9
-                Return "September 2006"
+                Return "September " & CStr(Year(ad_Date))
             Case 10
-                Return "October 2006"
+                Return "October " & CStr(Year(ad_Date))
             Case 11
-                Return "November 2006"
+                Return "November " & CStr(Year(ad_Date))
             Case 12
-                Return "December 2006"
+                Return "December " & CStr(Year(ad_Date))
         End Select
 
     End Function
@@ -853,13 +856,13 @@ Public Class clsRpInvCont
 
         Select Case Month(ad_date)
             Case 1, 2, 3
-                Return "1st Quarter 2006"
+                Return "1st Quarter " & CStr(Year(ad_date))
             Case 4, 5, 6
-                Return "2nd Quarter 2006"
+                Return "2nd Quarter " & CStr(Year(ad_date))
             Case 7, 8, 9
-                Return "3rd Quarter 2006"
+                Return "3rd Quarter " & CStr(Year(ad_date))
             Case Else
-                Return "4th Quarter 2006"
+                Return "4th Quarter " & CStr(Year(ad_date))
         End Select
 
     End Function
