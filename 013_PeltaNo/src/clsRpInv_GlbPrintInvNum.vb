@@ -35,6 +35,7 @@ Public Class clsRpInv_GlbPrintInvNum
 
         Dim lo_Conn As OleDb.OleDbConnection = go_Program.Connection
         lo_Conn.Open()
+        Try
 
         lo_Command = New OleDb.OleDbCommand()
         lo_Command.Connection = lo_Conn
@@ -68,7 +69,9 @@ Public Class clsRpInv_GlbPrintInvNum
         lo_Table = New DataTable
         lo_Adapter.Fill(lo_Table)
 
-        lo_Conn.Close()
+        Finally
+            lo_Conn.Close()
+        End Try
 
         li_Counter = 0
         For Each lo_Row In lo_Table.Rows
@@ -215,15 +218,16 @@ Public Class clsRpInv_GlbPrintInvNum
             ' drawn.
             go_RpController.PrintIndex = go_RpController.PrintIndex + 1
 
-            ' Each row is drawn before this check, so a row can start just above the limit. If
-            ' the last row crosses it, HasMorePages is still set, and the next call finds no
-            ' rows and sets ItemsOK False.
+            ' Each row is drawn before this check, so a row can start just above the limit.
             If Y > go_RpController.PageBottom - 75 Then
-                PArgs.HasMorePages = True
+                PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                 Exit Do
             End If
 
         Loop
+
+        lb_PrintBrush.Dispose()
+        lpn_Lines.Dispose()
 
     End Sub
 
