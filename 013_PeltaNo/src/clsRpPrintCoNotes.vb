@@ -99,7 +99,7 @@ Public Class clsRpPrintCoNotes
 
         o_DbCommand.CommandText = "SELECT ReminderNote FROM aCoInvOpt"
 
-        ms_ReminderNote = CStr(o_DbCommand.ExecuteScalar())
+        ms_ReminderNote = Convert.ToString(o_DbCommand.ExecuteScalar())
 
         ' With no rows and a blank reminder note there is nothing to print.
         If CBool(mo_RpDataAL.Count = 0 And ms_ReminderNote.Trim = "") Then
@@ -234,11 +234,14 @@ Public Class clsRpPrintCoNotes
             ' The check runs after the row is drawn and PrintIndex advanced, so the row crossing
             ' the limit stays on this page and the next page starts with the row after it.
             If lf_Y > go_RpController.PageBottom - 75 Then
-                PArgs.HasMorePages = True
+                PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                 Exit Do
             End If
 
         Loop
+
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
 
     End Sub
 
