@@ -138,6 +138,7 @@ Partial Public Class frmCoInvOpt
                 End If
             Else
                 ' Cancel keeps the form open and nothing is saved.
+                mb_frmDirty = True
                 e.Cancel = True
             End If
         End If
@@ -544,9 +545,11 @@ Partial Public Class frmCoInvOpt
             mo_CoInOptions.GlbNumUse = 102
         End If
 
-        ' This cast depends on cmbSort having a selected item; Fill selects one only when InvSort
-        ' matched an Id.
-        mo_CoInOptions.InvSort = CType(cmbSort.SelectedItem, cListItem).Id
+        ' Fill selects an item only when InvSort matched an Id; with none selected the stored
+        ' InvSort is kept.
+        If cmbSort.SelectedItem IsNot Nothing Then
+            mo_CoInOptions.InvSort = CType(cmbSort.SelectedItem, cListItem).Id
+        End If
 
         mo_CoInOptions.Save(go_Company.Connection)
         ' Clearing the flag here means the Close that follows a save reaches frm_Closing without
