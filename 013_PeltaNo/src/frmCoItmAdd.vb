@@ -17,8 +17,8 @@ Public Class frmCoItmAdd
 
     Private mi_IdSelected As Integer
     ''' <summary>
-    ''' This is shared by every instance. Fill_CoInvItm appends to it, and it is cleared only on the
-    ''' two save paths.
+    ''' This is shared by every instance. Fill_CoInvItm clears and refills it, and it is also cleared
+    ''' on the two save paths.
     ''' </summary>
     Private Shared LstItmAL As New ArrayList
     ''' <summary>
@@ -50,6 +50,15 @@ Public Class frmCoItmAdd
                         End If
                     Next
                 Next
+
+                If LvCo.Items.Count = 0 Then
+                    Dim delitm As clsCoInvItm
+                    For Each delitm In LstItmAL
+                        If CInt(delitm.Id) > 0 And delitm.DelIndex = 5 Then
+                            delitm.Delete(go_Company.Connection)
+                        End If
+                    Next
+                End If
 
                 Dim lcmd As New OleDb.OleDbCommand
                 lcmd.Connection = go_Company.Connection
@@ -95,6 +104,7 @@ Public Class frmCoItmAdd
                 End If
             Else
                 ' Cancel keeps the form open with the reordered list and unsaved changes intact.
+                mb_frmDirty = True
                 e.Cancel = True
             End If
         End If
@@ -166,6 +176,7 @@ Public Class frmCoItmAdd
 
     Private Sub Fill_CoInvItm()
         LvCo.Items.Clear()
+        LstItmAL.Clear()
         Dim cmmd As New OleDb.OleDbCommand
         cmmd.Connection = go_Company.Connection
 
@@ -263,9 +274,10 @@ Public Class frmCoItmAdd
 
         Select Case coitm.Calc
             Case cEnumB.InvCalc.EndBalRatePercent, cEnumB.InvCalc.BeginBalRatePercent, cEnumB.InvCalc.BegBalPercRecRate, _
-            cEnumB.InvCalc.StdRateLessBegBal, cEnumB.InvCalc.BeginBalGrowthRatePercent
+            cEnumB.InvCalc.StdRateLessBegBal, cEnumB.InvCalc.BeginBalGrowthRatePercent, cEnumB.InvCalc.FormulaMinRateAmt, cEnumB.InvCalc.CreditMinus
                 itm.SubItems.Add("")
-            Case cEnumB.InvCalc.AmtFIFOParlimitSplit, cEnumB.InvCalc.AmtPlusParlimitSplit
+            Case cEnumB.InvCalc.AmtFIFOParlimitSplit, cEnumB.InvCalc.AmtPlusParlimitSplit, cEnumB.InvCalc.LessAmtLess, _
+            cEnumB.InvCalc.PlusAmtPlus
                 itm.SubItems.Add(Format(CDec(coitm.Amount), "0.00"))
             Case cEnumB.InvCalc.RateRanges
                 If CBool(coitm.UseFixedAmt) Then
@@ -291,6 +303,7 @@ Public Class frmCoItmAdd
             LvHItm.Width = 205
         End If
         Dim NewItm As Integer = LvCo.Items.Count - 1
+        mb_frmDirty = True
     End Sub
 
     Private Sub btnDeleteL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteL.Click
@@ -345,6 +358,7 @@ Public Class frmCoItmAdd
         Else
             LvHItm.Width = 222
         End If
+        mb_frmDirty = True
 
 
         '------------ END --- Remove newly added ITEM from LIST---'
@@ -368,6 +382,15 @@ Public Class frmCoItmAdd
                 End If
             Next
         Next
+
+        If LvCo.Items.Count = 0 Then
+            Dim delitm As clsCoInvItm
+            For Each delitm In LstItmAL
+                If CInt(delitm.Id) > 0 And delitm.DelIndex = 5 Then
+                    delitm.Delete(go_Company.Connection)
+                End If
+            Next
+        End If
 
         Dim lcmd As New OleDb.OleDbCommand
         lcmd.Connection = go_Company.Connection
@@ -440,8 +463,6 @@ Public Class frmCoItmAdd
             LvCo.Items.RemoveAt(LvCo.SelectedItems(0).Index)
             LvCo.Items.Insert(Index, itm)
             LvCo.Items(Index).Selected = True
-            ' Only reordering sets the dirty flag, so adds and removals alone do not trigger the
-            ' save prompt when the form closes.
             mb_frmDirty = True
         Else : Beep()
         End If
