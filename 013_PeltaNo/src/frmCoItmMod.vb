@@ -41,6 +41,10 @@ Partial Public Class frmCoItmMod
             mb_frmDirty = False
             If lo_Prt = MsgBoxResult.Yes Then
                 Save()
+                If Me.DialogResult <> DialogResult.OK Then
+                    mb_frmDirty = True
+                    e.Cancel = True
+                End If
             ElseIf lo_Prt = MsgBoxResult.No Then
                 ' No discards the edits and returns to the invoice setup screen the same way
                 ' Cancel does.
@@ -55,6 +59,7 @@ Partial Public Class frmCoItmMod
                 End If
             Else
                 ' Cancel keeps the form open.
+                mb_frmDirty = True
                 e.Cancel = True
             End If
         End If
@@ -346,7 +351,7 @@ Partial Public Class frmCoItmMod
             chkPrintRate.Enabled = False
             chkPrintCount.Checked = False
             chkPrintCount.Enabled = False
-        Else
+        ElseIf CType(cmbCalc.SelectedItem, cListItem).Id = InvCalc.Fix Then
             lblAmount.Text = "Rate:"
             ' Turning the fixed amount off re-checks both print options, not just re-enables them.
             chkPrintRate.Checked = True
