@@ -67,8 +67,8 @@ Public Class frmCoOptUseDef
 
     Private Sub frm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If mb_frmDirty Then
-            ' Cleared first so that no later close of this form asks again once an answer is
-            ' given.
+            ' Cleared first so that the Close calls below do not ask again; restored if the
+            ' close is cancelled.
             mb_frmDirty = False
             Dim ls_Msg As String = "Would you like to save changes?"
             Dim li_Response As MsgBoxResult = MsgBox(ls_Msg, MsgBoxStyle.YesNoCancel, "Save")
@@ -106,6 +106,7 @@ Public Class frmCoOptUseDef
                     End If
                 End If
             Else
+                mb_frmDirty = True ' edits remain unsaved
                 e.Cancel = True ' cancel close
             End If
         End If
@@ -226,6 +227,7 @@ Public Class frmCoOptUseDef
         Dim lfrm_Suffix As New frmSuffix
         ' Modal; changes made there do not mark this form dirty.
         lfrm_Suffix.ShowDialog()
+        lfrm_Suffix.Dispose()
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
