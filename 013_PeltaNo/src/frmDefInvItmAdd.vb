@@ -10,7 +10,7 @@ Partial Public Class frmDefInvItmAdd
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Shared by every instance of this form. It holds the loaded default items plus any added
-    ''' ones, and Save clears it.
+    ''' ones, and Fill_DefInvItm and Save clear it.
     ''' </summary>
     Private Shared LstItmAL As New ArrayList
     ''' <summary>
@@ -56,6 +56,7 @@ Partial Public Class frmDefInvItmAdd
                 End If
             Else
                 ' Cancel keeps the form open with its pending edits.
+                Me.mb_frmDirty = True
                 e.Cancel = True
             End If
         End If
@@ -129,6 +130,7 @@ Partial Public Class frmDefInvItmAdd
 
     Private Sub Fill_DefInvItm()
         Me.LvDef.Items.Clear()
+        LstItmAL.Clear()
         go_Program.Connection.Open()
         Dim lcommand As New OleDbCommand
 
@@ -218,10 +220,14 @@ Partial Public Class frmDefInvItmAdd
                 cEnumB.InvCalc.HeaderYR, _
                 cEnumB.InvCalc.CalcHeader, _
                 cEnumB.InvCalc.Remarks, _
-                cEnumB.InvCalc.HeaderText
+                cEnumB.InvCalc.HeaderText, _
+                cEnumB.InvCalc.BlankLine, _
+                cEnumB.InvCalc.StaffList
                 ltitle.SubItems.Add("")
             Case cEnumB.InvCalc.Amount, _
-                cEnumB.InvCalc.IncludeList
+                cEnumB.InvCalc.IncludeList, _
+                cEnumB.InvCalc.TaxableAmount, _
+                cEnumB.InvCalc.NotTaxableAmount
                 ltitle.SubItems.Add(Format(ldefInvItm.Amount, "0.00"))
             Case cEnumB.InvCalc.TaxBase
                 If ldefInvItm.UseFixedAmt Then
@@ -390,16 +396,19 @@ Partial Public Class frmDefInvItmAdd
 
     Private Sub Save()
         Dim liCnt As Integer
+        ' Existing items marked with DelIndex 5 are deleted.
+        For Each ldefinvItmDR As clsDefInvItm In LstItmAL
+            If ldefinvItmDR.Id > 0 And ldefinvItmDR.DelIndex = 5 Then
+                ldefinvItmDR.Delete(go_Program.Connection)
+            End If
+        Next
         For liCnt = 0 To (Me.LvDef.Items.Count - 1)
             For Each ldefinvItmDR As clsDefInvItm In LstItmAL
-                ' Existing items still shown are saved, new items are saved, and existing items
-                ' marked with DelIndex 5 are deleted.
+                ' Existing items still shown are saved, and new items are saved.
                 If CInt(Me.LvDef.Items.Item(liCnt).SubItems.Item(2).Text) = ldefinvItmDR.Id And ldefinvItmDR.Id > 0 And ldefinvItmDR.DelIndex = 1 Then
                     ldefinvItmDR.Save(go_Program.Connection)
                 ElseIf ldefinvItmDR.Id = 0 And ldefinvItmDR.DelIndex = 1 Then
                     ldefinvItmDR.Save(go_Program.Connection)
-                ElseIf ldefinvItmDR.Id > 0 And ldefinvItmDR.DelIndex = 5 Then
-                    ldefinvItmDR.Delete(go_Program.Connection)
                 End If
             Next
         Next
