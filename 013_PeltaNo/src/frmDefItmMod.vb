@@ -55,6 +55,10 @@ Public Class frmDefItmMod : Inherits System.Windows.Forms.Form
       mb_frmDirty = False
       If li_Response = DialogResult.Yes Then
         Save()
+        If Me.DialogResult <> DialogResult.OK Then
+          mb_frmDirty = True
+          e.Cancel = True
+        End If
       ElseIf li_Response = DialogResult.No Then
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
@@ -67,16 +71,20 @@ Public Class frmDefItmMod : Inherits System.Windows.Forms.Form
         End If
       Else
         ' Cancel keeps the dialog open.
+        mb_frmDirty = True
         e.Cancel = True
       End If
     End If
   End Sub
 
   Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    ' A dirty form was already handled by frm_Closing: No reopened the setup form, Yes saved
+    ' (Save reopens it), Cancel or a failed save kept this form open.
+    Dim lb_WasDirty As Boolean = mb_frmDirty
     Me.DialogResult = DialogResult.Cancel
     Me.Close()
 
-    If clsCMain.ClearAllForms() Then
+    If Not lb_WasDirty AndAlso clsCMain.ClearAllForms() Then
       Dim lo_Frm As New PeltaNo.frmDefaultInvSetup
       go_FormStack.Push(Me)
       lo_Frm.Show()
@@ -367,6 +375,7 @@ Public Class frmDefItmMod : Inherits System.Windows.Forms.Form
   ''' CheckedChanged fires on any change of value.
   ''' </summary>
   Private Sub chkUseFixedAmt_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUseFixedAmt.CheckedChanged
+    If Me.cmbCalc.SelectedItem IsNot Nothing AndAlso CType(Me.cmbCalc.SelectedItem, cListItem).Id <> InvCalc.UnitsFixed Then Exit Sub
     If Me.chkUseFixedAmt.Checked Then
       lblAmount.Text = "Amount:"
       Me.chkPrintRate.Checked = False
@@ -392,8 +401,6 @@ Public Class frmDefItmMod : Inherits System.Windows.Forms.Form
   Private Sub Save()
     Dim ls_Msg As String
     Dim ls_Title As String
-    ' Cleared first so that the Close at the end does not trigger the save prompt in frm_Closing.
-    mb_frmDirty = False
 
     ' Both boxes are checked for every calc, so a hidden fixed count must also be numeric. Exactly
     ' one of the three messages below is built.
@@ -505,6 +512,9 @@ Public Class frmDefItmMod : Inherits System.Windows.Forms.Form
     mo_DefInvItm.NoEffectTtl = Me.chkNoEffect.Checked
     ' The record is written before the dialog closes with OK.
     mo_DefInvItm.Save(go_Program.Connection)
+    ' Cleared after the boxes were rewritten above, so the Close below does not trigger the save
+    ' prompt in frm_Closing.
+    mb_frmDirty = False
     Me.DialogResult = DialogResult.OK
     Me.Close()
 
