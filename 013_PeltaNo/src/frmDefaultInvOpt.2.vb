@@ -79,6 +79,7 @@ Partial Public Class frmDefaultInvOpt
                     lo_StartOver.Show()
                 End If
             Else 'cancel
+                mb_frmDirty = True
                 e.Cancel = True
 
             End If
@@ -93,8 +94,9 @@ Partial Public Class frmDefaultInvOpt
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Dim lo_StartOver As frmDefaultInvSetup
+        Dim lb_WasDirty As Boolean = mb_frmDirty
         Me.Close()
-        If clsCMain.ClearAllForms Then
+        If Not lb_WasDirty AndAlso clsCMain.ClearAllForms Then
             lo_StartOver = New frmDefaultInvSetup
             go_FormStack.Push(Me)
             lo_StartOver.Show()
@@ -222,7 +224,7 @@ Partial Public Class frmDefaultInvOpt
 
         With cmbSort
             ' If no item's Id equals InvSort, nothing is selected. Save reads the Id of
-            ' SelectedItem, so an item must be selected before saving.
+            ' SelectedItem only when an item is selected, and otherwise keeps the stored value.
             For li_i = 0 To .Items.Count - 1
                 If CType(.Items(li_i), cListItem).Id = mo_DefOptSerBur.InvSort Then
                     .SelectedIndex = li_i
@@ -466,7 +468,9 @@ Partial Public Class frmDefaultInvOpt
         Else
             mo_DefOptSerBur.GlbNumUse = 102
         End If
-        mo_DefOptSerBur.InvSort = CType(cmbSort.SelectedItem, cListItem).Id
+        If cmbSort.SelectedItem IsNot Nothing Then
+            mo_DefOptSerBur.InvSort = CType(cmbSort.SelectedItem, cListItem).Id
+        End If
 
         ' The dirty flag is cleared only after this database write returns. If the write throws,
         ' the form stays dirty and closing still asks to save.
@@ -688,6 +692,7 @@ Partial Public Class frmDefaultInvOpt
         Dim lo_Service As New frmSevBurSetup(InvFrmRtn.GlublInv)
         ' The dialog is modal, so this form waits until it is closed.
         lo_Service.ShowDialog()
+        lo_Service.Dispose()
     End Sub
     Private Sub rbUseGlbInvNum_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbUseGlbInvNum.CheckedChanged
         If rbUseGlbInvNum.Checked Then
