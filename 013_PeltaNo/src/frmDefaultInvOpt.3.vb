@@ -35,6 +35,7 @@ Partial Public Class frmDefaultInvOpt
             chkInvNumRO.Enabled = True
             chkInvGridRO.Enabled = True
         End If
+        mb_frmDirty = True
 	End Sub
 
     ''' <summary>
@@ -61,6 +62,7 @@ Partial Public Class frmDefaultInvOpt
         Dim lfrm_Suffix As frmSuffix = New frmSuffix
 
         lfrm_Suffix.ShowDialog()
+        lfrm_Suffix.Dispose()
 
 	End Sub
 
@@ -86,6 +88,7 @@ Partial Public Class frmDefaultInvOpt
     Private Sub btnGlobal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlobal.Click
         Dim lfrm_NumMod As New frmGlbNumMod
         lfrm_NumMod.ShowDialog()
+        lfrm_NumMod.Dispose()
     End Sub
 
     ''' <summary>
@@ -113,7 +116,7 @@ Partial Public Class frmDefaultInvOpt
         lFileOpen.Title = "Open File"
         ' The dialog starts in the persisted common folder.
         lFileOpen.InitialDirectory = go_Program.Persisted.JETCommonFolder
-        lFileOpen.Filter = "Text Files (*.txt)| *.txt & |All Files (*.*)|*.*"
+        lFileOpen.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
         lFileOpen.FilterIndex = 0
         lFileOpen.DefaultExt = "txt"
         If lFileOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -149,7 +152,14 @@ Partial Public Class frmDefaultInvOpt
                     rbNumDate.CheckedChanged, _
                     rbMsgNum.CheckedChanged, _
                     rbMsgDate.CheckedChanged, _
-                    rbMsg.CheckedChanged
+                    rbMsg.CheckedChanged, _
+                    chkRFCount.CheckedChanged, _
+                    dpkTrnNote.ValueChanged, _
+                    txtDPDNote.TextChanged, _
+                    txtEHFile.TextChanged, _
+                    rbUseCoInvNum.CheckedChanged, _
+                    rbUseGlbInvNum.CheckedChanged, _
+                    rbNoInvNum.CheckedChanged
 
         mb_frmDirty = True
 
