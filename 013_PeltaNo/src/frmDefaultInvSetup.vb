@@ -103,6 +103,7 @@ Public Class frmDefaultInvSetup
                 Me.Close()
 
             Else 'Cancel- Don't save 
+                mb_frmDirty = True
                 e.Cancel = True
             End If
         End If
@@ -349,6 +350,8 @@ Public Class frmDefaultInvSetup
 
         Call go_Program.Connection.Close()
 
+        mb_frmDirty = False
+
         Me.Close()
 
     End Sub
@@ -416,6 +419,7 @@ Public Class frmDefaultInvSetup
         Dim lo_InvHead As New frmDefInvHeader
         ' Unlike the other editors, headings open modally over this form.
         lo_InvHead.ShowDialog()
+        lo_InvHead.Dispose()
     End Sub
 
 #End Region
