@@ -177,6 +177,7 @@ Public Class frmInvList
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim lb_AmtStatus As Boolean = False 'status of an 'amount' item found in clsInv.Itm list
+        Dim lb_DefaultsLoaded As Boolean = False
         Cursor.Current = Cursors.Default
 
         If mo_CoOptions.CoStatus = cEnum.Status.Never Then
@@ -190,12 +191,12 @@ Public Class frmInvList
             ' Fill_UseDefaultOpt has already saved the options with CoStatus cleared, so the
             ' one-time default load does not repeat.
             mo_CoOptions.CoStatus = Nothing
-            ' Clearing the flag stops the next block from loading the defaults a second time in
+            ' Marking the defaults as loaded stops the next block from loading them a second time in
             ' this click.
-            mb_AlwaysDefault = False
+            lb_DefaultsLoaded = True
         End If
         ' With the always-default settings, items and options are reloaded on every Add.
-        If mb_AlwaysDefault Then
+        If mb_AlwaysDefault And Not lb_DefaultsLoaded Then
             go_Program.Connection.Open()
             If mo_DefOptSerBur.AlwaysDefItm Then
                 Fill_UseDefaultItm()
@@ -822,7 +823,7 @@ Public Class frmInvList
             Try
                 ' The file is opened only to prove it can be opened. Nothing is read, and Finally
                 ' closes it.
-                fs = New FileStream(mo_CoOptions.EHFile, FileMode.Open)
+                fs = New FileStream(mo_CoOptions.EHFile, FileMode.Open, FileAccess.Read)
             Catch ex As Exception
                 MessageBox.Show("Your selected header file is invailed. Verify the information in the file is text only", "Missing Header Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
