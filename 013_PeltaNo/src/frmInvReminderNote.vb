@@ -38,7 +38,7 @@ Public Class frmInvReminderNote
     Private Sub frm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         If mb_frmDirty = True Then
             Dim Message As DialogResult = MessageBox.Show("Would you like to save changes?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-            mb_frmDirty = False
+            If Message = DialogResult.No Then mb_frmDirty = False
             If Message = DialogResult.Yes Then
                 Call Save()
             End If
