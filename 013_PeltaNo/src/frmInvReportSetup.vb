@@ -51,14 +51,14 @@ Public Class frmInvReportSetup
 
 		'Find the paper size
 		For Each loPaperSize In loPrinterSettings.PaperSizes
-			' If no size matches, the loop variable keeps the last size it visited, and it stays
-			' Nothing when the printer lists none; the paper source loop below behaves the same
-			' way.
+			' If no size or source matches, none is preset and the printer's default is shown.
 			If loPaperSize.Kind = mo_Ctrl.PaperSizeKind Then Exit For
 		Next
+		If loPaperSize IsNot Nothing AndAlso loPaperSize.Kind <> mo_Ctrl.PaperSizeKind Then loPaperSize = Nothing
 		For Each loPaperSource In loPrinterSettings.PaperSources
 			If loPaperSource.Kind = mo_Ctrl.PaperSourceKind Then Exit For
 		Next
+		If loPaperSource IsNot Nothing AndAlso loPaperSource.Kind <> mo_Ctrl.PaperSourceKind Then loPaperSource = Nothing
 
 		loPageSettings = New System.Drawing.Printing.PageSettings()
 		loPageSettings.PrinterSettings = loPrinterSettings
