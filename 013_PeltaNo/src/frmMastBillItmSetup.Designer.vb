@@ -161,7 +161,7 @@ Partial Class frmMastBillItmSetup
         'frmMastBillItmSetup
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.CancelButton = Me.btnOK
+        Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(506, 352)
         Me.Controls.Add(Me.chkAlpha)
         Me.Controls.Add(Me.rptUp)
