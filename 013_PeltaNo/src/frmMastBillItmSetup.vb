@@ -47,6 +47,9 @@ Public Class frmMastBillItmSetup
                     Next
                 Catch ex As Exception
                     MsgBox(ex.ToString)
+                    mb_frmDirty = True
+                    e.Cancel = True
+                    Exit Sub
                 Finally
                     If go_Program.Connection.State = ConnectionState.Open Then
                         go_Program.Connection.Close()
@@ -57,6 +60,7 @@ Public Class frmMastBillItmSetup
                 Me.Close()
             Else
                 'the user selected cancel - do not close
+                mb_frmDirty = True
                 e.Cancel = True
             End If
 
@@ -123,6 +127,7 @@ Public Class frmMastBillItmSetup
             cmdUpdate.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Exit Sub
         Finally
             If go_Program.Connection.State = ConnectionState.Open Then
                 go_Program.Connection.Close()
@@ -172,6 +177,7 @@ Public Class frmMastBillItmSetup
             ad.Fill(dt)
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Exit Sub
         Finally
             If go_Program.Connection.State = ConnectionState.Open Then
                 go_Program.Connection.Close()
