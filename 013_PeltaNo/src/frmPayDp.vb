@@ -42,13 +42,15 @@ Public Class frmPayDp
             SendKeys.Send("{TAB}")
             e.Handled = True
         End If
-        ' Any key press in any of these controls makes row 12's combo, verb button, date and
-        ' amount box, plus chk5, visible.
-        cb12.Visible = True
-        chkA12.Visible = True
-        dpk12.Visible = True
-        txt12.Visible = True
-        chk5.Visible = True
+        ' Once More has revealed rows 5 to 12, any key press in any of these controls keeps row
+        ' 12's combo, verb button, date and amount box, plus chk5, visible.
+        If Not btnMore.Enabled Then
+            cb12.Visible = True
+            chkA12.Visible = True
+            dpk12.Visible = True
+            txt12.Visible = True
+            chk5.Visible = True
+        End If
     End Sub
 
     Private Sub AddressTextValidating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt9.Validating, txt8.Validating, txt7.Validating, txt6.Validating, txt5.Validating, txt4.Validating, txt3.Validating, txt2.Validating, txt12.Validating, txt11.Validating, txt10.Validating, txt1.Validating
@@ -296,7 +298,7 @@ Public Class frmPayDp
         Me.Opacity = 0
         mb_frmDirty = False
         Me.Close()
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.No
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
 #End Region
