@@ -102,10 +102,11 @@ Partial Public Class frmSerBurLogo
         ElseIf mb_frmDirty Then
 
             ldia_Results = MessageBox.Show("Would you like to keep changes?", "Save Changes", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-            ' This is cleared before Save runs. Save sets it back to True when it rejects the
-            ' input, and the check below relies on that to keep the form open.
+            ' This is cleared here and set again just before Save runs. Save sets it back to True
+            ' when it rejects the input, and the check below relies on that to keep the form open.
             mb_frmDirty = False
             If ldia_Results = DialogResult.Yes Then
+                mb_frmDirty = True
                 Call Save()
                 If mb_frmDirty Then
                     e.Cancel = True
@@ -212,7 +213,7 @@ Partial Public Class frmSerBurLogo
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         Dim lo_Dialog As New OpenFileDialog
-        Dim lo_File As System.Drawing.Image
+        Dim lo_File As System.Drawing.Image = Nothing
         Dim ls_LogoPath As String = txtLogo.Text
         lo_Dialog.Title = "Select Logo File"
         lo_Dialog.InitialDirectory = go_Program.Persisted.JETCommonFolder
@@ -242,6 +243,8 @@ Partial Public Class frmSerBurLogo
             Catch ex As Exception
                 MessageBox.Show("The logo file could not be loaded.  Make sure that it is a valid image file.  There are many kinds of image files.  Files with extensions of .bmp, .jpg, .gif, .wmf, and .tif are normally acceptable.  .pcx files will not work. The file path will be replaced by the originial file path.", "Unable to Load Logo File", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtLogo.Text = ls_LogoPath
+            Finally
+                If lo_File IsNot Nothing Then lo_File.Dispose()
             End Try
         Else
             Exit Sub
@@ -309,6 +312,7 @@ Partial Public Class frmSerBurLogo
             Try
                 Dim lo_File As System.Drawing.Image
                 lo_File = System.Drawing.Image.FromFile(txtLogo.Text)
+                lo_File.Dispose()
             Catch ex As Exception
                 MessageBox.Show("The logo file path is not a valid image file.  There are many kinds of image files.  Files with extensions of .bmp, .jpg, .gif, .wmf, and .tif are normally acceptable.  .pcx files will not work.", "Invaild File", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 mb_frmDirty = True
@@ -368,8 +372,11 @@ Partial Public Class frmSerBurLogo
         If lo_Dialog.ShowDialog = DialogResult.OK Then
             lo_File = New FileStream(lo_Dialog.FileName, FileMode.Create, FileAccess.Write)
             ' The bytes are written as stored. A .bmp name does not convert them to bitmap format.
-            lo_File.Write(mo_LogoArray, 0, mo_LogoArray.Length)
-            lo_File.Close()
+            Try
+                lo_File.Write(mo_LogoArray, 0, mo_LogoArray.Length)
+            Finally
+                lo_File.Close()
+            End Try
             lo_File = Nothing
         Else
             Exit Sub
@@ -386,19 +393,25 @@ Partial Public Class frmSerBurLogo
                     MessageBox.Show("The image's width = " & lo_Test.Width & " pixels, and the image's height = " & lo_Test.Height & " pixels. The image's width can not be larger than 761 pixels. The image's height can not be larger than 601 pixels. The image will not be embedded, and the file path will need to be changed.", "Image Width Too Large", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     rdoEmbedLogo.Checked = False
                     rdoFileOnly.Checked = True
+                    lo_Test.Dispose()
                     Exit Sub
                 ElseIf lo_Test.Height > 600 Then
                     MessageBox.Show("The image's width = " & lo_Test.Width & " pixels, and the image's height = " & lo_Test.Height & " pixels.  The image's width can not be larger than 761 pixels. The image's height can not be larger than 601 pixels. The image will not be embedded, and the file path will need to be changed.", "Image Height Too Large", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     rdoEmbedLogo.Checked = False
                     rdoFileOnly.Checked = True
+                    lo_Test.Dispose()
                     Exit Sub
                 End If
+                lo_Test.Dispose()
                 lo_File = New FileStream(txtLogo.Text, FileMode.OpenOrCreate, FileAccess.Read)
                 ' The array is sized to exactly the file length. For example, a 5000-byte file
                 ' gives indices 0 to 4999.
-                ReDim mo_LogoArray(CType(lo_File.Length, Integer) - 1)
-                lo_File.Read(mo_LogoArray, 0, CType(lo_File.Length, Integer))
-                lo_File.Close()
+                Try
+                    ReDim mo_LogoArray(CType(lo_File.Length, Integer) - 1)
+                    lo_File.Read(mo_LogoArray, 0, CType(lo_File.Length, Integer))
+                Finally
+                    lo_File.Close()
+                End Try
                 lo_File = Nothing
                 pnl.Refresh()
                 grp.Enabled = True
@@ -464,6 +477,7 @@ Partial Public Class frmSerBurLogo
             ' btnLoc_Click passes these sizes to the position form.
             mi_ImageWidth = Lo_Logo.Width
             mi_ImageHeight = Lo_Logo.Height
+            Lo_Logo.Dispose()
             lblPixel.Text = "Image " & mi_ImageWidth & " x " & mi_ImageHeight & " pixels"
             ' The panel is 360 x 125. For example, a 400 x 100 logo passes the 760 x 600 load
             ' limit but still shows this warning.
@@ -484,7 +498,7 @@ Partial Public Class frmSerBurLogo
                     Call LoadLogo()
                 End If
             ElseIf chkLogoPaper.Checked And Not rdoEmbedLogo.Checked Then
-                If Not mo_LogoArray Is Nothing Then
+                If Not mo_LogoArray Is Nothing AndAlso mo_LogoArray.Length > 0 Then
                     ' If the user declines, the embedded bytes are kept while file-only mode is
                     ' selected.
                     If MessageBox.Show("Do you want to remove the embedded logo?", "Remove Embedded Logo", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
@@ -541,14 +555,15 @@ Partial Public Class frmSerBurLogo
         Dim lb_FormDirtyVal As Boolean
 
         Try
-            ' In file-only mode the width is read from the file, because mi_ImageWidth may still
-            ' hold the embedded image's width from pnl_Paint. Only the width is refreshed. The
-            ' height keeps the last value pnl_Paint set, or 0 if nothing was ever painted.
+            ' In file-only mode the width and height are read from the file, because mi_ImageWidth
+            ' and mi_ImageHeight may still hold the embedded image's size from pnl_Paint.
             If rdoFileOnly.Checked Then
 
                 Dim lo_File As System.Drawing.Image
                 lo_File = System.Drawing.Image.FromFile(txtLogo.Text)
                 mi_ImageWidth = lo_File.Width
+                mi_ImageHeight = lo_File.Height
+                lo_File.Dispose()
 
             End If
         Catch ex As Exception
@@ -564,6 +579,7 @@ Partial Public Class frmSerBurLogo
         mi_PosY = frm_Pos.PosY
         mb_PosOnceSaved = frm_Pos.PosOnceSaved
         lb_FormDirtyVal = frm_Pos.FormDirty
+        frm_Pos.Dispose()
         If lb_FormDirtyVal Then
             mb_frmDirty = True
         End If
