@@ -15,8 +15,8 @@ Public Class frmSuffix
 	Private mb_frmDirty As Boolean = False
 	
 	''' <summary>
-	''' Asks only when the order was changed with the arrows. The flag is cleared before the reply
-	''' is checked, so after Cancel the next close attempt will not ask again.
+	''' Asks only when the order was changed with the arrows. Cancel keeps the form open and sets
+	''' the flag again, so the next close attempt asks again.
 	''' </summary>
 	Private Sub frm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
 		
@@ -25,9 +25,20 @@ Public Class frmSuffix
 			li_Reply = MessageBox.Show("Would you like to save changes to the sort order?", "Save", System.Windows.Forms.MessageBoxButtons.YesNoCancel, _
 			System.Windows.Forms.MessageBoxIcon.Question)
             mb_frmDirty = False
+            If li_Reply = System.Windows.Forms.DialogResult.Yes Then
+                Dim lo_cmd As New OleDbCommand("UPDATE aAddSuffix SET ListPosition = ? WHERE Id = ?", modMain.go_Company.Connection)
+                lo_cmd.Parameters.Add("ListPosition", OleDbType.Integer)
+                lo_cmd.Parameters.Add("Id", OleDbType.Integer)
+                For i As Integer = 0 To lst.Items.Count - 1
+                    lo_cmd.Parameters(0).Value = i
+                    lo_cmd.Parameters(1).Value = CType(lst.Items.Item(i), cListItem).Id
+                    lo_cmd.ExecuteNonQuery()
+                Next
+            End If
             If li_Reply = System.Windows.Forms.DialogResult.Yes OrElse li_Reply = System.Windows.Forms.DialogResult.No Then
                 Return
             End If
+			mb_frmDirty = True
 			e.Cancel = True
 		End If
 	End Sub
@@ -40,6 +51,7 @@ Public Class frmSuffix
         'instantiate form to edit suffix items
         Dim lfrmModifySuffix As New frmSuffixMod(lo_Suffix)
         lfrmModifySuffix.ShowDialog()
+        lfrmModifySuffix.Dispose()
 
         'reload listbox
         Fill()
@@ -64,6 +76,7 @@ Public Class frmSuffix
 			'instantiate form to modify suffix item
 			Dim lfrmModifySuffix As New frmSuffixMod(lo_Suffix)
 			lfrmModifySuffix.ShowDialog()
+			lfrmModifySuffix.Dispose()
 		End If
 		' Fill reloads in stored order and selects the first item, so any moves not yet saved with
 		' OK are replaced.
@@ -132,6 +145,7 @@ Public Class frmSuffix
 			'execute command
 			lo_cmd.ExecuteNonQuery()
 		Next
+		mb_frmDirty = False
 		Me.Close()
 	End Sub
 
