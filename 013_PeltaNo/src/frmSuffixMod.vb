@@ -51,6 +51,7 @@ Public Class frmSuffixMod
                 ' Cancel keeps the dialog open, with the edit unsaved.
                 Case Else 'Cancel
                     e.Cancel = True
+                    mb_frmDirty = True
             End Select
         End If
     End Sub
@@ -65,6 +66,7 @@ Public Class frmSuffixMod
         End If
 
         txtSuffix.Text = mo_SuffixCo.SuffixItem
+        mb_frmDirty = False
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
