@@ -135,6 +135,8 @@ Public Class clsRpSupport
           lr_X - lo_Size.Width, lr_Y)
     End If
 
+    lo_Brush.Dispose()
+    lo_Pen.Dispose()
     ' The return value depends only on the box height, not on how far down the right-hand column
     ' went.
     Heading = ao_RpCtrl.PageTop + lr_HeadHt
@@ -216,6 +218,7 @@ Public Class clsRpSupport
     ls_Text = "Check with your system administrator."
     lr_Width = PArgs.Graphics.MeasureString(ls_Text, lo_Font).Width / 2
     PArgs.Graphics.DrawString(ls_Text, lo_Font, lo_Brush, lr_X - lr_Width, ar_Y)
+    lo_Brush.Dispose()
 
     go_RpController.TotalPages = 1
     PArgs.HasMorePages = False
@@ -317,8 +320,8 @@ Public Class clsRpSupport
     End If
     ls_PayDate = Format(ld_PayDate, go_Company.DateFormat)
 
-    ld_MonthStart = cGenB.FirstDateOfMonth(cGen.Quarter(ld_PeriodEnd))
-    ld_MonthEnd = cGenB.LastDateOfMonth(cGen.Quarter(ld_PeriodEnd))
+    ld_MonthStart = cGenB.FirstDateOfMonth(ld_PeriodEnd.Month)
+    ld_MonthEnd = cGenB.LastDateOfMonth(ld_PeriodEnd.Month)
     ls_Month = cGenB.DateToMonthString(ld_Period)
     ld_QuarterStart = cGenB.FirstDateOfQuarter(cGen.Quarter(ld_PeriodEnd))
     ld_Period = cGenB.LastDateOfQuarter(cGen.Quarter(ld_PeriodEnd))
