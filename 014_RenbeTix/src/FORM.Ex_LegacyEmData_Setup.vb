@@ -167,16 +167,19 @@ Public Class frmEx_LegacyEmData_Setup
             Select Case go_Program.ProgramMode
                 Case cEnum.ProgramMode.EmployeeW2
                     lo_File.InitialDirectory = _
-                      IO.Path.GetDirectoryName(Application.ExecutablePath) & _
-                      "\Employee.Dat"
+                      IO.Path.GetDirectoryName(Application.ExecutablePath)
                 Case cEnum.ProgramMode.RecipientMISC
                     lo_File.InitialDirectory = _
-                      IO.Path.GetDirectoryName(Application.ExecutablePath) & _
-                      "\Recipient.Dat"
+                      IO.Path.GetDirectoryName(Application.ExecutablePath)
             End Select
         Else
-            lo_File.InitialDirectory = _
-              IO.Path.GetDirectoryName(txtFile.Text)
+            Try
+                lo_File.InitialDirectory = _
+                  IO.Path.GetDirectoryName(txtFile.Text)
+            Catch
+                lo_File.InitialDirectory = _
+                  IO.Path.GetDirectoryName(Application.ExecutablePath)
+            End Try
         End If
 
         lo_File.Filter = _
