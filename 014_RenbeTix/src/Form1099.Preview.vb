@@ -320,9 +320,13 @@ Partial Public Class frmRpTX_Form1099_Preview
       f = New frmRpTX_Form1099_SetupRc(me_FormType, i_IdRc)
       ' The preview is refilled only when the setup dialog returns OK. Cancel leaves the displayed
       ' values unchanged.
-      If f.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-         Fill()
-      End If
+      Try
+         If f.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            Fill()
+         End If
+      Finally
+         f.Dispose()
+      End Try
    End Sub
 
    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnhelp.Click
