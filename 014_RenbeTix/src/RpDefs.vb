@@ -26,7 +26,7 @@ Public Class clsRpStackSetItem
     me_Status = Support.cEnum.Status.Active
   End Sub
   ''' <summary>
-  ''' If no row matches or an error occurs, the fields keep whatever was set before that point.
+  ''' If no row matches, the fields keep their default values. Any error is passed on to the caller.
   ''' </summary>
   Public Sub New(ByVal ai_Id As Integer)
     Dim lo_Cmd As OleDb.OleDbCommand
@@ -52,6 +52,7 @@ Public Class clsRpStackSetItem
       lo_Reader.Close()
 
     Catch ex As Exception
+      Throw
     Finally
       If lo_Cmd.Connection.State <> ConnectionState.Closed Then
         lo_Cmd.Connection.Close()
@@ -66,6 +67,7 @@ Public Class clsRpStackSetItem
     Dim lo_Cmd As New OleDb.OleDbCommand
     lo_Cmd.Connection = go_Program.Connection
     lo_Cmd.Connection.Open()
+    Try
     If me_Status = Support.cEnum.Status.Active Then
       lo_Cmd.CommandText = "SELECT * FROM aStackSetItem WHERE Id = ?"
       lo_Cmd.Parameters.AddWithValue("Id", mi_Id)
@@ -104,9 +106,11 @@ Public Class clsRpStackSetItem
       lo_Cmd.Parameters.AddWithValue("Id", mi_Id)
       lo_Cmd.ExecuteNonQuery()
     End If
-    If lo_Cmd.Connection.State <> ConnectionState.Closed Then
-      lo_Cmd.Connection.Close()
-    End If
+    Finally
+      If lo_Cmd.Connection.State <> ConnectionState.Closed Then
+        lo_Cmd.Connection.Close()
+      End If
+    End Try
   End Sub
 
   ''' <summary>
@@ -250,6 +254,7 @@ Friend Class clsRpStackSet
     lo_Cmd = New OleDb.OleDbCommand
     lo_Cmd.Connection = go_Program.Connection
     lo_Cmd.Connection.Open()
+    Try
     lo_Cmd.CommandText = "SELECT * FROM aStackSet WHERE Id = ?"
     lo_Cmd.Parameters.AddWithValue("Id", ai_Id)
     lo_Reader = lo_Cmd.ExecuteReader
@@ -276,7 +281,11 @@ Friend Class clsRpStackSet
 
     ' The connection is closed first because each item constructor opens the same connection
     ' itself. Opening an open connection throws.
-    lo_Cmd.Connection.Close()
+    Finally
+      If lo_Cmd.Connection.State <> ConnectionState.Closed Then
+        lo_Cmd.Connection.Close()
+      End If
+    End Try
     mo_ItemAL = New ArrayList()
     li_Index = 0
     For Each lo_Row In lo_DataTable.Rows
@@ -298,6 +307,7 @@ Friend Class clsRpStackSet
     Dim lo_Cmd As New OleDb.OleDbCommand
     lo_Cmd.Connection = go_Program.Connection
     lo_Cmd.Connection.Open()
+    Try
     lo_Cmd.CommandText = "SELECT * FROM aStackSet WHERE Id = ?"
     lo_Cmd.Parameters.AddWithValue("Id", mi_Id)
     Dim lo_Adapter As New OleDb.OleDbDataAdapter
@@ -324,10 +334,12 @@ Friend Class clsRpStackSet
       lo_Cmd.CommandText = "SELECT @@IDENTITY AS IdNew FROM aStackSet"
       mi_Id = lo_Cmd.ExecuteScalar()
     End If
-    ' The connection must be closed before the item loop, because every item Save opens it again.
-    If lo_Cmd.Connection.State <> ConnectionState.Closed Then
-      lo_Cmd.Connection.Close()
-    End If
+    Finally
+      ' The connection must be closed before the item loop, because every item Save opens it again.
+      If lo_Cmd.Connection.State <> ConnectionState.Closed Then
+        lo_Cmd.Connection.Close()
+      End If
+    End Try
 
     Dim lo_Item As clsRpStackSetItem
     For Each lo_Item In mo_ItemAL
@@ -351,6 +363,7 @@ Friend Class clsRpStackSet
       lo_Cmd.Parameters.AddWithValue("Id", mi_Id)
       lo_Cmd.ExecuteNonQuery()
     Catch ex As Exception
+      Throw
     Finally
       If lo_Cmd.Connection.State <> ConnectionState.Closed Then
         lo_Cmd.Connection.Close()
