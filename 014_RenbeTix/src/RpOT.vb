@@ -54,6 +54,7 @@ Public Class frmRpOT_CoAddress_Setup
 		For li_YPos = 1 To 21
 			e.Graphics.DrawLine(loPen, 0, CInt(pnlPaper.Height / 22) * li_YPos, pnlPaper.Width, CInt(pnlPaper.Height / 22) * li_YPos)
 		Next
+		loPen.Dispose()
 
 	End Sub
 
@@ -239,6 +240,7 @@ Done:
 				' Draw each line on the page.
 				PArgs.Graphics.DrawString(go_Company.Address.Lines(li_Index), go_RpController.BodyFont, loBrush, lf_PosX, lf_PosY)
 			Next li_Index
+			loBrush.Dispose()
 
 			' The report fits on one page.
 			PArgs.HasMorePages = False
