@@ -119,6 +119,7 @@ Public Class clsRpTX_State_TN_LB0851
                 Case cEnumB.RpFormOption.PreprintNoForm
                     FormCtrl.PrintOption = PrintOption.DataOnPreprint
                     FormCtrl.FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iFormLeft, CInt(go_RpController.PageTop) - 25 + iFormUp)
+                    FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
                 Case cEnumB.RpFormOption.PreprintWithForm
                     FormCtrl.PrintOption = PrintOption.FormOnly
                     FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
@@ -376,6 +377,7 @@ Public Class clsRpTX_State_TN_LB0456
                 Case cEnumB.RpFormOption.PreprintNoForm
                     FormCtrl.PrintOption = PrintOption.DataOnPreprint
                     FormCtrl.FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iFormLeft, CInt(go_RpController.PageTop) - 25 + iFormUp)
+                    FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
                     FormCtrl.RelativeShade = iFormShade
                 Case cEnumB.RpFormOption.PreprintWithForm
                     FormCtrl.PrintOption = PrintOption.FormOnly
@@ -554,8 +556,10 @@ Public Class clsRpTX_State_SC_UCE120
                     FormCtrl.PrintOption = PrintOption.FormAndData
                     FormCtrl.FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iFormLeft, CInt(go_RpController.PageTop) - 25 + iFormUp)
                     FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
-                ' This Select has no PreprintNoForm case, so that option leaves PrintOption and
-                ' both offsets at their FormControlType defaults.
+                ' Data only, onto preprinted stock: SC_UCE120 places that data from DataOffset.
+                Case cEnumB.RpFormOption.PreprintNoForm
+                    FormCtrl.PrintOption = PrintOption.DataOnPreprint
+                    FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
                 Case cEnumB.RpFormOption.PreprintWithForm
                     FormCtrl.PrintOption = PrintOption.FormOnly
                     FormCtrl.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + iDataLeft, CInt(go_RpController.PageTop) - 25 + iDataUp)
