@@ -101,8 +101,8 @@ Exit_Generate:
             fontHdr = go_RpController.HeadingFont
             fontBody = go_RpController.BodyFont
 
-            Dim mainbrush As Brush = New SolidBrush(Color.Black)
-            Dim pen As New Pen(Color.Black)
+            Dim mainbrush As Brush = Brushes.Black
+            Dim pen As Pen = Pens.Black
 
             HeadingHght = CInt(fontHdr.GetHeight(PArgs.Graphics))
             BodyHght = CInt(fontBody.GetHeight(PArgs.Graphics))
@@ -441,8 +441,8 @@ Exit_Generate:
             fontHdr = go_RpController.HeadingFont
             fontBody = go_RpController.BodyFont
 
-            Dim mainbrush As Brush = New SolidBrush(Color.Black)
-            Dim pen As New Pen(Color.Black)
+            Dim mainbrush As Brush = Brushes.Black
+            Dim pen As Pen = Pens.Black
 
             HeadingHght = CInt(fontHdr.GetHeight(PArgs.Graphics))
             BodyHght = CInt(fontBody.GetHeight(PArgs.Graphics))
