@@ -186,6 +186,7 @@ Friend MustInherit Class cRxBase
         bo_RpDOC.PrinterSettings.PrinterName = lf_Print.PrinterSettings.PrinterName
       Else
         ' Cancel prints nothing.
+        bb_IsDisplayed = True
         Exit Sub
       End If
     End If
@@ -364,11 +365,14 @@ Friend MustInherit Class cRxBase
   Protected Sub Base_WriteCoreXML(ByVal as_FileName As String)
     ' Passing Nothing as the encoding makes XmlTextWriter write UTF-8.
     Dim lo_XmlWriter As New XmlTextWriter(as_FileName, Nothing)
-    lo_XmlWriter.WriteStartDocument()
-    ' bo_RpXML must already hold a ReportData element. Otherwise SelectSingleNode returns Nothing
-    ' and WriteTo fails.
-    bo_RpXML.SelectSingleNode("//ReportData").WriteTo(lo_XmlWriter)
-    lo_XmlWriter.Close()
+    Try
+      lo_XmlWriter.WriteStartDocument()
+      ' bo_RpXML must already hold a ReportData element. Otherwise SelectSingleNode returns Nothing
+      ' and WriteTo fails.
+      bo_RpXML.SelectSingleNode("//ReportData").WriteTo(lo_XmlWriter)
+    Finally
+      lo_XmlWriter.Close()
+    End Try
   End Sub
   ''' <summary>Write the complete XML document for this report to the drive for testing.</summary>
   Protected Sub Base_WriteAllXML()
