@@ -254,6 +254,7 @@ Friend MustInherit Class cRxBase_StateUI
         End If
 
         vo_DR = gu_Core.Co.Cmd.ExecuteReader
+        Try
 
         'Dimension Emlist
         mo_EmItemAL = New ArrayList
@@ -277,7 +278,9 @@ Friend MustInherit Class cRxBase_StateUI
             mo_EmItemAL.Add(vo_EmItem)
         End While
 
-        vo_DR.Close()
+        Finally
+            vo_DR.Close()
+        End Try
     End Sub
 #End Region
 
