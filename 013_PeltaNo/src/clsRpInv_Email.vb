@@ -127,7 +127,7 @@ Public Class clsRpInv_Email
     Public Shared Sub PrintPage(ByVal PArgs As PrintPageEventArgs)
         Dim lf_PrintFont As Font = go_RpController.BodyFont
         Dim lf_HeadingFont As Font = go_RpController.HeadingFont
-        Dim lb_Brush As Brush = New SolidBrush(Color.Black)
+        Dim lb_Brush As Brush = Brushes.Black
         Dim li_FontHgt As Integer = CInt(lf_PrintFont.GetHeight(PArgs.Graphics))
         Dim X(2) As Single
         Dim Y As Single

@@ -32,7 +32,7 @@ Public Class clsRpInv_Paper
     ''' </summary>
     Public Shared Sub PrintPage(ByVal PArgs As PrintPageEventArgs)
         Dim lf_PrintFont, lf_HeadingFont As Font
-        Dim lb_Brush As Brush = New SolidBrush(Color.Black)
+        Dim lb_Brush As Brush = Brushes.Black
         Dim li_FontHgt As Integer
         Dim X(4) As Single
         Dim Y As Single
