@@ -947,7 +947,7 @@ Public Class US_Form941
 							' Dollars end at X 720 and cents start at 740, either side of the
 							' column divider at 730.
 							If CDec(ls_String) >= 0 Then
-								ls_String = Format(CDec(ls_String), "0.00;[0.00]")
+								ls_String = CDec(ls_String).ToString("0.00;[0.00]", System.Globalization.CultureInfo.InvariantCulture)
 								Dim li_Dec As Integer = ls_String.IndexOf(".")
 								Dim ls_Whole As String = ls_String.Substring(0, li_Dec)
 								Dim lsize_Temp As SizeF = .MeasureString(ls_Whole, larg_NumberFont)
@@ -1099,7 +1099,7 @@ Public Class US_Form941
 	' An amount split at its decimal point: dollars end at af_Right, cents begin 10 units later,
 	' either side of the decimal square. Negative amounts are in parentheses.
 	Private Shared Sub DrawAmount(ByVal ao_Surface As Graphics, ByVal ao_Font As Font, ByVal ao_Brush As Brush, ByVal as_Amount As String, ByVal af_Right As Single, ByVal af_Y As Single)
-		Dim ls_String As String = Format(CDec(as_Amount), "0.00;(0.00)")
+		Dim ls_String As String = CDec(as_Amount).ToString("0.00;(0.00)", System.Globalization.CultureInfo.InvariantCulture)
 		Dim li_Pos As Integer = ls_String.IndexOf(".")
 		Dim ls_Whole As String = ls_String.Substring(0, li_Pos)
 		ao_Surface.DrawString(ls_Whole, ao_Font, ao_Brush, af_Right - ao_Surface.MeasureString(ls_Whole, ao_Font).Width, af_Y)
