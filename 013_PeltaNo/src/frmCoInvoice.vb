@@ -284,7 +284,13 @@ Public Class frmCoInvoice
         mo_Inv.NoNoteInv = txtNote.Text.Trim
         mo_Inv.InvSysDate = Date.Now
         mo_Inv.Calculate()
-        mo_Inv.Save(go_Company.Connection)
+        Try
+            mo_Inv.Save(go_Company.Connection)
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            MessageBox.Show("The invoice could not be saved." & vbCrLf & vbCrLf & ex.Message, "Save Invoice", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End Try
 
         If lb_New And mb_GlbNum Then
             lo_Cmd = New OleDbCommand("INSERT INTO aGlobalNum (GlobalNum, InvoiceDate, InvNumeric, InvId, Status, InvTotal, CoId, CoName) " & _
@@ -319,7 +325,12 @@ Public Class frmCoInvoice
         End If
         go_RpController = New clsRpInvCont(cEnumB.InvIdentRL.Display, 0)
         go_RpController.IdItem = mo_Inv.Id
-        go_RpController.Generate()
+        Try
+            go_RpController.Generate()
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Exit Sub
+        End Try
         go_RpController.Display()
     End Sub
 

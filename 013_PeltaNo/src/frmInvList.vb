@@ -75,7 +75,13 @@ Public Class frmInvList
 
         Dim lo_Conn As OleDbConnection = go_Program.Connection
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As clsInv = New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Exit Sub
+        End Try
 
         'Do we want to delete the selected invoice?
         Dim ls_Invoice As String
@@ -102,7 +108,12 @@ Public Class frmInvList
             ' invoice leaves the list.
             lo_Inv.Status = cEnum.Status.Deleted
             lo_Inv.InvSysDate = System.DateTime.Now
-            lo_Inv.Save(go_Company.Connection)
+            Try
+                lo_Inv.Save(go_Company.Connection)
+            Catch ex As Exception
+                MsgBox("The invoice could not be deleted." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Delete Invoice")
+                Exit Sub
+            End Try
 
             'If the deleted invoice is the remembered as the "carry balance forward" invoice, change the sort to actual input order temporarily and save it.
             If li_IdInv = mo_CoOptions.BalForwardId Then
@@ -299,7 +310,14 @@ Public Class frmInvList
         End If
 
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End Try
         'close selector
         If clsCMain.ClearAllForms Then
             Dim lo_Frm2 As New frmCoInvoice(lo_Inv, mo_CoOptions.InvSort)
@@ -327,7 +345,12 @@ Public Class frmInvList
             ' SubItems(4) holds the invoice Id. Each selected invoice is generated and printed in
             ' turn.
             go_RpController.IdItem = CInt(lo_Itm.SubItems(4).Text)
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Continue For
+            End Try
             go_RpController.PrintOnPaper()
         Next
 
@@ -762,6 +785,7 @@ Public Class frmInvList
         ' A form shown with ShowDialog is not disposed on close, so its text box can still be
         ' read. The text is taken however the dialog was closed.
         ms_ReminderNote = lo_Frm.txtReminder.Text
+        lo_Frm.Dispose()
 
         ' The note is kept in memory only. Nothing in this handler saves it.
         mo_CoOptions.ReminderNote = ms_ReminderNote
@@ -835,7 +859,13 @@ Public Class frmInvList
 
         '*add to confirm before sending
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As clsInv = New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Exit Sub
+        End Try
         Dim ls_Invoice As String
         Dim ls_Message As String
         'Check to see if user wants to email invoices
@@ -879,7 +909,12 @@ Public Class frmInvList
         ' result once.
         For Each lo_Itm In Lsv.SelectedItems
             go_RpController.IdItem = CInt(lo_Itm.SubItems(4).Text)
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Continue For
+            End Try
             go_RpController.SendEmail(False)
         Next
 
@@ -1022,7 +1057,12 @@ Public Class frmInvList
             ' Only the first selected invoice is generated and displayed. The others are only
             ' listed in Items.
             go_RpController.IdItem = CType(go_RpController.Items.Item(0), cListItem).Id
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Exit Sub
+            End Try
             go_RpController.Display()
             go_FormStack.Push(Me)
         End If
