@@ -37,8 +37,8 @@ Public Class frmCoInvSetup
             Dim lb_ans As MsgBoxResult
             lb_ans = MsgBox("Would you like to save changes to the sort order?", MsgBoxStyle.YesNoCancel, "Save")
             ' The flag is cleared before Me.Close so that the nested Closing raised by that
-            ' call does not ask again. On Cancel the form stays open with the flag already
-            ' cleared.
+            ' call does not ask again. On Cancel the form stays open with the flag set
+            ' again.
             mb_frmDirty = False
             If lb_ans = MsgBoxResult.Yes Then
                 Dim lo_ComCmd As New OleDb.OleDbCommand
@@ -58,7 +58,7 @@ Public Class frmCoInvSetup
                 Me.Close()
             ElseIf lb_ans = MsgBoxResult.No Then
                 Me.Close()
-            Else : e.Cancel = True
+            Else : mb_frmDirty = True : e.Cancel = True
             End If
         End If
     End Sub
