@@ -108,6 +108,7 @@ Partial Public Class frmCoInvOpt
     Private Sub btnSuffix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSuffix.Click
         Dim lfrm_Suffix As frmSuffix = New frmSuffix
         lfrm_Suffix.ShowDialog()
+        lfrm_Suffix.Dispose()
     End Sub
 
     ''' <summary>
@@ -122,11 +123,13 @@ Partial Public Class frmCoInvOpt
     Private Sub btnGlobal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlobal.Click
         Dim lfrm_NumMod As New frmGlbNumMod
         lfrm_NumMod.ShowDialog()
+        lfrm_NumMod.Dispose()
     End Sub
 
     Private Sub btnSerBur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSerBur.Click
         Dim lo_Service As New frmSevBurSetup(cEnumB.InvFrmRtn.CoInvSetup)
         lo_Service.ShowDialog()
+        lo_Service.Dispose()
     End Sub
 
     ''' <summary>

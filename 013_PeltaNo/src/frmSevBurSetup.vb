@@ -109,6 +109,7 @@ Public Class frmSevBurSetup
         End If
         mb_LogoOnceSaved = lo_Logo.LogoOnceSaved
         mb_PosOnceSaved = lo_Logo.PosOnceSaved
+        lo_Logo.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click

@@ -65,6 +65,7 @@ Partial Class frmRpTX_Form1099_Sel
 		' display the setup form
 		lo_Form = New frmRpTX_Form1099_SetupRc(me_FormType, li_Id)
 		lo_Form.ShowDialog()
+		lo_Form.Dispose()
 
 	End Sub
 	Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
