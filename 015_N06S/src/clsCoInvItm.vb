@@ -76,7 +76,7 @@ Public Class clsCoInvItm
     ''' </summary>
     Public Sub New(ByVal ao_CNN As OleDb.OleDbConnection, ByVal ai_Id As Integer)
         Dim loCmd As OleDb.OleDbCommand
-        Dim loReader As OleDb.OleDbDataReader
+        Dim loReader As OleDb.OleDbDataReader = Nothing
         Try
             loCmd = New OleDb.OleDbCommand
             loCmd.Connection = ao_CNN
@@ -103,8 +103,11 @@ Public Class clsCoInvItm
             mb_ApplyNeg = CBool(loReader("ApplyNeg"))
             mb_EditTitle = CBool(loReader("EditTitle"))
             mb_NoEffectTtl = CBool(loReader("NoEffectTtl"))
-            loReader.Close()
         Catch loEx As Exception
+        Finally
+            If loReader IsNot Nothing AndAlso Not loReader.IsClosed Then
+                loReader.Close()
+            End If
         End Try
 
         ' This runs outside the Try, so a failure to open go_Program.Connection reaches the
