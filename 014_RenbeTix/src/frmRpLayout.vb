@@ -43,6 +43,9 @@ Public Class frmRpLayout
 				End If
 			End If
 		Next
+		' With no match, no size or source is preset and the printer's default is shown.
+		If lo_Sz IsNot Nothing AndAlso lo_Sz.Kind <> mo_Ctrl.PaperSizeKind Then lo_Sz = Nothing
+		If lo_Src IsNot Nothing AndAlso (lo_Src.Kind <> mo_Ctrl.PaperSourceKind OrElse lo_Src.SourceName <> mo_Ctrl.PaperSourceName) Then lo_Src = Nothing
 
 		lo_Pso = New System.Drawing.Printing.PageSettings()
 		lo_Pso.PrinterSettings = lo_Prt
