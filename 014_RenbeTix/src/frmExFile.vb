@@ -732,7 +732,11 @@ Public Class frmExFile
         Dim lo_FileDialog As New System.Windows.Forms.SaveFileDialog
 
         lo_FileDialog.Title = "Export File"
-        If Not txtFile.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtFile.Text)
+        Try
+            If Not txtFile.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtFile.Text)
+        Catch
+            lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+        End Try
         lo_FileDialog.Filter = mo_Ex.FileDiscription & " (*." & mo_Ex.DefaultExtension & ")|*." & mo_Ex.DefaultExtension & "|All Files (*.*)|*.*"
         lo_FileDialog.FilterIndex = 0
         lo_FileDialog.FileName = txtFile.Text
@@ -749,7 +753,11 @@ Public Class frmExFile
     Private Sub btnBusiness_CheckData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBusiness_CheckData.Click
         Dim lo_FileDialog As New System.Windows.Forms.SaveFileDialog
         lo_FileDialog.Title = "Check Data File"
-        If Not txtBusiness_CheckData.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtBusiness_CheckData.Text)
+        Try
+            If Not txtBusiness_CheckData.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtBusiness_CheckData.Text)
+        Catch
+            lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+        End Try
         lo_FileDialog.Filter = "Check Data Files (*." & mo_Ex.DefaultExtension & ")|*." & mo_Ex.DefaultExtension & "|All Files (*.*)|*.*"
         lo_FileDialog.FilterIndex = 0
         lo_FileDialog.FileName = txtBusiness_CheckData.Text
@@ -765,7 +773,11 @@ Public Class frmExFile
     Private Sub btnBusiness_GLData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBusiness_GLData.Click
         Dim lo_FileDialog As New System.Windows.Forms.SaveFileDialog
         lo_FileDialog.Title = "General Ledger File"
-        If Not txtBusiness_GLData.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtBusiness_GLData.Text)
+        Try
+            If Not txtBusiness_GLData.Text = "" Then lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtBusiness_GLData.Text)
+        Catch
+            lo_FileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+        End Try
         lo_FileDialog.Filter = "General Ledger Files (*." & mo_Ex.DefaultExtension & ")|*." & mo_Ex.DefaultExtension & "|All Files (*.*)|*.*"
         lo_FileDialog.FilterIndex = 0
         lo_FileDialog.FileName = txtBusiness_GLData.Text

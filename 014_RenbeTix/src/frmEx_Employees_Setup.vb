@@ -72,7 +72,11 @@ Public Class frmEx_Employees_Setup
     '  File Dialog
     With New SaveFileDialog
       .Title = "Export File"
-      .InitialDirectory = GetDirectoryName(txtFile.Text)
+      Try
+        .InitialDirectory = GetDirectoryName(txtFile.Text)
+      Catch
+        .InitialDirectory = GetDirectoryName(ExecutablePath)
+      End Try
       .Filter = "XML Files (*.xml)|*.xml|All Files (*.*)|*.*"
       .FilterIndex = CInt(False)
       .FileName = txtFile.Text

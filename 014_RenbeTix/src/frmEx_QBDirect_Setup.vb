@@ -22,7 +22,11 @@ Public Class frmEx_QBDirect_Setup
         ' Set up open file dialog object for browsing
         Dim fd As New OpenFileDialog
         fd.Title = "QuickBooks Company Data File"
-        If txtQBCoFile.Text <> "" Then fd.InitialDirectory = Path.GetDirectoryName(txtQBCoFile.Text)
+        Try
+            If txtQBCoFile.Text <> "" Then fd.InitialDirectory = Path.GetDirectoryName(txtQBCoFile.Text)
+        Catch
+            fd.InitialDirectory = Path.GetDirectoryName(Application.ExecutablePath)
+        End Try
         fd.Filter = Me.mo_Ex.FileDiscription & " (*." & Me.mo_Ex.DefaultExtension & ")|*." & mo_Ex.DefaultExtension & "|All Files (*.*)|*.*"
         fd.FilterIndex = 0
         fd.FileName = txtQBCoFile.Text
