@@ -31,19 +31,22 @@ Public Class frmRpStackSetSel
         Dim lCommand As New OleDb.OleDbCommand, lReader As OleDb.OleDbDataReader
         lCommand.Connection = go_Program.Connection
         lCommand.Connection.Open()
-        If chkSort.Checked Then
-            lCommand.CommandText = "SELECT * FROM aStackSet ORDER BY Name"
-        Else
-            lCommand.CommandText = "SELECT * FROM aStackSet ORDER BY ListPosition"
-        End If
-        lReader = lCommand.ExecuteReader
-        lst.DisplayMember = "Display"
-        lst.Items.Clear()
-        Do While lReader.Read
-            lst.Items.Add(New cListItem(CStr(lReader.Item("Name")), CInt(lReader.Item("Id"))))
-        Loop
-        lReader.Close()
-        lCommand.Connection.Close()
+        Try
+            If chkSort.Checked Then
+                lCommand.CommandText = "SELECT * FROM aStackSet ORDER BY Name"
+            Else
+                lCommand.CommandText = "SELECT * FROM aStackSet ORDER BY ListPosition"
+            End If
+            lReader = lCommand.ExecuteReader
+            lst.DisplayMember = "Display"
+            lst.Items.Clear()
+            Do While lReader.Read
+                lst.Items.Add(New cListItem(CStr(lReader.Item("Name")), CInt(lReader.Item("Id"))))
+            Loop
+            lReader.Close()
+        Finally
+            lCommand.Connection.Close()
+        End Try
         ' Run, Modify and Delete cast the selected item, so they are enabled only when there is a
         ' row, and the first row is selected.
         If lst.Items.Count > 0 Then
@@ -124,13 +127,16 @@ Public Class frmRpStackSetSel
         Dim lCommand As New OleDb.OleDbCommand
         lCommand.Connection = go_Program.Connection
         lCommand.Connection.Open()
-        For lntIndex As Int32 = 0 To (lst.Items.Count - 1)
-            ' Each set's ListPosition becomes its current row index, from 0. While the list is
-            ' sorted by name, this stores the alphabetical order as the saved position order.
-            lCommand.CommandText = "UPDATE aStackSet SET ListPosition = " & CStr(lntIndex) & " WHERE Id =" & CStr(CType(lst.Items(lntIndex), cListItem).Id)
-            lCommand.ExecuteNonQuery()
-        Next
-        lCommand.Connection.Close()
+        Try
+            For lntIndex As Int32 = 0 To (lst.Items.Count - 1)
+                ' Each set's ListPosition becomes its current row index, from 0. While the list is
+                ' sorted by name, this stores the alphabetical order as the saved position order.
+                lCommand.CommandText = "UPDATE aStackSet SET ListPosition = " & CStr(lntIndex) & " WHERE Id =" & CStr(CType(lst.Items(lntIndex), cListItem).Id)
+                lCommand.ExecuteNonQuery()
+            Next
+        Finally
+            lCommand.Connection.Close()
+        End Try
         Cursor.Current = Cursors.Default
     End Sub
 
