@@ -64,6 +64,7 @@ Friend Class cRxPD_PayDates
 			gu_Core.Co.Cmd.CommandText = "SELECT DISTINCT PayDate FROM aPy WHERE " & _
 				"Status = " & CStr(1) & " ORDER BY PayDate"
 			lu_Reader = gu_Core.Co.Cmd.ExecuteReader
+			Try
 
 			' An empty result still gives one page with a single "No Pay Dates" entry, so the
 			' layout always has a Page1.
@@ -131,7 +132,9 @@ Friend Class cRxPD_PayDates
 				End If
 			End If
 
-			lu_Reader.Close()
+			Finally
+				lu_Reader.Close()
+			End Try
 
 		End If
 
