@@ -385,4 +385,143 @@ Public Class PeltaNoTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' An employee-hours item counts the hours of every income line of the employee's pays in the
+  ''' invoice period.
+  ''' </summary>
+  <Fact>
+  Public Sub AnEmployeeHoursItemCountsTheHoursOfEveryPayInThePeriod()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim li_IdEm As Integer = CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT MIN(Id) FROM aEm"))
+        ' Two pays of 35 hours in February, apart from the pays OpenCompany writes in March.
+        For Each ld_PayDate As Date In {#2/13/2026#, #2/27/2026#}
+          Dim lo_Py As New N06S.clsPy(ld_PayDate, ld_PayDate.AddDays(-13), ld_PayDate, li_IdEm)
+          lo_Py.PayByJob = False
+          lo_Py.IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).Hours = 35D
+          lo_Py.Calculate(True)
+          lo_Py.Calculate(False)
+          lo_Py.Save()
+        Next
+        Dim ld_Hours As Object = GetType(PeltaNo.clsInvoiceItems).GetMethod("GetEmRcHours", BindingFlags.Instance Or BindingFlags.NonPublic) _
+            .Invoke(New PeltaNo.clsInvoiceItems(), New Object() {CStr(li_IdEm), CStr(#2/1/2026#), CStr(#2/28/2026#)})
+        Assert.Equal(70D, CDec(ld_Hours))
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The invoice notes report of a company whose reminder note was never set (NULL) finds nothing to
+  ''' print and says so by ItemsOK, without an error.
+  ''' </summary>
+  <Fact>
+  Public Sub TheInvoiceNotesReportRunsWithoutAReminderNote()
+    Using lo_Watch As New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Call New OleDbCommand("UPDATE aCoInvOpt SET ReminderNote = NULL", lo_Co.Connection).ExecuteNonQuery()
+        Dim lo_Rp As PeltaNo.clsRpInvCont = NewController(cEnumB.InvIdentRL.BR)
+        lo_Rp.ReSet()
+        lo_Rp.Generate()
+        Assert.False(lo_Rp.ItemsOK)
+        Assert.Empty(lo_Watch.Messages)
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' An item added in Invoice Setup's Add window and cancelled is not saved by the window's next OK.
+  ''' </summary>
+  <Fact>
+  Public Sub AnItemCancelledInTheAddWindowIsNotSavedByItsNextOK()
+    Using New DialogWatch()
+      MainProgramTests.StartMain()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 25D, 1D)
+        Dim lo_Mas As New N06S.clsMasInvItm
+        lo_Mas.Title = "Quarterly Filing"
+        lo_Mas.Status = cEnum.Status.Active
+        lo_Mas.Calc = cEnumB.InvCalc.FixedCount
+        lo_Mas.Rate = 30D
+        lo_Mas.FixedCount = 1D
+        lo_Mas.Save(N06S.modMain.go_Program.Connection)
+        Dim lo_Add As New PeltaNo.frmCoItmAdd()
+        lo_Add.Show()
+        Application.DoEvents()
+        N06STests.Ctl(Of ListView)(lo_Add, "LvMst").Items.Cast(Of ListViewItem)().Single(Function(r) r.Text = "Quarterly Filing").Selected = True
+        Press(lo_Add, "btnAddR")
+        Press(lo_Add, "btnCancel")
+        Dim lo_Again As New PeltaNo.frmCoItmAdd()
+        lo_Again.Show()
+        Application.DoEvents()
+        Press(lo_Again, "btnOK")
+        Assert.Equal(1, CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT COUNT(*) FROM aCoInvItemSetup")))
+      Finally
+        SetupMenuTests.CloseWindows()
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The suffix list's order changed with the arrows is saved when the close prompt is answered Yes.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSuffixListSavesItsOrderWhenClosingIsAnsweredYes()
+    Using lo_Watch As New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim lo_Form As New PeltaNo.frmSuffix()
+        lo_Form.Show()
+        Application.DoEvents()
+        Dim lo_List As ListBox = N06STests.Ctl(Of ListBox)(lo_Form, "lst")
+        lo_List.SelectedIndex = 1
+        Dim ls_Moved As String = CType(lo_List.Items(1), cListItem).Display
+        GetType(PeltaNo.frmSuffix).GetMethod("rptUp_Fire", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lo_Form, Nothing)
+        lo_Watch.Answer = DialogResult.Yes
+        lo_Form.Close()
+        Application.DoEvents()
+        Assert.Equal(ls_Moved.Trim(), CStr(DatabaseTests.Scalar(lo_Co.Connection, "SELECT TOP 1 SuffixItem FROM aAddSuffix ORDER BY ListPosition, Id")).Trim())
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The company's invoice options save when their stored sort is not one the window lists.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanyOptionsSaveWhenTheStoredSortIsNotListed()
+    Using New DialogWatch()
+      MainProgramTests.StartMain()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim lo_Opt As New N06S.clsCoInOptions(lo_Co.Connection)
+        lo_Opt.InvSort = CInt(cEnumB.InvSort.InvAmount)
+        lo_Opt.CoStatus = cEnum.Status.Complete
+        lo_Opt.Save(lo_Co.Connection)
+        Dim lo_List As New PeltaNo.frmInvList(0, 0)
+        lo_List.Show()
+        Application.DoEvents()
+        Press(lo_List, "btnCoSetup")
+        Dim lo_Form As Form = Application.OpenForms.OfType(Of PeltaNo.frmCoInvOpt)().Single(Function(f) f.Visible)
+        N06STests.Ctl(Of TextBox)(lo_Form, "txtEmail1").Text = "billing@lakeside.example"
+        Press(lo_Form, "btnOK")
+        Dim lo_Again As New N06S.clsCoInOptions(lo_Co.Connection)
+        Assert.Equal("billing@lakeside.example", lo_Again.EMail1)
+        Assert.Equal(CInt(cEnumB.InvSort.InvAmount), lo_Again.InvSort)
+      Finally
+        SetupMenuTests.CloseWindows()
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
 End Class

@@ -88,4 +88,30 @@ Public Class PrintTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The layout preview's seven columns end at the right margin (page width 850, margins 25).
+  ''' </summary>
+  <Fact>
+  Public Sub LayoutPreviewColumnsEndAtTheRightMargin()
+    Dim lu_Args As New cPrBase.PrArgsType
+    Using lo_Page As New Bitmap(850, 1100)
+      Using lo_Graphics As Graphics = Graphics.FromImage(lo_Page)
+        lo_Graphics.Clear(Color.White)
+        lu_Args.Graphics = lo_Graphics
+        lu_Args.RpXML = Report941C1(True)
+        lu_Args.Page = 1
+        lu_Args.IsDisplayed = True
+        Dim lo_Print As New cPrMC_Preview(lu_Args)
+        lo_Print.Print()
+      End Using
+      Dim li_Right As Integer
+      For li_X As Integer = 0 To 849
+        For li_Y As Integer = 0 To 1099 Step 2
+          If IsDark(lo_Page.GetPixel(li_X, li_Y)) Then li_Right = li_X
+        Next
+      Next
+      Assert.InRange(li_Right, 780, 826)
+    End Using
+  End Sub
+
 End Class

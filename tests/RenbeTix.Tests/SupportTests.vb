@@ -21,4 +21,16 @@ Public Class SupportTests
     Assert.Equal("0000", cGen.BitReset(ls_Flags, 6))
   End Sub
 
+  ''' <summary>
+  ''' The e-file postmark of Forms 941 and 944: the local time in ISO form, 24-hour, with a signed
+  ''' offset from UTC.
+  ''' </summary>
+  <Fact>
+  Public Sub TimeStampIsTheLocalTimeWithASignedOffset()
+    Dim ls_Stamp As String = cGenB.TimeStamp()
+    Assert.Matches("^\d{4}-\d{2}-\d{2}T\d{2}:\d{2}:\d{2}[+-]\d{2}:\d{2}$", ls_Stamp)
+    Dim lo_Stamp As DateTimeOffset = DateTimeOffset.ParseExact(ls_Stamp, "yyyy-MM-dd'T'HH:mm:sszzz", Globalization.CultureInfo.InvariantCulture)
+    Assert.True(Math.Abs((lo_Stamp - DateTimeOffset.Now).TotalMinutes) < 2, ls_Stamp)
+  End Sub
+
 End Class

@@ -512,6 +512,45 @@ Public Class TaxFormsTests
     Assert.Equal(ln_Blank, DrawPage("KY_UI3", "Print", 1, FormSupport.PrintOption.FormOnly, StateReport()))
   End Sub
 
+  ''' <summary>
+  ''' The Tennessee report of a valid magnetic-media filing printed as data alone draws the
+  ''' company's total wages on its first page.
+  ''' </summary>
+  <Fact>
+  Public Sub TNLB0851MagneticMediaDataOnlyDrawsTheCompanyTotal()
+    Dim lo_Data As XmlDocument = StateReport()
+    lo_Data.SelectSingleNode("//IsMagMedia").InnerText = "True"
+    lo_Data.SelectSingleNode("//MagMediaValid").InnerText = "True"
+    Using lo_Page As Bitmap = RenderPage("TN_LB0851", "Print", 0, FormSupport.PrintOption.DataOnly, lo_Data)
+      ' The total wages at (507, 540) with both offsets at zero.
+      Assert.True(CountInk(lo_Page, New Rectangle(505, 538, 100, 20)) > 0)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Forms 941 and 944 draw the amounts of a return written under a decimal-comma culture (the
+  ''' report classes write them with Format in the current culture) as they draw them under ".".
+  ''' </summary>
+  <Theory>
+  <InlineData("US_Form941")>
+  <InlineData("US_Form944")>
+  Public Sub FederalFormsDrawAmountsUnderADecimalCommaCulture(ByVal as_Form As String)
+    Dim ln_Ink As Integer = DrawPage(as_Form, "Print_Page1", 0, FormSupport.PrintOption.DataOnly, FederalReturn(as_Form.Substring(7)))
+    Dim lo_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Try
+      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+      Dim lo_Data As XmlDocument = FederalReturn(as_Form.Substring(7))
+      For Each lo_Node As XmlNode In lo_Data.SelectNodes("//*[not(*)]")
+        If System.Text.RegularExpressions.Regex.IsMatch(lo_Node.InnerText, "^[+-]?\d+\.\d+$") Then
+          lo_Node.InnerText = lo_Node.InnerText.Replace(".", ",")
+        End If
+      Next
+      Assert.Equal(ln_Ink, DrawPage(as_Form, "Print_Page1", 0, FormSupport.PrintOption.DataOnly, lo_Data))
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = lo_Culture
+    End Try
+  End Sub
+
   ' Schedule B's amount field of a day: months 235 apart from Y 290, four columns of eight days
   ' 155 apart from X 80, rows 27 apart; the data is drawn 2 left and 17 up from the offsets.
   Private Shared Function DayCell(ByVal ai_Month As Integer, ByVal ai_Day As Integer) As Rectangle
