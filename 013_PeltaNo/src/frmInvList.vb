@@ -75,7 +75,13 @@ Public Class frmInvList
 
         Dim lo_Conn As OleDbConnection = go_Program.Connection
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As clsInv = New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Exit Sub
+        End Try
 
         'Do we want to delete the selected invoice?
         Dim ls_Invoice As String
@@ -102,7 +108,12 @@ Public Class frmInvList
             ' invoice leaves the list.
             lo_Inv.Status = cEnum.Status.Deleted
             lo_Inv.InvSysDate = System.DateTime.Now
-            lo_Inv.Save(go_Company.Connection)
+            Try
+                lo_Inv.Save(go_Company.Connection)
+            Catch ex As Exception
+                MsgBox("The invoice could not be deleted." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Delete Invoice")
+                Exit Sub
+            End Try
 
             'If the deleted invoice is the remembered as the "carry balance forward" invoice, change the sort to actual input order temporarily and save it.
             If li_IdInv = mo_CoOptions.BalForwardId Then
@@ -177,6 +188,7 @@ Public Class frmInvList
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim lb_AmtStatus As Boolean = False 'status of an 'amount' item found in clsInv.Itm list
+        Dim lb_DefaultsLoaded As Boolean = False
         Cursor.Current = Cursors.Default
 
         If mo_CoOptions.CoStatus = cEnum.Status.Never Then
@@ -190,12 +202,12 @@ Public Class frmInvList
             ' Fill_UseDefaultOpt has already saved the options with CoStatus cleared, so the
             ' one-time default load does not repeat.
             mo_CoOptions.CoStatus = Nothing
-            ' Clearing the flag stops the next block from loading the defaults a second time in
+            ' Marking the defaults as loaded stops the next block from loading them a second time in
             ' this click.
-            mb_AlwaysDefault = False
+            lb_DefaultsLoaded = True
         End If
         ' With the always-default settings, items and options are reloaded on every Add.
-        If mb_AlwaysDefault Then
+        If mb_AlwaysDefault And Not lb_DefaultsLoaded Then
             go_Program.Connection.Open()
             If mo_DefOptSerBur.AlwaysDefItm Then
                 Fill_UseDefaultItm()
@@ -298,7 +310,14 @@ Public Class frmInvList
         End If
 
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End Try
         'close selector
         If clsCMain.ClearAllForms Then
             Dim lo_Frm2 As New frmCoInvoice(lo_Inv, mo_CoOptions.InvSort)
@@ -326,7 +345,12 @@ Public Class frmInvList
             ' SubItems(4) holds the invoice Id. Each selected invoice is generated and printed in
             ' turn.
             go_RpController.IdItem = CInt(lo_Itm.SubItems(4).Text)
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Continue For
+            End Try
             go_RpController.PrintOnPaper()
         Next
 
@@ -761,6 +785,7 @@ Public Class frmInvList
         ' A form shown with ShowDialog is not disposed on close, so its text box can still be
         ' read. The text is taken however the dialog was closed.
         ms_ReminderNote = lo_Frm.txtReminder.Text
+        lo_Frm.Dispose()
 
         ' The note is kept in memory only. Nothing in this handler saves it.
         mo_CoOptions.ReminderNote = ms_ReminderNote
@@ -822,7 +847,7 @@ Public Class frmInvList
             Try
                 ' The file is opened only to prove it can be opened. Nothing is read, and Finally
                 ' closes it.
-                fs = New FileStream(mo_CoOptions.EHFile, FileMode.Open)
+                fs = New FileStream(mo_CoOptions.EHFile, FileMode.Open, FileAccess.Read)
             Catch ex As Exception
                 MessageBox.Show("Your selected header file is invailed. Verify the information in the file is text only", "Missing Header Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -834,7 +859,13 @@ Public Class frmInvList
 
         '*add to confirm before sending
         Dim li_IdInv As Integer = CInt(Lsv.SelectedItems.Item(0).SubItems(4).Text)
-        Dim lo_Inv As clsInv = New clsInv(go_Company.Connection, li_IdInv)
+        Dim lo_Inv As clsInv
+        Try
+            lo_Inv = New clsInv(go_Company.Connection, li_IdInv)
+        Catch ex As Exception
+            ' clsInv has shown the error
+            Exit Sub
+        End Try
         Dim ls_Invoice As String
         Dim ls_Message As String
         'Check to see if user wants to email invoices
@@ -878,7 +909,12 @@ Public Class frmInvList
         ' result once.
         For Each lo_Itm In Lsv.SelectedItems
             go_RpController.IdItem = CInt(lo_Itm.SubItems(4).Text)
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Continue For
+            End Try
             go_RpController.SendEmail(False)
         Next
 
@@ -1021,7 +1057,12 @@ Public Class frmInvList
             ' Only the first selected invoice is generated and displayed. The others are only
             ' listed in Items.
             go_RpController.IdItem = CType(go_RpController.Items.Item(0), cListItem).Id
-            go_RpController.Generate()
+            Try
+                go_RpController.Generate()
+            Catch ex As Exception
+                ' clsInv has shown the error
+                Exit Sub
+            End Try
             go_RpController.Display()
             go_FormStack.Push(Me)
         End If
