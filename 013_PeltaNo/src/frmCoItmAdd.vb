@@ -51,14 +51,7 @@ Public Class frmCoItmAdd
                     Next
                 Next
 
-                If LvCo.Items.Count = 0 Then
-                    Dim delitm As clsCoInvItm
-                    For Each delitm In LstItmAL
-                        If CInt(delitm.Id) > 0 And delitm.DelIndex = 5 Then
-                            delitm.Delete(go_Company.Connection)
-                        End If
-                    Next
-                End If
+                DeleteRemovedItems()
 
                 Dim lcmd As New OleDb.OleDbCommand
                 lcmd.Connection = go_Company.Connection
@@ -383,14 +376,7 @@ Public Class frmCoItmAdd
             Next
         Next
 
-        If LvCo.Items.Count = 0 Then
-            Dim delitm As clsCoInvItm
-            For Each delitm In LstItmAL
-                If CInt(delitm.Id) > 0 And delitm.DelIndex = 5 Then
-                    delitm.Delete(go_Company.Connection)
-                End If
-            Next
-        End If
+        DeleteRemovedItems()
 
         Dim lcmd As New OleDb.OleDbCommand
         lcmd.Connection = go_Company.Connection
@@ -421,6 +407,19 @@ Public Class frmCoItmAdd
             Dim u As New frmCoInvSetup(cEnumB.InvFrmRtn.FrmPrev)
             go_FormStack.Push(Me)
             u.Show()
+        End If
+    End Sub
+
+    ' With every row removed, the save loops of OK and of the close prompt's Yes run no pass, so
+    ' the removed items already in the database are deleted here.
+    Private Sub DeleteRemovedItems()
+        If LvCo.Items.Count = 0 Then
+            Dim delitm As clsCoInvItm
+            For Each delitm In LstItmAL
+                If CInt(delitm.Id) > 0 And delitm.DelIndex = 5 Then
+                    delitm.Delete(go_Company.Connection)
+                End If
+            Next
         End If
     End Sub
 

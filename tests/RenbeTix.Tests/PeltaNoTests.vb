@@ -470,6 +470,31 @@ Public Class PeltaNoTests
   End Sub
 
   ''' <summary>
+  ''' Every item removed from the company's list in the Add window is deleted by its OK.
+  ''' </summary>
+  <Fact>
+  Public Sub RemovingEveryItemInTheAddWindowDeletesThem()
+    Using lo_Watch As New DialogWatch()
+      MainProgramTests.StartMain()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 25D, 1D)
+        lo_Watch.Answer = DialogResult.Yes
+        Dim lo_Add As New PeltaNo.frmCoItmAdd()
+        lo_Add.Show()
+        Application.DoEvents()
+        N06STests.Ctl(Of ListView)(lo_Add, "LvCo").Items(0).Selected = True
+        Press(lo_Add, "btnDeleteL")
+        Press(lo_Add, "btnOK")
+        Assert.Equal(0, CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT COUNT(*) FROM aCoInvItemSetup")))
+      Finally
+        SetupMenuTests.CloseWindows()
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' The suffix list's order changed with the arrows is saved when the close prompt is answered Yes.
   ''' </summary>
   <Fact>
