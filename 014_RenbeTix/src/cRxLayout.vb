@@ -133,8 +133,9 @@ Public Class cRxLayout
 
     Catch
       '//-----------------------------------------------------------------
-      '// Purpose: Ignore error
+      '// Purpose: Pass the error to the caller
       '//-----------------------------------------------------------------
+      Throw
 
     Finally
       ' lo_Dr is Nothing if ExecuteReader threw. It is already closed after the LoadDefault path.
@@ -210,8 +211,9 @@ Public Class cRxLayout
 
     Catch
       '//-----------------------------------------------------------------
-      '// Purpose: Ignore debug error
+      '// Purpose: Pass the error to the caller
       '//-----------------------------------------------------------------
+      Throw
 
     Finally
       If Not lo_Dr Is Nothing AndAlso Not lo_Dr.IsClosed Then lo_Dr.Close()
