@@ -50,8 +50,12 @@ Friend Class cRxMC_Preview
 		End With
 
 		lu_Settings = New Printing.PageSettings
-		lu_Settings.PaperSize = lu_CurrentPaperSize
-		lu_Settings.PaperSource = lu_CurrentPaperSource
+		If lu_CurrentPaperSize IsNot Nothing AndAlso lu_CurrentPaperSize.Kind = bo_Layout.PaperSizeKind Then
+			lu_Settings.PaperSize = lu_CurrentPaperSize
+		End If
+		If lu_CurrentPaperSource IsNot Nothing AndAlso CInt(lu_CurrentPaperSource.Kind) = ao_Layout.PaperSourceKind AndAlso lu_CurrentPaperSource.SourceName = bo_Layout.PaperSourceName Then
+			lu_Settings.PaperSource = lu_CurrentPaperSource
+		End If
 		lu_Settings.Landscape = bo_Layout.Landscape
 
 		bo_RpDOC.DefaultPageSettings = lu_Settings
