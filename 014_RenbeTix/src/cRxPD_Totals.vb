@@ -81,13 +81,13 @@ Friend Class cRxPD_Totals
 			' -------------------------------------------------------------
 			lu_Sql = gu_Core.Co.Cmd
 			' Reads aPy rows with Status 1 and a PayDate between the start and end dates, ordered
-			' by income list position. CStr formats the dates by the current culture, and
+			' by income list position. The dates are written year first with the invariant culture, and
 			' gu_Core.DC is wrapped around each one.
 			lu_Sql.CommandText = "SELECT aCoInc.Id, Title, aPyInc.Calculation, Hours, " & _
 				"Amount FROM aPy INNER JOIN (aCoInc INNER JOIN aPyInc ON aCoInc.Id = " & _
 				"aPyInc.IdCoInc) ON aPy.Id = aPyInc.IdPy WHERE aPy.Status = " & CStr(1) & _
-				" AND aPy.PayDate BETWEEN " & gu_Core.DC & CStr(Me.bd_DateStart) & gu_Core.DC & _
-				" AND " & gu_Core.DC & CStr(Me.bd_DateEnd) & gu_Core.DC & " ORDER BY aCoInc.ListPosition;"
+				" AND aPy.PayDate BETWEEN " & gu_Core.DC & Me.bd_DateStart.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & gu_Core.DC & _
+				" AND " & gu_Core.DC & Me.bd_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & gu_Core.DC & " ORDER BY aCoInc.ListPosition;"
 			lu_Reader = gu_Core.Co.Cmd.ExecuteReader
 			lu_Reader.Close()
 
