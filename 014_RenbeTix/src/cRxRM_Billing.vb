@@ -194,7 +194,7 @@ Friend Class cRxRM_Billing
 		End If
 
 		bo_RpXML.DocumentElement.AppendChild(lx_ReportData)
-		Me.bi_TotalPages = 1
+		Me.bi_TotalPages = la_Page
 	End Sub
 #End Region
 End Class
