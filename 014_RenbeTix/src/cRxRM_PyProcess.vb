@@ -105,7 +105,7 @@ Friend Class cRxRM_PyProcess
 				lr_Any.InnerText = lr_Node.SelectSingleNode("Result").InnerText
 				lr_Row.AppendChild(lr_Any)
 
-				li_LineCount = li_LineCount + 1
+				li_LineCount = 1
 
 				If lr_Node.SelectSingleNode("Notes").InnerText.Length > 0 Then
 					ls_NoteLinesOnPage = lr_Node.SelectSingleNode("Notes").InnerText
@@ -141,14 +141,13 @@ Friend Class cRxRM_PyProcess
 					li_LineCount = li_LineCount + li_LinesOnPage + 1
 				End If
 
-				' li_LineCount is reset only at a page break. The row that would pass UsableHeight
+				' li_LineCount holds the lines of the current row only. The row that would pass UsableHeight
 				' less 50 opens the next page.
 				If (lf_LinePosition + Me.bo_Layout.BodyY * li_LineCount) > (Me.bo_Layout.UsableHeight - 50) Then
 					lr_ReportData.AppendChild(lr_Column)
 					li_Page = li_Page + 1
-					li_LineCount = 0
 					lr_Column = bo_RpXML.CreateElement("Page" & CStr(li_Page))
-					lf_LinePosition = Me.bo_Layout.StartPosition
+					lf_LinePosition = Me.bo_Layout.StartPosition + Me.bo_Layout.BodyY * li_LineCount
 					lr_Column.AppendChild(lr_Row)
 				Else
 					lr_Column.AppendChild(lr_Row)
