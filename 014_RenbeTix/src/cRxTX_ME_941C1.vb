@@ -132,7 +132,7 @@ Friend Class cRxTX_ME_941C1
        "(SELECT DISTINCT IdEm FROM aPy " & _
        "INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy " & _
        "WHERE aPy.Status = " & CStr(cEnumShort.eStatus.Posted) & _
-       " AND PayDate BETWEEN " & DTCHAR & CStr(bd_DateStart) & DTCHAR & " AND " & DTCHAR & CStr(bd_DateEnd) & DTCHAR & _
+       " AND PayDate BETWEEN " & DTCHAR & bd_DateStart.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & bd_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
        " AND (aPyDed.IdCoDed = " & CStr(li_DeductionChildId_Withholding) & " OR aPyDed.IdCoDed = " & CStr(li_DeductionChildId_StateDisability) & " OR aPyDed.IdCoDed = " & CStr(li_DeductionChildId_UI) & ")) "
     lo_Element.InnerText = CStr(gu_Core.Co.Cmd.ExecuteScalar())
     lo_Xml.AppendChild(lo_Element)
@@ -140,7 +140,7 @@ Friend Class cRxTX_ME_941C1
     '------------------
     'Witholding Tax
     '------------------
-    lo_Amount = bu_Addup.DedData(li_DeductionChildId_Withholding).Amount + bu_Addup.DedData(li_DeductionChildId_StateDisability).Amount + bu_Addup.DedData(li_DeductionChildId_UI).Amount
+    lo_Amount = bu_Addup.DedData(li_DeductionChildId_Withholding).Amount
     lo_Element = bo_RpXML.CreateElement("IncomeTaxWithheld")
     lo_Element.InnerText = Format(lo_Amount, "0.00")
     lo_Xml.AppendChild(lo_Element)
