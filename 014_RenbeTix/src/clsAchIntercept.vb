@@ -133,7 +133,6 @@ Public Class clsAchIntercept
         Dim writer As New System.IO.BinaryWriter(requestData)
 
         'First must start with boundary.....
-        writer.Write(System.Text.Encoding.GetEncoding(1252).GetBytes("--" & boundary & vbCrLf))
 
         Dim key As String
         ' AllKeys returns keys in insertion order, so the parts go out as login, pass, then the
