@@ -122,11 +122,13 @@ Public Class clsEX_CompUFloor
       While lo_Dr.Read()
         l = CInt(lo_Dr("Id"))
         ' Rows come ordered by Id, so each new Id is above the current bound and the array grows
-        ' to the highest Id. Only the slot at that Id is created. Index 0 is never used, and every
-        ' loop below runs from 1.
+        ' to the highest Id. Slots at Ids with no job get an empty job so the loops below can
+        ' reset them. Index 0 is never used, and every loop below runs from 1.
         If (l > la_Job.GetUpperBound(0)) Then
           ReDim Preserve la_Job(l)
-          la_Job(l) = New clsJob
+          For li_Job As Integer = 1 To l
+            If (la_Job(li_Job) Is Nothing) Then la_Job(li_Job) = New clsJob
+          Next li_Job
         End If
         la_Job(l).Abbreviation = CStr(lo_Dr("Abbreviation")).PadLeft(4, "0")
       End While
@@ -986,6 +988,8 @@ Public Class clsEX_CompUFloor
 
       ' Closing flushes buffered lines to the file.
       If (lb_MyFileOpen) Then lo_Sw.Close()
+
+      If (lo_Dr IsNot Nothing AndAlso Not lo_Dr.IsClosed) Then lo_Dr.Close()
 
       ' Add the list of missing accounts to the log
       mu_Log.MissingAL = ao_Ex.MissingAccountAL
