@@ -44,12 +44,12 @@ Public Class clsEX_Juris
 		Dim li_NextCkNumber As Integer = CInt(ao_Ex.GetSetting("Next Check Number", "0"))
 		' This runs before the Try, so a failure reading check accounts is not turned into a
 		' logged result here.
-		lo_Command.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & 1
+		lo_Command.CommandText = "SELECT Id FROM aCkAct"
 		lo_DR = lo_Command.ExecuteReader
 		Do While lo_DR.Read
 			li_CkAct = CInt(lo_DR("Id"))
 			' ReDim without Preserve clears the slots. That only works because every slot is
-			' filled from settings in the loop below, after the largest active Id is known.
+			' filled from settings in the loop below, after the largest Id is known.
 			If li_CkAct > lai_CkAct.GetUpperBound(0) Then ReDim lai_CkAct(li_CkAct)
 		Loop
 		lo_DR.Close()
@@ -80,12 +80,13 @@ Public Class clsEX_Juris
 		' Cleared so that accounts missing in an earlier run are not reported again.
 		ao_Ex.MissingAccountAL.Clear()
 
+		Dim lo_TW As System.IO.StreamWriter = Nothing
 		Try
 
 			Dim ls_File As String = ao_Ex.GetSetting("Export File", "")
 			' The writer is created inside the Try so that an unusable path is reported through
 			' the log result. An existing file at the path is overwritten.
-			Dim lo_TW As New System.IO.StreamWriter(ls_File)
+			lo_TW = New System.IO.StreamWriter(ls_File)
 
 			Dim li_Ct As Integer
 
@@ -100,7 +101,7 @@ Public Class clsEX_Juris
 				' date and recipient list position for 1099 payments. Tax and deduction payments
 				' have no ORDER BY, so their numbering follows whatever order the provider
 				' returns.
-				lo_Command.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND aPy.Status = " & 1 & " ORDER BY aEm.ListPosition"
+				lo_Command.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND aPy.Status = " & 1 & " ORDER BY aEm.ListPosition"
 				lo_DA = New OleDb.OleDbDataAdapter
 				lo_DA.SelectCommand = lo_Command
 				Dim lo_DT As New DataTable
@@ -316,7 +317,7 @@ Public Class clsEX_Juris
 				Dim lo_CoDpo As clsCoDpo
 				' TaxDed = 1 selects tax deposits. The deduction payment block uses 2 with an
 				' otherwise identical query.
-				lo_Command.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND aCoDpo.TaxDed = " & 1 & " AND aPmt.Status = " & 1
+				lo_Command.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND aCoDpo.TaxDed = " & 1 & " AND aPmt.Status = " & 1
 				lo_DA = New OleDb.OleDbDataAdapter
 				lo_DA.SelectCommand = lo_Command
 				Dim lo_DT As New DataTable
@@ -439,7 +440,7 @@ Public Class clsEX_Juris
 				Dim lo_Pmt As clsPmt
 				Dim lo_PmtLine As clsPmtLine
 				Dim lo_CoDpo As clsCoDpo
-				lo_Command.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND aCoDpo.TaxDed = " & 2 & " AND aPmt.Status = " & 1
+				lo_Command.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND aCoDpo.TaxDed = " & 2 & " AND aPmt.Status = " & 1
 				lo_DA = New OleDb.OleDbDataAdapter
 				lo_DA.SelectCommand = lo_Command
 				Dim lo_DT As New DataTable
@@ -564,7 +565,7 @@ Public Class clsEX_Juris
 				Dim lo_PaCmp As clsPaCmp
 				Dim lo_PaTax As clsPaTax
 				Dim lo_Rc As clsRc
-				lo_Command.CommandText = "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND aPa.Status = " & 1 & " ORDER BY aPa.PayDate, aRc.ListPosition"
+				lo_Command.CommandText = "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND aPa.Status = " & 1 & " ORDER BY aPa.PayDate, aRc.ListPosition"
 				lo_DA = New OleDb.OleDbDataAdapter
 				lo_DA.SelectCommand = lo_Command
 				Dim lo_DT As New DataTable
@@ -743,6 +744,7 @@ Public Class clsEX_Juris
 			mu_Log.Result = cEnumB.ExResult.CANT_WRITE_DATA
 			mu_Log.Reason = lo_Ex.Message
 		Finally
+			If lo_TW IsNot Nothing Then lo_TW.Close()
 			' This runs on every path, so the report can list missing accounts even after a
 			' failure.
 			mu_Log.MissingAL = ao_Ex.MissingAccountAL
