@@ -27,7 +27,7 @@ Public Class clsEX_Peachtree
       Dim lal_Date As New ArrayList
       ' Set before the Try so that Finally always restores the default cursor.
       Cursor.Current = Cursors.WaitCursor
-      Dim lsw_Text As System.IO.StreamWriter
+      Dim lsw_Text As System.IO.StreamWriter = Nothing
       Dim ls_Format, ls_AccountNumber As String
       Dim lo_Py As clsRpTax.PyAddupType
       Dim lo_PmtTax As clsRpTax.PmtAddupType
@@ -685,6 +685,9 @@ Public Class clsEX_Peachtree
          ' Runs after a failure too, so the report still lists the missing accounts found before
          ' the error.
          mu_Log.MissingAL = ao_Ex.MissingAccountAL
+         If lsw_Text IsNot Nothing Then
+            lsw_Text.Close()
+         End If
          Cursor.Current = Cursors.Default
       End Try
 
