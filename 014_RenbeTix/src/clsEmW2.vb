@@ -47,6 +47,7 @@ Public Class clsEmW2
         lo_Command.Connection = go_Company.Connection
         lo_Command.CommandText = "SELECT * FROM aEmW2 WHERE IdEm = " & ai_IdEm
         lo_Reader = lo_Command.ExecuteReader
+        Try
         ' When several rows share the same IdEm, each one overwrites the fields, and the last row
         ' read wins.
         Do While lo_Reader.Read
@@ -78,8 +79,10 @@ Public Class clsEmW2
             mc_SickLocalTax1 = lo_Reader.Item("SickLocalTax1")
 
         Loop
+        Finally
         ' Closing the reader frees the shared company connection for the next command run on it.
         lo_Reader.Close()
+        End Try
     End Sub
 
     Public Sub Save()
