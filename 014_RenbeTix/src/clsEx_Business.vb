@@ -56,7 +56,7 @@ Public Class clsEx_Business
         Dim lo_Py As clsPy
         Dim lo_PyDD As clsPyDD
         Dim lo_Row As DataRow
-        Dim lo_Sr As IO.StreamWriter
+        Dim lo_Sr As IO.StreamWriter = Nothing
         Dim lo_Tb As DataTable
         Dim ls_CheckNum As String
 
@@ -77,7 +77,7 @@ Public Class clsEx_Business
                     mu_Log.IsPyActive = True
                     ' The dates are joined into the SQL text between DTCHAR delimiters. Only pay
                     ' runs with status OK are read.
-                    lo_Cn.CommandText = "SELECT Id FROM aPy WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
+                    lo_Cn.CommandText = "SELECT Id FROM aPy WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
                     Dim lo_Da As New OleDb.OleDbDataAdapter
                     lo_Da.SelectCommand = lo_Cn
                     lo_Tb = New DataTable
@@ -128,7 +128,7 @@ Public Class clsEx_Business
                     mu_Log.IsPmtTaxActive = True
                     ' This query returns every OK payment in the range. The TaxDed test inside the
                     ' loop keeps only tax deposits.
-                    lo_Cn.CommandText = "SELECT Id FROM aPmt WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PmtStatus.OK)
+                    lo_Cn.CommandText = "SELECT Id FROM aPmt WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PmtStatus.OK)
                     Dim lo_Da As New OleDb.OleDbDataAdapter
                     lo_Da.SelectCommand = lo_Cn
                     lo_Tb = New DataTable
@@ -158,7 +158,7 @@ Public Class clsEx_Business
                                 lo_Sr.Write(Format(lo_Pmt.DateOfPayment, "MM/dd/yyyy") & vbTab)
                                 lo_Sr.Write(clsCoDpo.GetPayee(lo_Pmt.IdCoDpo) & vbTab)
                                 ls_CheckNum = Format(lo_Pmt.DDAmount, "0.00")
-                                If lc_Amount < 0 Then ls_CheckNum = "Void"
+                                If lo_Pmt.DDAmount < 0 Then ls_CheckNum = "Void"
                                 lo_Sr.WriteLine(ls_CheckNum)
                                 mu_Log.PmtTaxCount = mu_Log.PmtTaxCount + 1
                             End If
@@ -171,7 +171,7 @@ Public Class clsEx_Business
                     ' This is the same query as for tax deposits. Here the TaxDed test keeps only
                     ' deduction payments, so each payment lands in exactly one of the two
                     ' sections.
-                    lo_Cn.CommandText = "SELECT Id FROM aPmt WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PmtStatus.OK)
+                    lo_Cn.CommandText = "SELECT Id FROM aPmt WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PmtStatus.OK)
                     Dim lo_Da As New OleDb.OleDbDataAdapter
                     lo_Da.SelectCommand = lo_Cn
                     lo_Tb = New DataTable
@@ -199,7 +199,7 @@ Public Class clsEx_Business
                                 lo_Sr.Write(Format(lo_Pmt.DateOfPayment, "MM/dd/yyyy") & vbTab)
                                 lo_Sr.Write(clsCoDpo.GetPayee(lo_Pmt.IdCoDpo) & vbTab)
                                 ls_CheckNum = Format(lo_Pmt.DDAmount, "0.00")
-                                If lc_Amount < 0 Then ls_CheckNum = "Void"
+                                If lo_Pmt.DDAmount < 0 Then ls_CheckNum = "Void"
                                 lo_Sr.WriteLine(ls_CheckNum)
                                 mu_Log.PmtDedCount = mu_Log.PmtDedCount + 1
                             End If
@@ -211,7 +211,7 @@ Public Class clsEx_Business
                 ' clsEm.
                 If ao_Ex.GetSetting("Include Form 1099", "0") Then
                     mu_Log.IsPaActive = True
-                    lo_Cn.CommandText = "SELECT Id FROM aPa WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
+                    lo_Cn.CommandText = "SELECT Id FROM aPa WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
                     Dim lo_Da As New OleDb.OleDbDataAdapter
                     lo_Da.SelectCommand = lo_Cn
                     lo_Tb = New DataTable
@@ -263,7 +263,7 @@ Public Class clsEx_Business
 
                 If ao_Ex.GetSetting("Include Payroll", "1") Then
                     mu_Log.IsPyActive = True
-                    lo_Cn.CommandText = "SELECT COUNT(Id) AS Total FROM aPy WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
+                    lo_Cn.CommandText = "SELECT COUNT(Id) AS Total FROM aPy WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
                     ' The count guards the addup call, so no payroll GL rows are written when the
                     ' range has no OK pay runs.
                     If CInt(lo_Cn.ExecuteScalar()) > 0 Then
@@ -477,7 +477,7 @@ Public Class clsEx_Business
 
                 If ao_Ex.GetSetting("Include Form 1099", "0") Then
                     mu_Log.IsPaActive = True
-                    lo_Cn.CommandText = "SELECT COUNT(Id) AS Total FROM aPa WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
+                    lo_Cn.CommandText = "SELECT COUNT(Id) AS Total FROM aPa WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND Status = " & CInt(cEnum.PayStatus.OK)
                     If CInt(lo_Cn.ExecuteScalar()) > 0 Then
                         Dim lo_Pa1099Addup As clsRpTax.PaAddupType
                         ' This is built only when OK 1099 payments exist in the range, which
@@ -574,6 +574,7 @@ Public Class clsEx_Business
             ' This runs on success and on error, so the report still lists the accounts found
             ' missing before any failure.
             mu_Log.MissingAL = ao_Ex.MissingAccountAL
+            If lo_Sr IsNot Nothing Then lo_Sr.Close()
         End Try
     End Sub
     Public Shared Sub ShowReport()
