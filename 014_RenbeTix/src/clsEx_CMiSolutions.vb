@@ -104,6 +104,11 @@ Public Class clsEx_CMiSolutions
         md_TotalDebit = 0
         md_TotalJobCredit = 0
         md_TotalJobDebit = 0
+        mo_RowDataIncCmpAL.Clear()
+        mo_RowDataNonMonetaryAL.Clear()
+        mo_RowDataDedTaxAL.Clear()
+        mo_RowDataCoDedAL.Clear()
+        mo_JbFactorAL.Clear()
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -199,8 +204,8 @@ Public Class clsEx_CMiSolutions
             'Get the check number option.
             ls_CheckNumberOption = ao_Ex.GetSetting("Check Number Option", "Existing")
 
-            'Get the active checking accounts.
-            lo_CMD.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & cEnum.Status.Active
+            'Get the checking accounts.
+            lo_CMD.CommandText = "SELECT Id FROM aCkAct"
             lo_DR = lo_CMD.ExecuteReader
             Do While lo_DR.Read
                 li_IdCkActRowCur = CInt(lo_DR("Id"))
@@ -296,13 +301,13 @@ Public Class clsEx_CMiSolutions
                     ' Ordered by pay date, then employee list position, so the file follows that
                     ' order.
                     lo_CMD.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm WHERE PayDate BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " ORDER BY aPy.PayDate, aEm.ListPosition"
                 Else
                     lo_CMD.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm WHERE PayDate BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " AND aPy.IdCkAct = " & li_IdCkAct & _
                                             " ORDER BY aPy.PayDate, aEm.ListPosition"
                 End If
@@ -739,13 +744,13 @@ Public Class clsEx_CMiSolutions
                 If li_IdCkAct = 0 Then
                     ' These queries have no ORDER BY, so lines follow the database's return order.
                     lo_CMD.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " AND aCoDpo.TaxDed = " & cEnum.CoDpoType.Tax
                 Else
                     lo_CMD.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " & _
-                                           DTCHAR & ad_DateStart & DTCHAR & " AND " & _
-                                           DTCHAR & ad_DateEnd & DTCHAR & _
+                                           DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                           DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                            " AND aPmt.IdCkAct = " & li_IdCkAct & _
                                            " AND aCoDpo.TaxDed = " & cEnum.CoDpoType.Tax
                 End If
@@ -907,13 +912,13 @@ Public Class clsEx_CMiSolutions
                 'Get Command.
                 If li_IdCkAct = 0 Then
                     lo_CMD.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " AND aCoDpo.TaxDed = " & cEnum.CoDpoType.Deduction
                 Else
                     lo_CMD.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " & _
-                                           DTCHAR & ad_DateStart & DTCHAR & " AND " & _
-                                           DTCHAR & ad_DateEnd & DTCHAR & _
+                                           DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                           DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                            " AND aPmt.IdCkAct = " & li_IdCkAct & _
                                            " AND aCoDpo.TaxDed = " & cEnum.CoDpoType.Deduction
                 End If
@@ -1112,13 +1117,13 @@ Public Class clsEx_CMiSolutions
                 'Get Command.
                 If li_IdCkAct = 0 Then
                     lo_CMD.CommandText = "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc WHERE PayDate BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " ORDER BY aPa.PayDate, aRc.ListPosition"
                 Else
                     lo_CMD.CommandText = "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc WHERE PayDate BETWEEN " & DTCHAR & _
-                                            ad_DateStart & DTCHAR & " AND " & _
-                                            DTCHAR & ad_DateEnd & DTCHAR & _
+                                            ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
+                                            DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                             " AND aPa.IdCkAct = " & li_IdCkAct & _
                                             " ORDER BY aPa.PayDate, aRc.ListPosition"
                 End If
@@ -1689,6 +1694,7 @@ Public Class clsEx_CMiSolutions
         Dim lo_PyInc As clsPyInc
         Dim lo_PyJb As clsPyJb
         Dim lo_PyJbInc As clsPyJbInc
+        Dim lb_NonMonetary As Boolean
         Dim ldc_TotalInc As Decimal = 0
         Dim ldc_TotalJobInc As Decimal
         Dim lo_JbFactor As JbFactorType
@@ -1744,7 +1750,14 @@ Public Class clsEx_CMiSolutions
 
                 ' For each job's income line, add the amount to the job debit total and keep the
                 ' row for the Received Wages section.
-                If lo_PyInc.Amount <> 0 And lo_PyInc.NonMonetary Then
+                lb_NonMonetary = False
+                For Each lo_PyInc In lo_Py.IncAL
+                    If lo_PyInc.IdCoInc = lo_PyJbInc.IdCoInc Then
+                        lb_NonMonetary = lo_PyInc.NonMonetary
+                        Exit For
+                    End If
+                Next
+                If lo_RowData.Amount <> 0 And lb_NonMonetary Then
                     md_TotalJobCredit += lo_RowData.Amount
                     'Contrast the sum of posted credits with the sum of posted debits.
                     md_TotalCredit += lo_RowData.Amount
@@ -1972,6 +1985,7 @@ Public Class clsEx_CMiSolutions
         Dim lo_PaCmp As clsPaCmp
         Dim lo_PaJb As clsPaJb
         Dim lo_PaJbCmp As clsPaJbCmp
+        Dim lb_NonMonetary As Boolean
         Dim ldc_TotalCmp As Decimal = 0
         Dim ldc_TotalJobCmp As Decimal
         Dim lo_JbFactor As JbFactorType
@@ -2022,7 +2036,14 @@ Public Class clsEx_CMiSolutions
                 'Received Wages Data is always inseted into the datatable.
                 mo_RowDataIncCmpAL.Add(lo_RowData)
 
-                If lo_PaCmp.Amount <> 0 And lo_PaCmp.NonMonetary Then
+                lb_NonMonetary = False
+                For Each lo_PaCmp In lo_Pa.CmpAL
+                    If lo_PaCmp.IdCoCmp = lo_PaJbCmp.IdCoCmp Then
+                        lb_NonMonetary = lo_PaCmp.NonMonetary
+                        Exit For
+                    End If
+                Next
+                If lo_RowData.Amount <> 0 And lb_NonMonetary Then
                     md_TotalJobCredit += lo_RowData.Amount
                     'Contrast the sum of posted credits with the sum of posted debits.
                     md_TotalCredit += lo_RowData.Amount
