@@ -76,8 +76,11 @@ Public Class clsEx_Charter
             'Get Payroll Paydate Array List
             la_DateAL = New ArrayList
             lo_Cmd.CommandText = "SELECT DISTINCT PayDate FROM aPy " & _
-               "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+               "WHERE PayDate BETWEEN ? AND ? " & _
                "AND Status = " & cEnumB.Status.COMPLETE
+            lo_Cmd.Parameters.Clear()
+            lo_Cmd.Parameters.Add("@DateStart", OleDb.OleDbType.Date).Value = ad_DateStart
+            lo_Cmd.Parameters.Add("@DateEnd", OleDb.OleDbType.Date).Value = ad_DateEnd
 
             'Get Paydates
             Dim lo_Reader As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader()
@@ -88,6 +91,7 @@ Public Class clsEx_Charter
             ' per-paydate queries below. An OleDb connection allows only one open reader at a
             ' time.
             lo_Reader.Close()
+            lo_Cmd.Parameters.Clear()
 
             'Get Payroll Transactions for each Paydate
             If la_DateAL.Count > 0 Then
@@ -149,7 +153,7 @@ Public Class clsEx_Charter
                      lo_Cmd.CommandText = "SELECT aDp.Id, aDp.Title, SUM(aPyInc.Amount) as Total FROM " & _
                         "(aDp LEFT JOIN aPy ON aDp.Id = aPy.IdDp) LEFT JOIN aPyInc ON aPy.Id = aPyInc.IdPy " & _
                         "WHERE aPy.Status = " & cEnumB.Status.COMPLETE & _
-                        " AND aPy.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & " GROUP BY aDp.Id, aDp.Title"
+                        " AND aPy.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " GROUP BY aDp.Id, aDp.Title"
 
                      'Get Deposit Groups and Totals for Then Paydate
                      lo_Da = New OleDb.OleDbDataAdapter
@@ -211,7 +215,7 @@ Public Class clsEx_Charter
                         "ON aPy.Id = aPyJb.IdPy) " & _
                         "INNER JOIN aPyJbInc ON aPyJb.Id = aPyJbInc.IdPyJb " & _
                         "WHERE aPy.Status = " & cEnumB.Status.COMPLETE & _
-                        " AND aPy.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & _
+                        " AND aPy.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                         " GROUP BY a" & ls_Fx & ".Id, a" & ls_Fx & ".Title"
 
 
@@ -250,7 +254,7 @@ Public Class clsEx_Charter
                      lo_Cmd.CommandText = "SELECT SUM(Amount) AS Total " & _
                             "FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy " & _
                             "WHERE aPy.Status = " & cEnumB.Status.COMPLETE & _
-                            " AND aPy.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & _
+                            " AND aPy.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                             " AND aPy.PayByJob = 0"
 
                      'If a Balance exists, then get the Deposit Account and add to Tax Transactions
@@ -439,7 +443,7 @@ Public Class clsEx_Charter
             ' paydates, so the entry date is the day the deposit was paid.
             lo_Cmd.CommandText = "SELECT DISTINCT DateOfPayment FROM aCoDpo " & _
                "INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-               "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+               "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " " & _
                "AND aPmt.Status = " & cEnumB.Status.COMPLETE & _
                " AND TaxDed = " & cEnum.TaxDed.FEDERAL
 
@@ -555,7 +559,7 @@ Public Class clsEx_Charter
             la_DateAL = New ArrayList
             lo_Cmd.CommandText = "SELECT DISTINCT DateOfPayment FROM aCoDpo " & _
                "INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-               "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+               "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " " & _
                "AND aPmt.Status = " & cEnumB.Status.COMPLETE & " AND TaxDed = " & cEnum.TaxDed.DEDUCTION
 
             'Get Pmt Paydates
@@ -671,7 +675,7 @@ Public Class clsEx_Charter
             'Create Payroll Paydate Array List
             la_DateAL = New ArrayList
             lo_Cmd.CommandText = "SELECT DISTINCT PayDate FROM aPa " & _
-               "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+               "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " " & _
                "AND Status = " & cEnumB.Status.COMPLETE
 
             'Get Paydates
@@ -736,7 +740,7 @@ Public Class clsEx_Charter
                      lo_Cmd.CommandText = "SELECT aDp.Id, aDp.Title, SUM(aPaCmp.Amount) as Total FROM " & _
                         "(aDp LEFT JOIN aPa ON aDp.Id = aPa.IdDp) LEFT JOIN aPaCmp ON aPa.Id = aPaCmp.IdPa " & _
                         "WHERE aPa.Status = " & cEnumB.Status.COMPLETE & _
-                        " AND aPa.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & " GROUP BY aDp.Id, aDp.Title"
+                        " AND aPa.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " GROUP BY aDp.Id, aDp.Title"
 
                      'Get Deposit Groups and Totals for Then Paydate
                      lo_Da = New OleDb.OleDbDataAdapter
@@ -799,7 +803,7 @@ Public Class clsEx_Charter
                         "ON aPa.Id = aPaJb.IdPa) " & _
                         "INNER JOIN aPaJbCmp ON aPaJb.Id = aPaJbCmp.IdPaJb " & _
                         "WHERE aPa.Status = " & cEnumB.Status.COMPLETE & _
-                        " AND aPa.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & _
+                        " AND aPa.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                         " GROUP BY a" & ls_Fx & ".Id, a" & ls_Fx & ".Title"
 
                      'Get Groups and Totals for Then Paydate
@@ -837,7 +841,7 @@ Public Class clsEx_Charter
                      lo_Cmd.CommandText = "SELECT SUM(Amount) AS Total " & _
                             "FROM aPa INNER JOIN aPaCmp ON aPa.Id = aPaCmp.IdPa " & _
                             "WHERE aPa.Status = " & cEnumB.Status.COMPLETE & _
-                            " AND aPa.PayDate = " & DTCHAR & ld_Paydate & DTCHAR & _
+                            " AND aPa.PayDate = " & DTCHAR & ld_Paydate.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                             " AND aPa.PayByJob = 0"
 
                      'If a Balance exists, then get the Deposit Account and add to Tax Transactions
@@ -988,7 +992,7 @@ Public Class clsEx_Charter
             ' The second argument is True, so the writer appends. Running the same date range
             ' twice leaves both sets of entries in the file. An empty "Export File" setting throws
             ' here and ends in the general Catch below.
-            Dim lx_Sw As New IO.StreamWriter(ls_Fx, True)
+            Using lx_Sw As New IO.StreamWriter(ls_Fx, True)
 
             'Iterate Export List
             For Each lo_Data As CharterExportType In lo_ExportAL
@@ -1026,6 +1030,7 @@ Public Class clsEx_Charter
 
             'Close File
             lx_Sw.Close()
+            End Using
 
             'Show Export Results Message
             mu_Log.Result = cEnumB.ExResult.Success
