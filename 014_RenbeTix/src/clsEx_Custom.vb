@@ -100,11 +100,11 @@ Public Class clsEx_Custom
             Dim li_IdCkAct As Integer = CInt(ao_Ex.GetSetting("Checking Account", "1"))
             Dim ls_Checks As String = ao_Ex.GetSetting("Check Number Option", "Existing")
 
-            lo_CmdS.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & CStr(Support.cEnum.Status.Active)
+            lo_CmdS.CommandText = "SELECT Id FROM aCkAct"
             lo_DR = lo_CmdS.ExecuteReader
             While lo_DR.Read = True
                 Dim li_Id As Integer = CInt(lo_DR("Id"))
-                ' The array grows to the largest active account Id. For example, active Ids 1 and
+                ' The array grows to the largest account Id, active or not. For example, Ids 1 and
                 ' 3 give an upper bound of 3 and four slots, 0 to 3. ReDim without Preserve clears
                 ' the slots, which is harmless because every slot is loaded from settings just
                 ' below.
@@ -113,9 +113,8 @@ Public Class clsEx_Custom
                 End If
             End While
             lo_DR.Close()
-            ' Each slot, including Ids with no active account, is seeded from its own "Next Check
-            ' Number: n" setting, defaulting to 0. An item whose IdCkAct is above the largest
-            ' active Id indexes past the array, and the general Catch ends the whole export.
+            ' Each slot, including Ids with no account, is seeded from its own "Next Check
+            ' Number: n" setting, defaulting to 0.
             For li_Id As Integer = 0 To lin_NextCheck.GetUpperBound(0)
                 lin_NextCheck(li_Id) = CInt(ao_Ex.GetSetting("Next Check Number: " & CStr(li_Id), "0"))
             Next li_Id
@@ -151,15 +150,15 @@ Public Class clsEx_Custom
                     lo_CmdS.CommandText = _
                         "SELECT aPy.Id " _
                         & "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " _
-                        & "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE PayDate BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " ORDER BY aPy.PayDate, aEm.ListPosition"
                 Else
                     lo_CmdS.CommandText = _
                         "SELECT aPy.Id " _
                         & "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " _
-                        & "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE PayDate BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aPy.IdCkAct = " & CStr(li_IdCkAct) _
                         & " ORDER BY aPy.PayDate, aEm.ListPosition"
                 End If
@@ -416,15 +415,15 @@ Public Class clsEx_Custom
                     lo_CmdS.CommandText = _
                         "SELECT aPmt.Id " _
                         & "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " _
-                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aCoDpo.TaxDed = " & CStr(cEnum.TaxDed.Tax)
                 Else
                     lo_CmdS.CommandText = _
                         "SELECT aPmt.Id " _
                         & "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " _
-                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aPmt.IdCkAct = " & CStr(li_IdCkAct) _
                         & " AND aCoDpo.TaxDed = " & CStr(cEnum.TaxDed.Tax)
                 End If
@@ -589,15 +588,15 @@ Public Class clsEx_Custom
                     lo_CmdS.CommandText = _
                         "SELECT aPmt.Id " _
                         & "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " _
-                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aCoDpo.TaxDed = " & CStr(cEnum.TaxDed.Deduction)
                 Else
                     lo_CmdS.CommandText = _
                         "SELECT aPmt.Id " _
                         & "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " _
-                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE DateOfPayment BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aPmt.IdCkAct = " & CStr(li_IdCkAct) _
                         & " AND aCoDpo.TaxDed = " & CStr(cEnum.TaxDed.Deduction)
                 End If
@@ -757,15 +756,15 @@ Public Class clsEx_Custom
                     lo_CmdS.CommandText = _
                         "SELECT aPa.Id " _
                         & "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " _
-                        & "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE PayDate BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " ORDER BY aPa.PayDate, aRc.ListPosition"
                 Else
                     lo_CmdS.CommandText = _
                         "SELECT aPa.Id " _
                         & "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " _
-                        & "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR _
-                        & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR _
+                        & "WHERE PayDate BETWEEN " & DTCHAR & SqlDate(ad_DateStart) & DTCHAR _
+                        & " AND " & DTCHAR & SqlDate(ad_DateEnd) & DTCHAR _
                         & " AND aPa.IdCkAct = " & CStr(li_IdCkAct) _
                         & " ORDER BY aPa.PayDate, aRc.ListPosition"
                 End If
@@ -989,5 +988,9 @@ Public Class clsEx_Custom
         go_RpController.Display()
 
     End Sub
+
+    Private Shared Function SqlDate(ByVal ad_Date As Date) As String
+        Return ad_Date.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 
 End Class
