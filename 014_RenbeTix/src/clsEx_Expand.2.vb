@@ -363,14 +363,13 @@ Partial Public Class clsEx_Expand
             'Retrieve the option to print checks or not
             ls_ChkCtl = mo_Ex.GetSetting("Check Number Option", "Existing")
 
-            ' The enum is joined into the SQL text as its number.
-            lo_Cmd.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & cEnum.Status.active
+            lo_Cmd.CommandText = "SELECT Id FROM aCkAct"
 
             lo_DR = lo_Cmd.ExecuteReader
             Do While lo_DR.Read()
                 li_Entry = CInt(lo_DR("Id"))
                 ' li_CheckStartArr is indexed by checking-account Id, so it is sized to the
-                ' largest active Id, and index 0 and unused Ids get slots too. ReDim without
+                ' largest Id, and index 0 and unused Ids get slots too. ReDim without
                 ' Preserve is enough because every slot is filled in the next loop.
                 If li_Entry > li_CheckStartArr.GetUpperBound(0) Then
                     ReDim li_CheckStartArr(li_Entry)
@@ -484,20 +483,20 @@ Partial Public Class clsEx_Expand
                 End If
 
                 ' Account 0 selects checks from every checking account. BETWEEN includes both end
-                ' dates, and the dates enter the SQL as text in the current culture's date format.
+                ' dates, and the dates enter the SQL as invariant text.
                 ' Ordering by pay date, then employee position, sets the order in which new check
                 ' numbers are handed out.
                 If li_CkActive = 0 Then
                     lo_Cmd.CommandText = _
                     "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-                    "WHERE PayDate BETWEEN " & DTCHAR & md_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & md_DateEnd & DTCHAR & _
+                    "WHERE PayDate BETWEEN " & DTCHAR & md_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & md_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " ORDER BY aPy.PayDate, aEm.ListPosition"
                 Else
                     lo_Cmd.CommandText = _
                     "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-                    "WHERE PayDate BETWEEN " & DTCHAR & md_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & md_DateEnd & DTCHAR & _
+                    "WHERE PayDate BETWEEN " & DTCHAR & md_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & md_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " AND aPy.IdCkAct = " & CStr(li_CkActive) & _
                     " ORDER BY aPy.PayDate, aEm.ListPosition"
                 End If
@@ -1585,6 +1584,7 @@ Partial Public Class clsEx_Expand
                                                             lo_RowTemp.JobTitle = clsCoJob.GetTitle(lo_RowTemp.IdJob, cEnum.JobType.Department)
                                                         Case cEnumB.ExModifier.j1
                                                             If lo_RowTemp.Family = cEnum.ExFamily.Net Then
+                                                                lo_RowTemp.IdJob = CInt(mo_Ex.GetSetting("J1 NetPay PyAcct", "1"))
                                                             Else
                                                                 lo_RowTemp.IdJob = CInt(mo_Ex.GetSetting("J1AcctPy:" & ls_ItemTitle, "1"))
                                                             End If
@@ -1831,14 +1831,14 @@ Partial Public Class clsEx_Expand
                 If li_CkActive = 0 Then
                     lo_Cmd.CommandText = _
                     "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " AND aCoDpo.TaxDed = " & CInt(cEnum.TaxDeductionType.Tax)
                 Else
                     lo_Cmd.CommandText = _
                     "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " AND aPmt.IdCkAct = " & CStr(li_CkActive) & _
                     " AND aCoDpo.TaxDed = " & CInt(cEnum.TaxDeductionType.Tax)
                 End If
@@ -2046,14 +2046,14 @@ Partial Public Class clsEx_Expand
                 If li_CkActive = 0 Then
                     lo_Cmd.CommandText = _
                     "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " AND aCoDpo.TaxDed = " & CInt(cEnum.TaxDeductionType.Ded)
                 Else
                     lo_Cmd.CommandText = _
                     "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                    " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                     " AND aPmt.IdCkAct = " & CStr(li_CkActive) & _
                     " AND aCoDpo.TaxDed = " & CInt(cEnum.TaxDeductionType.Ded)
                 End If
@@ -2410,14 +2410,14 @@ Partial Public Class clsEx_Expand
                 If li_CkActive = 0 Then
                     lo_Cmd.CommandText = _
                      "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                     " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                     " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                      " ORDER BY aPa.PayDate, aRc.ListPosition"
                 Else
                     lo_Cmd.CommandText = _
                      "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-                     " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                     " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                      " AND aPa.IdCkAct = " & CStr(li_CkActive) & _
                      " ORDER BY aPa.PayDate, aRc.ListPosition"
                 End If
@@ -3443,6 +3443,7 @@ Partial Public Class clsEx_Expand
                                     Next
                                     ms_Delimiter = ls_File
                                     If mb_UseFixedWidth Then
+                                        ms_Line.Length = mi_MaxRecord
                                         mo_Stream.WriteLine(ms_Line)
                                     Else
                                         mo_Stream.WriteLine()
