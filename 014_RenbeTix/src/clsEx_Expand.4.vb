@@ -257,12 +257,8 @@ Partial Public Class clsEx_Expand
 
                 lo_RowData.Amount = lo_PyJbInc.Amount
 
-                le_IncCalculation = lo_PyInc.Calculation
-                If le_IncCalculation = IncCalculation.FlatRate Then
-                    lo_RowData.Rate = lo_PyInc.Basis
-                Else
-                    lo_RowData.Rate = lo_PyInc.Rate
-                End If
+                ' A job's income item holds no basis, only its own rate.
+                lo_RowData.Rate = lo_PyJbInc.Rate
 
                 lo_RowData.Hours = lo_PyJbInc.Hours
                 lo_RowData.CoId = lo_PyJbInc.IdCoInc
@@ -272,7 +268,7 @@ Partial Public Class clsEx_Expand
 
                 mo_RowDataIncCmpAL.Add(lo_RowData)
 
-                If lo_PyInc.Amount <> 0D And lo_PyInc.NonMonetary Then
+                If lo_PyJbInc.Amount <> 0D And lo_PyJbInc.NonMonetary Then
                     md_TotalJobCredit += lo_RowData.Amount
                     md_TotalCredit += lo_RowData.Amount
                     mo_RowDataNonMonetaryAL.Add(lo_RowData)
@@ -380,7 +376,7 @@ Partial Public Class clsEx_Expand
                             lo_RowData.IdJobCHJ3 = 1
                             lo_RowData.IdJob = 1
                             lo_RowData.JobTitle = ""
-                            lo_RowData.Amount = lo_PyDed.Amount
+                            lo_RowData.Amount = ldec_Amount
                             md_TotalJobCredit += lo_RowData.Amount
                             mo_RowDataDedTaxAL.Add(lo_RowData)
                         Else
@@ -444,7 +440,7 @@ Partial Public Class clsEx_Expand
                                 lo_RowData.IdJobCHJ3 = 1
                                 lo_RowData.IdJob = 1
                                 lo_RowData.JobTitle = ""
-                                lo_RowData.Amount = lo_PyDed.Amount
+                                lo_RowData.Amount = ldec_Amount
                                 ' The company share goes to the job debit, matching the
                                 ' md_TotalDebit entry made for company-paid deductions above.
                                 md_TotalJobDebit += lo_RowData.Amount
@@ -732,12 +728,12 @@ Partial Public Class clsEx_Expand
 
                 ldec_ItemAmount += lo_RowData.Amount
 
-                lo_RowData.Rate = lo_PaCmp.Rate
-                lo_RowData.Hours = lo_PaCmp.Hours
+                lo_RowData.Rate = lo_PaJbCmp.Rate
+                lo_RowData.Hours = lo_PaJbCmp.Hours
 
                 mo_RowDataIncCmpAL.Add(lo_RowData)
 
-                If lo_PaCmp.Amount <> 0D And lo_PaCmp.NonMonetary Then
+                If lo_PaJbCmp.Amount <> 0D And lo_PaJbCmp.NonMonetary Then
                     md_TotalJobCredit += lo_RowData.Amount
                     md_TotalCredit += lo_RowData.Amount
                     mo_RowDataNonMonetaryAL.Add(lo_RowData)
