@@ -179,12 +179,13 @@ Partial Public Class clsEx_Expand
                 If mb_UseFixedWidth Then
 
                     ' Positions must not go backwards, so a stored 5 after a previous 10
-                    ' becomes "id:10". arr_ColParts is not re-split here, so the checks below
-                    ' still read the stored 5.
+                    ' becomes "id:10". arr_ColParts is re-split here, so the checks below
+                    ' read the raised 10.
                     If i_LastRecordSize > CInt(arr_ColParts(1)) Then
                         s_Value = arr_ColParts(0) & _
                             ":" & _
                             CStr(i_LastRecordSize) 'made changes here
+                        arr_ColParts = s_Value.Split(":")
                     End If
 
                     ' A position past the last record index is clamped to mi_MaxRecord - 1, so
@@ -212,8 +213,8 @@ Partial Public Class clsEx_Expand
                         End If
                     End If
 
-                    ' Taken from arr_ColParts rather than s_Value, so it tracks the position
-                    ' as parsed, not the raised or clamped one.
+                    ' Taken from arr_ColParts rather than s_Value, so it tracks the raised
+                    ' position, not the clamped one.
                     i_LastRecordSize = CInt(arr_ColParts(1))
 
                 End If
