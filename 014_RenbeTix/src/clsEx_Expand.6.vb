@@ -273,6 +273,7 @@ Partial Public Class clsEx_Expand
           mo_Stream.Write(ms_Quotes & ls_Header & ms_Quotes & ms_Delimiter)
         End If
       Case cEnumB.ppExpandExport.Record_EOR
+        lb_Add = True
         ls_Header = "EOR"
         If mb_UseFixedWidth = True Then
           ms_Line.Insert(li_Pos, ls_Header)
@@ -280,6 +281,7 @@ Partial Public Class clsEx_Expand
           mo_Stream.Write(ms_Quotes & ls_Header & ms_Quotes & ms_Delimiter)
         End If
       Case cEnumB.ppExpandExport.Record_SOR
+        lb_Add = True
         ls_Header = "SOR"
         If mb_UseFixedWidth = True Then
           ms_Line.Insert(li_Pos, ls_Header)
