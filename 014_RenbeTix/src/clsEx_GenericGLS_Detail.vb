@@ -39,7 +39,7 @@ Public Class clsEx_GenericGLS_Detail
         Dim lnDed As Decimal
 
         ' Holds one next-check counter per bank account, indexed directly by IdCkAct. It starts
-        ' with only slot 0 and grows below to the highest active account id. Example: active ids
+        ' with only slot 0 and grows below to the highest account id. Example: account ids
         ' 1, 2 and 4 give slots 0 to 4, and slot 3 simply stays unused.
         Dim laNextCheck(0) As Integer
         Dim lnNextCheck As Integer
@@ -101,10 +101,10 @@ Public Class clsEx_GenericGLS_Detail
         ' ---------------------------------------------------------------------
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        loCmd.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & _
-                            CInt(cEnum.RecStatus.Active)
+        loCmd.CommandText = "SELECT Id FROM aCkAct"
 
-        ' Only active bank accounts decide the array size.
+        ' All bank accounts, inactive ones included, decide the array size, since older items may
+        ' still be paid from an inactive account.
         loDr = loCmd.ExecuteReader
 
         Do While loDr.Read
@@ -199,8 +199,8 @@ Public Class clsEx_GenericGLS_Detail
                 ' --------------------------------------------------------------
                 loCmd.CommandText = "SELECT aPy.Id FROM aEm " & _
                                     "INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-                                    "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & _
-                                    " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                    "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                     " AND aPy.Status = " & _
                                     CInt(cEnum.RecStatus.Active) & _
                                     " ORDER BY aEm.ListPosition"
@@ -529,8 +529,8 @@ Public Class clsEx_GenericGLS_Detail
                 ' --------------------------------------------------------------
                 loCmd.CommandText = "SELECT aPmt.Id FROM aCoDpo " & _
                                     "INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                    "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & _
-                                    " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                     " AND aCoDpo.TaxDed = " & _
                                     CInt(cEnum.TaxDedPayType.Tax) & _
                                     " AND aPmt.Status = " & _
@@ -735,8 +735,8 @@ Public Class clsEx_GenericGLS_Detail
                 ' --------------------------------------------------------------
                 loCmd.CommandText = "SELECT aPmt.Id FROM aCoDpo " & _
                                     "INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                    "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & _
-                                    " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                    "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                     " AND aCoDpo.TaxDed = " & _
                                     CInt(cEnum.TaxDedPayType.Ded) & _
                                     " AND aPmt.Status = " & _
@@ -928,8 +928,8 @@ Public Class clsEx_GenericGLS_Detail
                 ' --------------------------------------------------------------
                 loCmd.CommandText = "SELECT aPa.Id FROM aRc " & _
                                     "INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-                                    "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & _
-                                    " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                    "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                                    " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                     " AND aPa.Status = " & _
                                     CInt(cEnum.RecStatus.Active) & _
                                     " ORDER BY aPa.PayDate, aRc.ListPosition"
@@ -1218,6 +1218,8 @@ Public Class clsEx_GenericGLS_Detail
             ' Runs on success and on failure, so the report gets whatever missing accounts were
             ' gathered before any error.
             mu_Log.MissingAL = ao_Ex.MissingAccountAL
+
+            If loWrite IsNot Nothing Then loWrite.Close()
 
         End Try
 
