@@ -23,7 +23,7 @@ Public Class clsEx_GenericGLS_Summary
     Dim li_Item_A As Integer
     Dim li_Item_B As Integer
     Dim lal_Pay As New ArrayList
-    Dim lo_SW As System.IO.StreamWriter
+    Dim lo_SW As System.IO.StreamWriter = Nothing
     Dim ls_Date As String
 
     Dim lo_PyX As clsRpTax.PyAddupType
@@ -78,8 +78,8 @@ Public Class clsEx_GenericGLS_Summary
         ' DISTINCT yields each pending pay date once. Each date is then added up on its own.
         lo_Command.CommandText = "SELECT DISTINCT PayDate " & _
           "FROM aPy " & _
-          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-            " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+            " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
             " AND Status = " & ModCkResults.PayStatus.kPending
 
         lo_Row = lo_Command.ExecuteReader
@@ -194,8 +194,8 @@ Public Class clsEx_GenericGLS_Summary
         lo_Command.CommandText = "SELECT DISTINCT DateOfPayment " & _
           "FROM aCoDpo " & _
           "INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-            " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+            " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
             " AND aPmt.Status = " & ModCkResults.PaymentStatus.kPending & _
             " AND TaxDed = " & cEnum.TaxDed.Taxes
 
@@ -282,8 +282,8 @@ Public Class clsEx_GenericGLS_Summary
         ' once in each section, and each section keeps only its own kind.
         lo_Command.CommandText = "SELECT DISTINCT DateOfPayment " & _
           "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-            " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+            " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
             " AND aPmt.Status = " & ModCkResults.PaymentStatus.kPending & _
             " AND TaxDed = " & cEnum.TaxDed.Deductions
 
@@ -361,8 +361,8 @@ Public Class clsEx_GenericGLS_Summary
         lal_Pay = New ArrayList
         lo_Command.CommandText = "SELECT DISTINCT PayDate " & _
           "FROM aPa " & _
-          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & _
-            " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+            " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
             " AND Status = " & ModCkResults.PayStatus.kPending
 
         lo_Row = lo_Command.ExecuteReader
@@ -479,6 +479,10 @@ Public Class clsEx_GenericGLS_Summary
       mu_Log.MissingAL = ao_Ex.MissingAccountAL
 
       Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+
+      If lo_SW IsNot Nothing Then
+        lo_SW.Close()
+      End If
     End Try
   End Sub
 
