@@ -309,6 +309,9 @@ TerminateRoutine:
 			' This runs on success and on failure, so the report always shows whatever gaps were
 			' found.
 			mu_Log.MissingAL = ao_Ex.MissingAccountAL
+			If Not IsNothing(lu_SW) Then
+				lu_SW.Close()
+			End If
 		End Try
 
 	End Sub
