@@ -98,16 +98,20 @@ Public Class clsEx_P21_Acclaim
             Dim lo_Rdr As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader
             Dim li_Id As Integer
             Dim ls_Buffer As String
+            Try
             While lo_Rdr.Read
                 li_Id = CInt(lo_Rdr("Id"))
                 ' Rows come in Id order, so each new Id is above the current upper bound and gets
                 ' a fresh clsJob. The array grows to the Id itself, so slots are indexed by job
-                ' Id. The loops below walk every slot from 1 to the upper bound, so each Id in
-                ' that range needs a row here. A row whose Id is not above the upper bound, such
-                ' as a repeated Id, only rewrites the Abbreviation of the existing slot.
+                ' Id. The loops below walk every slot from 1 to the upper bound, so any Id skipped
+                ' in that range also gets an empty clsJob. A row whose Id is not above the upper
+                ' bound, such as a repeated Id, only rewrites the Abbreviation of the existing slot.
                 If li_Id > lu_j.GetUpperBound(0) Then
+                    Dim li_From As Integer = lu_j.GetUpperBound(0) + 1
                     ReDim Preserve lu_j(li_Id)
-                    lu_j(li_Id) = New clsJob
+                    For li_Fill As Integer = li_From To li_Id
+                        lu_j(li_Fill) = New clsJob
+                    Next
                 End If
                 ' This forces every abbreviation to exactly two characters, the width of its slot
                 ' at columns 6-7 of each record. For example, "7" becomes "07" and "ABC" becomes
@@ -115,8 +119,10 @@ Public Class clsEx_P21_Acclaim
                 ls_Buffer = CStr(lo_Rdr("Abbreviation")).PadLeft(2, "0"c)
                 lu_j(li_Id).Abbreviation = ls_Buffer.Substring(ls_Buffer.Length - 2)
             End While
+            Finally
             ' Closing here frees the command for the payroll and payment queries below.
             lo_Rdr.Close()
+            End Try
 
             ls_Buffer = ao_Ex.GetSetting("Branch Number", "1").PadLeft(2, "0"c)
             ' The Branch Number setting replaces job 1's abbreviation from the table. All non-job
@@ -135,7 +141,7 @@ Public Class clsEx_P21_Acclaim
                 'Get List of Checks Writen.
                 lo_Cmd.CommandText = "SELECT aPy.Id " & _
                                      "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-                                     "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                        " AND aPy.Status = " & CInt(ePyStatus.Posted).ToString & _
                                      " ORDER BY aPy.PayDate, aEm.ListPosition"
                 ' The query above keeps only posted checks whose pay date falls between the two
@@ -547,7 +553,7 @@ Public Class clsEx_P21_Acclaim
                 'Get List of Checks Writen.
                 lo_Cmd.CommandText = "SELECT aPmt.Id " & _
                                      "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                     "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                     "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                        " AND aCoDpo.TaxDed = " & CInt(coDpoLine.TaxDeposit).ToString & _
                                        " AND aPmt.Status = " & CInt(pmtStatus.Posted).ToString
                 ' This query has no ORDER BY, so deposits are written in whatever order the
@@ -716,7 +722,7 @@ Public Class clsEx_P21_Acclaim
                 'Get List of Checks Writen.
                 lo_Cmd.CommandText = "SELECT aPmt.Id " & _
                                      "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                     "WHERE DateOfPayment BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                     "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                        " AND aCoDpo.TaxDed = " & CInt(coDpoLine.DedPayment).ToString & _
                                        " AND aPmt.Status = " & CInt(pmtStatus.Posted).ToString
                 Dim lo_DA As New OleDb.OleDbDataAdapter(lo_Cmd)
@@ -876,7 +882,7 @@ Public Class clsEx_P21_Acclaim
                 'Get List of Checks Writen.
                 lo_Cmd.CommandText = "SELECT aPa.Id " & _
                                      "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-                                     "WHERE PayDate BETWEEN " & DTCHAR & CStr(ad_DateStart) & DTCHAR & " AND " & DTCHAR & CStr(ad_DateEnd) & DTCHAR & _
+                                     "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                        " AND aPa.Status = " & CInt(pmtStatus.Posted).ToString & _
                                      " ORDER BY aPa.PayDate, aRc.ListPosition"
                 Dim lo_DA As New OleDb.OleDbDataAdapter(lo_Cmd)
