@@ -52,13 +52,15 @@ Public Class clsEx_Quicken_QFX
         ' Cleared first so the log lists only the accounts missing from this run.
         ao_Ex.MissingAccountAL.Clear()
 
+        Dim Writer As System.IO.StreamWriter = Nothing
+
         Try
 
             'Export
             Dim ls_FileName As String = ao_Ex.GetSetting("Export File", "")
             ' Opening the writer replaces any existing file at this path; an empty path throws
             ' ArgumentException, which lands in the general Catch.
-            Dim Writer As New System.IO.StreamWriter(ls_FileName)
+            Writer = New System.IO.StreamWriter(ls_FileName)
 
 
             'HEADER
@@ -98,7 +100,7 @@ Public Class clsEx_Quicken_QFX
             Writer.WriteLine("<FID>12345")
             Writer.WriteLine("</FI>")
             Writer.WriteLine("<INTU.BID>12345")
-            Writer.WriteLine("<INDU.USERID>12345")
+            Writer.WriteLine("<INTU.USERID>12345")
             Writer.WriteLine("</SONRS>")
             Writer.WriteLine("</SIGNONMSGSRSV1>")
 
@@ -201,6 +203,8 @@ Public Class clsEx_Quicken_QFX
             mu_Log.Reason = ex.Message
 
         Finally
+
+            If Writer IsNot Nothing Then Writer.Close()
 
             'Add Missing Accounts
             mu_Log.MissingAL = ao_Ex.MissingAccountAL
