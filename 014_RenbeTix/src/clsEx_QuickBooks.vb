@@ -60,10 +60,10 @@ Public Class clsEx_QuickBooks
 
       ls_CheckOption = ao_Ex.GetSetting("Check Number Option", "Existing")
 
-      ' The counter array is sized to the highest active check account Id, so each account can
+      ' The counter array is sized to the highest check account Id, so each account can
       ' index its own slot directly. ReDim without Preserve is harmless here because every slot is
       ' loaded from settings just below.
-      lo_Cmd.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & CInt(cEnum.Status.Active)
+      lo_Cmd.CommandText = "SELECT Id FROM aCkAct"
       lo_Dr = lo_Cmd.ExecuteReader
       Do While lo_Dr.Read
          li_Tmp = CInt(lo_Dr("Id"))
@@ -134,7 +134,7 @@ Public Class clsEx_QuickBooks
             ' several journal entries.
             lo_Cmd.CommandText = "SELECT aPy.Id " & _
                                  "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-                                 "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+                                 "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " " & _
                                  "ORDER BY aPy.PayDate, aEm.ListPosition"
 
             lo_Da = New OleDb.OleDbDataAdapter
@@ -160,7 +160,7 @@ Public Class clsEx_QuickBooks
                   '- write the tax liabilities to the stream
                   PyExportCompany(lo_StreamWriter, ao_Ex, ld_Tmp, lac_CoTaxes)
                   'clear tab
-                  Array.Clear(lac_CoTaxes, 0, 280)
+                  Array.Clear(lac_CoTaxes, 0, lac_CoTaxes.Length)
                End If
                ld_Tmp = lo_Py.PayDate
 
@@ -223,7 +223,7 @@ Public Class clsEx_QuickBooks
                         Case "To Be Printed"
                            ls_StreamText = ls_StreamText & " " & vbTab & "Y" & vbTab
                         Case Else
-                           ' lo_Py.IdCkAct must not exceed the highest active check account Id
+                           ' lo_Py.IdCkAct must not exceed the highest check account Id
                            ' found above, or the array index is out of range.
                            lo_Py.CheckNumber = lai_NextCheck(lo_Py.IdCkAct)
                            lo_Py.SaveCheckNumber()
@@ -344,7 +344,7 @@ Public Class clsEx_QuickBooks
 
             lo_Cmd.CommandText = "SELECT aPmt.Id " & _
                                  "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                 "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                                 "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                  " AND aCoDpo.TaxDed = " & CInt(cEnum.DpoType.Tax)
 
             lo_Da = New OleDb.OleDbDataAdapter
@@ -409,12 +409,12 @@ Public Class clsEx_QuickBooks
                         Case "To Be Printed"
                            ls_StreamText = ls_StreamText & " " & vbTab & "Y" & vbTab
                         Case Else
-                           ' The counter is indexed by the deposit record's check account. This Id
-                           ' must not exceed the highest active check account Id.
-                           lo_Pay.CheckNumber = lai_NextCheck(lo_Pm.IdCkAct)
+                           ' The counter is indexed by the payment's check account. This Id
+                           ' must not exceed the highest check account Id.
+                           lo_Pay.CheckNumber = lai_NextCheck(lo_Pay.IdCkAct)
                            lo_Pay.SaveCheckNumber()
                            ls_StreamText = ls_StreamText & CStr(lo_Pay.CheckNumber) & vbTab & "N" & vbTab
-                           lai_NextCheck(lo_Pm.IdCkAct) += 1
+                           lai_NextCheck(lo_Pay.IdCkAct) += 1
                      End Select
 
                      ls_StreamText = ls_StreamText & lo_Pm.Payee & vbTab
@@ -495,7 +495,7 @@ Public Class clsEx_QuickBooks
 
             lo_Cmd.CommandText = "SELECT aPmt.Id " & _
                                  "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-                                 "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & _
+                                 "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
                                  " AND aCoDpo.TaxDed = " & CInt(cEnum.DpoType.Ded)
 
             lo_Da = New OleDb.OleDbDataAdapter
@@ -556,10 +556,10 @@ Public Class clsEx_QuickBooks
                         Case "To Be Printed"
                            ls_StreamText = ls_StreamText & " " & vbTab & "Y" & vbTab
                         Case Else
-                           lo_Pay.CheckNumber = lai_NextCheck(lo_Pm.IdCkAct)
+                           lo_Pay.CheckNumber = lai_NextCheck(lo_Pay.IdCkAct)
                            lo_Pay.SaveCheckNumber()
                            ls_StreamText = ls_StreamText & CStr(lo_Pay.CheckNumber) & vbTab & "N" & vbTab
-                           lai_NextCheck(lo_Pm.IdCkAct) += 1
+                           lai_NextCheck(lo_Pay.IdCkAct) += 1
                      End Select
 
                      ls_StreamText = ls_StreamText & lo_Pm.Payee & vbTab
@@ -639,7 +639,7 @@ Public Class clsEx_QuickBooks
             ' on it here.
             lo_Cmd.CommandText = "SELECT aPa.Id " & _
                                  "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-                                 "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " " & _
+                                 "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " " & _
                                  "ORDER BY aPa.PayDate, aRc.ListPosition"
 
             lo_Da = New OleDb.OleDbDataAdapter
@@ -822,6 +822,7 @@ Public Class clsEx_QuickBooks
          ' This always runs, so the report shows whatever missing accounts were gathered, even
          ' after an error.
          mu_Log.MissingAL = ao_Ex.MissingAccountAL
+         If lo_StreamWriter IsNot Nothing Then lo_StreamWriter.Close()
       End Try
 
    End Sub
