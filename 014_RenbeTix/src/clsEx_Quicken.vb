@@ -51,11 +51,12 @@ Public Class clsEx_Quicken
     ' Cleared so the missing-account list holds only what this run could not map.
     ao_Ex.MissingAccountAL.Clear()
 
+    Dim lo_File As IO.StreamWriter = Nothing
     Try
       Dim ls_FileName As String = ao_Ex.GetSetting("Export File", "")
       ' The constructor creates or overwrites the file at this path. An empty Export File setting
       ' makes it throw, and the general handler below records that as a file error.
-      Dim lo_File As New IO.StreamWriter(ls_FileName)
+      lo_File = New IO.StreamWriter(ls_FileName)
       ' Each record below is a block of coded lines: D date, T total, N check number, P payee, A
       ' address, L category, S/E/$ split account, memo and amount. A record ends with ^.
       lo_File.WriteLine("!Type:Bank")
@@ -66,7 +67,7 @@ Public Class clsEx_Quicken
         ' numbers follow that order.
         lo_cDB.CommandText = "SELECT aPy.Id " & _
           "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " & _
-          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND " & _
+          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
           "aPy.IdCkAct = " & li_IdCkAct & " AND aPy.Status = " & 1 & " " & _
           "ORDER BY aEm.ListPosition"
         Dim lo_DA As New OleDb.OleDbDataAdapter
@@ -130,6 +131,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.PayrollExpense, 1)
                 End If
                 lo_File.WriteLine("^")
+                lo_Py.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Department, _
@@ -140,6 +142,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpImportAccount, cEnum.ExFamily.Department, lo_Py.IdDp)
                 End If
                 lo_File.WriteLine("^")
+                lo_Py.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.ByCategory
                 ' The split lines are meant to add up to the T line. Example: with income of
                 ' 1000.00, deductions of 150.00 and net pay of 850.00, the splits -1000.00 and
@@ -243,7 +246,7 @@ Public Class clsEx_Quicken
         ' returns.
         lo_cDB.CommandText = "SELECT aPmt.Id " & _
           "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND " & _
+          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
           "aCoDpo.TaxDed = " & 1 & " AND " & _
           "aPmt.IdCkAct = " & li_IdCkAct & " AND aPmt.Status = " & 1
         Dim lo_DA As New OleDb.OleDbDataAdapter
@@ -297,6 +300,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.LiabilityAccount, cEnum.ExFamily.TaxDeposit, lo_Pmt.IdCoDpo)
                 End If
                 lo_File.WriteLine("^")
+                lo_Pmt.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.ByCategory
                 ' Every nonzero line is written negative under the Due family.
                 For Each lo_PmtLine As clsPmtLine In lo_Pmt.LineAL
@@ -345,7 +349,7 @@ Public Class clsEx_Quicken
         ' than LiabilityAccount.
         lo_cDB.CommandText = "SELECT aPmt.Id " & _
           "FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo " & _
-          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND " & _
+          "WHERE DateOfPayment BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
           "aCoDpo.TaxDed = " & 2 & " AND " & _
           "aPmt.IdCkAct = " & li_IdCkAct & " AND aPmt.Status = " & 1
         Dim lo_DA As New OleDb.OleDbDataAdapter
@@ -397,6 +401,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.ExpenseAccount, cEnum.ExFamily.TaxDeposit, lo_Pmt.IdCoDpo)
                 End If
                 lo_File.WriteLine("^")
+                lo_Pmt.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.ByCategory
                 For Each lo_PmtLine As clsPmtLine In lo_Pmt.LineAL
                   If lo_PmtLine.Amount <> 0 Then
@@ -442,7 +447,7 @@ Public Class clsEx_Quicken
         ' under OtherAccount.
         lo_cDB.CommandText = "SELECT aPa.Id " & _
           "FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc " & _
-          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart & DTCHAR & " AND " & DTCHAR & ad_DateEnd & DTCHAR & " AND " & _
+          "WHERE PayDate BETWEEN " & DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " & _
           "aPa.IdCkAct = " & li_IdCkAct & " AND aPa.Status = " & 1 & " " & _
           "ORDER BY aRc.ListPosition"
         Dim lo_DA As New OleDb.OleDbDataAdapter
@@ -496,6 +501,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.OtherAccount, cEnum.ExFamily.PayrollExpense, 1)
                 End If
                 lo_File.WriteLine("^")
+                lo_Pa.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.NetByDepartment
                 Dim ls_Account As String = ao_Ex.GetAccount(ao_Ex.Identifier, _
                                                             cEnumB.ExCategory.OtherAccount, cEnum.ExFamily.Department, _
@@ -506,6 +512,7 @@ Public Class clsEx_Quicken
                   ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.OtherAccount, cEnum.ExFamily.Department, lo_Pa.IdDp)
                 End If
                 lo_File.WriteLine("^")
+                lo_Pa.ThrowSwitch(cEnum.PySwitches.HasExported, True)
               Case cEnumB.ExModifier.ByCategory
                 For Each lo_Cmp As clsPaCmp In lo_Pa.CmpAL
                   If lo_Cmp.Amount <> 0 Then
@@ -590,6 +597,9 @@ Public Class clsEx_Quicken
       ' Runs even after a failure, so the report lists the accounts found missing up to that
       ' point.
       mu_Log.MissingAL = ao_Ex.MissingAccountAL
+      If lo_File IsNot Nothing Then
+        lo_File.Dispose()
+      End If
     End Try
 
   End Sub
