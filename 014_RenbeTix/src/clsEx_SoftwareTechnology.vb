@@ -25,7 +25,7 @@ Public Class clsEx_SoftwareTechnology
     Dim li_NextCkNumber As Integer
     Dim li_IdCkAct As Integer
     ' Holds the next check number for each check account, indexed by the account Id. The item's
-    ' IdCkAct must not be above the highest active account Id, because the array is only sized
+    ' IdCkAct must not be above the highest account Id, because the array is only sized
     ' that far.
     Dim lai_NextCkNumber(0) As Integer
     Dim li_Count As Integer
@@ -58,7 +58,7 @@ Public Class clsEx_SoftwareTechnology
     ls_Option = ao_Ex.GetSetting("Check Number Option", "Existing")
     li_NextCkNumber = CInt(ao_Ex.GetSetting("Next Check Number", "0"))
 
-    lo_Cm.CommandText = "SELECT Id FROM aCkAct WHERE Status = " & CStr(cEnum.StatusType.cActive)
+    lo_Cm.CommandText = "SELECT Id FROM aCkAct"
     lo_Dr = lo_Cm.ExecuteReader
 
     Do While lo_Dr.Read
@@ -115,8 +115,8 @@ Public Class clsEx_SoftwareTechnology
         ' Dates are placed in the SQL between DTCHAR marks. BETWEEN includes both the start and
         ' end dates.
         lo_Cm.CommandText = "SELECT aPy.Id FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm WHERE PayDate BETWEEN " &
-                                                                          DTCHAR & ad_DateStart & DTCHAR & " AND " &
-                                                                          DTCHAR & ad_DateEnd & DTCHAR &
+                                                                          DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " &
+                                                                          DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR &
                                                                           " AND aPy.Status = " & CStr(cEnum.StatusType.cActive) &
                                                                           " ORDER BY aEm.ListPosition"
         lo_Da = New OleDbDataAdapter
@@ -276,8 +276,8 @@ Public Class clsEx_SoftwareTechnology
       If CBool(ao_Ex.GetSetting("Include Tax Deposits", "0")) Then
         mu_Log.IsPmtTaxActive = True
         lo_Cm.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " &
-                                                                      DTCHAR & ad_DateStart & DTCHAR & " AND " &
-                                                                      DTCHAR & ad_DateEnd & DTCHAR &
+                                                                      DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " &
+                                                                      DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR &
                                                                       " AND aCoDpo.TaxDed = " & CInt(cEnum.DepositType.cDpTax) &
                                                                       " AND aPmt.Status = " & CStr(cEnum.StatusType.cActive)
         lo_Da = New OleDbDataAdapter
@@ -371,8 +371,8 @@ Public Class clsEx_SoftwareTechnology
       If CBool(ao_Ex.GetSetting("Include Deduction Payments", "0")) Then
         mu_Log.IsPmtDedActive = True
         lo_Cm.CommandText = "SELECT aPmt.Id FROM aCoDpo INNER JOIN aPmt ON aCoDpo.Id = aPmt.IdCoDpo WHERE DateOfPayment BETWEEN " &
-                                                                        DTCHAR & ad_DateStart & DTCHAR & " AND " &
-                                                                        DTCHAR & ad_DateEnd & DTCHAR &
+                                                                        DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " &
+                                                                        DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR &
                                                                         " AND aCoDpo.TaxDed = " & CInt(cEnum.DepositType.cDpWithheld) &
                                                                         " AND aPmt.Status = " & CStr(cEnum.StatusType.cActive)
         lo_Da = New OleDbDataAdapter
@@ -466,8 +466,8 @@ Public Class clsEx_SoftwareTechnology
         ' Rows are ordered by pay date and then contractor list position. Payroll is ordered by
         ' employee list position only.
         lo_Cm.CommandText = "SELECT aPa.Id FROM aRc INNER JOIN aPa ON aRc.Id = aPa.IdRc WHERE PayDate BETWEEN " &
-                                                                      DTCHAR & ad_DateStart & DTCHAR & " AND " &
-                                                                      DTCHAR & ad_DateEnd & DTCHAR &
+                                                                      DTCHAR & ad_DateStart.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & " AND " &
+                                                                      DTCHAR & ad_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR &
                                                                       " AND aPa.Status = " & CStr(cEnum.StatusType.cActive) &
                                                                       " ORDER BY aPa.PayDate, aRc.ListPosition"
         lo_Da = New OleDbDataAdapter
@@ -578,7 +578,7 @@ Public Class clsEx_SoftwareTechnology
       ' on.
       lo_Sw.Close()
 
-      ' Saves one setting for every index from 0 to the highest active Id, including indexes
+      ' Saves one setting for every index from 0 to the highest Id, including indexes
       ' that have no account.
       For li_Count = 0 To lai_NextCkNumber.GetUpperBound(0)
         ao_Ex.SaveSetting("Next Check Number: " & li_Count, CStr(lai_NextCkNumber(li_Count)))
@@ -609,6 +609,9 @@ Public Class clsEx_SoftwareTechnology
       ' Set in every outcome, including errors, so the report shows the missing items found
       ' before a failure.
       mu_Log.MissingAL = ao_Ex.MissingAccountAL
+      If lo_Sw IsNot Nothing Then
+        lo_Sw.Close()
+      End If
     End Try
   End Sub
 
