@@ -107,6 +107,10 @@ Public Class clsIm
           loReport.SimpleMsg &= "Unable to open the file." & ControlChars.CrLf & ControlChars.CrLf
           loReport.SimpleMsg &= "The file may not be a valid XML file."
           lb_OpenError = True
+        Finally
+          If lo_TextReader IsNot Nothing Then
+            lo_TextReader.Close()
+          End If
         End Try
       End If
 
@@ -175,6 +179,10 @@ Public Class clsIm
         loReport.SimpleMsg &= "Unable to open the file." & ControlChars.CrLf & ControlChars.CrLf
         loReport.SimpleMsg &= "The file may not be a valid XML file."
         lb_OpenError = True
+      Finally
+        If lo_TextReader IsNot Nothing Then
+          lo_TextReader.Close()
+        End If
       End Try
     End If
 
@@ -233,6 +241,10 @@ Public Class clsIm
         loReport.SimpleMsg &= "Unable to open the file." & ControlChars.CrLf & ControlChars.CrLf
         loReport.SimpleMsg &= "The file may not be a valid XML file."
         lb_OpenError = True
+      Finally
+        If lo_TextReader IsNot Nothing Then
+          lo_TextReader.Close()
+        End If
       End Try
     End If
 
