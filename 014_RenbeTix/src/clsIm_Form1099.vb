@@ -80,7 +80,8 @@ Public Class clsIm_Form1099
             Exit Sub
         Else
             lo_FormNd = ao_Doc.SelectSingleNode("//MetaData")
-            ls_Data = lo_FormNd.SelectSingleNode("Version").InnerText
+            If Not IsNothing(lo_FormNd) Then lo_FormNd = lo_FormNd.SelectSingleNode("Version")
+            ls_Data = If(IsNothing(lo_FormNd), "", lo_FormNd.InnerText)
             ' This is a text comparison, not a numeric one: "0.9" is rejected, while "1.0" and
             ' "1.1" pass.
             If ls_Data < "1.0" Then
@@ -457,8 +458,8 @@ Public Class clsIm_Form1099
                                             If lo_PaCmp.Abbreviation.ToUpper = ls_Cmp Then
                                                 Select Case lo_PaCmp.Calculation
                                                     ' At recipient level, amounts go only to
-                                                    ' NonHourlySalary and HourlyPlusSalary items.
-                                                    Case cEnum.CmpCalculation.NonHourlySalary, cEnum.CmpCalculation.HourlyPlusSalary
+                                                    ' Variable and Fixed items, the kinds that carry an amount.
+                                                    Case cEnum.CmpCalculation.Variable, cEnum.CmpCalculation.Fixed
                                                         lo_PaCmp.Amount = lm_Amount
                                                     Case Else
                                                         ' ** With the exceptions noted above, all other pay calcs have no...amounts.
@@ -717,10 +718,10 @@ Public Class clsIm_Form1099
                                             For Each lo_PaJbCmp In lo_PaJb.JbCmpAL
                                                 If lo_PaJbCmp.Abbreviation.ToUpper = ls_Cmp Then
                                                     Select Case lo_PaJbCmp.Calculation
-                                                        ' Within a job, amounts are accepted for Hourly and
-                                                        ' NonHourlySalary calculations, which is a different
-                                                        ' pair from the recipient-level amount check.
-                                                        Case cEnum.CmpCalculation.Hourly, cEnum.CmpCalculation.NonHourlySalary
+                                                        ' Within a job, amounts are accepted for Variable and
+                                                        ' Fixed calculations, the same pair as the
+                                                        ' recipient-level amount check.
+                                                        Case cEnum.CmpCalculation.Variable, cEnum.CmpCalculation.Fixed
                                                             lo_PaJbCmp.Amount = lm_Amount
                                                         Case Else
                                                             ' ** With the exceptions noted above, all other pay calcs have no...amounts.
