@@ -122,6 +122,7 @@ Public Class clsIm_Legacy_PyAdvanced
         Dim lo_PyInc As clsPyInc
         Dim lo_PyJb As clsPyJb
         Dim lo_PyJbInc As clsPyJbInc
+        Dim lo_FedAL As ArrayList
         Dim ls_Test As String
         Dim li_Ws As Integer
 
@@ -313,7 +314,7 @@ Public Class clsIm_Legacy_PyAdvanced
 
                     For li_Rs = 1 To li_RecCount
                         FileGet(li_File, lv_PyAdvanced, li_Rs)
-                        If lv_PyAdvanced.Active = "V" And lv_PyAdvanced.SSAN = la_Employees(li_Et).SSAN.Trim Then
+                        If lv_PyAdvanced.Active = "V" And lv_PyAdvanced.SSAN.Trim = la_Employees(li_Et).SSAN.Trim Then
 
                             For li_Inc = 0 To 7
                                 Select Case li_Inc
@@ -447,7 +448,7 @@ Public Class clsIm_Legacy_PyAdvanced
             If lv_PyAdvanced.Active = "V" Then
                 ' SSANs in the array are unique, so at most one entry matches without an Exit For.
                 For li_Et = 1 To la_Employees.GetUpperBound(0)
-                    If lv_PyAdvanced.SSAN = la_Employees(li_Et).SSAN.Trim Then
+                    If lv_PyAdvanced.SSAN.Trim = la_Employees(li_Et).SSAN.Trim Then
                         If la_Employees(li_Et).IsValid = False Then
                             ' Setting the record back to "A" lets it be imported on a later run
                             ' once its employee's data is corrected.
@@ -532,12 +533,13 @@ Public Class clsIm_Legacy_PyAdvanced
                 lbo_Valid2 = False
                 For li_Rs = 1 To li_RecCount
                     FileGet(li_File, lv_PyAdvanced, li_Rs)
-                    If lv_PyAdvanced.SSAN = la_Employees(li_Et).SSAN.Trim Then
+                    If lv_PyAdvanced.Active = "V" And lv_PyAdvanced.SSAN.Trim = la_Employees(li_Et).SSAN.Trim Then
                         If lbo_Valid2 = False Then
                             lo_Py = New clsPy(md_PayDate, md_Beginning, md_Ending, la_Employees(li_Et).Id)
                             lo_Py.IdDp = la_Employees(li_Et).IdDp
                             lo_Py.PayByJob = la_Employees(li_Et).IsPayByJob
                             lbo_Valid2 = True
+                            lo_FedAL = New ArrayList
                         End If
                         If la_Employees(li_Et).IsPayByJob = True Then
                             ' One job entry is created per record for employees paid by job. Each
@@ -793,11 +795,15 @@ Public Class clsIm_Legacy_PyAdvanced
                                             End If
                                             lo_PyInc.Hours += li_Hours '<-- li_Hours could contain a flat rather than hours
                                         Case Else
-                                            ' The amount is replaced, not added. When several
-                                            ' records feed the same income, the last matching
-                                            ' record's value remains. The pay-by-job branch adds
-                                            ' instead.
-                                            lo_PyInc.Amount = li_Hours
+                                            ' The first record that feeds an income replaces its
+                                            ' starting amount. Later records add to it, as in the
+                                            ' pay-by-job branch.
+                                            If lo_FedAL.Contains(lo_PyInc) Then
+                                                lo_PyInc.Amount += li_Hours
+                                            Else
+                                                lo_PyInc.Amount = li_Hours
+                                                lo_FedAL.Add(lo_PyInc)
+                                            End If
                                     End Select
                                 End If
                             Next
