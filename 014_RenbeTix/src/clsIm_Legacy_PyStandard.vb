@@ -251,7 +251,7 @@ Public Class clsIm_Legacy_PyStandard
           If (ma_Em(ln_Em).IsValid And ma_Em(ln_Em).RecordCount > 0 And Not ma_Em(ln_Em).IsPayByJob) Then
             For ln_RecNbr = 1 To ln_Cnt
               FileGet(ls_IdxFileNbr, lr_Data, ln_RecNbr)
-              If lr_Data.Active = "V" And lr_Data.SSAN = ma_Em(ln_Em).SSAN.Trim Then
+              If lr_Data.Active = "V" And lr_Data.SSAN.Trim = ma_Em(ln_Em).SSAN.Trim Then
                 Dim ln_Hours As Decimal
                 Dim ln_Rate As Decimal
 
@@ -321,7 +321,7 @@ Public Class clsIm_Legacy_PyStandard
         FileGet(ls_IdxFileNbr, lr_Data, ln_RecNbr)
         If lr_Data.Active = "V" Then
           For ln_Em = 1 To ma_Em.GetUpperBound(0)
-            If lr_Data.SSAN = ma_Em(ln_Em).SSAN.Trim Then
+            If lr_Data.SSAN.Trim = ma_Em(ln_Em).SSAN.Trim Then
               If Not ma_Em(ln_Em).IsValid Then
                 lr_Data.Active = "A"
                 FilePut(ls_IdxFileNbr, lr_Data, ln_RecNbr)
@@ -395,9 +395,10 @@ Public Class clsIm_Legacy_PyStandard
           ll_FoundEm = False
           For ln_RecNbr = 1 To ln_Cnt
             FileGet(ls_IdxFileNbr, lr_Data, ln_RecNbr)
-            If lr_Data.Active = "V" And lr_Data.SSAN = ma_Em(ln_Em).SSAN.Trim Then
+            If lr_Data.Active = "V" And lr_Data.SSAN.Trim = ma_Em(ln_Em).SSAN.Trim Then
               ' One clsPy per employee, built from that employee's first V record. Every other V
               ' record adds to the same entry.
+              Dim ll_FirstRec As Boolean = Not ll_FoundEm
               If Not ll_FoundEm Then
                 lv_Em = New clsPy(Me.md_PayDate, Me.md_Beginning, Me.md_Ending, ma_Em(ln_Em).Id)
                 lv_Em.IdDp = ma_Em(ln_Em).IdDp
@@ -449,8 +450,8 @@ Public Class clsIm_Legacy_PyStandard
                 lv_EmJb.Calculate()
                 lv_Em.JbAL.Add(lv_EmJb)
               Else
-                ' Hours here are assigned, not added. With several V records, the income lines
-                ' keep the values from the last record read.
+                ' The first V record's hours replace the income lines' hours. Every later V record
+                ' adds its hours to them.
                 For Each lv_EmInc In lv_Em.IncAL
                   If lv_EmInc.Anchor = Support.cEnum.IncAnchor.Regular Then
                     Dim ln_Rate As Decimal
@@ -466,7 +467,7 @@ Public Class clsIm_Legacy_PyStandard
                       ln_Hours = 0
                     End If
                     If ln_Rate <> 0 Then lv_EmInc.Rate = ln_Rate
-                    lv_EmInc.Hours = ln_Hours
+                    If ll_FirstRec Then lv_EmInc.Hours = ln_Hours Else lv_EmInc.Hours += ln_Hours
                   ElseIf lv_EmInc.Anchor = Support.cEnum.IncAnchor.Overtime Then
                     Dim ln_Rate As Decimal
                     Dim ln_Hours As Decimal
@@ -481,7 +482,7 @@ Public Class clsIm_Legacy_PyStandard
                       ln_Hours = 0
                     End If
                     If ln_Rate <> 0 Then lv_EmInc.Rate = ln_Rate
-                    lv_EmInc.Hours = ln_Hours
+                    If ll_FirstRec Then lv_EmInc.Hours = ln_Hours Else lv_EmInc.Hours += ln_Hours
                   End If
                 Next lv_EmInc
               End If
