@@ -98,8 +98,14 @@ Public Class clsIm_Payroll
       Exit Sub
     End If
 
-    ' Precondition: MetaData has a Version child. The text is compared as a string, so "0.9" is
-    ' rejected while "1.0" and "2.0" pass.
+    ' A MetaData element without a Version child is reported as a schema error. The text is
+    ' compared as a string, so "0.9" is rejected while "1.0" and "2.0" pass.
+    If IsNothing(le_Node.SelectSingleNode("Version")) Then
+      mu_Log.SimpleMsgOnly = True
+      mu_Log.SimpleMsg = "The import file does not conform to the schema.  The Version element is missing."
+      Cursor.Current = Cursors.Default
+      Exit Sub
+    End If
     lc_Value = le_Node.SelectSingleNode("Version").InnerText   'Given the version required of the XML as "1.0"
     If lc_Value < "1.0" Then
       mu_Log.SimpleMsgOnly = True
@@ -869,15 +875,28 @@ Public Class clsIm_Payroll
           If IsNothing(le_Node1.SelectSingleNode("Leave_Used_DateStarted")) Then
             ' A missing start or end date is stored as 1/1/1753.
             ld_From = #1/1/1753#
+          ElseIf Not IsDate(le_Node1.SelectSingleNode("Leave_Used_DateStarted").InnerText) Then
+            lr_LogEntry = New clsRpMC_ImLog.ImLogMsgType
+            lr_LogEntry.EntryType = clsRpMC_ImLog.ImLogEntryType.Record
+            lr_LogEntry.RecNum = li_PayCount
+            lr_LogEntry.Verbiage = "Error: (" & le_SSN & "): Invalid start date for: " & lc_Abbrev
+            mu_Log.MsgAL.Add(lr_LogEntry)
+            lb_Skip = True
           Else
-            ' Unlike BeginningDate, this text is not tested with IsDate. The implicit conversion
-            ' requires a valid date.
+            ' The text is converted to Date only after IsDate accepted it.
             ld_From = le_Node1.SelectSingleNode("Leave_Used_DateStarted").InnerText
           End If
 
           'Get the ending dates
           If IsNothing(le_Node1.SelectSingleNode("Leave_Used_DateEnded")) Then
             ld_Thru = #1/1/1753#
+          ElseIf Not IsDate(le_Node1.SelectSingleNode("Leave_Used_DateEnded").InnerText) Then
+            lr_LogEntry = New clsRpMC_ImLog.ImLogMsgType
+            lr_LogEntry.EntryType = clsRpMC_ImLog.ImLogEntryType.Record
+            lr_LogEntry.RecNum = li_PayCount
+            lr_LogEntry.Verbiage = "Error: (" & le_SSN & "): Invalid end date for: " & lc_Abbrev
+            mu_Log.MsgAL.Add(lr_LogEntry)
+            lb_Skip = True
           Else
             ld_Thru = le_Node1.SelectSingleNode("Leave_Used_DateEnded").InnerText
           End If
