@@ -76,7 +76,8 @@ Public Class clsIm_Timesheet
 
         '   Check the version number
         lo_MetaNode = ao_Doc.SelectSingleNode("//MetaData")
-        ls_Ver = lo_MetaNode.SelectSingleNode("Version").InnerText
+        If Not IsNothing(lo_MetaNode) Then lo_MetaNode = lo_MetaNode.SelectSingleNode("Version")
+        ls_Ver = If(IsNothing(lo_MetaNode), "", lo_MetaNode.InnerText)
         ' This compares strings, not numbers. Any version text that sorts at or after "1.0" under
         ' the file's Option Compare setting is accepted.
         If ls_Ver < "1.0" Then
@@ -210,9 +211,19 @@ Public Class clsIm_Timesheet
                         mu_Log.MsgAL.Add(lu_Msg)
                         lb_Error = True
                         li_TmSkipped += 1
+                    ElseIf Not IsDate(lo_Node.SelectSingleNode("Date").InnerText) Then
+                        lu_Msg = New clsRpMC_ImLog.ImLogMsgType
+                        With lu_Msg
+                            .EntryType = clsRpMC_ImLog.ImLogEntryType.Record
+                            .RecNum = li_RecCount
+                            .Verbiage = "Error: (" & ls_Ssan & "): Invalid date."
+                        End With
+                        mu_Log.MsgAL.Add(lu_Msg)
+                        lb_Error = True
+                        li_TmSkipped += 1
                     Else
                         ' The implicit conversion follows the current culture's date format.
-                        ' Unlike job entries, this path has no IsDate check first.
+                        ' The IsDate check above follows the same culture.
                         ld_PunchIn = lo_Node.SelectSingleNode("Date").InnerText
 
                         '-------------------------------------------------------------------
@@ -300,6 +311,16 @@ Public Class clsIm_Timesheet
                             .EntryType = clsRpMC_ImLog.ImLogEntryType.Record
                             .RecNum = li_RecCount
                             .Verbiage = "Error: (" & ls_Ssan & "): Date missing from record."
+                        End With
+                        mu_Log.MsgAL.Add(lu_Msg)
+                        lb_Error = True
+                        li_TmSkipped += 1
+                    ElseIf Not IsDate(lo_Node.SelectSingleNode("Date").InnerText) Then
+                        lu_Msg = New clsRpMC_ImLog.ImLogMsgType
+                        With lu_Msg
+                            .EntryType = clsRpMC_ImLog.ImLogEntryType.Record
+                            .RecNum = li_RecCount
+                            .Verbiage = "Error: (" & ls_Ssan & "): Invalid date."
                         End With
                         mu_Log.MsgAL.Add(lu_Msg)
                         lb_Error = True
@@ -420,6 +441,16 @@ Public Class clsIm_Timesheet
                             .EntryType = clsRpMC_ImLog.ImLogEntryType.Record
                             .RecNum = li_RecCount
                             .Verbiage = "Error: (" & ls_Ssan & "): Date missing from record."
+                        End With
+                        mu_Log.MsgAL.Add(lu_Msg)
+                        lb_Error = True
+                        li_TmSkipped += 1
+                    ElseIf Not IsDate(lo_Node.SelectSingleNode("Date").InnerText) Then
+                        lu_Msg = New clsRpMC_ImLog.ImLogMsgType
+                        With lu_Msg
+                            .EntryType = clsRpMC_ImLog.ImLogEntryType.Record
+                            .RecNum = li_RecCount
+                            .Verbiage = "Error: (" & ls_Ssan & "): Invalid date."
                         End With
                         mu_Log.MsgAL.Add(lu_Msg)
                         lb_Error = True
@@ -630,6 +661,8 @@ Public Class clsIm_Timesheet
                             lo_TmAL.Add(lo_Tm)
 
                             li_TmProcessed += 1
+                        Else
+                            li_TmSkipped += 1
                         End If
                     ElseIf Not IsNothing(lo_BaseNode.SelectSingleNode("Income_NonHourly")) Then
                         '-------------------------------------------------------------------
@@ -649,6 +682,8 @@ Public Class clsIm_Timesheet
                             lo_TmAL.Add(lo_Tm)
 
                             li_TmProcessed += 1
+                        Else
+                            li_TmSkipped += 1
                         End If
                     Else
                         '-------------------------------------------------------------------
