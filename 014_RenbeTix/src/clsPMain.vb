@@ -152,7 +152,8 @@ Partial Public Class clsPMain
 
                 Else
                     le_CoMode = ls_Command.Substring(ls_Command.IndexOf("/USER") + 6)
-                    go_User = New RenbeTix.Common.cUser(CInt(le_CoMode), go_Program.Connection)
+                    If le_CoMode.IndexOf(" /") <> -1 Then le_CoMode = le_CoMode.Substring(0, le_CoMode.IndexOf(" /"))
+                    go_User = New RenbeTix.Common.cUser(CInt(le_CoMode.Trim()), go_Program.Connection)
                 End If
         End Select
 
@@ -177,6 +178,7 @@ Partial Public Class clsPMain
         ' Open the last company used or Create new if no companies exist
         If ls_Command.IndexOf("/OPEN") <> -1 Then
             ls_CompanyName = ls_Command.Substring(ls_Command.IndexOf("/OPEN") + 6)
+            If ls_CompanyName.IndexOf(" /") <> -1 Then ls_CompanyName = ls_CompanyName.Substring(0, ls_CompanyName.IndexOf(" /"))
             ls_CompanyName = ls_CompanyName.Replace("""", "")
             clsCMain.OpenCompany(Support.cEnumB.OpenCoCaller.CommandLine, 0, ls_CompanyName)
         Else
