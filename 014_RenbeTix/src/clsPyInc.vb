@@ -43,6 +43,7 @@ Friend Class clsPyInc
 
         lo_Reader = lo_Command.ExecuteReader
 
+        Try
         ' Read's result is not checked. An id with no matching row makes the Item reads below
         ' throw.
         lo_Reader.Read()
@@ -89,7 +90,9 @@ Friend Class clsPyInc
         Me.mi_Index = 0
 
 
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
 
     End Sub
 
