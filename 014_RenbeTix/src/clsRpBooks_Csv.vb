@@ -62,7 +62,7 @@ Public Class clsRpMC_MM1099Form4804
     ms_ContactEmail = ""
     ms_MediaNumber = ""
 
-    Dim lo_File As IO.StreamReader
+    Dim lo_File As IO.StreamReader = Nothing
     Dim ls_FileName As String = ""
     ' The path is a plain concatenation, so the Disk Drive setting must end with a separator; the
     ' defaults give A:\IRSTAX.
@@ -139,6 +139,8 @@ Public Class clsRpMC_MM1099Form4804
       lo_File.Close()
     Catch ex As Exception
       '    or it could not find file to open
+    Finally
+      If lo_File IsNot Nothing Then lo_File.Close()
     End Try
 
     System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -198,6 +200,7 @@ Public Class clsRpMC_MM1099Form4804
 
     ' The transmittal is always a single page.
     PArgs.HasMorePages = False
+    lb_Brush.Dispose()
 
   End Sub
 End Class
@@ -360,6 +363,8 @@ Public Class clsRpMC_ImLog
         Loop
       End If
     End With
+    lb_Brush.Dispose()
+    pen1.Dispose()
 
   End Sub
 
@@ -861,6 +866,8 @@ Public Class clsRpMC_GLDept_Setup
 
 
     End With
+    lb_Brush.Dispose()
+    pen1.Dispose()
   End Sub
 
 End Class
