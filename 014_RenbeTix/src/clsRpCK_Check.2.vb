@@ -477,7 +477,7 @@ Partial Public Class clsRpCK_Check
                                     If po_ElementItem.Identifier = cEnumB.CkElement.CkNoText Then
 
                                         ps_Text = "Check No. "
-                                        pf_AccountX -= PArgs.Graphics.MeasureString(ps_Text, po_DPFnt).Width
+                                        pf_AccountX -= PArgs.Graphics.MeasureString(ps_Text, po_LblsFnt).Width
 
                                         PArgs.Graphics.DrawString(ps_Text, po_LblsFnt, po_Black, pf_AccountX, pf_AccountY)
 
@@ -790,6 +790,10 @@ Partial Public Class clsRpCK_Check
                             po_SigBitmap.MakeTransparent(Color.White)
 
                             PArgs.Graphics.DrawImage(po_SigBitmap, pf_SalX, pf_SalY, 250 * pf_SigZoom, 50 * pf_SigZoom)
+
+                            po_SigBitmap.Dispose()
+                            pn_SigImage.Dispose()
+                            pn_SigStream.Dispose()
 
                         End If
 
@@ -1706,7 +1710,7 @@ Partial Public Class clsRpCK_Check
 
                                     For pi_Page = 0 To pa_AddressLines.GetUpperBound(0)
                                         If Len(pa_AddressLines(pi_Page)) > 0 Then
-                                            If pi_Page > 0 Then ps_Text += ", " 'If a component is missing, put in the comma but don't put it leading
+                                            If ps_Text.Length > 2 Then ps_Text += ", " 'If a component is missing, put in the comma but don't put it leading
                                             ps_Text += pa_AddressLines(pi_Page)
                                         End If
                                     Next
@@ -2799,7 +2803,7 @@ Partial Public Class clsRpCK_Check
 
                         Select Case mo_CkItem.Family
                             Case cEnumB.CkFamily.PayRoll
-                                If po_EmItem.DateEval <> #1/1/1753# Then
+                                If po_EmItem.RetireDateEligible <> #1/1/1753# Then
                                     ps_Text = Format(po_EmItem.RetireDateEligible, go_Company.DateFormat)
                                 Else
                                     ps_Text = ""
@@ -2822,7 +2826,7 @@ Partial Public Class clsRpCK_Check
 
                         Select Case mo_CkItem.Family
                             Case cEnumB.CkFamily.PayRoll
-                                If po_EmItem.DateEval <> #1/1/1753# Then
+                                If po_EmItem.RetireDateEnrollment <> #1/1/1753# Then
                                     ps_Text = Format(po_EmItem.RetireDateEnrollment, go_Company.DateFormat)
                                 Else
                                     ps_Text = ""
@@ -3368,6 +3372,8 @@ Partial Public Class clsRpCK_Check
 
                         Next
 
+                        po_Fnt.Dispose()
+
                     Case cEnumB.CkBlock.StubSection, cEnumB.CkBlock.WageTaxRightblock
 
                         ' On a Blank page, placeholder text marks where the stub content will
@@ -3417,6 +3423,10 @@ Partial Public Class clsRpCK_Check
             End If
 
         Next
+
+        po_Black.Dispose()
+        po_LightYellow.Dispose()
+        po_Pen.Dispose()
 
         ' No further pages. PrintDocument raises no more PrintPage events for this document, so
         ' one document prints one check.
