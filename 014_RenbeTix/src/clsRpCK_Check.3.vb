@@ -533,6 +533,7 @@ Partial Public Class clsRpCK_Check
       ' "[Other]" gathers every code that did not fit, with its hours, amount and YTD summed.
       ls_Text = "[Other]"
       PArgs.Graphics.DrawString(ls_Text, lfnt_Text, lbrh_Text, lint_ColX(0), ln_YLine)
+      ls_Text = ""
 
       If lb_ExistsCode Then
         ls_Text = VB.Format(ynd_CodeHrs, "0.00####")
@@ -586,6 +587,7 @@ Partial Public Class clsRpCK_Check
     ls_Text = "Totals:"
     ' The label is indented 10 units from the left column.
     PArgs.Graphics.DrawString(ls_Text, lfnt_Text, lbrh_Text, lint_ColX(0) + 10, ln_YLine)
+    ls_Text = ""
 
     If lb_ExistsCodeTot Then
       ls_Text = VB.Format(ynd_CodeHrsTot, "0.00####")
@@ -684,6 +686,9 @@ Partial Public Class clsRpCK_Check
       lo_DR.Close()
     End If
 
+    lbrh_Text.Dispose()
+    lprn_Line.Dispose()
+
 #End Region
 
   End Sub
@@ -716,6 +721,7 @@ Partial Public Class clsRpCK_Check
       ls_Text = "Leave Data Will Be Printed Here"
       PArgs.Graphics.DrawString(ls_Text, lfnt_Text, lbrh_Text, ar_X, ar_Y)
     End If
+    lbrh_Text.Dispose()
 
   End Sub
 #End Region
