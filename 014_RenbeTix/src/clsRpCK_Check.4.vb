@@ -329,6 +329,8 @@ Partial Public Class clsRpCK_Check
             Loop
             lao_Dr.Close()
         End If
+        lo_Brush.Dispose()
+        lao_Pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -403,6 +405,7 @@ Partial Public Class clsRpCK_Check
         ls_Data = ("Be Printed Here")
         PArgs.Graphics.DrawString(ls_Data, lao_Font, lo_Brush, _
              li_X(0), lf_Y)
+        lo_Brush.Dispose()
     End Sub
 #End Region
 
