@@ -93,9 +93,9 @@ Partial Public Class clsRpCK_Check
         PArgs.Graphics.DrawString(ls_Prt, lo_Font, lo_FontBrush, lr_X, lr_YIn)
         PArgs.Graphics.DrawLine(lo_Pen, la_XPrt(4) - 70, lr_YOut, la_XPrt(4), lr_YOut)
 
-        ' Line capacity of the section in font-height rows, header included. Storing the Single
-        ' quotient in an Integer rounds it rather than truncating, so 7.6 rows count as 8.
-        Dim li_MaxNumberLinesOnYear As Integer = (lr_SectionBottom - lr_YIn) / lo_Font.GetHeight(PArgs.Graphics)
+        ' Line capacity of the section in font-height rows, header included. The Single
+        ' quotient is truncated to whole rows, so 7.6 rows count as 7.
+        Dim li_MaxNumberLinesOnYear As Integer = CInt(Floor((lr_SectionBottom - lr_YIn) / lo_Font.GetHeight(PArgs.Graphics)))
         ' Starts at 2 to reserve the header row and the Totals row; each monetary year-to-date
         ' item adds one.
         Dim li_NumberCmpLinesCurrent As Integer = 2
@@ -421,6 +421,8 @@ Partial Public Class clsRpCK_Check
             End While
             lo_Reader.Close()
         End If
+        lo_FontBrush.Dispose()
+        lo_Pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -506,9 +508,9 @@ Partial Public Class clsRpCK_Check
         PArgs.Graphics.DrawString(ls_Prt, lo_Font, lo_FontBrush, lr_X, lr_YIn)
         PArgs.Graphics.DrawLine(lo_Pen, la_XPrt(2) - 70, lr_YOut, la_XPrt(2), lr_YOut)
 
-        ' Same rounding as the compensation section: the Single quotient is rounded, not
-        ' truncated, to an Integer.
-        Dim li_MaxNumberLinesOnYear As Integer = (lr_SectionBottom - lr_YIn) / lo_Font.GetHeight(PArgs.Graphics)
+        ' Same rounding as the compensation section: the Single quotient is truncated to
+        ' whole rows.
+        Dim li_MaxNumberLinesOnYear As Integer = CInt(Floor((lr_SectionBottom - lr_YIn) / lo_Font.GetHeight(PArgs.Graphics)))
 
 
         'find total for 'others
@@ -617,6 +619,8 @@ Partial Public Class clsRpCK_Check
         ls_Prt = Format(ldc_YtdTotal, "0.00")
         lr_X = la_XPrt(2) - PArgs.Graphics.MeasureString(ls_Prt, lo_Font).Width
         PArgs.Graphics.DrawString(ls_Prt, lo_Font, lo_FontBrush, lr_X, lr_YIn)
+        lo_FontBrush.Dispose()
+        lo_Pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -729,6 +733,7 @@ Partial Public Class clsRpCK_Check
         End Select
         ' "Memo: " prints even when the chosen text is empty.
         PArgs.Graphics.DrawString("Memo: " & ls_Prt, lo_Font, lo_FontBrush, ar_X, lr_YIn)
+        lo_FontBrush.Dispose()
     End Sub
 
 #End Region
