@@ -73,6 +73,7 @@ Partial Public Class clsRpCK_Check
 
         ' Draws whatever is left of the last line, which may be empty.
         PArgs.Graphics.DrawString(ls_Phrase, lo_Font, lo_Brush, ar_X, lf_Y)
+        lo_Brush.Dispose()
     End Sub
 #End Region
 
