@@ -74,8 +74,9 @@ Partial Public Class clsRpCK_Check
   End Sub
 
   Public Shared Function IsOKtoPrint() As System.Windows.Forms.DialogResult
-    Dim fmDlg As New frmCkPrintDialog(mo_CkItem.Family, mo_CkItem.CkData)
-    Return fmDlg.ShowDialog()
+    Using fmDlg As New frmCkPrintDialog(mo_CkItem.Family, mo_CkItem.CkData)
+      Return fmDlg.ShowDialog()
+    End Using
   End Function
 
 End Class
