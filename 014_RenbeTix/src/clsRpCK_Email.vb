@@ -152,11 +152,9 @@ Public Class clsRpCK_Email
         Select Case mo_CkItem.Family
           Case Sp00.CkFamily.Payroll
             If lb_AssignNumbers Then
-              ' The check number is written and saved before the send is attempted. MiscIntA only
-              ' moves after a successful send, so after a failure the next item is given the same
-              ' number.
+              ' The check number is written before the send is attempted, but it is saved only
+              ' after a successful send, which is also when MiscIntA moves.
               lo_Py.CheckNumber = go_RpController.MiscIntA
-              lo_Py.SaveCheckNumber()
             End If
             lo_MM.To = lo_Em.EMailAddress
             lo_MM.Subject = "Payroll Summary " & Format(lo_Py.PayDate, go_Company.DateFormat)
@@ -165,7 +163,6 @@ Public Class clsRpCK_Email
           Case Sp00.CkFamily.Form1099
             If lb_AssignNumbers Then
               lo_Pa.CheckNumber = go_RpController.MiscIntA
-              lo_Pa.SaveCheckNumber()
             End If
             lo_MM.To = lo_Rc.EMailAddress
             lo_MM.Subject = "Form 1099 Summary " & Format(lo_Pa.PayDate, go_Company.DateFormat)
@@ -174,7 +171,6 @@ Public Class clsRpCK_Email
           Case Sp00.CkFamily.Payment, Sp00.CkFamily.EFTPS
             If lb_AssignNumbers Then
               lo_Pmt.CheckNumber = go_RpController.MiscIntA
-              lo_Pmt.SaveCheckNumber()
             End If
             lo_MM.To = lo_CoDpo.EmailAddress
             lo_MM.Subject = "Payment Summary " & Format(lo_Pmt.DateOfPayment, go_Company.DateFormat)
@@ -219,6 +215,11 @@ Public Class clsRpCK_Email
         ' BitCheck reports option 2 set on CkAct.Options, numbers run downward; otherwise they run
         ' upward.
         If lb_AssignNumbers Then
+          Select Case mo_CkItem.Family
+            Case Sp00.CkFamily.Payroll : lo_Py.SaveCheckNumber()
+            Case Sp00.CkFamily.Form1099 : lo_Pa.SaveCheckNumber()
+            Case Sp00.CkFamily.Payment, Sp00.CkFamily.EFTPS : lo_Pmt.SaveCheckNumber()
+          End Select
           If Support.cGen.BitCheck(go_RpController.CkAct.Options, 2) Then
             ' reversing - Stepping down
             go_RpController.MiscIntA -= 1
@@ -682,7 +683,7 @@ Public Class clsRpCK_Email
           .Append(ls_Q & "<B><U>Memo</U></B></TD>" & ls_Eol)
           .Append("</TR>" & ls_Eol)
           .Append("<TR>" & ls_Eol)
-          .Append(ls_Q & lo_Memo & "</TD>" & ls_Eol)
+          .Append(ls_Q & CleanUp(lo_Memo) & "</TD>" & ls_Eol)
           .Append("</TR>" & ls_Eol)
           .Append("</TABLE>" & ls_Eol)
           .Append("<BR>" & ls_Eol)
@@ -700,7 +701,7 @@ Public Class clsRpCK_Email
         If lo_Memo.Length > 0 Then
           ' CRLF line breaks are converted to <br> so multi-line notes keep their breaks when
           ' shown as HTML.
-          lo_Memo = lo_Memo.Replace(vbCrLf, "<br>")
+          lo_Memo = CleanUp(lo_Memo).Replace(vbCrLf, "<br>")
           .Append(ls_TR)
           .Append("<TR>" & ls_Eol)
           .Append(ls_Q & "<B><U>Note</U></B></TD>" & ls_Eol)
@@ -1073,7 +1074,7 @@ Public Class clsRpCK_Email
           .Append(ls_Q & "<B><U>Memo</U></B></TD>" & ls_Eol)
           .Append("</TR>" & ls_Eol)
           .Append("<TR>" & ls_Eol)
-          .Append(ls_Q & lo_Memo & "</TD>" & ls_Eol)
+          .Append(ls_Q & CleanUp(lo_Memo) & "</TD>" & ls_Eol)
           .Append("</TR>" & ls_Eol)
           .Append("</TABLE>" & ls_Eol)
           .Append("<BR>" & ls_Eol)
@@ -1089,7 +1090,7 @@ Public Class clsRpCK_Email
           Case 3 : lo_Memo = clsRpCK_Check.GetTextFromFile(Sp00.CkFamily.Form1099, 0, "")
         End Select
         If lo_Memo.Length > 0 Then
-          lo_Memo = lo_Memo.Replace(vbCrLf, "<br>")
+          lo_Memo = CleanUp(lo_Memo).Replace(vbCrLf, "<br>")
           .Append(ls_TR)
           .Append("<TR>" & ls_Eol)
           .Append(ls_Q & "<B><U>Note</U></B></TD>" & ls_Eol)
@@ -1286,7 +1287,7 @@ Public Class clsRpCK_Email
         lo_SB.Append(ls_TR)
         lo_SB.Append("<TR>" & ls_Eol)
         lo_SB.Append(ls_C020 & "Memo: </TD>" & ls_Eol)
-        lo_SB.Append(ls_C80 & ls_Amount & "</TD>" & ls_Eol)
+        lo_SB.Append(ls_C80 & CleanUp(ls_Amount) & "</TD>" & ls_Eol)
         lo_SB.Append("</TR>" & ls_Eol)
         lo_SB.Append("</TABLE>" & ls_Eol)
         lo_SB.Append("<BR>" & ls_Eol)
@@ -1295,7 +1296,7 @@ Public Class clsRpCK_Email
     End If
 
     '-- Payment message
-    If CBool(go_Company.GetSetting("Summary Options", "Form 1099 Include Message", "0")) Then
+    If CBool(go_Company.GetSetting("Summary Options", "Payment Include Message", "0")) Then
 
       Select Case ao_CoDpo.MsgOption
 
@@ -1313,7 +1314,7 @@ Public Class clsRpCK_Email
       End Select
 
       If ls_Amount.Length > 0 Then
-        ls_Amount = ls_Amount.Replace(vbCrLf, "<br>")
+        ls_Amount = CleanUp(ls_Amount).Replace(vbCrLf, "<br>")
         lo_SB.Append(ls_TR)
         lo_SB.Append("<TR>" & ls_Eol)
         lo_SB.Append(ls_Q & "<B><U>Note</U></B></TD>" & ls_Eol)
@@ -1435,6 +1436,8 @@ Public Class clsRpCK_Email
         Exit Do
       End If
     Loop
+    lo_FontBrush.Dispose()
+    lo_Pen.Dispose()
   End Sub
 
 #End Region
