@@ -812,6 +812,7 @@ Public Class clsRpCK_Summary
           ' is already at 7.
           If mf_YTop > go_RpController.PageBottom - 75 Then
             PArgs.HasMorePages = True
+            mo_BB.Dispose() : mo_BP.Dispose() : mo_Cursor.Dispose()
             Exit Sub
           End If
         End If
@@ -885,10 +886,10 @@ Public Class clsRpCK_Summary
             If mf_YTop > go_RpController.PageBottom - 75 Then
               PArgs.HasMorePages = True
               mb_AllPrintedForPage = False
-              ' Stepping back one makes the next page start with the word handled last. In the
-              ' width-wrap case that word is the only thing left in ms_Line and has not yet been
-              ' drawn.
-              go_RpController.PrintIndexA -= 1
+              ' When ms_Line still holds a word, stepping back one makes the next page start with
+              ' the word handled last. In the width-wrap case that word is the only thing left in
+              ' ms_Line and has not yet been drawn.
+              If ms_Line <> "" Then go_RpController.PrintIndexA -= 1
               Exit For
             End If
           Next
@@ -899,6 +900,7 @@ Public Class clsRpCK_Summary
 
     End If
 
+    mo_BB.Dispose() : mo_BP.Dispose() : mo_Cursor.Dispose()
   End Sub
 
   ''' <summary>
@@ -1472,6 +1474,7 @@ Public Class clsRpCK_Summary
           ' On overflow the message section starts on the next page.
           If mf_YTop > go_RpController.PageBottom - 75 Then
             PArgs.HasMorePages = True
+            mo_BB.Dispose() : mo_BP.Dispose() : mo_Cursor.Dispose()
             Exit Sub
           End If
         End If
@@ -1526,12 +1529,12 @@ Public Class clsRpCK_Summary
               End If
               go_RpController.PrintIndexA += 1
             End If
-            ' When the page overflows, this steps back one word so the next page begins with the
-            ' word handled last.
+            ' When the page overflows and ms_Line still holds a word, this steps back one word so
+            ' the next page begins with the word handled last.
             If mf_YTop > go_RpController.PageBottom - 75 Then
               PArgs.HasMorePages = True
               mb_AllPrintedForPage = False
-              go_RpController.PrintIndexA -= 1
+              If ms_Line <> "" Then go_RpController.PrintIndexA -= 1
               Exit For
             End If
           Next
@@ -1541,6 +1544,7 @@ Public Class clsRpCK_Summary
 
     End If
 
+    mo_BB.Dispose() : mo_BP.Dispose() : mo_Cursor.Dispose()
   End Sub
 
   ''' <summary>
@@ -1578,7 +1582,7 @@ Public Class clsRpCK_Summary
     go_RpController.PageNumber += 1
     go_RpController.TotalPages += 1
     '-------------------------------------------------------------------------------------------
-    If Not go_RpController.IsDisplayed AndAlso go_Company.GetSetting("Summary Options", "Assign Numbers", "0") Then
+    If go_RpController.PrintIndexA = 0 AndAlso Not go_RpController.IsDisplayed AndAlso go_Company.GetSetting("Summary Options", "Assign Numbers", "0") Then
       lo_Pm.CheckNumber = go_RpController.MiscIntA
       lo_Pm.SaveCheckNumber()
       If BitCheck(go_RpController.CkAct.Options, CkActOp.CheckDescending) Then
@@ -1775,9 +1779,9 @@ Public Class clsRpCK_Summary
           If mf_YTop > go_RpController.PageBottom - 75 Then
             PArgs.HasMorePages = True
             mb_AllPrintedForPage = False
-            ' This steps back so the next page starts with the last word handled. In the
-            ' width-wrap case that word is still undrawn in ms_Line.
-            go_RpController.PrintIndexA -= 1
+            ' When ms_Line still holds a word, this steps back so the next page starts with the
+            ' last word handled. In the width-wrap case that word is still undrawn in ms_Line.
+            If ms_Line <> "" Then go_RpController.PrintIndexA -= 1
             Exit For
           End If
         Next
@@ -1785,6 +1789,7 @@ Public Class clsRpCK_Summary
       End If
     End If
 
+    mo_BB.Dispose() : mo_BP.Dispose()
   End Sub
 
 End Class
