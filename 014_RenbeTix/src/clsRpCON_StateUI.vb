@@ -51,15 +51,18 @@ Public Class clsRpCON_StateUI
         Else
           'Add data from Total Co
           'Since State is same, only adding Amount
-          For li_Row2 = 0 To lo_RpDataAL.Count - 1
+          For li_Row2 = 0 To Math.Min(lo_RpDataAL.Count, clsRpTX_StateUI.mo_RpDataAL.Count) - 1
             lu_RpData = CType(lo_RpDataAL(li_Row2), clsRpTX_StateUI.RpDataType)
-            ' Rows are matched by position, not by key: each company's list needs at least as many
-            ' rows as the consolidated list or the index throws, and extra rows are dropped.
+            ' Rows are matched by position, not by key: positions present in both lists are
+            ' summed, and rows past the end of the list are appended below.
             lu_RpData2 = CType(clsRpTX_StateUI.mo_RpDataAL(li_Row2), clsRpTX_StateUI.RpDataType)
             ' Only Amount is summed; all other fields stay as the company open on entry reported
             ' them.
             lu_RpData.Amount += lu_RpData2.Amount
             lo_RpDataAL(li_Row2) = lu_RpData
+          Next li_Row2
+          For li_Row2 = lo_RpDataAL.Count To clsRpTX_StateUI.mo_RpDataAL.Count - 1
+            lo_RpDataAL.Add(clsRpTX_StateUI.mo_RpDataAL.Item(li_Row2))
           Next li_Row2
         End If
 
