@@ -114,6 +114,7 @@ Partial Class clsRpController
 
     ' Set the new item to whatever
     mi_IdItem = CType(mo_Items(mi_ItemIndex), cListItem).Id
+    mi_ItemFamily = CType(mo_Items(mi_ItemIndex), cListItem).IdAux
 
     ' Measure number of pages
     mb_MeasurePages = True
@@ -160,9 +161,10 @@ Partial Class clsRpController
   Public Sub FillRpItems(ByVal ab_WithText As Boolean)
 
     Dim lo_Cmd As New OleDbCommand
-    ' Chart items are read from the program database. That connection is opened here and closed at
+    ' Chart and ChrtdBal items are read from the program database. That connection is opened here and closed at
     ' the end of this routine.
-    If me_Identifier = cEnumR.RpIdentifier.Chart Then
+    If me_Identifier = cEnumR.RpIdentifier.Chart _
+     OrElse me_Identifier = cEnumR.RpIdentifier.ChrtdBal Then
       go_Program.Connection.Open()
       lo_Cmd.Connection = go_Program.Connection
     Else
@@ -278,7 +280,7 @@ Partial Class clsRpController
       lb_IsNewRow = False
     End If
 
-    lo_DR.Item("State") = ms_State
+    lo_DR.Item("State") = If(ms_State, "")
     lo_DR.Item("IdRef") = mi_IdRef
 
     lo_DR.Item("Title") = ms_Title
@@ -361,6 +363,7 @@ Partial Class clsRpController
     Else
       SetDates = False
     End If
+    fRpDates.Dispose()
 
   End Function
 
