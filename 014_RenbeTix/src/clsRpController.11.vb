@@ -57,7 +57,7 @@ Partial Friend Class clsRpController
             Return "Check Register Report"
 
          Case Support.cEnumR.RpIdentifier.ChecPriReps_B
-            Return "General Ledger Report"
+            Return "Check Register Report"
 
          Case Support.cEnumR.RpIdentifier.PayRx1099DateLst
             Return "Form 1099 Pay Date List"
