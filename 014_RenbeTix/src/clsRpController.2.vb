@@ -675,20 +675,28 @@ Partial Friend Class clsRpController
 
             Dim lo_PaperSize As Drawing.Printing.PaperSize
             Dim lo_PaperSource As Drawing.Printing.PaperSource
+            Dim lb_Found As Boolean = False
 
             'First set PaperSize from given kind
             For Each lo_PaperSize In lo_PtrSett.PaperSizes
-                If lo_PaperSize.Kind = mi_PaperSizeKind Then Exit For
+                If lo_PaperSize.Kind = mi_PaperSizeKind Then
+                    lb_Found = True
+                    Exit For
+                End If
             Next lo_PaperSize
+            If Not lb_Found Then lo_PaperSize = lo_PtrSett.DefaultPageSettings.PaperSize
 
             'Now set PaperSource from given kind and name
+            lb_Found = False
             For Each lo_PaperSource In lo_PtrSett.PaperSources
                 If lo_PaperSource.Kind = mi_PaperSourceKind Then
                     If lo_PaperSource.SourceName = ms_PaperSourceName Then
+                        lb_Found = True
                         Exit For
                     End If
                 End If
             Next lo_PaperSource
+            If Not lb_Found Then lo_PaperSource = lo_PtrSett.DefaultPageSettings.PaperSource
 
             'Now alter lo_PageSettings
             Dim lo_PageSetts As New Drawing.Printing.PageSettings
