@@ -377,6 +377,7 @@ Partial Friend Class clsRpController
                 Else
                     go_FormStack.Pop()
                 End If
+                f.Dispose()
 
             Case RenbeTix.Support.cEnumR.RpIdentifier.rpCON_SymContribLiabilityStatus
                 ' Two prompts in a row, dates then company. Backing out of either one pops the
@@ -390,6 +391,7 @@ Partial Friend Class clsRpController
                     Else
                         go_FormStack.Pop()
                     End If
+                    f.Dispose()
                 Else
                     go_FormStack.Pop()
                 End If
@@ -410,6 +412,7 @@ Partial Friend Class clsRpController
                     Else
                         go_FormStack.Pop()
                     End If
+                    f_drpCON_Co.Dispose()
                 Else
                     go_FormStack.Pop()
                 End If
