@@ -190,7 +190,7 @@ Partial Friend Class clsRpController
                             'UPGRADE_WARNING: Couldn't resolve default property of object Cursor.Current. Click for more: 'ms-help://MS.VSCC.v110/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             Cursor.Current = Cursors.WaitCursor
                             If mb_PagePause Then
-                                For i = 1 To li_Pages - 1
+                                For i = 1 To li_Pages
                                     ' This flag is cleared at the start of every call and is
                                     ' private, so only this class sets it. The check happens
                                     ' before each job, so a cancel stops the jobs not yet started.
@@ -203,6 +203,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrint.Dispose()
                     Else
                         ' Stacked jobs skip the option form and reuse the settings stored by an
                         ' earlier vaccination-data run. Without such a run mo_StackPrinterSettings
@@ -263,6 +264,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrintFull.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
@@ -281,6 +283,7 @@ Partial Friend Class clsRpController
                             Cursor.Current = Cursors.WaitCursor
                             mo_PDoc.Print()
                         End If
+                        lo_frmRpPrintFull.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
@@ -308,6 +311,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrintFull.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
@@ -337,7 +341,7 @@ Partial Friend Class clsRpController
                             'UPGRADE_WARNING: Couldn't resolve default property of object Cursor.Current. Click for more: 'ms-help://MS.VSCC.v110/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             Cursor.Current = Cursors.WaitCursor
                             If mb_PagePause Then
-                                For i = 1 To li_Pages - 1
+                                For i = 1 To li_Pages
                                     If mb_PrintIsCanceled = True Then
                                         Exit For
                                     End If
@@ -347,6 +351,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrintFillOnly.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
@@ -360,7 +365,7 @@ Partial Friend Class clsRpController
                             'UPGRADE_WARNING: Couldn't resolve default property of object Cursor.Current. Click for more: 'ms-help://MS.VSCC.v110/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             Cursor.Current = Cursors.WaitCursor
                             If mb_PagePause Then
-                                For i = 1 To li_Pages - 1
+                                For i = 1 To li_Pages
                                     If mb_PrintIsCanceled = True Then
                                         Exit For
                                     End If
@@ -370,6 +375,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrintFacsimile.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
@@ -385,7 +391,7 @@ Partial Friend Class clsRpController
                             'UPGRADE_WARNING: Couldn't resolve default property of object Cursor.Current. Click for more: 'ms-help://MS.VSCC.v110/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                             Cursor.Current = Cursors.WaitCursor
                             If mb_PagePause Then
-                                For i = 1 To li_Pages - 1
+                                For i = 1 To li_Pages
                                     If mb_PrintIsCanceled = True Then
                                         Exit For
                                     End If
@@ -395,6 +401,7 @@ Partial Friend Class clsRpController
                                 mo_PDoc.Print()
                             End If
                         End If
+                        lo_frmRpPrint.Dispose()
                     Else
                         mo_PDoc.PrinterSettings = mo_StackPrinterSettings
                         mo_PDoc.Print()
