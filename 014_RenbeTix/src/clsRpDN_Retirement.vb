@@ -723,6 +723,8 @@ Public Class clsRpDN_Retirement
         Exit While
       End If
     End While
+    oBrush.Dispose()
+    oLinePen.Dispose()
   End Sub
 #End Region
 
@@ -797,7 +799,7 @@ Public Class clsRpDN_Retirement
 
       ' Heading fields follow column order and then line order within a column. They match the
       ' data rows only while both loops cover the same columns.
-      For X = 0 To 4
+      For X = 0 To 5
         For Y = 0 To 2
           For Each oItem In go_RpController.RpItemAL
             If oItem.LinNumber = Y And oItem.ColNumber = X Then
