@@ -144,6 +144,7 @@ Public Class clsRpDP_Department
     If go_RpController.BreakoutAL.Count = 0 Then
       lo_RowData = New RowDataType
       lo_RowData.IsTotal = True
+      lo_RowData.SmItemAL = New ArrayList
       mo_RowDataAL.Add(lo_RowData)
       System.Windows.Forms.Cursor.Current = Cursors.Default
       Return
@@ -919,7 +920,9 @@ Public Class clsRpDP_Department
     ms_RpTitle = go_RpController.Title
     mi_LineCount = 0
     If Not go_Permissions.Checked(cEnumB.UserPermission.Checks) Then
+      go_RpController.EnableFileButton = False
       go_RpController.PermissionOK = False
+      mo_RowDataAL = New ArrayList
       Exit Sub
     Else
       go_RpController.PermissionOK = True
@@ -947,6 +950,7 @@ Public Class clsRpDP_Department
     If go_RpController.BreakoutAL.Count = 0 Then
       lo_RowData = New RowDataType
       lo_RowData.IsTotal = True
+      lo_RowData.SmItemAL = New ArrayList
       mo_RowDataAL.Add(lo_RowData)
       System.Windows.Forms.Cursor.Current = Cursors.Default
       Return
@@ -1627,8 +1631,8 @@ Public Class clsRpDP_Department
 
     lo_BoldFont = go_RpController.HeadingFont
     lo_BodyFont = go_RpController.BodyFont
-    lo_Brush = New SolidBrush(Color.Black)
-    lo_Pen = New Pen(Color.Black)
+    lo_Brush = Brushes.Black
+    lo_Pen = Pens.Black
     ' Font heights are rounded to whole units when stored in an Integer.
     li_LineHead = lo_BoldFont.GetHeight(PArgs.Graphics)
     li_LineBody = lo_BodyFont.GetHeight(PArgs.Graphics)
@@ -1919,7 +1923,7 @@ Public Class clsRpDP_Department
       Next
       ' The heading uses the same column-then-line order as the data rows, so each name lines up
       ' with its values.
-      For li_ColNumber = 0 To 10
+      For li_ColNumber = 0 To 11
         For li_LinNumber = 0 To 2
           For Each lo_RpItem In go_RpController.RpItemAL
             If lo_RpItem.LinNumber = li_LinNumber And lo_RpItem.ColNumber = li_ColNumber Then
@@ -1977,7 +1981,7 @@ Public Class clsRpDP_Department
           lo_Stream.Write(ls_Text)
           lo_Stream.Write(ls_Quote)
         Next
-        For li_ColNumber = 0 To 10
+        For li_ColNumber = 0 To 11
           For li_LinNumber = 0 To 2
             For Each lo_SmItem In lo_RowData.SmItemAL
               If lo_SmItem.LinNumber = li_LinNumber And lo_SmItem.ColNumber = li_ColNumber Then
