@@ -136,6 +136,12 @@ Public Class clsRpFile
 
 		lo_Da.Update(lo_Dt)
 
+		'** keep the Id of the inserted row so a later Save updates it
+		If mi_Id = 0 Then
+			Dim lo_IdCmd As New OleDb.OleDbCommand("SELECT @@IDENTITY", go_Company.Connection)
+			mi_Id = CInt(lo_IdCmd.ExecuteScalar())
+		End If
+
 		'** Update the default RpFile with the same values just in case
 		ls_Sql = "SELECT * FROM aRpFile WHERE RpIdentifier = " & CStr(Global.RenbeTix.Support.cEnumR.RpIdentifier.Default)
 		lo_Da = New OleDb.OleDbDataAdapter()
