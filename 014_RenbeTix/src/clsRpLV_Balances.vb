@@ -54,6 +54,7 @@ Public Class clsRpLV_Balances
             go_RpController.PermissionOK = True
         Else
             go_RpController.PermissionOK = False
+            go_RpController.EnableFileButton = False
             ' No data is built here. PrintPage checks PermissionOK and prints only the
             ' no-permission notice.
             Exit Sub
@@ -318,6 +319,9 @@ Public Class clsRpLV_Balances
                 End If
             Loop
 
+            lo_BodyBrush.Dispose()
+            lo_BorderPen.Dispose()
+
 
         End If
 
@@ -366,6 +370,7 @@ Public Class clsRpLV_Balances
 
         ' The StreamWriter created from a path overwrites any existing file.
         lo_Wri = New System.IO.StreamWriter(lo_File.FileSpec)
+        Try
 
         If lo_File.OptionHeading = True Then
             lb_Continue = False
@@ -392,7 +397,7 @@ Public Class clsRpLV_Balances
         ' skipped. If only the totals row exists, li_Last is -1 and no data rows are written.
         If lo_File.OptionTotals Then
             If mo_RowDataAL.Count = 0 Then
-                li_Last = 0
+                li_Last = -1
             Else
                 li_Last = mo_RowDataAL.Count - 1
             End If
@@ -424,7 +429,9 @@ Public Class clsRpLV_Balances
             lo_Wri.WriteLine("")
         Next
 
-        lo_Wri.Close()
+        Finally
+            lo_Wri.Close()
+        End Try
 
         ls_Txt = "The report file has been created successfully."
         MessageBox.Show(ls_Txt, "Report to File", MessageBoxButtons.OK, MessageBoxIcon.Information)
