@@ -48,6 +48,7 @@ Public Class clsRpLV_Details
       Dim lo_UsedData As UsedDataType
 
       mi_IdEm = go_RpController.IdItem
+      md_LastDate = New Date(CInt("1753"), 1, 1)
       lo_Em = New clsEm(mi_IdEm, True)
       ' PermissionOK is set before leaving so PrintPage can still print the heading and a
       ' no-permission notice. When permission is denied, the lists are never built, and PrintPage
@@ -146,8 +147,8 @@ Public Class clsRpLV_Details
       Dim lf_xpos As Single
       Dim lo_Font As Drawing.Font
       Dim lo_HeadingFont As Drawing.Font
-      Dim lo_Brush As Drawing.Brush = New SolidBrush(Color.Black)
-      Dim lo_Pen As Drawing.Pen = New Pen(Color.Black)
+      Dim lo_Brush As Drawing.Brush = Brushes.Black
+      Dim lo_Pen As Drawing.Pen = Pens.Black
       Dim lo_G As Drawing.Graphics
 
       '****************************************************************************************************
