@@ -30,6 +30,7 @@ Public Class clsRpLV_Summary
 			go_RpController.PermissionOK = True
 		Else
 			go_RpController.PermissionOK = False
+			go_RpController.EnableFileButton = False
 			Exit Sub
 		End If
 
@@ -349,8 +350,9 @@ Public Class clsRpLV_Summary
 			If lnYPosition > go_RpController.PageBottom - 75 Then
 				' PrintIndex is now the first row of the next page. Once it passes the start of
 				' ToPage, page ToPage has been printed.
-				If Not go_RpController.MeasurePages AndAlso _
-						go_RpController.PrintIndex > go_RpController(go_RpController.ToPage) Then
+				If go_RpController.PrintIndex >= mo_RpDataAL.Count OrElse _
+						(Not go_RpController.MeasurePages AndAlso _
+						go_RpController.PrintIndex > go_RpController(go_RpController.ToPage)) Then
 					PArgs.HasMorePages = False
 				Else
 					PArgs.HasMorePages = True
@@ -359,6 +361,8 @@ Public Class clsRpLV_Summary
 			End If
 		Loop
 
+		loBrush.Dispose()
+		loPen.Dispose()
 		loGraphics = Nothing
 
 	End Sub
