@@ -130,7 +130,7 @@ Public Class clsRpMC_CoLabels
         Dim li_EndJ As Integer
 
         ' Setup
-        lo_Brush = New SolidBrush(System.Drawing.Color.Black)
+        lo_Brush = System.Drawing.Brushes.Black
         lo_BodyFont = go_RpController.BodyFont
 
         ' Increment page number
