@@ -81,6 +81,9 @@ Public Class clsRpMC_DDIntercept
             ld_YMore = ld_YMore + li_LineHt
         Next i
 
+        lo_Brush.Dispose()
+        ln_pen.Dispose()
+
     End Sub
 
 
