@@ -20,6 +20,7 @@ Public Class clsRpMC_DDJournal
   Private Shared mo_RpDataAL As ArrayList
 
   Shared Sub Generate(ByVal ao_DDOrg As clsDDOrg)
+    mo_DDOrg = ao_DDOrg
     ' Both Transactions and DirectDep are required. Without them the file is not read, and
     ' PrintPage prints only the no-permission notice.
     If go_Permissions.Checked(cEnumB.UserPermission.Transactions) And _
@@ -31,17 +32,17 @@ Public Class clsRpMC_DDJournal
     End If
 
     mo_RpDataAL = New ArrayList
-    mo_DDOrg = ao_DDOrg
     'fill rec data array from the direct deposit file
     Try
       ' Each file line becomes one entry. If reading fails, a single "0" line is added after any
       ' lines already read, and PrintPage reports it as an unopened file. An empty file leaves the
       ' list empty, so nothing is drawn.
-      Dim lo_SReader As New System.IO.StreamReader(mo_DDOrg.DDFileSpec)
-      Do While lo_SReader.Peek() > -1
-        'get the next line from the DDLog file
-        mo_RpDataAL.Add(lo_SReader.ReadLine())
-      Loop
+      Using lo_SReader As New System.IO.StreamReader(mo_DDOrg.DDFileSpec)
+        Do While lo_SReader.Peek() > -1
+          'get the next line from the DDLog file
+          mo_RpDataAL.Add(lo_SReader.ReadLine())
+        Loop
+      End Using
     Catch ex As Exception
       'DD File was not able to be opened.
       mo_RpDataAL.Add("0")
@@ -224,6 +225,8 @@ Public Class clsRpMC_DDJournal
         Exit Do
       End If
     Loop
+    lo_BBrush.Dispose()
+    lo_BPen.Dispose()
 
   End Sub
 
