@@ -92,6 +92,8 @@ Public Class clsRpMC_DDLog
         Exit Do
       End If
     Loop
+    lo_BBrush.Dispose()
+    lo_BPen.Dispose()
   End Sub
 
 End Class
