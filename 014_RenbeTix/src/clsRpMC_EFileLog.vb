@@ -80,6 +80,8 @@ Public Class clsRpMC_EFileLog
         Exit Do
       End If
     Loop
+    lo_BBrush.Dispose()
+    lo_BPen.Dispose()
   End Sub
 
 End Class
