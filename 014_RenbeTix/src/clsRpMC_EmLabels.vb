@@ -164,7 +164,7 @@ Public Class clsRpMC_EmLabels
     Dim li_ColNum As Integer
     Dim lf_Left, lf_Top As Single
     Dim lf_BaseTop As Single
-    Dim lo_Brush As Drawing.Brush = New SolidBrush(Color.Black)
+    Dim lo_Brush As Drawing.Brush = Brushes.Black
     Dim lo_Font As Drawing.Font = go_RpController.BodyFont
     Dim lr_RpData As New clsRpMC_EmLabels.RpData
     Dim ls_Message As String
@@ -306,7 +306,8 @@ Public Class clsRpMC_EmLabels
           '*** EXIT DO LOOP Return to print routine 
           PArgs.HasMorePages = False
         Else 'need to keep going
-          PArgs.HasMorePages = True
+          PArgs.HasMorePages = go_RpController.PrintIndex <= go_RpController.PrintCount - 1
+          If Not PArgs.HasMorePages Then li_ColNum = 0 : Exit Do
         End If
         Exit Sub
       End If
