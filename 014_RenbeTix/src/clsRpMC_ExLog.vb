@@ -329,7 +329,7 @@ Public Class clsRpMC_ExLog
           ' The bottom check runs after an item is drawn, so each page prints at least one item. A
           ' page stops once ly passes 75 units above PageBottom.
           If ly > go_RpController.PageBottom - 75 Then
-            PArgs.HasMorePages = True
+            PArgs.HasMorePages = go_RpController.PrintIndex <= mu_ExLog.MissingAL.Count - 1
             lb_FirstLine = False
             Exit While
           End If
@@ -338,6 +338,9 @@ Public Class clsRpMC_ExLog
       End If
 
     End With
+
+    l_Brush.Dispose()
+    l_Pen.Dispose()
 
   End Sub
 
