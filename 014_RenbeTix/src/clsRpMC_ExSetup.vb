@@ -322,6 +322,7 @@ Public Class clsRpMC_ExSetup
 					End Select
 					.PrintFamilyA += 1
 					.PrintIndexA = 0
+					.PrintIndexB = 0
 				End If
 
 				Dim li_CoTaxonId As Integer
@@ -402,7 +403,6 @@ Public Class clsRpMC_ExSetup
 						Select Case mo_Ex.Identifier
 							Case cEnumB.ExIdentifier.SelfJobBalanceFile, cEnumB.ExIdentifier.SelfJobBalance
 								lo_g.DrawString(ls_BreakToJobTitle, lr_HeadingFont, lr_Brush, lo_Rate(3) - 75, lf_Top) 'Payroll
-								.PrintIndexB = 0
 								lo_g.DrawString("Account", lr_HeadingFont, lr_Brush, lo_Rate(7), lf_Top) 'Payroll
 								lf_Top += li_HeadingHeight
 						End Select
@@ -994,7 +994,6 @@ Public Class clsRpMC_ExSetup
 						Select Case mo_Ex.Identifier
 							Case cEnumB.ExIdentifier.SelfJobBalanceFile, cEnumB.ExIdentifier.SelfJobBalance
 								lo_g.DrawString(ls_BreakToJobTitle, lr_HeadingFont, lr_Brush, lo_Rate(3) - 75, lf_Top) 'Payroll
-								.PrintIndexB = 0
 								lo_g.DrawString("Account", lr_HeadingFont, lr_Brush, lo_Rate(7), lf_Top) 'Payroll
 								lf_Top += li_HeadingHeight
 						End Select
@@ -1338,6 +1337,8 @@ Public Class clsRpMC_ExSetup
 						.PrintIndexA = 0
 					End If
 				End If
+				lr_Brush.Dispose()
+				lr_Pen.Dispose()
 				' Only drops the local reference; the Graphics object belongs to PArgs.
 				lo_g = Nothing
 			End If
@@ -1777,7 +1778,7 @@ Public Class clsRpMC_ExSetup
 								ElseIf ae_Family = cEnum.ExFamily.Form1099 Then
 									If ldcd_Company = cEnum.CmpCalculation.ByAllHrsOneRate _
 									Or ldcd_Company = cEnum.CmpCalculation.ByAllRateOneHrs _
-									Or ldcd_Income = cEnum.IncCalculation.ByOneRateAllHrs Then lb_Pass = True
+									Or ldcd_Company = cEnum.CmpCalculation.ByAllHrsByAllRate Then lb_Pass = True
 								End If
 
 							Case cEnumB.ppExpandExport.CalculationAmounts
@@ -2052,7 +2053,7 @@ Public Class clsRpMC_ExSetup
 										ElseIf ae_Family = cEnum.ExFamily.Form1099 Then
 											If ldcd_Company = cEnum.CmpCalculation.ByAllHrsOneRate _
 											Or ldcd_Company = cEnum.CmpCalculation.ByAllRateOneHrs _
-											Or ldcd_Income = cEnum.IncCalculation.ByOneRateAllHrs Then lb_FoundAssignId = True
+											Or ldcd_Company = cEnum.CmpCalculation.ByAllHrsByAllRate Then lb_FoundAssignId = True
 										End If
 
 									Case cEnumB.ppExpandExport.CalculationAmounts
