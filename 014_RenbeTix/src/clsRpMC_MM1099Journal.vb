@@ -63,6 +63,8 @@ Public Class clsRpMC_MM1099Journal
 
         Catch e As Exception
 
+            If Not lo_SR Is Nothing Then lo_SR.Close()
+
             ' Any exception while opening or reading adds a line starting with "Z", and PrintPage
             ' turns that line into "Couldn't Open Export File". If the failure comes part way
             ' through the file, the lines already read stay in the list and the Z line follows
@@ -239,6 +241,9 @@ Public Class clsRpMC_MM1099Journal
                 mo_RpCtrl.PrintIndex += 1
 
             End While
+
+            lo_Brush.Dispose()
+            lo_Pen.Dispose()
 
         End If
 
