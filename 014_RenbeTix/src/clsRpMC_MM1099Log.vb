@@ -94,6 +94,8 @@ Public Class clsRpMC_MM1099Log
       End If
     Loop
 
+    monBlackBrush.Dispose()
+    mo_BlackPen.Dispose()
   End Sub
 
 End Class
