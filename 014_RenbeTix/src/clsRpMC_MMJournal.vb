@@ -154,6 +154,7 @@ Public Class clsRpMC_MMJournal
       Loop
       lo_File.Close()
     Catch lo_Ex As Exception
+      If lo_File IsNot Nothing Then lo_File.Close()
     End Try
   End Sub
   '--------------------------------------------------------------------------------
@@ -651,6 +652,8 @@ Public Class clsRpMC_MMJournal
       End Select
       mo_RpCtrl.PrintIndex += 1
     Loop
+    lo_Pen.Dispose()
+    lo_Brush.Dispose()
   End Sub
   ''' <summary>
   ''' Prints an RA submitter record. Every Print_ routine draws from ar_Y down and returns the
@@ -1121,7 +1124,7 @@ Public Class clsRpMC_MMJournal
       lr_Y += ll_LineHeight
 
       .DrawString("City/State/Post:", ao_Font, ao_Brush, ar_Col(1), lr_Y)
-      If as_Line.Substring(185, 2).Trim <> "" Then
+      If as_Line.Substring(192, 2).Trim <> "" Then
         ls_Temp = as_Line.Substring(116, 22).Trim & " " & as_Line.Substring(154, 23).Trim & " " & as_Line.Substring(177, 15).Trim & " " & as_Line.Substring(192, 2).Trim
       Else
         ls_Temp = as_Line.Substring(116, 22).Trim & " " & as_Line.Substring(138, 2) & " " & as_Line.Substring(140, 9)
@@ -2574,8 +2577,7 @@ Public Class clsRpMC_MMJournal
       .DrawString("Employee Name:", ao_Font, ao_Brush, ar_Col(1), lr_Y)
       ls_Temp = as_Line.Substring(32, 16).Trim.ToUpper & " " _
         & as_Line.Substring(48, 12).Trim.ToUpper & " " _
-        & as_Line.Substring(60, 1).Trim.ToUpper & " " _
-        & as_Line.Substring(68, 4).Trim.ToUpper
+        & as_Line.Substring(60, 1).Trim.ToUpper
       .DrawString(ls_Temp, ao_Font, ao_Brush, ar_Col(2), lr_Y)
       lr_Y += ll_LineHeight
 
