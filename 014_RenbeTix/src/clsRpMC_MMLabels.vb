@@ -26,7 +26,7 @@ Public Class clsRpMC_MMLabels
     ' to once, before the loop.
     Dim lnNext As Single
     Dim lnCurrent As Integer
-    Dim loBrushBlack As New SolidBrush(Color.Black)
+    Dim loBrushBlack As Brush = Brushes.Black
     Dim loFontB As Font = mo_RpCtrl.BodyFont
     Dim lcText, lcText2 As String
     Dim lmNum As Decimal
@@ -534,6 +534,7 @@ Public Class clsRpMC_MMLabels
               lcText = Format(lmNum, "0.00")
               .DrawString(lcText, loFontB, loBrushBlack, lfX, lfY)
             Catch loError
+              If lsIn IsNot Nothing Then lsIn.Close()
             End Try
             '------------------------------------------------------------------------------
           Case cEnumR.RpIdentifier.LA_DOL56
@@ -1036,13 +1037,16 @@ Public Class clsRpMC_MMLabels
           ' The page is full. When pausing in a real print, the job ends here and PrintPage is not
           ' called again in it. PrintIndex stays in the controller, so a later call continues with
           ' the next unprinted label, and the pause prompt runs at the start of that call.
-          ' Otherwise another page is requested.
+          ' Otherwise another page is requested while labels remain.
           PArgs.HasMorePages = False
         Else
-          PArgs.HasMorePages = True
+          PArgs.HasMorePages = mo_RpCtrl.PrintIndex <= mo_RpCtrl.PrintCount - 1
         End If
         ' If the last label fills slot 29, this exit is taken instead of the end of the loop, so
-        ' MiscIntB is not updated.
+        ' the full sheet is recorded here by resetting MiscIntB to the first slot.
+        If Not mo_RpCtrl.IsDisplayed And mo_RpCtrl.MiscIntC = 0 Then
+          mo_RpCtrl.MiscIntB = 0
+        End If
         Exit Sub
       End If
     Loop
