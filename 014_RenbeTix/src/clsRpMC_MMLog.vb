@@ -89,5 +89,7 @@ Public Class clsRpMC_MMLog
             End If
         Loop
 
+        lbrh_Body.Dispose()
+        lpen_Body.Dispose()
     End Sub
 End Class
