@@ -102,6 +102,7 @@ Public Class clsRpMC_PmtList
       BodyFont = go_RpController.BodyFont
       HeadingBrush = New SolidBrush(Color.Black)
       LinePen = New Pen(Color.Black)
+      Try
       RowHeight = CInt(HeadingFont.GetHeight(PArgs.Graphics))
       LineHeight = CInt(BodyFont.GetHeight(PArgs.Graphics))
       ' Column widths are laid out for 750 units. Narrower pages shrink them proportionally; wider
@@ -217,6 +218,10 @@ Public Class clsRpMC_PmtList
           End If
         End If
       Loop
+      Finally
+        HeadingBrush.Dispose()
+        LinePen.Dispose()
+      End Try
 
     End If
 
