@@ -54,6 +54,7 @@ Public Class clsRpMC_PyBatch
       BodyFont = go_RpController.BodyFont
       HeadingBrush = New SolidBrush(Color.Black)
       LinePen = New Pen(Color.Black)
+      Try
       RowHeight = CInt(HeadingFont.GetHeight(PArgs.Graphics))
       LineHeight = CInt(BodyFont.GetHeight(PArgs.Graphics))
 
@@ -156,6 +157,10 @@ Public Class clsRpMC_PyBatch
           End If
         End If
       Loop
+      Finally
+        LinePen.Dispose()
+        HeadingBrush.Dispose()
+      End Try
 
     End If
 
