@@ -162,7 +162,7 @@ Public Class clsRpMC_RcLabels
   ''' </summary>
   Public Shared Sub PrintPage(ByVal PArgs As System.Drawing.Printing.PrintPageEventArgs)
 
-    Dim BodyBrush As Drawing.Brush = New SolidBrush(Color.Black)
+    Dim BodyBrush As Drawing.Brush = Brushes.Black
     Dim BodyFont As Drawing.Font = go_RpController.BodyFont
     Dim Label As Integer
     Dim x, y, SaveY, X_Offset, Y_Offset As Single
@@ -324,14 +324,18 @@ Public Class clsRpMC_RcLabels
         If go_RpController.IsDisplayed = False And go_RpController.PagePause = True Then
           PArgs.HasMorePages = False
         Else
-          PArgs.HasMorePages = True
+          PArgs.HasMorePages = go_RpController.PrintIndex <= go_RpController.PrintCount - 1
+        End If
+        ' A full sheet is used up, so the next run starts at the first slot.
+        If go_RpController.IsDisplayed = False And go_RpController.MiscIntC = 0 Then
+          go_RpController.MiscIntB = 0
         End If
         Exit Sub
       End If
     Loop
 
-    ' Only reached when records run out mid-page. A full page exits above and leaves MiscIntB
-    ' unchanged.
+    ' Only reached when records run out mid-page. A full page exits above and resets MiscIntB
+    ' to the first slot.
     If go_RpController.IsDisplayed = False And go_RpController.MiscIntC = 0 Then
       go_RpController.MiscIntB = Label 'Save label position on page 1 if printing a series
     End If
