@@ -189,12 +189,12 @@ Public Class clsRpMC_RcWorksheet
                 as_Abv1 = ""
                 as_Abv2 = ""
             End If
-            ao_SizeF = PArgs.Graphics.MeasureString(as_Abv1, mo_BodyFont)
+            ao_SizeF = PArgs.Graphics.MeasureString(as_Abv1, mo_HeadingFont)
             ar_Width = ao_SizeF.Width
             PArgs.Graphics.DrawString(as_Abv1, mo_HeadingFont, mo_Brush, _
                                       ar_HalfWidth - (ar_Width / 2), _
                                       ar_Y + (ai_LineHeight * 0.3))
-            ao_SizeF = PArgs.Graphics.MeasureString(as_Abv2, mo_BodyFont)
+            ao_SizeF = PArgs.Graphics.MeasureString(as_Abv2, mo_HeadingFont)
             ar_Width = ao_SizeF.Width
             PArgs.Graphics.DrawString(as_Abv2, mo_HeadingFont, mo_Brush, _
                                       ar_HalfWidth - (ar_Width / 2), _
@@ -338,7 +338,8 @@ Public Class clsRpMC_RcWorksheet
             go_RpController.PrintIndex += 1
             ' The index moves on before the page check so the next page starts with the following
             ' person. The 75-unit margin leaves room below the last row.
-            If ar_Y > go_RpController.PageBottom - 75 Then
+            If ar_Y > go_RpController.PageBottom - 75 _
+            And go_RpController.PrintIndex <= mo_RpDataAL.Count - 1 Then
                 PArgs.HasMorePages = True
 
 
@@ -354,6 +355,8 @@ Public Class clsRpMC_RcWorksheet
             ' Blank ruled rows fill the rest of the page so every page shows a full grid.
             ar_Y = PrintLines(PArgs, ar_Col, ai_NumColumns, ar_Y)
         Loop
+        mo_Brush.Dispose()
+        mo_Pen.Dispose()
 
 
     End Sub
@@ -624,6 +627,7 @@ Public Class clsRpMC_RcWorksheet
 
 
         '----- RETURN NEXT Y
+        mo_Pen.Dispose()
         PrintLines = ar_BottomY
 
 
