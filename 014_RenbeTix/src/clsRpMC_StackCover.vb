@@ -101,6 +101,7 @@ Public Class clsRpMC_StackCover
       Next
     End If
 
+    ldo_Brush.Dispose()
     PArgs.HasMorePages = False
 
   End Sub
