@@ -104,7 +104,7 @@ Public Class clsRpMC_TmLog    ' Payroll Paycheck - Time Log
     ' Right-aligned by subtracting the measured width from TabX(2).
     lo_G.DrawString(ls_Text, ldo_HeadingFont, ldo_Brush, lf_TabX(2) - lf_Width, lf_PosY)
     lo_G.DrawString("Result", ldo_HeadingFont, ldo_Brush, lf_TabX(3), lf_PosY)
-    lf_PosY += li_BodyHeight
+    lf_PosY += li_HeadingHeight
     ' Underline lengths are fixed and do not follow the scale.
     lo_G.DrawLine(ldo_Pen, lf_TabX(0), lf_PosY, lf_TabX(0) + 150, lf_PosY)
     lo_G.DrawLine(ldo_Pen, lf_TabX(2) - 100, lf_PosY, lf_TabX(2), lf_PosY)
@@ -142,6 +142,8 @@ Public Class clsRpMC_TmLog    ' Payroll Paycheck - Time Log
 
     End While
 
+    ldo_Brush.Dispose()
+    ldo_Pen.Dispose()
     lo_G = Nothing
 
   End Sub
