@@ -88,8 +88,9 @@ Public Class clsRpMM_AL_XmitForm
     Dim ll_Companies As New ArrayList()
     ll_Trouble = False
 
+    Dim loSR As IO.StreamReader = Nothing
     Try
-      Dim loSR As New IO.StreamReader(ls_Name)
+      loSR = New IO.StreamReader(ls_Name)
       Do While loSR.Peek >= 0
         ls_Rec = loSR.ReadLine
         If ls_Rec.Substring(0, 1) = "E" Then
@@ -135,7 +136,12 @@ Public Class clsRpMM_AL_XmitForm
       MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", _
           MessageBoxButtons.OK, MessageBoxIcon.Warning)
     Catch loEx As Exception
-
+      MessageBox.Show("The magnetic media file could not be read: " & loEx.Message, "Magnetic Media File", _
+          MessageBoxButtons.OK, MessageBoxIcon.Warning)
+    Finally
+      If loSR IsNot Nothing Then
+        loSR.Close()
+      End If
     End Try
 
     Dim ll_Page As Integer = 1
