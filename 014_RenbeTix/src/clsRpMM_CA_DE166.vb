@@ -95,9 +95,10 @@ Public Class clsRpMM_CA_DE166
     Dim el_Page As System.Xml.XmlElement = doc.CreateElement("Page" & CStr(i_Page))
 
     Dim s_Amount As String
+    Dim io_DE166 As StreamReader = Nothing
 
     Try
-      Dim io_DE166 As StreamReader = New StreamReader(s_Path)
+      io_DE166 = New StreamReader(s_Path)
 
       Dim s_Line As String = ""
       Dim s_Name As String
@@ -180,10 +181,11 @@ Public Class clsRpMM_CA_DE166
       ' Reports the failure and goes on with whatever firms were already paged.
       MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Catch ex As Exception
-      el_SE = doc.CreateElement("Firm")
-      el = doc.CreateElement("Name")
-      el.InnerText = s_Amount.Substring(29, 57).Trim
-      el_SE.AppendChild(el)
+      MessageBox.Show("The magnetic media file could not be read.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    Finally
+      If io_DE166 IsNot Nothing Then
+        io_DE166.Close()
+      End If
     End Try
 
     ' Adds a partly filled last page only. A page that exactly filled was already added in the
