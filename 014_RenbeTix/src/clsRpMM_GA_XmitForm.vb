@@ -7,7 +7,7 @@ Imports RenbeTix.Support.Magnetic_Media
 Imports RenbeTix.Data.Company.Settings
 
 ''' <summary>
-''' Builds the Alabama-titled transmittal XML from UIWAGES.TXT, with names and FEINs looked up in
+''' Builds the Georgia transmittal XML from UIWAGES.TXT, with names and FEINs looked up in
 ''' UIWAGES.AUX, then prints one page of it per PrintPage call.
 ''' </summary>
 Public Class clsRpMM_GA_XmitForm
@@ -37,8 +37,8 @@ Public Class clsRpMM_GA_XmitForm
     Dim i_Records As Integer
     Dim i_ERecords As Integer
     Dim i_Page As Integer
-    Dim io_RS As StreamReader
-    Dim io_ET As StreamReader
+    Dim io_RS As StreamReader = Nothing
+    Dim io_ET As StreamReader = Nothing
     Dim s_Line As String
     Dim s_Account As String
     Dim s_State As String
@@ -50,7 +50,7 @@ Public Class clsRpMM_GA_XmitForm
     doc = New System.Xml.XmlDocument()
     'Add a root node.
     doc.LoadXml("<Form>" & _
-      "<Title>Alabama Transmittal Form</Title>" & _
+      "<Title>Georgia Transmittal Form</Title>" & _
       "</Form>")
     Dim xmlnode As System.Xml.XmlNode
     Dim xmldecl As System.Xml.XmlDeclaration
@@ -122,6 +122,7 @@ Public Class clsRpMM_GA_XmitForm
           If (i_Page = 1 And i_NRecords >= 20) Or i_NRecords > 50 Then
             root.AppendChild(el_Page)
             i_Page += 1
+            i_NRecords = 0
             el_Page = doc.CreateElement("Page" & CStr(i_Page))
           End If
           b_ETTFound = True
@@ -158,6 +159,7 @@ Public Class clsRpMM_GA_XmitForm
               Exit Do
             End If
           Loop
+          io_RS.Close()
           ' Every NRecord still gets Name and FEIN when the account is missing from the AUX
           ' file.
           If b_FirstPage = False Then
@@ -201,6 +203,9 @@ Public Class clsRpMM_GA_XmitForm
       root.AppendChild(el_Media)
     Catch e As Exception
       'no ET file
+    Finally
+      If io_RS IsNot Nothing Then io_RS.Close()
+      If io_ET IsNot Nothing Then io_ET.Close()
     End Try
 
     ' At least 1, because paging starts at 1.
