@@ -51,20 +51,19 @@ Public Class clsRpMM_NC_XmitForm
 
       ElemP = doc.CreateElement("AccountNumbers")
       Try
-         Dim URead As New StreamReader(FileName)
+         Using URead As New StreamReader(FileName)
          While URead.Peek >= 0
             RawString = URead.ReadLine
             ' Only lines starting with N are read, and the account number is characters 2 through
-            ' 8. An empty line makes Substring throw, and the empty Catch then ends the read with
-            ' the numbers found so far.
-            If RawString.Substring(0, 1) = "N" Then
+            ' 8. A shorter line gives only the characters it has.
+            If RawString.StartsWith("N") Then
                Elem = doc.CreateElement("Number")
-               Elem.InnerText = RawString.Substring(1, 7).Trim
+               Elem.InnerText = Mid(RawString, 2, 7).Trim
                ElemP.AppendChild(Elem)
             End If
          End While
 
-         URead.Close()
+         End Using
       Catch ioe As IO.IOException
          System.Windows.Forms.MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", _
                                 Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
@@ -192,14 +191,14 @@ Public Class clsRpMM_MD_XmitForm
       Dim EmployerCol As New ArrayList
       FoundEmployer = False
       Try
-         Dim URead As New StreamReader(FileName)
+         Using URead As New StreamReader(FileName)
          While URead.Peek >= 0
             RawString = URead.ReadLine
 
             ' An employer is saved only when the next RE line or end of file is reached, so its RS
             ' lines can set Account first. Add stores a copy of the structure, so later changes to
             ' Employer leave saved entries unchanged.
-            If RawString.Substring(0, 2) = "RE" Then
+            If RawString.StartsWith("RE") Then
                'New employer...save old and start new employer.
                If FoundEmployer Then
                   EmployerCol.Add(Employer)
@@ -208,14 +207,14 @@ Public Class clsRpMM_MD_XmitForm
                Employer = New EmployerType
                With Employer
                   ' Name is characters 24 through 73 of the RE line, counting from 1.
-                  .Name = RawString.Substring(23, 50).Trim
+                  .Name = Mid(RawString, 24, 50).Trim
                End With
                FoundEmployer = True
 
-            ElseIf RawString.Substring(0, 2) = "RS" Then
+            ElseIf RawString.StartsWith("RS") Then
                ' Each RS line overwrites Account, so the last RS line before the next RE wins. An
                ' RS line before any RE line is lost when the first RE line replaces Employer.
-               Employer.Account = RawString.Substring(247, 20).Trim
+               Employer.Account = Mid(RawString, 248, 20).Trim
 
             End If
 
@@ -224,7 +223,7 @@ Public Class clsRpMM_MD_XmitForm
          If FoundEmployer Then
             EmployerCol.Add(Employer)
          End If
-         URead.Close()
+         End Using
 
       Catch ioe As IO.IOException
          ' With the file unreadable the list is empty, and a single empty page prints.
@@ -232,6 +231,8 @@ Public Class clsRpMM_MD_XmitForm
                      Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
 
       Catch ex As Exception
+         System.Windows.Forms.MessageBox.Show("The magnetic media file could not be read." & vbCrLf & ex.Message, "Magnetic Media File", _
+                     Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
 
       End Try
 
