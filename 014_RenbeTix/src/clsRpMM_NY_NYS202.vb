@@ -84,13 +84,13 @@ Public Class clsRpMM_NY_NYS202
       Dim EmployerCol As New ArrayList
 
       Try
-         Dim URead As New StreamReader(FileName)
+         Using URead As New StreamReader(FileName)
          While URead.Peek >= 0
             RawString = URead.ReadLine
 
-            ' A line shorter than the slices read here throws. The empty Catch below then ends the
-            ' read at that line, and employers already gathered are still laid out. RE lines count
-            ' employers, RS lines count employees, and other lines are skipped.
+            ' A line shorter than the slices read here throws. The Catch below then reports it and
+            ' ends the read at that line, and employers already gathered are still laid out. RE
+            ' lines count employers, RS lines count employees, and other lines are skipped.
             If RawString.Substring(0, 2) = "RE" Then
                EmployerCount += 1
                Employer = New EmployerType
@@ -109,13 +109,15 @@ Public Class clsRpMM_NY_NYS202
             End If
 
          End While
-         URead.Close()
+         End Using
 
       Catch ioe As IO.IOException
          System.Windows.Forms.MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", _
                         Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
 
       Catch ex As Exception
+         System.Windows.Forms.MessageBox.Show("The magnetic media file could not be read completely.", "Magnetic Media File", _
+                        Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
 
       End Try
 
@@ -149,11 +151,15 @@ Public Class clsRpMM_NY_NYS202
 
       Next
 
-      Root.AppendChild(Elem)
+      If BlockLine = 0 And PageNumber > 1 Then
+         PageNumber -= 1
+      Else
+         Root.AppendChild(Elem)
+      End If
       doc.SelectSingleNode("//Setup/EmployerCount").InnerText = CStr(EmployerCount)
       doc.SelectSingleNode("//Setup/EmployeeCount").InnerText = CStr(EmployeeCount)
-      ' TotalPages is the last page number created, which includes the page still open when the
-      ' loop ends.
+      ' TotalPages is the last page number appended, which includes the page still open when the
+      ' loop ends unless that page is empty.
       doc.SelectSingleNode("//Setup/TotalPages").InnerText = CStr(PageNumber)
 
       ' PrintPage adds 1 before printing, so starting at 0 makes the first printed page 1.
