@@ -48,8 +48,9 @@ Public Class clsRpMM_TN_LB0851
     xnMain.AppendChild(clsRpTX_State.XML_ReportPeriod(doc, "TN"))
 
     Dim empCount As Integer = 0
+    Dim reader As System.IO.StreamReader = Nothing
     Try
-      Dim reader As New System.IO.StreamReader(file)
+      reader = New System.IO.StreamReader(file)
       Do While reader.Peek >= 0
         data = reader.ReadLine()
         If data.Substring(0, 1) = "E" Then
@@ -103,6 +104,8 @@ Public Class clsRpMM_TN_LB0851
       sData &= "The magnetic media file could not be found or could not be opened." & vbCrLf
       sData &= "The transmittal report requires this file. Click the Create File button to create the file."
       MessageBox.Show(sData, "Magnetic Media File Unavailable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    Finally
+      If reader IsNot Nothing Then reader.Close()
     End Try
 
 
