@@ -28,7 +28,7 @@ Public Class clsRpMM_TX_T1W
     file &= go_Program.GetSetting("Mag Media Submitter", "TX UI File Name", "TWCWAGES.ICE")
 
     doc = New XmlDocument
-    doc.LoadXml("<Form><Title>Virginia Magnetic Media Transmittal Form</Title></Form>")
+    doc.LoadXml("<Form><Title>Texas Magnetic Media Transmittal Form</Title></Form>")
 
     Dim data As String
     Dim xnPage As XmlElement
@@ -61,8 +61,9 @@ Public Class clsRpMM_TX_T1W
 
     xnPage = doc.CreateElement("Page" & CStr(pageCount))
 
+    Dim reader As System.IO.StreamReader = Nothing
     Try
-      Dim reader As New System.IO.StreamReader(file)
+      reader = New System.IO.StreamReader(file)
       Do While reader.Peek >= 0
         data = reader.ReadLine()
         ' The first character is the record type. E opens an employer, S adds one employee and T
@@ -136,6 +137,9 @@ Public Class clsRpMM_TX_T1W
     Catch IOerr As System.IO.IOException
       MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Catch ex As Exception
+      MessageBox.Show("The magnetic media file could not be read completely.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    Finally
+      If Not reader Is Nothing Then reader.Close()
     End Try
 
     ' If the read failed, pageCount is still 1, so one page is printed.
