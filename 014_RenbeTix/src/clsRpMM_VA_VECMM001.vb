@@ -13,7 +13,7 @@ Public Class clsRpMM_VA_VECMM001
 		mo_RpCtrl = ao_RpCtrl
 		Dim li_Index As Integer
 		Dim li_PageIndex As Integer
-		Dim lo_File As System.IO.StreamReader
+		Dim lo_File As System.IO.StreamReader = Nothing
 		Dim ls_LineIn As String
 		' The drive setting is joined directly to the file name, so it must end with a path
 		' separator, as the default does.
@@ -83,10 +83,17 @@ Public Class clsRpMM_VA_VECMM001
 			lo_File.Close()
 			If li_Index <> 0 Then
 				xmlRoot.AppendChild(x_VAP)
+			ElseIf li_PageIndex > 1 Then
+				li_PageIndex -= 1
 			End If
 		Catch Exc As System.IO.IOException
 			MessageBox.Show("The magnetic media file could not be opened.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 		Catch
+			MessageBox.Show("The magnetic media file could not be read completely.", "Magnetic Media File", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+		Finally
+			If lo_File IsNot Nothing Then
+				lo_File.Close()
+			End If
 		End Try
 
 		' PrintPage increments PageNumber before printing, so pages run from 1, matching the
