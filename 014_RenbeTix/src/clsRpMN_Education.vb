@@ -153,8 +153,8 @@ Public Class clsRpMN_Education
 
 		lo_LineFont = go_RpController.HeadingFont
 		lo_DataFont = go_RpController.BodyFont
-		lo_DataBrush = New SolidBrush(Color.Black)
-		lp_LinePen = New Pen(Color.Black)
+		lo_DataBrush = Brushes.Black
+		lp_LinePen = Pens.Black
 
 		li_RowOffset = CInt(lo_LineFont.GetHeight(PArgs.Graphics))
 		lf_LineOffset = CInt(lo_DataFont.GetHeight(PArgs.Graphics))
