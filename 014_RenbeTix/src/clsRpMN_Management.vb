@@ -1061,9 +1061,8 @@ Public Class clsRpMN_Management
       Dim lo_Table As DataTable
       Dim le_Form1099Type As cEnum.Form1099Type
 
-      ' The SELECT already ends with a comma, so the first item's fields follow it directly.
-      ' lb_IsFirst starts False, so no second comma is added in front of them.
-      ls_SQL = "SELECT aRc.Id, "
+      ' Each item that adds fields puts a comma in front of them, the first such item included.
+      ls_SQL = "SELECT aRc.Id "
 
       ' Arrange the Heading Items and Build the Columns
       ' If the heading uses multiple fields then
@@ -1279,7 +1278,7 @@ Public Class clsRpMN_Management
                   lo_Heading.TextAlignment = HorizontalAlignment.Left
                   lo_Heading.Width = 100
                   lo_Heading.Text = "Frequency"
-                  ls_Fields = "Frequency"
+                  ls_Fields = "Frequency, FormType AS FrequencyFormType"
                Case CInt(cEnumB.RpManagementItem.Employee_DateTerminated)
                   lo_Heading.TextAlignment = HorizontalAlignment.Left
                   lo_Heading.Width = 110
@@ -1357,10 +1356,10 @@ Public Class clsRpMN_Management
             lb_IsFirst = False
          End Select
          mo_HeadingAL.Add(lo_Heading)
-         ' Comma rule for this version. lb_IsFirst stays True from the end of the previous pass
-         ' unless the current item cleared it because it adds no fields. Example: City then State
-         ' gives SELECT aRc.Id, City, State.
-         If lb_IsFirst Then
+         ' Comma rule for this version. A comma goes in front of the current item's fields only
+         ' when it adds any; items that add no fields add nothing. Example: City then State
+         ' gives SELECT aRc.Id , City, State.
+         If ls_Fields <> "" Then
             ls_SQL = ls_SQL & ", "
          End If
          lb_IsFirst = True
@@ -1642,7 +1641,7 @@ Public Class clsRpMN_Management
                Case cEnumB.RpManagementItem.Employee_PayFrequency
                   ' Frequency is shown only for 1099-MISC recipients. This reads FormType from the
                   ' row as well as Frequency.
-                  le_Form1099Type = CType(CInt(lo_Row1.Item("FormType")), cEnum.Form1099Type)
+                  le_Form1099Type = CType(CInt(lo_Row1.Item("FrequencyFormType")), cEnum.Form1099Type)
                   If le_Form1099Type = cEnum.Form1099Type.Type1099Misc Then
                      lo_Row.Text(lo_RpItem.ColNumber) = cGenB.FrequencyAsString(CType(CInt(lo_Row1.Item("Frequency")), cEnum.Frequency))
                   Else
@@ -1972,6 +1971,9 @@ Public Class clsRpMN_Management
          End With
 
       End If
+
+      lo_Brush.Dispose()
+      lo_Pen.Dispose()
 
    End Sub
    Public Shared Sub SendToFile()
