@@ -363,7 +363,7 @@ Public Class clsRpOT_EmSetup
           ' This check runs after the row is drawn. The 75-unit margin must therefore be larger
           ' than one row, or the last row spills past PageBottom. The row that crossed the line is
           ' already counted, so the next page starts with the following item.
-          If y > (go_RpController.PageBottom - 75) Then
+          If y > (go_RpController.PageBottom - 75) AndAlso i_Index < mo_Em.IncAL.Count Then
             PArgs.HasMorePages = True
             bo_PrintTitle = False
             Exit For
@@ -412,7 +412,7 @@ Public Class clsRpOT_EmSetup
           PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, (r_Col(3) - r_Width), y)
 
           go_RpController.PrintIndexA += 1
-          If y > (go_RpController.PageBottom - 75) Then
+          If y > (go_RpController.PageBottom - 75) AndAlso i_Index < mo_Em.DDAL.Count Then
             PArgs.HasMorePages = True
             bo_PrintTitle = False
             Exit For
@@ -451,7 +451,7 @@ Public Class clsRpOT_EmSetup
           PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, (r_Col(3) - r_Width), y)
 
           go_RpController.PrintIndexA += 1
-          If y > (go_RpController.PageBottom - 75) Then
+          If y > (go_RpController.PageBottom - 75) AndAlso i_Index < mo_Em.LvAL.Count Then
             PArgs.HasMorePages = True
             bo_PrintTitle = False
             Exit For
@@ -491,7 +491,7 @@ Public Class clsRpOT_EmSetup
           PArgs.Graphics.DrawString(s_Text, f_Body, br_Body, (r_Col(3) - r_Width), y)
 
           go_RpController.PrintIndexA += 1
-          If y > (go_RpController.PageBottom - 75) Then
+          If y > (go_RpController.PageBottom - 75) AndAlso i_Index < mo_Em.EdAL.Count Then
             PArgs.HasMorePages = True
             bo_PrintTitle = False
             Exit For
@@ -868,7 +868,7 @@ Public Class clsRpOT_EmSetup
           go_RpController.PrintIndexB += 1
         End If
         ' This check sits outside the If, so it also runs for entries skipped as already printed.
-        If y > (go_RpController.PageBottom - 75) Then
+        If y > (go_RpController.PageBottom - 75) AndAlso i_Index < mo_Em.DedAL.Count Then
           PArgs.HasMorePages = True
           bo_PrintTitle = False
           Exit For
@@ -879,6 +879,7 @@ Public Class clsRpOT_EmSetup
       End If
     End If
 
+    br_Body.Dispose()
   End Sub
 
 #End Region
