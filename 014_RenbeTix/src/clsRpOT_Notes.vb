@@ -100,12 +100,12 @@ Public Class clsRpOT_Notes
         End If
 
         lo_Font = go_RpController.BodyFont
-        lo_Brush = New SolidBrush(Color.Black)
+        lo_Brush = Brushes.Black
         li_LineHeight = CInt(lo_Font.GetHeight(PArgs.Graphics))
 
         ' The heading is printed while words remain, or when there is only one element (single
         ' word or empty notes).
-        If go_RpController.PrintIndex < UBound(ms_Notes) Or UBound(ms_Notes) = 0 Then
+        If go_RpController.PrintIndex <= UBound(ms_Notes) Or UBound(ms_Notes) = 0 Then
             go_RpController.PageNumber += 1
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages += 1
