@@ -68,7 +68,7 @@ Public Class clsRpOT_RcSetup
 
         I_Title = go_RpController.HeadingFont
         I_Text = go_RpController.BodyFont
-        O_Brush = New SolidBrush(Color.Black)
+        O_Brush = Brushes.Black
 
         ' The layout is sized for a width of 750 and only shrinks, never grows. A 600-wide page
         ' gives 0.8, which puts column 2 at 140 from the left edge instead of 175.
@@ -514,7 +514,7 @@ Public Class clsRpOT_RcSetup
 
                     .PrintIndexA += 1
 
-                    If RowY > .PageBottom - 75 Then
+                    If RowY > .PageBottom - 75 AndAlso A < mo_Rc.CmpAL.Count Then
                         PArgs.HasMorePages = True
                         Exit Sub
                     End If
@@ -558,7 +558,7 @@ Public Class clsRpOT_RcSetup
                         PArgs.Graphics.DrawString(StrX, I_Text, O_Brush, I_ColMargin(10) - W, RowY)
 
                         .PrintIndexA += 1
-                        If RowY > .PageBottom - 75 Then
+                        If RowY > .PageBottom - 75 AndAlso A < mo_Rc.DDAL.Count Then
                             PArgs.HasMorePages = True
                             Exit Sub
                         End If
@@ -608,7 +608,7 @@ Public Class clsRpOT_RcSetup
                             .PrintIndexB += 1
                         End If
 
-                        If RowY > .PageBottom - 75 Then
+                        If RowY > .PageBottom - 75 AndAlso A < mo_Rc.TaxAL.Count Then
                             PArgs.HasMorePages = True
                             Exit Sub
                         End If
