@@ -588,6 +588,9 @@ NextDedSub:
 
       End While
     End With
+
+    dy_Pen.Dispose()
+    dy_SolidBrush.Dispose()
   End Sub
 
 #End Region
