@@ -132,6 +132,7 @@ Public Class clsRpPD_Deposit_1099
 				l_Item = CType(mo_RpDataAL.Item(mo_RpDataAL.Count - 1), RpDataType)
 				l_Item.LineType = ppLine.SingleItem
 				mo_RpDataAL.Item(mo_RpDataAL.Count - 1) = l_Item
+				l_Total += l_Item.Amount
 			Else
 				l_Item = New RpDataType
 				With l_Item
@@ -171,6 +172,7 @@ Public Class clsRpPD_Deposit_1099
 				l_Item = CType(mo_RpDataAL.Item(mo_RpDataAL.Count - 1), RpDataType)
 				l_Item.LineType = ppLine.SingleItem
 				mo_RpDataAL.Item(mo_RpDataAL.Count - 1) = l_Item
+				l_Total += l_Item.Amount
 			Else
 				l_Item = New RpDataType
 				With l_Item
@@ -341,6 +343,9 @@ Public Class clsRpPD_Deposit_1099
 
 
 		End With
+
+		l_BodyBrush.Dispose()
+		l_HeadingPen.Dispose()
 
 	End Sub
 
