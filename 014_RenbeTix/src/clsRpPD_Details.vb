@@ -164,9 +164,8 @@ Public Class clsRpPD_Details
                 lnQ = lnQ + 1
             Next loInc
             If lbFound Then lnQ += 1
-            ' Reserves one row per two leave records plus the heading, which assumes a used/earned
-            ' pair per leave type. CInt rounds half to even, so 5 records reserve 2 + 1 = 3 rows.
-            If mb_Leave And loPy.LvAL.Count > 0 Then lnQ += CInt(loPy.LvAL.Count / 2) + 1
+            ' Reserves one row per distinct leave type plus the blank row and the heading.
+            If mb_Leave And loPy.LvAL.Count > 0 Then lnQ += LeaveTypeCount(loPy) + 2
 
             'Calc Ded lines
             lnR = 3
@@ -367,7 +366,7 @@ Public Class clsRpPD_Details
 
                     'Data
                     Select Case lnT
-                        ' Two hour sums joined by "/". Example: lnT 3 with 40 rate hours and 8
+                        ' Hour sums joined by "/". Example: lnT 3 with 40 rate hours and 8
                         ' fixed hours prints "40.00/8.00".
                         Case 0 : lsText = ""
                         Case 1 : lsText = Format(lcIncHours, "0.00")
@@ -375,6 +374,8 @@ Public Class clsRpPD_Details
                         Case 3 : lsText = Format(lcIncHours, "0.00") & "/" & Format(lcDedHours, "0.00")
                         Case 4 : lsText = Format(lcIncLvMgmt, "0.00")
                         Case 5 : lsText = Format(lcIncHours, "0.00") & "/" & Format(lcIncLvMgmt, "0.00")
+                        Case 6 : lsText = Format(lcDedHours, "0.00") & "/" & Format(lcIncLvMgmt, "0.00")
+                        Case 7 : lsText = Format(lcIncHours, "0.00") & "/" & Format(lcDedHours, "0.00") & "/" & Format(lcIncLvMgmt, "0.00")
                     End Select
                     lcX = laBoundary(2)
                     loSizeF = PArgs.Graphics.MeasureString(lsText, loFont2)
@@ -631,5 +632,15 @@ Public Class clsRpPD_Details
             ' heads the next page.
             go_RpController.PrintIndex += 1
         Loop
+        lo_FontBrush.Dispose()
+        loPen.Dispose()
     End Sub
+
+    Private Shared Function LeaveTypeCount(ByVal loPy As clsPy) As Integer
+        Dim loIds As New ArrayList
+        For Each loLv As clsPyLv In loPy.LvAL
+            If Not loIds.Contains(loLv.IdCoLv) Then loIds.Add(loLv.IdCoLv)
+        Next loLv
+        Return loIds.Count
+    End Function
 End Class
