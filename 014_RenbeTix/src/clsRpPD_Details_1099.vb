@@ -383,6 +383,12 @@ Public Class clsRpPD_Details_1099
             Case 5
               ls_Temp = Format(ldec_TwoHours_Reg, "0.00") & "/" & Format(ldec_TwoHours_OTH, "0.00")
 
+            Case 6
+              ls_Temp = Format(ldec_TwoHours_OT, "0.00") & "/" & Format(ldec_TwoHours_OTH, "0.00")
+
+            Case 7
+              ls_Temp = Format(ldec_TwoHours_Reg, "0.00") & "/" & Format(ldec_TwoHours_OT, "0.00") & "/" & Format(ldec_TwoHours_OTH, "0.00")
+
           End Select
 
           lf_X = CSng(lf_ColsX(2) - PArgs.Graphics.MeasureString(ls_Temp, lo_FontBody).Width)
@@ -473,5 +479,8 @@ Public Class clsRpPD_Details_1099
       ' Advanced only after a payee has been fully drawn.
       go_RpController.PrintIndex += 1
     Loop
+
+    lo_BrushBlack.Dispose()
+    lo_PenBlack.Dispose()
   End Sub
 End Class
