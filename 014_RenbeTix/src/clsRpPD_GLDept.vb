@@ -518,9 +518,9 @@ Public Class clsRpPD_GLDept
                                 ' so far. Example: lines at positions 2 and 5 give 6, so the
                                 ' deposit row gets PosItem 6 and refunds start at 7 plus their own
                                 ' position. A line whose position equals the current
-                                ' li_DedPosition leaves it unchanged, so the deposit row then
-                                ' shares that PosItem.
-                                If .PosItem > li_DedPosition Then
+                                ' li_DedPosition also raises it, so the deposit row always sorts
+                                ' after every line.
+                                If .PosItem >= li_DedPosition Then
                                     li_DedPosition = .PosItem + 1
                                 End If
 
@@ -4128,6 +4128,9 @@ Public Class clsRpPD_GLDept
             End If
         Loop
 
+        lo_BrushBlack.Dispose()
+        lo_Pen.Dispose()
+
     End Sub     ' PrintPage()
 
     ''' <summary>
@@ -4140,6 +4143,7 @@ Public Class clsRpPD_GLDept
         ' *******************************************************************************
         Dim lo_Form As New frmRpToFile
         lo_Form.ShowDialog()
+        lo_Form.Dispose()
 
     End Sub     ' SendToFile()
 
