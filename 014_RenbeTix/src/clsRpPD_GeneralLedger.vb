@@ -884,6 +884,8 @@ Public Class clsRpPD_GeneralLedger
         End If
       Loop
     End With
+    lo_Brush.Dispose()
+    lo_Pen.Dispose()
     lo_Graphics = Nothing
   End Sub
 
@@ -905,6 +907,7 @@ Public Class clsRpPD_GeneralLedger
 
     ' Display the form.
     lo_Form.ShowDialog()
+    lo_Form.Dispose()
 
   End Sub
 
