@@ -81,7 +81,7 @@ Public Class clsRpPD_PayDates
         '--- Set the font for the body of the report
 
         loFont = go_RpController.BodyFont
-        loBrush = New SolidBrush(Color.Black)
+        loBrush = Brushes.Black
 
         '--- Calculate page units (Mult) based on avilable page width
 
@@ -145,13 +145,13 @@ Public Class clsRpPD_PayDates
                 'Test for bottom of print area
 
                 If loStartY > go_RpController.PageBottom - 75 Then
-                    ' Past 75 units above the bottom, printing moves to the next column. If that
-                    ' column starts within 75 units of the right edge, the page ends and another
-                    ' is requested.
+                    ' Past 75 units above the bottom, printing moves to the next column. If there
+                    ' is no next column or it starts within 75 units of the right edge, the page
+                    ' ends and another is requested when data remains.
                     Col += 1
                     loStartY = loContinueY
-                    If IndentX(Col) > go_RpController.PageRight - 75 Then
-                        PArgs.HasMorePages = True
+                    If Col > 8 OrElse IndentX(Col) > go_RpController.PageRight - 75 Then
+                        PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                         Exit Sub
                     End If
                 End If
