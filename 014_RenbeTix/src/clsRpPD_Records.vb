@@ -461,6 +461,10 @@ Public Class clsRpPD_Records
 
     Loop
 
+    l_PrintColor_Active.Dispose()
+    l_PrintColor_Closed.Dispose()
+    l_Pen.Dispose()
+
   End Sub
 
 End Class
