@@ -442,6 +442,10 @@ Public Class clsRpPD_Records_1099
 
     Loop
 
+    l_PrintColor_Active.Dispose()
+    l_PrintColor_Closed.Dispose()
+    l_Pen.Dispose()
+
   End Sub
 
 End Class
