@@ -159,7 +159,11 @@ Public Class clsRpPD_Register
 					If Account > oCompare.Account Then
 						iResult = 1
 					ElseIf Account = oCompare.Account Then 
-						If PayDate > oCompare.PayDate Then
+						If Position > oCompare.Position Then
+							iResult = 1
+						ElseIf Position < oCompare.Position Then
+							iResult = -1
+						ElseIf PayDate > oCompare.PayDate Then
 							iResult = 1
 						ElseIf PayDate = oCompare.PayDate Then 
 							If Type > oCompare.Type Then
@@ -2289,7 +2293,7 @@ Public Class clsRpPD_Register
 					sTemp = sTemp2 & "AND CheckNumber >= 0 "
 					
 					'include checks with amt > 0?
-					If CBool(go_Company.GetSetting("Reports:PD_Register", "Deposit:Act:Num:Plus", "1")) Then
+					If CBool(go_Company.GetSetting("Reports:PD_Register", "Deposit:Void:Num:Plus", "1")) Then
 						
 						'get data
 						o_Command.CommandText = sTemp & _
@@ -2625,7 +2629,6 @@ Public Class clsRpPD_Register
 						
 						mo_RpDataAL.Add(oRpData)
 						
-						dAccTotal = dAccTotal + oRpData.Amount
 					Loop
 					
 					o_Reader.Close()
@@ -2985,7 +2988,7 @@ Public Class clsRpPD_Register
 					sTemp = sTemp2 & "AND CheckNumber >= 0 "
 					
 					'include checks with amt > 0?
-					If CBool(go_Company.GetSetting("Reports:PD_Register", "Payment:Act:Num:Plus", "1")) Then
+					If CBool(go_Company.GetSetting("Reports:PD_Register", "Payment:Void:Num:Plus", "1")) Then
 						
 						'get data
 						o_Command.CommandText = sTemp & _
@@ -3526,7 +3529,7 @@ Public Class clsRpPD_Register
 						PArgs.Graphics.DrawString(sEntry, fnt_Body, brsh_Font, iCol(3), dY)
 						
 						sEntry = Format(oRpData.Amount, "0.00")
-						oSize = PArgs.Graphics.MeasureString(sEntry, fnt_Head)
+						oSize = PArgs.Graphics.MeasureString(sEntry, fnt_Body)
 						x = iCol(4) - oSize.Width
 						PArgs.Graphics.DrawString(sEntry, fnt_Body, brsh_Font, x, dY)
 						
