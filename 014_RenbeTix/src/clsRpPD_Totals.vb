@@ -664,6 +664,8 @@ Public Class clsRpPD_Totals
                 Exit Do
             End If
         Loop
+        lbr_Brush.Dispose()
+        lp_Pen.Dispose()
     End Sub
 
 End Class
