@@ -149,7 +149,7 @@ Public Class clsRpPD_Totals_1099
         '
         ' Add tax data elements.
         '
-        ls_Sql = "SELECT DISTINCT aCoTax.Id, aCoTax.Title, aCoTax.ListPosition, aPaTax.Calculation, aPaTax.Amount "
+        ls_Sql = "SELECT aCoTax.Id, aCoTax.Title, aCoTax.ListPosition, aPaTax.Calculation, aPaTax.Amount "
         ls_Sql += "FROM aPa INNER JOIN (aCoTax INNER JOIN aPaTax ON aCoTax.Id = aPaTax.IdCoTax) ON aPa.Id = aPaTax.IdPa "
         ls_Sql += "WHERE aPa.Status = " & cEnumC.PDStatus.Processed & " "
         ls_Sql += "AND aCoTax.TaxDed = " & cEnumC.TaxOrDed.tax & " "
@@ -200,7 +200,7 @@ Public Class clsRpPD_Totals_1099
         '
         ' Add deduction data elements.
         '
-        ls_Sql = "SELECT DISTINCT aCoTax.Id, aCoTax.Title, aCoTax.ListPosition, aPaTax.Calculation, Amount "
+        ls_Sql = "SELECT aCoTax.Id, aCoTax.Title, aCoTax.ListPosition, aPaTax.Calculation, Amount "
         ls_Sql += "FROM aPa INNER JOIN (aCoTax INNER JOIN aPaTax ON aCoTax.Id = aPaTax.IdCoTax) ON aPa.Id = aPaTax.IdPa "
         ls_Sql += "WHERE aPa.Status = " & cEnumC.PDStatus.Processed & " "
         ls_Sql += "AND aCoTax.TaxDed = " & cEnumC.TaxOrDed.Ded & " "
@@ -549,5 +549,7 @@ Public Class clsRpPD_Totals_1099
                 Exit Do
             End If
         Loop
+        lo_FontBrush.Dispose()
+        lo_FontPen.Dispose()
     End Sub
 End Class
