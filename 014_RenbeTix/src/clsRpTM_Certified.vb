@@ -51,6 +51,7 @@ Public Class clsRpTM_Certified
   Private Shared mo_RpDataAL As ArrayList
   Private Shared mo_RpErrorAL As ArrayList
   Private Shared mb_RpDed() As Boolean
+  Private Shared mb_ErrorLogDone As Boolean
 
   Private Shared me_OTOption As TGeneral.ppTmOTOption
   Private Shared mi_IdCoInc_Regular As Integer
@@ -553,8 +554,9 @@ Public Class clsRpTM_Certified
                 ' Timesheet record is split.
                 ' -----------------------------------------------------------------
                 ldc_HoursOver40 = (ldc_GrossO + lo_Tm.Hours) - mc_CutPayroll
-                If lo_Tm.Hours > mc_CutDaily Then
-                  ldc_HoursOver = lo_Tm.Hours - mc_CutDaily
+                If (ldc_GrossS + lo_Tm.Hours) > mc_CutDaily Then
+                  ldc_HoursOver = (ldc_GrossS + lo_Tm.Hours) - mc_CutDaily
+                  If ldc_HoursOver > lo_Tm.Hours Then ldc_HoursOver = lo_Tm.Hours
                 Else
                   ldc_HoursOver = 0
                 End If
@@ -569,10 +571,12 @@ Public Class clsRpTM_Certified
                 ' -----------------------------------------------------------------
                 ' Timesheet record is straight-time.
                 ' -----------------------------------------------------------------
-                If lo_Tm.Hours > mc_CutDaily Then
+                If (ldc_GrossS + lo_Tm.Hours) > mc_CutDaily Then
                   ' This is "Daily" Overtime
-                  lo_RpRowData.SHours(li_DayOfWeek) += mc_CutDaily
-                  lo_RpRowData.OHours(li_DayOfWeek) += lo_Tm.Hours - mc_CutDaily
+                  ldc_HoursOver = (ldc_GrossS + lo_Tm.Hours) - mc_CutDaily
+                  If ldc_HoursOver > lo_Tm.Hours Then ldc_HoursOver = lo_Tm.Hours
+                  lo_RpRowData.SHours(li_DayOfWeek) += lo_Tm.Hours - ldc_HoursOver
+                  lo_RpRowData.OHours(li_DayOfWeek) += ldc_HoursOver
                 Else
                   ' This is straight time
                   lo_RpRowData.SHours(li_DayOfWeek) += lo_Tm.Hours
@@ -675,7 +679,7 @@ Public Class clsRpTM_Certified
                 lb_CalculateOvertime = False
               End If
             Case clsCertifiedProject.ppRecords.JobCategory
-              If lo_Tm.IdJ2 = mo_Project.IdDpJb Then
+              If lo_Tm.IdJ3 = mo_Project.IdDpJb Then
                 lb_CalculateOvertime = True
                 lb_NoProjectTime = False
                 lo_RpRowData.HasError = False
@@ -981,7 +985,8 @@ Public Class clsRpTM_Certified
     ' -----------------------------------------------------------------------------
     ' Print problem log.
     ' -----------------------------------------------------------------------------
-    If mo_RpErrorAL.Count > 0 Then
+    If go_RpController.PageNumber = 0 Then mb_ErrorLogDone = False
+    If mo_RpErrorAL.Count > 0 AndAlso Not mb_ErrorLogDone Then
       ' Scales the column offsets to a 750-unit page, never stretching beyond it. For example, a
       ' PageWidth of 600 gives 0.8, so the problem text starts 200 units from the left.
       lf_Ratio = go_RpController.PageWidth / 750
@@ -1061,6 +1066,13 @@ Public Class clsRpTM_Certified
         Loop
 
       End With
+
+      ' Once the whole log is printed, the form pages follow and count their rows from zero.
+      If go_RpController.PrintIndex > (mo_RpErrorAL.Count - 1) Then
+        mb_ErrorLogDone = True
+        go_RpController.PrintIndex = 0
+        PArgs.HasMorePages = True
+      End If
 
       ' -----------------------------------------------------------------------------
       ' Pause.
@@ -1441,6 +1453,14 @@ Public Class clsRpTM_Certified
       End If
     End If
 
+
+    lo_HeadingFont8.Dispose()
+    lo_HeadingFont7.Dispose()
+    lo_HeadingFont85.Dispose()
+    lo_HeadingFont.Dispose()
+    lo_HeadingFont10.Dispose()
+    llb_Brush.Dispose()
+    lo_RpPen.Dispose()
 
   End Sub
 
