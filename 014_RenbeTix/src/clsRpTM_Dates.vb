@@ -161,7 +161,7 @@ Public Class clsRpTM_Dates
 					PArgs.Graphics.DrawString(lx_Text, lk_BodyFont, lk_BodyBrush, lx_Vert(0), lx_YPos)
 
 					lx_Text = CStr(lo_RpData.TmCount)
-					lx_Width = PArgs.Graphics.MeasureString(lx_Text, lk_HeadFont)
+					lx_Width = PArgs.Graphics.MeasureString(lx_Text, lk_BodyFont)
 					lk_LeftAdj = lx_Width.Width
 					PArgs.Graphics.DrawString(lx_Text, lk_BodyFont, lk_BodyBrush, lx_Vert(1) - lk_LeftAdj, lx_YPos)
 
@@ -183,13 +183,15 @@ Public Class clsRpTM_Dates
                         ' A new column needs a full column width before PageRight. Otherwise the
                         ' page ends, and the next call starts again at column 0.
                         If lx_XPos(li_Col) > go_RpController.PageRight - 250 * lk_Scale Then
-                            PArgs.HasMorePages = True
+                            PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                             Exit Do
                         End If
                     End If
                 Loop 
             End If
 
+            lk_BodyBrush.Dispose()
+            lk_LinePen.Dispose()
         End If
         End Sub
 End Class
