@@ -137,11 +137,13 @@ Public Class clsRpTM_Detail
       "aJ2 RIGHT JOIN (" & _
       "aJ1 RIGHT JOIN (" & _
       "aEm RIGHT JOIN aTm ON aEm.Id = aTm.IdEm) ON aJ1.Id = aTm.IdJ1) ON aJ2.Id = aTm.IdJ2) ON aJ3.Id = aTm.IdJ3) ON aDp.Id = aTm.IdDp) ON aCoInc.Id = aTm.IdCoInc " & _
-      "WHERE PunchIn BETWEEN " & DTCHAR & Start_DateTime & DTCHAR & " AND " & DTCHAR & End_DateTime & DTCHAR & _
+      "WHERE PunchIn BETWEEN " & DTCHAR & Start_DateTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+      " AND " & DTCHAR & End_DateTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
       " ORDER BY aEm.ListPosition, aTm.EntryMode, aTm.PunchIn, aCoInc.ListPosition"
 #End Region
 
     mo_Dr = mo_Cmd.ExecuteReader
+    Try
 
     While mo_Dr.Read
       mo_DataItem = New RpDataType
@@ -149,8 +151,8 @@ Public Class clsRpTM_Detail
         .EntryMode = CType(mo_Dr("EntryMode"), ppTmMode)
         .Status = CType(mo_Dr("Status"), cEnum.Status)
         ' The name layout follows the company's NameFormat setting.
-        .Name = cGen.FormatName(go_Company.NameFormat, CStr(mo_Dr("FirstName")), CStr(mo_Dr("MiddleName")), _
-          CStr(mo_Dr("LastName")), CStr(mo_Dr("Prefix")), CStr(mo_Dr("Suffix")))
+        .Name = cGen.FormatName(go_Company.NameFormat, mo_Dr("FirstName").ToString(), mo_Dr("MiddleName").ToString(), _
+          mo_Dr("LastName").ToString(), mo_Dr("Prefix").ToString(), mo_Dr("Suffix").ToString())
         If IsDBNull(mo_Dr("aDp.Abbreviation")) Then
           .Department = ""
         Else
@@ -205,7 +207,9 @@ Public Class clsRpTM_Detail
       End With
       mo_RpDataAL.Add(mo_DataItem)
     End While
-    mo_Dr.Close()
+    Finally
+      mo_Dr.Close()
+    End Try
 
     'Add Total Line
     mo_DataItem = New RpDataType
@@ -305,7 +309,8 @@ Public Class clsRpTM_Detail
       "aJ2 RIGHT JOIN (" & _
       "aJ1 RIGHT JOIN (" & _
       "aEm RIGHT JOIN aTm ON aEm.Id = aTm.IdEm) ON aJ1.Id = aTm.IdJ1) ON aJ2.Id = aTm.IdJ2) ON aJ3.Id = aTm.IdJ3) ON aDp.Id = aTm.IdDp) ON aCoInc.Id = aTm.IdCoInc " & _
-      "WHERE PunchIn BETWEEN " & DTCHAR & Start_DateTime & DTCHAR & " AND " & DTCHAR & End_DateTime & DTCHAR & _
+      "WHERE PunchIn BETWEEN " & DTCHAR & Start_DateTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+      " AND " & DTCHAR & End_DateTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
       " AND IdEm = " & li_IdEm & _
       " ORDER BY  aTm.PunchIn, aTm.EntryMode, aCoInc.ListPosition"
 
@@ -425,10 +430,10 @@ Public Class clsRpTM_Detail
     mo_BodyFont = go_RpController.BodyFont
 
     'Sets up our Brush
-    mo_Brush = New SolidBrush(Color.Black)
+    mo_Brush = Brushes.Black
 
     'Sets Up our Pens
-    mo_Pen = New Pen(Color.Black)
+    mo_Pen = Pens.Black
 
     'Sets up our Heights
     mn_HeadingHeight = CInt(mo_HeadingFont.GetHeight(PArgs.Graphics))
