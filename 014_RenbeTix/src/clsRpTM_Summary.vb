@@ -87,9 +87,9 @@ Public Class clsRpTM_Summary
             Case 0      'All employees
                 s_CmdText = _
                     "SELECT aEm.Id, Prefix, FirstName, MiddleName, LastName, Suffix, EntryMode, " & _
-                    "SUM(Hours) as TotalHours FROM aEm LEFT JOIN aTm ON aEm.Id = aTm.IdEm WHERE " & _
-                    "PunchIn BETWEEN ? AND ?" & _
-                    " AND aEm.Status = " & CInt(cEnumB.EmpStatus.Active) & _
+                    "SUM(Hours) as TotalHours FROM aEm LEFT JOIN aTm ON (aEm.Id = aTm.IdEm AND " & _
+                    "aTm.PunchIn BETWEEN ? AND ?)" & _
+                    " WHERE aEm.Status = " & CInt(cEnumB.EmpStatus.Active) & _
                     " GROUP BY aEm.Id, Prefix, FirstName, MiddleName, LastName, Suffix, EntryMode, " & _
                     "ListPosition ORDER BY ListPosition"
 
@@ -110,7 +110,7 @@ Public Class clsRpTM_Summary
                     " GROUP BY aEm.Id, Prefix, FirstName, MiddleName, LastName, Suffix, EntryMode, " & _
                     "ListPosition ORDER BY ListPosition"
 
-            Case Else   '3, Employees with trans (TmStatus) both posted and importing in the selected date range
+            Case Else   '3, Employees with processed trans (TmStatus.Posting) in the selected date range
                 s_CmdText = _
                     "SELECT aEm.Id, Prefix, FirstName, MiddleName, LastName, Suffix, EntryMode, " & _
                     "SUM(Hours) as TotalHours FROM aTm INNER JOIN aEm ON aTm.IdEm = aEm.Id WHERE " & _
@@ -405,6 +405,8 @@ Public Class clsRpTM_Summary
 
         Loop
 
+        Brush.Dispose()
+        Pen.Dispose()
 
     End Sub
 
