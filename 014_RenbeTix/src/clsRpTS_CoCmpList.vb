@@ -57,7 +57,7 @@ Public Class clsRpTS_CoCmpList
 		lo_Font = go_RpController.BodyFont
 
 		'create the printing brushes
-		lo_Brush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
+		lo_Brush = System.Drawing.Brushes.Black
 
 		'calc the bottom-most position used
 		ln_LineHeight = CInt(lo_Font.GetHeight(PArgs.Graphics))
@@ -159,6 +159,7 @@ Public Class clsRpTS_CoCmpList
 					Case Support.cEnum.Form1099Type.Interest : ls_Str = "INT"
 					Case Support.cEnum.Form1099Type.Dividends : ls_Str = "DIV"
 					Case Support.cEnum.Form1099Type.Retirement : ls_Str = "R"
+					Case Else : ls_Str = ""
 				End Select
 			End With
 			PArgs.Graphics.DrawString(ls_Str, lo_Font, lo_Brush, ln_X(4), ln_Y)
