@@ -55,8 +55,8 @@ Public Class clsRpTS_CoDedList
 		lo_FontBold = go_RpController.HeadingFont
 		lo_Font = go_RpController.BodyFont
 
-		'create the printing brushes
-		lo_Brush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
+		'get the shared printing brush
+		lo_Brush = System.Drawing.Brushes.Black
 
 		'calc the bottom-most position used
 		ln_LineHeight = CInt(lo_Font.GetHeight(PArgs.Graphics))
