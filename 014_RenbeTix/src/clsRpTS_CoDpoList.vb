@@ -65,8 +65,8 @@ Public Class clsRpTS_CoDpoList
 		lo_FontBold = go_RpController.HeadingFont
 		lo_Font = go_RpController.BodyFont
 
-		'create the printing brushes
-		lo_Brush = New SolidBrush(Color.Black)
+		'use the stock printing brush
+		lo_Brush = Brushes.Black
 
 		'--calculated page resources---------------
 
@@ -108,8 +108,8 @@ Public Class clsRpTS_CoDpoList
 
 			lo_Item = CType(mo_DataAL(go_RpController.PrintIndex), clsCoDpo)
 
-			' A deposit with an empty LineAL skips this loop. Only the blank row below is printed
-			' for it, and its header never appears.
+			' A deposit with an empty LineAL skips this loop. Its id and title are printed after
+			' the loop instead.
 			While go_RpController.PrintSubIndex <= (lo_Item.LineAL.Count - 1)
 
 				lo_Line = CType(lo_Item.LineAL(go_RpController.PrintSubIndex), clsCoDpoLine)
@@ -305,6 +305,12 @@ Public Class clsRpTS_CoDpoList
 				End If
 
 			End While
+
+			If lo_Item.LineAL.Count = 0 Then
+				ln_Y += lo_Font.GetHeight(PArgs.Graphics)
+				PArgs.Graphics.DrawString(CStr(lo_Item.Id), lo_Font, lo_Brush, ln_X(0), ln_Y)
+				PArgs.Graphics.DrawString(lo_Item.Title, lo_Font, lo_Brush, ln_X(1), ln_Y)
+			End If
 
 			' PrintSubIndex must return to 0 so the next deposit starts at its first line and
 			' prints its header.
