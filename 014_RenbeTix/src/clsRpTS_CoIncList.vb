@@ -151,5 +151,6 @@ Public Class clsRpTS_CoIncList
                 Exit Do
             End If
         Loop
+        Brush.Dispose()
     End Sub
 End Class
