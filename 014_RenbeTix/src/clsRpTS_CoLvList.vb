@@ -43,7 +43,7 @@ Public Class clsRpTS_CoLvList
 
         Font2 = go_RpController.HeadingFont
         Font1 = go_RpController.BodyFont
-        Brush = New SolidBrush(Color.Black)
+        Brush = Brushes.Black
         LineHeight = Font1.GetHeight(PArgs.Graphics)
         ' Scaled to the page width over 750 and capped at 1. A 600-wide page gives 0.8, so the
         ' 100-unit column becomes 80.
