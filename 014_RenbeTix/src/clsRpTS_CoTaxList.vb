@@ -43,7 +43,7 @@ Public Class clsRpTS_CoTaxList
 
         Font2 = go_RpController.HeadingFont
         Font1 = go_RpController.BodyFont
-        Brush = New SolidBrush(Color.Black)
+        Brush = Brushes.Black
         LineHeight = Font1.GetHeight(PArgs.Graphics)
         ' The scale factor is capped at 1. A page narrower than 750 shrinks the columns, and a
         ' wider one keeps them at their base widths. PageWidth 500 gives about 0.667, so the
