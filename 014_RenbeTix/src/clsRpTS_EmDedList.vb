@@ -49,7 +49,7 @@ Public Class clsRpTS_EmDedList
 
         Font2 = go_RpController.HeadingFont
         Font1 = go_RpController.BodyFont
-        Brush = New SolidBrush(Color.Black)
+        Brush = Brushes.Black
         ' Held as Integer, so the Single font height is rounded and each row steps a whole number
         ' of units.
         LineHeight = Font1.GetHeight(PArgs.Graphics)
