@@ -233,6 +233,8 @@ Public Class clsRpTS_EmIncList
 
     End While
 
+    lo_SolidBrush.Dispose()
+
   End Sub
 
 #End Region
