@@ -156,7 +156,7 @@ Public Class clsRpTS_Log
 
       ' PrintIndex moves before this check, so the name just drawn is not repeated. A page ends
       ' once fewer than three body lines remain, and ToPage is not consulted here.
-      If lf_Y > go_RpController.PageBottom - (3 * li_BodyHeight) Then
+      If lf_Y > go_RpController.PageBottom - (3 * li_BodyHeight) AndAlso go_RpController.PrintIndex <= mu_TSLog.Items.Count - 1 Then
         PArgs.HasMorePages = True
         Exit While
       End If
@@ -165,6 +165,8 @@ Public Class clsRpTS_Log
 
     ' This only clears the local reference. The Graphics object still belongs to PArgs.
     lo_G = Nothing
+    lo_SolidBrush.Dispose()
+    lo_Pen.Dispose()
 
   End Sub
 
