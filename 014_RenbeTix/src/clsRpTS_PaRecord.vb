@@ -407,9 +407,9 @@ Public Class clsRpTS_PaRecord
           ' increment for a complete measurement
           go_RpController.PrintIndexA += 1
 
-          ' This margin is a fixed 120 units rather than a number of body lines. It is tested only
+          ' This margin is 120 units or eight body lines, whichever is larger. It is tested only
           ' after the whole item is drawn.
-          If lf_Y > go_RpController.PageBottom - (120) Then
+          If lf_Y > go_RpController.PageBottom - Math.Max(120, 8 * li_BodyHeight) Then
             PArgs.HasMorePages = True
             lb_Complete = False
             Exit For
@@ -428,7 +428,10 @@ Public Class clsRpTS_PaRecord
     End If
 
     ' taxes and deductions
-    If go_RpController.PrintFamilyA = 2 Then
+    If go_RpController.PrintFamilyA = 2 AndAlso lb_Complete AndAlso lf_Y > go_RpController.PageBottom - ((2 * li_HeadingHeight) + (7 * li_BodyHeight)) Then
+      ' the compensations filled this page, so taxes start on the next one
+      PArgs.HasMorePages = True
+    ElseIf go_RpController.PrintFamilyA = 2 Then
       ' leave a blank line
       lf_Y += li_HeadingHeight
       ' taxes title
@@ -558,6 +561,8 @@ Public Class clsRpTS_PaRecord
       End If
 
     End If
+
+    lo_SolidBrush.Dispose()
 
   End Sub
 
