@@ -496,7 +496,12 @@ Public Class clsRpTS_PyRecord
         End If
 
         '-- Taxes and Deductions
-        If go_RpController.PrintFamilyA = 3 Then
+        ' Starts a new page when the heading and the first item would not fit below the
+        ' sections already printed on this page.
+        If go_RpController.PrintFamilyA = 3 AndAlso YPosition > PPosition AndAlso _
+           YPosition + (2 * HeadingHeight) + (8 * BodyHeight) > go_RpController.PageBottom Then
+            PArgs.HasMorePages = True
+        ElseIf go_RpController.PrintFamilyA = 3 Then
             ' This section has no empty-list skip, so its heading is always printed, even when
             ' there are no deductions.
             YPosition += HeadingHeight
@@ -629,11 +634,12 @@ Public Class clsRpTS_PyRecord
                 End If
             Next DedLine
             ' ItemCount reaches the list size when every item was visited or when the break
-            ' came on the last item. In both cases the section counts as done and no further
-            ' page is asked for. An empty list also passes, since 0 >= 0.
+            ' came on the last item. In both cases the section counts as done, and a further
+            ' page is kept only when a break leaves direct deposit lines to print. An empty
+            ' list also passes, since 0 >= 0.
             If ItemCount >= mo_Py.DedAL.Count Then
                 IsTaxDedReady = True
-                PArgs.HasMorePages = False
+                PArgs.HasMorePages = PArgs.HasMorePages AndAlso mo_Py.DDAL.Count > 0
             End If
 
             If IsTaxDedReady Then
@@ -643,7 +649,7 @@ Public Class clsRpTS_PyRecord
         End If
 
         '-- Direct Deposit Payments
-        If go_RpController.PrintFamilyA = 4 Then
+        If go_RpController.PrintFamilyA = 4 AndAlso Not PArgs.HasMorePages Then
             ' An empty direct deposit list prints no heading.
             If mo_Py.DDAL.Count > 0 Then
                 YPosition += HeadingHeight
@@ -747,5 +753,6 @@ Public Class clsRpTS_PyRecord
             End If
         End If
 
+        BodyBrush.Dispose()
     End Sub
 End Class
