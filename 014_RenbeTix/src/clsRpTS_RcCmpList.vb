@@ -219,6 +219,8 @@ Public Class clsRpTS_RcCmpList
 
     Loop
 
+    fo_Brush.Dispose()
+
   End Sub
 
 End Class
