@@ -252,6 +252,8 @@ Public Class clsRpTS_RcTaxList
 
     Loop
 
+    fo_Brush.Dispose()
+
   End Sub
 
 End Class
