@@ -125,6 +125,9 @@ Public Class clsRpTS_TechLog
 
       Loop
 
+      fo_Brush.Dispose()
+      fo_Pen.Dispose()
+
     End If
 
   End Sub
