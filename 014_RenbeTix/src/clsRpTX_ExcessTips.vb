@@ -376,7 +376,7 @@ Public Class clsRpTX_ExcessTips
                         PArgs.HasMorePages = False
                         Exit While
                     Else
-                        PArgs.HasMorePages = True
+                        PArgs.HasMorePages = go_RpController.PrintIndex < mo_RpDataAL.Count
                         Exit While
                     End If
                 End If
