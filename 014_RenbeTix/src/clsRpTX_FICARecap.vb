@@ -203,7 +203,7 @@ Public Class clsRpTX_FICARecap
 
         ' PrintIndex carries over between calls, so the heading is redrawn on every page that
         ' still has rows to print.
-        If go_RpController.PrintIndex <= mo_RpDataAL.Count Then
+        If go_RpController.PrintIndex <= mo_RpDataAL.Count - 1 Then
             go_RpController.PageNumber += 1
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages += 1
@@ -316,13 +316,15 @@ Public Class clsRpTX_FICARecap
                     'This is the last page
                     PArgs.HasMorePages = False
                 Else
-                    PArgs.HasMorePages = True
+                    PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpDataAL.Count - 1
                 End If
                 Exit While
             End If
 
         End While
 
+        o_Brush.Dispose()
+        o_Pen.Dispose()
         o_Gr = Nothing
 
     End Sub
