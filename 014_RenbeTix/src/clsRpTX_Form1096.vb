@@ -200,7 +200,7 @@ Public Class clsRpTX_Form1096
         With go_RpController
             'Assign
             Font = .BodyFont
-            Brush = New Drawing.SolidBrush(Drawing.Color.Black)
+            Brush = Drawing.Brushes.Black
             cxPosition(0) = .PageLeft
             ' The value column starts 200 units right of the labels.
             cxPosition(1) = cxPosition(0) + 200
