@@ -155,7 +155,7 @@ Public Class clsRpTX_Form1099
       li_AccountNo = lo_DataRow.Item("Id")
 
       'First pass
-      If li_Test = 0 Then              'Insert all fields if no state is associated with this item i.e use one page of 1099          
+      If li_Test = 0 And li_Test2 = 0 Then  'Insert all fields if no state or local is associated with this item i.e use one page of 1099
         li_Index += 1                      'Increase index by 1
 
         lu_Item = New F1099ListType
@@ -1282,6 +1282,9 @@ Public Class clsRpTX_Form1099
       End If
     End With
 
+    lp_Pen.Dispose()
+    lb_Brush.Dispose()
+
   End Sub
 
 #End Region
@@ -1625,6 +1628,9 @@ Public Class clsRpTX_Form1099
         .DrawString(ls_Text, lf_Font, lb_Brush, ln_ColumnR - ln_PostFix, ln_Y + ln_LineHeight * 24 - 17)
       End If
     End With
+
+    lp_Pen.Dispose()
+    lb_Brush.Dispose()
 
   End Sub
 
@@ -1979,6 +1985,9 @@ Public Class clsRpTX_Form1099
         .DrawString(au_1099INT.ForeignCountry, lf_Font, lb_Brush, ln_ColumnL + 10, ln_Y + ln_LineHeight * 17 - 17)
       End If
     End With
+
+    lp_Pen.Dispose()
+    lb_Brush.Dispose()
 
   End Sub
 
@@ -2387,6 +2396,9 @@ Public Class clsRpTX_Form1099
                            ln_Y + ln_LineHeight * 27 - 16) 'Local income
       End If
     End With
+
+    lp_Pen.Dispose()
+    lb_Brush.Dispose()
 
   End Sub
 
