@@ -519,6 +519,7 @@ Public Class clsRpTX_Form940
 				If MessageBox.Show("Are you ready to print page number " & go_RpController.PageNumber + 1 & "?", "Print Form 941", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
 					go_RpController.PrintIsCanceled = True
 					PArgs.Cancel = True
+					lo_Br.Dispose()
 					Exit Sub
 				End If
 			End If
@@ -971,6 +972,7 @@ Public Class clsRpTX_Form940
 		' next call prints the explanation as page 3.
 		If go_RpController.PageNumber = 1 And mo_StateDataAL.Count <= 5 Then go_RpController.PageNumber += 1
 		go_RpController.PageNumber += 1
+		lo_Br.Dispose()
 
 	End Sub
 
@@ -1013,6 +1015,7 @@ Public Class clsRpTX_Form940
 				If MessageBox.Show("Are you ready to print page number " & go_RpController.PageNumber + 1 & "?", "Print Form 941", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
 					go_RpController.PrintIsCanceled = True
 					PArgs.Cancel = True
+					lo_Br.Dispose()
 					Exit Sub
 				End If
 			End If
@@ -1204,7 +1207,7 @@ Public Class clsRpTX_Form940
 							PArgs.Graphics.DrawString(ls_Temp.Substring(0, 2), lo_Font, lo_Br, lf_Left + 58, lf_Top + 905)
 							PArgs.Graphics.DrawString(ls_Temp.Substring(3), lo_Font, lo_Br, lf_Left + 95, lf_Top + 905)
 						Else
-							PArgs.Graphics.DrawString(ls_Temp, lo_Font, lo_Br, lf_Left + 95, lf_Top + 825)
+							PArgs.Graphics.DrawString(ls_Temp, lo_Font, lo_Br, lf_Left + 95, lf_Top + 905)
 						End If
 
 						PArgs.Graphics.DrawString(go_Company.Name, lo_Font, lo_Br, lf_Left + 300, lf_Top + 946)
@@ -1247,6 +1250,7 @@ Public Class clsRpTX_Form940
 		End If
 
 		go_RpController.PageNumber += 1
+		lo_Br.Dispose()
 
 	End Sub
 
@@ -1323,6 +1327,7 @@ Public Class clsRpTX_Form940
 		End While
 		' Draws the last, partly filled line.
 		PArgs.Graphics.DrawString(ls_Line, lo_Font, lo_Br, lf_X + 25, lf_Y)
+		lo_Br.Dispose()
 
 	End Sub
 
