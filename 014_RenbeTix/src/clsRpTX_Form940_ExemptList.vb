@@ -286,6 +286,9 @@ Public Class clsRpTX_Form940_ExemptList
 
         End With
 
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
+
     End Sub
 #End Region
 
