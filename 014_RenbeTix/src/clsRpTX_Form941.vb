@@ -688,7 +688,7 @@ Public Class clsRpTX_Form941
     elm = doc.CreateElement("TaxPeriodEndDate")
     elm.InnerText = Format(go_RpController.DateEnd, "yyyy-MM-dd")
     elmRoot.AppendChild(elm)
-    If GetSetting(0, "Print Preparer") = "Yes" Then
+    If GetSetting(mi_Quarter, "Print Preparer") = "Yes" Then
       elmRoot.AppendChild(Build_ReturnHeader94x_PreparerFirm)
     End If
 
@@ -697,7 +697,7 @@ Public Class clsRpTX_Form941
     elmRoot.AppendChild(elm)
 
     elmRoot.AppendChild(Build_ReturnHeader94x_Business)
-    If GetSetting(0, "Print Preparer") = "Yes" Then
+    If GetSetting(mi_Quarter, "Print Preparer") = "Yes" Then
       elmRoot.AppendChild(Build_ReturnHeader94x_Preparer)
     End If
     elmRoot.AppendChild(Build_ReturnHeader94x_ReturnSigner)
@@ -1255,7 +1255,6 @@ Public Class clsRpTX_Form941
       elmRoot.AppendChild(elm)
       If lc_NetTaxes > 2500D Then
         mb_IncludeScheduleB = True
-        go_RpController.TotalPages += 1
       End If
     Else
       elm = doc.CreateElement("MonthlyScheduleDepositor")
