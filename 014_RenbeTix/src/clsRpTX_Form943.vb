@@ -936,6 +936,8 @@ Public Class clsRpTX_Form943
         PArgs.HasMorePages = False
       End If
     End If
+
+    l_Brush.Dispose()
   End Sub
 
   ''' <summary>
