@@ -56,6 +56,7 @@ Public Class clsRpTX_Form945
            Else
                Setup = False
            End If
+           lo_Form.Dispose()
        End Function
 
        ''' <summary>
@@ -209,6 +210,7 @@ Public Class clsRpTX_Form945
            Else
                mc_RpData(5) = lo_Cmd.ExecuteScalar()
            End If
+           lo_Cmd.Dispose()
 
        End Sub
 
@@ -392,6 +394,7 @@ Public Class clsRpTX_Form945
                        If MessageBox.Show("Are you ready to print page number " & go_RpController.PageNumber + 1 & "?", "Print Form 941", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                            go_RpController.PrintIsCanceled = True
                            PArgs.Cancel = True
+                           br.Dispose()
                            Exit Sub
                        End If
                    End If
@@ -619,10 +622,10 @@ Public Class clsRpTX_Form945
 
                End If
 
-               ' Page 1 ends the job unless a schedule or voucher may follow. Semiweekly counts
-               ' here even at a total of 2500 or below, and in that case the next call skips both
-               ' schedule pages and goes straight to the voucher block.
-               If GetSetting("Deposit Schedule") = "Semiweekly" Or GetSetting("Include Voucher") = "Yes" Then
+               ' Page 1 ends the job unless a schedule or voucher follows. When only the voucher
+               ' follows, the next call skips both schedule pages and goes straight to the voucher
+               ' block.
+               If (GetSetting("Deposit Schedule") = "Semiweekly" And mc_RpData(4) > 2500) Or GetSetting("Include Voucher") = "Yes" Then
                    PArgs.HasMorePages = True
                Else
                    PArgs.HasMorePages = False
@@ -648,7 +651,7 @@ Public Class clsRpTX_Form945
                        PArgs.Graphics.DrawString(ls_Data.Substring(0, 2), Font, br, lc_Left + 840, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'Left EIN
                        PArgs.Graphics.DrawString(ls_Data.Substring(3), Font, br, lc_Left + 870, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'Right EIN
                    Else
-                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + lc_LineGrid + 8 * lc_LineHeight2 + 30) 'EIN
+                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'EIN
                    End If
 
 
@@ -767,7 +770,7 @@ Public Class clsRpTX_Form945
                        PArgs.Graphics.DrawString(ls_Data.Substring(0, 2), Font, br, lc_Left + 840, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'Left EIN
                        PArgs.Graphics.DrawString(ls_Data.Substring(3), Font, br, lc_Left + 870, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'Right EIN
                    Else
-                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + lc_LineGrid + 5 * lc_LineHeight2 + 30) 'EIN
+                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'EIN
                    End If
 
                    'Daily dep liability
@@ -932,6 +935,7 @@ Public Class clsRpTX_Form945
                    PArgs.HasMorePages = False
                End If
            End If
+           br.Dispose()
 
 	End Sub
 
@@ -998,6 +1002,7 @@ Public Class clsRpTX_Form945
                        If MessageBox.Show("Are you ready to print page number " & go_RpController.PageNumber + 1 & "?", "Print Form 941", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                            go_RpController.PrintIsCanceled = True
                            PArgs.Cancel = True
+                           br.Dispose()
                            Exit Sub
                        End If
                    End If
@@ -1212,7 +1217,7 @@ Public Class clsRpTX_Form945
 
                End If
 
-               If GetSetting("Deposit Schedule") = "Semiweekly" Or GetSetting("Include Voucher") = "Yes" Then
+               If (GetSetting("Deposit Schedule") = "Semiweekly" And mc_RpData(4) > 2500) Or GetSetting("Include Voucher") = "Yes" Then
                    PArgs.HasMorePages = True
                Else
                    PArgs.HasMorePages = False
@@ -1237,7 +1242,7 @@ Public Class clsRpTX_Form945
                        PArgs.Graphics.DrawString(ls_Data.Substring(0, 2), Font, br, lc_Left + 840, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'Left EIN
                        PArgs.Graphics.DrawString(ls_Data.Substring(3), Font, br, lc_Left + 870, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'Right EIN
                    Else
-                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + lc_LineGrid + 8 * lc_LineHeight2 + 30) 'EIN
+                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + 8 * lc_LineHeight2 + 30) 'EIN
                    End If
 
 
@@ -1351,7 +1356,7 @@ Public Class clsRpTX_Form945
                        PArgs.Graphics.DrawString(ls_Data.Substring(0, 2), Font, br, lc_Left + 840, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'Left EIN
                        PArgs.Graphics.DrawString(ls_Data.Substring(3), Font, br, lc_Left + 870, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'Right EIN
                    Else
-                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + lc_LineGrid + 5 * lc_LineHeight2 + 30) 'EIN
+                       PArgs.Graphics.DrawString(ls_Data, Font, br, lc_Left + 840, lc_LineGrid + 5 * lc_LineHeight2 + 30) 'EIN
                    End If
 
                    'Daily dep liability
@@ -1508,6 +1513,7 @@ Public Class clsRpTX_Form945
                    PArgs.HasMorePages = False
                End If
            End If
+           br.Dispose()
 
        End Sub
 
