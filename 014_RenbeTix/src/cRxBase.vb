@@ -98,20 +98,20 @@ Friend MustInherit Class cRxBase
     bo_Layout = New cRxLayout(be_Identifier, "**", 0)
     With bo_RpDOC.PrinterSettings
       Dim lo_PaperSize As PaperSize
-      ' Exit For leaves the loop variable on the matching size. If nothing matches, it keeps the
-      ' last size in the list, and that size is used. An empty list leaves it Nothing.
+      ' Exit For leaves the loop variable on the matching size. If nothing matches, the printer's
+      ' default size stays.
       For Each lo_PaperSize In .PaperSizes
         If lo_PaperSize.Kind = bo_Layout.PaperSizeKind Then Exit For
       Next
       Dim lo_PaperSource As PaperSource
-      ' The source must match both kind and name. The same rule applies when nothing matches: the
-      ' last source listed is used.
+      ' The source must match both kind and name. If nothing matches, the printer's default source
+      ' stays.
       For Each lo_PaperSource In .PaperSources
         If CInt(lo_PaperSource.Kind) = bo_Layout.PaperSourceKind AndAlso lo_PaperSource.SourceName = bo_Layout.PaperSourceName Then Exit For
       Next
       Dim lo_PageSettings As New PageSettings
-      lo_PageSettings.PaperSize = lo_PaperSize
-      lo_PageSettings.PaperSource = lo_PaperSource
+      If lo_PaperSize IsNot Nothing AndAlso lo_PaperSize.Kind = bo_Layout.PaperSizeKind Then lo_PageSettings.PaperSize = lo_PaperSize
+      If lo_PaperSource IsNot Nothing AndAlso CInt(lo_PaperSource.Kind) = bo_Layout.PaperSourceKind AndAlso lo_PaperSource.SourceName = bo_Layout.PaperSourceName Then lo_PageSettings.PaperSource = lo_PaperSource
       lo_PageSettings.Landscape = bo_Layout.Landscape
       bo_RpDOC.DefaultPageSettings = lo_PageSettings
     End With

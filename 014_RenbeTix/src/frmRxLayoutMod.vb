@@ -174,6 +174,9 @@ Public Class frmRxLayoutMod
                 Exit For
             End If
         Next
+        ' With no match, no size or source is preset and the printer's default is shown.
+        If lo_Paper IsNot Nothing AndAlso lo_Paper.Kind <> mo_Layout.PaperSizeKind Then lo_Paper = Nothing
+        If lo_PaperSrc IsNot Nothing AndAlso (lo_PaperSrc.Kind <> mo_Layout.PaperSourceKind OrElse lo_PaperSrc.SourceName <> mo_Layout.PaperSourceName) Then lo_PaperSrc = Nothing
 
         lo_PageSettings = New Printing.PageSettings
         lo_PageSettings.PrinterSettings = lo_PrinterSettings
