@@ -203,8 +203,8 @@ Friend MustInherit Class cRxBase_StateUI
             & "FROM (aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm) " _
             & "INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy " _
             & "WHERE aPy.Status = " & PyStatus.Included _
-            & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart & DTCHAR _
-            & " AND " & DTCHAR & bd_DateEnd & DTCHAR _
+            & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
+            & " AND " & DTCHAR & bd_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
             & " AND (aPyDed.IdCoDed = " & vx_UIe _
             & " OR aPyDed.IdCoDed = " & vx_UI & ")" _
             & " ORDER BY aEm.ListPosition"
@@ -234,8 +234,8 @@ Friend MustInherit Class cRxBase_StateUI
            & "FROM (aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm) " _
            & "INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy " _
            & "WHERE aPy.Status = " & PyStatus.Included _
-           & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart & DTCHAR _
-           & " AND " & DTCHAR & bd_DateEnd & DTCHAR _
+           & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
+           & " AND " & DTCHAR & bd_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
            & " AND aPyDed.IdCoDed = " & vx_UIe _
            & " ORDER BY aEm.SSAN"
 
@@ -246,8 +246,8 @@ Friend MustInherit Class cRxBase_StateUI
             & "FROM (aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm) " _
             & "INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy " _
             & "WHERE aPy.Status = " & PyStatus.Included _
-            & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart & DTCHAR _
-            & " AND " & DTCHAR & bd_DateEnd & DTCHAR _
+            & " AND aPy.PayDate BETWEEN " & DTCHAR & bd_DateStart.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
+            & " AND " & DTCHAR & bd_DateEnd.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & DTCHAR _
             & " AND aPyDed.IdCoDed = " & vx_UIe _
             & " ORDER BY aEm.ListPosition"
 
