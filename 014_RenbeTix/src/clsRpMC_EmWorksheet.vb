@@ -115,10 +115,10 @@ Public Class clsRpMC_EmWorksheet
         End If
         ' This item always gets a blank heading, whatever its abbreviation.
         If lr_Item(ln_C).Family = RpItemFamily.Closing_Accounts And lr_Item(ln_C).IdItem = 103 Then ls_Abb1 = "" : ls_Abb2 = ""
-        lr_Width = PArgs.Graphics.MeasureString(ls_Abb1, lr_BodyFont).Width
+        lr_Width = PArgs.Graphics.MeasureString(ls_Abb1, lr_HeadingFont).Width
         ' The two heading lines sit 0.3 and 1.3 body-line heights below the top.
         PArgs.Graphics.DrawString(ls_Abb1, lr_HeadingFont, lr_Brush, lr_CenterX - (lr_Width / 2), lr_Top + CSng(ln_LineHeight * 0.3))
-        lr_Width = PArgs.Graphics.MeasureString(ls_Abb2, lr_BodyFont).Width
+        lr_Width = PArgs.Graphics.MeasureString(ls_Abb2, lr_HeadingFont).Width
         PArgs.Graphics.DrawString(ls_Abb2, lr_HeadingFont, lr_Brush, lr_CenterX - (lr_Width / 2), lr_Top + CSng(ln_LineHeight * 1.3))
       Next
       lr_Top = PrintLines(PArgs, ar_Col, ln_Columns, lr_Top)
@@ -213,7 +213,7 @@ Public Class clsRpMC_EmWorksheet
         lr_Top = PrintLines(PArgs, ar_Col, ln_Columns, lr_Top) ' Draw lines around report
         .PrintIndex += 1
         ' PrintIndex is already advanced here, so the next page starts with the next employee.
-        If lr_Top > .PageBottom - 75 Then PArgs.HasMorePages = True : Exit Do
+        If lr_Top > .PageBottom - 75 And .PrintIndex <= mo_RpDataAL.Count - 1 Then PArgs.HasMorePages = True : Exit Do
       Loop
 
       ' Print lines until end of page
@@ -222,6 +222,8 @@ Public Class clsRpMC_EmWorksheet
       Loop
 
     End With
+    lr_Brush.Dispose()
+    lr_Pen.Dispose()
   End Sub
   '~~~~~~~~ SendToFile =
   Public Shared Sub SendToFile()
@@ -383,6 +385,7 @@ Public Class clsRpMC_EmWorksheet
     ' Only the bottom rule is drawn. A row's top edge is the previous row's bottom, or the
     ' heading's.
     PArgs.Graphics.DrawLine(lr_Pen, go_RpController.PageLeft, linestart, Rt, linestart)
+    lr_Pen.Dispose()
     Return linestart
   End Function
 
