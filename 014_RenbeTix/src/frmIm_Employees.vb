@@ -220,6 +220,8 @@ Public Class frmIm_Employees
         Catch lo_Err As Exception
             MessageBox.Show("Unable to process the import file", "Import Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
+        Finally
+            If Not IsNothing(lo_Tr) Then lo_Tr.Close()
         End Try
         Cursor.Current = Cursors.WaitCursor
         ' With the cross-import option, the other record element name is read. The field names
@@ -577,7 +579,6 @@ Public Class frmIm_Employees
                 li_HaveSSAN += 1
             End If
         Next
-        ' The reader is closed only when the loop finishes normally.
         lo_Tr.Close()
         fMain.ProgressEnd()
         ' Each count picks the wording for zero, one or many. Skip lines appear only when their
@@ -662,6 +663,8 @@ Public Class frmIm_Employees
         Catch lo_Err As Exception
             MessageBox.Show("Unable to process the import file", "Import Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
+        Finally
+            If Not IsNothing(lo_Tr) Then lo_Tr.Close()
         End Try
         Cursor.Current = Cursors.WaitCursor
         If Me.chkRc_GetEm.Checked Then
