@@ -50,6 +50,7 @@ Public Class clsPyInc
                 "WHERE aEmInc.Id = " & ai_IdEmInc
 
         lo_Reader = lo_Command.ExecuteReader
+        Try
         lo_Reader.Read()
 
         ' Id and IdPy stay 0, so the caller must set IdPy, and Save inserts a new row.
@@ -91,7 +92,9 @@ Public Class clsPyInc
         ' Index is left for the caller to number the items.
         mi_Index = 0
 
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
 
     End Sub
 
