@@ -2928,7 +2928,7 @@ Public Class cEnum
         W2 = MinWage
         W2D = FringeBenefit
         GL_Liability = NonMonetary
-        RgEarning = 16421
+        RgEarning = Overtime
     End Enum
 
     Public Enum Round As Byte
