@@ -2610,9 +2610,9 @@ Public Class cEnum
         Division = 15
         Dp = 16
         eDepartment = Department
-        J1 = 18
-        J2 = 19
-        J3 = 20
+        J1 = JobCode
+        J2 = JobClass
+        J3 = JobCategory
         Job = 21
         Job1 = JobCode
         Job2 = JobClass
