@@ -1567,4 +1567,205 @@ Public Class ExportImportTests
     Assert.Equal({"Castillo", "Rosa", "234-56-7890"}, {CStr(lo_Table.Rows(0)("LastName")), CStr(lo_Table.Rows(0)("FirstName")), CStr(lo_Table.Rows(0)("SSAN"))})
   End Sub
 
+  ''' <summary>
+  ''' File > Import > Legacy Imports > Payroll Data - Advanced Format on a file that still holds the
+  ''' record an earlier run marked processed ("P") beside a new one ("A") for the same employee:
+  ''' only the new record is paid.
+  ''' </summary>
+  ''' <remarks>
+  ''' Without the mend: the last pass matched records by social security number alone, so the old
+  ''' "P" record's 8 hours were added again (20 hours, 300.00 instead of 180.00).
+  ''' </remarks>
+  <Fact>
+  Public Sub ALegacyAdvancedPayrollImportLeavesTheRecordsAlreadyProcessedOut()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Osprey Lane Kennels")
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), "Payroll.dat")
+    Dim ld_PayDate As Date = #7/14/2006#
+    Dim ls_Empty As String = Space(8 + 10 + 10)
+    File.WriteAllText(ls_File, _
+      "P" & "123-45-6789" & "Rg Wages" & "8".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf & _
+      "A" & "123-45-6789" & "Rg Wages" & "12".PadRight(10) & "15".PadRight(10) & String.Concat(Enumerable.Repeat(ls_Empty, 7)) & Space(8) & Space(8) & Space(2) & vbCrLf)
+
+    ImportLegacyPayroll(RenbeTix.modMain.fMain.mnuImPyAdvanced, ls_File, ld_PayDate)
+
+    Dim lo_Log As List(Of String) = ImportLog(GetType(RenbeTix.clsIm_Legacy_PyAdvanced))
+    Assert.True(PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0).Rows.Count = 1, String.Join("|", lo_Log))
+    Assert.Equal(180D, CDec(ActivitiesMenuTests.Scalar("SELECT SUM(aPyInc.Amount) FROM aPy INNER JOIN aPyInc ON aPy.Id = aPyInc.IdPy WHERE aPy.PayDate = ?", ld_PayDate)))
+  End Sub
+
+  ''' <summary>
+  ''' File > Import > Form 1099 Data in 1099 mode: a record giving the Nonemployee Compensation
+  ''' (an amount the user enters, as the new company sets it up) an amount becomes a payment of
+  ''' that amount.
+  ''' </summary>
+  ''' <remarks>
+  ''' Without the mend: the amount check accepted only two calculation kinds no compensation is ever
+  ''' set up with, so the record was logged "Compensation cannot accept an amount" and skipped.
+  ''' </remarks>
+  <Fact>
+  Public Sub ImportsAForm1099FileThatGivesTheNonemployeeCompensationItsAmount()
+    MainProgramTests.StartMain()
+    UtilitiesMenuTests.NewCompany("Aspen Hollow Studio")
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC)
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "234-56-7890"
+    lo_Rc.Save()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(RenbeTix.modMain.go_Company.Database), "form1099.xml")
+    Dim ld_PayDate As Date = #8/15/2006#
+    File.WriteAllText(ls_File, "<?xml version=""1.0""?><Form1099><MetaData><Version>1.0</Version></MetaData>" & _
+      "<Form1099_Record><Recipient_SSAN>234-56-7890</Recipient_SSAN><Compensation_Amount><Compensation_Abbreviation>Non Em" & _
+      "</Compensation_Abbreviation><Compensation_Amount>500</Compensation_Amount></Compensation_Amount></Form1099_Record></Form1099>")
+
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuImForm1099.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmIm_Form1099 = RenbeTix.frmIm_Form1099.DefInstance
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpPayDate.Value = ld_PayDate
+      lo_Form.dtpBeginning.Value = ld_PayDate.AddDays(-30)
+      lo_Form.dtpEnding.Value = ld_PayDate
+      lo_Form.btnImport.PerformClick()
+      Application.DoEvents()
+    End Using
+
+    Dim lo_Table As New DataTable
+    lo_Table.Load(New System.Data.OleDb.OleDbCommand("SELECT IdRc, NetPay FROM aPa", RenbeTix.modMain.go_Company.Connection).ExecuteReader())
+    Assert.True(lo_Table.Rows.Count = 1, String.Join("|", ImportLog(GetType(RenbeTix.clsIm_Form1099))))
+    Assert.Equal(lo_Rc.Id, CInt(lo_Table.Rows(0)("IdRc")))
+    Assert.Equal(500D, CDec(lo_Table.Rows(0)("NetPay")))
+  End Sub
+
+  ''' <summary>
+  ''' Generic GLS - Detail with new check numbers numbers a pay written on a bank account that has
+  ''' since been made inactive (File > Export lists every bank account): the export writes the pay
+  ''' and keeps the account's next check number.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsAPayOnAnInactiveBankAccountToGenericGLDetailWithANewCheckNumber()
+    ' Without the mend: the counters were sized to the active accounts only, so laNextCheck(IdCkAct)
+    ' threw IndexOutOfRangeException at the first pay; no row was written and the next check
+    ' number was not saved.
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Fern Gate Books")), "gl.csv")
+    Dim li_IdCkAct As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT IdCkAct FROM aPy WHERE PayDate = ?", #6/30/2006#))
+    ActivitiesMenuTests.Scalar("UPDATE aCkAct SET Status = ?", CInt(cEnum.Status.Inactive))
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Generic GLS - Detail")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.rdoCkNewMulti.Checked = True
+      lo_Form.dtpStart.Value = #6/20/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.Contains("""615.51"",""Net Pay"",""0"""))
+    Assert.Equal("1", New N06S.clsEx(cEnumB.ExIdentifier.GenericGLS_Detail).GetSetting("Next Check Number: " & li_IdCkAct, "0"))
+  End Sub
+
+  ''' <summary>
+  ''' Quicken exporting by employee (its Setup's Export Data) marks the pays it writes, so a second
+  ''' export of only the items not yet exported writes none of them again.
+  ''' </summary>
+  <Fact>
+  Public Sub QuickenByEmployeeDoesNotExportAPayASecondTime()
+    ' Without the mend: only the By Category mode flagged the pays as exported, so the second file
+    ' held the check again.
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Yard Tile")
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quicken)
+    lo_Ex.SaveSetting("Export Data", CStr(CInt(cEnumB.ExModifier.Byemployee)))
+    For Each ls_Name As String In {"first.qif", "second.qif"}
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As RenbeTix.frmExFile = OpenExport("Quicken")
+        lo_Form.txtFile.Text = Path.Combine(Path.GetDirectoryName(ls_Company), ls_Name)
+        lo_Form.rdoItemsNotExported.Checked = True
+        lo_Form.dtpStart.Value = #6/20/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      SetupMenuTests.CloseWindows()
+    Next
+    Assert.Equal(1, File.ReadAllLines(Path.Combine(Path.GetDirectoryName(ls_Company), "first.qif")).Count(Function(l) l = "T-615.51"))
+    Assert.DoesNotContain("T-615.51", File.ReadAllLines(Path.Combine(Path.GetDirectoryName(ls_Company), "second.qif")))
+  End Sub
+
+  ''' <summary>
+  ''' Under a day-first culture (en-GB) the exports that need no account still find the pays of the
+  ''' range: 6/10/2006 to 7/6/2006 holds the June 30 pay, whose net pay line each file writes.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsFindTheRangesPaysUnderADayFirstCulture()
+    ' Without the mend: Custom (and Juris, Business, C-Store Books) put CStr(date) into the SQL, "10/06/2006" and
+    ' "06/07/2006", which the database reads month-first as October 6 to June 7: no pay is selected, no line written.
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Elm Tree Joinery")
+    Dim lo_Formats As New Dictionary(Of cEnumB.ExIdentifier, String) From {
+      {cEnumB.ExIdentifier.Custom, """"",""06/30/2006"","""",""615.51"",""Net Pay"""},
+      {cEnumB.ExIdentifier.Juris, """"",""06/30/2006"",,,,""0"",""-615.51"",""N"",""N"",""Net Pay"""},
+      {cEnumB.ExIdentifier.Business, "06/30/2006" & vbTab & "Okafor, Ada " & vbTab & "615.51"},
+      {cEnumB.ExIdentifier.CMiSolutions, """06/30/2006"","""",""615.51"",""Net Pay"""}}
+    Dim lo_Missing As New List(Of String)
+    Dim lo_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Try
+      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+      For Each lo_Format In lo_Formats
+        Dim ls_File As String = Path.Combine(Path.GetDirectoryName(ls_Company), lo_Format.Key.ToString() & ".txt")
+        Using lo_Watch As New DialogWatch
+          Dim lo_Form As New RenbeTix.frmExFile(lo_Format.Key)
+          lo_Form.Show()
+          Application.DoEvents()
+          lo_Form.txtFile.Text = ls_File
+          lo_Form.txtBusiness_CheckData.Text = ls_File
+          lo_Form.txtBusiness_GLData.Text = ls_File & ".gl"
+          lo_Form.rdoItemsAll.Checked = True
+          lo_Form.dtpStart.Value = #6/10/2006#
+          lo_Form.dtpEnd.Value = #7/6/2006#
+          lo_Form.btnCreate.PerformClick()
+          Application.DoEvents()
+        End Using
+        SetupMenuTests.CloseWindows()
+        If Not File.Exists(ls_File) OrElse Not File.ReadAllLines(ls_File).Any(Function(l) l.Contains(lo_Format.Value)) Then lo_Missing.Add(lo_Format.Key.ToString())
+      Next
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = lo_Culture
+    End Try
+    Assert.Empty(lo_Missing)
+  End Sub
+
+  ''' <summary>
+  ''' Comp-U-Floor with a job code deleted (the job code Ids left with a gap) still writes the pays:
+  ''' its journal holds the June 30 net pay.
+  ''' </summary>
+  <Fact>
+  Public Sub CompUFloorExportsThePaysAfterAJobCodeIsDeleted()
+    ' Without the mend: la_Job gets an object only at each job code's Id, the slot at the deleted Id stays Nothing,
+    ' the per-pay reset of the job totals throws NullReferenceException and the export ends with its file empty.
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Oak Plank Floors")), "compufloor.txt")
+    Dim lo_Jobs As New List(Of N06S.clsCoJob)
+    For Each ls_Job As String In {"Cutting", "Sanding"}
+      Dim lo_Job As New N06S.clsCoJob(cEnum.JobType.JobCode)
+      lo_Job.Title = ls_Job
+      lo_Job.Abbreviation = ls_Job.Substring(0, 3).ToUpper()
+      lo_Job.Save()
+      lo_Jobs.Add(lo_Job)
+    Next
+    Assert.True(lo_Jobs(0).Delete(True))
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.CompUFloor)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.rdoItemsAll.Checked = True
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.Contains("06/30/2006" & Space(15) & "0000615.51"))
+  End Sub
+
 End Class

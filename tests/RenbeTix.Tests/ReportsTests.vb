@@ -2160,4 +2160,85 @@ Public Class ReportsTests
     Next
   End Sub
 
+  ''' <summary>
+  ''' Form 1099 Totals over 2006: the recipient's two 1,500.00 payments each withheld 150.00 of
+  ''' federal income tax, so the taxes withheld total 300.00.
+  ''' Without the mend: the tax query's SELECT DISTINCT folds the two identical aPaTax rows (same tax,
+  ''' title, position, calculation and amount) into one, giving 150.00.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099TotalsReportCountsEqualTaxesOfTwoPaymentsTwice()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Totals, True)
+    Dim lo_Rows As Dictionary(Of String, Decimal) = Rows(GetType(RenbeTix.clsRpPD_Totals_1099), "mo_RpDataAL")
+    Assert.Equal(3000D, lo_Rows("1:Total Compensation:"))
+    Assert.Equal(300D, lo_Rows("2:Total Taxes Withheld:"))
+  End Sub
+
+  ''' <summary>
+  ''' Form 1099 Deposit Report over 2006: net pay 2,700.00 and the one tax, 300.00 of federal income
+  ''' tax, make a deposit requirement of 3,000.00.
+  ''' Without the mend: a tax group with a single item is turned into a SingleItem line but its amount
+  ''' is never added to the grand total, which then shows 2,700.00.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099DepositReportsTotalRequirementHoldsTheSingleTax()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789", ac_FedRate:=10D)
+    Run1099Report(RenbeTix.modMain.fMain.mnuRp1099PD_Deposit, True)
+    Dim lo_Lines As List(Of Object) = TaxReportsTests.ReportField(Of ArrayList)(GetType(RenbeTix.clsRpPD_Deposit_1099), "mo_RpDataAL").Cast(Of Object)().ToList()
+    Dim lf_Amount As Func(Of String, Decimal) = Function(s)
+                                                   Dim lo_Line As Object = lo_Lines.Single(Function(r) CStr(r.GetType.GetField("Name").GetValue(r)) = s)
+                                                   Return CDec(lo_Line.GetType.GetField("Amount").GetValue(lo_Line))
+                                                 End Function
+    Assert.Equal(2700D, lf_Amount("Net Pay"))
+    Assert.Equal(3000D, lf_Amount("Total Deposit Requirement"))
+  End Sub
+
+  <Fact>
+  Public Sub TheDepartmentReportWithNoBreakoutGoesToAFileWithItsTotals()
+    Dim la_Py As N06S.clsPy() = CompanyWithTwoPayrolls()
+    Dim li_IdCoInc As Integer = la_Py(0).IncAL.Cast(Of N06S.clsPyInc)().First(Function(i) i.Calculation = cEnum.IncCalculation.Hourly).IdCoInc
+    Layout(cEnumR.RpIdentifier.DP_DepartmentOverview, New Integer() {cEnumB.RpItemFamily.CoInc, li_IdCoInc})
+    ' The report's setup with its breakout removed.
+    ActivitiesMenuTests.Scalar("DELETE FROM aRpBreakout WHERE Identifier = ?", CInt(cEnumR.RpIdentifier.DP_DepartmentOverview))
+    Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.DP_DepartmentOverview, #1/1/2026#, #1/31/2026#)
+    Assert.Empty(lo_Rp.BreakoutAL)
+    ' The report window's File button, totals included.
+    Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "department.csv")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(
+        Sub(f)
+          f.txtFile.Text = ls_File
+          f.chkTotals.Checked = True
+          f.btnFile.PerformClick()
+          f.Close()
+        End Sub, lo_Failures)
+      lo_Rp.SendToFile()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("created successfully"))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A report's Report to File settings saved twice from one window (Create File, then Close, as frmRpToFile
+  ''' saves them) keep one row for the report, holding the last values.
+  ''' Without the mend: clsRpFile.Save never learnt the Id of the row it inserted, so the second Save inserted a
+  ''' second row (COUNT = 2).
+  ''' </summary>
+  <Fact>
+  Public Sub ReportFileSettingsSavedTwiceKeepOneRow()
+    TaxReportsTests.StartWithCompany("Birch Lane Pottery")
+    Dim lo_File As New RenbeTix.clsRpFile(cEnumR.RpIdentifier.PD_CheckRegister)
+    lo_File.FileSpec = "first.txt"
+    lo_File.Save()
+    lo_File.FileSpec = "second.txt"
+    lo_File.Save()
+    Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRpFile WHERE RpIdentifier = ?", CInt(cEnumR.RpIdentifier.PD_CheckRegister))))
+    Assert.Equal("second.txt", New RenbeTix.clsRpFile(cEnumR.RpIdentifier.PD_CheckRegister).FileSpec)
+  End Sub
+
 End Class

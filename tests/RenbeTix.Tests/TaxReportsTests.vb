@@ -1975,4 +1975,179 @@ Public Class TaxReportsTests
     Return CLng(ac_Amount * 100).ToString().PadLeft(11, "0"c)
   End Function
 
+  ' Excess Tips counts the "Ot Wages" hours (its income carries the Overtime report code) as
+  ' overtime and the rest as regular. With RgEarning a number nothing stores, every hourly line
+  ' counted as regular (RgHours 132, OtHours 0); with the listed mend's "=", every line as overtime.
+  <Fact>
+  Public Sub ExcessTipsCountsOvertimeHoursAsOvertime()
+    StartWithCompany("Gannet Diner")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.SSAN = "123-45-6789"
+    lo_Em.Save()
+    For Each ld_Date As Date In Quarter1
+      Dim lo_Py As New N06S.clsPy(ld_Date, ld_Date.AddDays(-6), ld_Date, lo_Em.Id)
+      For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+        If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then
+          lo_Inc.Hours = 40
+          lo_Inc.Rate = 20D
+        ElseIf lo_Inc.Abbreviation.ToUpper = "OT WAGES" Then
+          lo_Inc.Hours = 4
+          lo_Inc.Rate = 30D
+        End If
+      Next
+      lo_Py.Calculate(True)
+      lo_Py.Calculate(False)
+      lo_Py.Save()
+    Next
+
+    ' Reports > Tax Reports > Auxiliary Tax Reports > Excess Tips Report, for the first quarter.
+    RenbeTix.modMain.fMain.mnuRpTX_AuxReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_AuxSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_AuxSel)().Single()
+    lo_Sel.lst.SelectedIndex = 3
+    RunFromList(lo_Sel.btnOK)
+    Dim lo_Row As Object = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_ExcessTips), "mo_RpDataAL")(0)
+    Assert.Equal(3 * 40D, FieldOf(Of Decimal)(lo_Row, "RgHours"))
+    Assert.Equal(3 * 4D, FieldOf(Of Decimal)(lo_Row, "OtHours"))
+    Application.OpenForms.OfType(Of RenbeTix.frmReport)().Single().Close()
+    lo_Sel.Close()
+  End Sub
+
+  ' Form 941 for the second quarter follows that quarter's preparer choice: its setup window saves
+  ' it under "Qtr 1 " (quarters count from 0), which the report used to ignore for "Qtr 0", the
+  ' first quarter's.
+  <Fact>
+  Public Sub Form941LeavesOutThePreparerWhenTheQuarterSaysNo()
+    StartWithCompany("Quarry Hill Stoneworks")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#4/14/2006#})
+    RenbeTix.modMain.go_Company.SaveSettingYear("Report:TX_Form941", "Qtr 1 Print Preparer", "No")
+
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo2Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.fMain.mnuRpTX_Form941.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_Form941), "doc")
+    Assert.Null(lo_Xml.SelectSingleNode("//*[local-name()='PreparerFirm']"))
+    Assert.Null(lo_Xml.SelectSingleNode("//*[local-name()='Preparer']"))
+  End Sub
+
+  ''' <summary>
+  ''' Maine's Form 941/C1 (cRxTX_ME_941C1, as Reports > Tax Reports > State Tax Reports builds it) for a quarter of
+  ''' Maine pays: Part One's income tax withheld is Maine's withholding alone; the unemployment contributions
+  ''' belong to Part Two.
+  ''' Without the mend: Generate added the UI contributions (2.7% of 1,000.00 a pay) and the disability tax to the
+  ''' withholding, so IncomeTaxWithheld (and the tax due) was lc_WH + lc_UI.
+  ''' </summary>
+  <Fact>
+  Public Sub Maine941C1WithholdingLeavesOutTheUnemploymentContributions()
+    StartWithCompany("Kennebec Woolens")
+    RenbeTix.modMain.go_Company.AddState("ME")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "ME")
+    Dim lo_UI As New N06S.clsCoDed(N06S.clsCoDed.GetId(cEnum.DedAnchor.StateUI, "ME"))
+    lo_UI.Rate0 = 2.7D
+    lo_UI.Rate1 = 2.7D
+    lo_UI.Rate2 = 2.7D
+    lo_UI.Rate3 = 2.7D
+    lo_UI.Save()
+    Dim li_IdWH As Integer = N06S.clsCoDed.GetId(cEnum.DedAnchor.IncomeTax, "ME")
+    Dim lo_Em As N06S.clsEm = ActivitiesMenuTests.NewHourlyEmployee("7", "Okafor", 25D, as_State:="ME")
+    Dim lc_WH As Decimal = 0
+    Dim lc_UI As Decimal = 0
+    For Each ld_Date As Date In Quarter1
+      Dim lo_Py As New N06S.clsPy(PayrollTests.RunPay(lo_Em.Id, ld_Date, 40D), True)
+      For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+        If lo_Ded.IdCoDed = li_IdWH Then lc_WH += lo_Ded.Amount
+        If lo_Ded.IdCoDed = lo_UI.Id Then lc_UI += lo_Ded.Amount
+      Next
+    Next
+    Assert.True(lc_WH > 0D)
+    Assert.True(lc_UI > 0D)
+
+    ' The first quarter, as the period prompt sets it.
+    Dim lo_Report As New RenbeTix.cRxTX_ME_941C1()
+    Dim lo_Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    GetType(RenbeTix.cRxBase).GetField("bd_DateStart", lo_Flags).SetValue(lo_Report, #1/1/2006#)
+    GetType(RenbeTix.cRxBase).GetField("bd_DateEnd", lo_Flags).SetValue(lo_Report, #3/31/2006#)
+    GetType(RenbeTix.cRxBase).GetField("bi_Quarter", lo_Flags).SetValue(lo_Report, 1)
+    lo_Report.Generate()
+    Dim lo_Xml As Xml.XmlDocument = CType(GetType(RenbeTix.cRxBase).GetField("bo_RpXML", lo_Flags).GetValue(lo_Report), Xml.XmlDocument)
+    Assert.Equal(lc_WH, CDec(lo_Xml.SelectSingleNode("//IncomeTax/IncomeTaxWithheld").InnerText))
+  End Sub
+
+
+  ''' <summary>
+  ''' Virginia's VEC-MM-001 transmittal of a wage file with four employers: the first page holds
+  ''' four, so the form has one page, and every page counted is in the document.
+  ''' Without the mend: the fourth employer closes page 1 and opens an empty page 2 that is never
+  ''' added but is counted, so TotalPages is 2 and printing page 2 finds no //Page2 (the 009 reader
+  ''' then throws).
+  ''' </summary>
+  <Fact>
+  Public Sub VirginiaTransmittalOfFourEmployersHasOnePage()
+    StartWithCompany("Shenandoah Millworks")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "VA UI File Name", "W2REPORT")
+    Dim lo_Lines As New List(Of String)
+    For li_Em As Integer = 1 To 4
+      ' RE: the FEIN at 7; the RS line after it: the UI account at 257.
+      lo_Lines.Add(("RE" & Space(5) & "54000000" & li_Em).PadRight(512))
+      lo_Lines.Add(("RS" & Space(255) & "00" & li_Em).PadRight(512))
+    Next
+    File.WriteAllLines(ls_Folder & "W2REPORT", lo_Lines)
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMVAVecMM001, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    lo_Rp.Generate(lo_Rp)
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_VA_VECMM001), "doc")
+    Assert.Equal(4, lo_Xml.SelectNodes("/Form/Page1/Company").Count)
+    Assert.Equal(1, lo_Rp.TotalPages)
+    Assert.Null(lo_Xml.SelectSingleNode("/Form/Page2"))
+  End Sub
+
+  ''' <summary>
+  ''' Georgia's transmittal of a wage file with 60 employers (one wage line each, names in the AUX
+  ''' file): 20 on the first page and the other 40 on the second.
+  ''' Without the mend: the per-page employer count is never reset, so page 2 stops at 31 employers
+  ''' and each of the last 9 gets a page of its own (TotalPages 11).
+  ''' </summary>
+  <Fact>
+  Public Sub GeorgiaTransmittalOfSixtyEmployersHasTwoPages()
+    StartWithCompany("Altamaha Timber")
+    Dim ls_Common As String = RenbeTix.modMain.go_Program.Persisted.JETCommonFolder
+    Dim lo_Wages As New List(Of String)
+    Dim lo_Aux As New List(Of String)
+    For li_Em As Integer = 1 To 60
+      Dim ls_Account As String = CStr(10000000 + li_Em)
+      lo_Wages.Add("N" & ls_Account)
+      ' A wage line: 9 digits of cents at 37.
+      lo_Wages.Add(("W" & Space(36) & "000100000").PadRight(60))
+      lo_Aux.Add(ls_Account & ("Employer " & li_Em).PadRight(30) & " " & "58-0000000")
+    Next
+    ' The same path strings Generate opens.
+    File.WriteAllLines(ls_Common & "\UIWAGES.TXT", lo_Wages)
+    File.WriteAllLines(ls_Common & "\UIWAGES.AUX", lo_Aux)
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMGeorgiaXmitForm, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    lo_Rp.Generate(lo_Rp)
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_GA_XmitForm), "doc")
+    Assert.Equal("60", lo_Xml.SelectSingleNode("//Summary/TotalEmployers").InnerText)
+    Assert.Equal(20, lo_Xml.SelectNodes("/Form/Page1/NRecord").Count)
+    Assert.Equal(40, lo_Xml.SelectNodes("/Form/Page2/NRecord").Count)
+    Assert.Equal(2, lo_Rp.TotalPages)
+  End Sub
+
 End Class
