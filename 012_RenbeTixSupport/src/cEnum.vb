@@ -2610,9 +2610,9 @@ Public Class cEnum
         Division = 15
         Dp = 16
         eDepartment = Department
-        J1 = 18
-        J2 = 19
-        J3 = 20
+        J1 = JobCode
+        J2 = JobClass
+        J3 = JobCategory
         Job = 21
         Job1 = JobCode
         Job2 = JobClass
@@ -2928,7 +2928,7 @@ Public Class cEnum
         W2 = MinWage
         W2D = FringeBenefit
         GL_Liability = NonMonetary
-        RgEarning = 16421
+        RgEarning = Overtime
     End Enum
 
     Public Enum Round As Byte
