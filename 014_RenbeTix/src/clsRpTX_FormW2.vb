@@ -419,8 +419,8 @@ Public Class clsRpTX_FormW2
                 With lo_w9
                     .IdEm = CInt(ld_rd("Id"))
                     .IdUI = li_index
-                    ' These branches set PermissionOK to True without a permission check.
-                    .PermissionOK = True
+                    ' These branches check permission against the employee's group, as sorted mode does.
+                    .PermissionOK = clsCMain.IsPermissionGranted(go_Permissions, clsEm.GetGroup(.IdEm), cEnumB.UserPermission.RpTX_W2_Display)
                     .IsPrimary = True
                     .UIState = au_W2Controller.State
                     .MonthlyEmployment = CStr(ld_rd("MonthlyEmployment"))
@@ -445,7 +445,7 @@ Public Class clsRpTX_FormW2
                 With lo_w9
                     .IdEm = CInt(ld_rd("Id"))
                     .IdUI = li_index
-                    .PermissionOK = True
+                    .PermissionOK = clsCMain.IsPermissionGranted(go_Permissions, clsEm.GetGroup(.IdEm), cEnumB.UserPermission.RpTX_W2_Display)
                     .IsPrimary = True
                     .State0 = au_W2Controller.State
                     .State1 = ""
@@ -484,7 +484,7 @@ Public Class clsRpTX_FormW2
                 With lo_w9
                     .IdEm = CInt(ld_rd("Id"))
                     .IdUI = li_index
-                    .PermissionOK = True
+                    .PermissionOK = clsCMain.IsPermissionGranted(go_Permissions, clsEm.GetGroup(.IdEm), cEnumB.UserPermission.RpTX_W2_Display)
                     .IsPrimary = True
                     .State0 = au_W2Controller.State
                     .State1 = ""
@@ -746,6 +746,9 @@ Public Class clsRpTX_FormW2
         ' now get the part of the data that has to be subtracted from the left part of the form
         lo_cmd.CommandText = "SELECT aPyInc.Amount, aPyInc.Flags, aCoInc.Id, aCoInc.Anchor, aCoInc.Abbreviation, aCoInc.W2Code, aCoInc.ReportCode FROM aPy INNER JOIN (aCoInc INNER JOIN aPyInc ON aCoInc.Id = aPyInc.IdCoInc) ON aPy.Id = aPyInc.IdPy " & _
                              "WHERE aPy.IdEm = " & CStr(lo_data.IdEm) & " AND aPy.Status = " & cEnumB.PayStatus.Paid
+        If go_RpController.Identifier = cEnumR.RpIdentifier.W2_WI2007 Then
+            lo_cmd.CommandText += " AND aPy.PayDate BETWEEN " & DTCHAR & go_RpController.DateStart & DTCHAR & " AND " & DTCHAR & go_RpController.DateEnd & DTCHAR
+        End If
         ld_rd = lo_cmd.ExecuteReader
         Do While ld_rd.Read
             ' Income flagged with 4 moves out of SS wages and into SS tips. The deduction loop
@@ -1437,6 +1440,8 @@ Public Class clsRpTX_FormW2
             End If
 
         End With
+        lp_pn.Dispose()
+        lb_br.Dispose()
 
     End Sub
 
@@ -1668,6 +1673,8 @@ Public Class clsRpTX_FormW2
             End If
 
         End With
+        lp_pn.Dispose()
+        lb_br.Dispose()
 
 
     End Sub
