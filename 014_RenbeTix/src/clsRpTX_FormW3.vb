@@ -66,6 +66,7 @@ Public Class clsRpTX_FormW3
     Dim lo_Setup As New frmRpTX_FormW3_Setup, ll_Response As Boolean
     ' Returns True only when the dialog is closed with OK.
     lo_Setup.ShowDialog() : If lo_Setup.DialogResult = DialogResult.OK Then ll_Response = True Else ll_Response = False
+    lo_Setup.Dispose()
     Return ll_Response
 
   End Function
@@ -224,6 +225,7 @@ Public Class clsRpTX_FormW3
     Dim lo_BodyFont As Font = go_RpController.BodyFont 'Set body font
     Dim lo_BodyBrush As New SolidBrush(Color.Black) 'Body brush color is black
     Dim lo_BodyHeight As Single = PArgs.Graphics.MeasureString("X", lo_BodyFont).Height 'Body Font line height
+    lo_BodyBrush.Dispose()
 
     '   Note:
     '   There will be times when you don't want to print the form for the screen
@@ -441,6 +443,7 @@ Public Class clsRpTX_FormW3
       '   Fax
       .DrawString(mu_W3.Fax, lo_BodyFont, lo_BodyBrush, lf_X + 320 + 15, lf_Y + mcs_RowHt * 26 + 15)
     End With
+    lo_BodyBrush.Dispose()
 
   End Sub
 
