@@ -366,6 +366,9 @@ Public Class clsRpTX_Liability
             End If
         End While
 
+        lbrush_Black.Dispose()
+        lpen_Black.Dispose()
+
     End Sub
 
     Public Shared Sub SendToFile()
