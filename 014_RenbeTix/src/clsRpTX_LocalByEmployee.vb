@@ -200,12 +200,14 @@ Public Class clsRpTX_LocalByEmployee
              go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
             PArgs.HasMorePages = False
           Else
-            PArgs.HasMorePages = True
+            PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RowDataAL.Count - 1
           End If
           Exit Do
         End If
       Loop
     End With
+    lo_Brush.Dispose()
+    lo_Pen.Dispose()
   End Sub
 
   '********************************************************************************
