@@ -241,7 +241,7 @@ NoPermission:
 
          FHead = go_RpController.HeadingFont
          FData = go_RpController.BodyFont
-         BrushB = New SolidBrush(Color.Black)
+         BrushB = Brushes.Black
 
          '                                                             Make criteria adjustments for this report.
          Z1 = CInt(FHead.GetHeight(PArgs.Graphics))
@@ -426,7 +426,7 @@ NoPermission:
 
                   go_RpController.PrintIndexB += 1
 
-                  If Y > go_RpController.PageBottom - 85 Then
+                  If Y > go_RpController.PageBottom - 85 AndAlso go_RpController.PrintIndexB <= cGenB.LastMonthOfQuarter(mi_EndQuarter) Then
                      PArgs.HasMorePages = True
                      Return
                   End If
