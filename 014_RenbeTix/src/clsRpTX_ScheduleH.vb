@@ -95,9 +95,10 @@ Public Class clsRpTX_ScheduleH
     ''' Returns True only when the dialog closes with OK.
     ''' </summary>
     Public Shared Function Setup() As Boolean
-        Dim ofrm As New frmRpTX_ScheduleH_Setup
-        ofrm.ShowDialog()
-        If ofrm.DialogResult = DialogResult.OK Then Return True Else Return False
+        Using ofrm As New frmRpTX_ScheduleH_Setup
+            ofrm.ShowDialog()
+            If ofrm.DialogResult = DialogResult.OK Then Return True Else Return False
+        End Using
     End Function
 
     ''' <summary>
@@ -444,14 +445,23 @@ Public Class clsRpTX_ScheduleH
         '   Set Number Of Pages.                                                '
         '   *** ****** ** *****                                                 '
 
-        If mo_StateDataAL.Count <= 2 Then
-            ' Page 2 holds two state rows, so a third page is needed only with three or more rows.
+        If mo_StateDataAL.Count <= 2 Or Not UsesStateTable() Then
+            ' Page 2 holds two state rows, so a third page is needed only when the state table
+            ' prints with three or more rows.
             go_RpController.TotalPages = 2   '    Print Pages.
         Else
             go_RpController.TotalPages = 3   '    Print Pages.
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' True when page 2 prints the full state table rather than the short Part 4 or no Part 4.
+    ''' </summary>
+    Private Shared Function UsesStateTable() As Boolean
+        Return (mo_rpQuestions.QuestionA Or mo_rpQuestions.QuestionB) AndAlso mo_rpQuestions.QuestionC AndAlso _
+            Not (mo_rpQuestions.Question10 And mo_rpQuestions.Question11 And mo_rpQuestions.Question12)
+    End Function
 
 #End Region
 
@@ -481,7 +491,7 @@ Public Class clsRpTX_ScheduleH
         If Not go_RpController.IsDisplayed And go_RpController.FormOption = cEnumB.RpFormOption.FS Then iX += go_RpController.LeftRight : iY += go_RpController.UpDown
 
         Dim oFont As Font = go_RpController.BodyFont
-        Dim oBrush As Brush = New SolidBrush(Color.Black)
+        Dim oBrush As Brush = Brushes.Black
         Dim iToQuarter As Integer = cGen.Quarter(go_RpController.DateStart)
         Dim sString As String, i As Integer, [iS] As Single
         Dim iString As Single, sString1 As String, sString2 As String
@@ -896,7 +906,7 @@ Public Class clsRpTX_ScheduleH
 
             '   Any Other Pages.                                                '
             '   **** ***** *****                                                '
-            If mo_StateDataAL.Count <= 2 Then
+            If mo_StateDataAL.Count <= 2 Or Not UsesStateTable() Then
                 ' Must agree with the TotalPages choice in Generate_Final.
                 PArgs.HasMorePages = False
             Else
