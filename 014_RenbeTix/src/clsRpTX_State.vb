@@ -237,18 +237,18 @@ Public Class clsRpTX_State
     ' For this report, employees with either the UI deduction or the IncomeTaxWk deduction are
     ' listed.
     If go_RpController.Identifier = Support.cEnumR.RpIdentifier.RpTX_StateDeptOfDevelopmentalServices Then
-      ' Period dates are joined into the SQL as text between DTCHAR marks, using the Date's
-      ' current-culture string form.
+      ' Period dates are passed as parameters, so the database reads them the same in every
+      ' culture.
       lasSql = New String() {"SELECT DISTINCT aEm.Id, Prefix, LastName, FirstName, MiddleName, Suffix, " _
                 & "SSAN, Sex, MonthlyEmployment, aEm.Switches, aEm.ListPosition " _
                 & "FROM (aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm) INNER JOIN aPyDed ON aPy.Id = aPyDed.IdPy " _
-                & "WHERE aPy.Status = " & Support.cEnum.PayStatus.Computed & " AND aPy.PayDate BETWEEN " _
-                & DTCHAR & go_RpController.DateStart & DTCHAR & " AND " _
-                & DTCHAR & go_RpController.DateEnd & DTCHAR _
+                & "WHERE aPy.Status = " & Support.cEnum.PayStatus.Computed & " AND aPy.PayDate BETWEEN ? AND ?" _
                 & " AND (aPyDed.IdCoDed = " & lnIdCoDed _
                 & " OR aPyDed.IdCoDed = " & lnIdCoDedIui _
                 & ") ORDER BY aEm.ListPosition"}
       loCommand.CommandText = String.Concat(lasSql)
+      loCommand.Parameters.AddWithValue("DateStart", go_RpController.DateStart)
+      loCommand.Parameters.AddWithValue("DateEnd", go_RpController.DateEnd)
     ElseIf go_RpController.Identifier = Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy AndAlso lnQuarter = 3 Then
       loCommand.CommandText = _
       "SELECT DISTINCT aEm.Id, Prefix, LastName, FirstName, MiddleName, Suffix, SSAN, Sex, " & _
@@ -345,7 +345,8 @@ Public Class clsRpTX_State
         "WHERE aPy.Status = " & Support.cEnum.PayStatus.Computed & _
         " AND aPyDed.IdCoDed = " & ai_IdUI & _
         " AND aPy.PayDate BETWEEN " & DTCHAR & go_RpController.DateStart & DTCHAR & " AND " & _
-          DTCHAR & go_RpController.DateEnd & DTCHAR & " AND aPy.IdEM = " & ai_IdEm
+          DTCHAR & go_RpController.DateEnd & DTCHAR & " AND aPy.IdEM = " & ai_IdEm & _
+        " ORDER BY aPy.Id"
       loDataReader = .ExecuteReader
     End With
 
@@ -410,6 +411,8 @@ Public Class clsRpTX_State
       Else
         lldTotalWagesBuff += llTotalWagesBuff
         llAmountBuffPA += llTotalWagesBuffPA
+        llTotalWagesBuff = 0
+        llTotalWagesBuffPA = 0
       End If
     End While
     loDataReader.Close()
@@ -486,6 +489,8 @@ Public Class clsRpTX_State
     If ab_DoWH Then
       Select Case go_RpController.Identifier
         Case Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy
+          ' NY takes no pay-date range: the 4th-quarter NYS-45 prints the year's withholding
+          ' wages and tax (columns d and e), and the company file holds that one year.
           loCommand.CommandText = "SELECT aCoDed.IsPaired, aPyDed.Pot, aPyDed.Amount " & _
           "FROM aCoDed INNER JOIN (aPy INNER JOIN aPyDed on aPy.Id = aPyDed.IdPy) " & _
           "ON aCoDed.Id = aPyDed.IdCoDed " & _
@@ -1462,7 +1467,7 @@ Optional ByVal ab_GetMonthlyEmployment As Boolean = False) As XmlElement
               loSection.AppendChild(loTopElement)
             Case "IA", "OK"
               loTopElement = doc.CreateElement("UITaxableWages")
-              loTopElement.InnerText = CStr(llTotalTaxableWagesBuff)
+              loTopElement.InnerText = Format(llTotalTaxableWagesBuff, "0.00")
               loSection.AppendChild(loTopElement)
           End Select
 
@@ -1500,7 +1505,7 @@ Optional ByVal ab_GetMonthlyEmployment As Boolean = False) As XmlElement
           loSection.AppendChild(loTopElement)
         Case "IA", "OK"
           loTopElement = doc.CreateElement("UITaxableWages")
-          loTopElement.InnerText = CStr(llTotalTaxableWagesBuff)
+          loTopElement.InnerText = Format(llTotalTaxableWagesBuff, "0.00")
           loSection.AppendChild(loTopElement)
       End Select
 
@@ -1529,7 +1534,7 @@ Optional ByVal ab_GetMonthlyEmployment As Boolean = False) As XmlElement
     Select Case as_State
       Case "IA", "OK"
         loTopElement = doc.CreateElement("UITaxableWages")
-        loTopElement.InnerText = CStr(llTotalTaxableWages)
+        loTopElement.InnerText = Format(llTotalTaxableWages, "0.00")
         loSection.AppendChild(loTopElement)
     End Select
 
