@@ -280,7 +280,7 @@ Public Class clsRpTX_StateWH
 
       lf_HeadingFont = go_RpController.HeadingFont
       lf_BodyFont = go_RpController.BodyFont
-      lf_Brush = New SolidBrush(Color.Black)
+      lf_Brush = Brushes.Black
       li_HeadingHeight = lf_HeadingFont.GetHeight(PArgs.Graphics)
       li_LineHeight = lf_BodyFont.GetHeight(PArgs.Graphics)
       ' Columns are laid out for a 750-wide page and only ever shrink. For a PageWidth of 600 the
@@ -471,7 +471,7 @@ Public Class clsRpTX_StateWH
                go_RpController.PrintIndexB = go_RpController.PrintIndexB + 1
 
 
-               If lf_Top > (go_RpController.PageBottom - 85) Then
+               If lf_Top > (go_RpController.PageBottom - 85) AndAlso go_RpController.PrintIndexB <= cGenB.LastMonthOfQuarter(mi_EndQuarter) Then
                   PArgs.HasMorePages = True
                   Exit Sub
                End If
