@@ -693,6 +693,8 @@ PROC_EXIT:
       End With
 
 PROC_EXIT:
+      lb_Black.Dispose()
+      lp_Black1.Dispose()
 
    End Sub
 
