@@ -286,15 +286,15 @@ Public Class clsRpTX_State_CA_DE88
 
                 Case cEnumB.RpFormOption.Blank
                     fc.PrintOption = FormSupport.PrintOption.DataOnly
-                    fc.FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + lFormLeftRight, _
-                                                CInt(go_RpController.PageTop) - 25 + lFormUpDown)
-                    fc.FormScale = New Size(100, 100)
-
-                Case cEnumB.RpFormOption.Archive
-                    fc.PrintOption = FormSupport.PrintOption.FormOnly
                     fc.DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + lDataLeftRight, _
                                                 CInt(go_RpController.PageTop) - 25 + lDataUpDown)
                     fc.DataScale = New Size(100, 100)
+
+                Case cEnumB.RpFormOption.Archive
+                    fc.PrintOption = FormSupport.PrintOption.FormOnly
+                    fc.FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + lFormLeftRight, _
+                                                CInt(go_RpController.PageTop) - 25 + lFormUpDown)
+                    fc.FormScale = New Size(100, 100)
 
 
                 Case cEnumB.RpFormOption.Digital
