@@ -87,6 +87,8 @@ Public Class clsRpTX_State_CT_941
                 mu_RpData.GrossWages = mu_RpData.GrossWages + CDec(lo_Rd("Pot"))
 
             ElseIf li_IdCoDed = li_Cafe125 OrElse li_IdCoDed = li_Cafe457 OrElse li_IdCoDed = li_Cafe401 Then
+                ' Cafe125 and Cafe401 are the anchors of CT's withholding and additional
+                ' withholding, so their Amount is the CT tax withheld.
                 If CInt(lo_Rd("IdCoDed")) <> li_Cafe401 Then
                     mu_RpData.GrossCTWages = mu_RpData.GrossCTWages + CDec(lo_Rd("Pot"))
                 End If
@@ -369,6 +371,8 @@ Public Class clsRpTX_State_CT_941
             .DrawString(ls_Data, lo_Font, lo_Brush, lf_X, li_Line)
 
         End With
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
         '==============================================================================
 
     End Sub
