@@ -184,7 +184,7 @@ Public Class clsRpTX_State_MA_WR1
                         ' NOTE that these points are based on the default FX-850 printer.
                         ' Since this is a replacement for a pre-printed form, there is no need to
                         ' a different allowance for "printer's non-printing margin".
-                        .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
+                        .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sOffsetH, CInt(go_RpController.PageTop) - 25 + sOffsetV)
                 End Select
             End If
 
