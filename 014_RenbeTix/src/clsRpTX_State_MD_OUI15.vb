@@ -189,6 +189,7 @@ Public Class clsRpTX_State_MD_OUI15
                         ' NOTE that these points are based on the default FX-850 printer.
                         ' Since this is a replacement for a pre-printed form, there is no need to
                         ' a different allowance for "printer's non-printing margin".
+                        .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sOffsetH, CInt(go_RpController.PageTop) - 25 + sOffsetV)
                         .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
                 End Select
             End If
