@@ -228,6 +228,8 @@ Public Class clsRpTX_State_OR_ScheduleB
             X = ln_W(9) - .MeasureString(ls_Str, lo_Font).Width
             .DrawString(ls_Str, lo_Font, lo_Brush, X, ln_Y)
         End With
+        lo_Brush.Dispose()
+        lo_Pen.Dispose()
     End Sub
     Public Shared Sub PrintForm(ByVal PArgs As PrintPageEventArgs)
         ' Every form position is a multiple of this row pitch.
@@ -332,5 +334,6 @@ Public Class clsRpTX_State_OR_ScheduleB
             X = ln_Width(4) - .MeasureString(ls_Str, lo_Font).Width
             .DrawString(ls_Str, lo_Font, lo_Brush, X, ln_Row)
         End With
+        lo_Brush.Dispose()
     End Sub
 End Class
