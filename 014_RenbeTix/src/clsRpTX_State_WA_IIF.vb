@@ -559,7 +559,7 @@ Public Class clsRpTX_State_WA_IIF
                         Case RpFormOption.Voids
                             ' Voids print only the blank form.
                             .PrintOption = TaxForms.FormSupport.PrintOption.FormOnly
-                            .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + li_DataLeftRight, CInt(go_RpController.PageTop) - 25 + li_DataUpDown)
+                            .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + li_FormLeftRight, CInt(go_RpController.PageTop) - 25 + li_FormUpDown)
                     End Select
                 End If
             End With
