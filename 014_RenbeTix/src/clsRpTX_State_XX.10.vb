@@ -64,6 +64,7 @@ Partial Public Class clsRpTX_State_XX
             ' is drawn for this page.
             go_RpController.PrintIsCanceled = True
             PArgs.Cancel = True
+            lo_Brush.Dispose()
             Exit Sub
          End If
       End If
@@ -148,7 +149,7 @@ Partial Public Class clsRpTX_State_XX
 
             'need to end the page?
             If li_LineNbr >= lai_LinesOnPage Then
-               PArgs.HasMorePages = True
+               PArgs.HasMorePages = go_RpController.PrintIndex <= mo_RpWageAL.Count - 2
                Exit Do
             End If
          Loop
@@ -172,6 +173,7 @@ Partial Public Class clsRpTX_State_XX
       ' Clean up and get out
       ''''''''''''''''''''''''''''''''''''''''
       If go_RpController.IsDisplayed = False And go_RpController.PagePause Then PArgs.HasMorePages = False
+      lo_Brush.Dispose()
    End Sub
 
 #End Region
@@ -512,6 +514,7 @@ Partial Public Class clsRpTX_State_XX
          lr_Y = lr_YStart + 840
          .DrawString(ls_Temp, lo_Font, lo_Brush, lr_X, lr_Y)
 
+         lo_Font.Dispose()
          lo_Font = New Font("Arial", 10, FontStyle.Regular)
          ' data
          If go_RpController.FormOption = cEnumB.RpFormOption.Other Then
@@ -611,6 +614,7 @@ Partial Public Class clsRpTX_State_XX
          lr_Y = lr_YStart + 994
          ls_Temp = Format(CType(mo_RpTaxAL(7), clsRpTX_State_XX.RpTaxType).Amount, "0.00")
          .DrawString(ls_Temp, lo_Font, lo_Brush, lr_X, lr_Y)
+         lo_Font.Dispose()
 
 
       End With
