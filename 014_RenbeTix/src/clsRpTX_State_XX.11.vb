@@ -429,7 +429,7 @@ Partial Public Class clsRpTX_State_XX
       clsRpSupport.PrintOddSpacing_Right(PArgs, lo_Font, lo_Brush, ls_Text, lx_Left + sc_CharWidth * 43, ly_Line + sc_LineHeight * 60, sc_CharWidth)
 
       clsRpSupport.PrintOddSpacing(PArgs, lo_Font, lo_Brush, "OF", lx_Left + sc_CharWidth * 44, ly_Line + sc_LineHeight * 60, sc_CharWidth)
-      ls_Text = CStr(mu_RpData.TotalPages)
+      ls_Text = CStr(mu_RpData.TotalPages_Alt)
       clsRpSupport.PrintOddSpacing_Right(PArgs, lo_Font, lo_Brush, ls_Text, lx_Left + sc_CharWidth * 50, ly_Line + sc_LineHeight * 60, sc_CharWidth)
 
 
@@ -441,6 +441,9 @@ Partial Public Class clsRpTX_State_XX
       ' another page.
       PArgs.HasMorePages = False
     End If
+
+    lo_Font.Dispose()
+    lo_Brush.Dispose()
 
   End Sub
 
