@@ -190,14 +190,14 @@ Partial Public Class clsRpTX_State_XX
     mu_RpData.TotalPages = 1
     Dim ll_Count As Integer
     ' The last wage entry is left out of the count, as the form printer draws it apart under the
-    ' subtotal. Page 1 takes 11 rows and each later page 23. For example, 40 entries leave 39; 39
-    ' - 11 = 28 adds page 2, 28 - 23 = 5 adds page 3, so 3 pages. An empty or one-row list stays
+    ' subtotal. Page 1 takes 10 rows and each later page 15. For example, 40 entries leave 39; 39
+    ' - 10 = 29 adds page 2, 29 - 15 = 14 adds page 3, so 3 pages. An empty or one-row list stays
     ' at 1 page.
     ll_Count = mo_RpWageAL.Count - 1
-    ll_Count -= 11
+    ll_Count -= 10
     Do Until ll_Count <= 0
       mu_RpData.TotalPages += 1
-      ll_Count -= 23
+      ll_Count -= 15
     Loop
 
     go_RpController.TotalPages = mu_RpData.TotalPages
@@ -236,7 +236,7 @@ Partial Public Class clsRpTX_State_XX
 
     lpHFont = go_RpController.HeadingFont
     lp_BFont = go_RpController.BodyFont
-    lpBrush = New SolidBrush(Color.Black)
+    lpBrush = Brushes.Black
     ldyF = CInt(lpHFont.GetHeight(PArgs.Graphics))
     ldy = CInt(lp_BFont.GetHeight(PArgs.Graphics))
 
@@ -391,7 +391,7 @@ Partial Public Class clsRpTX_State_XX
     Dim lpBrush As Brush
 
     lp_BFont = go_RpController.BodyFont
-    lpBrush = New SolidBrush(Color.Black)
+    lpBrush = Brushes.Black
     ln_LineHeight = CInt(lp_BFont.GetHeight(PArgs.Graphics))
     '----------------------------------------------
 
