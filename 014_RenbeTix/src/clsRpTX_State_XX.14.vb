@@ -143,6 +143,8 @@ Partial Public Class clsRpTX_State_XX
          Loop
       End With
 
+      lbr_Black.Dispose()
+
    End Sub
 
    Private Shared Sub TX_C3_PrintForm(ByVal PArgs As System.Drawing.Printing.PrintPageEventArgs)
@@ -190,6 +192,8 @@ Partial Public Class clsRpTX_State_XX
          If MessageBox.Show("Are you ready to print page number " & go_RpController.PageNumber & "?", "Print " & go_RpController.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             go_RpController.PrintIsCanceled = True
             PArgs.Cancel = True
+            lbr_Black.Dispose()
+            lf_Font.Dispose()
             Exit Sub
          End If
       End If
@@ -440,6 +444,9 @@ Partial Public Class clsRpTX_State_XX
       If go_RpController.PrintIndex > mo_RpWageAL.Count - 2 Then
          PArgs.HasMorePages = False  ' All wages accounted for already.
       End If
+
+      lbr_Black.Dispose()
+      lf_Font.Dispose()
 
 
    End Sub
