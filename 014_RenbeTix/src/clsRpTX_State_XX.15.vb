@@ -335,7 +335,7 @@ Partial Public Class clsRpTX_State_XX
 				' or another page is requested.
 				If lsng_Y > go_RpController.PageBottom - 75 Then
 					If go_RpController.MeasurePages = False Then
-						If go_RpController.PrintIndex > go_RpController.ToPage Then
+						If go_RpController.PageNumber >= go_RpController.ToPage Then
 							PArgs.HasMorePages = False
 							Exit Do
 						End If
@@ -380,6 +380,7 @@ Partial Public Class clsRpTX_State_XX
 			If ls_Work = System.Windows.Forms.DialogResult.No Then
 				go_RpController.PrintIsCanceled = True
 				PArgs.Cancel = True
+				lobj_Brush.Dispose()
 				Exit Sub
 			End If
 		End If
@@ -451,6 +452,7 @@ Partial Public Class clsRpTX_State_XX
 		' The last page is reached once PrintIndex passes the final employee at Count - 2. This
 		' clears the flag the row loop set on a full last page.
 		If go_RpController.PrintIndex > mo_RpWageAL.Count - 2 Then PArgs.HasMorePages = False
+		lobj_Brush.Dispose()
 
 	End Sub
 
