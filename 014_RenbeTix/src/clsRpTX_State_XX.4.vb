@@ -192,7 +192,7 @@ Partial Public Class clsRpTX_State_XX
       loHeadingFont = go_RpController.HeadingFont
       lnFntHt = CInt(loHeadingFont.GetHeight(PArgs.Graphics))
       loPrintFont = go_RpController.BodyFont
-      loPrintBrush = New SolidBrush(Color.Black)
+      loPrintBrush = Brushes.Black
       lnLn = CInt(loPrintFont.GetHeight(PArgs.Graphics))
 
       ' Determine the font width that prints 10 characters per inch for
@@ -310,7 +310,7 @@ Partial Public Class clsRpTX_State_XX
          ' the next call resumes with the following row. HasMorePages is set only here; when the
          ' rows run out the loop ends without setting it.
          If lfPosY > go_RpController.PageBottom - 75 Then
-            If go_RpController.MeasurePages = False And go_RpController.PrintIndex > go_RpController.ToPage Then
+            If go_RpController.MeasurePages = False And go_RpController.PageNumber >= go_RpController.ToPage Then
                PArgs.HasMorePages = False
             Else
                PArgs.HasMorePages = True
@@ -345,7 +345,7 @@ Partial Public Class clsRpTX_State_XX
       Dim lfLeftTo As Single = 0.0F ' Adjust prt start position - Left  to Right ( + )
 
       loPrintFont = go_RpController.BodyFont
-      loPrintBrush = New SolidBrush(Color.Black)
+      loPrintBrush = Brushes.Black
       lnLn = CInt(loPrintFont.GetHeight(PArgs.Graphics))
 
       ' Adjust page default PCA margin.
