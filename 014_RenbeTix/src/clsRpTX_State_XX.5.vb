@@ -272,6 +272,8 @@ Partial Class clsRpTX_State_XX
 
     End With
 
+    lo_Brush.Dispose()
+
   End Sub
 
   Private Shared Sub GA_DOL4NI_PrintForm(ByVal PArgs As System.Drawing.Printing.PrintPageEventArgs)
@@ -318,6 +320,7 @@ Partial Class clsRpTX_State_XX
                           MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
         go_RpController.PrintIsCanceled = True
         PArgs.Cancel = True
+        ls_Brush.Dispose()
         Exit Sub
       End If
     End If
@@ -452,6 +455,8 @@ Partial Class clsRpTX_State_XX
       PArgs.HasMorePages = False ' finished
     End If
 
+    ls_Brush.Dispose()
+
   End Sub
 
   Private Shared Sub GA_DOL4NII_PrintWork(ByVal PArgs As System.Drawing.Printing.PrintPageEventArgs, ByVal ar_Y As Single)
@@ -541,6 +546,8 @@ Partial Class clsRpTX_State_XX
 
       End If
     End With
+
+    lo_Brush.Dispose()
 
   End Sub
 
@@ -632,6 +639,8 @@ Partial Class clsRpTX_State_XX
       Next
 
     End With
+
+    ls_Brush.Dispose()
 
   End Sub
 
