@@ -375,7 +375,7 @@ Partial Public Class clsRpTX_State_XX
                 If y > go_RpController.PageBottom - 75 Then
                     '--Check if end of page
                     If Not (go_RpController.MeasurePages) AndAlso _
-                        go_RpController.PrintIndex > go_RpController.ToPage Then
+                        go_RpController.PageNumber >= go_RpController.ToPage Then
                         PArgs.HasMorePages = False
                         Exit Do
                     Else '--Default
@@ -421,6 +421,7 @@ Partial Public Class clsRpTX_State_XX
                 ' Answering No cancels the whole job and flags it, not just this page.
                 go_RpController.PrintIsCanceled = True
                 PArgs.Cancel = True
+                lb_Brush.Dispose()
                 Exit Sub
             End If
         End If
@@ -567,6 +568,8 @@ Partial Public Class clsRpTX_State_XX
         If go_RpController.PrintIndex > mo_RpWageAL.Count - 2 Then
             PArgs.HasMorePages = False
         End If
+
+        lb_Brush.Dispose()
 
     End Sub
 
