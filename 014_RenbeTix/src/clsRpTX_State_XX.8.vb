@@ -224,6 +224,7 @@ Partial Public Class clsRpTX_State_XX
     ' reads indexes 0 to 3 as the three months and the total, so the array needs at least four
     ' elements.
     mc_RpIncomeTax = clsRpTX_State.GetIncomeTaxData(cGen.Quarter(go_RpController.DateStart), "MT")
+    lo_Cmd.Dispose()
   End Sub 'MT_MTQ_Generate
 
 
@@ -474,6 +475,7 @@ Partial Public Class clsRpTX_State_XX
     lc_Printer.DrawString(lc_Tmp, lc_Font, lc_Brush, lc_ItmOffsetX, lc_Y)
 
     ' This only drops the local reference; the Graphics belongs to PArgs and is not disposed here.
+    lc_Brush.Dispose()
     lc_Printer = Nothing
   End Sub 'MT_MTQ_PrintWork
 
@@ -750,6 +752,7 @@ Partial Public Class clsRpTX_State_XX
 
     End If
 
+    lc_Brush.Dispose()
     lc_Printer = Nothing
   End Sub 'NH_DES200_PrintWork
 
