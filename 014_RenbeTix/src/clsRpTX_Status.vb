@@ -222,8 +222,8 @@ Public Class clsRpTX_Status
 			
 			lf_HeadingFont = .HeadingFont
 			lf_BodyFont = .BodyFont
-			lk_Brush = New SolidBrush(Color.Black)
-			lk_Pen = New Pen(Color.Black)
+			lk_Brush = CType(Brushes.Black, SolidBrush)
+			lk_Pen = Pens.Black
 			
 			' GetHeight returns Single; assigning it to Integer rounds the line heights to whole
 			' units.
@@ -442,7 +442,7 @@ Public Class clsRpTX_Status
 			
 			If .OptionHeading Then
 				lo_Output.Write(ls_Quote)
-				lo_Output.Write("Tax")
+				If go_RpController.Identifier = cEnumR.RpIdentifier.TxStatusDeduction Then lo_Output.Write("Deduction") Else lo_Output.Write("Tax")
 				lo_Output.Write(ls_Quote)
 				lo_Output.Write(ls_Delimiter)
 				
