@@ -119,6 +119,7 @@ Public Class clsSpSelect
 		' ShowDialog blocks, so SelectionComplete fires only after the dialog closes, whatever
 		' its result. The Select All paths never raise it.
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
@@ -130,6 +131,7 @@ Public Class clsSpSelect
 		fSelectForm = New frmSpSelectForm _
 			(mo_ListControl, Support.cEnumB.Selection.RecipientGroup, mo_Location)
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
@@ -141,6 +143,7 @@ Public Class clsSpSelect
 		fSelectForm = New frmSpSelectForm _
 			(mo_ListControl, Support.cEnumB.Selection.Department, mo_Location)
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
@@ -152,6 +155,7 @@ Public Class clsSpSelect
 		fSelectForm = New frmSpSelectForm _
 			(mo_ListControl, Support.cEnumB.Selection.JobCode, mo_Location)
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
@@ -163,6 +167,7 @@ Public Class clsSpSelect
 		fSelectForm = New frmSpSelectForm _
 			(mo_ListControl, Support.cEnumB.Selection.JobClass, mo_Location)
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
@@ -174,6 +179,7 @@ Public Class clsSpSelect
 		fSelectForm = New frmSpSelectForm _
 			(mo_ListControl, Support.cEnumB.Selection.JobCategory, mo_Location)
 		fSelectForm.ShowDialog()
+		fSelectForm.Dispose()
 
 		RaiseEvent SelectionComplete()
 
