@@ -309,6 +309,12 @@ Public Class frmCkActMod
         Return False
       End If
 
+      If Not IsNumeric(txtNextNumber.Text) Then
+        MessageBox.Show("The next check number must be a number.", "Invalid Next Number", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        txtNextNumber.Focus()
+        Return False
+      End If
+
       'Now save the changed values appropriately in the check account object.
       mo_CkAct.Title = txtTitle.Text
       ' Inverse of the display step: entering 1500 stores 1499 as the last check number.
