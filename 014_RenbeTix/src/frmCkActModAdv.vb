@@ -111,8 +111,10 @@ Public Class frmCkActModAdv
             ls_Options = Support.cGen.BitReset(ls_Options, 6)
         End If
         mo_CkAct.Options = ls_Options
-        mo_CkAct.PaperSourceKind = CType(cboPaperSource.SelectedItem, cListItem).Id
-        mo_CkAct.PaperSourceName = CType(cboPaperSource.SelectedItem, cListItem).Display
+        If cboPaperSource.SelectedItem IsNot Nothing Then
+            mo_CkAct.PaperSourceKind = CType(cboPaperSource.SelectedItem, cListItem).Id
+            mo_CkAct.PaperSourceName = CType(cboPaperSource.SelectedItem, cListItem).Display
+        End If
         ' The image and its placement are saved even when chkSignature is unchecked, so unchecking
         ' it keeps the image.
         mo_CkAct.Signature = Me.mo_SignatureArray
@@ -143,12 +145,14 @@ Public Class frmCkActModAdv
                 ' Loading the file as an image only serves as a check. If it is not a readable
                 ' image this throws before the bytes are copied, so the previous signature stays.
                 lo_Img = Image.FromFile(lo_FileDlg.FileName)
-                ReDim mo_SignatureArray(CType(lo_Stream.Length, Integer))
+                lo_Img.Dispose()
+                ReDim mo_SignatureArray(CType(lo_Stream.Length, Integer) - 1)
                 lo_Stream.Read(mo_SignatureArray, 0, lo_Stream.Length)
                 lo_Stream.Close()
                 lo_Stream = Nothing
                 Call pnl.Refresh()
             Catch ex As System.Exception
+                If lo_Stream IsNot Nothing Then lo_Stream.Close()
                 MessageBox.Show( _
                         "The signature file could not be loaded.  Make sure that it is a valid image file.  There are many kinds of image files.  Files with extensions of .bmp, .jpg, .gif, .wmf, and .tif are normally acceptable.  .pcx files will not work.", _
                         "Unable to Load Signature File", _
@@ -197,6 +201,7 @@ Public Class frmCkActModAdv
         For li_Y = 20 To pnl.Height Step 20
             e.Graphics.DrawLine(lo_Pen, 0, li_Y, pnl.Width, li_Y)
         Next li_Y
+        lo_Pen.Dispose()
         ' Nothing and an empty array both mean no signature. Remove leaves an empty array.
         If mo_SignatureArray Is Nothing OrElse mo_SignatureArray.Length = 0 Then
             'Disable signature-related controls
@@ -240,6 +245,7 @@ Public Class frmCkActModAdv
                     20 + Me.nudY.Value, _
                     250 * (Me.nudZoom.Value / 100), _
                     50 * (Me.nudZoom.Value / 100))
+            lo_HeadImage.Dispose()
         End If
     End Sub
 
@@ -261,10 +267,15 @@ Public Class frmCkActModAdv
         lo_FileDlg.DefaultExt = "bmp"
         If lo_FileDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             lo_Stream = New IO.FileStream(lo_FileDlg.FileName, IO.FileMode.Create, IO.FileAccess.Write)
-            ' The bytes are written as they were loaded, so the file keeps its original format
-            ' whatever the extension.
-            lo_Stream.Write(mo_SignatureArray, 0, mo_SignatureArray.Length)
-            lo_Stream.Close()
+            Try
+                ' The bytes are written as they were loaded, so the file keeps its original format
+                ' whatever the extension.
+                If mo_SignatureArray IsNot Nothing Then
+                    lo_Stream.Write(mo_SignatureArray, 0, mo_SignatureArray.Length)
+                End If
+            Finally
+                lo_Stream.Close()
+            End Try
             lo_Stream = Nothing
         End If
     End Sub
