@@ -199,6 +199,7 @@ Partial Public Class frmCkActModMICR
         ' The sub-dialog gets the same mo_CkAct reference as this form.
         Dim lfrm_Temp As New frmCkActModMICRAdv(mo_CkAct)
         lfrm_Temp.ShowDialog()
+        lfrm_Temp.Dispose()
     End Sub
 
     Private Sub chkPrintBank_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkPrintBank.CheckedChanged
@@ -208,6 +209,7 @@ Partial Public Class frmCkActModMICR
     Private Sub btnFonts_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFonts.Click
         Dim lfrm_Temp As New frmCkActModMICRFonts(mo_CkAct)
         lfrm_Temp.ShowDialog()
+        lfrm_Temp.Dispose()
     End Sub
 
     Private Sub btnAlignment_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAlignment.Click
