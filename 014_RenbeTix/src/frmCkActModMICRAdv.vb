@@ -30,7 +30,8 @@ Public Class frmCkActModMICRAdv
 		
 		chkOnUs.Checked = mo_CkAct.MICROnUsCheckNo
 		
-		' Option codes: 1 leading, 2 trailing; any other value leaves both unselected.
+		' Option codes: 1 leading, 2 trailing; any other value leaves both unselected, except that
+		' 0 with the check number on keeps the Leading default.
 		If mo_CkAct.MICROnUsCheckNoOption = 1 Then
 			rdoLeading.Checked = True
 		ElseIf mo_CkAct.MICROnUsCheckNoOption = 2 Then 
@@ -38,6 +39,7 @@ Public Class frmCkActModMICRAdv
 		Else
 			rdoLeading.Checked = False
 			rdoTrailing.Checked = False
+			If chkOnUs.Checked AndAlso mo_CkAct.MICROnUsCheckNoOption = 0 Then rdoLeading.Checked = True
 		End If
 		
 	End Sub
@@ -55,10 +57,17 @@ Public Class frmCkActModMICRAdv
 	End Sub
 	
 	Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOK.Click
+		Dim li_OnUsStart As Short
+		If Not Short.TryParse(txtOnUsStart.Text, li_OnUsStart) Then
+			MsgBox("Enter a whole number for the on-us start position.", MsgBoxStyle.Exclamation)
+			txtOnUsStart.Focus()
+			Exit Sub
+		End If
+		
 		mo_CkAct.MICRBankAddress.IncludeCountry = chkCountry.Checked
 		mo_CkAct.MICRBankAddress.Country = txtCountry.Text
 		
-		mo_CkAct.MICROnUsPosition = CShort(txtOnUsStart.Text)
+		mo_CkAct.MICROnUsPosition = li_OnUsStart
 		
 		mo_CkAct.MICROnUsCheckNo = chkOnUs.Checked
 		' Unchecked stores 0; checked with neither option selected keeps the previous code.
