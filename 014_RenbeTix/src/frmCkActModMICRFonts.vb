@@ -76,7 +76,7 @@ Public Partial Class frmCkActModMICRFonts
         '  Invoke the Font dialog
 
         lo_FontDialog.ShowEffects = False
-        lo_FontDialog.Font = mo_CkAct.CoNmFont
+        lo_FontDialog.Font = mo_CoNmFont
 
         lo_FontDialog.ShowDialog()
 
@@ -97,13 +97,13 @@ Public Partial Class frmCkActModMICRFonts
         '  Invoke the Font dialog
 
         lo_FontDialog.ShowEffects = False
-        lo_FontDialog.Font = mo_CkAct.CoAdFont
+        lo_FontDialog.Font = mo_CoAdFont
 
-        ' If the user cancels, Font keeps the value set above, so it equals the account font and
+        ' If the user cancels, Font keeps the value set above, so it equals the pending font and
         ' nothing changes.
         lo_FontDialog.ShowDialog()
 
-        If Not lo_FontDialog.Font.Equals(mo_CkAct.CoAdFont) Then
+        If Not lo_FontDialog.Font.Equals(mo_CoAdFont) Then
 
             mo_CoAdFont = lo_FontDialog.Font
             txtCoAd.Font = mo_CoAdFont
@@ -119,11 +119,11 @@ Public Partial Class frmCkActModMICRFonts
         '  Invoke the Font dialog
 
         lo_FontDialog.ShowEffects = False
-        lo_FontDialog.Font = mo_CkAct.BkAdFont
+        lo_FontDialog.Font = mo_BkAdFont
 
         lo_FontDialog.ShowDialog()
 
-        If Not lo_FontDialog.Font.Equals(mo_CkAct.BkAdFont) Then
+        If Not lo_FontDialog.Font.Equals(mo_BkAdFont) Then
 
             mo_BkAdFont = lo_FontDialog.Font
             txtBkAd.Font = mo_BkAdFont
@@ -138,11 +138,11 @@ Public Partial Class frmCkActModMICRFonts
 
         '  Invoke the Font dialog
         lo_FontDialog.ShowEffects = False
-        lo_FontDialog.Font = mo_CkAct.LblsFont
+        lo_FontDialog.Font = mo_LblsFont
 
         lo_FontDialog.ShowDialog()
 
-        If Not lo_FontDialog.Font.Equals(mo_CkAct.LblsFont) Then
+        If Not lo_FontDialog.Font.Equals(mo_LblsFont) Then
 
             mo_LblsFont = lo_FontDialog.Font
             txtLbls.Font = mo_LblsFont
