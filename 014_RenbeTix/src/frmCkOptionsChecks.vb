@@ -520,26 +520,30 @@ Public Class frmCkOptionsChecks
             '  checking account
             '-----------------------------------------------
 
-            viID = CType(cboBlank_CkAct.SelectedItem, cListItem).Id
-            ' The account Id is saved even when the check number text is not numeric.
-            go_Company.SaveSetting("Checks", _
-                "Default Blank Account", CStr(viID))
-            If IsNumeric(txtBlank_Number.Text) Then
-                v_CkAct = New Check.cCkAct(go_Company.Connection, viID)
-                ' The box shows the next number, but the account keeps the last one used, so one
-                ' is taken off. For example, typing 1001 stores 1000. Text that is not numeric
-                ' leaves the account's number as it was.
-                v_CkAct.LastCheckNumber = CType(txtBlank_Number.Text, _
-                    Integer) - 1
-                v_CkAct.SaveCheckNumber()
+            If cboBlank_CkAct.SelectedItem IsNot Nothing Then
+                viID = CType(cboBlank_CkAct.SelectedItem, cListItem).Id
+                ' The account Id is saved even when the check number text is not numeric.
+                go_Company.SaveSetting("Checks", _
+                    "Default Blank Account", CStr(viID))
+                If IsNumeric(txtBlank_Number.Text) Then
+                    v_CkAct = New Check.cCkAct(go_Company.Connection, viID)
+                    ' The box shows the next number, but the account keeps the last one used, so one
+                    ' is taken off. For example, typing 1001 stores 1000. Text that is not numeric
+                    ' leaves the account's number as it was.
+                    v_CkAct.LastCheckNumber = CType(txtBlank_Number.Text, _
+                        Integer) - 1
+                    v_CkAct.SaveCheckNumber()
+                End If
             End If
 
             '-----------------------------------------------
             '  check style
             '-----------------------------------------------
-            viID = CType(cboBlank_Style.SelectedItem, cListItem).Id
-            go_Company.SaveSetting("Checks", _
-                "Default Blank Style", CStr(viID))
+            If cboBlank_Style.SelectedItem IsNot Nothing Then
+                viID = CType(cboBlank_Style.SelectedItem, cListItem).Id
+                go_Company.SaveSetting("Checks", _
+                    "Default Blank Style", CStr(viID))
+            End If
             If IsNumeric(txtBlank_Count.Text) Then
                 ' A count that is not numeric is saved as 1, which matches the fallback used when
                 ' printing.
@@ -759,9 +763,10 @@ Public Class frmCkOptionsChecks
                 '-----------------------------------------------
                 '  display the dialog and show the chosen file
                 '-----------------------------------------------
-                .ShowDialog()
                 ' The chosen path replaces the text box; nothing is read from the file here.
-                txtPyMsgFile.Text = .FileName
+                If .ShowDialog() = DialogResult.OK Then
+                    txtPyMsgFile.Text = .FileName
+                End If
 
             End With
 
@@ -818,8 +823,9 @@ Public Class frmCkOptionsChecks
                 '-----------------------------------------------
                 '  display the dialog and show the chosen file
                 '-----------------------------------------------
-                .ShowDialog()
-                txtPaMsgFile.Text = .FileName
+                If .ShowDialog() = DialogResult.OK Then
+                    txtPaMsgFile.Text = .FileName
+                End If
 
             End With
 
