@@ -75,10 +75,12 @@ Public Class frmCkOptionsMsg
 
         End If
 
-        ' Any error from the save is discarded and the form still closes.
+        ' If the save fails, the error is shown and the form stays open.
         Try
             loCmd.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         Me.Close()
