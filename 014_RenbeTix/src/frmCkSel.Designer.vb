@@ -228,7 +228,7 @@ Partial Class frmCkSel
     '
     'btnCheckDisplay
     '
-    Me.btnCheckDisplay.DialogResult = System.Windows.Forms.DialogResult.Cancel
+    Me.btnCheckDisplay.DialogResult = System.Windows.Forms.DialogResult.None
     Me.btnCheckDisplay.FlatStyle = System.Windows.Forms.FlatStyle.System
     Me.btnCheckDisplay.Location = New System.Drawing.Point(16, 24)
     Me.btnCheckDisplay.Name = "btnCheckDisplay"
