@@ -331,7 +331,8 @@ Public Class frmCkSel
     Dim loMsg As String
 
     ' These permission and amount messages appear only when exactly one item is selected. With
-    ' several selected, the loop below skips items that are not printable without a message.
+    ' several selected, the loop below skips items that are not printable or not permitted
+    ' without a message.
     If Me.lsv.SelectedItems.Count = 1 Then
       loItem = lsv.SelectedItems(0)
 
@@ -364,7 +365,7 @@ Public Class frmCkSel
     If NextNumber(ppCheckOrSummary.Check) Then
       Dim liCount As Integer = 0
       For Each loItem In lsv.SelectedItems
-        If CBool(loItem.SubItems(4).Text) Then
+        If CBool(loItem.SubItems(4).Text) AndAlso CBool(loItem.SubItems(5).Text) Then
           go_RpController.ItemFamily = CInt(loItem.SubItems(2).Text)
           go_RpController.IdItem = CInt(loItem.SubItems(0).Text)
           go_RpController.Generate()
@@ -471,7 +472,7 @@ Public Class frmCkSel
     End If
     fMain.ProgressEnd()
     Cursor.Current = Cursors.Default
-    go_RpController.Display()
+    If go_RpController IsNot Nothing Then go_RpController.Display()
   End Sub
 
 #End Region
@@ -711,6 +712,10 @@ Public Class frmCkSel
     ' SelectedIndexChanged and ValueChanged handlers raised while controls are being set up return
     ' here without querying.
     If Not Me.mb_InitComplete Then Exit Sub
+    If Me.mo_CkAct Is Nothing Then
+      Me.SetButtons()
+      Exit Sub
+    End If
     Dim loCmd As OleDbCommand
     Dim loSel As OleDbDataAdapter
     Dim loReader As OleDbDataReader
@@ -1132,7 +1137,7 @@ Public Class frmCkSel
         Call Me.SaveCkAct()
       End If
       Fill()
-      Me.txtNumber.Text = CStr(Me.mo_CkAct.LastCheckNumber + 1)
+      If Me.mo_CkAct IsNot Nothing Then Me.txtNumber.Text = CStr(Me.mo_CkAct.LastCheckNumber + 1)
     End If
   End Sub
 
