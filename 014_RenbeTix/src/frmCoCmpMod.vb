@@ -172,6 +172,12 @@ Partial Public Class frmCoCmpMod
         txtSAnchor.Enabled = mb_CanModify
         txtRecordType.Enabled = mb_CanModify
         txtReportCode.Enabled = mb_CanModify
+        lst.Enabled = mb_CanModify
+        chkNonMonetary.Enabled = mb_CanModify
+        chkQualifiedDividend.Enabled = (chkQualifiedDividend.Enabled And mb_CanModify)
+        chkPostMay5.Enabled = (chkPostMay5.Enabled And mb_CanModify)
+        chkIRASEPSIMPLE.Enabled = (chkIRASEPSIMPLE.Enabled And mb_CanModify)
+        btnOK.Enabled = mb_CanModify
 
         ' The designer sets StartPosition to Manual, so this offset from the main window is where
         ' the dialog opens.
@@ -192,6 +198,7 @@ Partial Public Class frmCoCmpMod
                     ' A failed Save (blank title) cancels the close so the user can correct the
                     ' entry.
                     If (Save() = True) Then
+                        Me.DialogResult = DialogResult.OK
                         e.Cancel = False
                     Else
                         e.Cancel = True
@@ -217,6 +224,12 @@ Partial Public Class frmCoCmpMod
             txtTitle.Focus()
             Return False
         End If
+        If (Not (IsWholeNumber(txtStatus.Text) AndAlso IsWholeNumber(txtFormType.Text) AndAlso _
+                 IsWholeNumber(txtRecordType.Text) AndAlso IsWholeNumber(txtAnchor.Text) AndAlso _
+                 IsWholeNumber(txtSAnchor.Text) AndAlso IsWholeNumber(txtReportCode.Text))) Then
+            MessageBox.Show("The internal codes must be whole numbers.", "Invalid Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
         ' The blank check uses the trimmed title, but the text is stored as typed.
         mo_CoCmp.Title = txtTitle.Text
         ' An empty abbreviation defaults to the first 8 characters of the trimmed title, which
@@ -232,7 +245,9 @@ Partial Public Class frmCoCmpMod
             mo_CoCmp.Abbreviation = txtAbbreviation.Text
         End If
 
-        mo_CoCmp.Calculation = CType(CType(cboCalculation.SelectedItem, cListItem).Id, CmpCalculation)
+        If (cboCalculation.SelectedItem IsNot Nothing) Then
+            mo_CoCmp.Calculation = CType(CType(cboCalculation.SelectedItem, cListItem).Id, CmpCalculation)
+        End If
         ' Only one of Rate and Basis is written; the other keeps its previous value.
         Select Case mo_CoCmp.Calculation
             Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication, CmpCalculation.FlatAmount
@@ -241,7 +256,9 @@ Partial Public Class frmCoCmpMod
                 mo_CoCmp.Basis = CType(txtRate.Text, Decimal)
         End Select
 
-        mo_CoCmp.Box = CType(CType(cboBox.SelectedItem, cListItem).Id, Form1099Box)
+        If (cboBox.SelectedItem IsNot Nothing) Then
+            mo_CoCmp.Box = CType(CType(cboBox.SelectedItem, cListItem).Id, Form1099Box)
+        End If
         mo_CoCmp.Status = CType(txtStatus.Text, Status)
         mo_CoCmp.FormType = CType(txtFormType.Text, Form1099Type)
         mo_CoCmp.RecordType = CType(txtRecordType.Text, RecordType)
@@ -274,6 +291,11 @@ Partial Public Class frmCoCmpMod
 
     End Function
 
+    Private Function IsWholeNumber(ByVal as_Text As String) As Boolean
+        Dim li_Value As Integer
+        Return Integer.TryParse(as_Text, li_Value)
+    End Function
+
     Public ReadOnly Property Id() As Integer
         Get
             Id = mi_Id
@@ -288,7 +310,7 @@ Partial Public Class frmCoCmpMod
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Close()
+        ' Setting the result closes the modal form and raises Closing, with its save prompt, once.
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
@@ -323,7 +345,7 @@ Partial Public Class frmCoCmpMod
 
         ' Only bit 1024 is set or cleared; the other bits are kept. Example: 5120 unchecked here
         ' becomes 4096.
-        li_Value = CType(txtReportCode.Text, Integer)
+        li_Value = CInt(Val(txtReportCode.Text))
         If (chkNonMonetary.Checked = True) Then
             li_Value = (li_Value Or 1024)
         Else
@@ -338,7 +360,7 @@ Partial Public Class frmCoCmpMod
 
         Dim li_Value As Integer
 
-        li_Value = CType(txtReportCode.Text, Integer)
+        li_Value = CInt(Val(txtReportCode.Text))
         If (chkQualifiedDividend.Checked = True) Then
             li_Value = (li_Value Or 4096)
         Else
@@ -353,7 +375,7 @@ Partial Public Class frmCoCmpMod
 
         Dim li_Value As Integer
 
-        li_Value = CType(txtReportCode.Text, Integer)
+        li_Value = CInt(Val(txtReportCode.Text))
         If (chkPostMay5.Checked = True) Then
             li_Value = (li_Value Or 8192)
         Else
@@ -368,7 +390,7 @@ Partial Public Class frmCoCmpMod
 
         Dim li_Value As Integer
 
-        li_Value = CType(txtReportCode.Text, Integer)
+        li_Value = CInt(Val(txtReportCode.Text))
         If (chkIRASEPSIMPLE.Checked = True) Then
             li_Value = (li_Value Or 16384)
         Else
@@ -415,6 +437,12 @@ Partial Public Class frmCoCmpMod
 
     Private Sub txtRate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtRate.Validating
 
+        ' With no method selected (a stored method not in the list), Save writes Basis, so the
+        ' text is an amount.
+        If (cboCalculation.SelectedItem Is Nothing) Then
+            txtRate.Text = Format(Val(txtRate.Text), "0.00")
+            Exit Sub
+        End If
         Select Case CType(cboCalculation.SelectedItem, cListItem).Id
             Case CmpCalculation.IncreaseByPercent, CmpCalculation.ReductionMultiplication, _
                  CmpCalculation.OptionalSecondFreeAmount1, CmpCalculation.OptionalSecondFreeAmount2
