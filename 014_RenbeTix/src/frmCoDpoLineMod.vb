@@ -72,16 +72,34 @@ Public Class frmCoDpoLineMod
         Else
             ' everything is OK
 
+            ' read the tech support values first, so nothing is changed if one is not a number
+            Dim li_IdCoDpo As Integer
+            Dim le_Status As Support.cEnum.Status
+            Dim le_RecordType As Support.cEnum.RecordType
+            Dim le_Anchor As Support.cEnum.DpoLineAnchor
+            Try
+                li_IdCoDpo = CInt(txtIdCoDpo.Text)
+                le_Status = CType(txtStatus.Text, Support.cEnum.Status)
+                le_RecordType = CType(txtRecordType.Text, Support.cEnum.RecordType)
+                le_Anchor = CType(txtAnchor.Text, Support.cEnum.DpoLineAnchor)
+            Catch ex As InvalidCastException
+                MessageBox.Show("The technical support values must be numbers.", "Technical Support", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            Catch ex As OverflowException
+                MessageBox.Show("The technical support values must be numbers.", "Technical Support", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End Try
+
             ' copy the screen propertes to object
             mo_CoDpoLine.Title = txtTitle.Text
             mo_CoDpoLine.ApplyToLiability = chkApplyToLiability.Checked
             mo_CoDpoLine.IsRefund = chkIsRefund.Checked
 
             ' tech support features
-            mo_CoDpoLine.IdCoDpo = CInt(txtIdCoDpo.Text)
-            mo_CoDpoLine.Status = CType(txtStatus.Text, Support.cEnum.Status)
-            mo_CoDpoLine.RecordType = CType(txtRecordType.Text, Support.cEnum.RecordType)
-            mo_CoDpoLine.Anchor = CType(txtAnchor.Text, Support.cEnum.DpoLineAnchor)
+            mo_CoDpoLine.IdCoDpo = li_IdCoDpo
+            mo_CoDpoLine.Status = le_Status
+            mo_CoDpoLine.RecordType = le_RecordType
+            mo_CoDpoLine.Anchor = le_Anchor
             ' Any text other than exactly "0", including empty, turns ReportIfZero on.
             If txtZero.Text = "0" Then
                 mo_CoDpoLine.ReportIfZero = False
