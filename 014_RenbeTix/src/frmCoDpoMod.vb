@@ -317,7 +317,9 @@ Public Class frmCoDpoMod
 
     ' gather info ===============================================
     mo_CoDpo.Title = ls_Title
-    mo_CoDpo.IdCkAct = CType(Me.cboPayFrom.SelectedItem, cListItem).Id
+    If Me.cboPayFrom.SelectedItem IsNot Nothing Then
+      mo_CoDpo.IdCkAct = CType(Me.cboPayFrom.SelectedItem, cListItem).Id
+    End If
     mo_CoDpo.Payee = Me.txtPayee.Text
     mo_CoDpo.Address.Street1 = Me.txtAddress1.Text
     mo_CoDpo.Address.Street2 = Me.txtAddress2.Text
@@ -398,7 +400,9 @@ Public Class frmCoDpoMod
       mo_CoDpo.DDIsActive = chkInclude.Checked
       mo_CoDpo.DDBankACH = cboBankACH.Text
       mo_CoDpo.DDAccount = txtAccount.Text
-      mo_CoDpo.DDTransactionCode = CType(CType(cboTransactionCode.SelectedItem, cListItem).Id, cEnum.DDTransactionCode)
+      If cboTransactionCode.SelectedItem IsNot Nothing Then
+        mo_CoDpo.DDTransactionCode = CType(CType(cboTransactionCode.SelectedItem, cListItem).Id, cEnum.DDTransactionCode)
+      End If
       mo_CoDpo.DDIdNumber = txtIdNumber.Text
       mo_CoDpo.DDUseAddenda = chkAddenda.Checked
       mo_CoDpo.DDRelatedInfo = txtAddenda.Text
@@ -500,7 +504,9 @@ Public Class frmCoDpoMod
       mi_IndexMax += 1
       lo_Line.Index = mi_IndexMax
       mo_CoDpo.LineAL.Add(lo_Line)
-      FillLineItems()
+      lsv.Items.Add(lo_Line.Title).SubItems.Add(CType(lo_Line.Index, String))
+      btnMod.Enabled = True
+      btnDel.Enabled = True
     End If
 
   End Sub
@@ -511,6 +517,7 @@ Public Class frmCoDpoMod
     Dim li_Index As Integer
 
     ' This needs a selected row, both from the button and from a double click.
+    If lsv.SelectedItems.Count = 0 Then Exit Sub
     li_Index = CType(lsv.SelectedItems(0).SubItems(1).Text, Integer)
     For Each lo_Line In mo_CoDpo.LineAL
       If lo_Line.Index = li_Index Then
@@ -523,7 +530,7 @@ Public Class frmCoDpoMod
     lo_Form.ShowDialog()
 
     If lo_Form.DialogResult = DialogResult.OK Then
-      FillLineItems()
+      lsv.SelectedItems(0).SubItems(0).Text = lo_Line.Title
     End If
 
   End Sub
@@ -532,6 +539,7 @@ Public Class frmCoDpoMod
     Dim lo_Line As clsCoDpoLine
     Dim li_Index As Integer
 
+    If lsv.SelectedItems.Count = 0 Then Exit Sub
     li_Index = CType(lsv.SelectedItems(0).SubItems(1).Text, Integer)
     For Each lo_Line In mo_CoDpo.LineAL
       If lo_Line.Index = li_Index Then
@@ -555,7 +563,10 @@ Public Class frmCoDpoMod
     ' The list changes only when Delete succeeds; it returns False while the line is still in use.
     If lo_Line.Delete Then
       mo_CoDpo.LineAL.Remove(lo_Line)
-      FillLineItems()
+      ' The row is removed in place, so rows the user moved keep their order.
+      lsv.SelectedItems(0).Remove()
+      btnMod.Enabled = (lsv.Items.Count > 0)
+      btnDel.Enabled = (lsv.Items.Count > 0)
     Else
       ls_Msg2 = "Sorry, but this item cannot be deleted because it is used as the deposit type by at least one tax or deduction."
       MessageBox.Show(ls_Msg2, "Delete Deposit Type Line Item", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -741,9 +752,9 @@ Public Class frmCoDpoMod
       lo_Dialog.FileName = ls_File
       lo_Dialog.DefaultExt = "txt"
 
-      lo_Dialog.ShowDialog()
-
-      txtMsgFile.Text = lo_Dialog.FileName
+      If lo_Dialog.ShowDialog() = DialogResult.OK Then
+        txtMsgFile.Text = lo_Dialog.FileName
+      End If
 
     Catch
       'do nothing
