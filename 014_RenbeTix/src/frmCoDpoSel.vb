@@ -136,13 +136,14 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 		
         Dim lao_CoDpo As clsCoDpo
         Dim selected As cListItem
-        ' This needs a selected item in the active tab's list. selected.Id is read without a
-        ' check.
+        ' This needs a selected item in the active tab's list. Nothing happens when no item is
+        ' selected.
         If tbs.SelectedIndex = 0 Then
             selected = CType(lstTax.SelectedItem, cListItem)
         Else
             selected = CType(lstDed.SelectedItem, cListItem)
         End If
+        If selected Is Nothing Then Exit Sub
         lao_CoDpo = New clsCoDpo(selected.Id)
 
         Modify(lao_CoDpo)
@@ -177,6 +178,7 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
             selected = CType(lstDed.SelectedItem, cListItem)
         End If
 
+        If selected Is Nothing Then Exit Sub
         lao_CoDpo = New clsCoDpo(selected.Id)
         
         ' The list is reloaded only when the delete succeeds. Any other result leaves the list
@@ -454,10 +456,10 @@ Public Class frmCoDpoSel : Inherits System.Windows.Forms.Form
 		chkTax.Enabled = mb_CanModify
 		chkDed.Enabled = mb_CanModify
 		btnOK.Enabled = mb_CanModify
-        rptTaxUP.Enabled = mb_CanModify
-        rptTaxDown.Enabled = mb_CanModify
-        rptDedUP.Enabled = mb_CanModify
-        rptDedDOWN.Enabled = mb_CanModify
+        rptTaxUP.Enabled = Not chkTax.Checked And mb_CanModify
+        rptTaxDown.Enabled = Not chkTax.Checked And mb_CanModify
+        rptDedUP.Enabled = Not chkDed.Checked And mb_CanModify
+        rptDedDOWN.Enabled = Not chkDed.Checked And mb_CanModify
 
 	End Sub
 
