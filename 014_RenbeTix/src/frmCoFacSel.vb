@@ -178,8 +178,8 @@ Public Class frmCoFacSel
         chk.Enabled = mb_CanModify
         btnOK.Enabled = mb_CanModify
 
-        rptUp.Enabled = mb_CanModify
-        rptDown.Enabled = mb_CanModify
+        rptUp.Enabled = (Not chk.Checked) And mb_CanModify
+        rptDown.Enabled = (Not chk.Checked) And mb_CanModify
 
     End Sub
 
@@ -509,9 +509,12 @@ Public Class frmCoFacSel
 
                 Try
                     ' The returned Id is not used; only a failure matters. The catch reports any
-                    ' exception raised in this block as a full list, and nothing after the failing
-                    ' line runs.
+                    ' exception raised by this check as a full list, and nothing after it runs.
                     li_NewId = cDbCompany.Find_NextIdCoDed(go_Company.Connection)   ' Checks to see if the list is full
+                Catch ex As Exception
+                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End Try
 
                     If me_PyFactor = cEnumB.PayrollFactor.Tax Then
                         le_TaxDed = cEnum.TaxDed.Tax
@@ -528,9 +531,6 @@ Public Class frmCoFacSel
                         mi_IdSelected = lfrmCoDed.Id
                         FillList()
                     End If
-                Catch ex As Exception
-                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                End Try
 
             Case cEnumB.PayrollFactor.CompensationMisc
 
@@ -585,6 +585,10 @@ Public Class frmCoFacSel
                 Try
                     ' Same check as for taxes and deductions, made against aCoTax.
                     li_NewId = cDbCompany.Find_NextIdCoTax(go_Company.Connection)   ' Checks to see if the list is full
+                Catch ex As Exception
+                    MessageBox.Show("You have already entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End Try
 
                     If me_PyFactor = cEnumB.PayrollFactor.Tax1099 Then
                         le_TaxDed = cEnum.TaxDed.Tax
@@ -601,9 +605,6 @@ Public Class frmCoFacSel
                         mi_IdSelected = lfrmCoTax.Id
                         FillList()
                     End If
-                Catch ex As Exception
-                    MessageBox.Show("You have already entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                End Try
 
         End Select
 
@@ -1076,7 +1077,7 @@ Public Class frmCoFacSel
                 ' Anchor below 1000 marks a pre-defined compensation; only users outside support
                 ' see this warning.
                 ls_Msg = ls_Msg & "THIS IS A BAD IDEA AND YOU SHOULDN'T DO IT!" & ControlChars.CrLf & ControlChars.CrLf
-                ls_Msg = ls_Msg & "Do you want to ignore this warning and delete this income?"
+                ls_Msg = ls_Msg & "Do you want to ignore this warning and delete this compensation?"
             Else
                 ls_Msg = "Are you really sure you want to delete this compensation?"
             End If
