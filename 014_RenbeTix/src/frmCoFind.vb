@@ -51,6 +51,7 @@ Public Class frmCoFind
       Me.lblResults.Visible = False
       Me.lblCount.Visible = False
       go_Program.Connection.Open()
+      Try
       lo_Command = New System.Data.OleDb.OleDbCommand()
       lo_Command.Connection = go_Program.Connection
 
@@ -76,8 +77,10 @@ Public Class frmCoFind
         lo_Item.SubItems.Add(CType(lo_Reader.Item("FileSpec"), String))
         Me.lsv.Items.Add(lo_Item)
       Loop
-      lo_Reader.Close()
-      go_Program.Connection.Close()
+      Finally
+        If lo_Reader IsNot Nothing Then lo_Reader.Close()
+        go_Program.Connection.Close()
+      End Try
       '//
       If li_Count = 0 Then
         '// No match
@@ -167,6 +170,8 @@ Public Class frmCoFind
       If li_Result = cEnumB.OpenCoResults.Success _
         Or li_Result = cEnumB.OpenCoResults.ReOpened Then
         clsPMain.Init()
+        ' The stack is emptied first, so the Pop in Closing does nothing and the company list
+        ' this search came from stays hidden.
         go_FormStack.Clear()
         Cursor.Current = Cursors.Default
         Me.Close()
