@@ -233,6 +233,7 @@ Public Class frmCoIncMod
 			liRc = MessageBox.Show ("Do you wnt to save the changes?", "Company Income Setup", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 			If liRc = DialogResult.Yes Then
 				If Save Then
+					Me.DialogResult = DialogResult.OK
 					e.Cancel = False
 				Else
 					e.Cancel = True
@@ -256,7 +257,7 @@ Public Class frmCoIncMod
 	End Sub
 	
 	Private Sub btnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCancel.Click
-		Me.Close ()
+		' Setting the result closes the modal form and raises Closing, with its save prompt, once.
 		Me.DialogResult = DialogResult.Cancel
 	End Sub
 	
@@ -537,7 +538,9 @@ Public Class frmCoIncMod
 				mo_CoInc.Basis = CType (txtRate.Text, Decimal)
 		End Select
 		
-		mo_CoInc.IdCoLv = CType (cboLeave.SelectedItem, cListItem).Id
+		If cboLeave.SelectedItem IsNot Nothing Then
+			mo_CoInc.IdCoLv = CType (cboLeave.SelectedItem, cListItem).Id
+		End If
 		mo_CoInc.W2Code = txtW2Code.Text
 		' The tech support fields are parsed with CType, which throws on text that is not a
 		' number.
@@ -597,12 +600,14 @@ Public Class frmCoIncMod
 		Do While lo_Rd.Read
 			liIdDed = CType (lo_Rd ("Id"), Integer)
 			liIdHook = CType (lo_Rd ("IdHook"), Integer)
-			loPri (liIdDed).IdPri = 0
-			loPri (liIdDed).PriStatus = False
-			loPri (liIdDed).IdAdd = 0
-			loPri (liIdDed).AddStatus = False
-			loPri (liIdDed).IdSec = 0
-			loPri (liIdDed).SecStatus = False
+			If Not (loPri (liIdDed).PriStatus Or loPri (liIdDed).SecStatus Or loPri (liIdDed).AddStatus) Then
+				loPri (liIdDed).IdPri = 0
+				loPri (liIdDed).PriStatus = False
+				loPri (liIdDed).IdAdd = 0
+				loPri (liIdDed).AddStatus = False
+				loPri (liIdDed).IdSec = 0
+				loPri (liIdDed).SecStatus = False
+			End If
 			' Paired rows form a primary and a secondary under one hook. The row whose Id equals
 			' its IdHook is the primary, and the other is the secondary. An unpaired row with a
 			' different IdHook is an add-on to that hook.
