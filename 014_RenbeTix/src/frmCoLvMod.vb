@@ -106,6 +106,7 @@ Public Class frmCoLvMod
     txtShortTitle.Enabled = mb_CanModify
     txtAbbreviation.Enabled = mb_CanModify
     cboAccrue.Enabled = mb_CanModify
+    cboUse.Enabled = mb_CanModify
     chkOvertime.Enabled = mb_CanModify
     txtStatus.Enabled = mb_CanModify
     txtAnchor.Enabled = mb_CanModify
@@ -141,6 +142,7 @@ Public Class frmCoLvMod
       ' correct the data.
       If li_DirtyForm = Windows.Forms.DialogResult.Yes Then
         If Save() Then ' save everything.
+          Me.DialogResult = Windows.Forms.DialogResult.OK
           e.Cancel = False
         Else ' Cancel the Form Closing Event
           e.Cancel = True
@@ -164,13 +166,14 @@ Public Class frmCoLvMod
 
   Private Sub btnCancel_Click(ByVal sender As System.Object, _
                               ByVal e As System.EventArgs) Handles btnCancel.Click
-    Me.Close()
+    ' Setting the result closes the modal form and raises Closing once; a Close call after it
+    ' would raise Closing, and the save prompt, a second time.
     Me.DialogResult = Windows.Forms.DialogResult.Cancel
   End Sub
 
   Private Sub myChanged(ByVal sender As Object, ByVal e As EventArgs) _
       Handles txtTitle.TextChanged, txtShortTitle.TextChanged, txtAbbreviation.TextChanged, chkOvertime.CheckedChanged, _
-      txtStatus.TextChanged, txtAnchor.TextChanged, txtRecType.TextChanged
+      txtStatus.TextChanged, txtAnchor.TextChanged, txtRecType.TextChanged, cboUse.SelectedIndexChanged
 
     mb_DirtyForm = True
   End Sub
@@ -236,8 +239,30 @@ Public Class frmCoLvMod
       Return False
     End If
 
-    mo_CoLv.Status = CType(CInt(txtStatus.Text), cEnum.Status)
-    mo_CoLv.RecordType = CType(CInt(txtRecType.Text), cEnum.RecordType)
+    Dim li_Status As Integer
+    Dim li_RecType As Integer
+    Dim li_Anchor As Short
+    If Not Integer.TryParse(txtStatus.Text, li_Status) Then
+      MessageBox.Show("The status must be a number.", "Invalid Data", _
+                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      txtStatus.Focus()
+      Return False
+    End If
+    If Not Integer.TryParse(txtRecType.Text, li_RecType) Then
+      MessageBox.Show("The record type must be a number.", "Invalid Data", _
+                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      txtRecType.Focus()
+      Return False
+    End If
+    If Not Short.TryParse(txtAnchor.Text, li_Anchor) Then
+      MessageBox.Show("The anchor must be a number.", "Invalid Data", _
+                      MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      txtAnchor.Focus()
+      Return False
+    End If
+
+    mo_CoLv.Status = CType(li_Status, cEnum.Status)
+    mo_CoLv.RecordType = CType(li_RecType, cEnum.RecordType)
     ' The title is stored as typed, while the blank check and the derived defaults use the trimmed
     ' text.
     mo_CoLv.Title = txtTitle.Text
@@ -263,7 +288,7 @@ Public Class frmCoLvMod
     Else
       mo_CoLv.Abbreviation = txtAbbreviation.Text
     End If
-    mo_CoLv.Anchor = CType(CShort(txtAnchor.Text), cEnum.LvAnchor)
+    mo_CoLv.Anchor = CType(li_Anchor, cEnum.LvAnchor)
     mo_CoLv.EarnCalculation = CType(CType(cboAccrue.SelectedItem, cListItem).Id, cEnum.LvEarnCalculation)
     mo_CoLv.UseCalculation = CType(CType(cboUse.SelectedItem, cListItem).Id, cEnum.LvUseCalculation)
     ' The overtime flag is saved even when the checkbox is hidden for a non-PayPeriod accrual.
