@@ -136,7 +136,12 @@ Partial Public Class frmCoMod
         ' Turn validation back on.
         mb_ValidationOn = True
 
-        If mb_DirtyName Or mb_DirtyAddress Or mb_DirtyFederal Or mb_DirtyContact Then
+        ' The minimum wage box validates on closing even when the Settings page was never filled
+        ' (a blank becomes "0"), so only a filled page can hold the user's changes.
+        If mb_DirtyName Or mb_DirtyAddress Or mb_DirtyFederal Or mb_DirtyContact Or (mb_DirtySettings And mb_FilledSettings) _
+                Or mb_DirtyState Or mb_DirtyDirectDeposit Or mb_DirtyNotes Or mb_DirtyRetire _
+                Or mb_DirtyJobDp Or mb_DirtyJobJ1 Or mb_DirtyJobJ2 Or mb_DirtyJobJ3 _
+                Or mb_DirtySignatory Or mb_DirtyPreparer Or mb_Dirty3rdParty Then
             li_Result = MessageBox.Show("Do you want to save the changes?", "Company Setup", _
                 MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Question)
@@ -227,7 +232,7 @@ Partial Public Class frmCoMod
             txtDBA.Focus()
             Return False
         ElseIf usrAddressState.Text = "" Then
-            tbs.SelectedIndex() = 0
+            tbs.SelectedTab = tabAddress
             erp.SetError(usrAddressState, "Enter a State")
             MessageBox.Show("If nothing else you should enter at least the state.", "Enter the State", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             usrAddressState.Focus()
@@ -726,9 +731,9 @@ Partial Public Class frmCoMod
             txtSignTelephone.Text = go_Company.GetSetting("Signatory", "Telephone", "")
             txtSignFAX.Text = go_Company.GetSetting("Signatory", "FAX", "")
             txtSignSSAN.Text = go_Company.GetSetting("Signatory", "SSAN", "")
+            mb_DirtySignatory = False
+            mb_FilledSignatory = True
         End If
-        mb_DirtySignatory = False
-        mb_FilledSignatory = True
     End Sub
 
     Private Sub SignatoryKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
