@@ -469,7 +469,7 @@ Partial Public Class frmCoMod
 
   Private Sub cboState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboState.SelectedIndexChanged
     Dim lc_Command As OleDbCommand
-    Dim lo_DataReader As OleDbDataReader
+    Dim lo_DataReader As OleDbDataReader = Nothing
 
     Dim ls_WageBase As String
     Dim ll_Row As Integer
@@ -560,7 +560,15 @@ Partial Public Class frmCoMod
     Catch lo_Exception As Exception
       ' most likely would get a table doesn't exist error
       ' go along any way
+    Finally
+      If lo_DataReader IsNot Nothing AndAlso Not lo_DataReader.IsClosed Then
+        lo_DataReader.Close()
+      End If
     End Try
+
+    ' Loading the state's values above fires StateChanged and the grid's DataChanged. The edits of
+    ' the state shown before were saved at the top, so the section starts clean.
+    mb_DirtyState = False
 
   End Sub
 
