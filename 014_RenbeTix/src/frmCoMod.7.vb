@@ -206,7 +206,6 @@ Partial Public Class frmCoMod : Inherits System.Windows.Forms.Form
         me_DDCompanyIdOption = cEnumB.DDCompanyIdOption.UseAssigned
         ms_DDAssigned = frmCoModAdvDD.txtAssigned.Text
       End If
-    End If
     If frmCoModAdvDD.cboClassTax.SelectedIndex = 0 Then
       ms_DDEntryClass_Tax = "PPD"
     Else
@@ -230,6 +229,8 @@ Partial Public Class frmCoMod : Inherits System.Windows.Forms.Form
     ms_DDDescription_INT = frmCoModAdvDD.txt1099INT.Text
     ms_DDDescription_R = frmCoModAdvDD.txt1099R.Text
     mb_DirtyDirectDeposit = True
+    End If
+    frmCoModAdvDD.Dispose()
     frmCoModAdvDD = Nothing
   End Sub
 
@@ -422,6 +423,7 @@ Partial Public Class frmCoMod : Inherits System.Windows.Forms.Form
 
   Private Sub chkJob_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkJob.CheckedChanged
     If Not mb_SuspendUpdateEvents Then
+      CurrentDirty()
       FillJobList()
     End If
     ' Moving rows only makes sense when the list follows ListPosition. When it is sorted by title,
