@@ -50,9 +50,6 @@ Public Class frmCoModAdvAddress
 	Private Sub chkCountry_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCountry.CheckedChanged
 		lblCountry.Enabled = chkCountry.Checked
 		txtCountry.Enabled = chkCountry.Checked
-
-		lblProvince.Enabled = chkCountry.Checked
-		txtProvince.Enabled = chkCountry.Checked
     End Sub
 
 #End Region
@@ -62,6 +59,9 @@ Public Class frmCoModAdvAddress
 	Private Sub chkCountryCode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCountryCode.CheckedChanged
 		lblCountryCode.Enabled = chkCountryCode.Checked
 		txtCountryCode.Enabled = chkCountryCode.Checked
+
+		lblProvince.Enabled = chkCountryCode.Checked
+		txtProvince.Enabled = chkCountryCode.Checked
     End Sub
 
 #End Region
