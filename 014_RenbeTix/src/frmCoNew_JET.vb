@@ -161,6 +161,7 @@ Get_Out:
         End Try
         Try
             lo_OpenDialog = New System.Windows.Forms.OpenFileDialog
+            lo_OpenDialog.CheckFileExists = False
             lo_OpenDialog.Title = "New Company"
             lo_OpenDialog.InitialDirectory = ls_Dir
             lo_OpenDialog.Filter = "RenbeTix Payroll 2006 Files (*.D06)|*.D06|All Files (*.*)|*.*"
