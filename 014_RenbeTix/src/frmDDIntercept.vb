@@ -178,8 +178,10 @@ Public Class frmDDIntercept
 
 				'Transmit ACH file.
 				Cursor.Current = Cursors.WaitCursor
+				Dim li_TimeOut As Integer = 30
+				If IsNumeric(txtTimeOut.Text) Then li_TimeOut = CInt(txtTimeOut.Text)
 				Dim lo_Ach As New clsAchIntercept(lo_StrBuild.ToString, txtUserName.Text, txtPassword.Text, _
-				 mo_DDOrg.DDFileSpec, ls_ProxyServer, txtURL.Text, CInt(txtTimeOut.Text))
+				 mo_DDOrg.DDFileSpec, ls_ProxyServer, txtURL.Text, li_TimeOut)
 				Cursor.Current = Cursors.Default
 
 				'Report transmission data.
@@ -367,12 +369,18 @@ Public Class frmDDIntercept
 				Dim sr As New System.IO.StreamReader(mo_DDOrg.DDFileSpec)
 				Dim ls_Record As String = sr.ReadLine
 				sr.Close()
-				Dim ldt_RunDate As New Date(2000 + CInt(ls_Record.Substring(23, 2)), _
-				 CInt(ls_Record.Substring(25, 2)), CInt(ls_Record.Substring(27, 2)))
-				txtDateTime.Text = Format(ldt_RunDate, go_Company.DateFormat) + " " + _
-				 ls_Record.Substring(29, 2) + ":" + ls_Record.Substring(31, 2)
-				txtModifierId.Text = ls_Record.Substring(33, 1)
-				btnTransmit.Enabled = True
+				If IsNothing(ls_Record) OrElse ls_Record.Length < 34 Then
+					MessageBox.Show("The file is not a proper ACH file.", "Invalid File Format", _
+					 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+					btnTransmit.Enabled = False
+				Else
+					Dim ldt_RunDate As New Date(2000 + CInt(ls_Record.Substring(23, 2)), _
+					 CInt(ls_Record.Substring(25, 2)), CInt(ls_Record.Substring(27, 2)))
+					txtDateTime.Text = Format(ldt_RunDate, go_Company.DateFormat) + " " + _
+					 ls_Record.Substring(29, 2) + ":" + ls_Record.Substring(31, 2)
+					txtModifierId.Text = ls_Record.Substring(33, 1)
+					btnTransmit.Enabled = True
+				End If
 			Else
 				MessageBox.Show("The direct deposit file could not be found.", "File Not Found", _
 				 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
