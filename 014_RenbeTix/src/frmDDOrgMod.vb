@@ -264,6 +264,8 @@ Public Class frmDDOrgMod
 
         End If
 
+        lo_Adv.Dispose()
+
     End Sub
 
 #End Region
