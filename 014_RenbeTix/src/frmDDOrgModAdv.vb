@@ -35,6 +35,7 @@ Partial Public Class frmDDOrgModAdv
         Catch
             'Disregard a cancel error
         Finally
+            If dlgODHeader IsNot Nothing Then dlgODHeader.Dispose()
             dlgODHeader = Nothing
         End Try
 
