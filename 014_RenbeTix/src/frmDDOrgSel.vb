@@ -10,6 +10,7 @@ Public Class frmDDOrgSel
         ' The shared connection is opened only for this read and closed at the end, so it must be
         ' closed on entry; opening an open OleDbConnection throws.
         go_Program.Connection.Open()
+        Try
 
         ' get recordset 
         Dim ls_SQL As String = "SELECT Id, OriginatorName FROM aDDOriginator " _
@@ -17,7 +18,7 @@ Public Class frmDDOrgSel
             & "ORDER BY OriginatorName"
 
         Dim loCmd As New OleDbCommand(ls_SQL, go_Program.Connection)
-        Dim loRead As OleDbDataReader = loCmd.ExecuteReader
+        Using loRead As OleDbDataReader = loCmd.ExecuteReader
         lst.Items.Clear()
         ' Items render by the "Display" member of cListItem rather than by ToString.
         lst.DisplayMember = "Display"
@@ -33,14 +34,15 @@ Public Class frmDDOrgSel
             If loLI.Id = mi_IdSelected Then lst.SelectedIndex = li_ListIndex
 
         Loop
-        loRead.Close()
+        End Using
 
-        go_Program.Connection.Close()
+        Finally
+            go_Program.Connection.Close()
+        End Try
 
-        If lst.Items.Count > 0 _
-            And lst.SelectedItems.Count = 0 Then
+        If lst.Items.Count > 0 Then
 
-            lst.SelectedIndex = 0
+            If lst.SelectedItems.Count = 0 Then lst.SelectedIndex = 0
             btnModify.Enabled = True
             btnDelete.Enabled = True
 
@@ -60,6 +62,7 @@ Public Class frmDDOrgSel
         ' create form
         Dim lfrm As New frmDDOrgMod(loOrg, Me.Location)
         lfrm.ShowDialog()
+        lfrm.Dispose()
 
         FillList()
 
@@ -80,6 +83,7 @@ Public Class frmDDOrgSel
             Dim loDDOrg As New clsDDOrg(go_Program.Connection, loLI.Id)
             Dim lfrm As New frmDDOrgMod(loDDOrg, Me.Location)
             lfrm.ShowDialog()
+            lfrm.Dispose()
 
             FillList()
 
