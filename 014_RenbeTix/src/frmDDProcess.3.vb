@@ -273,6 +273,10 @@ Partial Public Class frmDDProcess
             ' An OriginatorACH shorter than 8 characters is replaced with eight zeros on mo_DDOrg
             ' itself. ms_OriginatingACH is then always exactly 8 characters.
             ms_OriginatingACH = mo_DDOrg.OriginatorACH.Substring(0, 8)
+            ' This remembers the starting company. OpenCompany inside the loop replaces
+            ' go_Company, and this Id is used to reopen the original company after the file is
+            ' closed or when an error ends the run.
+            li_Company = go_Company.Id
 
             Try
                 ' The file at DDFileSpec is overwritten, not appended to. An IOException raised
@@ -297,10 +301,12 @@ Partial Public Class frmDDProcess
                         Dim lo_HeaderFile As StreamReader
 
                         lo_HeaderFile = New StreamReader(mo_DDOrg.HeaderFileSpec)
-                        While lo_HeaderFile.Peek() > -1
-                            ls_Temp = lo_HeaderFile.ReadLine()
-                            lo_File.WriteLine(ls_Temp)
-                        End While
+                        Using lo_HeaderFile
+                            While lo_HeaderFile.Peek() > -1
+                                ls_Temp = lo_HeaderFile.ReadLine()
+                                lo_File.WriteLine(ls_Temp)
+                            End While
+                        End Using
 
                         ' ****************************************************************
                         ' Log added header file.
@@ -389,10 +395,6 @@ Partial Public Class frmDDProcess
                 ' anything an overlong field pushed past column 94.
                 lo_Line.Length = 94
                 lo_File.WriteLine(lo_Line)
-                ' This remembers the starting company. OpenCompany inside the loop replaces
-                ' go_Company, and this Id is used to reopen the original company after the file is
-                ' closed.
-                li_Company = go_Company.Id
 
                 For li_Index = 0 To lu_CoArray.GetUpperBound(0)
 
@@ -495,6 +497,7 @@ Partial Public Class frmDDProcess
                         End If
 
                     Else
+                        mb_CoHasData = False
                         ' This maps the open result to the text written to the log for a company
                         ' that could not be opened.
                         Select Case le_Results
@@ -536,7 +539,9 @@ Partial Public Class frmDDProcess
                 lo_Line.Insert(7, li_Error.ToString.PadLeft(6, "0"c)) ' Block Count (Adjust upward
                 ' later, when blocking)
 
-                lo_Line.Insert(13, mi_EntryCount.ToString.PadLeft(8, "0"c)) ' Entry/Addenda Count
+                ' Every line counted so far except the file header and each batch's header and
+                ' control is an entry or addenda record, as the batch controls count them.
+                lo_Line.Insert(13, (mi_LineCount - 1 - 2 * mi_BatchCount).ToString.PadLeft(8, "0"c)) ' Entry/Addenda Count
                 ls_Temp = mc_EntryHash.ToString.PadLeft(10, "0"c)
                 ' Only the rightmost 10 digits of the hash are kept. For example, 12345678901
                 ' becomes "2345678901".
@@ -593,6 +598,9 @@ Partial Public Class frmDDProcess
             Catch lo_Err As IO.IOException
                 Dim ls_Msg As String
 
+                If lo_File IsNot Nothing Then lo_File.Close()
+                clsCMain.OpenCompany(OpenCoCaller.None, li_Company, "")
+
                 ls_Msg = "The file could not be opened.  This could be because there is no disk " & vbCrLf
                 ls_Msg &= "in the drive or because the disk is write protected.  " & vbCrLf
                 ls_Msg &= "Check the drive and try again." & vbCrLf & vbCrLf
@@ -603,6 +611,7 @@ Partial Public Class frmDDProcess
                 ' Any other error closes the writer if it was created and shows the full exception
                 ' text.
                 If lo_File IsNot Nothing Then lo_File.Close()
+                clsCMain.OpenCompany(OpenCoCaller.None, li_Company, "")
                 MessageBox.Show(lo_Err.ToString)
 
             End Try
