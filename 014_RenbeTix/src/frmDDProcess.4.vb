@@ -122,7 +122,7 @@ Partial Public Class frmDDProcess
                     ls_Tmp = UCase(go_Company.GetSetting( _
                       "Direct Deposit", "Description Payroll", "DIRECT PAY"))
 				End If
-				lo_L3.Insert(53, ls_Tmp) ' Company descrepiton
+				lo_L3.Insert(53, ls_Tmp.PadRight(10).Substring(0, 10)) ' Company descrepiton
 				ls_Tmp = Format(lu_DDTrans(li_Row), "yyMMdd")
 				lo_L3.Insert(63, ls_Tmp) ' descriptive date
 				lo_L3.Insert(69, ls_Tmp) ' Adjusted Financial Institution Effective Entry Date
