@@ -112,7 +112,7 @@ Partial Public Class frmDDProcess
                     ls_Str = "220"
                 End If
                 lo_SB.Insert(1, ls_Str)
-                lo_SB.Insert(4, go_Company.Name.ToUpper)
+                lo_SB.Insert(4, go_Company.Name.ToUpper.PadRight(16).Substring(0, 16))
                 If mb_Intercept Then
                     ' With intercept on, the 20-character discretionary field is "PAYROLL" plus 13
                     ' spaces, keeping the company ID at offset 40.
@@ -263,7 +263,7 @@ Partial Public Class frmDDProcess
                         End If
 
                         ls_Str = Support.cGen.FormatName(Support.cEnum.FormatName.FMLSNS, CStr(lo_DRow.Item("FirstName")), CStr(lo_DRow.Item("MiddleName")), CStr(lo_DRow.Item("LastName")), "", "")
-                        lo_SB.Insert(54, ls_Str.ToUpper)
+                        lo_SB.Insert(54, ls_Str.ToUpper.PadRight(22).Substring(0, 22))
 
                         lo_SB.Insert(76, "  ")
                         ' "0" marks the entry as having no addenda record.
@@ -364,7 +364,7 @@ Partial Public Class frmDDProcess
                         ls_Str = go_Company.GetSetting("Federal", "EIN", "")
                         lo_SB.Insert(39, FilterString(ls_Str, "-"))
 
-                        lo_SB.Insert(54, go_Company.Name.ToUpper)
+                        lo_SB.Insert(54, go_Company.Name.ToUpper.PadRight(22).Substring(0, 22))
                         lo_SB.Insert(76, "  ")
                         lo_SB.Insert(78, "0")
 
