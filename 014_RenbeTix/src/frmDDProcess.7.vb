@@ -124,7 +124,7 @@ Partial Public Class frmDDProcess
                 ' leftover spaces pad the gaps, and a longer value pushes later fields right. The
                 ' company name starts at column 4 and the intercept text at 20, so the name must
                 ' fit in 16 characters.
-                lo_SBuilder.Insert(4, go_Company.Name.ToUpper)
+                lo_SBuilder.Insert(4, go_Company.Name.ToUpper.PadRight(16).Substring(0, 16))
                 If Me.mb_Intercept = True Then
                     lo_SBuilder.Insert(20, "PAYROLL" & New String(" "c, 13))
                 End If
@@ -296,7 +296,7 @@ Partial Public Class frmDDProcess
                                             lo_Row("FirstName"), lo_Row("MiddleName"), _
                                             lo_Row("LastName"), "", "")
                         ' The name field runs from column 54 to 75, 22 characters.
-                        lo_SBuilder.Insert(54, ls_Val.ToUpper)
+                        lo_SBuilder.Insert(54, ls_Val.ToUpper.PadRight(22).Substring(0, 22))
                         ' S9 & S10 Reserved
                         lo_SBuilder.Insert(76, "  ")
                         ' S11 Addenda Record Indicator
@@ -413,7 +413,7 @@ Partial Public Class frmDDProcess
                         ' of a payee.
                         lo_SBuilder.Insert(39, RenbeTix.Support.cGen.FilterString(ls_Val, "-"))
                         ' S8 Individual Name
-                        lo_SBuilder.Insert(54, go_Company.Name.ToUpper)
+                        lo_SBuilder.Insert(54, go_Company.Name.ToUpper.PadRight(22).Substring(0, 22))
 
                         ' S9 & S10 Reserved
                         lo_SBuilder.Insert(76, "  ")
