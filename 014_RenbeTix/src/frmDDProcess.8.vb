@@ -85,7 +85,7 @@ Partial Public Class frmDDProcess
 					ls_Text = "220"
 				End If
 				ls_Record.Insert(1, ls_Text)
-				ls_Record.Insert(4, go_Company.Name.ToUpper)
+				ls_Record.Insert(4, go_Company.Name.ToUpper.PadRight(16).Substring(0, 16))
 				If mb_Intercept = True Then
 					' In intercept mode, TAXIMPOUND fills the 20-character discretionary field.
 					ls_Record.Insert(20, "TAXIMPOUND" & New String(" "c, 10))
@@ -220,7 +220,7 @@ Partial Public Class frmDDProcess
 						ls_Record.Insert(29, ls_Text)
 						ls_Record.Insert(39, cGen.FilterString(lo_Row("DDIdNumber"), "-"))
 						ls_Text = CStr(lo_Row("Payee"))
-						ls_Record.Insert(54, ls_Text.ToUpper)
+						ls_Record.Insert(54, ls_Text.ToUpper.PadRight(22).Substring(0, 22))
                         ls_Record.Insert(76, "  ")
                         If lb_Addenda = True Then
                             ls_Record.Insert(78, "1")
@@ -265,6 +265,7 @@ Partial Public Class frmDDProcess
                         ls_Record.Insert(83, "0001")
                         ls_Text = mi_EntryCount.ToString.PadLeft(7, "0"c)
                         ls_Record.Insert(87, ls_Text)
+                        li_PmtCount = li_PmtCount + 1
                         mi_LineCount = mi_LineCount + 1
                         ls_Record.Length = 94
                         ao_Stream.WriteLine(ls_Record)
@@ -320,7 +321,7 @@ Partial Public Class frmDDProcess
 							' as its name.
 							ls_Text = go_Company.GetSetting("Federal", "EIN", "")
 							ls_Record.Insert(39, cGen.FilterString(ls_Text, "-"))
-							ls_Record.Insert(54, go_Company.Name.ToUpper)
+							ls_Record.Insert(54, go_Company.Name.ToUpper.PadRight(22).Substring(0, 22))
                             ls_Record.Insert(76, "  ")
                             ls_Record.Insert(78, "0")
                             mi_EntryCount = mi_EntryCount + 1
@@ -344,7 +345,7 @@ Partial Public Class frmDDProcess
 					ls_Text = "220"
 				End If
 				ls_Record.Insert(1, ls_Text)
-				' This counts payee and offset entries only. Addenda lines are not added.
+				' This counts payee, offset and addenda lines.
 				ls_Record.Insert(4, li_PmtCount.ToString.PadLeft(6, "0"c))
 				' The batch hash keeps only the rightmost 10 digits. For example, a sum of
 				' 12345678901 is written as 2345678901.
