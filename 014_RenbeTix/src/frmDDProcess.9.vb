@@ -101,7 +101,7 @@ Partial Public Class frmDDProcess
 						ls_Temp = "220"
 				End Select
 				lo_Format.Insert(1, ls_Temp)
-				lo_Format.Insert(4, go_Company.Name.ToUpper)
+				lo_Format.Insert(4, go_Company.Name.ToUpper.PadRight(16).Substring(0, 16))
 				If mb_Intercept Then
 					' Twenty characters: the label plus ten spaces.
 					lo_Format.Insert(20, "VENDORPYMT" & New String(Chr(32), 10))
@@ -233,7 +233,7 @@ Partial Public Class frmDDProcess
 						
 						lo_Format.Insert(39, cGen.FilterString(CStr(lo_Row.Item("DDIdNumber")), "-"))
 						ls_Temp = CStr(lo_Row.Item("Payee"))
-						lo_Format.Insert(54, ls_Temp.ToUpper)
+						lo_Format.Insert(54, ls_Temp.ToUpper.PadRight(22).Substring(0, 22))
 						lo_Format.Insert(76, "  ")
 						If lb_UseAddenda Then
 							lo_Format.Insert(78, "1")
@@ -266,7 +266,6 @@ Partial Public Class frmDDProcess
 							End If
 						Next
 						
-					End If ' Permission/zero check
 					
 					' ==========  Addenda Index Type 05 - so, BRING ON THE PAIN
 					If lb_UseAddenda Then
@@ -281,10 +280,13 @@ Partial Public Class frmDDProcess
 						ls_Temp = mi_EntryCount.ToString.PadLeft(7, "0"c)
 						lo_Format.Insert(87, ls_Temp)
 						mi_LineCount = mi_LineCount + 1
+						li_BatchEntryCount = li_BatchEntryCount + 1
 						lo_Format.Length = 94
 						ao_Stream.WriteLine(lo_Format)
 						
 					End If
+					
+					End If ' Permission/zero check
 					
 				Next
 				
@@ -339,7 +341,7 @@ Partial Public Class frmDDProcess
 							' the company name is the receiver.
 							ls_Temp = go_Company.GetSetting("Federal", "EIN", "")
 							lo_Format.Insert(39, cGen.FilterString(ls_Temp, "-"))
-							lo_Format.Insert(54, go_Company.Name.ToUpper)
+							lo_Format.Insert(54, go_Company.Name.ToUpper.PadRight(22).Substring(0, 22))
 							
 							lo_Format.Insert(76, "  ")
 							lo_Format.Insert(78, "0")
@@ -368,7 +370,7 @@ Partial Public Class frmDDProcess
 						ls_Temp = "220"
 				End Select
 				lo_Format.Insert(1, ls_Temp)
-				' Counts entry lines, both credits and offsets. Addenda lines are not added here.
+				' Counts entry lines, both credits and offsets, plus addenda lines.
 				lo_Format.Insert(4, li_BatchEntryCount.ToString.PadLeft(6, "0"c))
 				
 				' Keeps the rightmost 10 digits. For example, a hash of 12345678901 is written as
