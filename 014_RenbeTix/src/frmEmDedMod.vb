@@ -405,7 +405,7 @@ Public Class frmEmDedMod
       'Get the Rate, Cutoff & Carry Forward.
       '   If any of the following calculations are present then we have to have a rate. 
       Select Case mo_EmDed.Calculation
-        Case cEnum.DedCalculation.Factor, cEnum.DedCalculation.RateOfGross, cEnum.DedCalculation.AfterTax
+        Case cEnum.DedCalculation.Factor, cEnum.DedCalculation.RateOfGross, cEnum.DedCalculation.AfterTax, cEnum.DedCalculation.Match
           Dim ls_Error As String
 
           'This value should be numeric.
