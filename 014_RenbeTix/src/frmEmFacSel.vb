@@ -171,14 +171,6 @@ Public Class frmEmFacSel
                     ' Runs before the editor opens; any exception in this block shows the
                     ' list-full message and no editor appears.
                     li_NextId = Database.cDbCompany.Find_NextIdCoDed(l_os)
-                    ' Built with the Tax kind so the saved record passes the Tax filter in
-                    ' FillList.
-                    Dim l_Ded As New clsCoDed(Support.cEnum.TaxDed.Tax)
-                    Dim fCoDed As frmCoDedMod = New frmCoDedMod(l_Ded)
-                    If fCoDed.ShowDialog(Me) = DialogResult.OK Then
-                        mi_IdSelected = fCoDed.Id
-                        FillList()
-                    End If
 
                 Catch e1 As Exception
 
@@ -186,18 +178,21 @@ Public Class frmEmFacSel
                     Exit Select
 
                 End Try
+
+                ' Built with the Tax kind so the saved record passes the Tax filter in
+                ' FillList.
+                Dim l_Ded As New clsCoDed(Support.cEnum.TaxDed.Tax)
+                Dim fCoDed As frmCoDedMod = New frmCoDedMod(l_Ded)
+                If fCoDed.ShowDialog(Me) = DialogResult.OK Then
+                    mi_IdSelected = fCoDed.Id
+                    FillList()
+                End If
 
             Case Support.cEnumB.PayrollFactor.Deduction
 
                 Try
                     Dim l_os As OleDb.OleDbConnection = go_Company.Connection
                     li_NextId = Database.cDbCompany.Find_NextIdCoDed(l_os)
-                    Dim l_Ded As New clsCoDed(Support.cEnum.TaxDed.Ded)
-                    Dim fCoDed As frmCoDedMod = New frmCoDedMod(l_Ded)
-                    If fCoDed.ShowDialog(Me) = DialogResult.OK Then
-                        mi_IdSelected = fCoDed.Id
-                        FillList()
-                    End If
 
                 Catch e1 As Exception
 
@@ -205,6 +200,13 @@ Public Class frmEmFacSel
                     Exit Select
 
                 End Try
+
+                Dim l_Ded As New clsCoDed(Support.cEnum.TaxDed.Ded)
+                Dim fCoDed As frmCoDedMod = New frmCoDedMod(l_Ded)
+                If fCoDed.ShowDialog(Me) = DialogResult.OK Then
+                    mi_IdSelected = fCoDed.Id
+                    FillList()
+                End If
 
         End Select
 
