@@ -66,6 +66,7 @@ Public Class frmEmFind
         cmd_Select.Parameters.AddWithValue("?", str_SearchFor)
         cmd_Select.Parameters.AddWithValue("?", str_SearchFor)
         dr_Select = cmd_Select.ExecuteReader
+        Try
 
         i_Rec = 0
         While dr_Select.Read
@@ -89,7 +90,9 @@ Public Class frmEmFind
             o_Item.SubItems.Add(CStr(dr_Select("Id")))
             lsv.Items.Add(o_Item)
         End While
-        dr_Select.Close()
+        Finally
+            dr_Select.Close()
+        End Try
 
         If i_Rec = 0 Then
             ' The message shows the converted pattern, so a * typed by the user appears here as %.
