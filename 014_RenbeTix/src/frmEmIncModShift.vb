@@ -214,7 +214,7 @@ Partial Public Class frmEmIncModShift
       End If
       MessageBox.Show(ls_Msg, "Invalid Data", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     Else
-      Me.txtMultiply.Text = Format(CType(Me.txtMultiply.Text, System.Decimal), "0.00")
+      Me.txtMultiply.Text = Format(CType(Me.txtMultiply.Text, System.Decimal), "0.00####")
     End If
   End Sub
 
