@@ -90,7 +90,7 @@ Partial Class frmEmLvMod
         '
         Me.btnHelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnHelp.CausesValidation = False
-        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnHelp.Location = New System.Drawing.Point(312, 112)
         Me.btnHelp.Name = "btnHelp"
