@@ -441,7 +441,7 @@ Partial Class frmEmMod
         '
         'btnAddressAdvanced
         '
-        Me.btnAddressAdvanced.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAddressAdvanced.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAddressAdvanced.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnAddressAdvanced.Location = New System.Drawing.Point(400, 164)
         Me.btnAddressAdvanced.Name = "btnAddressAdvanced"
