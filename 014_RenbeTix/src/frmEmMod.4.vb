@@ -483,6 +483,7 @@ Partial Public Class frmEmMod
 
         If Not (mb_FilledEmployment) Then
             dtpEmployHired.CustomFormat = go_Company.DateFormat
+            dtpEmployRehired.CustomFormat = go_Company.DateFormat
             dtpEmployRaise.CustomFormat = go_Company.DateFormat
             dtpEmployEval.CustomFormat = go_Company.DateFormat
 
