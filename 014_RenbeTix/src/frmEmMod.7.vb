@@ -68,6 +68,7 @@ Partial Public Class frmEmMod
             Else
                 lblStatusStateFiling.Visible = False
                 cboStatusStateFiling.Visible = False
+                cboStatusStateFiling.Items.Clear()
                 cboStatusStateFiling.Items.Add("None")
                 ' With the filing row hidden, the exemption fields move up into its place.
                 lblStatusExemptionsA.Location = lblStatusStateFiling.Location
@@ -207,6 +208,7 @@ NextDeduct:
             Dim o_Dr As DataRow
             Dim s_Sql As String
             Dim i_Row As Integer
+            Dim b_AnyNew As Boolean
             
             o_Factor = New frmEmFacSel(cEnumB.PayrollFactor.Deductions)
             If o_Factor.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -230,6 +232,7 @@ NextDeduct:
                     mo_Em.DedAL.Add(o_Em)
                     mo_Em.DedAL.Sort()
                     mb_DirtyDeductions = True
+                    b_AnyNew = True
                 End If
 
                 If o_Factor.rdoAll.Checked Then
@@ -263,8 +266,8 @@ NextDeduct:
                 Cursor.Current = Cursors.Default
 
 
-            ' b_NewRow holds the result for the last selected item only.
-            If b_NewRow Then
+            ' b_AnyNew is set when any selected item was added.
+            If b_AnyNew Then
                 mb_FilledDeductions = False
                 Call RefillDeductions()
                 ' mi_IdSelected was set above to the added deduction before the list is refilled
@@ -291,7 +294,7 @@ NextDeduct:
             ' 3.
             i_Id = CInt(lsvDed.SelectedItems(0).SubItems(2).Text)
             For Each o_Em In mo_Em.DedAL
-                If o_Em.IdCoDed = i_Id Then
+                If o_Em.IdCoDed = i_Id AndAlso o_Em.Status <> cEnum.Status.Deleted Then
                     mi_IdSelected = i_Id
                     Exit For
                 End If
@@ -381,6 +384,7 @@ NextDeduct:
             Dim o_Dt As DataTable
             Dim o_Dr As DataRow
             Dim s_SQL As String
+            Dim b_AnyNew As Boolean
 
             o_Factor = New frmEmFacSel(cEnumB.PayrollFactor.Leave)
             If o_Factor.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -403,6 +407,7 @@ NextDeduct:
                     mo_Em.LvAL.Add(o_Em)
                     mo_Em.LvAL.Sort()
                     mb_DirtyLeaves = True
+                    b_AnyNew = True
                 End If
                 If o_Factor.rdoAll.Checked Then
                     s_SQL = "SELECT aEm.Id FROM aEm WHERE aEm.Id NOT IN "
@@ -424,7 +429,7 @@ NextDeduct:
 
             Next
 
-            If b_NewRow Then
+            If b_AnyNew Then
                 mb_FilledLeaves = False
                 Call RefillLeave()
                 Call LvModify()
@@ -452,7 +457,7 @@ NextDeduct:
             i_Id = CInt(lsvLv.SelectedItems(0).SubItems(3).Text)
 
             For Each o_Lv In mo_Em.LvAL
-                If o_Lv.IdCoLv = i_Id Then
+                If o_Lv.IdCoLv = i_Id AndAlso o_Lv.Status <> cEnum.Status.Deleted Then
                     mi_IdSelected = i_Id
                     Exit For
                 End If
@@ -461,7 +466,7 @@ NextDeduct:
             o_Mod = New frmEmLvMod(mo_Em.Name.FormattedAs(cEnum.FormatName.F), o_Lv, mb_CanModify)
             If o_Mod.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
-            mb_DirtyIncomes = True
+            mb_DirtyLeaves = True
             Call RefillLeave()
 
             If o_Mod.rdoAll.Checked Then
