@@ -399,7 +399,7 @@ Partial Public Class frmEmMod
 		li_IdEd = CInt(lsvEd.SelectedItems.Item(0).SubItems(3).Text)
 		' find the Ed item in the list
         For Each loEd In mo_Em.EdAL
-			If loEd.IdTemp = li_IdEd Then
+			If loEd.Status = cEnum.Status.Active AndAlso loEd.IdTemp = li_IdEd Then
 				mi_IdSelected = li_IdEd
 				Exit For
 			End If
@@ -418,7 +418,7 @@ Partial Public Class frmEmMod
 		If lsvEd.SelectedItems.Count = 0 Then Exit Sub
 		li_IdEd = CInt(lsvEd.SelectedItems.Item(0).SubItems(3).Text)
 		For Each loEd In mo_Em.EdAL
-			If loEd.IdTemp = li_IdEd Then
+			If loEd.Status = cEnum.Status.Active AndAlso loEd.IdTemp = li_IdEd Then
 				loEd.Status = cEnum.Status.Deleted
 				Exit For
 			End If
