@@ -91,7 +91,7 @@ Partial Class frmEmSel
         '
         'btnAdd
         '
-        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAdd.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnAdd.Location = New System.Drawing.Point(332, 95)
         Me.btnAdd.Name = "btnAdd"
