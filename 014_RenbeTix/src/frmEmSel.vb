@@ -374,6 +374,7 @@ Public Class frmEmSel
         lo_Command.CommandText = ls_SQL & ls_Join & ls_Where & ls_OrderBy
         lo_Reader = lo_Command.ExecuteReader
 
+        Try
         lst.Items.Clear()
         lst.DisplayMember = "Display"
         ' The list is hidden while it is rebuilt, so it is not redrawn for each added item.
@@ -398,8 +399,10 @@ Public Class frmEmSel
                 lst.SelectedIndex = li_Index
             End If
         Loop
-        lo_Reader.Close()
-        lst.Visible = True
+        Finally
+            lo_Reader.Close()
+            lst.Visible = True
+        End Try
 
         ' If the employee in IdSelected is no longer listed, the first row is selected, so Modify
         ' and Delete always have a target.
