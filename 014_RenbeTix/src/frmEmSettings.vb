@@ -67,14 +67,20 @@ Public Class frmEmSettings
 
         li_EmNumber = CInt(go_Company.GetSetting("Employees", "Last Em Number", "0"))
         ' A stored 0 means no last number was saved, so the highest number in the table is used
-        ' instead. An empty table yields DBNull, the cast throws, and numbering starts at 1.
+        ' instead. An empty table leaves it at 0, and numbering starts at 1.
         If li_EmNumber = 0 Then
             'Get the last employee number from the Employees file
             Try
                 lcmd_Command = New Data.OleDb.OleDbCommand
                 lcmd_Command.Connection = go_Company.Connection
-                lcmd_Command.CommandText = "SELECT MAX(EmNumber) AS MaxEmNumber FROM aEm"
-                li_EmNumber = CType(lcmd_Command.ExecuteScalar, Integer)
+                lcmd_Command.CommandText = "SELECT EmNumber FROM aEm"
+                Dim ldt_Numbers As New DataTable
+                Dim ldad_Numbers As New OleDbDataAdapter(lcmd_Command)
+                ldad_Numbers.Fill(ldt_Numbers)
+                For Each ldr_Number As DataRow In ldt_Numbers.Rows
+                    Dim li_Value As Integer
+                    If Integer.TryParse(ldr_Number.Item("EmNumber").ToString, li_Value) AndAlso li_Value > li_EmNumber Then li_EmNumber = li_Value
+                Next
             Catch ex As Exception
                 li_EmNumber = 0
             End Try
@@ -152,7 +158,7 @@ Public Class frmEmSettings
                 ' update shows 0.
                 fMain.ProgressUpdate(li_Row, "")
                 li_Row += 1
-                ls_EmNumber = CStr(ldr_Row.Item("EmNumber"))
+                ls_EmNumber = ldr_Row.Item("EmNumber").ToString
                 ' Empty numbers are skipped so they are not turned into strings of zeros.
                 If ls_EmNumber.Length > 0 Then
                     ls_EmNumber = ls_EmNumber.PadLeft(CInt(nudAutoPad.Value), "0"c)
@@ -188,7 +194,7 @@ Public Class frmEmSettings
     Private Sub FillCombo(ByVal ai_IdDefault As Integer)
         Dim ls_Sql As String
         Dim lcmd_Command As OleDbCommand
-        Dim ldr_Reader As OleDbDataReader
+        Dim ldr_Reader As OleDbDataReader = Nothing
         Dim li_Id As Integer
         Dim li_Index As Integer
         Dim ls_Name As String
@@ -207,9 +213,9 @@ Public Class frmEmSettings
             While ldr_Reader.Read
                 li_Id = CInt(ldr_Reader.Item("Id"))
                 ls_Name = cGen.FormatName(cEnum.FormatName.LastFirstMiddle2, _
-                            CStr(ldr_Reader.Item("FirstName")), _
-                            CStr(ldr_Reader.Item("MiddleName")), _
-                            CStr(ldr_Reader.Item("LastName")), "", "")
+                            ldr_Reader.Item("FirstName").ToString, _
+                            ldr_Reader.Item("MiddleName").ToString, _
+                            ldr_Reader.Item("LastName").ToString, "", "")
                 li_Index = CInt(Me.cboDefaultEm.Items.Add(New cListItem(ls_Name, li_Id)))
                 If li_Id = ai_IdDefault Then Me.cboDefaultEm.SelectedIndex = li_Index
             End While
@@ -223,6 +229,7 @@ Public Class frmEmSettings
 
         Catch ex As Exception
             'Use a blank combo.
+            If ldr_Reader IsNot Nothing AndAlso Not ldr_Reader.IsClosed Then ldr_Reader.Close()
 
         End Try
 
