@@ -59,6 +59,7 @@ Public Class frmEmWorksheetSel
     o_Command.Connection = go_Company.Connection
     o_Command.CommandText = s_Sql
     o_ResultSet = o_Command.ExecuteReader()
+    Try
 
     ' *** Initialize the List Box
     lst.Items.Clear()
@@ -87,8 +88,11 @@ Public Class frmEmWorksheetSel
       End If
 
     End While
+    Finally
     ' The reader is closed before the list falls back to its first item.
     o_ResultSet.Close()
+    o_Command.Dispose()
+    End Try
 
     ' *** Select the first Employee in the List (if none selected)
     If lst.SelectedIndex = -1 Then
@@ -209,6 +213,7 @@ Public Class frmEmWorksheetSel
 
 		' *** Bring up the Payroll date selection form
 		o_Form.ShowDialog()
+		o_Form.Dispose()
 
 	End Sub
 
@@ -280,10 +285,16 @@ Public Class frmEmWorksheetSel
       End If
       go_RpController.MiscText = s_Text
     ElseIf rdoPeriod.Checked Then
-      ' Unlike Preview, this branch does not check for 1/1/1753, so unset dates are formatted and
-      ' printed as they are.
-      go_RpController.MiscText = Format(dtpBeginning.Value, go_Company.DateFormat) & _
-       " to " & Format(dtpEnding.Value, go_Company.DateFormat)
+      ' Like Preview, each unset end of the period (1/1/1753) is left out.
+      If dtpBeginning.Value <> #1/1/1753# Then
+        s_Text = Format(dtpBeginning.Value, go_Company.DateFormat)
+      Else
+        s_Text = ""
+      End If
+      If dtpEnding.Value <> #1/1/1753# Then
+        s_Text += " to " & Format(dtpEnding.Value, go_Company.DateFormat)
+      End If
+      go_RpController.MiscText = s_Text
     Else
       go_RpController.MiscText = txtText.Text
     End If
