@@ -694,7 +694,12 @@ Public Class frmEmWorksheetSet
 
     Private Sub DragBox_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp0.DragEnter, drp1.DragEnter, drp4.DragEnter, drp5.DragEnter, drp6.DragEnter, drp7.DragEnter, drp8.DragEnter, drp9.DragEnter, drp10.DragEnter, drp11.DragEnter, drp2.DragEnter, drp3.DragEnter
         '--- started DragDrop action
-        e.Effect = DragDropEffects.Copy
+        ' Only report items are accepted.
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     ''' <summary>
@@ -709,6 +714,7 @@ Public Class frmEmWorksheetSet
         Dim lo_Data As DataObject                          'create a DataObject that will hold the item
         Dim lo_StringRpItem As clsRpItem
         Dim lo_NewRpItem As clsRpItem
+        If Not go_RpController.RpItemAL.Contains(lo_DropBox.RpItem) Then Exit Sub
         mi_MaxIndex = mi_MaxIndex + 1
         lo_NewRpItem = New clsRpItem
         ' #### Family ####
@@ -843,7 +849,7 @@ Public Class frmEmWorksheetSet
         For Each lo_RpItem In go_RpController.RpItemAL
             ' Value is a count and ColNumber is zero-based. Example: with 4 columns, items in
             ' ColNumber 4 to 11 are outside the limit.
-            If lo_RpItem.ColNumber > Convert.ToInt32(nudColumns.Value) - 1 Then
+            If lo_RpItem.Status = Status.Active AndAlso lo_RpItem.ColNumber > Convert.ToInt32(nudColumns.Value) - 1 Then
                 lb_Some = True
                 Exit For
             End If
@@ -872,10 +878,10 @@ Public Class frmEmWorksheetSet
     End Sub
 
     Private Sub lnkLayout_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkLayout.LinkClicked
-        ' This replaces the shared go_RpController. After the layout form closes, OK, Clear and
-        ' the drop handlers here act on the new controller, not on the one loaded in Load.
-        go_RpController = New clsRpController(RpIdentifier.Ems, "**", 0, Nothing)
-        Dim lo_Form As frmRpLayout = New frmRpLayout(go_RpController, True)
+        ' The layout form gets its own controller. The shared go_RpController loaded in Load is
+        ' left as it is for OK, Clear and the drop handlers here.
+        Dim lo_RpController As clsRpController = New clsRpController(RpIdentifier.Ems, "**", 0, Nothing)
+        Dim lo_Form As frmRpLayout = New frmRpLayout(lo_RpController, True)
         lo_Form.ShowDialog()
     End Sub
 
