@@ -142,16 +142,15 @@ Public Class frmExAccountSetupOneJob_CMi
 #Region "Form Buttons / Process"
 
   Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-    ' SelectedItem must be a cListItem. With an empty list it is Nothing, so reading Id fails
-    ' before anything is saved.
-    mi_IdJob = CType(cboUseJob.SelectedItem, cListItem).Id
+    ' SelectedItem must be a cListItem. With an empty list it is Nothing, and the id read at Load
+    ' is kept.
+    If cboUseJob.SelectedItem IsNot Nothing Then mi_IdJob = CType(cboUseJob.SelectedItem, cListItem).Id
 
     ' The keys written here must match the ones the Fill routines read, or the choice will not
     ' reload. "Pa" keys belong to AP_UserDef and "Py" keys to every other category.
     If mu_GLController.Category = ExCategory.AP_UserDef Then
-      ' The Expand_User test comes first, so for that export it picks the per-item key before the
-      ' 500/501 test is reached.
-      If mo_Ex.Identifier = ExIdentifier.Expand_User And mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
+      ' The per-item keys apply to every family other than 500, 501 and NetPay, as in Load.
+      If CInt(mu_GLController.ItemFamily) <> 501 AndAlso CInt(mu_GLController.ItemFamily) <> 500 AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
 
         Select Case me_Modifier
           Case ExModifier.ByDepartment
@@ -193,7 +192,7 @@ Public Class frmExAccountSetupOneJob_CMi
         End Select
       End If
 
-      ' This is a separate If, not an ElseIf. The Expand_User branch above already excludes
+      ' This is a separate If, not an ElseIf. The per-item branch above already excludes
       ' NetPay, so the two never both run.
       If mu_GLController.ItemFamily = Support.cEnum.ExFamily.NetPay Then
 
@@ -217,7 +216,7 @@ Public Class frmExAccountSetupOneJob_CMi
         End Select
       End If
     Else
-      If mo_Ex.Identifier = ExIdentifier.Expand_User And mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
+      If CInt(mu_GLController.ItemFamily) <> 501 AndAlso CInt(mu_GLController.ItemFamily) <> 500 AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
 
         Select Case me_Modifier
           Case ExModifier.ByDepartment
