@@ -365,7 +365,7 @@ Public Class frmExFile
 
             ' Selecting the first account raises SelectedIndexChanged, which loads that account's
             ' saved next number into the text box.
-            cboCkActMulti.SelectedIndex = 0
+            If cboCkActMulti.Items.Count > 0 Then cboCkActMulti.SelectedIndex = 0
 
             grpCkNumbersMulti.Top = mi_Top
             grpCkNumbersMulti.Left = 96
@@ -707,6 +707,8 @@ Public Class frmExFile
         Dim li_CkAct As Integer
         Dim ls_Num As String
 
+        ' With no checking accounts nothing is selected, and there is no account to store under.
+        If cboCkActMulti.SelectedItem Is Nothing Then Exit Sub
         li_CkAct = CType(cboCkActMulti.SelectedItem, cListItem).Id
         If IsNumeric(txtCkNumMulti.Text) Then
             ls_Num = txtCkNumMulti.Text
@@ -816,8 +818,9 @@ Public Class frmExFile
             lo_FileDialog.FileName = ls_File
             lo_FileDialog.DefaultExt = "exe"
 
-            lo_FileDialog.ShowDialog()
-            txtRun.Text = lo_FileDialog.FileName
+            If lo_FileDialog.ShowDialog() = DialogResult.OK Then
+                txtRun.Text = lo_FileDialog.FileName
+            End If
         Catch ex As System.Exception
         Finally
             lo_FileDialog = Nothing
@@ -848,8 +851,9 @@ Public Class frmExFile
             lo_FileDialog.FileName = ls_File
             lo_FileDialog.DefaultExt = "exe"
 
-            lo_FileDialog.ShowDialog()
-            txtViewer.Text = lo_FileDialog.FileName
+            If lo_FileDialog.ShowDialog() = DialogResult.OK Then
+                txtViewer.Text = lo_FileDialog.FileName
+            End If
         Catch ex As System.Exception
         Finally
             lo_FileDialog = Nothing
