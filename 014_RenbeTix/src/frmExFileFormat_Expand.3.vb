@@ -10,6 +10,8 @@ Partial Public Class frmExFileFormat_Expand
 
 #Region " Member Data Fields "
 
+    Private mb_HeaderDeclined As Boolean
+
 #End Region
 
 #Region " Methods "
@@ -353,6 +355,11 @@ Partial Public Class frmExFileFormat_Expand
             Next
         End If
 
+        SaveHeader()
+        If mb_HeaderDeclined Then
+            Exit Sub
+        End If
+
         Select Case me_Category
             Case cEnumB.ExCategory.Payroll
                 mo_Ex.SaveSetting("Export No Jobs AsPy", CType(cmbNoJobs.SelectedItem, cListItem).Id)
@@ -371,8 +378,8 @@ Partial Public Class frmExFileFormat_Expand
             Case cEnumB.ExCategory.Payables
                 mo_Ex.SaveSetting("Export No Jobs AsPa", CType(cmbNoJobs.SelectedItem, cListItem).Id)
                 mo_Ex.SaveSetting("Export No Jobs TextPa", txtNoJobs.Text.Trim)
-                ' Stored as the last column index, e.g. 10 columns saves 9. SaveHeader writes the
-                ' same value again.
+                ' Stored as the last column index, e.g. 10 columns saves 9. SaveHeader has already
+                ' written the same value.
                 mo_Ex.SaveSetting("Header CounterPa", Convert.ToInt32(nudColumns.Value) - 1)
                 mo_Ex.SaveSetting("Sort ItemsPa", CType(cboGroup.SelectedItem, cListItem).Id)
                 mo_Ex.SaveSetting("Name FormatPa", CType(cboFullName.SelectedItem, cListItem).Id)
@@ -383,7 +390,6 @@ Partial Public Class frmExFileFormat_Expand
                 mo_Ex.SaveSetting("QuotesPa", chkQuotes.Checked)
 
         End Select
-        SaveHeader()
         Me.DialogResult = DialogResult.OK
         Me.Close()
 
@@ -395,6 +401,7 @@ Partial Public Class frmExFileFormat_Expand
         Dim lb_8Used As Boolean = False
         Dim lb_DelItems As Boolean = False
         Dim lo_RpItem As clsRpItem
+        mb_HeaderDeclined = False
 
         For Each lo_RpItem In mo_RpItemAL
             ' Columns are zero based, so any ColNumber at or above the column count is outside the
@@ -413,6 +420,7 @@ Partial Public Class frmExFileFormat_Expand
 
             If MessageBox.Show(errmsg, "Invalid Item Location", MessageBoxButtons.YesNo, _
                                MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = DialogResult.No Then
+                mb_HeaderDeclined = True
                 Exit Sub
             Else
                 For Each lo_RpItem In mo_RpItemAL
