@@ -731,7 +731,7 @@ Partial Public Class frmExFileFormat_Expand
                 lo_Dim.Title = "Form Type"
                 lo_Dim.Abbreviation = "Form Type"
                 lo_Dim.Family = cEnumB.RpItemFamily.Employee
-                lo_Dim.IdItem = 116
+                lo_Dim.IdItem = 117
                 lstEm.Items.Add(lo_Dim)
 
                 lo_Dim = New clsRpItem
