@@ -545,7 +545,7 @@ Partial Public Class frmExFileFormat_Expand
                     .Title = "Form Type"
                     .Abbreviation = "Form Type"
                     .Family = RpItemFamily.General
-                    .IdItem = 116
+                    .IdItem = 117
                     .Status = Status.Active
                     lb_Find = True
                 End With
