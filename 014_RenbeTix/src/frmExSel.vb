@@ -203,14 +203,17 @@ Public Class frmExSel
                     ' returned.
                     lfrm_Acct.ShowDialog()
                     lo_Acct.Save()
+                    lfrm_Acct.Dispose()
                 Case Is = Support.cEnumB.ExIdentifier.QB_Desktop_Direct
                     go_FormStack.Push(Me)
                     lfrm_Setup = New frmEx_QBDirect_Setup
                     lfrm_Setup.ShowDialog()
+                    lfrm_Setup.Dispose()
                 Case Else
                     go_FormStack.Push(Me)
                     lfrm_Setup = New frmExSetup(le_Current)
                     lfrm_Setup.ShowDialog()
+                    lfrm_Setup.Dispose()
             End Select
         End If
     End Sub
