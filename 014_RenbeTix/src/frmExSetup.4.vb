@@ -292,10 +292,10 @@ Partial Public Class frmExSetup
                 Me.grpExpand.Location = New Point(lo_Point.X, lo_Point.Y + 24)
                 Me.grpExpand.Visible = True
 
-                ' The Dept/Job group's top is grpExpand's top plus the Dept/Job group's own height
-                ' plus 5. For example, with grpExpand at y 152 and a group height of 200, it lands
+                ' The Dept/Job group's top is grpExpand's top plus grpExpand's height
+                ' plus 5. For example, with grpExpand at y 152 and a height of 200, it lands
                 ' at y 357.
-                Dim li_Top As Integer = Me.grpExpand.Location.Y + Me.grpGeneralLedger_Dept.Height + 5
+                Dim li_Top As Integer = Me.grpExpand.Location.Y + Me.grpExpand.Height + 5
 
                 Me.grpGeneralLedger_Dept.Location = New Point(Me.grpExpand.Location.X, li_Top)
                 Me.grpGeneralLedger_Dept.Visible = True
