@@ -242,6 +242,11 @@ Public Class frmEx_Employees
 				ls_FileSpec = mo_Ex.GetSetting("File Spec", Path.GetDirectoryName(Application.ExecutablePath) & "\Recipients.xml")
 		End Select
 
+		If Not File.Exists(ls_FileSpec) Then
+			MessageBox.Show("The file " & ls_FileSpec & " does not exist.", Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+			Exit Sub
+		End If
+
 		lo_Shell.StartInfo.FileName = ls_FileSpec
 		lo_Shell.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 		lo_Shell.Start()
@@ -1290,6 +1295,7 @@ Public Class frmEx_Employees
 		' exports and by View File.
 		lf_Setup = New frmEx_Employees_Setup(mo_Ex)
 		lf_Setup.ShowDialog()
+		lf_Setup.Dispose()
 
 	End Sub
 
