@@ -665,10 +665,12 @@ Public Class frmEx_LegacyEmData
             lo_SW.Write("Status")
             lo_SW.Write(ms_Quotes)
             lo_SW.Write(ms_Delimiter)
-            lo_SW.Write(ms_Quotes)              '// Type - Very questionable...
-            lo_SW.Write("Type")
-            lo_SW.Write(ms_Quotes)
-            lo_SW.Write(ms_Delimiter)
+            If mi_Identifier = 103 Then
+                lo_SW.Write(ms_Quotes)              '// Type - Very questionable...
+                lo_SW.Write("Type")
+                lo_SW.Write(ms_Quotes)
+                lo_SW.Write(ms_Delimiter)
+            End If
             lo_SW.Write(ms_Quotes)                          '// Last Name
             lo_SW.Write("Last Name")
             lo_SW.Write(ms_Quotes)
@@ -1034,6 +1036,7 @@ Public Class frmEx_LegacyEmData
 
         lfrm_Setup = New frmEx_LegacyEmData_Setup(mi_Identifier)
         lfrm_Setup.ShowDialog()
+        lfrm_Setup.Dispose()
 
         GetFileOptions()
     End Sub
