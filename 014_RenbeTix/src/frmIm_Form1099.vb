@@ -54,8 +54,8 @@ Public Class frmIm_Form1099
 
 		Dim l_dt As Date = DateSerial(go_Program.Year, Today.Month, Today.day)
 
-		dtpPayDate.MinDate = "1/1/2006"
-		dtpPayDate.MaxDate = "12/31/2006"
+		dtpPayDate.MinDate = DateSerial(CInt(go_Program.Year), 1, 1)
+		dtpPayDate.MaxDate = DateSerial(CInt(go_Program.Year), 12, 31)
 
 		' Program year with today's month and day, e.g. year 2006 on 15 March gives 3/15/2006.
 		' DateSerial rolls 29 February into 1 March in a non-leap year.
@@ -97,9 +97,9 @@ Public Class frmIm_Form1099
 				.FilterIndex = 0
 				.FileName = lc_File
 				.DefaultExt = "xml"
-				.ShowDialog()
-				
-				txtFile.Text = .FileName
+				If .ShowDialog() = DialogResult.OK Then
+					txtFile.Text = .FileName
+				End If
 			End With
 			
 		Catch
@@ -119,6 +119,7 @@ Public Class frmIm_Form1099
         ' as one argument.
         lo_Proc.StartInfo.Arguments = """" & Replace(txtFile.Text, """", "") & """"
         lo_Proc.Start()
+        lo_Proc.Dispose()
 
     End Sub
 
@@ -132,6 +133,7 @@ Public Class frmIm_Form1099
         Dim lo_Opt As frmIm_Form1099_Options
         lo_Opt = New frmIm_Form1099_Options(mo_Im)
         lo_Opt.ShowDialog()
+        lo_Opt.Dispose()
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClose.Click
