@@ -39,10 +39,9 @@ Public Class frmIm_Legacy_Payroll
 
         Dim ld_Date As Date = DateSerial( _
             CInt(go_Program.Year), Today.Month, Today.Day)
-        ' The pay date is limited to 2006, so go_Program.Year must be 2006 or assigning Value
-        ' below throws.
-        Me.dtpPayDate.MinDate = CDate("1/1/2006")
-        Me.dtpPayDate.MaxDate = CDate("12/31/2006")
+        ' The pay date is limited to the program's year.
+        Me.dtpPayDate.MinDate = DateSerial(CInt(go_Program.Year), 1, 1)
+        Me.dtpPayDate.MaxDate = DateSerial(CInt(go_Program.Year), 12, 31)
         ' This is today's month and day in the program's year. DateSerial rolls 29 Feb into 1 Mar
         ' in a non-leap year.
         ld_Date = DateSerial( _
@@ -82,8 +81,9 @@ Public Class frmIm_Legacy_Payroll
             lo_File.FilterIndex = 0
             lo_File.FileName = ls_File
             lo_File.DefaultExt = "dat"
-            lo_File.ShowDialog()
-            txtFile.Text = lo_File.FileName
+            If lo_File.ShowDialog() = DialogResult.OK Then
+                txtFile.Text = lo_File.FileName
+            End If
         Catch
         Finally
             lo_File = Nothing
@@ -100,7 +100,11 @@ Public Class frmIm_Legacy_Payroll
         lo_Process.StartInfo.FileName = "Notepad"
         lo_Process.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         lo_Process.StartInfo.Arguments = txtFile.Text
-        lo_Process.Start()
+        Try
+            lo_Process.Start()
+        Finally
+            lo_Process.Dispose()
+        End Try
 
     End Sub
 
