@@ -74,8 +74,8 @@ Public Class frmIm_Payroll
         '(pay date) defaults to todays date with the year changed to PR year
         ldt_Default = DateSerial(CInt(go_Program.Year), Today.Month, Today.Day)
 
-        dtpPayDate.MinDate = CDate("1/1/2006")
-        dtpPayDate.MaxDate = CDate("12/31/2006")
+        dtpPayDate.MinDate = DateSerial(CInt(go_Program.Year), 1, 1)
+        dtpPayDate.MaxDate = DateSerial(CInt(go_Program.Year), 12, 31)
 
         ' DateSerial rolls over out-of-range days, so on 29 February in a non-leap payroll year
         ' the default becomes 1 March.
@@ -164,6 +164,7 @@ Public Class frmIm_Payroll
         ' import.
         Dim lo_Options As frmIm_Payroll_Options = New frmIm_Payroll_Options(mo_Im)
         lo_Options.ShowDialog()
+        lo_Options.Dispose()
 
     End Sub
 
