@@ -75,8 +75,7 @@ Public Class frmIm_Timesheet
                 .FilterIndex = 0
                 .FileName = lcFile
                 .DefaultExt = "xml"
-                .ShowDialog()
-                Me.txtFile.Text = .FileName
+                If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then Me.txtFile.Text = .FileName
             End With
         Catch
         Finally
