@@ -23,8 +23,8 @@ Public Class frmMM1099Sel
 
 
     Private Sub frmMM1099Sel_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' Pairs with the Push in btnOK_Click, so every close pops one entry whether or not OK was
-        ' pressed.
+        ' Pairs with the Push the opening form (the 1099 form list) makes before it shows this
+        ' form, so every close shows that form again, whether or not OK was pressed.
         go_FormStack.Pop()
     End Sub
 
@@ -191,6 +191,7 @@ Public Class frmMM1099Sel
         For ln_Loop = 0 To lst.Items.Count - 1
             lst.SetItemChecked(ln_Loop, False)
         Next
+        SetButtons()
     End Sub
 
     Private Sub lnkCheck_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCheck.LinkClicked
@@ -199,6 +200,7 @@ Public Class frmMM1099Sel
         For ln_Loop = 0 To lst.Items.Count - 1
             lst.SetItemChecked(ln_Loop, True)
         Next
+        SetButtons()
     End Sub
 
 End Class
