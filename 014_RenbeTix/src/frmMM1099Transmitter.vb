@@ -221,6 +221,7 @@ Public Class frmMM1099Transmitter
             ms_AgentState = f.usrState.Text
             ms_AgentPostalCode = f.txtPostalCode.Text
         End If
+        f.Dispose()
         f = Nothing
     End Sub
 
