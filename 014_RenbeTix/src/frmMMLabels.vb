@@ -66,7 +66,9 @@ Public Class frmMMLabels
     vl_SPStart.ShowDialog()
     ' This builds a fresh controller with the same arguments as Load, so it picks up what was
     ' saved in the starting-position dialog.
+    Dim vl_LinesPerRow As Integer = mo_LabelController.LinesPerRow
     mo_LabelController = New clsRpController(cEnumR.RpIdentifier.rpLabels, "**", 0, Nothing)
+    mo_LabelController.LinesPerRow = vl_LinesPerRow
     vl_SPStart = Nothing
   End Sub
 
@@ -100,8 +102,7 @@ Public Class frmMMLabels
         vl_FilePath += go_Program.GetSetting("Mag Media Submitter", "AZ UI File Name", "W2REPORT")
 
         Dim vl_LineCount As Integer
-        ' If the file cannot be opened, the count stays 0. The AZ case then stores -1 because it
-        ' subtracts the header line.
+        ' If the file cannot be opened, the user is warned and no records are counted.
         Try
           ' Count number of records in the file.
           vl_LineCount = 0
@@ -112,6 +113,9 @@ Public Class frmMMLabels
           End While
           vl_StreamReader.Close()
         Catch vl_Exception As Exception
+          MessageBox.Show(vl_Exception.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+          ' No file means no header line and no records.
+          vl_LineCount = 1
         End Try
 
         ' The first line is the Column Header.
