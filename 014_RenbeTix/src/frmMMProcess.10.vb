@@ -295,7 +295,7 @@ Partial Public Class frmMMProcess
 					Case cEnumR.RpIdentifier.Alabama
 						ls_Value = New String(" ", 15)
 					Case cEnumR.RpIdentifier.D_DOL_Status
-						ls_Value = clsCoState.GetAccountUI("IA").Replace("-", "")
+						ls_Value = clsCoState.GetAccountUI("DC").Replace("-", "")
 						ls_Value = ls_Value.Replace(" ", "")
 						ls_Value = ls_Value.PadRight(15, " ")
 					Case cEnumR.RpIdentifier.Iowa
