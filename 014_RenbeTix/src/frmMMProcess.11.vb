@@ -38,12 +38,14 @@ Partial Public Class frmMMProcess
                 ' Only the first letter of the middle name is kept, and only when one is present.
                 If au_W2.MiddleName.Trim().Length > 0 Then ls_Temp &= " " & au_W2.MiddleName.ToUpper().Substring(0, 1)
                 ls_Temp = ls_Temp.PadRight(27, " ")
+                If ls_Temp.Length > 27 Then ls_Temp = ls_Temp.Substring(0, 27)
                 lo_W2.Insert(10, ls_Temp)
                 lo_W2.Insert(37, New String(" ", 6))
             Case Else
                 ' The other formats use separate fields: last name in 20 columns, first name in
                 ' 12, middle initial in 1.
                 ls_Temp = au_W2.LastName.Trim().ToUpper().PadRight(20, " ")
+                If ls_Temp.Length > 20 Then ls_Temp = ls_Temp.Substring(0, 20)
                 lo_W2.Insert(10, ls_Temp)
                 ls_Temp = au_W2.FirstName.Trim().ToUpper().PadRight(12, " ")
                 ' PadRight never shortens a string, so this cut is what holds the first name to 12
@@ -214,8 +216,10 @@ Partial Public Class frmMMProcess
                 lo_W2.Insert(134, New String(" ", 8))
                 lo_W2.Insert(142, "UTAX")
                 ls_Temp = clsCoState.GetAccountUI(au_W2.UIState).Replace("-", "")
-                ' The account is inserted unpadded. It must be exactly 15 characters for the unit
-                ' field to land at 161.
+                ' The account is cut or padded to exactly 15 characters so the unit field lands
+                ' at 161.
+                If ls_Temp.Length > 15 Then ls_Temp = ls_Temp.Substring(0, 15)
+                ls_Temp = ls_Temp.PadRight(15, " ")
                 lo_W2.Insert(146, ls_Temp)
                 ' The unit setting defaults to "000" and is zero-padded to 15 columns.
                 ls_Temp = go_Company.GetSetting("State Additional OH", "Unit", "000").PadLeft(15, "0")
