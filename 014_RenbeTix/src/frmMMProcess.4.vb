@@ -245,8 +245,8 @@ Partial Public Class frmMMProcess
                     ' the current file holds ll_RecordSpace records. Example: with a space of 3
                     ' the test is count > 2, so the third record triggers it. On OK the same file
                     ' name is created again on the new disk with no header record, and writing
-                    ' carries on. On Cancel the sub returns without the final records, the log
-                    ' report or the return to the remembered company.
+                    ' carries on. On Cancel the sub returns without the final records or the log
+                    ' report, and the Finally below returns to the remembered company.
                     If ll_RecordCount > ll_RecordSpace - 1 Then
                         lsw_StreamWriter.Close()
                         lfs_FileStream.Close()
@@ -287,6 +287,7 @@ Partial Public Class frmMMProcess
                         li_ROEmplCount = 0
                         mc_RSWages = Decimal.Zero
                         mc_RSTax = Decimal.Zero
+                        mu_StateData = New StateDataType
                         ' Open the selected company.
                         le_OpenCoResult = clsCMain.OpenCompany(cEnumB.OpenCoCaller.MagMedia, li_Process(li_Counter), "")
                         ' If company open successful (the company already open counts).
@@ -1140,10 +1141,12 @@ Partial Public Class frmMMProcess
                     ls_DiskCapacityMsg = ls_DiskCapacityMsg & "File: " & ls_FileName
                     MessageBox.Show(ls_DiskCapacityMsg, "Drive Not Ready", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     System.Windows.Forms.Application.DoEvents()
+                    Exit Sub
                 Catch lex_Exception
                     ' Any other error shows the full exception text, and writing stops where it
                     ' failed.
                     MessageBox.Show(lex_Exception.ToString)
+                    Exit Sub
                 Finally
                     Try
                         ' lsw_StreamWriter is still Nothing if the first file could not be
@@ -1153,13 +1156,21 @@ Partial Public Class frmMMProcess
                         lsw_StreamWriter.Close()
                     Catch lex_CloseException As Exception
                     End Try
+                    Try
+                        If lsw_StreamWriterAux IsNot Nothing Then lsw_StreamWriterAux.Close()
+                    Catch lex_CloseAuxException As Exception
+                    End Try
+                    ' Returns to the remembered company if the run stopped in another one.
+                    If li_CompanyID <> 0 AndAlso go_Company.ID <> li_CompanyID Then
+                        clsCMain.OpenCompany(cEnumB.OpenCoCaller.MagMediaReturn, li_CompanyID, "")
+                    End If
                     System.Windows.Forms.Cursor.Current = Cursors.Default
                 End Try
 
                 ' Missouri and Tennessee carry an amount that is known only after every company
                 ' has been written, so it is patched into the closed file here rather than written
-                ' with the records. Any Exit Sub inside the Try returns before this point, so a
-                ' cancelled run or one with no record space gets no patch.
+                ' with the records. Any Exit Sub inside the Try or its Catch blocks returns before
+                ' this point, so a cancelled or failed run or one with no record space gets no patch.
                 Select Case mu_W2Controller.Identifier
                     Case cRpIdentifier.MMMO, cRpIdentifier.MMTN
                         li_FileNumber = FreeFile()
