@@ -344,9 +344,10 @@ Partial Public Class frmMMProcess
               "Error: Submitter's name is missing."
 
         End If
-        ' Only the name is padded to its width. The location, delivery and city values go in as
-        ' read.
+        ' Only the name is padded to its width. The location and city values go in as read, and
+        ' the name and delivery are cut to their widths of 57 and 22.
         ls_Data = ls_Data.PadRight(57, " "c)
+        If ls_Data.Length > 57 Then ls_Data = ls_Data.Substring(0, 57)
     End Select
     ls_Buf.Insert(37, ls_Data)
 
@@ -372,6 +373,7 @@ Partial Public Class frmMMProcess
               "Error: Submitter's delivery address is missing."
 
         End If
+        If ls_Data.Length > 22 Then ls_Data = ls_Data.Substring(0, 22)
     End Select
     ls_Buf.Insert(116, ls_Data)
 
@@ -475,6 +477,7 @@ Partial Public Class frmMMProcess
 
     'Name control
     ls_Data = go_Program.GetSetting("Mag Media Submitter", "Name", "").ToUpper
+    If ls_Data.Length > 57 Then ls_Data = ls_Data.Substring(0, 57)
     ls_Buf.Insert(216, ls_Data)
 
     'Submitter's location address (second line)
@@ -483,6 +486,7 @@ Partial Public Class frmMMProcess
 
     'Submitter's delivery address (second line)
     ls_Data = go_Program.GetSetting("Mag Media Submitter", "Delivery", "").ToUpper
+    If ls_Data.Length > 22 Then ls_Data = ls_Data.Substring(0, 22)
     ls_Buf.Insert(295, ls_Data)
 
     'Submitter's city (second line)
@@ -520,7 +524,7 @@ Partial Public Class frmMMProcess
       'For Domestic Address, there are no province and Country code, hence space (23)
       '  (20110303, ML-3013)Added with '23 spaces' at the end for 'Province' and 'Country Code' place in domestic address.
       '  (20120721, ML-3151)
-      ls_Data = ZipSplit(5, go_Program.GetSetting("Mag Media Submitter", "State", "")).ToUpper
+      ls_Data = go_Program.GetSetting("Mag Media Submitter", "State", "").ToUpper
       ls_Buf.Insert(339, ls_Data)
       '  (20110303, ML-3013) Added 'Postal Code' as domestic address details.
       'SUBMITTER'S POSTAL CODE
