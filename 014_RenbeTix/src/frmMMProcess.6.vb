@@ -68,7 +68,7 @@ Partial Public Class frmMMProcess
                 Case Else
                     lsTemp = clsRpTX_FormW3.GetSetting("Establishment Number").ToUpper
             End Select
-            lsMask.Insert(27, lsTemp)
+            lsMask.Insert(26, lsTemp)
             Select Case go_RpController.Identifier
                 Case RpIdentifier.rpW2State, RpIdentifier.rpW2Fed, RpIdentifier.rpW2ESP, RpIdentifier.rp941cVI, RpIdentifier.rp940
                     lsTemp = New String(" ", 9)
@@ -101,7 +101,7 @@ Partial Public Class frmMMProcess
             lsMask.Insert(96, lsTemp)
             lsTemp = lc_Add.Street1.ToUpper.PadRight(22, " ")
             If lsTemp.Length > 22 Then lsTemp = lsTemp.Substring(0, 22)
-            If lsTemp.Length = 0 Then
+            If lsTemp.Trim.Length = 0 Then
                 mi_LogIndex += 1
                 ReDim Preserve ms_Log(mi_LogIndex)
                 ms_Log(mi_LogIndex) = "  Error: Company address is missing."
@@ -109,7 +109,7 @@ Partial Public Class frmMMProcess
             lsMask.Insert(118, lsTemp)
             lsTemp = lc_Add.City.ToUpper.PadRight(22, " ")
             If lsTemp.Length > 22 Then lsTemp = lsTemp.Substring(0, 22)
-            If lsTemp.Length = 0 Then
+            If lsTemp.Trim.Length = 0 Then
                 mi_LogIndex += 1
                 ReDim Preserve ms_Log(mi_LogIndex)
                 ms_Log(mi_LogIndex) = "  Error: Company's city is missing."
@@ -306,13 +306,16 @@ Partial Public Class frmMMProcess
                 lsMask.Insert(2, lsValue)
             End If
 
-            ' Names are trimmed and upper-cased but not cut to length. First and middle names must
-            ' fit in 15 characters and the last name in 20.
+            ' Names are trimmed, upper-cased and cut to length. First and middle names are cut
+            ' to 15 characters and the last name to 20.
             lsValue = au_W2.FirstName.Trim.ToUpper
+            If lsValue.Length > 15 Then lsValue = lsValue.Substring(0, 15)
             lsMask.Insert(11, lsValue)
             lsValue = au_W2.MiddleName.Trim.ToUpper
+            If lsValue.Length > 15 Then lsValue = lsValue.Substring(0, 15)
             lsMask.Insert(26, lsValue)
             lsValue = au_W2.LastName.Trim.ToUpper
+            If lsValue.Length > 20 Then lsValue = lsValue.Substring(0, 20)
             lsMask.Insert(41, lsValue)
             lsValue = au_W2.Suffix.Trim.ToUpper
             ' The suffix is cut to 4 characters so it ends at 65, where street 2 begins.
