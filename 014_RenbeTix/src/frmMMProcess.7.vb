@@ -391,7 +391,8 @@ Partial Public Class frmMMProcess
                 ls_Work = ls_Work.PadLeft(2, "0"c)
             Case cEnumR.RpIdentifier.mmrptAZ, cEnumR.RpIdentifier.mmrptCA, cEnumR.RpIdentifier.mmrptGA, _
                  cEnumR.RpIdentifier.mmrptLA, cEnumR.RpIdentifier.mmrptMD, cEnumR.RpIdentifier.mmrptMN, _
-                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA
+                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA, _
+                 cEnumR.RpIdentifier.mmrptNC
                 ls_Work = New String(" "c, 2)
         End Select
         lsb_Line.Insert(224, ls_Work)
@@ -413,7 +414,8 @@ Partial Public Class frmMMProcess
                 End Select
             Case cEnumR.RpIdentifier.mmrptAZ, cEnumR.RpIdentifier.mmrptCA, cEnumR.RpIdentifier.mmrptGA, _
                  cEnumR.RpIdentifier.mmrptLA, cEnumR.RpIdentifier.mmrptMD, cEnumR.RpIdentifier.mmrptMN, _
-                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA
+                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA, _
+                 cEnumR.RpIdentifier.mmrptAK, cEnumR.RpIdentifier.mmrptFL, cEnumR.RpIdentifier.mmrptNC
                 ls_Work = New String(" "c, 8)
         End Select
         lsb_Line.Insert(226, ls_Work)
@@ -433,7 +435,8 @@ Partial Public Class frmMMProcess
                 End Select
             Case cEnumR.RpIdentifier.mmrptAZ, cEnumR.RpIdentifier.mmrptCA, cEnumR.RpIdentifier.mmrptGA, _
                  cEnumR.RpIdentifier.mmrptLA, cEnumR.RpIdentifier.mmrptMD, cEnumR.RpIdentifier.mmrptMN, _
-                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA
+                 cEnumR.RpIdentifier.mmrptNV, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA, _
+                 cEnumR.RpIdentifier.mmrptAK, cEnumR.RpIdentifier.mmrptFL, cEnumR.RpIdentifier.mmrptNC
                 ls_Work = New String(" "c, 8)
         End Select
         lsb_Line.Insert(234, ls_Work)
@@ -460,7 +463,6 @@ Partial Public Class frmMMProcess
                         ' to 20 characters.
                         ls_Work &= Go_Company.GetSetting("Federal", "EIN", "").Replace("-", "").PadLeft(9, "0"c)
                         ls_Work &= " "
-                        lsb_Line.Insert(247, ls_Work)
                     Case "KY"
                         ' KY right-justifies the account with zeros to fill all 20 positions.
                         ls_Work = clsCoState.GetAccountWH(ls_State).PadLeft(20, "0"c)
@@ -633,7 +635,8 @@ Partial Public Class frmMMProcess
                 ls_Work = ls_Work.Replace(".", "")
                 ls_Work = ls_Work.PadLeft(11, "0"c)
             Case cEnumR.RpIdentifier.mmrptAZ, cEnumR.RpIdentifier.mmrptGA, cEnumR.RpIdentifier.mmrptMD, _
-                 cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA
+                 cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA, cEnumR.RpIdentifier.mmrptAK, _
+                 cEnumR.RpIdentifier.mmrptFL, cEnumR.RpIdentifier.mmrptNC
                 ls_Work = New String(" "c, 11)
             Case cEnumR.RpIdentifier.mmrptLA, cEnumR.RpIdentifier.mmrptMN
                 ls_Work = New String("0"c, 11)
@@ -677,7 +680,8 @@ Partial Public Class frmMMProcess
                 ls_Work = ls_Work.Replace(".", "")
                 ls_Work = ls_Work.PadLeft(11, "0"c)
             Case cEnumR.RpIdentifier.mmrptAZ, cEnumR.RpIdentifier.mmrptGA, cEnumR.RpIdentifier.mmrptLA, _
-                 cEnumR.RpIdentifier.mmrptMD, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA
+                 cEnumR.RpIdentifier.mmrptMD, cEnumR.RpIdentifier.mmrptSC, cEnumR.RpIdentifier.mmrptVA, _
+                 cEnumR.RpIdentifier.mmrptAK, cEnumR.RpIdentifier.mmrptFL, cEnumR.RpIdentifier.mmrptNC
                 ls_Work = New String(" "c, 11)
             Case cEnumR.RpIdentifier.mmrptMN
                 ls_Work = New String("0"c, 11)
@@ -978,7 +982,7 @@ Partial Public Class frmMMProcess
                 lsb_Line.Insert(372, New String(" "c, 40))
             Case cEnumR.RpIdentifier.mmrptMN
                 ' 338-340     Hours Worked                             Format: Right justified zero filled
-                ls_Work = CStr(Round(au_W2.UIHours, 2))
+                ls_Work = CStr(Math.Round(au_W2.UIHours))
                 ls_Work = ls_Work.PadLeft(3, "0"c)
                 lsb_Line.Insert(337, ls_Work)
 
