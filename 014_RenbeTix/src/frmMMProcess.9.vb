@@ -208,7 +208,7 @@ Partial Public Class frmMMProcess
             sData = New String(" "c, 20)
         ElseIf go_RpController.Identifier = cEnumR.RpIdentifier.WAAnnualKPL Then
             ' For WA add the submitter's e-mail address
-            sData = go_Program.GetSetting("Mag Media Submitter", "Email", sData)
+            sData = go_Program.GetSetting("Mag Media Submitter", "Email", "")
             ' WA puts 50 characters at 225, ending at 275. State, ZIP, transmission and reserved
             ' fields are skipped to keep that length.
             sData = sData.PadRight(50, " "c)
