@@ -100,6 +100,7 @@ Public Class frmMMSel
 
 		' Single-company mode sets MMInclude only on the current company; other companies keep
 		' their flags.
+		Try
 		If rdoOne.Checked Then
 			go_Program.SaveSetting("Magnetic Media", "Company Option", "1")
 
@@ -127,7 +128,9 @@ Public Class frmMMSel
 			Next
 		End If
 
+		Finally
 		If go_Program.Connection.State = ConnectionState.Open Then go_Program.Connection.Close()
+		End Try
 	End Sub
 
 	Private Sub rdoOne_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoOne.CheckedChanged, rdoMany.CheckedChanged
@@ -209,6 +212,8 @@ Public Class frmMMSel
 		For li_cnt = 0 To lst.Items.Count - 1
 			lst.SetItemChecked(li_cnt, False)
 		Next
+
+		SetButtons()
 	End Sub
 
 	Private Sub lnkCheck_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCheck.LinkClicked
@@ -217,6 +222,8 @@ Public Class frmMMSel
 		For li_cnt = 0 To lst.Items.Count - 1
 			lst.SetItemChecked(li_cnt, True)
 		Next
+
+		SetButtons()
 	End Sub
 
 End Class
