@@ -158,6 +158,7 @@ Public Class frmMMSubmitter
                 ms_WFID = .txtResubmissionWFID.Text
             End If
         End With
+        oAdv.Dispose()
         oAdv = Nothing
 
     End Sub
@@ -166,6 +167,7 @@ Public Class frmMMSubmitter
         ' Only opens the state setup dialog. Its result is not used, and nothing is saved here.
         Dim oS As New frmMMSubmitterState(Me.Location)
         oS.ShowDialog()
+        oS.Dispose()
     End Sub
 
 
