@@ -362,6 +362,7 @@ Partial Public Class frmMMSubmitterState
       ' stored value falls back to Disk and Taxable.
       If go_Program.GetSetting("Mag Media Submitter", "IL Filing Type", "Disk") = "Modem" Then rdoIL_Modem.Checked = True Else rdoIL_Disk.Checked = True
       If go_Program.GetSetting("Mag Media Submitter", "IL Employer Type", "Taxable") = "Reimbursable" Then rdoIL_Reimbursable.Checked = True Else rdoIL_Taxable.Checked = True
+      mb_DirtyIL = False
     End If
     pnlIL.Parent = Me
     pnlIL.Location = mo_Location
@@ -369,7 +370,8 @@ Partial Public Class frmMMSubmitterState
     pnlIL.Visible = True
   End Sub
   Private Sub IL_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-                     Handles txtIL_Account.TextChanged, rdoIL_Disk.CheckedChanged, rdoIL_Modem.CheckedChanged
+                     Handles txtIL_Account.TextChanged, rdoIL_Disk.CheckedChanged, rdoIL_Modem.CheckedChanged, _
+                             rdoIL_Reimbursable.CheckedChanged, rdoIL_Taxable.CheckedChanged
     mb_DirtyIL = True
   End Sub
   Private Sub SaveIL()
