@@ -333,7 +333,7 @@ Partial Public Class frmMain
 
         Dim ls_Msg As String
         Dim lcmd_SQLCommand As System.Data.OleDb.OleDbCommand
-        Dim lcn_HostName As System.Data.OleDb.OleDbConnection
+        Dim lcn_HostName As System.Data.OleDb.OleDbConnection = Nothing
         Dim ls_ConnectionString As String
 
         ' Warn user.
@@ -360,7 +360,11 @@ Partial Public Class frmMain
                 ' Delete the file, or drop the database for SQL Server.
                 If go_Program.Persisted.Provider = cEnumB.Provider.JET Then
                     ' If a JET database, try to delete the file.
-                    Try : File.Delete(ls_Msg) : Catch ex As Exception : End Try
+                    Try
+                        File.Delete(ls_Msg)
+                    Catch ex As Exception
+                        MessageBox.Show("The company has been removed from the list of available companies but its data file could not be deleted: " + ls_Msg, "Delete Company", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End Try
                 ElseIf go_Program.Persisted.Provider = cEnumB.Provider.SQL Then
                     ' If a SQL Server database, try to drop.
                     Try
@@ -397,6 +401,8 @@ Partial Public Class frmMain
                         ls_Msg = "The company has been removed from the list of available companies " +
                             "but the database could not be deleted from SQL Server.  You should have your SQL Server administrator remove this database: " + ls_Msg
                         MessageBox.Show(ls_Msg, "Delete Database", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Finally
+                        If lcn_HostName IsNot Nothing Then lcn_HostName.Dispose()
                     End Try
                 End If
 
