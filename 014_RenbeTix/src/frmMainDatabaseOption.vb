@@ -116,11 +116,6 @@ Public Class frmMainDatabaseOption
         Dim lo_SqlSetup As cSQLSetup
 
         '--
-        ' Close the current company if one is open
-        '--
-        go_Company.Close(False)
-
-        '--
         ' See what we are supposed to do
         '--
         If Me.rdoJET.Checked Then
@@ -219,6 +214,10 @@ Public Class frmMainDatabaseOption
         ' Now see if we have to set up a database connection
         '--
         If lCloseStatus = cEnum.Status.cnsOK Then
+            '--
+            ' Close the current company if one is open
+            '--
+            go_Company.Close(False)
             go_Program.SetCmnConnection()
             clsPMain.Init()
         End If
