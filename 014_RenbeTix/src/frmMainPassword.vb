@@ -48,8 +48,6 @@ Public Class frmMainPassword
     Handles btnOK.Click
         With Me
 
-            mi_AttemptsLeft -= 1
-
             If mi_AttemptsLeft <= 0 Then
                 .DialogResult = Windows.Forms.DialogResult.No
                 .Close()
@@ -79,8 +77,14 @@ Public Class frmMainPassword
                                     MessageBoxButtons.OK, _
                                     MessageBoxIcon.Error)
 
-                    .txt.Text = ""
-                    .txt.Focus()
+                    mi_AttemptsLeft -= 1
+                    If mi_AttemptsLeft <= 0 Then
+                        .DialogResult = Windows.Forms.DialogResult.No
+                        .Close()
+                    Else
+                        .txt.Text = ""
+                        .txt.Focus()
+                    End If
                 End If
             End If
 
