@@ -88,8 +88,8 @@ Public Class frmMainPasswordOption
         ' If nothing was changed, the dialog closes without saving. Toggling a choice and back
         ' still counts as a change.
         If Me.mb_DirtyForm Then
-            ' Every company's lock option is written here, before any prompt below. It stays
-            ' written even if the new-password dialog is not answered Yes.
+            ' Every company's lock option is written here, before any prompt below. It is set back
+            ' to the previous option if the new-password dialog is not answered Yes.
             Me.UpdateLockOption(le_Type)
 
             Select Case le_Type
@@ -109,6 +109,8 @@ Public Class frmMainPasswordOption
                             go_Program.SaveSetting("Program", "Authorization", CStr(CInt(le_Type)))
                             Call clsPMain.Init()
                             Me.Close()
+                        Else
+                            Me.UpdateLockOption(Me.me_PasswordOption)
                         End If
                     Else
                         go_Program.SaveSetting("Program", "Authorization", CStr(CInt(le_Type)))
@@ -134,6 +136,8 @@ Public Class frmMainPasswordOption
                                 go_Program.SaveSetting("Program", "Company Password", CStr(Me.chkPasswordCompany.Checked))
                                 Call clsPMain.Init()
                                 Me.Close()
+                            Else
+                                Me.UpdateLockOption(Me.me_PasswordOption)
                             End If
                         Else
                             go_Program.SaveSetting("Program", "Authorization", CStr(CInt(le_Type)))
@@ -206,6 +210,10 @@ Public Class frmMainPasswordOption
         Loop
         lo_Reader.Close()
         go_Program.Connection.Close()
+        If li_Index = -1 Then
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
 
         ' The maximum is the last index, not the count. For example, five companies give steps 0
         ' to 4.
