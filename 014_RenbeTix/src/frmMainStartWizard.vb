@@ -277,9 +277,10 @@ Partial Public Class frmMainStartWizard
             btnNext.Enabled = False
         End Select
       Else
+        Save_JETMakeDatabase()
         Show_JETCommonFolder()
       End If
-      btnPrevious.Enabled = True
+      If ms_CurrentPage = "JETMakeDatabase" Then btnPrevious.Enabled = True
       btnClose.Enabled = True
       Cursor.Current = Cursors.Default
     End If
