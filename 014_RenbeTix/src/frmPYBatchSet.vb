@@ -333,9 +333,13 @@ Partial Public Class frmPyBatchSet
     End Sub
     Private Sub DragBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp0.DragEnter, _
         drp1.DragEnter, drp2.DragEnter, drp3.DragEnter, drp4.DragEnter, drp5.DragEnter, drp6.DragEnter, drp7.DragEnter, drp8.DragEnter, drp9.DragEnter, drp10.DragEnter, drp11.DragEnter
-        ' Copy is always offered because the dragged object is already a fresh copy or a box's own
-        ' item.
-        e.Effect = DragDropEffects.Copy
+        ' Copy is offered only for data in RpItemFormat, because the dragged object is then already a
+        ' fresh copy or a box's own item.
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub DropBox_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp0.DragDrop, _
@@ -364,8 +368,10 @@ Partial Public Class frmPyBatchSet
         loRpItem.Status = Support.cEnum.Status.Active
         loRpItem.RpIdentifier = go_RpController.Identifier
         ' Earlier entries are marked Deleted rather than removed, so RpItemAL grows with every
-        ' drop.
-        go_RpController.RpItemAL.Add(loRpItem)
+        ' drop from a list. An item moved from another box is already in it.
+        If Not go_RpController.RpItemAL.Contains(loRpItem) Then
+            go_RpController.RpItemAL.Add(loRpItem)
+        End If
 
         ' The boxes are rebuilt from RpItemAL rather than by setting this one box, so they always
         ' reflect the list.
@@ -385,6 +391,7 @@ Partial Public Class frmPyBatchSet
                 Exit For
             End If
         Next
+        If loRpItem Is Nothing OrElse loRpItem.Index <> loDropBox.RpItem.Index Then Exit Sub
         '
         loDropBox.RpItem = New clsRpItem
         '
@@ -398,9 +405,9 @@ Partial Public Class frmPyBatchSet
         Dim lcMsg As String
         'Check columns within limit
         For Each loRpItem As clsRpItem In go_RpController.RpItemAL
-            ' Every item in RpItemAL is checked, whatever its status. Example: with 6 columns, any
+            ' Only active items in RpItemAL are checked. Example: with 6 columns, any
             ' ColNumber from 6 to 11 is out of bounds.
-            If loRpItem.ColNumber > CType(nudColumns.Value, Integer) - 1 Then
+            If loRpItem.Status = Support.cEnum.Status.Active AndAlso loRpItem.ColNumber > CType(nudColumns.Value, Integer) - 1 Then
                 lb_FoundOut = True
                 Exit For
             End If
@@ -442,10 +449,10 @@ Partial Public Class frmPyBatchSet
     End Sub
 
     Private Sub lnkRpLayout_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRpLayout.LinkClicked
-        ' This replaces the shared controller. The boxes still hold items read from the previous
-        ' controller until they are refilled.
-        go_RpController = New clsRpController(Support.cEnumR.RpIdentifier.Payroll, "**", 0, Nothing)
-        Dim f As New frmRpLayout(go_RpController, False)
+        ' A separate controller is used for the layout, so the shared controller keeps this
+        ' dialog's items.
+        Dim loRpController As New clsRpController(Support.cEnumR.RpIdentifier.Payroll, "**", 0, Nothing)
+        Dim f As New frmRpLayout(loRpController, False)
         f.ShowDialog()
     End Sub
 
