@@ -107,6 +107,9 @@ Public Class frmPaBatch
         ' cancelled setup keeps both.
         If lf_Filter.DialogResult = Windows.Forms.DialogResult.OK Then
             mo_BatchRowAL.Clear()
+            mb_Processed = False
+            mb_HasData = False
+            btnReport.Enabled = False
             Call Display()
         End If
     End Sub
@@ -174,6 +177,7 @@ Public Class frmPaBatch
         grd.Column(1).Width = 160
         ' Item columns start at 2, after the hidden Id column and the Name column.
         h = 1
+        Array.Clear(me_ColumnType, 0, me_ColumnType.Length)
         ' Set up the total textboxes
         mca_TextBox.RemoveAll()
         ' This is just here for place holding
@@ -282,6 +286,8 @@ Public Class frmPaBatch
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' One step for each grid row plus one for the totals row.
         fMain.ProgressStart("Processing Batch Data", grd.Rows + 1)
+
+        mo_BatchRowAL.Clear()
 
         ' Add batch header row to batch data list
         t_BatchRow = New clsRpMC_PyBatch.BatchRowType
