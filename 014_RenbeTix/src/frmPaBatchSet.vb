@@ -348,8 +348,12 @@ Public Class frmPaBatchSet
 	drp1.DragEnter, drp2.DragEnter, drp3.DragEnter, drp4.DragEnter, drp5.DragEnter, drp6.DragEnter, _
 	drp7.DragEnter, drp8.DragEnter, drp9.DragEnter, drp10.DragEnter, drp11.DragEnter
 
-		' The data format is not checked here. Boxes with AllowDrop False never raise this event.
-		e.Effect = DragDropEffects.Copy
+		' Only report items are accepted. Boxes with AllowDrop False never raise this event.
+		If e.Data.GetDataPresent(Me.RpItemFormat.Name) Then
+			e.Effect = DragDropEffects.Copy
+		Else
+			e.Effect = DragDropEffects.None
+		End If
 
 	End Sub
 
@@ -383,7 +387,9 @@ Public Class frmPaBatchSet
 		yc_Item.Status = cEnum.Status.Active
 		yc_Item.RpIdentifier = go_RpController.Identifier
 
-		go_RpController.RpItemAL.Add(yc_Item)
+		If Not go_RpController.RpItemAL.Contains(yc_Item) Then
+			go_RpController.RpItemAL.Add(yc_Item)
+		End If
 
 		Me.FillDropBoxes()
 
@@ -408,6 +414,8 @@ Public Class frmPaBatchSet
 			End If
 		Next yc_DragTo
 
+		If yc_DragTo Is Nothing OrElse yc_DragTo.Index <> yc_Source.RpItem.Index Then Exit Sub
+
 		' Remove record from the dropbox.
 
 		yc_Source.RpItem = New clsRpItem
@@ -430,8 +438,8 @@ Public Class frmPaBatchSet
 		y_InvInfo = False
 		For Each yc_RpItem In go_RpController.RpItemAL
 			' ColNumber is zero-based and the spinner holds a count, so with 6 columns any
-			' ColNumber above 5 is out of range. Every item is checked, whatever its status.
-			If yc_RpItem.ColNumber > CInt(Me.nudColumns.Value) - 1 Then
+			' ColNumber above 5 is out of range. Only active items are checked.
+			If yc_RpItem.Status = cEnum.Status.Active AndAlso yc_RpItem.ColNumber > CInt(Me.nudColumns.Value) - 1 Then
 				y_InvInfo = True
 				Exit For
 			End If
@@ -496,10 +504,9 @@ Public Class frmPaBatchSet
 
 		Dim yc_Form As frmRpLayout
 
-		' This replaces the shared controller for the rest of this dialog. OK, Clear and the drop
-		' handlers all work on the new one from here on.
-		go_RpController = New clsRpController(cEnumR.RpIdentifier.Payroll1099Custom, "**", 0, Nothing)
-		yc_Form = New frmRpLayout(go_RpController, False)
+		' The layout dialog gets its own controller. OK, Clear and the drop
+		' handlers keep working on the shared one.
+		yc_Form = New frmRpLayout(New clsRpController(cEnumR.RpIdentifier.Payroll1099Custom, "**", 0, Nothing), False)
 		yc_Form.ShowDialog()
 
 	End Sub
