@@ -168,9 +168,11 @@ Public Class frmPaClone
 
                 ' Find the most recent pay dates from which to clone
                 lo_Cmd.CommandText = _
-                    "SELECT Id FROM aPa WHERE PayDate = " & DTCHAR & CStr(ld_BaseDate) & DTCHAR & _
+                    "SELECT Id FROM aPa WHERE PayDate = ?" & _
                     " AND Status = " & CStr(cEnumN.PayStatus.Paid) & _
                     " AND IdRc = " & CStr(ln_Id)
+                lo_Cmd.Parameters.Clear()
+                lo_Cmd.Parameters.Add("PayDate", OleDb.OleDbType.Date).Value = ld_BaseDate
                 lo_da = New OleDb.OleDbDataAdapter
                 lo_da.SelectCommand = lo_Cmd
                 ' Allocate the dataset.
