@@ -677,7 +677,9 @@ Partial Public Class frmPaMod
         mo_Pa.EndDate = dtpEndDate.Value
 
         'Department
-        mo_Pa.IdDp = CType(cboDp.SelectedItem, cListItem).Id
+        If cboDp.SelectedItem IsNot Nothing Then
+            mo_Pa.IdDp = CType(cboDp.SelectedItem, cListItem).Id
+        End If
 
         If ab_WriteToDB = True Then
             Cursor.Current = Cursors.WaitCursor
