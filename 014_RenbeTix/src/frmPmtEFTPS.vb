@@ -197,9 +197,9 @@ Public Class frmPmtEFTPS
                 .FilterIndex = 0
                 .FileName = lstr_Filename
                 .DefaultExt = "txt"
-                .ShowDialog()
-
-                txtExportFile.Text = .FileName
+                If .ShowDialog() = DialogResult.OK Then
+                    txtExportFile.Text = .FileName
+                End If
             End With
 
         Catch
@@ -217,9 +217,9 @@ Public Class frmPmtEFTPS
             .FileName = "EFTPS.EXE"
             .DefaultExt = "exe"
 
-            .ShowDialog()
-
-            txtExportExe.Text = .FileName
+            If .ShowDialog() = DialogResult.OK Then
+                txtExportExe.Text = .FileName
+            End If
         End With
 
     End Sub
@@ -432,7 +432,7 @@ Public Class frmPmtEFTPS
 
         Try
 
-            Dim loObj_Process As New Process
+            Using loObj_Process As New Process
 
             loObj_Process.StartInfo.FileName = txtExportExe.Text
             loObj_Process.StartInfo.WindowStyle = ProcessWindowStyle.Normal
@@ -444,13 +444,14 @@ Public Class frmPmtEFTPS
             End If
 
             loObj_Process.Start()
+            End Using
 
         Catch lx_Win As System.ComponentModel.Win32Exception
             ' Process.Start raises Win32Exception when the file is missing or cannot be run.
             MessageBox.Show("Can't find: " & txtExportExe.Text.Trim & ", or else it is not an executable program.", "Unable to Execute Program", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         Catch lx As Exception
-
+            MessageBox.Show(lx.Message, "Unable to Execute Program", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
