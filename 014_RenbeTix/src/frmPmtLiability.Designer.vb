@@ -92,7 +92,7 @@ Partial Class frmPmtLiability
         '
         'btnApply
         '
-        Me.btnApply.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnApply.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnApply.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnApply.Location = New System.Drawing.Point(364, 20)
         Me.btnApply.Name = "btnApply"
