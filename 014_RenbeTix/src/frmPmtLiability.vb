@@ -323,8 +323,8 @@ Public Class frmPmtLiability
                 dtpTo.Value = LastDateOfQuarter(li_Quarter)
 
             Case 3 'year
-                dtpFrom.Value = CDate("1/1/2006")
-                dtpTo.Value = CDate("12/31/2006")
+                dtpFrom.Value = FirstDateOfQuarter(0)
+                dtpTo.Value = LastDateOfQuarter(3)
         End Select
     End Sub
 
