@@ -33,6 +33,8 @@ Public Class frmPmtMod
             grd.Enabled = False
 
             btnOK.Enabled = False
+            btnCheck.Enabled = False
+            btnEFTPS.Enabled = False
 
             lblDDAccount.Enabled = False
             txtDDAccount.Enabled = False
