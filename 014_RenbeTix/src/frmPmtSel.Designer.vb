@@ -137,7 +137,7 @@ Partial Class frmPmtSel
         '
         'btnAdd
         '
-        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAdd.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnAdd.Location = New System.Drawing.Point(592, 96)
         Me.btnAdd.Name = "btnAdd"
