@@ -97,6 +97,7 @@ Public Class frmPmtSel
             btnModify.Enabled = False
             btnDelete.Enabled = False
             btnPrint.Enabled = False
+        ' View_Only is the ModifyDeposits permission: a user without it may view but not add or delete.
         ElseIf Not go_Permissions.Checked(cEnumB.UserPermission.View_Only) Then
             mb_CanModify = False
             btnAdd.Enabled = mb_CanModify
@@ -272,6 +273,7 @@ Public Class frmPmtSel
         ' Returning early keeps the buttons that Load disabled. The code below would enable them
         ' again.
         If Not go_Permissions.Checked(cEnumB.UserPermission.Pay) Then
+            lsv.Items.Clear()
             lvi_Item = New ListViewItem
             lvi_Item.SubItems(0).Text = "No permission to view payments"
             lsv.Items.Add(lvi_Item)
