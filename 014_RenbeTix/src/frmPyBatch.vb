@@ -102,6 +102,9 @@ Public Class frmPyBatch
          ' A new setup can change the columns, so report rows built for the old layout are dropped
          ' and the grid is rebuilt.
          mo_BatchRowAL.Clear()
+         mb_Processed = False
+         mb_HasData = False
+         btnReport.Enabled = False
          Display()
       End If
    End Sub
@@ -167,6 +170,7 @@ Public Class frmPyBatch
       ' Text boxes 0 and 1 exist only as hidden placeholders. This keeps each mca_TextBox index
       ' equal to its grid column index.
       li = 1
+      Array.Clear(me_ColumnType, 0, me_ColumnType.Length)
       mca_TextBox.RemoveAll()
       mca_TextBox.AddNew()
       mca_TextBox(0).Visible = False
@@ -226,7 +230,7 @@ Public Class frmPyBatch
       For Each lo_Item In mo_ToPayAL
          lx_Rows = lx_Rows + 1
 
-         If li > 14 Then
+         If lx_LastCol > 14 Then
             Exit For
          End If
 
@@ -280,6 +284,8 @@ Public Class frmPyBatch
 
       System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
       fMain.ProgressStart("Processing Batch Data", grd.Rows + 1)
+
+      mo_BatchRowAL.Clear()
 
       ' The heading row of the report, Index 0, holds the column abbreviations.
       lo_BatchRowItem = New clsRpMC_PyBatch.BatchRowType
