@@ -187,8 +187,10 @@ Public Class frmPyClone
             Else
                 'Get the posted pay data on the base date
                 lo_Cmd.CommandText = _
-                    "SELECT Id FROM aPy WHERE PayDate = " & DTCHAR & CType(ld_BaseDate, String) & DTCHAR _
+                    "SELECT Id FROM aPy WHERE PayDate = ?" _
                     & " AND Status = " & cEnum.PyStatus.Posted & " AND IdEm = " & CType(li_IdEm, String)
+                lo_Cmd.Parameters.Clear()
+                lo_Cmd.Parameters.Add("PayDate", OleDb.OleDbType.Date).Value = ld_BaseDate
                 lo_DA = New OleDb.OleDbDataAdapter
                 lo_DA.SelectCommand = lo_Cmd
                 lo_DT = New DataTable
