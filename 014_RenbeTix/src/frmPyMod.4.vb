@@ -192,10 +192,14 @@ Partial Public Class frmPyMod
       If mo_ToPayAL.Count > 1 Then
         ClearData()
         lo_FormPermission = New frmPyModPermission(lo_Item.Id)
-        lo_FormPermission.ShowDialog()
-        If lo_FormPermission.DialogResult <> PayrollSequence.Success Then
-          Return (lo_FormPermission.DialogResult)
-        End If
+        Try
+          lo_FormPermission.ShowDialog()
+          If lo_FormPermission.DialogResult <> PayrollSequence.Success Then
+            Return (lo_FormPermission.DialogResult)
+          End If
+        Finally
+          lo_FormPermission.Dispose()
+        End Try
       Else
         ' A single employee without permission gets a message and the fill stops with Unknown.
         ls_Message = _
@@ -225,10 +229,14 @@ Partial Public Class frmPyMod
       If md_PayDate < ld_LastPayDate Then
         lo_FormSequence = New frmPyModSequence( _
           lo_Item.Id, ld_LastPayDate, md_PayDate, mi_ToPayIndex = 0)
-        lo_FormSequence.ShowDialog()
-        If lo_FormSequence.DialogResult <> PayrollSequence.Success Then
-          Return (lo_FormSequence.DialogResult)
-        End If
+        Try
+          lo_FormSequence.ShowDialog()
+          If lo_FormSequence.DialogResult <> PayrollSequence.Success Then
+            Return (lo_FormSequence.DialogResult)
+          End If
+        Finally
+          lo_FormSequence.Dispose()
+        End Try
       End If
 
       mo_Py = New clsPy(md_PayDate, md_BeginDate, md_EndDate, lo_Item.Id)
@@ -433,9 +441,11 @@ Partial Public Class frmPyMod
 
     ' SetupGrids begin
     grdInc.Column(1).Text = mo_Py.HoursMap
-    ' The Rate header is set only when there is an hours heading.
+    ' The Rate header is set only when there is an hours heading, and cleared otherwise.
     If mo_Py.HoursMap.Length > 0 Then
       grdInc.Column(2).Text = "Rate"
+    Else
+      grdInc.Column(2).Text = ""
     End If
     ' Incomes of time- or job-paid checks come from those sources, so adding income lines is not
     ' allowed.
@@ -460,6 +470,7 @@ Partial Public Class frmPyMod
         go_FormStack.Push(Me)
         lo_FormJb = New frmPyJbMod(mo_Py)
         lo_FormJb.ShowDialog()
+        lo_FormJb.Dispose()
         mo_Py.Calculate(False)
         FillGrids()
         btnNext.Focus()
