@@ -35,7 +35,9 @@ Partial Public Class frmPyMod
         If li_ToPayIndex >= 0 Then
             mi_ToPayIndex = li_ToPayIndex
             ' Fill decides what happens next. A skipped record keeps moving back one step at a
-            ' time, and a skip-ahead result hands over to MoveForward.
+            ' time, and a skip-ahead result hands over to MoveForward. PyFillOK is
+            ' PayrollSequence.Close, which Fill returns when its dialog is cancelled, so the form
+            ' closes as MoveForward does.
             Select Case Fill()
                 Case PyFillOK : Me.Close()
                 Case PySkip : MoveBack()
@@ -291,6 +293,7 @@ Partial Public Class frmPyMod
         Dim li_Index As Integer
         Dim loLv As clsPyLv
 
+        If grdLv.Row(Row).Cell(3).Text = "" Then Exit Sub
         li_Index = CInt(grdLv.Row(Row).Cell(3).Text)
 
         For Each loLv In mo_Py.LvAL
@@ -810,8 +813,9 @@ Partial Public Class frmPyMod
                     lb_Hours = True
                     ' For hour-based earnings the smallest step is the hours worth one cent at
                     ' this rate. For example, at a rate of 20 this gives 0.01 / 20 = 0.0005 hours.
-                    ' Other earnings step by whole cents.
-                    ln_Original = CDec(0.01 / loInc.Rate)
+                    ' With no rate, no number of hours changes the net, so there is nothing to
+                    ' search for. Other earnings step by whole cents.
+                    If loInc.Rate = 0 Then ln_Requested = mo_Py.NetPay Else ln_Original = CDec(0.01 / loInc.Rate)
                 Case Else
                     lb_Hours = False
                     ln_Original = 0.01D
