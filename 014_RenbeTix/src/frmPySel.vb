@@ -178,6 +178,7 @@ Partial Public Class frmPySel
         moCommand = New OleDbCommand(msSql, go_Company.Connection)
         moReader = moCommand.ExecuteReader()
 
+        Try
         lstToBePaid.DisplayMember = "Display"
         Do While moReader.Read
 
@@ -187,7 +188,9 @@ Partial Public Class frmPySel
             lstToBePaid.Items.Add(New cListItem(msName, CStr(moReader("SSAN")), CStr(moReader("EmNumber")), miId, 0))
 
         Loop
+        Finally
         moReader.Close()
+        End Try
 
         msSql = "SELECT aPy.Id as IdPy, aEm.Id as IdEm, Prefix, LastName, FirstName, MiddleName, Suffix "
         ' The WHERE on aPy columns drops employees with no matching row, so only employees with a
@@ -200,6 +203,7 @@ Partial Public Class frmPySel
         moCommand = New OleDbCommand(msSql, go_Company.Connection)
         moReader = moCommand.ExecuteReader()
 
+        Try
         lstWithRecords.DisplayMember = "Display"
         ' An employee with a record for this pay date is taken out of the to-be-paid list and
         ' shown here instead.
@@ -223,7 +227,9 @@ Partial Public Class frmPySel
             lstWithRecords.Items.Add(New cListItem(msName, False, miId, miIdPy))
 
         Loop
+        Finally
         moReader.Close()
+        End Try
 
         ' The first employee still to be paid is preselected, or the first one with a record when
         ' everyone is paid.
