@@ -186,7 +186,15 @@ Public Class frmRcCmpMod
     Private Function Save() As Boolean
 
         ' *** Part 1 ***
-        mo_RcCmp.Calculation = CType(CType(cboCalculation.SelectedItem, cListItem).Id, cEnum.CmpCalculation)
+        If Not IsNumeric(txtRate.Text) Then
+            MessageBox.Show("Please enter a numeric " & lblRate.Text.TrimEnd(":"c).ToLower() & ".", Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtRate.Focus()
+            Return False
+        End If
+        ' With no calculation selected (a stored one not in the list), the stored one is kept.
+        If cboCalculation.SelectedItem IsNot Nothing Then
+            mo_RcCmp.Calculation = CType(CType(cboCalculation.SelectedItem, cListItem).Id, cEnum.CmpCalculation)
+        End If
         Select Case CType(mo_RcCmp.Calculation, cEnum.CmpCalculation)
             Case cEnum.CmpCalculation.HourlyRate, _
                  cEnum.CmpCalculation.PieceRate, _
