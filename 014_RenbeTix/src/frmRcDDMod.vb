@@ -108,6 +108,10 @@ Public Class frmRcDDMod
         ElseIf txtAccount.Text.Trim = "" Then
             erp.SetError(txtAccount, "Blank Account Number")
             MessageBox.Show("The account number cannot be left blank.", "Blank Account Number", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        ElseIf cboTransactionCode.SelectedItem Is Nothing Then
+            ' A new entry's code (Create) and any stored code outside the six listed are none the
+            ' deposit file can write, so one of the six must be picked.
+            MessageBox.Show("The transaction code cannot be left blank.", "Blank Transaction Code", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             mo_RcDD.BankACH = cboBankACH.Text
             mo_RcDD.Account = txtAccount.Text
