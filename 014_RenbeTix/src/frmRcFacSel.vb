@@ -186,35 +186,39 @@ Public Class frmRcFacSel
         Select Case me_Factor
             Case cEnumB.PayrollFactor.AddCompanyCompensation1099MISC
                 Dim lc_Cmp As New clsCoCmp(cEnum.Form1099Type.Form1099Misc) ' 1)
-                Dim lfrm_Edit As New frmCoCmpMod(lc_Cmp)
-                If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
-                    mi_IdSelected = lfrm_Edit.Id
-                    FillList()
-                End If
+                Using lfrm_Edit As New frmCoCmpMod(lc_Cmp)
+                    If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
+                        mi_IdSelected = lfrm_Edit.Id
+                        FillList()
+                    End If
+                End Using
 
             Case cEnumB.PayrollFactor.AddCompanyCompensation1099INT
                 Dim lc_Cmp As New clsCoCmp(cEnum.Form1099Type.Form1099Int) ' 4)
-                Dim lfrm_Edit As New frmCoCmpMod(lc_Cmp)
-                If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
-                    mi_IdSelected = lfrm_Edit.Id
-                    FillList()
-                End If
+                Using lfrm_Edit As New frmCoCmpMod(lc_Cmp)
+                    If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
+                        mi_IdSelected = lfrm_Edit.Id
+                        FillList()
+                    End If
+                End Using
 
             Case cEnumB.PayrollFactor.AddCompanyCompensation1099DIV
                 Dim lc_Cmp As New clsCoCmp(cEnum.Form1099Type.Form1099Div) ' 2)
-                Dim lfrm_Edit As New frmCoCmpMod(lc_Cmp)
-                If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
-                    mi_IdSelected = lfrm_Edit.Id
-                    FillList()
-                End If
+                Using lfrm_Edit As New frmCoCmpMod(lc_Cmp)
+                    If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
+                        mi_IdSelected = lfrm_Edit.Id
+                        FillList()
+                    End If
+                End Using
 
             Case cEnumB.PayrollFactor.AddCompanyCompensation1099R
                 Dim lc_Cmp As New clsCoCmp(cEnum.Form1099Type.Form1099R) ' 8)
-                Dim lfrm_Edit As New frmCoCmpMod(lc_Cmp)
-                If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
-                    mi_IdSelected = lfrm_Edit.Id
-                    FillList()
-                End If
+                Using lfrm_Edit As New frmCoCmpMod(lc_Cmp)
+                    If lfrm_Edit.ShowDialog(Me) = DialogResult.OK Then
+                        mi_IdSelected = lfrm_Edit.Id
+                        FillList()
+                    End If
+                End Using
 
             Case cEnumB.PayrollFactor.AddCompanyTax
                 Try
@@ -222,29 +226,33 @@ Public Class frmRcFacSel
                     ' deduction table stops creation. Any exception in this Try shows the same
                     ' list-full warning.
                     li_Next = cDbCompany.Find_NextIdCoTax(go_Company.Connection)
-                    Dim lc_Tax As New clsCoTax(cEnum.TaxDed.Tax)
-                    Dim lfrm_Modify As New frmCoTaxMod(lc_Tax)
+                Catch Exc As Exception
+                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End Try
+                Dim lc_Tax As New clsCoTax(cEnum.TaxDed.Tax)
+                Using lfrm_Modify As New frmCoTaxMod(lc_Tax)
                     If lfrm_Modify.ShowDialog(Me) = DialogResult.OK Then
                         mi_IdSelected = lfrm_Modify.Id
                         FillList()
                     End If
-                Catch Exc As Exception
-                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                End Try
+                End Using
 
 
             Case cEnumB.PayrollFactor.AddCompanyDeduction
                 Try
                     li_Next = cDbCompany.Find_NextIdCoTax(go_Company.Connection)
-                    Dim lc_Ded As New clsCoTax(cEnum.TaxDed.Deduction)
-                    Dim lfrm_Modify As New frmCoTaxMod(lc_Ded)
+                Catch Exc As Exception
+                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End Try
+                Dim lc_Ded As New clsCoTax(cEnum.TaxDed.Deduction)
+                Using lfrm_Modify As New frmCoTaxMod(lc_Ded)
                     If lfrm_Modify.ShowDialog(Me) = DialogResult.OK Then
                         mi_IdSelected = lfrm_Modify.Id
                         FillList()
                     End If
-                Catch Exc As Exception
-                    MessageBox.Show("You have entered the maximum number of taxes and deductions.  You must delete a tax or deduction before you can add any more.", "Tax and Deduction List Full", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                End Try
+                End Using
 
         End Select
 
