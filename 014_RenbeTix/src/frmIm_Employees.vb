@@ -140,10 +140,9 @@ Public Class frmIm_Employees
                 .FilterIndex = 0
                 .FileName = ls_File
                 .DefaultExt = "xml"
-                ' The dialog result is not checked, and the box receives whatever FileName holds
-                ' after the dialog closes.
-                .ShowDialog()
-                Me.txtFile.Text = .FileName
+                ' The box receives FileName only when the dialog closes with OK.
+                If .ShowDialog() = DialogResult.OK Then _
+                    Me.txtFile.Text = .FileName
             End With
         Catch
         Finally
@@ -481,8 +480,8 @@ Public Class frmIm_Employees
                             Else
                                 lo_DdNew.ListPosition = lo_DdNode.SelectSingleNode("ListPosition").InnerText
                             End If
-                            lo_DdNew.BankACH = lo_DdNode.SelectSingleNode("BankRoutingNumber").InnerText
-                            lo_DdNew.Account = lo_DdNode.SelectSingleNode("Account").InnerText
+                            lo_DdNew.BankACH = lo_DdNode.SelectSingleNode("BankRoutingNumber").InnerText.Trim
+                            lo_DdNew.Account = lo_DdNode.SelectSingleNode("Account").InnerText.Trim
                             ' Only "PERCENT", in any case, selects Percent. Anything else, or no
                             ' element, selects Balance.
                             If IsNothing(lo_DdNode.SelectSingleNode("Calculation")) Then
@@ -548,7 +547,7 @@ Public Class frmIm_Employees
                             Else
                                 lo_EdNew.ListPosition = lo_EdNode.SelectSingleNode("ListPosition").InnerText
                             End If
-                            lo_EdNew.Course = lo_EdNode.SelectSingleNode("Course").InnerText
+                            lo_EdNew.Course = lo_EdNode.SelectSingleNode("Course").InnerText.Trim
                             If Not IsNothing(lo_EdNode.SelectSingleNode("DateStart")) Then _
                                 lo_EdNew.DateStart = lo_EdNode.SelectSingleNode("DateStart").InnerText
                             If Not IsNothing(lo_EdNode.SelectSingleNode("DateComplete")) Then _
@@ -795,12 +794,12 @@ Public Class frmIm_Employees
                     Else
                         lo_Rc.FormType = Form1099Type.MISC
                     End If
-                    ' This runs for updates too. On a FEIN match it overwrites the stored SSN, and
-                    ' blanks it when the record's SSN element is missing or failed validation.
-                    lo_Rc.SSAN = ls_Id
-                    ' This writes the element's raw text, not the validated ls_Ein, so the text is
-                    ' stored whether or not it passed the check above.
-                    If Not IsNothing(lo_XmlRc.SelectSingleNode("FederalEIN")) Then _
+                    ' This runs for updates too. The stored SSN is replaced only when the record
+                    ' carries a valid SSN.
+                    If ls_Id <> "" Then _
+                        lo_Rc.SSAN = ls_Id
+                    ' The EIN is stored only when it passed the check above.
+                    If Not IsNothing(lo_XmlRc.SelectSingleNode("FederalEIN")) AndAlso Not lb_BadFein Then _
                         lo_Rc.FederalEIN = lo_XmlRc.SelectSingleNode("FederalEIN").InnerText
                     If Not IsNothing(lo_XmlRc.SelectSingleNode("Status")) Then
                         ls_Status = lo_XmlRc.SelectSingleNode("Status").InnerText.ToUpper
@@ -938,8 +937,8 @@ Public Class frmIm_Employees
                             Else
                                 lo_DdNew.ListPosition = lo_DdNode.SelectSingleNode("ListPosition").InnerText
                             End If
-                            lo_DdNew.BankACH = lo_DdNode.SelectSingleNode("BankRoutingNumber").InnerText
-                            lo_DdNew.Account = lo_DdNode.SelectSingleNode("Account").InnerText
+                            lo_DdNew.BankACH = lo_DdNode.SelectSingleNode("BankRoutingNumber").InnerText.Trim
+                            lo_DdNew.Account = lo_DdNode.SelectSingleNode("Account").InnerText.Trim
                             If IsNothing(lo_DdNode.SelectSingleNode("Calculation")) Then
                                 lo_DdNew.Calculation = cEnum.DDCalculation.Balance
                             ElseIf lo_DdNode.SelectSingleNode("Calculation").InnerText.ToUpper = "PERCENT" Then
