@@ -398,7 +398,7 @@ Partial Public Class clsRpTX_State_XX
                 ' first, HasMorePages is left as it was.
                 If lf_Y > go_RpController.PageBottom - 75 Then
                     If go_RpController.MeasurePages = False Then
-                        If go_RpController.PrintIndex > go_RpController.ToPage Then
+                        If go_RpController.PageNumber >= go_RpController.ToPage Then
                             PArgs.HasMorePages = False
                         Else
                             PArgs.HasMorePages = True

@@ -157,7 +157,7 @@ Private Shared Sub HI_UCB6_PrintWork(ByVal PArgs As Printing.PrintPageEventArgs,
     ' PageBottom.
     If lf_Y > go_RpController.PageBottom - 75 Then
       If go_RpController.MeasurePages = False Then
-        If go_RpController.PrintIndex > go_RpController.ToPage Then
+        If go_RpController.PageNumber >= go_RpController.ToPage Then
           PArgs.HasMorePages = False
           Exit While
         End If
@@ -549,7 +549,7 @@ Private Shared Sub MA_HIList_PrintWork(ByVal PArgs As Printing.PrintPageEventArg
 
     If lf_Y > go_RpController.PageBottom - 75 Then
       If go_RpController.MeasurePages = False Then
-        If go_RpController.PrintIndex > go_RpController.ToPage Then
+        If go_RpController.PageNumber >= go_RpController.ToPage Then
           PArgs.HasMorePages = False
           Exit While
         End If

@@ -362,7 +362,7 @@ Partial Public Class clsRpTX_State_XX
 			' 75-unit bottom margin. When the list runs out instead, the loop ends without setting
 			' HasMorePages.
 			If lf_LineYPos > go_RpController.PageBottom - 75 Then
-				If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.ToPage Then
+				If Not go_RpController.MeasurePages AndAlso go_RpController.PageNumber >= go_RpController.ToPage Then
 					PArgs.HasMorePages = False
 				Else
 					PArgs.HasMorePages = True
@@ -474,7 +474,7 @@ Partial Public Class clsRpTX_State_XX
                 go_RpController.PrintIndex += 1
 
                 If lf_LineYPos > go_RpController.PageBottom - 75 Then
-                    If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.ToPage Then
+                    If Not go_RpController.MeasurePages AndAlso go_RpController.PageNumber >= go_RpController.ToPage Then
                         PArgs.HasMorePages = False
                     Else
                         PArgs.HasMorePages = True
@@ -743,7 +743,7 @@ Partial Public Class clsRpTX_State_XX
 				go_RpController.PrintIndex += 1
 
 				If lf_LineYPos > go_RpController.PageBottom - 75 Then
-					If Not go_RpController.MeasurePages AndAlso go_RpController.PrintIndex > go_RpController.ToPage Then
+					If Not go_RpController.MeasurePages AndAlso go_RpController.PageNumber >= go_RpController.ToPage Then
 						PArgs.HasMorePages = False
 					Else
 						PArgs.HasMorePages = True
