@@ -390,8 +390,8 @@ Public Class frmMM1099Process
 
                         ll_Available = AvailableRecordSpace(ls_FileName.Substring(0, 2))
                         If ll_Available = 0 Then
-                            ' Leaving here also skips reopening li_Co below. The last company
-                            ' opened in the loop stays open.
+                            ' The run has not left the current company yet, so there is none
+                            ' to reopen.
                             Exit Sub
                         End If
 
@@ -722,6 +722,12 @@ Public Class frmMM1099Process
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
             Finally
+                ' Closing an already closed writer has no further effect.
+                If lsw_File IsNot Nothing Then lsw_File.Close()
+                ' Returns to the remembered company if the run stopped in another one.
+                If li_Co <> 0 AndAlso go_Company.Id <> li_Co Then
+                    clsCMain.OpenCompany(cEnumB.OpenCoCaller.MMProcessDone, li_Co, "")
+                End If
                 fMain.ProgressEnd()
 
                 'Change the mouse pointer back.
