@@ -399,8 +399,9 @@ Exit_Notes:
             ls_Value = ao_Converter.OLD_CommonFolder & "\" & ls_Value
             lc_stream = New System.IO.FileStream(ls_Value, IO.FileMode.Open, IO.FileAccess.Read)
             lo_image = Drawing.Image.FromFile(ls_Value)
+            lo_image.Dispose()
 
-            ReDim lr_bytes(lc_stream.Length)
+            ReDim lr_bytes(lc_stream.Length - 1)
             lc_stream.Read(lr_bytes, 0, lc_stream.Length)
             lc_stream.Close()
             lc_stream = Nothing
