@@ -102,7 +102,7 @@ Partial Public Class frmDDProcess
 				If me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckAct Then ls = "200" Else ls = "220"
 				lo_SB.Insert(1, ls)
 				'-- (5-20) Company name
-				lo_SB.Insert(4, go_Company.Name.ToUpper())
+				lo_SB.Insert(4, go_Company.Name.ToUpper().PadRight(16).Substring(0, 16))
 
 				'-- (21-40) Company dis. data and random company ACH
 				If mb_Intercept Then lo_SB.Insert(20, "PAYROLL" & New String(CChar(" "), 13))
@@ -227,7 +227,7 @@ Partial Public Class frmDDProcess
 							End If
 							'-- (54-75) Individual name
 							ls = Support.cGen.FormatName(Support.cEnum.FormatName.LastFmlnName, CStr(.Item("FirstName")), CStr(.Item("MiddleName")), CStr(.Item("LastName")), "", "")
-							lo_SB.Insert(54, ls.ToUpper())
+							lo_SB.Insert(54, ls.ToUpper().PadRight(22).Substring(0, 22))
 							lo_SB.Insert(76, "  ")
 							'-- (78-78) Discretionary Data
 							lo_SB.Insert(78, "0")
@@ -309,7 +309,7 @@ Partial Public Class frmDDProcess
 							ls = go_Company.GetSetting("Federal", "EIN", "")
 							lo_SB.Insert(39, Support.cGen.FilterString(ls, "-"))
 							'-- (54-75) Individual name
-							lo_SB.Insert(54, go_Company.Name.ToUpper())
+							lo_SB.Insert(54, go_Company.Name.ToUpper().PadRight(22).Substring(0, 22))
 							lo_SB.Insert(76, "  ")
 							'-- (78-78) Discretionary Data
 							lo_SB.Insert(78, "0")
