@@ -70,6 +70,7 @@ Public Class frmRcFind
 			lcmd_Query.Parameters.AddWithValue("@p" & li_Param, ls_SearchFor)
 		Next
 		lo_Reader = lcmd_Query.ExecuteReader
+		Try
 
 
 		'
@@ -114,7 +115,9 @@ Public Class frmRcFind
 
 			lsv.Items.Add(lli_Item)
 		Loop
-		lo_Reader.Close()
+		Finally
+			lo_Reader.Close()
+		End Try
 
 
 		'
