@@ -463,8 +463,10 @@ Partial Public Class frmPyMod
       mo_Py.Weeks = 0
     End If
 
-    ' This requires cboDp to have a selected cListItem.
-    mo_Py.IdDp = CType(cboDp.SelectedItem, cListItem).Id
+    ' With no department selected, the pay keeps its own.
+    If cboDp.SelectedItem IsNot Nothing Then
+      mo_Py.IdDp = CType(cboDp.SelectedItem, cListItem).Id
+    End If
 
     ' Each remaining check can only clear lb_A, so every applicable prompt is still shown after
     ' an earlier No.
