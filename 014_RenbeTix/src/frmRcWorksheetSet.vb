@@ -399,7 +399,10 @@ Public Class frmRcWorksheetSet
         ' of another box. Setting it to eActive here is what makes it show again.
         lo_Item.Status = cEnum.Status.eActive
         lo_Item.RpIdentifier = go_RpController.Identifier
-        go_RpController.RpItemAL.Add(lo_Item)
+        ' An item moved from another box is already in RpItemAL.
+        If Not go_RpController.RpItemAL.Contains(lo_Item) Then
+            go_RpController.RpItemAL.Add(lo_Item)
+        End If
 
         FillDropBoxes()
 
@@ -408,8 +411,12 @@ Public Class frmRcWorksheetSet
     Private Sub DragBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp1.DragEnter, drp2.DragEnter, drp3.DragEnter, drp4.DragEnter, drp5.DragEnter, drp6.DragEnter, drp7.DragEnter, drp8.DragEnter, drp9.DragEnter, drp10.DragEnter, drp11.DragEnter, drp0.DragEnter
 
         ' WinForms raises DragEnter only on boxes whose AllowDrop was set by SetDropBoxes. Greyed
-        ' boxes therefore never accept a drop.
-        e.Effect = DragDropEffects.Copy
+        ' boxes therefore never accept a drop, and only report items are accepted.
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
 
     End Sub
 
@@ -429,6 +436,7 @@ Public Class frmRcWorksheetSet
                 Exit For
             End If
         Next
+        If lo_Item Is Nothing OrElse lo_Item.Index <> lo_DataBox.RpItem.Index Then Exit Sub
         lo_DataBox.RpItem = New clsRpItem
         ' Drag drop
         lo_Dta = New DataObject(RpItemFormat.Name, lo_Item)
@@ -553,9 +561,9 @@ Public Class frmRcWorksheetSet
 
         Dim lb_BadLocationFlag As Boolean = False
         For Each lo_Item As clsRpItem In go_RpController.RpItemAL
-            ' Every entry is checked, whatever its Status. With 8 columns, ColNumber 7 is the last
-            ' allowed position.
-            If lo_Item.ColNumber > CInt(nudColumns.Value) - 1 Then
+            ' Only active entries are checked. With 8 columns, ColNumber 7 is the last allowed
+            ' position.
+            If lo_Item.Status = cEnum.Status.eActive AndAlso lo_Item.ColNumber > CInt(nudColumns.Value) - 1 Then
                 lb_BadLocationFlag = True
                 Exit For
             End If
@@ -589,11 +597,10 @@ Public Class frmRcWorksheetSet
 
     Private Sub lnkLayout_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkLayout.LinkClicked
 
-        ' This replaces the shared go_RpController with a fresh worksheet controller. Changes made
-        ' in this dialog before the link was clicked stay with the old controller, and OK or Clear
-        ' afterwards act on the new one.
-        go_RpController = New clsRpController(cEnumR.RpIdentifier.eRcWorksheet, "**", 0, Nothing)
-        Dim lo_Form As New frmRpLayout(go_RpController, True)
+        ' The layout form gets its own controller. The shared go_RpController loaded in Load is
+        ' left as it is for OK, Clear and the drop handlers here.
+        Dim lo_RpController As New clsRpController(cEnumR.RpIdentifier.eRcWorksheet, "**", 0, Nothing)
+        Dim lo_Form As New frmRpLayout(lo_RpController, True)
         lo_Form.ShowDialog()
 
     End Sub
