@@ -597,6 +597,7 @@ Partial Public Class frmCoMod
 
         ' Save the email from address setting.
         go_Company.SaveSetting("Settings", "Email From Address", txtSettingsEmail.Text)
+        mb_DirtySettings = False
     End Sub
 #End Region
 
