@@ -2659,4 +2659,110 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub PrintChecksSummaryEmailWithABlankCheckNumberOnlyWarns()
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      EnterPayrollForTwo()
+      ' Activities > Print Checks, closed and opened again: the closed window let go of its report.
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      OpenForm(Of RenbeTix.frmCkSel)().Close()
+      Application.DoEvents()
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActCk)
+      Dim lo_Sel As RenbeTix.frmCkSel = OpenForm(Of RenbeTix.frmCkSel)()
+      Assert.Equal(2, lo_Sel.lsv.Items.Count)
+      For Each lo_Item As ListViewItem In lo_Sel.lsv.Items
+        lo_Item.Selected = True
+      Next
+      ' The next check number is cleared: Summary E-mail refuses it and sends nothing.
+      lo_Sel.txtNumber.Text = ""
+      lo_Sel.btnSummaryEmail.PerformClick()
+      Application.DoEvents()
+      Assert.Equal({"Invalid Check Number: You must enter a valid number in the 'Next Check No:' field."}, lo_Watch.Messages.ToArray())
+      Assert.True(lo_Sel.Visible)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A tax deposit paid by direct deposit whose deposit type sends an addenda record: the batch
+  ''' control and the file control count the entry, its addenda record and the offset debit, and
+  ''' the batch header keeps the company name to its 16 characters.
+  ''' </summary>
+  <Fact>
+  Public Sub TaxDepositWithAddendaIsCountedInTheBatchAndFileControls()
+    StartWithCompany("Juniper Landscaping")
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS")
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataDpo)
+      Dim lo_PmtSel As RenbeTix.frmPmtSel = OpenForm(Of RenbeTix.frmPmtSel)()
+      Dim lo_Type As New RenbeTix.frmPmtTypeSel(lo_PmtSel)
+      lo_Type.Show()
+      Application.DoEvents()
+      lo_Type.lst.SelectedIndex = lo_Type.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Form 941 Taxes")
+      Dim lo_DpoMod As New RenbeTix.frmCoDpoMod(New clsCoDpo(CType(lo_Type.lst.SelectedItem, cListItem).Id))
+      lo_DpoMod.Show()
+      Application.DoEvents()
+      lo_DpoMod.chkInclude.Checked = True
+      lo_DpoMod.cboBankACH.Text = "044000037"
+      lo_DpoMod.txtAccount.Text = "99001122"
+      lo_DpoMod.txtIdNumber.Text = "31-1234567"
+      lo_DpoMod.cboTransactionCode.SelectedIndex = 0
+      lo_DpoMod.chkAddenda.Checked = True
+      lo_DpoMod.txtAddenda.Text = "FORM 941 DEPOSIT"
+      lo_DpoMod.btnOK.PerformClick()
+      Application.DoEvents()
+      lo_DpoMod.Close()
+
+      lo_Type.btnOK.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPmtMod = OpenForm(Of RenbeTix.frmPmtMod)()
+      lo_Mod.grd.Row(0).Cell(1).Text = "250.75"
+      Invoke(lo_Mod, "grd_EditComplete", 0, 1)
+      lo_Mod.btnOK.PerformClick()
+      Application.DoEvents()
+
+      Dim la_Lines As String() = ProcessDirectDeposit(ls_File)
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal("1", la_Lines.Single(Function(l) l.StartsWith("622")).Substring(78, 1))
+      Assert.Equal("FORM 941 DEPOSIT", la_Lines.Single(Function(l) l.StartsWith("705")).Substring(3, 80).Trim())
+      Assert.Equal("JUNIPER LANDSCAP".PadRight(36), la_Lines.Single(Function(l) l.StartsWith("5")).Substring(4, 36))
+      ' 622 entry + 705 addenda + 627 offset.
+      Assert.Equal("000003", la_Lines.Single(Function(l) l.StartsWith("8")).Substring(4, 6))
+      Assert.Equal("00000003", la_Lines.First(Function(l) l.StartsWith("9")).Substring(13, 8))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Enter Payroll's gross-up on an hourly wage with no rate: no number of hours changes the net,
+  ''' so the pay is left as it is.
+  ''' </summary>
+  <Fact>
+  Public Sub GrossUpOnAnHourlyWageWithNoRateLeavesThePayAsItIs()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 0D)
+    Using lo_Watch As New DialogWatch
+      MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuActDataPay)
+      Dim lo_Sel As RenbeTix.frmPySel = OpenForm(Of RenbeTix.frmPySel)()
+      lo_Sel.dtpPayDate.Value = md_PayDate
+      Invoke(lo_Sel, "Fill")
+      lo_Sel.lstToBePaid.SetSelected(0, True)
+      lo_Sel.btnEnterData.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmPyMod = OpenForm(Of RenbeTix.frmPyMod)()
+      Dim lo_Py As clsPy = DirectCast(Field(lo_Mod, "mo_Py"), clsPy)
+      Dim lc_Net As Decimal = lo_Py.NetPay
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmPyModGrossUp)(
+        Sub(f)
+          f.cboInc.SelectedIndex = f.cboInc.Items.Cast(Of clsPyInc)().ToList().FindIndex(Function(i) i.Anchor = cEnum.IncAnchor.RegularWages)
+          f.txtNet.Text = "500.00"
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      Invoke(lo_Mod, "lnkGrossUp_LinkClicked", lo_Mod.lnkGrossUp, Nothing)
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+      Assert.Equal(lc_Net, lo_Py.NetPay)
+    End Using
+  End Sub
+
 End Class

@@ -1768,4 +1768,73 @@ Public Class ExportImportTests
     Assert.Contains(File.ReadAllLines(ls_File), Function(l) l.Contains("06/30/2006" & Space(15) & "0000615.51"))
   End Sub
 
+  ''' <summary>
+  ''' Universal Export, with Department added in its Setup and its wages listed for the one-job
+  ''' dialog (as Setup's Detail Options saves "OneJobPy"): the department picked for the wages in
+  ''' that dialog, Shipping, is the one it shows when it opens again.
+  ''' Fails on main: frmExAccountSetupOneJob_CMi saved the per-item key only for Expand_User, so for
+  ''' Universal Export the pick is lost and the dialog reopens on the first department.
+  ''' </summary>
+  <Fact>
+  Public Sub UniversalExportsOneJobDialogKeepsTheDepartmentPickedForAnItem()
+    UtilitiesMenuTests.PaidCompany("Rowan Quay Supply")
+    PayInShipping()
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Shown As String = ""
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmExSetup(cEnumB.ExIdentifier.Expand)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.lstAvailable.SelectedItem = lo_Setup.lstAvailable.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Department")
+      lo_Setup.btnAdd.PerformClick()
+      CheckTests.WhenShown(Of RenbeTix.frmExAccountSetup_CMi)(Sub(a)
+        Dim lo_Row As ListViewItem = a.lsv.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(3).Text = "Regular Hourly Wages")
+        Call New N06S.clsEx(cEnumB.ExIdentifier.Expand).SaveSetting("OneJobPy", lo_Row.SubItems(1).Text & "," & lo_Row.SubItems(2).Text & ":")
+        lo_Row.Selected = True
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                        d.cboUseJob.SelectedItem = d.cboUseJob.Items.Cast(Of cListItem)().Single(Function(i) i.Display = "Shipping")
+                                                                        d.txtAccount.Text = "5100"
+                                                                        d.btnOK.PerformClick()
+                                                                      End Sub, lo_Failures)
+        a.btnAccounts.PerformClick()
+        CheckTests.WhenShown(Of RenbeTix.frmExAccountSetupOneJob_CMi)(Sub(d)
+                                                                        ls_Shown = CType(d.cboUseJob.SelectedItem, cListItem).Display
+                                                                        d.btnCancel.PerformClick()
+                                                                      End Sub, lo_Failures)
+        a.btnAccounts.PerformClick()
+        a.btnClose.PerformClick()
+      End Sub, lo_Failures)
+      lo_Setup.btnPy.PerformClick()
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Empty(lo_Failures)
+    Assert.Equal("Shipping", ls_Shown)
+  End Sub
+
+  ''' <summary>
+  ''' Universal Export's Form 1099 File Format Setup, opened on two columns, Federal Identification
+  ''' Number then Form Type (as it saves them, "IdItem:width"), keeps both when OK is pressed.
+  ''' Fails on main: the Form Type column was rebuilt with the FEIN's item 116, so OK saved
+  ''' "116:0" twice and the export writes the FEIN in the Form Type column.
+  ''' </summary>
+  <Fact>
+  Public Sub UniversalExportsForm1099FileFormatKeepsItsFormTypeColumn()
+    UtilitiesMenuTests.NewCompany("Rowan Gate Press")
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Expand)
+    lo_Ex.SaveSetting("Header CounterPa", "1")
+    lo_Ex.SaveSetting("Header ItemPa0", "116:0")
+    lo_Ex.SaveSetting("Header ItemPa1", "117:0")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Format As New RenbeTix.frmExFileFormat_Expand(cEnumB.ExCategory.Form1099, lo_Ex, System.Drawing.Point.Empty)
+      lo_Format.Show()
+      Application.DoEvents()
+      lo_Format.btnOK.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Assert.Equal({"116:0", "117:0"}, {lo_Ex.GetSetting("Header ItemPa0", ""), lo_Ex.GetSetting("Header ItemPa1", "")})
+  End Sub
+
 End Class

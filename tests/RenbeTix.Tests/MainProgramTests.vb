@@ -609,4 +609,30 @@ Public Class MainProgramTests
     Assert.Equal(" About RenbeTix Payroll Plus 2006", ls_Title)
   End Sub
 
+  <Fact>
+  Public Sub PasswordOptionsSetASystemPasswordBeforeAnyCompanyIsMade()
+    SetupMenuTests.CloseWindows()
+    StartMain()
+    Assert.Equal(0, RenbeTix.modMain.go_Program.GetCompanyCount())
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmMainPasswordOption)(
+        Sub(f)
+          f.rdoPassword.Checked = True
+          f.chkPasswordSystem.Checked = True
+          CheckTests.WhenShown(Of RenbeTix.frmMainPasswordNew)(
+            Sub(n)
+              n.txtPassword.Text = "Tulip"
+              n.txtVerify.Text = "tulip"
+              n.btnOK.PerformClick()
+            End Sub, lo_Failures)
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      ClickMenu(RenbeTix.modMain.fMain.mnuPasswordOption)
+      Assert.Empty(lo_Failures)
+    End Using
+    Assert.Equal(CStr(CInt(cEnumB.PasswordOption.Password)), RenbeTix.modMain.go_Program.GetSetting("Program", "Authorization", ""))
+    Assert.True(CBool(RenbeTix.modMain.go_Program.GetSetting("Program", "System Password", "False")))
+  End Sub
+
 End Class

@@ -1673,4 +1673,85 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aRcTax INNER JOIN aCoTax ON aRcTax.IdCoTax = aCoTax.Id WHERE aCoTax.Title = 'County Levy'")))
   End Sub
 
+  <Fact>
+  Public Sub CheckingAccountFormWarnsOfABlankNextCheckNumberAndSavesNothing()
+    StartWithCompany("Sorrel Creek Grain")
+    Using lo_Watch As New DialogWatch
+      ' Setup > Company > Checking Account List, Add: with the next check number cleared, OK warns
+      ' and keeps the form open; Cancel then leaves without saving (No to the save question).
+      lo_Watch.Answer = DialogResult.No
+      RenbeTix.modMain.fMain.mnuSetupCkAct.PerformClick()
+      Application.DoEvents()
+      Dim lo_List As RenbeTix.frmCoFacSel = RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoCkAct)
+      Dim li_Count As Integer = lo_List.lst.Items.Count
+      Using lo_On As New OnForm(Of RenbeTix.frmCkActMod)(Sub(f)
+                                                           f.txtTitle.Text = "Grain Elevator Account"
+                                                           f.txtNextNumber.Text = ""
+                                                           f.btnOK.PerformClick()
+                                                           Assert.True(f.Visible)
+                                                           f.btnCancel.PerformClick()
+                                                         End Sub)
+        lo_List.btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "CkAct: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.Contains("Invalid Next Number: The next check number must be a number.", lo_Watch.Messages)
+      Assert.Equal(li_Count, lo_List.lst.Items.Count)
+      Assert.Equal(0, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aCkAct WHERE Title = 'Grain Elevator Account'")))
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub CompanySetupAsksToSaveAChangeMadeOnlyOnTheSettingsPage()
+    StartWithCompany("Sycamore Ridge Press")
+    Using lo_Watch As New DialogWatch
+      ' A first visit gives the company the state its Save needs.
+      RenbeTix.modMain.fMain.mnuSetupCoSetup.PerformClick()
+      Application.DoEvents()
+      Dim lo_Form As RenbeTix.frmCoMod = RenbeTix.frmCoMod.DefInstance
+      lo_Form.tbs.SelectedTab = lo_Form.tabAddress
+      Application.DoEvents()
+      lo_Form.usrAddressState.Text = "VT"
+      lo_Form.txtAddressPostalCode.Text = "05602"
+      lo_Form.tbs.SelectedTab = lo_Form.tabFederal
+      Application.DoEvents()
+      lo_Form.txtFederalEIN.Text = "03-1234567"
+      lo_Form.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+
+      ' Only the Backup box is changed, then Cancel; Yes to the save prompt.
+      RenbeTix.modMain.fMain.mnuSetupCoSetup.PerformClick()
+      Application.DoEvents()
+      Dim lo_Again As RenbeTix.frmCoMod = RenbeTix.frmCoMod.DefInstance
+      lo_Again.tbs.SelectedTab = lo_Again.tabFederal
+      lo_Again.tbs.SelectedTab = lo_Again.tabSettings
+      Application.DoEvents()
+      Dim lb_Backup As Boolean = Not lo_Again.chkSettingsBackup.Checked
+      lo_Again.chkSettingsBackup.Checked = lb_Backup
+      lo_Watch.Answer = DialogResult.Yes
+      lo_Again.btnCancel.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("Do you want to save the changes?"))
+      Assert.False(lo_Again.Visible)
+      Assert.Equal(CStr(lb_Backup), RenbeTix.modMain.go_Company.GetSetting("Settings", "Backup", ""))
+    End Using
+  End Sub
+
+  <Fact>
+  Public Sub EmployeeSettingsProposeTheNumberAfterTheHighestEmployeeNumber()
+    StartWithCompany("Wren Hollow Creamery")
+    ActivitiesMenuTests.NewHourlyEmployee("9", "Alvarez", 15D)
+    ActivitiesMenuTests.NewHourlyEmployee("10", "Brennan", 15D)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetupEmSettings.PerformClick()
+      Application.DoEvents()
+      Dim lo_Settings As RenbeTix.frmEmSettings = RenbeTix.frmEmSettings.DefInstance
+      Assert.True(lo_Settings.Visible)
+      Assert.Equal("11", lo_Settings.txtAutoIncrement.Text)
+      lo_Settings.btnCancel.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class

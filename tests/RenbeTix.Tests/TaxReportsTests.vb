@@ -2150,4 +2150,76 @@ Public Class TaxReportsTests
     Assert.Equal(2, lo_Rp.TotalPages)
   End Sub
 
+  ''' <summary>
+  ''' South Dakota's UID-21 with 11 employees: the form holds 10 wage rows on page 1, so the
+  ''' eleventh employee is on page 2 and the report counts two pages.
+  ''' </summary>
+  <Fact>
+  Public Sub SouthDakotaUID21WithElevenEmployeesHasTwoPages()
+    StartWithCompany("Black Hills Tannery")
+    AddStateUI("SD", "South Dakota")
+    For li_Em As Integer = 1 To 11
+      PayEmployee(CStr(100 + li_Em), "Worker" & li_Em, "123-45-" & CStr(6700 + li_Em), 15D, New Date() {#1/13/2006#}, "SD UI")
+    Next
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_SD_UID21)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+
+    ' 11 employees and the total row; the page count the form printer and the print loop use.
+    Assert.Equal(12, ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_State_XX), "mo_RpWageAL").Count)
+    Dim lo_Data As Object = ReportField(Of Object)(GetType(RenbeTix.clsRpTX_State_XX), "mu_RpData")
+    Assert.Equal(2, FieldOf(Of Integer)(lo_Data, "TotalPages"))
+  End Sub
+
+  <Fact>
+  Public Sub TheMissouriWageFileOnAFolderThatIsNotThereSaysTheDriveIsNotReady()
+    StartWithCompany("Riverbend Mercantile")
+    AddStateUI("MO", "Missouri")
+    PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#, #2/10/2006#}, "MO UI")
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_MO_MODES47, "MO", 0, Nothing)
+      RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+      RenbeTix.modMain.go_RpController.Process()
+      Application.DoEvents()
+    End Using
+    Assert.Empty(lo_Failures)
+
+    RenbeTix.modMain.go_RpController.MagMedia()
+    Application.DoEvents()
+    Dim lo_MMSel As RenbeTix.frmMMSel = Application.OpenForms.OfType(Of RenbeTix.frmMMSel)().Single()
+    lo_MMSel.rdoOne.Checked = True
+    lo_MMSel.btnOK.PerformClick()
+    Application.DoEvents()
+    Dim lo_Process As RenbeTix.frmMMProcess = Application.OpenForms.OfType(Of RenbeTix.frmMMProcess)().Single()
+    ' A folder that is not there, as a drive with no disk in it.
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    lo_Process.cboDisk.SelectedIndex = lo_Process.cboDisk.Items.Add(ls_Folder)
+    Using lo_Watch As New DialogWatch
+      lo_Process.btnCreate.PerformClick()
+      Application.DoEvents()
+      Assert.Equal(1, lo_Watch.Messages.Count)
+      Assert.StartsWith("Drive Not Ready: The file could not be opened.", lo_Watch.Messages(0))
+    End Using
+    Assert.False(File.Exists(ls_Folder & "UIWAGE.TXT"))
+  End Sub
+
 End Class
