@@ -600,17 +600,10 @@ Public Class frmCoIncMod
 		Do While lo_Rd.Read
 			liIdDed = CType (lo_Rd ("Id"), Integer)
 			liIdHook = CType (lo_Rd ("IdHook"), Integer)
-			If Not (loPri (liIdDed).PriStatus Or loPri (liIdDed).SecStatus Or loPri (liIdDed).AddStatus) Then
-				loPri (liIdDed).IdPri = 0
-				loPri (liIdDed).PriStatus = False
-				loPri (liIdDed).IdAdd = 0
-				loPri (liIdDed).AddStatus = False
-				loPri (liIdDed).IdSec = 0
-				loPri (liIdDed).SecStatus = False
-			End If
 			' Paired rows form a primary and a secondary under one hook. The row whose Id equals
 			' its IdHook is the primary, and the other is the secondary. An unpaired row with a
-			' different IdHook is an add-on to that hook.
+			' different IdHook is an add-on to that hook. The table starts empty, so a slot filled by
+			' an earlier row is kept.
 			If CType (lo_Rd ("IsPaired"), Boolean) Then
 				If liIdDed = liIdHook Then
 					loPri (liIdHook).IdPri = liIdDed

@@ -594,22 +594,10 @@ Partial Public Class frmEmMod
       l_Id = CType(l_r_Reader("Id"), Integer)
       l_Hook = CType(l_r_Reader("IdHook"), Integer)
 
-      'Initialize this CoDed
-      If l_r_CoDedStatus(l_Id).IdPri = 0 AndAlso _
-         l_r_CoDedStatus(l_Id).IdAdd = 0 AndAlso _
-         l_r_CoDedStatus(l_Id).IdSec = 0 Then
-      l_r_CoDedStatus(l_Id).IdPri = 0
-      l_r_CoDedStatus(l_Id).PriStatus = False
-      l_r_CoDedStatus(l_Id).IdAdd = 0
-      l_r_CoDedStatus(l_Id).AddStatus = False
-      l_r_CoDedStatus(l_Id).IdSec = 0
-      l_r_CoDedStatus(l_Id).SecStatus = False
-      End If
-
       ' Each row fills the slot of its Hook. A paired row whose Id equals its Hook is the primary,
       ' a paired row with another Hook is the secondary, and an unpaired row with another Hook is
-      ' the additional one. An unpaired row whose Id equals its Hook fills no slot. A slot is reset
-      ' above only while it is still empty, so a pairing read earlier is kept.
+      ' the additional one. An unpaired row whose Id equals its Hook fills no slot. The table starts
+      ' empty, so a pairing read earlier is kept.
       If CType(l_r_Reader("IsPaired"), Boolean) Then
 
         'If this Id is the same as its Hook Then This is Primary
