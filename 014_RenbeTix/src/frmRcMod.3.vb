@@ -504,6 +504,7 @@ Partial Public Class frmRcMod
         If myFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             mb_DirtyAddress = True
         End If
+        myFrm.Dispose()
         myFrm = Nothing
     End Sub
 
