@@ -70,10 +70,11 @@ Partial Public Class frmRcMod
     Else
       lblStatusStateFiling.Visible = False
       cboStatusStateFiling.Visible = False
+      cboStatusStateFiling.Items.Clear()
       cboStatusStateFiling.Items.Add("None")
       ' With no filing status, each exemption row moves up one slot into the space it leaves.
-      lblStatusExemptionsB.Location = lblStatusExemptionsA.Location
-      txtStatusExemptionsB.Location = txtStatusExemptionsA.Location
+      lblStatusExemptionsB.Location = New System.Drawing.Point(lblStatusStateFiling.Location.X, lblStatusStateFiling.Location.Y + 32)
+      txtStatusExemptionsB.Location = New System.Drawing.Point(cboStatusStateFiling.Location.X, cboStatusStateFiling.Location.Y + 32)
       lblStatusExemptionsA.Location = lblStatusStateFiling.Location
       txtStatusExemptionsA.Location = cboStatusStateFiling.Location
     End If
@@ -183,6 +184,7 @@ Partial Public Class frmRcMod
     If mb_DirtyName Then SaveName()
     Dim loc_Index As Integer
     ' A row must be selected. Its first column is the Index that FillDirectDeposit gave the entry.
+    If lsvDD.SelectedItems.Count = 0 Then Exit Sub
     loc_Index = CInt(lsvDD.SelectedItems(0).SubItems(0).Text)
     Dim loc_Rc As clsRcDD
     For Each loc_Rc In mo_Rc.DDAL
@@ -293,6 +295,7 @@ Partial Public Class frmRcMod
   End Sub
   Private Sub btnDDDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDDDelete.Click
     Dim loc_Index As Integer
+    If lsvDD.SelectedItems.Count = 0 Then Exit Sub
     loc_Index = CInt(lsvDD.SelectedItems(0).SubItems(0).Text)
     Dim loc_Rc As clsRcDD
     For Each loc_Rc In mo_Rc.DDAL
@@ -437,6 +440,7 @@ Partial Public Class frmRcMod
         loc_frmRcFacSel = New frmRcFacSel(PayrollFactor.RcCompensationDiv, mo_Rc.FormType)
     End Select
     Dim loc_New As Boolean
+    Dim loc_Added As Boolean
     Dim loc_Item As cListItem
     Dim loc_Cmp As clsRcCmp
     Dim loc_RcCmp As clsRcCmp
@@ -460,6 +464,7 @@ Partial Public Class frmRcMod
         If loc_New Then
           mi_IdSelected = loc_Item.Id
           mo_Rc.CmpAL.Add(loc_RcCmp)
+          loc_Added = True
           mo_Rc.CmpAL.Sort()
           mb_DirtyCompensations = True
         End If
@@ -482,7 +487,7 @@ Partial Public Class frmRcMod
           Next loc_Row
         End If
       Next loc_Item
-      If loc_New Then
+      If loc_Added Then
         mb_FilledCompensations = False
         RefillCompensations()
       End If
@@ -522,6 +527,7 @@ Partial Public Class frmRcMod
     Dim loc_Title As String
 
     ' At least one row must be selected. With one row, its title is shown in the delete dialog.
+    If lsvCmp.SelectedItems.Count = 0 Then Exit Sub
     If lsvCmp.SelectedItems.Count > 1 Then
       loc_Title = "Multiple Compensations"
       loc_Multiple = True
@@ -569,6 +575,7 @@ Partial Public Class frmRcMod
     Dim loc_Adapter As OleDbDataAdapter
     Dim loc_frmRcFacSel As New frmRcFacSel(PayrollFactor.RcTax, mo_Rc.FormType)
     Dim loc_New As Boolean
+    Dim loc_Added As Boolean
     Dim loc_Item As cListItem
     Dim loc_Tax As clsRcTax
     Dim loc_RcTax As clsRcTax
@@ -590,6 +597,7 @@ Partial Public Class frmRcMod
         If loc_New Then
           mi_IdSelected = loc_Item.Id
           mo_Rc.TaxAL.Add(loc_RcTax)
+          loc_Added = True
           mo_Rc.TaxAL.Sort()
           mb_DirtyTaxes = True
         End If
@@ -611,7 +619,7 @@ Partial Public Class frmRcMod
           Next loc_Row
         End If
       Next loc_Item
-      If loc_New Then
+      If loc_Added Then
         mb_FilledTaxes = False
         RefillTaxes()
       End If
