@@ -433,7 +433,7 @@ Partial Public Class frmRcMod
         '
         'btnAddressAdvanced
         '
-        Me.btnAddressAdvanced.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAddressAdvanced.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAddressAdvanced.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnAddressAdvanced.Location = New System.Drawing.Point(396, 154)
         Me.btnAddressAdvanced.Name = "btnAddressAdvanced"
