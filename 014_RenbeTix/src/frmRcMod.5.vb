@@ -37,7 +37,7 @@ Partial Public Class frmRcMod
 
 		Dim lo_RcTax As clsRcTax
 		For Each lo_RcTax In mo_Rc.TaxAL
-			If lo_RcTax.IdCoTax = li_IdCoTax Then
+			If lo_RcTax.IdCoTax = li_IdCoTax AndAlso lo_RcTax.Status = cEnum.Status.Enabled Then
 				mi_IdSelected = li_IdCoTax
 
 				Exit For
@@ -62,6 +62,8 @@ Partial Public Class frmRcMod
 
 	Private Sub btnTaxDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTaxDelete.Click
 		If mb_DirtyName Then SaveName()
+
+		If Me.lsvTax.SelectedItems.Count = 0 Then Exit Sub
 
 		Dim liv_Selected As ListViewItem
 		Dim ls_Title As String
@@ -135,6 +137,7 @@ Partial Public Class frmRcMod
 		Dim lfrm_Sel As New frmRcFacSel(cEnumB.PayrollFactor.CoDed, mo_Rc.FormType)
 		If lfrm_Sel.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 			Dim lb_Add As Boolean
+			Dim lb_Added As Boolean
 
 			Dim lo_ListItem As cListItem
 			For Each lo_ListItem In lfrm_Sel.lst.SelectedItems
@@ -162,6 +165,7 @@ Partial Public Class frmRcMod
 					' TaxAL is re-sorted after each add so the refilled lists stay in its order.
 					mo_Rc.TaxAL.Sort()
 					mb_DirtyTaxes = True
+					lb_Added = True
 				End If
 
 				If lfrm_Sel.rdoAll.Checked Then
@@ -189,7 +193,7 @@ Partial Public Class frmRcMod
 				End If
 			Next
 
-			If lb_Add Then
+			If lb_Added Then
 				' Deductions live in the same TaxAL as taxes, so the taxes tab is marked unfilled
 				' and refills when it is next opened.
 				mb_FilledTaxes = False
@@ -212,7 +216,7 @@ Partial Public Class frmRcMod
 
 		Dim lo_RcTax As clsRcTax
 		For Each lo_RcTax In mo_Rc.TaxAL
-			If lo_RcTax.IdCoTax = li_IdCoTax Then
+			If lo_RcTax.IdCoTax = li_IdCoTax AndAlso lo_RcTax.Status = cEnum.Status.Enabled Then
 				mi_IdSelected = li_IdCoTax
 
 				Exit For
@@ -234,6 +238,8 @@ Partial Public Class frmRcMod
 
 	Private Sub btnDedDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDedDelete.Click
 		If mb_DirtyName Then SaveName()
+
+		If Me.lsvDed.SelectedItems.Count = 0 Then Exit Sub
 
 		Dim liv_Selected As ListViewItem
 		Dim ls_Title As String
@@ -288,6 +294,7 @@ Partial Public Class frmRcMod
 			Next
 
 			RefillTaxes()
+			RefillDeductions()
 
 			mb_DirtyTaxes = True
 		End If
