@@ -360,6 +360,7 @@ Public Class frmRcSel
         oCmd.Connection = go_Company.Connection
         oCmd.CommandText = SelectPart & TableInfo & WherePart & SortPart
         oDr = oCmd.ExecuteReader()
+        Try
         lst.Items.Clear()
         lst.DisplayMember = "Display"
         While oDr.Read()
@@ -378,7 +379,9 @@ Public Class frmRcSel
                 lst.SelectedIndex = ListPosition
             End If
         End While
-        oDr.Close()
+        Finally
+            oDr.Close()
+        End Try
         ' If no row matched IdSelected, select the first row so Modify and Delete have a target.
         If lst.SelectedIndex = -1 AndAlso lst.Items.Count > 0 Then
             lst.SelectedIndex = 0
