@@ -55,6 +55,7 @@ Public Class frmRcSelInactive
         lv_SQLc.CommandText = "SELECT Id, Prefix, LastName, FirstName, MiddleName, Suffix FROM aRc WHERE Status =" & lv_Status & _
          " ORDER BY LastName, FirstName, MiddleName"
         lv_SQLr = lv_SQLc.ExecuteReader
+        Try
 
         Me.lst.Items.Clear()
         Me.lst.DisplayMember = "Display"
@@ -67,7 +68,9 @@ Public Class frmRcSelInactive
             ' clsPMain.IdSelected before its edit form is shown.
             If lv_Id = clsPMain.IdSelected Then Me.lst.SelectedIndex = lv_j
         Loop
-        lv_SQLr.Close()
+        Finally
+            lv_SQLr.Close()
+        End Try
         ' If that recipient is no longer in the list, select the first one so a selection exists
         ' whenever the list is not empty.
         If Me.lst.SelectedIndex = -1 AndAlso Me.lst.Items.Count > 0 Then Me.lst.SelectedIndex = 0
