@@ -97,22 +97,25 @@ Partial Public Class frmRcSettings
         ' Each reader is closed before the next command runs on the same connection, which allows
         ' only one open reader at a time.
         dr = cmd.ExecuteReader
-        cboDefaultMISC.Items.Clear()
-        ' The combo shows each cListItem's Display property.
-        cboDefaultMISC.DisplayMember = "Display"
-        ' Added first so it sits at index 0 and is the fallback when no saved Id matches, for
-        ' example a recipient that no longer exists.
-        cboDefaultMISC.Items.Add(New cListItem("None Selected", 0))
-        While dr.Read
-            iID = CInt(dr.Item("Id"))
-            sName = Support.cGen.FormatName(go_Company.NameFormat, CStr(dr.Item("FirstName")), CStr(dr.Item("MiddleName")), CStr(dr.Item("LastName")), CStr(dr.Item("Prefix")), CStr(dr.Item("Suffix")))
-            iPos = cboDefaultMISC.Items.Add(New cListItem(sName, iID))
-            ' If the same Id came back more than once, the last matching row would stay selected.
-            If iID = iIDDefault Then
-                cboDefaultMISC.SelectedIndex = iPos
-            End If
-        End While
-        dr.Close()
+        Try
+            cboDefaultMISC.Items.Clear()
+            ' The combo shows each cListItem's Display property.
+            cboDefaultMISC.DisplayMember = "Display"
+            ' Added first so it sits at index 0 and is the fallback when no saved Id matches, for
+            ' example a recipient that no longer exists.
+            cboDefaultMISC.Items.Add(New cListItem("None Selected", 0))
+            While dr.Read
+                iID = CInt(dr.Item("Id"))
+                sName = Support.cGen.FormatName(go_Company.NameFormat, dr.Item("FirstName").ToString(), dr.Item("MiddleName").ToString(), dr.Item("LastName").ToString(), dr.Item("Prefix").ToString(), dr.Item("Suffix").ToString())
+                iPos = cboDefaultMISC.Items.Add(New cListItem(sName, iID))
+                ' If the same Id came back more than once, the last matching row would stay selected.
+                If iID = iIDDefault Then
+                    cboDefaultMISC.SelectedIndex = iPos
+                End If
+            End While
+        Finally
+            dr.Close()
+        End Try
         ' Items.Count is always at least 1 here, so an unmatched default selects "None Selected".
         If cboDefaultMISC.SelectedIndex = -1 Then
             If cboDefaultMISC.Items.Count > 0 Then
@@ -129,18 +132,21 @@ Partial Public Class frmRcSettings
                           "WHERE FormType = " & CStr(4) & " " & _
                           "ORDER BY ListPosition"
         dr = cmd.ExecuteReader
-        cboDefaultINT.Items.Clear()
-        cboDefaultINT.DisplayMember = "Display"
-        cboDefaultINT.Items.Add(New cListItem("None Selected", 0))
-        While dr.Read
-            iID = CInt(dr.Item("Id"))
-            sName = Support.cGen.FormatName(go_Company.NameFormat, CStr(dr.Item("FirstName")), CStr(dr.Item("MiddleName")), CStr(dr.Item("LastName")), CStr(dr.Item("Prefix")), CStr(dr.Item("Suffix")))
-            iPos = cboDefaultINT.Items.Add(New cListItem(sName, iID))
-            If iID = iIDDefault Then
-                cboDefaultINT.SelectedIndex = iPos
-            End If
-        End While
-        dr.Close()
+        Try
+            cboDefaultINT.Items.Clear()
+            cboDefaultINT.DisplayMember = "Display"
+            cboDefaultINT.Items.Add(New cListItem("None Selected", 0))
+            While dr.Read
+                iID = CInt(dr.Item("Id"))
+                sName = Support.cGen.FormatName(go_Company.NameFormat, dr.Item("FirstName").ToString(), dr.Item("MiddleName").ToString(), dr.Item("LastName").ToString(), dr.Item("Prefix").ToString(), dr.Item("Suffix").ToString())
+                iPos = cboDefaultINT.Items.Add(New cListItem(sName, iID))
+                If iID = iIDDefault Then
+                    cboDefaultINT.SelectedIndex = iPos
+                End If
+            End While
+        Finally
+            dr.Close()
+        End Try
         If cboDefaultINT.SelectedIndex = -1 Then
             If cboDefaultINT.Items.Count > 0 Then
                 cboDefaultINT.SelectedIndex = 0
@@ -156,18 +162,21 @@ Partial Public Class frmRcSettings
                           "WHERE FormType = " & CStr(2) & " " & _
                           "ORDER BY ListPosition"
         dr = cmd.ExecuteReader
-        cboDefaultDIV.Items.Clear()
-        cboDefaultDIV.DisplayMember = "Display"
-        cboDefaultDIV.Items.Add(New cListItem("None Selected", 0))
-        While dr.Read
-            iID = CInt(dr.Item("Id"))
-            sName = Support.cGen.FormatName(go_Company.NameFormat, CStr(dr.Item("FirstName")), CStr(dr.Item("MiddleName")), CStr(dr.Item("LastName")), CStr(dr.Item("Prefix")), CStr(dr.Item("Suffix")))
-            iPos = cboDefaultDIV.Items.Add(New cListItem(sName, iID))
-            If iID = iIDDefault Then
-                cboDefaultDIV.SelectedIndex = iPos
-            End If
-        End While
-        dr.Close()
+        Try
+            cboDefaultDIV.Items.Clear()
+            cboDefaultDIV.DisplayMember = "Display"
+            cboDefaultDIV.Items.Add(New cListItem("None Selected", 0))
+            While dr.Read
+                iID = CInt(dr.Item("Id"))
+                sName = Support.cGen.FormatName(go_Company.NameFormat, dr.Item("FirstName").ToString(), dr.Item("MiddleName").ToString(), dr.Item("LastName").ToString(), dr.Item("Prefix").ToString(), dr.Item("Suffix").ToString())
+                iPos = cboDefaultDIV.Items.Add(New cListItem(sName, iID))
+                If iID = iIDDefault Then
+                    cboDefaultDIV.SelectedIndex = iPos
+                End If
+            End While
+        Finally
+            dr.Close()
+        End Try
         If cboDefaultDIV.SelectedIndex = -1 Then
             If cboDefaultDIV.Items.Count > 0 Then
                 cboDefaultDIV.SelectedIndex = 0
@@ -183,18 +192,21 @@ Partial Public Class frmRcSettings
                           "WHERE FormType = " & CStr(8) & " " & _
                           "ORDER BY ListPosition"
         dr = cmd.ExecuteReader
-        cboDefaultR.Items.Clear()
-        cboDefaultR.DisplayMember = "Display"
-        cboDefaultR.Items.Add(New cListItem("None Selected", 0))
-        While dr.Read
-            iID = CInt(dr.Item("Id"))
-            sName = Support.cGen.FormatName(go_Company.NameFormat, CStr(dr.Item("FirstName")), CStr(dr.Item("MiddleName")), CStr(dr.Item("LastName")), CStr(dr.Item("Prefix")), CStr(dr.Item("Suffix")))
-            iPos = cboDefaultR.Items.Add(New cListItem(sName, iID))
-            If iID = iIDDefault Then
-                cboDefaultR.SelectedIndex = iPos
-            End If
-        End While
-        dr.Close()
+        Try
+            cboDefaultR.Items.Clear()
+            cboDefaultR.DisplayMember = "Display"
+            cboDefaultR.Items.Add(New cListItem("None Selected", 0))
+            While dr.Read
+                iID = CInt(dr.Item("Id"))
+                sName = Support.cGen.FormatName(go_Company.NameFormat, dr.Item("FirstName").ToString(), dr.Item("MiddleName").ToString(), dr.Item("LastName").ToString(), dr.Item("Prefix").ToString(), dr.Item("Suffix").ToString())
+                iPos = cboDefaultR.Items.Add(New cListItem(sName, iID))
+                If iID = iIDDefault Then
+                    cboDefaultR.SelectedIndex = iPos
+                End If
+            End While
+        Finally
+            dr.Close()
+        End Try
         If cboDefaultR.SelectedIndex = -1 Then
             If cboDefaultR.Items.Count > 0 Then
                 cboDefaultR.SelectedIndex = 0
