@@ -19,6 +19,7 @@ Public Class frmRcTaxMod
     Me.InitializeComponent()
 
     mb_CanModify = ab_CanModify
+    Me.btnOK.Enabled = ab_CanModify
     mo_RcTax = ao_RcTax
     me_RcFormType = ae_RcFormType
     mo_RcTaxAL = ao_RcTaxAL
@@ -143,6 +144,12 @@ Public Class frmRcTaxMod
   End Sub
 
   Private Function Save() As Boolean
+
+    If Not IsNumeric(Me.txtRate.Text) Then
+      MessageBox.Show("Please enter a number.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+      Me.txtRate.Focus()
+      Return False
+    End If
 
     ' Calculation is set first because the Select below uses it to pick Rate or Basis.
     Me.mo_RcTax.Calculation = CType(CType(Me.cboCalculation.SelectedItem, cListItem).Id, TaxCalculation)
