@@ -20,6 +20,7 @@ Public Class frmRmEmployeeSel
         Dim FormSignIn As New frmRmUserSignIn
 
         pic.Image = FormSignIn.pic.Image
+        FormSignIn.Dispose()
         FillEm()
     End Sub
 
@@ -53,11 +54,18 @@ Public Class frmRmEmployeeSel
                 btnEmProcess.Enabled = False
                 btnEmDelete.Enabled = False
             End If
-        Catch
+        Catch ex As Exception
+            lsvEm.Items.Clear()
+            btnEmProcess.Enabled = False
+            btnEmDelete.Enabled = False
+            MessageBox.Show("Unable to load the employee list." & vbCrLf & ex.Message, _
+                            "Load Failed", _
+                            MessageBoxButtons.OK, _
+                            MessageBoxIcon.Error)
         Finally
             ' Runs even when the fetch fails, so Activated will not refetch until something sets
-            ' UpdateEmFlag again. The empty Catch leaves the list and buttons as they were, for
-            ' example when the Remote GUID setting is missing and New Guid throws.
+            ' UpdateEmFlag again. The Catch clears the list, disables the buttons and tells the
+            ' user, for example when the Remote GUID setting is missing and New Guid throws.
             cRm.UpdateEmFlag = False
         End Try
 	End Sub
@@ -91,6 +99,7 @@ Public Class frmRmEmployeeSel
             End If
         End If
 
+        If lsvEm.SelectedItems.Count = 0 Then Exit Sub
         EmId = CInt(lsvEm.SelectedItems(0).SubItems(0).Text)
         SetX = cRm.Service.EmSet_GetById(EmId)
 
@@ -102,8 +111,11 @@ Public Class frmRmEmployeeSel
         CmdX.CommandText = "SELECT COUNT(*) FROM aEm WHERE SSAN = ? "
         CmdX.Parameters.AddWithValue("SSAN", SSAN)
 
+        Dim Duplicate As Boolean = CInt(CmdX.ExecuteScalar) > 0
+        CmdX.Dispose()
+
         ' Default button is No, so pressing Enter on the warning cancels the import.
-        If CInt(CmdX.ExecuteScalar) > 0 Then
+        If Duplicate Then
 
             SSAN = "The social security number is already in another employee's setup. Do you want to add this employee anyway?"
 
@@ -256,6 +268,7 @@ Public Class frmRmEmployeeSel
     Private Sub btnEmDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmDelete.Click
         Dim Id As Integer, AvailabilityCode As Availability, Initiator As String
 
+        If lsvEm.SelectedItems.Count = 0 Then Exit Sub
         Id = CInt(lsvEm.SelectedItems(0).SubItems(0).Text)
 
         AvailabilityCode = cRm.Service.EmSet_GetAvailability(Id)
