@@ -55,6 +55,7 @@ Public Class frmRmMenu
         Dim frmSignIn As New frmRmUserSignIn
         ' The sign-in form is created only to borrow its picture and is never shown.
         pic.Image = frmSignIn.pic.Image
+        frmSignIn.Dispose()
         txtCoName.Text = gu_Core.Co.Name
 
         ' The warning does not close the menu; Fill then leaves the company and admin controls
@@ -77,6 +78,7 @@ Public Class frmRmMenu
         Else
             Dim fSignIn As New frmRmUserSignIn
             fSignIn.ShowDialog()
+            fSignIn.Dispose()
         End If
 
         ' Refresh after either branch, since the dialog may close without a successful sign-in.
@@ -149,6 +151,7 @@ Public Class frmRmMenu
 
         Dim fUserPassword As New frmRmUserPassword
         fUserPassword.ShowDialog()
+        fUserPassword.Dispose()
 
     End Sub
     Private Sub lnkAddClient_LinkClicked( _
@@ -181,6 +184,7 @@ Public Class frmRmMenu
         gu_Core.FormStack.Push(Me)
         Dim fRmUserMod As New frmRmUserMod(newUser)
         fRmUserMod.ShowDialog()
+        fRmUserMod.Dispose()
 
     End Sub
     Private Sub lnkSignIn_LinkClicked( _
