@@ -23,6 +23,7 @@ Public Class frmRmPayrollAdd
         Dim dlg As New frmRmUserSignIn
 
         pic.Image = dlg.pic.Image
+        dlg.Dispose()
 
         ' The default date is today's month and day in the program year. DateSerial rolls over, so
         ' February 29 in a non-leap program year becomes March 1.
@@ -571,6 +572,7 @@ Public Class frmRmPayrollAdd
         Dim dlg As New frmRmPayrollOptions
 
         dlg.ShowDialog()
+        dlg.Dispose()
 
     End Sub
 
