@@ -280,6 +280,7 @@ Public Class frmRmPayrollProcess
 			lk_Element = lk_XmlDoc.CreateElement("Notes")
 			' Notes that are empty or only whitespace are left out of the report.
 			If lk_PrimaryNode.SelectSingleNode("Notes").InnerText.Trim().Length > 0 Then
+				If ls_Result.Length > 0 AndAlso Not ls_Result.EndsWith(vbCrLf) Then ls_Result &= vbCrLf
 				lk_Element.InnerText = ls_Result & "Note: " & lk_PrimaryNode.SelectSingleNode("Notes").InnerText
 			Else
 				lk_Element.InnerText = ls_Result
