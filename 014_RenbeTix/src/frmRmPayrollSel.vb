@@ -4,6 +4,7 @@ Public Class frmRmPayrollSel
     Private Sub frmRmPayrollSel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim frmUserSignIn As New frmRmUserSignIn
         pic.Image = frmUserSignIn.pic.Image
+        frmUserSignIn.Dispose()
         ' FillPy catches its own errors, so a failed list load does not stop the pending count
         ' below.
         Call FillPy()
@@ -129,6 +130,7 @@ Public Class frmRmPayrollSel
             MessageBox.Show(sMessage, "Payroll Data Set Locked", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
+        Dim eStatus As VELRIVIK.Status = Service.PySet_GetStatus(iPyId)
         ' Sets the data set to Suspended and LockedByProcessor before the delete call is made.
         Service.PySet_SetStatusAndAvailability(iPyId, VELRIVIK.Status.Suspended, VELRIVIK.Availability.LockedByProcessor)
         Dim sFullName As String = Support.cGen.FormatName(Support.cEnum.FormatName.Full, CurrentUser.FirstName, "", CurrentUser.LastName, "", "")
@@ -137,6 +139,7 @@ Public Class frmRmPayrollSel
             MessageBox.Show(sMessage, "Delete Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Call FillPy()
         Else
+            Service.PySet_SetStatusAndAvailability(iPyId, eStatus, eAvailability)
             Dim sMessage As String = "The payroll data set could not be deleted."
             MessageBox.Show(sMessage, "Delete Data", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
