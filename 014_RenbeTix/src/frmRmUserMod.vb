@@ -55,6 +55,8 @@ Public Class frmRmUserMod
         Dim le_Result As VELRIVIK.Result
         Dim ls_Msg As String
 
+        If erp.GetError(txtUserName).Length > 0 Then Exit Sub
+
         Cursor.Current = Cursors.WaitCursor
         lb_Modified = False
 
@@ -117,6 +119,17 @@ Public Class frmRmUserMod
         End If
 
         Cursor.Current = Cursors.Default
+
+        ' restore the original data if the changes were not saved
+        If mo_User.Id <> 0 And le_Result <> VELRIVIK.Result.OK And le_Result <> VELRIVIK.Result.ModifiedOK Then
+            mo_User.UserName = lo_User.UserName
+            mo_User.Prefix = lo_User.Prefix
+            mo_User.FirstName = lo_User.FirstName
+            mo_User.LastName = lo_User.LastName
+            mo_User.Organization = lo_User.Organization
+            mo_User.Telephone = lo_User.Telephone
+            mo_User.Email = lo_User.Email
+        End If
 
         Select Case le_Result
             Case VELRIVIK.Result.DuplicateUserName
