@@ -7,8 +7,9 @@ Public Class frmRmUserPassword
 	Private Sub frmRmUserPassword_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
 			Handles MyBase.Load
 		' The sign-in form is only created to borrow its picture and is never shown.
-		Dim f As New frmRmUserSignIn
-		pic.Image = f.pic.Image
+		Using f As New frmRmUserSignIn
+			pic.Image = f.pic.Image
+		End Using
 	End Sub
 
 	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
