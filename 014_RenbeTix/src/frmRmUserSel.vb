@@ -91,6 +91,8 @@ Partial Public Class frmRmUserSel
         lu = cRm.Service.User_GetById(li_Id)
         frmRmUserMod = New frmRmUserMod(lu)
         frmRmUserMod.ShowDialog()
+        frmRmUserMod.Dispose()
+        Fill()
 
     End Sub
 
@@ -123,6 +125,8 @@ Partial Public Class frmRmUserSel
         gu_Core.FormStack.Push(Me)
         frmRmUserMod = New frmRmUserMod(lu)
         frmRmUserMod.ShowDialog()
+        frmRmUserMod.Dispose()
+        Fill()
 
     End Sub
 
