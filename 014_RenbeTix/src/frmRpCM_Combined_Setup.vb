@@ -666,6 +666,8 @@ Public Class frmRpCM_Combined_Setup
 
 
         lo_Dropbox = DirectCast(sender, DropBox)
+        ' Data dragged in from outside the form carries no report item.
+        If Not e.Data.GetDataPresent(RpItemFormat.Name) Then Exit Sub
         For Each lo_RpItem In go_RpController.RpItemAL
             ' The item already shown in the target box is retired, so a drop replaces the box's
             ' content rather than stacking on it.
@@ -713,6 +715,7 @@ Public Class frmRpCM_Combined_Setup
         '------------------------------------------------------------------------------------
         'Set up the rp item dragged and the rp item being left behind.
         '------------------------------------------------------------------------------------
+        If Not go_RpController.RpItemAL.Contains(lo_Drob.RpItem) Then Exit Sub
         mi_MaxIndex += 1
         ' The copy keeps the family, id, title and abbreviation of the item under the mouse but
         ' takes a new Index. A drop therefore creates a new entry, and the old one is only flagged
