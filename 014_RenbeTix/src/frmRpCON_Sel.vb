@@ -201,7 +201,7 @@ Public Class frmRpCON_Sel
         ' If the first row is a separator, the second row is selected instead.
         If lst.Items.Count > 0 Then
             lst.SelectedIndex = 0
-            If CType(lst.SelectedItem, cListItem).Id = 0 Then
+            If CType(lst.SelectedItem, cListItem).Id = 0 AndAlso lst.Items.Count > 1 Then
                 lst.SelectedIndex = 1
             End If
         Else
