@@ -25,6 +25,7 @@ Public Class frmRpDP_Department_Setup_1099
     Private Sub ModifyBreakout()
         Dim lo_Form As New frmRpDP_Breakout_Setup
         lo_Form.ShowDialog()
+        lo_Form.Dispose()
         FillBreakout()
     End Sub
     Private Sub frmRpDP_Department_Setup_Load( _
@@ -773,7 +774,11 @@ Public Class frmRpDP_Department_Setup_1099
         ' Copy matches the only effect the drag sources allow. With the effect left at None, the
         ' DragDrop event would not fire. Boxes with AllowDrop False, which lie outside the row and
         ' column limits, never receive this event.
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
 
     End Sub
     ''' <summary>
@@ -821,8 +826,19 @@ Public Class frmRpDP_Department_Setup_1099
         Dim lo_Box As Controls.DropBox
         Dim lo_RpIt As clsRpItem
         Dim lo_Object As clsRpItem
+        Dim ll_Found As Boolean
 
         lo_Box = DirectCast(sender, Controls.DropBox)
+
+        ' An empty box holds no item from the list, so there is nothing to move.
+        ll_Found = False
+        For Each lo_RpIt In go_RpController.RpItemAL
+            If lo_RpIt Is lo_Box.RpItem And lo_RpIt.Status = Support.cEnum.Status.Active Then
+                ll_Found = True
+                Exit For
+            End If
+        Next
+        If Not ll_Found Then Exit Sub
 
         mi_MaxIndex += 1
 
