@@ -46,7 +46,7 @@ Public Class frmRpEFile_IRS
         lsb_ReturnData.Append("Content-Description: RenbeTix 94x Transmission" & vbCrLf)
         lsb_ReturnData.Append(vbCrLf)
         lsb_ReturnData.Append("--MIME94xBoundary" & vbCrLf)
-        lsb_ReturnData.Append("Content-Type: text/xml/ charset=UTF-8" & vbCrLf)
+        lsb_ReturnData.Append("Content-Type: text/xml; charset=UTF-8" & vbCrLf)
         lsb_ReturnData.Append("Content-Transfer-Encoding: 8bit" & vbCrLf)
         lsb_ReturnData.Append("Content-Location: Envelope94x" & vbCrLf)
         lsb_ReturnData.Append(vbCrLf)
