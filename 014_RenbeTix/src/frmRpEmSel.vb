@@ -135,6 +135,12 @@ Public Class frmRpEmSel
             lblCount.Text = li_Count.ToString
 
         Catch lx_Ex
+            If Not lo_Reader Is Nothing AndAlso Not lo_Reader.IsClosed Then
+                lo_Reader.Close()
+            End If
+            SetButtons()
+            lblCount.Text = lst.Items.Count.ToString
+            System.Windows.Forms.MessageBox.Show(lx_Ex.Message)
         End Try
 
     End Sub
