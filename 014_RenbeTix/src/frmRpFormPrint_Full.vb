@@ -77,6 +77,7 @@ Friend Class frmRpFormPrint_Full
         nudDataUD.Value = CInt(go_Company.GetSetting("Report:" & mo_RpCtrl.Tag, "Data Up/Down Offset", "0"))
         nudDataLR.Value = CInt(go_Company.GetSetting("Report:" & mo_RpCtrl.Tag, "Data Left/Right Offset", "0"))
         nudShade.Value = CInt(go_Company.GetSetting("Report:" & mo_RpCtrl.Tag, "Form Relative Shade", "100"))
+        chkPause.Checked = mo_RpCtrl.PagePause
 
         ' Setting Checked raises CheckedChanged, which sets up the panels and the pause box. An
         ' unknown saved option falls back to plain paper.
@@ -87,7 +88,6 @@ Friend Class frmRpFormPrint_Full
             Case cEnumB.RpFormOption.FillPreAddressed : rdoFillPreAddressed.Checked = True
             Case Else : rdoForm.Checked = True
         End Select
-        chkPause.Checked = mo_RpCtrl.PagePause
         ' The Data Offsets tab is never removed, so index 0 is always that tab.
         tbs.SelectedIndex = 0
         Refresh()
