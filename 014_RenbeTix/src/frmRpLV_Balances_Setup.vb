@@ -102,7 +102,7 @@ Public Class frmRpLV_Balances_Setup
         For Each lrp_Item In go_RpController.RpItemAL
             ' ColNumber is compared with the last usable column. With the spinner at 4, items in
             ' columns 4 to 11 are outside.
-            If lrp_Item.ColNumber > CType(nudColumns.Value, Integer) - 1 Then
+            If lrp_Item.Status = cEnum.Status.Active AndAlso lrp_Item.ColNumber > CType(nudColumns.Value, Integer) - 1 Then
                 lb_Changed = True
                 Exit For
             End If
@@ -201,6 +201,7 @@ Public Class frmRpLV_Balances_Setup
             ' Initiate the drag and drop operation with a clsRpItem structure with identifier in index
             lrp_Original = CType(l_lst.Items(l_Idx), clsRpItem)
             lrp_New = New clsRpItem
+            lrp_New.Title = lrp_Original.Title
             lrp_New.Abbreviation = lrp_Original.Abbreviation
             lrp_New.Family = lrp_Original.Family
             lrp_New.IdItem = lrp_Original.IdItem
@@ -232,6 +233,9 @@ Public Class frmRpLV_Balances_Setup
 
         Dim lrp_Item As New clsRpItem
         Dim ldrp_DropBox As RenbeTix.Controls.DropBox = CType(sender, RenbeTix.Controls.DropBox)
+
+        ' Ignore data that does not carry a report item
+        If Not e.Data.GetDataPresent(RpItemFormat.Name) Then Exit Sub
 
         ' First find the existing report item stored into the datopbox and
         ' delete it from the list
@@ -276,6 +280,9 @@ Public Class frmRpLV_Balances_Setup
         Dim ldrp_DropBox As RenbeTix.Controls.DropBox = CType(sender, RenbeTix.Controls.DropBox)
         Dim lrp_Original, lrp_New As clsRpItem
         Dim lab_Data As DataObject
+
+        ' An empty box holds a blank item that is not in the report's list; there is nothing to drag
+        If Not go_RpController.RpItemAL.Contains(ldrp_DropBox.RpItem) Then Exit Sub
 
         ' Increment index to uniquely identify item
         mi_MaxIndex = mi_MaxIndex + 1
