@@ -50,8 +50,15 @@ Partial Public Class frmRpLV_SummarySel
     Loop
     lrd_Data.Close()
 
-    ' Selects the first entry so OK, Layout and Setup have a selected item to read.
-    lst.SelectedIndex = 0
+    ' Selects the first entry so OK, Layout and Setup have a selected item to read. They cast
+    ' SelectedItem without checking it, so they are disabled when the list is empty.
+    If lst.Items.Count > 0 Then
+      lst.SelectedIndex = 0
+    Else
+      btnOK.Enabled = False
+      btnLayout.Enabled = False
+      btnSetup.Enabled = False
+    End If
 
   End Sub
   Private Sub btnLayout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLayout.Click
