@@ -702,6 +702,7 @@ Partial Public Class frmRpMN_Management_Setup
         ' ExecuteReader needs go_Company.Connection to be open already; OleDb throws
         ' InvalidOperationException on a closed connection. Rows arrive in ListPosition order, and
         ' only records with Active status are read.
+        Try
         lo_Data = lo_Command.ExecuteReader()
         ' The list is emptied first, so its contents are exactly the rows of this query.
         lstInc.Items.Clear()
@@ -787,6 +788,10 @@ Partial Public Class frmRpMN_Management_Setup
             lstLv.Items.Add(lo_Item)
         Loop
         lo_Data.Close()
+        Finally
+            If lo_Data IsNot Nothing AndAlso Not lo_Data.IsClosed Then lo_Data.Close()
+            lo_Command.Dispose()
+        End Try
 
         ' This runs only after all five lists (lstMan, lstInc, lstDed, lstLv and the sort drop
         ' down) have been filled.
