@@ -38,6 +38,7 @@ Partial Public Class frmRpMN_Management_Setup
                 ItemDragged = CType(lst.Items(index), clsRpItem)
                 ItemToDrag = New clsRpItem
                 ItemToDrag.Abbreviation = ItemDragged.Abbreviation
+                ItemToDrag.Title = ItemDragged.Title
                 ItemToDrag.Family = ItemDragged.Family
                 ItemToDrag.IdItem = ItemDragged.IdItem
 
@@ -104,7 +105,11 @@ Partial Public Class frmRpMN_Management_Setup
         drp30.DragEnter, drp31.DragEnter, drp32.DragEnter, drp33.DragEnter, drp34.DragEnter, drp35.DragEnter
 
         ' Copy matches the only effect the drag sources offer.
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub DragBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
@@ -120,6 +125,7 @@ Partial Public Class frmRpMN_Management_Setup
         Dim Dox As DropBox, RpItemToDrag As clsRpItem, DragDif As DataObject, RpItem As clsRpItem
 
         Dox = CType(sender, DropBox)
+        If Dox.RpItem.Status <> Status.Active Then Exit Sub
 
         mi_MaxIndex += 1
 
