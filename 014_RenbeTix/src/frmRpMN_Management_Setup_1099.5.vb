@@ -99,7 +99,11 @@ Partial Public Class frmRpMN_Management_Setup_1099
 	drp30.DragEnter, drp31.DragEnter, drp32.DragEnter, _
 	drp33.DragEnter, drp34.DragEnter, drp35.DragEnter
 		
-		e.Effect = DragDropEffects.Copy
+		If e.Data.GetDataPresent(RpItemFormat.Name) Then
+			e.Effect = DragDropEffects.Copy
+		Else
+			e.Effect = DragDropEffects.None
+		End If
 	End Sub
 	
 	Private Sub DragBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
@@ -118,6 +122,9 @@ Partial Public Class frmRpMN_Management_Setup_1099
 		
 		'---fires on MouseDown event from a DragBox---
 		Dim loDP As RenbeTix.Controls.DropBox = sender
+		
+		'---an empty box holds a blank item that is not in the list; nothing to drag---
+		If Not go_RpController.RpItemAL.Contains(loDP.RpItem) Then Exit Sub
 		
 		'---need an index bump---
 		mi_MaxIndex = mi_MaxIndex + 1
