@@ -205,7 +205,7 @@ Public Class frmRpPD_GLDept_Setup
         'Populate the controller for this report
         With lo_GLCon
             'Breakouts [last breakout = corp - lvl 5]
-            ReDim .Level(4)
+            ReDim .Level(5)
             'Base categories
             .Category = me_Category
             ' Subitems are read by position: 1 family, 2 Id, 3 title, 4 type. Every row added in
@@ -217,7 +217,7 @@ Public Class frmRpPD_GLDept_Setup
             .ItemType = lsv.SelectedItems(0).SubItems(4).Text
             'Set all existing break outs to the 1 (hard coded number that set the 
             'button to all
-            For ln_Top = 0 To 4
+            For ln_Top = 0 To 5
                 ' Id 1 sets every breakout level to all.
                 .Level(ln_Top).Id = 1
             Next
@@ -231,11 +231,12 @@ Public Class frmRpPD_GLDept_Setup
                 'Rounding
                 Dim lfrm_Form As New frmRpPD_GLDept_SetupRound(lo_GLCon, Me.Location)
                 lfrm_Form.ShowDialog()
+                lfrm_Form.Dispose()
             Case Else
                 'populate the GL data tables layer/ Id combinations
                 ln_Top = 0
                 ' Only active breakouts are numbered, from 1 upward, so slot 0 is never filled
-                ' here. Level was sized 0 to 4, so at most four active breakouts fit.
+                ' here. Level is sized 0 to 5, so up to five active breakouts fit.
                 For Each lo_Breakout In go_RpController.BreakoutAL
                     If lo_Breakout.Status = cEnum.Status.Active Then
                         ln_Top += 1
@@ -249,9 +250,11 @@ Public Class frmRpPD_GLDept_Setup
                 If lo_GLCon.CurrentLevel = lo_GLCon.TopLevel Then
                     Dim lfrm_Form As New frmRpPD_GLDept_SetupFinal(lo_GLCon, Me.Location)
                     lfrm_Form.ShowDialog()
+                    lfrm_Form.Dispose()
                 Else
                     Dim lfrm_Form As New frmRpPD_GLDept_SetupSecondary(lo_GLCon, Me.Location)
                     lfrm_Form.ShowDialog()
+                    lfrm_Form.Dispose()
                 End If
         End Select
     End Sub
