@@ -31,7 +31,7 @@ Public Class frmRpRcSel
     Private Sub FillList()
         Dim lc_Sql As String
         Dim lo_Cm As OleDbCommand
-        Dim lo_Dr As OleDbDataReader
+        Dim lo_Dr As OleDbDataReader = Nothing
         Dim ln_Idx As Integer
         Dim ln_IdRc As Integer
         Dim ln_IdPa As Integer
@@ -96,6 +96,12 @@ Public Class frmRpRcSel
             ' Shown only in tech support mode (see Load).
             lblCount.Text = lst.Items.Count.ToString
         Catch lo_Exception
+            lst.Items.Clear()
+            btnDisplay.Enabled = False
+            btnPrint.Enabled = False
+            MessageBox.Show(lo_Exception.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not lo_Dr Is Nothing AndAlso Not lo_Dr.IsClosed Then lo_Dr.Close()
         End Try
     End Sub
     Private Sub btnDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisplay.Click
