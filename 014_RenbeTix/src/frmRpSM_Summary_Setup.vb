@@ -1016,7 +1016,11 @@ Public Class frmRpSM_Summary_Setup
 
         '   Turn on drag and drop cursor changes
 
-        e.Effect = DragDropEffects.Move
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Move
+        Else
+            e.Effect = DragDropEffects.None
+        End If
 
     End Sub
 
@@ -1042,6 +1046,9 @@ Public Class frmRpSM_Summary_Setup
         Dim ll_Data As DataObject               ' Data object to be dragged
 
         lo_DropBox = CType(sender, RenbeTix.Controls.DropBox)       ' convert dropbox
+
+        '   An empty cell holds a blank item that is not in the list; there is nothing to drag
+        If Not go_RpController.RpItemAL.Contains(lo_DropBox.RpItem) Then Exit Sub
 
         '   Increment item counter and create temporary report item
 
