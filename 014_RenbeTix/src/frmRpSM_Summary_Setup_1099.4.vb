@@ -65,6 +65,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 		' Only active companies are read, in ListPosition order, and that order becomes the order
 		' of lstCmp.
 		l_DataReader = l_Command.ExecuteReader
+		Try
 
 		lstCmp.Items.Clear()
 		lstCmp.DisplayMember = "Title"
@@ -88,10 +89,10 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 					lo_RecordItem = New clsRpItem
 
 					lo_RecordItem.Title = l_DataReader.Item("Title") & " (Hours)"
-					' Substring(0, 3) needs an abbreviation of at least three characters, or it
-					' throws ArgumentOutOfRangeException; a DBNull abbreviation fails earlier in
+					' Only the first three characters of the abbreviation are used, and a shorter
+					' abbreviation is used whole; a DBNull abbreviation fails in
 					' CStr. For example, an abbreviation of "Regular" gives "Hrs: Reg".
-					lo_RecordItem.Abbreviation = "Hrs: " & CStr(l_DataReader.Item("Abbreviation")).Substring(0, 3)
+					lo_RecordItem.Abbreviation = "Hrs: " & Microsoft.VisualBasic.Left(CStr(l_DataReader.Item("Abbreviation")), 3)
 					lo_RecordItem.Family = cEnumB.RpItemFamily.Company_Hours
 					lo_RecordItem.IdItem = CShort(l_DataReader.Item("Id"))
 
@@ -100,7 +101,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 					lo_RecordItem = New clsRpItem
 
 					lo_RecordItem.Title = l_DataReader.Item("Title") & " (Pieces)"
-					lo_RecordItem.Abbreviation = "Pcs: " & CStr(l_DataReader.Item("Abbreviation")).Substring(0, 3)
+					lo_RecordItem.Abbreviation = "Pcs: " & Microsoft.VisualBasic.Left(CStr(l_DataReader.Item("Abbreviation")), 3)
 					lo_RecordItem.Family = cEnumB.RpItemFamily.Company_Hours
 					lo_RecordItem.IdItem = CShort(l_DataReader.Item("Id"))
 
@@ -109,7 +110,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 					lo_RecordItem = New clsRpItem
 
 					lo_RecordItem.Title = l_DataReader.Item("Title") & " (Sales)"
-					lo_RecordItem.Abbreviation = "Sls: " & CStr(l_DataReader.Item("Abbreviation")).Substring(0, 3)
+					lo_RecordItem.Abbreviation = "Sls: " & Microsoft.VisualBasic.Left(CStr(l_DataReader.Item("Abbreviation")), 3)
 					lo_RecordItem.Family = cEnumB.RpItemFamily.Company_Hours
 					lo_RecordItem.IdItem = CShort(l_DataReader.Item("Id"))
 
@@ -117,9 +118,11 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 			End Select
 		Loop
 
-		' OleDb allows only one open reader per connection here. Each reader must be closed before
-		' the command runs its next query, or ExecuteReader throws InvalidOperationException.
-		l_DataReader.Close()
+		Finally
+			' OleDb allows only one open reader per connection here. Each reader must be closed before
+			' the command runs its next query, or ExecuteReader throws InvalidOperationException.
+			l_DataReader.Close()
+		End Try
 
 		'Taxes
 		l_Command.CommandText = "SELECT Id, Title, Abbreviation FROM aCoTax WHERE TaxDed = " & cEnum.enumTax.Tax & " AND Id = IdHook AND Status = " & cEnum.enumStatus.tActive & " ORDER BY ListPosition"
