@@ -154,7 +154,11 @@ Partial Public Class frmRpSM_Summary_Setup_1099
              drp24.DragEnter, drp25.DragEnter, drp26.DragEnter, drp27.DragEnter, drp28.DragEnter, drp29.DragEnter, _
              drp210.DragEnter, drp211.DragEnter
 
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
 
     End Sub
 
@@ -177,6 +181,10 @@ Partial Public Class frmRpSM_Summary_Setup_1099
         Dim l_DropBox As RenbeTix.Controls.DropBox
 
         l_DropBox = DirectCast(sender, RenbeTix.Controls.DropBox)
+
+        If Not go_RpController.RpItemAL.Contains(l_DropBox.RpItem) Then
+            Exit Sub
+        End If
 
         ' Each drag start takes a new Index, even if the drag is later cancelled. This keeps
         ' copies distinct from the items they came from.
@@ -354,7 +362,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 
     Private Sub Control_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTitle.KeyPress, _
-                            lstBox.KeyPress, lstCmp.KeyPress, lstOther.KeyPress, txtButton.KeyPress, lstTax.KeyPress, cboInclude.KeyPress, _
+                            lstBox.KeyPress, lstCmp.KeyPress, lstMan.KeyPress, lstOther.KeyPress, txtButton.KeyPress, lstTax.KeyPress, cboInclude.KeyPress, _
                             nudLines.KeyPress, nudColumns.KeyPress
         ' Character 13 is Enter. When the user setting is on, Enter moves focus to the next
         ' control as Tab would, and the key is consumed.
