@@ -90,9 +90,9 @@ Partial Public Class frmRpSel
         ' ShowDialog returns a DialogResult, and 1 is DialogResult.OK. Cancel (2) or closing the
         ' window with the title bar button leaves both captions exactly as they were.
         If dialog.ShowDialog(Me) = 1 Then
-            ' Here the button caption gets no trailing "..." while the menu item on the next line
-            ' does. The semi-monthly and combined handlers append it to both.
-            rpbPD_Summary.ButtonText = GetButtonText(cEnumR.RpIdentifier.PeriodSummary)
+            ' Here the button caption gets a trailing "...", as does the menu item on the next
+            ' line. The semi-monthly and combined handlers append it to both.
+            rpbPD_Summary.ButtonText = GetButtonText(cEnumR.RpIdentifier.PeriodSummary) & "..."
             ' The menu item on the main form is rebuilt from GetTitleText plus "...", overwriting
             ' whatever text it had before.
             fMain.mnuRpPD_Summary.Text = clsRpSupport.GetTitleText(cEnumR.RpIdentifier.PeriodSummary) & "..."
