@@ -575,8 +575,9 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
 		  "WHERE Identifier = " & CStr(ae_RpIdentifier)
 
 		Dim lodc As New OleDbCommand(lstr_Command, go_Company.Connection)
-		Dim ls_ButtonText As String
-		ls_ButtonText = CType(lodc.ExecuteScalar, String)
+		Dim ls_ButtonText As String = Nothing
+		Dim lo_Value As Object = lodc.ExecuteScalar
+		If Not Convert.IsDBNull(lo_Value) Then ls_ButtonText = CType(lo_Value, String)
 		Return ls_ButtonText
 	End Function
 
