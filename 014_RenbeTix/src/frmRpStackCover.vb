@@ -48,8 +48,9 @@ Partial Public Class frmRpStackCover
         ' Replaces the shared go_RpController with a REPORT_LAYOUT controller before the layout
         ' dialog opens.
         go_RpController = New clsRpController(cEnumR.RpIdentifier.REPORT_LAYOUT, "**", 0, Nothing)
-        Dim lt_Frm As New frmRpLayout(go_RpController, True)
-        lt_Frm.ShowDialog()
+        Using lt_Frm As New frmRpLayout(go_RpController, True)
+            lt_Frm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
