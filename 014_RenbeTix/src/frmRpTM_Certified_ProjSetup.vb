@@ -261,6 +261,7 @@ Public Class frmRpTM_Certified_ProjSetup
         Dim lo_Deductions As New frmRpTM_Certified_ProjSetup_Ded(mo_Project)
 
         lo_Deductions.ShowDialog()
+        lo_Deductions.Dispose()
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
