@@ -66,6 +66,7 @@ Public Class frmRpTM_Certified_ProjSetup_Ded
             " ORDER BY ListPosition"
 
         Dim z As OleDbDataReader = l_CmdTmp.ExecuteReader
+        Try
         While z.Read
 
             lo_RpItem = New clsRpItem
@@ -77,7 +78,9 @@ Public Class frmRpTM_Certified_ProjSetup_Ded
             lst.Items.Add(lo_RpItem)
 
         End While
-        z.Close()
+        Finally
+            z.Close()
+        End Try
 
         ' The Blank entry has IdItem 0, so dropping it on a column clears that column when OK is
         ' pressed.
@@ -187,8 +190,13 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles drp2.DragDrop
     Private Sub DragBox_DragEnter(ByVal sender As Object, _
        ByVal e As System.Windows.Forms.DragEventArgs) _
         Handles drp1.DragEnter, drp2.DragEnter
-        ' Copy is granted on entry; without an allowed effect, DragDrop would never fire.
-        e.Effect = DragDropEffects.Copy
+        ' Copy is granted only to a dragged report item; without an allowed effect, DragDrop never
+        ' fires, so text or files dragged in from elsewhere are refused.
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     '*** The rp item is pulled from the drop box.
