@@ -40,6 +40,7 @@ Partial Public Class frmRpTM_Certified_RecSel
 				' OleDb binds ? markers by position, so the parameters must be added in the order
 				' the markers appear.
 				lo_Cmd.Parameters.Add("@PayDate", OleDbType.Date).Value = mo_Project.PayDate
+				lx_BlankMsg = "There are no payroll records on " & Format(mo_Project.PayDate, go_Company.DateFormat)
 			Case clsCertifiedProject.ppRecords.Department
                 lx_Where = "SELECT aEm.Id as IdEm, aPy.Id AS IdPy, Prefix, LastName, FirstName, MiddleName, Suffix " _
                            & "FROM aEm INNER JOIN aPy ON aEm.Id = aPy.IdEm " _
@@ -88,17 +89,20 @@ Partial Public Class frmRpTM_Certified_RecSel
 		End Select
 		lo_Cmd.CommandText = lx_Where
 		lo_DR = lo_Cmd.ExecuteReader
+		Try
 		
 		lst.Items.Clear()
 		Dim lx_Name As String
         lst.DisplayMember = "Display" 'PropertyName of cListItem
 		Do While lo_DR.Read
-			' All five name fields must be non-null, since CStr raises on DBNull.
-			lx_Name = cGen.FormatName(go_Company.NameFormat, CStr(lo_DR.Item("FirstName")), CStr(lo_DR.Item("MiddleName")), CStr(lo_DR.Item("LastName")), CStr(lo_DR.Item("Prefix")), CStr(lo_DR.Item("Suffix")))
+			' A null middle name, prefix or suffix is read as an empty string.
+			lx_Name = cGen.FormatName(go_Company.NameFormat, CStr(lo_DR.Item("FirstName")), lo_DR.Item("MiddleName").ToString(), CStr(lo_DR.Item("LastName")), lo_DR.Item("Prefix").ToString(), lo_DR.Item("Suffix").ToString())
 			lst.Items.Add(New cListItem(lx_Name, CInt(lo_DR.Item("IdEm")), CInt(lo_DR.Item("IdPy"))))
 		Loop 
 		
-		lo_DR.Close()
+		Finally
+			lo_DR.Close()
+		End Try
 		' Selecting the first item keeps OK enabled. An empty list shows the message over the list
 		' and disables OK.
 		If lst.Items.Count > 0 Then
