@@ -223,6 +223,8 @@ Public Class frmRpTX_StateSel
 		Dim ls_State As String
 		Dim lo_ME_941C1 As cRxTX_ME_941C1
 
+		If (lst.SelectedIndex = -1 OrElse CType(lst.SelectedItem, cListItem).Id = 0) Then Exit Sub
+
 		lId = CType(CType(lst.SelectedItem, cListItem).Id, RenbeTix.Support.cEnumR.RpIdentifier)
 		ls_State = CType(lst.SelectedItem, cListItem).Key
 
@@ -300,15 +302,19 @@ Public Class frmRpTX_StateSel
 						If (l_Dates.ShowDialog() = DialogResult.OK) Then
 							l_UI = New frmRpTX_StateUI_Setup()
 							l_UI.ShowDialog()
+							l_UI.Dispose()
 						End If
+						l_Dates.Dispose()
 
 					Case Support.cEnumR.RpIdentifier.TX_State_UIList
 						l_UIList = New frmRpTX_StateWageList_Setup()
 						l_UIList.ShowDialog()
+						l_UIList.Dispose()
 
 					Case Support.cEnumR.RpIdentifier.TX_State_WH
 						l_WH = New frmRpTX_StateWH_Setup()
 						l_WH.ShowDialog()
+						l_WH.Dispose()
 
 					Case Support.cEnumR.RpIdentifier.TX_CA_UI, _
 					     Support.cEnumR.RpIdentifier.TX_CT_UI, _
@@ -349,13 +355,16 @@ Public Class frmRpTX_StateSel
 						If (l_Dates.ShowDialog() = DialogResult.OK) Then
 							l_UI = New frmRpTX_StateUI_Setup()
 							l_UI.ShowDialog()
+							l_UI.Dispose()
 						End If
+						l_Dates.Dispose()
 
 					' This identifier opens its setup without asking for dates. Identifiers
 					' matched by no case open nothing.
 					Case Support.cEnumR.RpIdentifier.TX_CO_UIFile
 						l_UI = New frmRpTX_StateUI_Setup()
 						l_UI.ShowDialog()
+						l_UI.Dispose()
 				End Select
 		End Select
 
