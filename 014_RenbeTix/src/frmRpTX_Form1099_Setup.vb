@@ -113,7 +113,7 @@ Public Class frmRpTX_Form1099_Setup
         go_Company.SaveSetting(ms_Section, "Minimum Compensation", txtLimit.Text)
 
         'Name format.
-        go_Company.SaveSetting(ms_Section, "Name Format", CStr(CType(cboNameFormat.SelectedItem, cListItem).Id))
+        If cboNameFormat.SelectedItem IsNot Nothing Then go_Company.SaveSetting(ms_Section, "Name Format", CStr(CType(cboNameFormat.SelectedItem, cListItem).Id))
 
     End Sub
 
