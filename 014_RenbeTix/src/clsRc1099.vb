@@ -14,8 +14,8 @@ Public Class clsRc1099
     Dim mb_CheckCorrected As Boolean
     Dim mb_Check2ndTIN As Boolean
     Dim mb_MISC_DirectSales As Boolean
-    Dim ms_MISC_Data As String
-    Dim ms_INT_RTN As String
+    Dim ms_MISC_Data As String = ""
+    Dim ms_INT_RTN As String = ""
     Dim mb_R_CheckNotDetermined As Boolean
     Dim mb_R_CheckTotalDistribution As Boolean
     Dim mc_R_CapitalGain As Decimal

@@ -141,12 +141,17 @@ Public Class frmRpTX_Form1099_SetupRc
 				mo_Rc1099.Check2ndTIN = False
 		End Select
 
-		' These run for every form type; the hidden controls of other types were never loaded, so
-		' their unchecked or empty values are what get stored.
-		mo_Rc1099.MISC_DirectSales = chkMISC_DirectSales.Checked
-		mo_Rc1099.MISC_Data = txtMISC_Data.Text
-		mo_Rc1099.INT_RTN = txtINT_RTN.Text
+		' These run only for their own form type; the hidden controls of other types were never
+		' loaded, so their stored values are left as they are.
+		If me_FormType = Support.cEnum.Form1099Type.F_1099_MISC Then
+			mo_Rc1099.MISC_DirectSales = chkMISC_DirectSales.Checked
+			mo_Rc1099.MISC_Data = txtMISC_Data.Text
+		End If
+		If me_FormType = Support.cEnum.Form1099Type.F_1099_INT Then
+			mo_Rc1099.INT_RTN = txtINT_RTN.Text
+		End If
 
+		If me_FormType = Support.cEnum.Form1099Type.F_1099_R Then
 		mo_Rc1099.R_CheckNotDetermined = chkR_TaxableNotDetermined.Checked
 		mo_Rc1099.R_CheckTotalDistribution = chkR_TotalDistribution.Checked
 		' Validating may not have run on a box that never got focus, so an empty or non-numeric
@@ -191,6 +196,7 @@ Public Class frmRpTX_Form1099_SetupRc
 			mo_Rc1099.R_TotalContribution = CDec(txtR_TotalContribution.Text)
 		Else
 			mo_Rc1099.R_TotalContribution = 0D
+		End If
 		End If
 
 		' Persists everything set above in a single call.
