@@ -162,7 +162,7 @@ Public Class frmRpTX_Form941_Setup
 			chkOptionsClosed.Checked = True
 			' Final Date is read only for a closed business; otherwise the picker is reset to its
 			' designer default.
-			dtpOptionsFinalDate.Value = CDate(clsRpTX_Form941.GetSetting(mi_Quarter, "Final Date"))
+			dtpOptionsFinalDate.Value = Date.ParseExact(clsRpTX_Form941.GetSetting(mi_Quarter, "Final Date"), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture)
 		Else
 			chkOptionsClosed.Checked = False
 			dtpOptionsFinalDate.Value = #1/1/1753#
