@@ -35,7 +35,7 @@ Public Class frmRpTX_Form944_Setup
         ' and the other Yes/No settings follow the same rule.
         If clsRpTX_Form944.GetSetting("Business Closed") = "Yes" Then
             chkOptionsClosed.Checked = True
-            dtpOptionsFinalDate.Value = clsRpTX_Form944.GetSetting("Final Date")
+            dtpOptionsFinalDate.Value = Date.ParseExact(clsRpTX_Form944.GetSetting("Final Date"), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture)
         Else
             chkOptionsClosed.Checked = False
             ' Keeps the picker at the same value the designer starts it with whenever the business
@@ -58,7 +58,7 @@ Public Class frmRpTX_Form944_Setup
         If clsRpTX_Form944.GetSetting("Print Preparer") = "Yes" Then
             chkPrintPreparer.Checked = True
         Else
-            chkPrintPreparer.Capture = False
+            chkPrintPreparer.Checked = False
         End If
 
         'Adjustments
