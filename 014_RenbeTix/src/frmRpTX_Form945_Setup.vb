@@ -117,7 +117,7 @@ Public Class frmRpTX_Form945_Setup
 			
 			' Load the final date
 			sTemp = clsRpTX_Form945.GetSetting("Final Date")
-			dtpFinalDate.Value = sTemp
+			dtpFinalDate.Value = Date.ParseExact(sTemp, "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture)
 		Else
 			chkNoFuture.Checked = False
 			' Matches the date picker's initial value, so an unused final date loads the same as a
