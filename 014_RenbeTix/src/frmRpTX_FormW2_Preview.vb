@@ -53,7 +53,9 @@ Public Class frmRpTX_FormW2_Preview
         With e.Graphics
             ' The white fill is about 445 pixels tall, ending near y 450, just above the button
             ' row at 452. It is drawn first so the form lines and the hashed box paint over it.
-            .FillRectangle(New System.Drawing.SolidBrush(System.Drawing.Color.White), dblLeft, dblTop, 750, TextFontHeight * 26 + 12)
+            Using whiteBrush As New System.Drawing.SolidBrush(System.Drawing.Color.White)
+                .FillRectangle(whiteBrush, dblLeft, dblTop, 750, TextFontHeight * 26 + 12)
+            End Using
             .DrawLine(foreColorPen, dblLeft, dblTop, dblLeft + 750, dblTop)
             .DrawLine(foreColorPen, dblLeft + 750, dblTop, dblLeft + 750, dblTop + TextFontHeight * 2)
             .DrawLine(backColorPen, dblLeft, dblTop + TextFontHeight * 25, dblLeft, dblTop + TextFontHeight * 26 + 12)
@@ -65,6 +67,10 @@ Public Class frmRpTX_FormW2_Preview
             .DrawRectangle(foreColorPen, CSng(dblLeft + 532), dblTop + TextFontHeight * 15 + 2, 13, 13)
 
         End With
+
+        foreColorPen.Dispose()
+        backColorPen.Dispose()
+        fillBrush.Dispose()
 
         clsFormW2.DrawFormW2_CopyA_Core(e.Graphics,
                                         New System.Drawing.Point(CInt(dblLeft), CInt(dblTop)),
@@ -132,6 +138,7 @@ Public Class frmRpTX_FormW2_Preview
         If VrfySetup.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Fill()
         End If
+        VrfySetup.Dispose()
 
     End Sub
 
