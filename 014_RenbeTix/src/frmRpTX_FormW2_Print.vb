@@ -121,6 +121,10 @@ Public Class frmRpTX_FormW2_Print
     ' is limited to 0..200.
     nupUpDown.Value = go_RpController.UpDown
     nupLeftRight.Value = go_RpController.LeftRight
+    If go_RpController.MiscIntC = 10 Or go_RpController.MiscIntC = 11 Then
+      nup4UpUpDown.Value = go_RpController.UpDown
+      nup4UpLeftRight.Value = go_RpController.LeftRight
+    End If
     nudFormSize.Value = go_RpController.MiscIntD
 
     If go_RpController.MiscText = "" Then
@@ -285,7 +289,11 @@ Public Class frmRpTX_FormW2_Print
     lblPos00.DragEnter, lblPos10.DragEnter, lblPos11.DragEnter
     'DragEventArgs information for the lblCoordinates section  of the form.
 
-    e.Effect = DragDropEffects.Copy
+    If e.Data.GetDataPresent(PosFormat.Name) Then
+      e.Effect = DragDropEffects.Copy
+    Else
+      e.Effect = DragDropEffects.None
+    End If
   End Sub
 
   '-------------------------------------------------------------------------------
