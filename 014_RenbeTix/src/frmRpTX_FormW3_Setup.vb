@@ -16,6 +16,7 @@ Public Class frmRpTX_FormW3_Setup
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        btnCancel.CausesValidation = False
 
     End Sub
 
@@ -97,8 +98,8 @@ Public Class frmRpTX_FormW3_Setup
         ' Reformat first so the validity check and the saved value both use the formatted EIN.
         txtOtherEIN.Text = cGen.FormatString(txtOtherEIN.Text, cEnum.ValidateDataType.EIN, False)
         If Not cGen.IsValid(txtOtherEIN.Text, cEnum.ValidateDataType.EIN, True) Then
-            ' Cancelling keeps focus in this box until the EIN passes; Help has CausesValidation
-            ' off so it still works meanwhile.
+            ' Cancelling keeps focus in this box until the EIN passes; Help and Cancel have
+            ' CausesValidation off so they still work meanwhile.
             e.Cancel = True
             erp.SetError(txtOtherEIN, "Invalid Federal EIN")
             MessageBox.Show("The other employer identification number is not valid.", "Invalid EIN", OK, Exclamation)
