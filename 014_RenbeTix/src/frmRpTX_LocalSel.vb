@@ -109,7 +109,7 @@ Public Class frmRpTX_LocalSel
 			' Taxes by Workhorder
 			ls_Title = clsRpController.GetTitle(cEnumR.RpIdentifier.RpTX_LocalWH, "**", ai_IdLocal)
 			le_Identifier = cEnumR.RpIdentifier.RpTX_LocalWH
-			Me.lst.Items.Add(New cListItem(ls_Title, True, le_Identifier, ai_IdLocal))
+			Me.lst.Items.Add(New cListItem(ls_Title, clsRpController.SetupPermitted(le_Identifier, lb_Setup, lb_Layout), le_Identifier, ai_IdLocal))
 
 			ls_Title = clsRpController.GetTitle(cEnumR.RpIdentifier.RpTX_LocalTax, "**", ai_IdLocal)
 			le_Identifier = cEnumR.RpIdentifier.RpTX_LocalTax
