@@ -64,7 +64,8 @@ Partial Public Class frmRpTX_StateUI_Setup
         ls_FontName = go_Company.GetSetting("Report:" & go_RpController.Tag, "Font Name", "Courier New")
         ld_FontSize = CSng(go_Company.GetSetting("Report:" & go_RpController.Tag, "Font Size", "11.5"))
         ll_FontStyle = CInt(go_Company.GetSetting("Report:" & go_RpController.Tag, "Font Style", 0))
-        lo_FontDialog.Font = New Font(ls_FontName, ld_FontSize, ll_FontStyle)
+        Dim lo_SeedFont As New Font(ls_FontName, ld_FontSize, ll_FontStyle)
+        lo_FontDialog.Font = lo_SeedFont
 
         lo_FontDialog.ShowEffects = False
 
@@ -73,6 +74,8 @@ Partial Public Class frmRpTX_StateUI_Setup
             go_Company.SaveSetting("Report:" & go_RpController.Tag, "Font Size", CStr(lo_FontDialog.Font.Size))
             go_Company.SaveSetting("Report:" & go_RpController.Tag, "Font Style", CStr(lo_FontDialog.Font.Style))
         End If
+        lo_FontDialog.Dispose()
+        lo_SeedFont.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -158,6 +161,7 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         lo_Form.ShowDialog()
         ' Returns True only when the dialog was closed with OK.
         If lo_Form.DialogResult = Windows.Forms.DialogResult.OK Then Setup = True Else Setup = False
+        lo_Form.Dispose()
 
     End Function
 
@@ -406,7 +410,7 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         lo_Font = modMain.go_RpController.BodyFont
 
         ' Set up standard fonts
-        lb_Brush = New SolidBrush(Color.Black)
+        lb_Brush = Brushes.Black
         li_FontHeight = CInt(lo_Font.GetHeight(PArgs.Graphics))
         li_LineIncrement = CInt(lo_FontHeading.GetHeight(PArgs.Graphics))
 
