@@ -1139,6 +1139,7 @@ Partial Public Class frmRpTX_StateUI_Setup
             End Select
 
             lo_Cmd = New OleDbCommand
+            Try
             lo_Cmd.Connection = go_Company.Connection
             ' This counts employees with Status 1. A count of 0 or 1 gets its own wording, and any
             ' other count is shown as a number.
@@ -1155,6 +1156,9 @@ Partial Public Class frmRpTX_StateUI_Setup
             Else
                 lblCount.Text = ""
             End If
+            Finally
+                lo_Cmd.Dispose()
+            End Try
 
             ' Employee counts are always read from the "Report:" & ls_RpID section, even for
             ' reports that keep all their other settings under go_RpController.Tag. Whatever saves
@@ -1175,6 +1179,7 @@ Partial Public Class frmRpTX_StateUI_Setup
 
         lo_Graphics = lblTitle.CreateGraphics
         lo_Size = lo_Graphics.MeasureString(lblTitle.Text, lblTitle.Font)
+        lo_Graphics.Dispose()
         ' A title wider than the label gets two lines. That means a label height of 52 and a base
         ' form height of 176, against 24 and 148 for one line. The 28-pixel difference in base
         ' height equals 52 − 24, so the form grows by exactly the extra title height.
