@@ -92,8 +92,9 @@ Public Class frmRpToFile
       lo_Directory.FilterIndex = 0
       lo_Directory.FileName = ls_FileName
       lo_Directory.DefaultExt = "txt"
-      lo_Directory.ShowDialog()
-      txtFile.Text = lo_Directory.FileName
+      If lo_Directory.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        txtFile.Text = lo_Directory.FileName
+      End If
 
     Catch
 
@@ -131,8 +132,9 @@ Public Class frmRpToFile
       lo_Directory.FilterIndex = 0
       lo_Directory.FileName = ls_FileSpec
       lo_Directory.DefaultExt = "exe"
-      lo_Directory.ShowDialog()
-      txtRun.Text = lo_Directory.FileName
+      If lo_Directory.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        txtRun.Text = lo_Directory.FileName
+      End If
 
     Catch
 
