@@ -200,6 +200,7 @@ Public Class frmSpCalculator
 
             'Check to see if it is numeric.
             If Not IsNumeric(mstrTimeValue) And mstrTimeValue.IndexOf(":") <= 0 Then Exit Function
+            If Not IsNumeric(Replace(mstrTimeValue, ":", "", 1, 1)) Then Exit Function
 
             Dim ln_Hour, ln_Min As Short
             Dim ldec_Number As Decimal
@@ -238,11 +239,13 @@ Public Class frmSpCalculator
                         End If
                     End If
                 Case enClockType.DecimalTwelve
+                    If Not IsNumeric(mstrTimeValue) Then Exit Function
                     ldec_Number = CDec(mstrTimeValue)
                     ' Decimal 12 hour values run from 1 up to but not including 13, so 12.75 is
                     ' valid.
                     If (ldec_Number < 1) Or (ldec_Number >= 13) Then Exit Function
                 Case enClockType.DecimalTwentyFour
+                    If Not IsNumeric(mstrTimeValue) Then Exit Function
                     ldec_Number = CDec(mstrTimeValue)
                     If (ldec_Number < 0) Or (ldec_Number >= 24) Then Exit Function
             End Select
@@ -659,7 +662,7 @@ Public Class frmSpCalculator
             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"
                 If (txtNumber.Text.Length <= 10) Then
                     ' A displayed zero is replaced, so 0 then 5 shows "5" and not "05".
-                    If (CDec(txtNumber.Text) = 0) Then
+                    If (CDec(txtNumber.Text) = 0) And (InStr(txtNumber.Text, ".") = 0) Then
                         txtNumber.Clear()
                     End If
                     txtNumber.AppendText(astrTag)
@@ -769,7 +772,7 @@ Public Class frmSpCalculator
 
         Select Case menCalcType
             Case enCalcType.Add : Return adec1 + adec2
-            Case enCalcType.Divide : Return adec1 / adec2
+            Case enCalcType.Divide : If adec2 = 0 Then Return 0 Else Return adec1 / adec2
             Case enCalcType.Multiply : Return adec1 * adec2
             Case enCalcType.Subtract : Return adec1 - adec2
             Case Else : Return adec1
@@ -786,7 +789,7 @@ Public Class frmSpCalculator
         If Char.IsNumber(e.KeyChar) Then
             e.Handled = Key_Action(e.KeyChar.ToString)
         ElseIf Asc(e.KeyChar) <> 8 Then
-            e.Handled = Key_Action(CStr(Asc(e.KeyChar.ToString)))
+            e.Handled = Key_Action(CStr(Asc(e.KeyChar.ToString))) Or Not Char.IsControl(e.KeyChar)
         Else
             e.Handled = True
         End If
