@@ -329,18 +329,27 @@ Partial Public Class frmSpLabelsSet
     End Sub
 
 	''' <summary>
-	''' Rebuilds lstLabel from the active items in RpItemAL, in RpItemAL order rather than LinNumber
-	''' order. Order changes made with the up and down buttons exist only in lstLabel, so any Add,
-	''' Remove or drop before OK discards them.
+	''' Rebuilds lstLabel from the active items in RpItemAL. Entries already in lstLabel keep their
+	''' order, which holds the changes made with the up and down buttons, and new items follow in
+	''' RpItemAL order.
 	''' </summary>
 	Private Sub FillList()
 
         Dim lo_RpItem As clsRpItem
         Dim bo_HasName As Boolean
         Dim i_Flag As Integer
+        Dim lo_Prev(Me.lstLabel.Items.Count - 1) As Object
 
         Me.lstLabel.DisplayMember = "Title"
+        Me.lstLabel.Items.CopyTo(lo_Prev, 0)
         Me.lstLabel.Items.Clear()
+
+        ' Entries already shown keep their order, so up and down moves survive the rebuild.
+        For Each lo_RpItem In lo_Prev
+            If lo_RpItem.Status = cEnum.Status.lActiveStatus Then
+                lstLabel.Items.Add(lo_RpItem)
+            End If
+        Next
 
         ' Deleted items stay in RpItemAL with a deleted status and are skipped here.
         For Each lo_RpItem In go_RpController.RpItemAL
@@ -355,9 +364,9 @@ Partial Public Class frmSpLabelsSet
                     Case cEnumB.RpItemFamily.lRpCoCustIrs
                         lo_RpItem.Title = clsCoCustom.GetTitle(cEnumB.EmRc.lCustomIrs, lo_RpItem.IdItem)
                 End Select
-                lstLabel.Items.Add(lo_RpItem)
-                ' Any active item with IdItem 2 enables the name format, whatever its Family.
-                If lo_RpItem.IdItem = 2 Then
+                If Not lstLabel.Items.Contains(lo_RpItem) Then lstLabel.Items.Add(lo_RpItem)
+                ' An active management item with IdItem 2 enables the name format.
+                If lo_RpItem.Family = cEnumB.RpItemFamily.lRpManagementItem AndAlso lo_RpItem.IdItem = 2 Then
                     bo_HasName = True
                 End If
             End If
@@ -390,14 +399,18 @@ Partial Public Class frmSpLabelsSet
 	End Sub
 
     ''' <summary>
-    ''' This adds the selected list entry object itself to RpItemAL, not a copy as the drag path
-    ''' does.
+    ''' This adds a copy of the selected list entry to RpItemAL, as the drag path does.
     ''' </summary>
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click, lstItems.DoubleClick
         Dim lo_RpItem As clsRpItem
+        Dim lo_Item As clsRpItem
 
         If lstItems.SelectedIndex > -1 Then
-            lo_RpItem = CType(Me.lstItems.SelectedItem, clsRpItem)
+            lo_Item = CType(Me.lstItems.SelectedItem, clsRpItem)
+            lo_RpItem = New clsRpItem
+            lo_RpItem.Title = lo_Item.Title
+            lo_RpItem.Family = lo_Item.Family
+            lo_RpItem.IdItem = lo_Item.IdItem
             ' Example: with mi_MaxIndex at 100, the first add gets Index 101 and the next 102.
             mi_MaxIndex += 1
             lo_RpItem.Index = mi_MaxIndex
@@ -497,7 +510,11 @@ Partial Public Class frmSpLabelsSet
     End Sub
 
     Private Sub lstLabel_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstLabel.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub lstItems_DragOver(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstItems.DragOver
