@@ -452,6 +452,10 @@ Partial Public Class frmTechSupport
         Dim ld_Date As Date
         Dim li_IdEm As Integer
 
+        If lstPyEmployees.SelectedIndex = -1 OrElse lstPyDates.SelectedIndex = -1 Then
+            Exit Sub
+        End If
+
         li_IdEm = CType(lstPyEmployees.SelectedItem, cListItem).Id
         ld_Date = CType(lstPyDates.SelectedItem, cListDate).ListDate
 
@@ -509,8 +513,8 @@ Partial Public Class frmTechSupport
 
     Private Sub txtPy_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPy.TextChanged
         ' IsNumeric also accepts text that CInt in rpbPy_ClickRun then rounds, such as 1.5, which
-        ' becomes 2. Values outside Integer range pass this test, but CInt then throws
-        ' OverflowException.
+        ' becomes 2. Values outside Integer range pass this test too, and rpbPy_ClickRun then
+        ' reports them as not a valid record number.
         If IsNumeric(txtPy.Text) Then
             rpbPy.Enabled = True
         Else
@@ -523,7 +527,12 @@ Partial Public Class frmTechSupport
         Dim lo_Command As OleDb.OleDbCommand
         Dim lo_Py As clsPy
 
-        li_Id = CInt(txtPy.Text)
+        Try
+            li_Id = CInt(txtPy.Text)
+        Catch ex As OverflowException
+            MessageBox.Show(txtPy.Text & " is not a valid record number", "Invalid Record", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
         lo_Command = New System.Data.OleDb.OleDbCommand
         lo_Command.Connection = go_Company.Connection
 
@@ -793,6 +802,10 @@ Partial Public Class frmTechSupport
         Dim lo_DR As System.Data.OleDb.OleDbDataReader
         Dim ld_Date As Date
         Dim li_IdRc As Integer
+
+        If lstPaRecipients.SelectedIndex = -1 OrElse lstPaDates.SelectedIndex = -1 Then
+            Exit Sub
+        End If
 
         li_IdRc = CType(lstPaRecipients.SelectedItem, cListItem).Id
         ld_Date = CType(lstPaDates.SelectedItem, cListDate).ListDate
