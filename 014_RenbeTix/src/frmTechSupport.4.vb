@@ -28,7 +28,12 @@ Partial Public Class frmTechSupport
       Dim ln_Pa As Integer
 
       ' txtPa must hold a whole number, because CInt converts it before the lookup.
-      ln_Pa = CInt(Me.txtPa.Text)
+      Try
+         ln_Pa = CInt(Me.txtPa.Text)
+      Catch ex As OverflowException
+         MessageBox.Show(Me.txtPa.Text & " is not a valid record number", "Invalid Record", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+         Exit Sub
+      End Try
       lo_Command = New OleDbCommand
       lo_Command.Connection = go_Company.Connection
       lo_Command.CommandText = "SELECT Count(*) AS Total FROM aPa WHERE Id = " & ln_Pa
@@ -303,7 +308,7 @@ Partial Public Class frmTechSupport
 
          MessageBox.Show("Timesheet data associated with modified payroll records removed", "Timesheet Data", MessageBoxButtons.OK, MessageBoxIcon.Information)
       Catch E As Exception
-
+         MessageBox.Show("Timesheet data could not be removed: " & E.Message, "Timesheet Data", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
 
 
