@@ -59,13 +59,14 @@ Public Class frmTechSupport_Email
 
                 'Add list of Companies; Append to Message...
                 Dim oCommand As OleDb.OleDbCommand
-                Dim oReader As OleDb.OleDbDataReader
+                Dim oReader As OleDb.OleDbDataReader = Nothing
 
                 oCommand = New OleDb.OleDbCommand
                 oCommand.Connection = go_Program.Connection
 
                 ' The shared program connection is opened here and closed again after the list is
                 ' read, so it is left closed for other callers.
+                Try
                 oCommand.Connection.Open()
                 ' Only companies with Status 1 or 3 are listed, grouped by Status and then by
                 ' ListPosition.
@@ -77,9 +78,12 @@ Public Class frmTechSupport_Email
                 End While
                 oReader.Close()
 
+                Finally
+                If Not oReader Is Nothing Then oReader.Close()
                 If go_Program.Connection.State = ConnectionState.Open Then
                     go_Program.Connection.Close()
                 End If
+                End Try
 
             End If
 
@@ -150,6 +154,7 @@ Public Class frmTechSupport_Email
             MessageBox.Show(ex.ToString)
 
         Finally
+            If System.IO.File.Exists(sTempFile) Then System.IO.File.Delete(sTempFile)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         End Try
