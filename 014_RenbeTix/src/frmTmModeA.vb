@@ -70,6 +70,7 @@ Public Class frmTmModeA
 
         ' From here on, every date change reloads the grid through dtp_ValueChanged.
         mb_DoFill = True
+        Fill()
 
         SendKeys.Send("{TAB}")
         mb_IsDirty = False
@@ -131,6 +132,8 @@ Public Class frmTmModeA
 
         lo_Cmd = New OleDb.OleDbCommand
         lo_Cmd.Connection = go_Company.Connection
+        lo_Cmd.Parameters.Add("@PunchIn", OleDb.OleDbType.Date).Value = ld_PunchIn
+        lo_Cmd.Parameters.Add("@PunchOut", OleDb.OleDbType.Date).Value = ld_PunchOut
 
         li_Row = -1
         grd.Clear()
@@ -143,10 +146,9 @@ Public Class frmTmModeA
             grd.Row(li_Row).Cell(1).Text = lo_EmLI.Id.ToString
             grd.Row(li_Row).Cell(2).Text = lo_EmLI.Display
 
-            ' The dates go into the SQL text through their default string form, wrapped in DTCHAR.
+            ' The dates go into the query as command parameters.
             lo_Cmd.CommandText = "SELECT * FROM aTm WHERE EntryMode = " & TGeneral.ppTmMode.A_Mode & " AND IdEm = " & lo_EmLI.Id & " AND " _
-                & "PunchIn BETWEEN " & DTCHAR & ld_PunchIn & DTCHAR & " AND " _
-                & DTCHAR & ld_PunchOut & DTCHAR
+                & "PunchIn BETWEEN ? AND ?"
             lo_Dr = lo_Cmd.ExecuteReader
             If lo_Dr.HasRows Then
 
@@ -339,7 +341,7 @@ Public Class frmTmModeA
             la_Status(1) = cEnum.Status.DV_BAD_HOURS
             grd.Row(Row).Cell(5).ForeColor = System.Drawing.Color.Red
         End If
-        grd.Row(Row).Cell(4).Text = la_Status(0)
+        grd.Row(Row).Cell(4).Text = la_Status(1)
         grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(la_Status)
 
         ' The word "ERROR" from StatusAsString is what turns the status cell red.
