@@ -75,6 +75,7 @@ Public Class frmTmModeB
         dtp.Value = Now()
 
         mb_DoFill = True
+        Fill()
 
         ' The day-of-week box and the arrow buttons are not tab stops, so this TAB moves focus
         ' from the date picker to the grid.
