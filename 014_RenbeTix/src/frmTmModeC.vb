@@ -112,6 +112,7 @@ Public Class frmTmModeC
 
         ' From here on, any date change reloads the grid.
         mb_DoFill = True
+        Call Fill()
 
         ' Force an update on the data
         SendKeys.Send("{TAB}")
@@ -208,8 +209,10 @@ Public Class frmTmModeC
                 ' 00:00:00 and 23:59:59 of the picked date.
                 lo_Cmd.CommandText = "SELECT * FROM aTm WHERE EntryMode = " & CStr(ppTmMode.C_Mode) & _
                         " AND IdEm = " & CStr(lo_Item.Id) & _
-                        " AND PunchIn BETWEEN " & DTCHAR & CStr(ld_PunchIn) & DTCHAR & _
-                        " AND " & DTCHAR & CStr(ld_PunchOut) & DTCHAR & " ORDER BY PunchIn"
+                        " AND PunchIn BETWEEN ? AND ? ORDER BY PunchIn"
+                lo_Cmd.Parameters.Clear()
+                lo_Cmd.Parameters.Add("@PunchIn", OleDbType.Date).Value = ld_PunchIn
+                lo_Cmd.Parameters.Add("@PunchOut", OleDbType.Date).Value = ld_PunchOut
                 lo_Dr = lo_Cmd.ExecuteReader
 
                 ' Each row starts as two empty pairs with Id "0" and status 0. A pair with no
@@ -532,6 +535,10 @@ Public Class frmTmModeC
         Dim lm_PunchIn As Decimal
         Dim lm_PunchOut As Decimal
         Dim lo_DrStatus(2) As Status
+
+        ' The pair that is not edited keeps the status its cell already holds.
+        lo_DrStatus(1) = CType(CInt(Me.grd.Row(Row).Cell(4).Text), Status)
+        lo_DrStatus(2) = CType(CInt(Me.grd.Row(Row).Cell(9).Text), Status)
 
         If Column = 5 Or Column = 6 Then
             ls_Time = Me.grd.Row(Row).Cell(5).Text.Trim
