@@ -131,8 +131,8 @@ Public Class frmTmModeD
         Me.btnRight.Image = l_Bmp
 
         ' The form is loaded, the data is filled, and we can set the current date
-        dtp.Value = Now
         mb_DoFill = True
+        dtp.Value = Now
         ' From the date picker, Tab lands on the grid, because the day box and arrow buttons have
         ' TabStop off.
         SendKeys.Send("{TAB}")
@@ -417,6 +417,7 @@ Public Class frmTmModeD
         ' Indexed by o_RpItem.Index, so Index must be the item's 1-based position in RpItemAL, as
         ' Load and Save assume when placing columns.
         ReDim l_Status(li_Index)
+        mi_CurrentRow = -1
 
         ' Set the row to 0, then set its columns
         li_Row = -1
@@ -568,6 +569,7 @@ Public Class frmTmModeD
 
         ' Set the status in the grid
         grd.Row(Row).Cell(3 + (li_Index - 1) * 3 + 1).Text = CStr(me_Status(li_Index))
+        mb_IsDirty = True
 
         ' Get the overall status
         grd.Row(Row).Cell(0).Text = TGeneral.StatusAsString(me_Status)
