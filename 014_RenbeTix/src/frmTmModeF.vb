@@ -243,6 +243,8 @@ Public Class frmTmModeF
                 "Save Current Data", _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
             lb_Continue = False
+        ElseIf mb_IsDirty Then
+            lb_Continue = Save()
         End If
 
         If lb_Continue Then
