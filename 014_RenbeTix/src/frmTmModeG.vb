@@ -198,6 +198,7 @@ Public Class frmTmModeG
         ' Allocated once for the whole fill. Each row sets every item before the row's status text
         ' is built from it.
         ReDim me_Status(li_RpItemCount)
+        mi_CurrentRow = -1
 
         grd.Clear()
         grd.Rows = mi_DayLines
@@ -214,10 +215,11 @@ Public Class frmTmModeG
                     "WHERE (EntryMode = " & CStr(ppTmMode.GBatch_Mode) & _
                         " OR EntryMode = " & CStr(ppTmMode.GHourly_Mode) & _
                         " OR EntryMode = " & CStr(ppTmMode.GPiece_Mode) & _
-                        " OR EntryMOde = " & CStr(ppTmMode.GSales_Mode) & ")" & _
+                        " OR EntryMOde = " & CStr(ppTmMode.GSales_Mode) & _
+                        " OR EntryMode = " & CStr(ppTmMode.GOther_Mode) & ")" & _
                     " AND IdEm = " & lo_EmployeeListItem.Id & _
-                    " AND PunchIn BETWEEN " & DTCHAR & ld_StartStart & DTCHAR & _
-                            " AND " & DTCHAR & ld_StartEnd & DTCHAR
+                    " AND PunchIn BETWEEN " & DTCHAR & ld_StartStart.ToString(System.Globalization.CultureInfo.InvariantCulture) & DTCHAR & _
+                            " AND " & DTCHAR & ld_StartEnd.ToString(System.Globalization.CultureInfo.InvariantCulture) & DTCHAR
             lo_DataReader = lo_Command.ExecuteReader()
 
             grd.Row(li_Row).Cell(1).Text = Format(ld_Start, go_Company.DateFormat)
@@ -326,6 +328,8 @@ Public Class frmTmModeG
         If mb_IsDirty Then
             If MessageBox.Show("Do you want to save the current data?", "Save Current Data", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
                 lb_DoChange = False
+            Else
+                lb_DoChange = Save()
             End If
         End If
 
@@ -622,6 +626,7 @@ Public Class frmTmModeG
         Else
             grd.Row(Row).Cell(0).ForeColor = SystemColors.ControlText
         End If
+        mb_IsDirty = True
         grd.Refresh()
 
     End Sub
