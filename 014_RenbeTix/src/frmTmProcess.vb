@@ -56,7 +56,7 @@ Public Class frmTmProcess
         'Initialize the dates
         Me.dtpStart.Value = Today.Subtract(New TimeSpan(6, 0, 0, 0, 0))
         Me.dtpEnd.Value = Today
-        Me.dtpPayDate.Value = New Date(CInt("2006"), Today.Month, Today.Day)
+        Me.dtpPayDate.Value = Today.AddYears(CInt(go_Program.Year) - Today.Year)
 
 
     End Sub
@@ -203,7 +203,7 @@ Public Class frmTmProcess
             If lb_SkipExisting Then
                 lo_Command.CommandText = "SELECT Count(*) as Total FROM aPy WHERE IdEm = " & lo_ListItem.Id _
                                          & " AND Status = " & Status.Active & " AND PayDate = " & _
-                                         DTCHAR & dtpPayDate.Value & DTCHAR
+                                         DTCHAR & dtpPayDate.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & DTCHAR
                 If CType(lo_Command.ExecuteScalar, Integer) > 0 Then
                     lb_Continued = False
                     lo_EmData.Result = "Skipped, existing payroll record found."
@@ -238,6 +238,7 @@ Public Class frmTmProcess
                         lo_Dp = New frmTmProcessDialog(lo_ListItem.Display, cGenB.FrequencyAsString(lo_Py.Frequency), Format(dtpStart.Value, go_Company.DateFormat) & " to " & Format(dtpEnd.Value, go_Company.DateFormat))
                         lo_Dp.ShowDialog()
                         lu_ProcessRE = lo_Dp.Result
+                        lo_Dp.Dispose()
 
                         'Handle the results of each button
                         Select Case lu_ProcessRE
@@ -268,8 +269,8 @@ Public Class frmTmProcess
                     ' Only InProcess rows are read. Rows marked Processed by an earlier run are
                     ' excluded, so re-running the same range does not count them twice.
                     lo_Command.CommandText = "SELECT * FROM aTm WHERE Status = " & Status.InProcess & " AND IdEm = " _
-                                              & lo_ListItem.Id & " AND PunchIn BETWEEN " & DTCHAR & ldt_StartOfPeriod & DTCHAR _
-                                              & " AND " & DTCHAR & ldt_EndOfPeriod & DTCHAR _
+                                              & lo_ListItem.Id & " AND PunchIn BETWEEN " & DTCHAR & ldt_StartOfPeriod.ToString(System.Globalization.CultureInfo.InvariantCulture) & DTCHAR _
+                                              & " AND " & DTCHAR & ldt_EndOfPeriod.ToString(System.Globalization.CultureInfo.InvariantCulture) & DTCHAR _
                                               & " ORDER BY PunchIn"
 
                     lo_Adapater = New OleDbDataAdapter
