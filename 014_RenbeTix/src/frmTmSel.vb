@@ -35,16 +35,19 @@ Public Class frmTmSel
         ' falls back to ToString.
         lst.DisplayMember = "Display"       'set the display member for the list box
 
+        Try
         Do While dr.Read
-            ' All five name columns must be non-NULL, because CType of DBNull to String throws.
+            ' FirstName and LastName must be non-NULL, because CType of DBNull to String throws.
             strName = cGen.FormatName(go_Company.NameFormat, CType(dr("FirstName"), String), _
-                CType(dr("MiddleName"), String), CType(dr("LastName"), String), _
-                CType(dr("Prefix"), String), CType(dr("Suffix"), String))
+                Convert.ToString(dr("MiddleName")), CType(dr("LastName"), String), _
+                Convert.ToString(dr("Prefix")), Convert.ToString(dr("Suffix")))
             ' The Id is kept with the name, so the selected items carry the employee Id to the
             ' screens opened below.
             lst.Items.Add(New cListItem(strName, CInt(dr("Id"))))
         Loop
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
 
         '-------------------------------------------------------------------------------
         ' need to select item in list so that something is selected and the list color
