@@ -487,40 +487,50 @@ Public Class frmTmType1_Setup
 
         ' none
         lo_Item = CType(cboOTNone.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTNone Regular", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTNone Regular", _
+                                   CType(ll_temp, Integer))
+        End If
 
         ' Payroll
         go_Company.SaveSetting("TimeSheet", _
                                "Type-1 OTPayroll CutPayroll", _
                                txtOTPayroll.Text)
         lo_Item = CType(cboOTPayroll_Rg.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTPayroll Regular", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTPayroll Regular", _
+                                   CType(ll_temp, Integer))
+        End If
         lo_Item = CType(cboOTPayroll_Ot.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTPayroll Overtime", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTPayroll Overtime", _
+                                   CType(ll_temp, Integer))
+        End If
 
         ' Daily
         go_Company.SaveSetting("TimeSheet", _
                                "Type-1 OTDaily CutDaily", _
                                txtOTDaily.Text)
         lo_Item = CType(cboOTDaily_Rg.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTDaily Regular", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTDaily Regular", _
+                                   CType(ll_temp, Integer))
+        End If
         lo_Item = CType(cboOTDaily_Ot.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTDaily Overtime", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTDaily Overtime", _
+                                   CType(ll_temp, Integer))
+        End If
 
         ' Both
         go_Company.SaveSetting("TimeSheet", _
@@ -531,15 +541,19 @@ Public Class frmTmType1_Setup
                                txtOTBoth_Payroll.Text)
 
         lo_Item = CType(cboOTBoth_Rg.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTBoth Regular", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTBoth Regular", _
+                                   CType(ll_temp, Integer))
+        End If
         lo_Item = CType(cboOTBoth_Ot.SelectedItem, cListItem)
-        ll_temp = lo_Item.Id
-        go_Company.SaveSetting("Timesheet", _
-                               "Type-1 OTBoth Overtime", _
-                               CType(ll_temp, Integer))
+        If Not lo_Item Is Nothing Then
+            ll_temp = lo_Item.Id
+            go_Company.SaveSetting("Timesheet", _
+                                   "Type-1 OTBoth Overtime", _
+                                   CType(ll_temp, Integer))
+        End If
 
         lo_Item = CType(cboClockOption.SelectedItem, cListItem)
         ' The list id is stored as the enum's integer value, so the ids above must match
