@@ -224,7 +224,11 @@ Public Class frmTmType2_Setup
     Private Sub DragBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp1.DragEnter, drp2.DragEnter, drp3.DragEnter, drp4.DragEnter, drp5.DragEnter, drp6.DragEnter, drp7.DragEnter, drp0.DragEnter
         ' Windows Forms raises DragEnter only on boxes with AllowDrop set, so columns disabled by
         ' SetDropBoxes refuse drops.
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(Me.RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub DropBox_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp1.DragDrop, drp2.DragDrop, drp3.DragDrop, drp4.DragDrop, drp5.DragDrop, drp6.DragDrop, drp7.DragDrop, drp0.DragDrop
@@ -247,7 +251,9 @@ Public Class frmTmType2_Setup
         lo_RpItem.ColNumber = lo_DropBox.ColNumber
         lo_RpItem.Status = cEnum.Status.Active
         lo_RpItem.RpIdentifier = go_RpController.Identifier
-        go_RpController.RpItemAL.Add(lo_RpItem)
+        If Not go_RpController.RpItemAL.Contains(lo_RpItem) Then
+            go_RpController.RpItemAL.Add(lo_RpItem)
+        End If
         Me.FillDropBoxes()
     End Sub
 
@@ -255,6 +261,7 @@ Public Class frmTmType2_Setup
         Dim lo_DropBox As DropBox
         Dim lo_RpItem As clsRpItem
         Dim lo_DataObject As DataObject
+        Dim lo_Found As clsRpItem = Nothing
 
         lo_DropBox = CType(sender, DropBox)
         ' Pressing a box starts a move. The old item is flagged Deleted and the box is cleared. If
@@ -263,11 +270,13 @@ Public Class frmTmType2_Setup
         For Each lo_RpItem In go_RpController.RpItemAL
             If lo_RpItem.Index = lo_DropBox.RpItem.Index Then
                 lo_RpItem.Status = cEnum.Status.Deleted
+                lo_Found = lo_RpItem
                 Exit For
             End If
         Next
+        If lo_Found Is Nothing Then Exit Sub
         lo_DropBox.RpItem = New clsRpItem
-        lo_DataObject = New DataObject(Me.RpItemFormat.Name, lo_RpItem)
+        lo_DataObject = New DataObject(Me.RpItemFormat.Name, lo_Found)
         lo_DropBox.DoDragDrop(lo_DataObject, DragDropEffects.Copy)
     End Sub
 
@@ -278,7 +287,7 @@ Public Class frmTmType2_Setup
         For Each lo_RpItem In go_RpController.RpItemAL
             ' Valid column indexes are 0 to count - 1. For example, with 4 columns an item in
             ' column 5 is outside.
-            If lo_RpItem.ColNumber > System.Convert.ToInt32(nudColumns.Value) - 1 Then
+            If lo_RpItem.Status = cEnum.Status.Active And lo_RpItem.ColNumber > System.Convert.ToInt32(nudColumns.Value) - 1 Then
                 lb_Invalid = True
                 Exit For
             End If
@@ -334,9 +343,9 @@ Public Class frmTmType2_Setup
 
     Private Sub ShowHelp()
         Select Case Me.me_Mode
-            Case TGeneral.ppTmMode.DHourly_Mode, TGeneral.ppTmMode.DPiece_Mode, TGeneral.ppTmMode.DSales_Mode
+            Case TGeneral.ppTmMode.DHourly_Mode, TGeneral.ppTmMode.DPiece_Mode, TGeneral.ppTmMode.DSales_Mode, TGeneral.ppTmMode.DOther_Mode
                 Support.cGenB.ShowHelpTopic(modMain.fMain, "Tm_ModeD")
-            Case TGeneral.ppTmMode.DOther_Mode, TGeneral.ppTmMode.GHourly_Mode, TGeneral.ppTmMode.GPiece_Mode, TGeneral.ppTmMode.GSales_Mode
+            Case TGeneral.ppTmMode.GHourly_Mode, TGeneral.ppTmMode.GPiece_Mode, TGeneral.ppTmMode.GSales_Mode, TGeneral.ppTmMode.GOther_Mode
                 Support.cGenB.ShowHelpTopic(modMain.fMain, "Tm_ModeG")
         End Select
     End Sub
