@@ -353,6 +353,10 @@ Public Class frmTmType3_Setup
         Dim ln_ClockOption As TGeneral.ppTmClockOption
         Dim ln_OTOption As TGeneral.ppTmOTOption
         Dim ln_RoundOption As TGeneral.ppTmRoundOption
+        If Me.cboOTNone.Items.Count = 0 Then
+            MessageBox.Show("No income types are available to select.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         If rdoOTNone.Checked = True Then
             ln_OTOption = TGeneral.ppTmOTOption.None
         ElseIf rdoOTPayroll.Checked = True Then
