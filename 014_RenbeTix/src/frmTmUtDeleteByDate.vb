@@ -34,9 +34,9 @@ Public Class frmTmUtDeleteByDate
 		If System.Windows.Forms.MessageBox.Show(sMsg, "Delete Timesheet Data", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 			o_Cmd = New System.Data.OleDb.OleDbCommand
 			o_Cmd.Connection = go_Company.Connection
-			' DateValue drops the time of day, so one selected date matches every punch on
-			' that calendar day.
-			o_Cmd.CommandText = "DELETE FROM aTm WHERE DateValue(PunchIn) = ?"
+			' DateValue drops the time of day, so one selected date matches every unprocessed
+			' punch on that calendar day.
+			o_Cmd.CommandText = "DELETE FROM aTm WHERE DateValue(PunchIn) = ? AND Status <> " & CStr(11)
 			o_Cmd.Parameters.Add("@PunchIn", System.Data.OleDb.OleDbType.Date)
 
 			' The same command runs once per selected date, with only the parameter value
