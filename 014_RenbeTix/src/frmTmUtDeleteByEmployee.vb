@@ -51,11 +51,12 @@ Public Class frmTmUtDeleteByEmployee
                 ' Walk selected dates
                 For Each ldt_item In lstDates.SelectedItems
 
-                    ' DateValue drops the time part of PunchIn, so every punch on that calendar
-                    ' day for the employee matches, whatever its time.
+                    ' DateValue drops the time part of PunchIn, so every unprocessed punch on that
+                    ' calendar day for the employee matches, whatever its time.
                     lc_Command.CommandText = "DELETE FROM aTm " & _
                                               "WHERE DateValue(PunchIn) = ?" & _
-                                              " AND IdEm = ?"
+                                              " AND IdEm = ?" & _
+                                              " AND Status <> " & cEnum.TimesheetStatus.Processed
                     ' The command is reused for every pair, so earlier parameters must be cleared
                     ' or the count would grow each pass.
                     lc_Command.Parameters.Clear()
@@ -163,7 +164,7 @@ Public Class frmTmUtDeleteByEmployee
 
         Do While lc_Reader.Read
             ll_Id = lc_Reader("Id")
-            ls_name = cGen.FormatName(go_Company.NameFormat, lc_Reader("FirstName"), lc_Reader("MiddleName"), lc_Reader("LastName"), lc_Reader("Prefix"), lc_Reader("Suffix"))
+            ls_name = cGen.FormatName(go_Company.NameFormat, lc_Reader("FirstName"), Convert.ToString(lc_Reader("MiddleName")), lc_Reader("LastName"), Convert.ToString(lc_Reader("Prefix")), Convert.ToString(lc_Reader("Suffix")))
             lstEmployees.Items.Add(New cListItem(ls_name, ll_Id))
         Loop
 
