@@ -192,6 +192,11 @@ Public Class frmUserPermissions
                 End If
             Loop
 
+            ' With no match, the first company is preselected so an item is always selected
+            If cbo.SelectedIndex < 0 And cbo.Items.Count > 0 Then
+                cbo.SelectedIndex = 0
+            End If
+
             ' Close the reader
             lo_DBReader.Close()
 
@@ -998,6 +1003,7 @@ Public Class frmUserPermissions
                     Me.mb_PaRecipientReports = lb_Permissions
             End Select
         End If
+        lo_Dialog.Dispose()
     End Sub
 
     ''' <summary>
