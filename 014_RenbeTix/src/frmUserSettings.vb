@@ -155,6 +155,7 @@ Public Class frmUserSettings
 
         Dim Frm As New frmMainPasswordNew(cEnumB.PasswordType.Modify)
         Frm.ShowDialog()
+        Frm.Dispose()
 
         go_FormStack.Pop()
     End Sub
