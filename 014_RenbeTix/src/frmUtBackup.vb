@@ -258,7 +258,7 @@ Public Class frmUtBackup
     End Sub
 
     ''' <summary>
-    ''' This only warns and refocuses. e.Cancel is not set, and btnCancel does not cause validation,
+    ''' This warns, refocuses and sets e.Cancel. btnCancel does not cause validation,
     ''' so Cancel still works.
     ''' </summary>
     Private Sub txtMaxSize_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMaxSize.Validating
@@ -269,10 +269,12 @@ Public Class frmUtBackup
             MessageBox.Show("The maximum file size should be a number greater than zero but less than 100.", _
                             "Invalid Max File Size", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.txtMaxSize.Focus()
+            e.Cancel = True
         ElseIf CDbl(s) > 100 Or CDbl(s) <= 0 Then
             MessageBox.Show("The maximum file size should be a number greater than zero but less than 100.", _
                             "Invalid Max File Size", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.txtMaxSize.Focus()
+            e.Cancel = True
         End If
 
     End Sub
