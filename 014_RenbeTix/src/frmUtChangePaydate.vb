@@ -119,7 +119,7 @@ Public Class frmUtChangePaydate
 			sMessage = sMessage & ".  "
 		End If
 		If Not chkBeginning.Checked And chkEnding.Checked Then
-			sMessage = sMessage & ".  It "
+			sMessage = sMessage & "It "
 		End If
 
 		If chkEnding.Checked Then
@@ -139,8 +139,8 @@ Public Class frmUtChangePaydate
 				sWhat &= ", EndDate = ?"
 			End If
 
-			' Records are matched on PayDate alone, whatever their Status.
-			sWhat &= " WHERE PayDate = ?"
+			' Only active records on the old PayDate are matched.
+			sWhat &= " WHERE PayDate = ? AND Status = " & ePyStatus.Active
 
 			oCmd = New OleDb.OleDbCommand
 			oCmd.Connection = go_Company.Connection
