@@ -1,4 +1,5 @@
 Imports System.Data.OleDb
+Imports System.Globalization
 Imports RenbeTix.Support
 
 Public Class frmUtDeleteByEmployee
@@ -123,7 +124,7 @@ Public Class frmUtDeleteByEmployee
                 ld_Date = CType(lstDates.Items(li_Index), cListDate).ListDate
                 ' One query runs per selected date. It matches only active rows for this employee
                 ' on that pay date.
-                lo_Command.CommandText = "SELECT Id, IdEm, CheckNumber, Switches FROM aPy WHERE Status = " & cEnum.Status.Active & " AND IdEm = " & li_Employee & " AND PayDate = " & DTCHAR & ld_Date & DTCHAR
+                lo_Command.CommandText = "SELECT Id, IdEm, CheckNumber, Switches FROM aPy WHERE Status = " & cEnum.Status.Active & " AND IdEm = " & li_Employee & " AND PayDate = " & DTCHAR & ld_Date.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & DTCHAR
                 lo_Adapter.SelectCommand = lo_Command
                 lt_Table = New DataTable
                 lo_Adapter.Fill(lt_Table)
