@@ -140,7 +140,7 @@ Public Class frmUtPaChangePaydate
         End If
 
         If Not chkBeginning.Checked And chkEnding.Checked Then  'Not nicessary, make it grammatically correct.
-            sMsg += ".  It "
+            sMsg += "It "
         End If
 
         If chkEnding.Checked Then 'Concluding
