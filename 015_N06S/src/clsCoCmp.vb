@@ -149,7 +149,7 @@ Public Class clsCoCmp
 
         l_cmd.Connection = go_Company.Connection
         l_cmd.CommandText = "DELETE FROM aCoCmp WHERE Id=" & mi_Id
-        l_cmd.ExecuteNonQuery()
+        Delete = l_cmd.ExecuteNonQuery() > 0
 
     End Function
 
