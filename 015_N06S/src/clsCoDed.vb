@@ -40,7 +40,9 @@ Public Class clsCoDed
            ' The new anchor is one above the highest existing anchor, with a floor of 1000. For
            ' example, a highest anchor of 12 gives 1000 and a highest anchor of 1500 gives 1501,
            ' so anchors made here are never below 1000.
-           li_NewId = CType(l_cmd.ExecuteScalar, Integer) + 1
+           Dim lo_Max As Object = l_cmd.ExecuteScalar
+           If lo_Max Is Nothing OrElse IsDBNull(lo_Max) Then lo_Max = 0
+           li_NewId = CType(lo_Max, Integer) + 1
            If li_NewId < 1000 Then li_NewId = 1000
 
            '// Default Values
@@ -272,6 +274,7 @@ Public Class clsCoDed
                                " OR Family = " & CInt(cEnum.ExAccountFamily.Agc) & _
                                ") AND IdItem = " & mi_Id
            l_cmd.ExecuteScalar()
+           Return True
 
        End Function
 
