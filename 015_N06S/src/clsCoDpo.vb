@@ -55,7 +55,12 @@ Public Class clsCoDpo
 				& " FROM aCoDpo"
 		' The new anchor is one past the highest stored anchor, but never below 1000. For example,
 		' a stored maximum of 1003 gives 1004, and a stored maximum of 12 gives 1000.
-		liAnchor = CType(loDataCommand.ExecuteScalar, Integer) + 1
+		Dim loMaxAnchor As Object = loDataCommand.ExecuteScalar
+		If IsDBNull(loMaxAnchor) OrElse loMaxAnchor Is Nothing Then
+			liAnchor = 1000
+		Else
+			liAnchor = CType(loMaxAnchor, Integer) + 1
+		End If
 		If liAnchor < 1000 Then liAnchor = 1000
 
 		'-- Initialize Variables
@@ -261,6 +266,8 @@ Public Class clsCoDpo
 			loLine.IdCoDpo = mi_Id
 			loLine.Title = ms_Title
 			loLine.Save()
+			loLine.Index = 1
+			mo_LineAL.Add(loLine)
 		Else
 			For Each loLine In mo_LineAL
 				loLine.IdCoDpo = mi_Id
