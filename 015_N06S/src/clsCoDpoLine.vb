@@ -25,13 +25,16 @@ Public Class clsCoDpoLine
     Public Sub New()
         Dim lo_Command As New OleDb.OleDbCommand
         Dim li_NewAnchor As Integer
+        Dim lo_Max As Object
 
         lo_Command.Connection = go_Company.Connection
         lo_Command.CommandText = "SELECT MAX(Anchor) AS NewAnchor FROM aCoDpoLine"
 
         ' The next anchor is one above the highest anchor in the whole table, across all
         ' companies' deposits. For example, a maximum of 1005 gives 1006.
-        li_NewAnchor = CInt(lo_Command.ExecuteScalar) + 1
+        lo_Max = lo_Command.ExecuteScalar
+        If lo_Max Is Nothing OrElse lo_Max Is DBNull.Value Then lo_Max = 0
+        li_NewAnchor = CInt(lo_Max) + 1
         ' New lines never get an anchor below 1000. For example, a maximum of 12 gives 13,
         ' which is raised to 1000.
         If li_NewAnchor < 1000 Then li_NewAnchor = 1000
