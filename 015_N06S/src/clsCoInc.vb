@@ -56,7 +56,8 @@ Public Class clsCoInc
         ' Example: a largest Anchor of 57 gives 1000, and 1200 gives 1201. The value is fixed at
         ' construction, not at Save, so two unsaved objects built one after the other get the same
         ' Anchor.
-        li_Anchor = CInt(lo_Cmd.ExecuteScalar) + 1
+        Dim lo_Max As Object = lo_Cmd.ExecuteScalar
+        li_Anchor = If(IsDBNull(lo_Max) OrElse lo_Max Is Nothing, 0, CInt(lo_Max)) + 1
         If li_Anchor < 1000 Then li_Anchor = 1000
 
         Me.Id = 0
@@ -93,6 +94,7 @@ Public Class clsCoInc
         lo_Cmd.Connection = go_Company.Connection
         lo_Cmd.CommandText = "SELECT * FROM aCoInc WHERE Id =" & ai_Id
         lo_Dr = lo_Cmd.ExecuteReader
+        Try
         Do While lo_Dr.Read()
             Me.Id = lo_Dr("Id")
             Me.Status = lo_Dr("Status")
@@ -112,7 +114,9 @@ Public Class clsCoInc
             Me.ReportCode = lo_Dr("ReportCode")
             Me.IdCoLv = lo_Dr("IdCoLv")
         Loop
-        lo_Dr.Close()
+        Finally
+            lo_Dr.Close()
+        End Try
 
     End Sub
 
@@ -183,6 +187,7 @@ Public Class clsCoInc
         lo_Cmd.Connection = go_Company.Connection
         lo_Cmd.CommandText = "DELETE FROM aCoInc WHERE Id=" & mi_Id
         lo_Cmd.ExecuteNonQuery()
+        Return True
 
     End Function
 
