@@ -54,20 +54,22 @@ Public Class clsCoJob
         lo_Cmd.Connection = go_Company.Connection
         lo_Cmd.CommandText = "SELECT * FROM " & ls_Sql & " WHERE Id = " & ai_Id
         lo_Dr = lo_Cmd.ExecuteReader
-        ' The Id must exist. The result of Read is not checked, and reading fields with no current
-        ' row throws.
-        lo_Dr.Read()
+        Try
+            ' The Id must exist. The result of Read is not checked, and reading fields with no current
+            ' row throws.
+            lo_Dr.Read()
 
-        Me.Id = ai_Id
-        Me.SId = lo_Dr("SId")
-        Me.JobType = ae_JobType
-        Me.Status = lo_Dr("Status")
-        Me.RecordType = lo_Dr("RecordType")
-        Me.Title = lo_Dr("Title")
-        Me.Abbreviation = lo_Dr("Abbreviation")
-        Me.ListPosition = lo_Dr("ListPosition")
-
-        lo_Dr.Close()
+            Me.Id = ai_Id
+            Me.SId = lo_Dr("SId")
+            Me.JobType = ae_JobType
+            Me.Status = lo_Dr("Status")
+            Me.RecordType = lo_Dr("RecordType")
+            Me.Title = lo_Dr("Title")
+            Me.Abbreviation = lo_Dr("Abbreviation")
+            Me.ListPosition = lo_Dr("ListPosition")
+        Finally
+            lo_Dr.Close()
+        End Try
     End Sub
 
     Public Sub Save()
