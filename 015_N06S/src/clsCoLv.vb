@@ -39,7 +39,8 @@ Public Class clsCoLv
 
     lo_Cmd.Connection = go_Company.Connection
     lo_Cmd.CommandText = "SELECT MAX(Anchor) AS NewAnchor FROM aCoLv"
-    li_Anchor = CType(lo_Cmd.ExecuteScalar, Integer) + 1
+    Dim lo_Max As Object = lo_Cmd.ExecuteScalar
+    If Not IsDBNull(lo_Max) Then li_Anchor = CType(lo_Max, Integer) + 1
     If li_Anchor < 1000 Then li_Anchor = 1000
 
     mi_Id = 0
