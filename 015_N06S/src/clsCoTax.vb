@@ -47,7 +47,9 @@ Public Class clsCoTax
         lo_Cmd.Connection = go_Company.Connection
         lo_Cmd.CommandText = "SELECT MAX(Anchor) AS NewAnchor FROM aCoTax "
 
-        li_NewAnchor = lo_Cmd.ExecuteScalar + 1
+        Dim lo_MaxAnchor As Object = lo_Cmd.ExecuteScalar
+        If IsDBNull(lo_MaxAnchor) OrElse lo_MaxAnchor Is Nothing Then lo_MaxAnchor = 0
+        li_NewAnchor = lo_MaxAnchor + 1
 
         ' Raises the value to the 1000 floor when the table's anchors are all lower.
         If li_NewAnchor < 1000 Then li_NewAnchor = 1000
@@ -204,6 +206,7 @@ Public Class clsCoTax
         ' Id is set only after Update returns, so a failed write leaves the object marked as new.
         If mi_Id = 0 Then
             mi_Id = li_Id
+            mi_IdHook = li_Id
         End If
 
     End Sub
