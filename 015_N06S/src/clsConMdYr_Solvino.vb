@@ -273,7 +273,7 @@ Public Class clsConMdYr_Solvino
 
 	''' <summary>
 	''' Loads old invoices and items into memory, to be saved later by Save_Invoice. Errors are
-	''' swallowed without a message. The connection is always closed here, unlike the other two
+	''' shown in a message box and the invoice list is left empty. The connection is always closed here, unlike the other two
 	''' transfers.
 	''' </summary>
 	Public Sub TransferInvData(ByVal as_OldDBCNN As OleDb.OleDbConnection)
@@ -285,6 +285,8 @@ Public Class clsConMdYr_Solvino
 			DoInvConversion()
 
 		Catch ex As Exception
+			MessageBox.Show(ex.ToString)
+			mo_InvAL.Clear()
 		Finally
 			If Not mo_OldDBCNN.State = ConnectionState.Closed Then
 				mo_OldDBCNN.Close()
@@ -623,9 +625,10 @@ Public Class clsConMdYr_Solvino
 				End With
 			Next
 
-		Catch
+		Catch ex As Exception
 			' A failure while building the maps exits with mo_PyPaAL already cleared, so no 1099
 			' payment is converted.
+			MessageBox.Show(ex.ToString)
 			Exit Function
 		Finally
 
@@ -737,8 +740,8 @@ Public Class clsConMdYr_Solvino
 		'******************************JB TABLE********************************
 		'**********************************************************************
 		Try
-			' Any exception in the job section is swallowed. The paycheck is still saved with the
-			' job rows collected before the failure.
+			' Any exception in the job section is shown in a message box. The paycheck is still
+			' saved with the job rows collected before the failure.
 			lo_OleAdptr = New OleDb.OleDbDataAdapter
 			lo_OleAdptr.SelectCommand = New OleDb.OleDbCommand("SELECT * FROM PyJb WHERE IdPy = " & lo_PyStr.po_Py.Id, mo_OldDBCNN)
 			lo_OleCmmdBldr = New OleDb.OleDbCommandBuilder(lo_OleAdptr)
@@ -783,6 +786,7 @@ Public Class clsConMdYr_Solvino
 				lo_DataTable2 = New DataTable
 				lo_OleAdptr2.Fill(lo_DataTable2)
 				For Each lo_DataRow2 In lo_DataTable2.Rows
+					li_IdIncNew = 0
 					For Each lo_SelectNewCoIdJBI In mo_SIdIncAL
 						If lo_SelectNewCoIdJBI.OldCoId = CInt(lo_DataRow2("IdCoInc")) Then
 							li_IdIncNew = lo_SelectNewCoIdJBI.NewCoId
@@ -807,6 +811,7 @@ Public Class clsConMdYr_Solvino
 			Next
 
 		Catch ex As Exception
+			MessageBox.Show(ex.ToString)
 		Finally
 		End Try
 		'**********************************************************************
@@ -823,6 +828,8 @@ Public Class clsConMdYr_Solvino
 		lo_OleAdptr.Fill(lo_DtTable)
 
 		For Each lo_DataRow In lo_DtTable.Rows
+			li_IdIncNew = 0
+			li_ListOrder = 0
 			For Each lo_SelectNewCoIdInc In mo_SIdIncAL
 				If lo_SelectNewCoIdInc.OldCoId = CInt(lo_DataRow("IdCoInc")) Then
 					li_IdIncNew = lo_SelectNewCoIdInc.NewCoId
@@ -926,6 +933,8 @@ Public Class clsConMdYr_Solvino
 			lo_DtTable = New DataTable
 			lo_OleAdptr.Fill(lo_DtTable)
 			For Each lo_DataRow In lo_DtTable.Rows
+				li_IdIncNew = 0
+				li_ListOrder = 0
 				For Each lo_SelectNewCoIdInc In mo_SIdCmpAL
 					If lo_SelectNewCoIdInc.OldCoId = CInt(lo_DataRow("IdCoCmp")) Then
 						li_IdIncNew = lo_SelectNewCoIdInc.NewCoId
@@ -957,6 +966,7 @@ Public Class clsConMdYr_Solvino
 			Next
 		Catch ex As Exception
 			' A failure reading compensations exits without saving the payment at all.
+			MessageBox.Show(ex.ToString)
 			Exit Function
 		Finally
 
@@ -969,8 +979,8 @@ Public Class clsConMdYr_Solvino
 		'*********************************************PAJB TABLE*********************************************************
 		'****************************************************************************************************************
 		Try
-			' A failure in the job section is swallowed, and the payment is still saved with the
-			' jobs read so far.
+			' A failure in the job section is shown in a message box, and the payment is still saved
+			' with the jobs read so far.
 			lo_OleAdptr = New OleDb.OleDbDataAdapter
 			lo_OleAdptr.SelectCommand = New OleDb.OleDbCommand("SELECT * FROM PaJb WHERE PaJb.IdPa = " & lo_PaStr.po_Pa.Id, mo_OldDBCNN)
 			lo_OleCmmdBldr = New OleDb.OleDbCommandBuilder(lo_OleAdptr)
@@ -1014,6 +1024,7 @@ Public Class clsConMdYr_Solvino
 				lo_DataTable2 = New DataTable
 				lo_OleAdptr2.Fill(lo_DataTable2)
 				For Each lo_DataRow2 In lo_DataTable2.Rows
+					li_IdIncNew = 0
 					For Each lo_SelectNewCoIdJBI In mo_SIdCmpAL
 						If lo_SelectNewCoIdJBI.OldCoId = CInt(lo_DataRow2("IdCoCmp")) Then
 							li_IdIncNew = lo_SelectNewCoIdJBI.NewCoId
@@ -1038,7 +1049,8 @@ Public Class clsConMdYr_Solvino
 				mo_PyPaJbAL.Add(lo_PaJb)
 
 			Next
-		Catch
+		Catch ex As Exception
+			MessageBox.Show(ex.ToString)
 		Finally
 
 		End Try
@@ -1135,7 +1147,7 @@ Public Class clsConMdYr_Solvino
 				.Rate = CDbl(lo_DataRow("Rate"))
 				.QtyCount = CDbl(lo_DataRow("Count"))
 				.Amount = CDec(lo_DataRow("Amount"))
-				.PrintZero = CBool(lo_DataRow("PrintRate"))
+				.PrintZero = CBool(lo_DataRow("PrintZero"))
 				.PrintCount = CBool(lo_DataRow("PrintCount"))
 				.PrintRate = CBool(lo_DataRow("PrintRate"))
 				.ApplyNeg = CBool(lo_DataRow("Negative"))
