@@ -36,6 +36,7 @@ Public Class clsConNemesis_Common
 
         'Resets DB
         go_Program.Connection.Open()
+        Try
 
         co_Command.Connection = go_Program.Connection
 
@@ -67,11 +68,13 @@ Public Class clsConNemesis_Common
         co_Command.CommandText = "DELETE FROM aGlobalNum"
         co_Command.ExecuteNonQuery()
 
+        Finally
         ' The connection is closed only when it is not already closed, which leaves it as this
         ' method found it.
         If go_Program.Connection.State <> ConnectionState.Closed Then
             go_Program.Connection.Close()
         End If
+        End Try
 
     End Sub
 
@@ -145,7 +148,7 @@ Public Class clsConNemesis_Common
 
         ls_Placeholder = go_Program.GetSetting("Reports", "Preparer Telephone", "")
         go_Program.SaveSetting("Paid Preparer", "Telephone", ls_Placeholder)
-        go_Program.DeleteSetting("Reports", "Preparer Phone")
+        go_Program.DeleteSetting("Reports", "Preparer Telephone")
 
         ls_Placeholder = go_Program.GetSetting("Reports", "Preparer Fax", "")
         go_Program.SaveSetting("Paid Preparer", "Fax", ls_Placeholder)
