@@ -87,6 +87,7 @@ Public Class clsConNemesis_Company
         Catch ex As OleDb.OleDbException
             MessageBox.Show("Not all of the data could be cleared.  This may be because the database is corrupt.  You should consider using the repair function in the utility program and then trying to convert this company again.")
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
