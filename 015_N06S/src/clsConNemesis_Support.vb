@@ -3,8 +3,9 @@ Imports RenbeTix.Database
 Public Class clsConNemesis_Support
     ''' <summary>
     ''' Copies a database by backing up as_OldDB and restoring it as as_NewDB. The data file name
-    ''' has as_OldRoot replaced by as_NewRoot. Returns dbeGet when the old file path can't be found,
-    ''' dbeExists when as_NewDB already exists, and dbeNone on success.
+    ''' has as_OldRoot replaced by as_NewRoot. Returns dbeGet when the old file path can't be found
+    ''' or an error other than a database error stops the copy, dbeNotEncrypted (access denied) on a
+    ''' database error, dbeExists when as_NewDB already exists, and dbeNone on success.
     ''' </summary>
     Public Shared Function SQLDB_Copy(ByVal as_OldDB As String, ByVal as_NewDB As String, ByVal ao_SQLSetup As cSQLSetup, _
         ByVal as_OldRoot As String, ByVal as_NewRoot As String) As cDbCommon.CommonDataReturnCode
@@ -116,7 +117,7 @@ Public Class clsConNemesis_Support
             If l_Con.State Then
                 l_Con.Close()
             End If
-            Return cDbCommon.CommonDataReturnCode.dbeExists
+            Return cDbCommon.CommonDataReturnCode.dbeGet
         End Try
     End Function
 
