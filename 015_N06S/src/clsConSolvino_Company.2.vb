@@ -245,7 +245,7 @@ Partial Friend Class clsConSolvino_Company
         Dim lsFlags As String
         Dim lsFlagsNew As String
 
-        ' Any error ends the conversion without a message, and the partly filled array is still
+        ' Any error ends the conversion with a message, and the partly filled array is still
         ' returned.
         Try
 
@@ -332,9 +332,9 @@ Partial Friend Class clsConSolvino_Company
                             loCoDed = New clsCoDed(cEnum.TaxDed.Tax)
 
                             'is the tax a federal or a local tax?
-                            'federal taxes are anchors 101 to 199
-                            'state taxes are anchors 201 to 299
-                            'local taxes are anchors 301 to 399, 6 locals
+                            'federal taxes are anchors 1 to 99
+                            'state taxes are anchors 100 to 199
+                            'local taxes are anchors 201 to 299 (ppDA_US_IN_County and up)
                             If CInt(loReader.Item("Anchor")) > 200 And _
                                 CInt(loReader.Item("Anchor")) <= 299 Then
                                 loCoDed.IsLocalTax = True
@@ -455,6 +455,7 @@ Partial Friend Class clsConSolvino_Company
             loReader.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.ToString)
 
         Finally
             If ao_OldCNN.State = 1 Then
@@ -731,6 +732,7 @@ Partial Friend Class clsConSolvino_Company
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.ToString)
 
         Finally
             If ao_OldCNN.State = 1 Then
