@@ -7,6 +7,7 @@ Partial Friend Class clsConSolvino_Company
     Dim lo_CMD As System.Data.OleDb.OleDbCommand, li_SAnchor As Integer, lo_OldCMD As System.Data.OleDb.OleDbCommand, lo_OldReader As System.Data.OleDb.OleDbDataReader
     Dim lo_Tax As clsCoTax, li_Id As Integer, lb_TaxWrong As Boolean, li_NewId As Integer
     Dim li_Temp(0) As Integer
+    Dim lb_Read As Boolean = False
 
     Try
       lo_CMD = New System.Data.OleDb.OleDbCommand
@@ -17,6 +18,7 @@ Partial Friend Class clsConSolvino_Company
       lo_OldCMD.Connection = ao_OldCNN
       lo_OldCMD.CommandText = "SELECT * FROM CoTax"
       lo_OldReader = lo_OldCMD.ExecuteReader
+      lb_Read = True
       Do While lo_OldReader.Read
         lb_TaxWrong = False
         li_SAnchor = CInt(lo_OldReader.Item("Id"))
@@ -116,11 +118,12 @@ Partial Friend Class clsConSolvino_Company
 
       lo_OldReader.Close()
 
-      ' On any exception the Catch is empty, so the function returns Nothing rather than a partial
-      ' table.
+      ' An exception before the old table is read (no CoTax table) returns Nothing. Once it is
+      ' read, the Catch rethrows it to the caller, so no partial table is returned.
       TaxList = li_Temp
 
     Catch ex As Exception
+      If lb_Read Then Throw
 
     Finally
       ' The old connection is opened here and always closed here. It must be closed on entry,
@@ -228,6 +231,7 @@ Partial Friend Class clsConSolvino_Company
     Dim li_NewId As Integer, li_TaxID As Integer
 
     Dim li_Temp(0) As Integer
+    Dim lb_Read As Boolean = False
 
     Try
       lo_CMD = New System.Data.OleDb.OleDbCommand
@@ -238,6 +242,7 @@ Partial Friend Class clsConSolvino_Company
       lo_OldCmd.Connection = ao_OldCNN
       lo_OldCmd.CommandText = "SELECT * FROM CoCmp"
       lo_OldReader = lo_OldCmd.ExecuteReader
+      lb_Read = True
       Do While lo_OldReader.Read
         li_SAnchor = CInt(lo_OldReader.Item("Id"))
         ' Unlike TaxList, this grows the array only when the id exceeds the current upper bound.
@@ -311,10 +316,12 @@ Partial Friend Class clsConSolvino_Company
 
       lo_OldReader.Close()
 
-      ' As in TaxList, an exception returns Nothing. The connection is still closed in Finally.
+      ' As in TaxList, an exception returns Nothing without a CoCmp table and is rethrown to the
+      ' caller once it is read. The connection is still closed in Finally.
       CompensationList = li_Temp
 
     Catch ex As Exception
+      If lb_Read Then Throw
 
     Finally
       If ao_OldCNN.State = ConnectionState.Open Then ao_OldCNN.Close()
