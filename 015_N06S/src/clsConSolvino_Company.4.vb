@@ -81,6 +81,7 @@ Partial Friend Class clsConSolvino_Company
       loReaderOld.Close()
     Catch exp As OleDbException
       ' And Do Nothing
+      If loReaderOld IsNot Nothing AndAlso Not loReaderOld.IsClosed Then loReaderOld.Close()
     End Try
     'Get the Sort Order of Department
     lsTitle = fs_file_coRead("Sort Options", "Department List", "1", ao_Converter.OLD_CFileName)
@@ -124,6 +125,7 @@ Partial Friend Class clsConSolvino_Company
       loReaderOld.Close()
     Catch exp As OleDbException
       ' And Do Nothing
+      If loReaderOld IsNot Nothing AndAlso Not loReaderOld.IsClosed Then loReaderOld.Close()
     End Try
     'Get the J1 Sorting Choice
     lsTitle = fs_file_coRead("Sort Options", "Job Code List", "1", ao_Converter.OLD_CFileName)
@@ -158,6 +160,7 @@ Partial Friend Class clsConSolvino_Company
       loReaderOld.Close()
     Catch exp As OleDbException
       ' And Do Nothing
+      If loReaderOld IsNot Nothing AndAlso Not loReaderOld.IsClosed Then loReaderOld.Close()
     End Try
     'Get J2 Sorting Choice
     lsTitle = fs_file_coRead("Sort Options", "Job Class List", "1", ao_Converter.OLD_CFileName)
