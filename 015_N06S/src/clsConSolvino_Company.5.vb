@@ -336,6 +336,7 @@ Partial Friend Class clsConSolvino_Company
                         ppRpOtherItem.Payroll2, _
                         ppRpOtherItem.DaysSince, _
                         ppRpOtherItem.DaysRemaining, _
+                        ppRpOtherItem.Week, _
                         ppRpOtherItem.Month, _
                         ppRpOtherItem.Quarter
                         Return cEnumB.RpItemFamily.wks_Condition
