@@ -15,6 +15,7 @@ Partial Friend Class clsConSolvino_Company
 
         Dim lo_TblHead As DataTable
         Dim lo_TblData As DataTable
+        Dim lb_Read As Boolean = False
 
 
         Try
@@ -34,6 +35,7 @@ Partial Friend Class clsConSolvino_Company
 
             lo_TblHead = New DataTable
             lo_Apt.Fill(lo_TblHead)
+            lb_Read = True
 
             lo_Ins = New System.Data.OleDb.OleDbCommand
             ' The company connection is not opened here, so it must already be open before this
@@ -98,6 +100,8 @@ Partial Friend Class clsConSolvino_Company
 
 
         Catch lo_Ex As Exception
+            ' An old file without report stacks converts without them.
+            If lb_Read Then Throw
 
         Finally
             ' Only the old connection, which was opened here, is closed. The company connection is
