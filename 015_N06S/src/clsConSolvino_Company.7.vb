@@ -498,7 +498,8 @@ Partial Class clsConSolvino_Company
                 ' The basic address flag is read only when an alternate address is used. Without
                 ' one it is forced to True.
                 If lo_CoInOptions.AlterInfo Then
-                    lo_CoInOptions.BasicInfo = CBool(fs_file_coRead("Service Bureau", "Include Basic Address", "", ao_Converter.OLD_CFileName))
+                    ls_temp = fs_file_coRead("Service Bureau", "Include Basic Address", "", ao_Converter.OLD_CFileName)
+                    If ls_temp.Trim <> "" Then lo_CoInOptions.BasicInfo = CBool(ls_temp)
                 Else
                     lo_CoInOptions.BasicInfo = True
                 End If
