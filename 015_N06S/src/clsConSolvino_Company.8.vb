@@ -72,6 +72,7 @@ Partial Friend Class clsConSolvino_Company
         Dim ms_ConnectionString As String
         Dim mo_Project As clsCertifiedProject
         Dim ms_DpJobTable As String
+        Dim mb_Read As Boolean = False
 
         Try
             ms_ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source =" & _
@@ -83,6 +84,7 @@ Partial Friend Class clsConSolvino_Company
             mo_Command.CommandText = "SELECT * FROM Project"
 
             mo_DR = mo_Command.ExecuteReader
+            mb_Read = True
 
             While mo_DR.Read
                 mo_Project = New clsCertifiedProject
@@ -144,7 +146,8 @@ Partial Friend Class clsConSolvino_Company
             mo_DR.Close()
 
         Catch ex As Exception
-
+            ' A company without the old projects file converts without projects.
+            If mb_Read Then Throw
         Finally
             If mo_Connection.State = ConnectionState.Open Then
                 mo_Connection.Close()
