@@ -307,8 +307,9 @@ Public Class clsConSolvino_Employee
                     ByVal ai_OldIdEm As Integer, _
                     ByVal ai_IdEm As Integer)
 
-        ' Any failure, including a missing EmDD table, ends the loop silently. Accounts saved
-        ' before the failure stay saved.
+        ' A missing EmDD table ends the conversion silently; a failure on a row is passed to the
+        ' caller. Accounts saved before the failure stay saved.
+        Dim lb_Filled As Boolean = False
         Try
             Dim ldt As New DataTable
             Dim lcmd As New OleDb.OleDbCommand
@@ -317,6 +318,7 @@ Public Class clsConSolvino_Employee
             Dim lAdp As New OleDb.OleDbDataAdapter
             lAdp.SelectCommand = lcmd
             lAdp.Fill(ldt)
+            lb_Filled = True
 
             For Each lRow As DataRow In ldt.Rows
                 Dim lemdd As New clsEmDD(ai_IdEm)
@@ -349,6 +351,7 @@ Public Class clsConSolvino_Employee
             Next lRow
         Catch ex As Exception
             'Table doesn't exist with earlier Solvino version
+            If lb_Filled Then Throw
         End Try
     End Sub
 #End Region
