@@ -10,8 +10,9 @@ Public Class clsConSolvino_Recipient
 #Region "Compensation"
 
     ''' <summary>
-    ''' Any exception, such as an old IdCoCmp outside the bounds of ai_IdCoCmpNew, ends the loop
-    ''' silently; rows already saved stay saved.
+    ''' An old file without the ReCmp table converts no compensation. Once the table is read, any
+    ''' exception, such as an old IdCoCmp outside the bounds of ai_IdCoCmpNew, ends the loop and
+    ''' reaches the caller; rows already saved stay saved.
     ''' </summary>
     Public Shared Sub Compensation(ByVal ao_OldCNN As OleDb.OleDbConnection,
                                    ByVal ai_IdRcOLD As Integer, ByVal ai_IdRc As Integer, _
@@ -24,6 +25,7 @@ Public Class clsConSolvino_Recipient
         Dim li_IdCoCmp As Integer
         Dim loCmp As clsRcCmp
         Dim lo_DR As DataRow
+        Dim lb_Filled As Boolean = False
 
         Try
 
@@ -35,6 +37,7 @@ Public Class clsConSolvino_Recipient
             loDAD = New OleDb.OleDbDataAdapter
             loDAD.SelectCommand = loCMD
             loDAD.Fill(loDT)
+            lb_Filled = True
 
             'Navigate Old Data to create new records
             For Each lo_DR In loDT.Rows
@@ -73,6 +76,7 @@ Public Class clsConSolvino_Recipient
             Next
 
         Catch ex As Exception
+            If lb_Filled Then Throw
         End Try
 
     End Sub
@@ -167,7 +171,8 @@ Public Class clsConSolvino_Recipient
 #Region "Direct Deposit"
 
     ''' <summary>
-    ''' Any exception stops the remaining rows silently.
+    ''' An old file without the ReDD table converts no accounts. Once the table is read, any
+    ''' exception stops the remaining rows and reaches the caller.
     ''' </summary>
     Public Shared Sub DirectDeposit(ByVal ao_OldCNN As OleDb.OleDbConnection, _
                                     ByVal ai_IdRcOLD As Integer, ByVal ai_IdRc As Integer)
@@ -177,6 +182,7 @@ Public Class clsConSolvino_Recipient
         Dim loDT As New DataTable
         Dim loDD As clsRcDD
         Dim ldr_DataRow As DataRow
+        Dim lb_Filled As Boolean = False
 
 
         Try
@@ -189,6 +195,7 @@ Public Class clsConSolvino_Recipient
             loDAD = New OleDb.OleDbDataAdapter
             loDAD.SelectCommand = loCMD
             loDAD.Fill(loDT)
+            lb_Filled = True
 
             For Each ldr_DataRow In loDT.Rows
 
@@ -227,6 +234,7 @@ Public Class clsConSolvino_Recipient
             Next
 
         Catch ex As Exception
+            If lb_Filled Then Throw
         End Try
 
     End Sub
