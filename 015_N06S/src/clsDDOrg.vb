@@ -51,6 +51,7 @@ Public Class clsDDOrg
         Dim lo_DR As OleDbDataReader
 
         ao_CNN.Open()
+        Try
 
         lo_Cmd.Connection = ao_CNN
         lo_Cmd.CommandText = "SELECT * FROM aDDOriginator WHERE Id = " & ai_Id
@@ -80,9 +81,11 @@ Public Class clsDDOrg
         mb_ExcludeProcessed = lo_DR.Item("ExcludeProcessed")
         mb_UseHeaderFile = lo_DR.Item("UseHeaderFile")
         ms_HeaderFileSpec = lo_DR.Item("HeaderFileSpec")
-        lo_DR.Close()
+        Finally
+        If Not lo_DR Is Nothing Then lo_DR.Close()
 
         ao_CNN.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -97,6 +100,7 @@ Public Class clsDDOrg
         Dim lo_CB As OleDbCommandBuilder
 
         ao_CNN.Open()
+        Try
 
         lo_Cmd.Connection = ao_CNN
         ' With Id 0 this select returns no rows. Fill still creates the table's columns, so NewRow
@@ -155,7 +159,9 @@ Public Class clsDDOrg
             mi_Id = lo_Cmd.ExecuteScalar
         End If
 
+        Finally
         ao_CNN.Close()
+        End Try
 
     End Sub
 
