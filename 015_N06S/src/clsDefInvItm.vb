@@ -290,6 +290,8 @@ Public Class clsDefInvItm
 
         Catch ex As Exception
 
+            Throw
+
         Finally
 
             If ao_CNN.State = ConnectionState.Open Then ao_CNN.Close()
