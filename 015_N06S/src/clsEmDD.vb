@@ -33,6 +33,7 @@ Public Class clsEmDD
         ' ai_Id must name an existing aEmDD row, because fields are read right after one Read.
         lo_Com.CommandText = "SELECT * FROM aEmDD WHERE Id = " & ai_Id
         Dim lo_Rea As OleDbDataReader = lo_Com.ExecuteReader
+        Try
         lo_Rea.Read()
 
         mi_Id = ai_Id
@@ -46,7 +47,9 @@ Public Class clsEmDD
         mb_IsActive = lo_Rea.Item("IsActive")
         me_TransactionCode = lo_Rea.Item("TransactionCode")
 
+        Finally
         lo_Rea.Close()
+        End Try
 
     End Sub
 
