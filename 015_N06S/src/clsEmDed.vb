@@ -27,6 +27,7 @@ Public Class clsEmDed
 		' Read.
 		lo_Com.CommandText = "SELECT * FROM aCoDed WHERE Id =" & mi_IdCoDed
            Dim lo_Rea As OleDbDataReader = lo_Com.ExecuteReader
+           Try
            lo_Rea.Read()
 
 		ms_Title = lo_Rea.Item("Title")
@@ -53,7 +54,9 @@ Public Class clsEmDed
 		mb_CarryForward = False
 		mc_Cutoff = 0
 
+           Finally
 		lo_Rea.Close()
+           End Try
 	End Sub
 	''' <summary>
 	''' Loads an existing assignment: first the aEmDed row, then its company deduction through
@@ -65,6 +68,7 @@ Public Class clsEmDed
            lo_Com.Connection = go_Company.Connection
            lo_Com.CommandText = "SELECT * FROM aEmDed WHERE Id =" & ai_Id
            Dim lo_Rea As OleDbDataReader = lo_Com.ExecuteReader
+           Try
            lo_Rea.Read()
 
 
@@ -103,7 +107,9 @@ Public Class clsEmDed
 		mi_ReportCode = lo_Rea.Item("Reportcode")
 		mi_ListPosition = lo_Rea.Item("ListPosition")
 
+           Finally
 		lo_Rea.Close()
+           End Try
 
 	End Sub
        Public Sub Save()
