@@ -773,7 +773,7 @@ Public Class clsEx
 
                 ' Another Special Add to keep track of the Categories of Accounts loaded, but only for Tips Paystubs.
                 If ab_IncludeNet Then
-                    lo_Dpo = New clsExAccount(me_Identifier, ae_Category, cEnum.ExFamily.CategoryTip, ll_Dpo, "Payment Amount", ls_TitleDpo)
+                    lo_Dpo = New clsExAccount(me_Identifier, ae_Category, cEnum.ExFamily.CategoryTip, ll_Dpo, "Deposit Amount", ls_TitleDpo)
                     mo_DpoDedAL.Add(lo_Dpo)
                 End If
                 For Each lo_RowL In lo_Dt.Rows
