@@ -89,8 +89,8 @@ Public Class clsExAccount
         ms_DpoTitle = as_DpoTitle
         ms_Title = as_Title
         mi_IdItem = ai_IdItem
-        ' The four level ids are set to 1 here and Save writes them back, whatever levels the row
-        ' read below carries.
+        ' The four level ids start at 1 here and are replaced by the levels of the row read below,
+        ' if any.
         mi_IdDp = 1
         mi_IdJ1 = 1
         mi_IdJ2 = 1
@@ -115,7 +115,11 @@ Public Class clsExAccount
         ' Account stays empty, so Save inserts a new row.
         Do While loOleDbDataReader.Read
             mi_Id = loOleDbDataReader("Id")
-            ms_Account = loOleDbDataReader("Account")
+            If IsDBNull(loOleDbDataReader("Account")) Then ms_Account = "" Else ms_Account = loOleDbDataReader("Account")
+            mi_IdDp = loOleDbDataReader("IdDp")
+            mi_IdJ1 = loOleDbDataReader("IdJ1")
+            mi_IdJ2 = loOleDbDataReader("IdJ2")
+            mi_IdJ3 = loOleDbDataReader("IdJ3")
         Loop
         loOleDbDataReader.Close()
     End Sub
@@ -170,7 +174,7 @@ Public Class clsExAccount
         ' a new row.
         Do While loOleDbDataReader.Read
             mi_Id = loOleDbDataReader("Id")
-            ms_Account = loOleDbDataReader("Account")
+            If IsDBNull(loOleDbDataReader("Account")) Then ms_Account = "" Else ms_Account = loOleDbDataReader("Account")
         Loop
         loOleDbDataReader.Close()
     End Sub
@@ -249,6 +253,7 @@ Public Class clsExAccount
         loCommand.CommandText = "DELETE FROM aExAccount WHERE Id=?"
         loCommand.Parameters.AddWithValue("@Id", mi_Id)
         loCommand.ExecuteNonQuery()
+        Delete = True
     End Function
     ''' <summary>
     ''' Returns the account stored for one exact key, or an empty string when the stored account is
