@@ -847,17 +847,7 @@ Public Class clsPa
     Public Sub VoidAndModify()
         ' VoidSwitches must be set first. Save writes switches derived from them to the stored row
         ' before making the copy.
-        Dim ls_Switches As String
-
         me_Status = Support.cEnum.Status.ExtensionVoid
-
-        If Support.cGen.BitCheck(ms_VoidSwitches, Support.cEnum.PySwitches.Exported) Then
-            ls_Switches = Support.cGen.BitReset(ms_VoidSwitches, Support.cEnum.PySwitches.Exported)
-        Else
-            ls_Switches = Support.cGen.BitSet(ms_VoidSwitches, Support.cEnum.PySwitches.Exported)
-        End If
-
-        ms_VoidSwitches = ls_Switches
 
         Me.Save()
 
@@ -969,7 +959,7 @@ Public Class clsPa
                 Case Support.cEnum.CmpCalculation.Hourly 'hourly
                     If ab_CmpOption Then lk_PaCmp.Amount = lk_PaCmp.Hours * lk_PaCmp.Rate
                     ' lc_CurrentPay is a running total of hourly hours, not pay. A TipsGross pot
-                    ' adds the total reached so far at each flagged cmp, so cmp order changes the
+                    ' takes the total reached at the last flagged cmp, so cmp order changes the
                     ' pot.
                     lc_CurrentPay += lk_PaCmp.Hours
                     mc_Hours += lk_PaCmp.Hours
@@ -992,7 +982,7 @@ Public Class clsPa
                 If Support.cGen.BitCheck(lk_PaCmp.Flags, lk_PaTax.IdCoTax) Then
                     Select Case lk_PaTax.Calculation
                         Case Support.cEnum.PaTaxCalculation.TipsGross
-                            lk_PaTax.Pot += lc_CurrentPay
+                            lk_PaTax.Pot = lc_CurrentPay
                         Case Else
                             lk_PaTax.Pot += lk_PaCmp.Amount
                     End Select
@@ -1131,6 +1121,7 @@ Public Class clsPa
     Private Sub CalculateCutoff(ByVal ao_PaTax As clsPaTax)
         Dim lc_YtdAmount As Decimal
         Dim lk_PaTaxYtd As clsPaTaxYTD
+        Dim lb_Found As Boolean
 
         If ao_PaTax.Cutoff < 0 Or ao_PaTax.Calculation > 1000 Then
             'No cutoff, or no amount to temporarily accumulate - Do nothing
@@ -1141,8 +1132,9 @@ Public Class clsPa
                 If ao_PaTax.Amount > ao_PaTax.Cutoff Then ao_PaTax.Amount = ao_PaTax.Cutoff
             Else 'Recurring check
                 For Each lk_PaTaxYtd In mo_TaxYTDAL
-                    ' If YTD data exists but holds no line for this tax, no cap is applied at all.
+                    ' If YTD data exists but holds no line for this tax, Cutoff caps this check alone.
                     If lk_PaTaxYtd.IdCoTax = ao_PaTax.IdCoTax Then 'Run only one tax code
+                        lb_Found = True
                         lc_YtdAmount = lk_PaTaxYtd.Amount
                         If (lc_YtdAmount + ao_PaTax.Amount) > ao_PaTax.Cutoff Then
                             ' Only what is left under the cap is taken. A cutoff of 7000.00 with
@@ -1153,6 +1145,7 @@ Public Class clsPa
                         End If
                     End If
                 Next
+                If Not lb_Found AndAlso ao_PaTax.Amount > ao_PaTax.Cutoff Then ao_PaTax.Amount = ao_PaTax.Cutoff
             End If
         End If
 
