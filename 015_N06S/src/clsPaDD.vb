@@ -40,6 +40,7 @@ Public Class clsPaDD
 
         ' Id is the key, so at most one row is read. With no row, every field keeps its default
         ' and the strings stay Nothing.
+        Try
         While lo_Read.Read()
 
             ' Id and IdPa are 0, so Save inserts a new row, and IdPa must be set before saving.
@@ -57,7 +58,9 @@ Public Class clsPaDD
             mb_IsProcessed = False
 
         End While
+        Finally
         lo_Read.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Create from already existing PaDD
@@ -78,6 +81,7 @@ Public Class clsPaDD
 
         ' If no aPaDD row matches, Id stays 0 and a later Save inserts a new row instead of
         ' updating.
+        Try
         While lo_Read.Read()
             mi_Id = lo_Read("Id")
             mi_IdPa = lo_Read("IdPa")
@@ -91,7 +95,9 @@ Public Class clsPaDD
             mb_Cleared = lo_Read("Cleared")
             mb_IsProcessed = lo_Read("IsProcessed")
         End While
+        Finally
         lo_Read.Close()
+        End Try
 
     End Sub
     ''' <summary>
