@@ -173,6 +173,7 @@ Public Class clsPaJbCmp
                          "WHERE aPaJbCmp.Id = " & ai_Id
     Dim lo_Read As OleDb.OleDbDataReader = lo_Cmd.ExecuteReader
 
+    Try
     lo_Read.Read()
     mi_Id = lo_Read("Id")
     mi_IdPaJb = lo_Read("IdPaJb")
@@ -193,7 +194,9 @@ Public Class clsPaJbCmp
     Me.me_ReportCode = lo_Read("ReportCode")
     Me.mi_ListPosition = lo_Read("ListPosition")
 
+    Finally
     lo_Read.Close()
+    End Try
   End Sub
 
   ''' <summary>
@@ -268,6 +271,7 @@ Public Class clsPaJbCmp
 
 
     Catch lo_Ex As Exception
+      Throw
 
     End Try
 
