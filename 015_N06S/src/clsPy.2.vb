@@ -177,11 +177,6 @@ Partial Public Class clsPy
     ''' </summary>
     Public Sub VoidAndModify()
         me_Status = cEnum.Status.VoidAndModify
-        If cGen.BitCheck(ms_VoidSwitches, 2) Then
-            ms_VoidSwitches = cGen.BitReset(ms_VoidSwitches, cEnum.PySwitches.IsDeleted)   'Turn off IsDeleted
-        Else
-            ms_VoidSwitches = cGen.BitSet(ms_VoidSwitches, cEnum.PySwitches.IsDeleted)   'Turn on IsDeleted
-        End If
         Me.Save()
     End Sub
 
