@@ -272,7 +272,7 @@ Calculate:
 
                         End Select
 
-                        c_Pot = CalculateBracket(c_Pot, 5, z_Values, z_Percents)
+                        c_Pot = CalculateBracket(c_Pot, 6, z_Values, z_Percents)
                         ' 0.008763 * 10000 is a credit of 87.63 per ExemptionsA, taken off the
                         ' annual tax after the brackets.
                         c_Pot = c_Pot - (0.008763 * 10000 * .ExemptionsA)
@@ -1265,7 +1265,7 @@ Calculate:
                             If ac_FICAMedYTD + ac_FICATotal + ac_MedTotal <= 2000 Then
                                 c_Deductions = ac_FICATotal + ac_MedTotal
                             Else
-                                c_Deductions = ac_FICAMedYTD + ac_FICATotal + ac_MedTotal - 2000
+                                c_Deductions = 2000 - ac_FICAMedYTD
                             End If
                         End If
                         c_Pot = c_Pot - c_Deductions
