@@ -29,10 +29,10 @@ Partial Public Class clsPy
     Private mb_PayByTime As Boolean
     Private me_Status As Status
     ''' <summary>
-    ''' Shared, so every clsPy instance uses one pay date; constructing or loading another pay
-    ''' replaces it for all existing instances.
+    ''' Pay date of this clsPy instance; constructing or loading another pay
+    ''' does not change it.
     ''' </summary>
-    Private Shared md_PayDate As Date
+    Private md_PayDate As Date
     Private mi_CheckNumber As Integer
     Private mb_Cleared As Boolean
     Private md_BeginDate As Date
