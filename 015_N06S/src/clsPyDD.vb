@@ -43,6 +43,7 @@ Public Class clsPyDD
 
         loDataReader = loCmd.ExecuteReader
 
+        Try
         ' If no row matches, every field keeps its default: zero, Nothing or False.
         While loDataReader.Read
 
@@ -72,7 +73,9 @@ Public Class clsPyDD
 
         End While
 
-        loDataReader.Close()
+        Finally
+            loDataReader.Close()
+        End Try
 
     End Sub
 
@@ -91,6 +94,7 @@ Public Class clsPyDD
 
         loDataReader = loCmd.ExecuteReader
 
+        Try
         While loDataReader.Read
 
             mi_Id = loDataReader.Item("Id")
@@ -117,7 +121,9 @@ Public Class clsPyDD
 
         End While
 
-        loDataReader.Close()
+        Finally
+            loDataReader.Close()
+        End Try
 
     End Sub
 
