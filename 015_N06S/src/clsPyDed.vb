@@ -157,16 +157,18 @@ Public Class clsPyDed
                              "ON aCoDed.Id = aEmDed.IdCoDed " & _
                              "WHERE (aEmDed.Id = " & CStr(ai_IdEmDed) & ")"
         lo_Rdr = lo_Cmd1.ExecuteReader
-        lo_Rdr.Read()
         Dim lb_Local As Boolean
-        Dim li_IdEm As Int32 = CType(lo_Rdr.Item("IdEm"), Int32)
+        Dim li_IdEm As Int32
+        Dim ls_Round As String
+        Try
+        lo_Rdr.Read()
+        li_IdEm = CType(lo_Rdr.Item("IdEm"), Int32)
         ' Id 0 makes Save insert a new aPyDed row. IdPy is 0 here and must be set by the caller
         ' before saving.
         mi_Id = 0
         mi_IdPy = 0
         mi_IdCoDed = CType(lo_Rdr.Item("IdCoDed"), Int32)
         mi_Calculation = CType(lo_Rdr.Item("Calculation"), Int32)
-        Dim ls_Round As String
         ' Calculations 5 and 6 are fixed amounts taken from Basis; every other calculation starts
         ' with Amount 0.
         Select Case mi_Calculation
@@ -214,7 +216,9 @@ Public Class clsPyDed
         End If
         ' The reader is closed before lo_Cmd1 runs its next query on the same connection, because
         ' the connection cannot run another command while a reader is open on it.
-        lo_Rdr.Close()
+        Finally
+            lo_Rdr.Close()
+        End Try
         '
         'Set the "round" property for the deduction.
         Select Case mi_Calculation
@@ -315,6 +319,7 @@ Public Class clsPyDed
                               " ORDER BY ListPosition"
         '
         lo_Rdr = lo_Cmd1.ExecuteReader
+        Try
         lo_Rdr.Read()
         mi_Id = CType(lo_Rdr.Item("Id"), Int32)
         mi_IdPy = CType(lo_Rdr.Item("IdPy"), Int32)
@@ -340,7 +345,9 @@ Public Class clsPyDed
         mi_IdHook = CType(lo_Rdr.Item("IdHook"), Int32)
         mb_IsPaired = CType(lo_Rdr.Item("IsPaired"), Boolean)
         mc_Wagebase = CType(lo_Rdr.Item("Wagebase"), Decimal)
-        lo_Rdr.Close()
+        Finally
+            lo_Rdr.Close()
+        End Try
         '
         'Set deduction constants.  The round and withhold flags are
         'gotten from the specific switches within switches.
@@ -365,6 +372,7 @@ Public Class clsPyDed
                               "WHERE Id = " & CStr(ai_IdCoDed)
         '
         lo_Rdr = lo_Cmd1.ExecuteReader
+        Try
         lo_Rdr.Read()
         mi_Id = 0
         mi_IdPy = ai_IdPy
@@ -414,7 +422,9 @@ Public Class clsPyDed
         mi_IdHook = CType(lo_Rdr.Item("IdHook"), Int32)
         mb_IsPaired = CType(lo_Rdr.Item("IsPaired"), Boolean)
         mc_Wagebase = CType(lo_Rdr.Item("Wagebase"), Decimal)
-        lo_Rdr.Close()
+        Finally
+            lo_Rdr.Close()
+        End Try
         '
         'Set deduction constants.  The round and withhold flags are
         'gotten from the specific switches within switches.
@@ -509,6 +519,7 @@ Public Class clsPyDed
                 mi_Id = CType(lo_Cmd1.ExecuteScalar, Int32)
             End If
         Catch lo_Exception As Exception
+            Throw
         End Try
     End Sub
     '
