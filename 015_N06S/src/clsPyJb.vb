@@ -319,7 +319,7 @@ Public Class clsPyJb
             Next
 
         Catch loException As Exception
-
+            Throw
         End Try
 
     End Sub
