@@ -702,10 +702,14 @@ Public Class clsRc
 		"FROM aRc WHERE Id = " & ai_Id
 		Dim lo_Reader As OleDbDataReader
 		lo_Reader = lo_Cmd.ExecuteReader
-		' The result of Read is not checked, so an Id with no row makes the column reads throw.
-		lo_Reader.Read()
-		Dim ls_Name As String = cGen.FormatName(ae_Format, lo_Reader("FirstName"), lo_Reader("MiddleName"), lo_Reader("LastName"), lo_Reader("Prefix"), lo_Reader("Suffix"))
-		lo_Reader.Close()
+		Dim ls_Name As String
+		Try
+			' The result of Read is not checked, so an Id with no row makes the column reads throw.
+			lo_Reader.Read()
+			ls_Name = cGen.FormatName(ae_Format, lo_Reader("FirstName"), lo_Reader("MiddleName"), lo_Reader("LastName"), lo_Reader("Prefix"), lo_Reader("Suffix"))
+		Finally
+			lo_Reader.Close()
+		End Try
 		Return ls_Name
 	End Function
 	
