@@ -347,7 +347,11 @@ Partial Public Class frmWizard
                     End If
                 End If
             Catch ex As Exception
+                Windows.Forms.MessageBox.Show(ex.ToString)
             Finally
+                If oCNN IsNot Nothing AndAlso oCNN.State = ConnectionState.Open Then
+                    oCNN.Close()
+                End If
             End Try
 
         End If
