@@ -431,7 +431,7 @@ Partial Public Class frmWizard
 
 		ls_RegKey = "SOFTWARE\\RenbeTix\\" & mo_Converter.OLD_Year & "\\"
 
-		lo_Key = Registry.LocalMachine.OpenSubKey(ls_RegKey, True)
+		lo_Key = Registry.LocalMachine.OpenSubKey(ls_RegKey, False)
 
 		' From here on ls_RegKey no longer holds the key path. It holds the message text shown in
 		' lblOldCommonDatabase_Verbiage.
@@ -502,6 +502,7 @@ Partial Public Class frmWizard
 					rdoOldCommonDatabase_JET.Checked = True
 					rdoOldCommonDatabase_SQL.Checked = False
 			End Select
+			lo_Key.Close()
 		End If
 
 		lblOldCommonDatabase_Verbiage.Text = ls_RegKey
@@ -585,6 +586,7 @@ Partial Public Class frmWizard
 		Catch
 			'do nothing
 		Finally
+			If lo_FileDlg IsNot Nothing Then lo_FileDlg.Dispose()
 			lo_FileDlg = Nothing
 		End Try
 
@@ -805,6 +807,7 @@ Partial Public Class frmWizard
 			End Select
 		Else
 			'--Go back
+			pnlJETMakeDatabase.Visible = False
 			Show_JETCommonFolder()
 		End If
 		' The cursor reset runs on both paths, including the one that returns to the folder page.
