@@ -176,6 +176,7 @@ Partial Public Class frmWizard
                 ' finished.
                 go_User = New cUser(1, go_Program.Connection)
             Catch ex As Exception
+                Me.lblJETCopyDatabase_Verbiage.Text = "Unable to initialize the database." & vbCrLf & ex.Message
                 Me.btnNext.Enabled = False
 
             End Try
@@ -293,7 +294,8 @@ Partial Public Class frmWizard
                     ocmd.Connection.Close()
 
                 Catch ex As Exception
-
+                    go_Program.Connection.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
 
                 'grpCoListAlt
@@ -454,7 +456,11 @@ Partial Public Class frmWizard
 #Region "Page: SQLCoSetup"
 
     Private Sub Show_SQLCoSetup()
-        GetOldCoData()
+        If Not GetOldCoData() Then
+            ' No company is left to set up, so the wizard goes to the last page.
+            Show_Done()
+            Exit Sub
+        End If
 
         Me.txtSQLCoSetup_CoName.Text = mo_Converter.CoName
         Dim s_DBName As String
@@ -523,7 +529,7 @@ Partial Public Class frmWizard
     Private Function GetOldCoData() As Boolean
         ' Returns False once the index passes the last selected company, which ends the
         ' per-company loop.
-        If mo_Converter.IndexCurrentCompany < mo_Converter.CoAL.Count Then
+        If mo_Converter.IndexCurrentCompany >= 0 AndAlso mo_Converter.IndexCurrentCompany < mo_Converter.CoAL.Count Then
             Dim o_Co As clsOldCompany = CType(mo_Converter.CoAL.Item(mo_Converter.IndexCurrentCompany), clsOldCompany)
 
             mo_Converter.CoName = o_Co.Name
@@ -579,7 +585,9 @@ Partial Public Class frmWizard
         ' so its target name can be changed.
         If Convert_Company() Then
             mo_Converter.IndexCurrentCompany += 1
+            mo_Converter.NEW_SQLCoDBNameTemp = ""
         Else
+            Me.pnlCoConvert.Visible = False
             Select Case mo_Converter.NEW_Provider
                 Case Provider.JET
                     Show_JETCoSetup()
