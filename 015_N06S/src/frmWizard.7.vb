@@ -43,7 +43,7 @@ Partial Public Class frmWizard
         ' The If() keeps the parameter from holding Nothing. An active company with this same file
         ' spec counts as re-transferring the existing company, so the edition limit does not block
         ' it.
-        lo_Cmd.Parameters.AddWithValue("@FileSpec", If(mo_Converter.NEW_JETCoFileSpec, String.Empty))
+        lo_Cmd.Parameters.AddWithValue("@FileSpec", If(If(mo_Converter.NEW_Provider = cEnumB.Provider.SQLOLEDB, mo_Converter.NEW_SQLCoDBName, mo_Converter.NEW_JETCoFileSpec), String.Empty))
         li_CoCount = CType(lo_Cmd.ExecuteScalar, Integer)
         lo_Cmd.Connection.Close()
         ' No matching company means a different company would be added beyond the one allowed.
@@ -306,7 +306,7 @@ Partial Public Class frmWizard
         lo_Cmd.CommandText = "SELECT COUNT(*) FROM aCompany WHERE " & _
                              "FileSpec = ? AND " & _
                              "Status = " & CStr(cEnum.Status.Active)
-        lo_Cmd.Parameters.AddWithValue("@FileSpec", If(mo_Converter.NEW_JETCoFileSpec, String.Empty))
+        lo_Cmd.Parameters.AddWithValue("@FileSpec", If(If(mo_Converter.NEW_Provider = cEnumB.Provider.SQLOLEDB, mo_Converter.NEW_SQLCoDBName, mo_Converter.NEW_JETCoFileSpec), String.Empty))
         li_CoCount = CType(lo_Cmd.ExecuteScalar, Integer)
         lo_Cmd.Connection.Close()
         If li_CoCount = 0 Then
