@@ -19,6 +19,7 @@ Partial Public Class frmWizard
 	Private Sub Convert_Recipients_Solvino()
 
 		Dim lb_CopyIt As Boolean
+		Dim lb_Filled As Boolean = False
 		Dim le_Status As cGenEnums.Status
 		Dim lo_cmd As OleDbCommand
 		Dim lo_dap As OleDbDataAdapter
@@ -79,6 +80,7 @@ Partial Public Class frmWizard
 			lo_dap.SelectCommand = lo_cmd
 			lo_dt = New DataTable
 			lo_dap.Fill(lo_dt)
+			lb_Filled = True
 
 			' =======================================================
 			' copy each record from the old to the new
@@ -143,6 +145,7 @@ Partial Public Class frmWizard
 										lb_CopyIt = True
 										le_Status = cGenEnums.Status.Inactive
 								End Select
+								lo_recipient.Dispose()
 						End Select
 
 					Case 2	' historical
@@ -176,6 +179,7 @@ Partial Public Class frmWizard
 										lb_CopyIt = True
 										le_Status = cGenEnums.Status.Inactive
 								End Select
+								lo_recipient.Dispose()
 						End Select
 
 					Case Else
@@ -458,7 +462,9 @@ Partial Public Class frmWizard
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			Next
 		Catch lo_ex
-
+			' An old file without the recipient table converts no recipients; a failure once it is
+			' read reaches the caller.
+			If lb_Filled Then Throw
 		Finally
 			' The check is needed because Open itself may have failed.
 			If Me.mo_OldCNN.State = ConnectionState.Open Then
@@ -513,7 +519,9 @@ Partial Public Class frmWizard
 		Dim lo_PDial As New PrintDialog
 
 		lo_PDial.PrinterSettings = lo_Set
-		lo_PDial.ShowDialog()
+		If lo_PDial.ShowDialog() <> DialogResult.OK Then
+			Exit Sub
+		End If
 
 		Me.mo_Doc = New System.Drawing.Printing.PrintDocument
 		Me.mo_Doc.PrinterSettings = lo_PDial.PrinterSettings
@@ -534,6 +542,8 @@ Partial Public Class frmWizard
 		' The whole log is drawn on a single page. Because HasMorePages is False, text past the
 		' bottom edge is not printed.
 		e.Graphics.DrawString(ls_Tmp, lo_Font, lo_Brush, 10, 10)
+		lo_Font.Dispose()
+		lo_Brush.Dispose()
 		e.HasMorePages = False
 
 	End Sub
