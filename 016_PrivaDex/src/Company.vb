@@ -509,9 +509,8 @@ Public Class Company
         Dim ls_SubKey As String
         Dim li_Idx As Integer
         ls_SubKey = "SOFTWARE\\RenbeTix\\2006\\"
-        ' The key is opened for writing, so the process needs write access to this HKLM key even
-        ' though only reads follow.
-        lo_Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ls_SubKey, True)
+        ' The key is opened read-only, because only reads follow.
+        lo_Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ls_SubKey, False)
         If lo_Key IsNot Nothing Then
             go_Program = New clsProgram
             ' Any Provider value other than the exact text "SQL", including a missing value,
@@ -528,6 +527,7 @@ Public Class Company
             go_Program.Persisted.SQLPasswordOption = CType(lo_Key.GetValue("SQL Password Option", "True"), Boolean)
             go_Program.Persisted.SQLUserName = CType(lo_Key.GetValue("SQL UserName", ""), String)
             go_Program.Persisted.SQLPassword = CType(lo_Key.GetValue("SQL Password", ""), String)
+            lo_Key.Close()
             If Not go_Program.SetCmnConnection() Then
             End If
         End If
@@ -574,8 +574,11 @@ Public Class Company
         lo_Dap = New System.Data.OleDb.OleDbDataAdapter
         lo_Dap.SelectCommand = lo_Cmd
         lo_Ds = New System.Data.DataSet
-        lo_Dap.Fill(lo_Ds, "Company")
-        lo_Cmd.Connection.Close()
+        Try
+            lo_Dap.Fill(lo_Ds, "Company")
+        Finally
+            lo_Cmd.Connection.Close()
+        End Try
         Return lo_Ds
     End Function
     Public Shared Function GetIncomes() As System.Data.DataSet
