@@ -703,11 +703,23 @@ Public Class Payroll
                                 ' A missing start date is stored as #1/1/1753#. A missing end
                                 ' date gets the same value below.
                                 dateBegin = #1/1/1753#
+                            ElseIf IsDate(partOfRecord_lv.SelectSingleNode("Leave_Used_DateStarted").InnerText) = False Then
+                                If hasBeenAProblem = False Then
+                                    msg = "ERROR: Invalid leave start date - " & abbreviation
+                                    hasBeenAProblem = True
+                                End If
+                                hasErrors = True
                             Else
                                 dateBegin = CDate(partOfRecord_lv.SelectSingleNode("Leave_Used_DateStarted").InnerText)
                             End If
                             If IsNothing(partOfRecord_lv.SelectSingleNode("Leave_Used_DateEnded")) Then
                                 dateEnd = #1/1/1753#
+                            ElseIf IsDate(partOfRecord_lv.SelectSingleNode("Leave_Used_DateEnded").InnerText) = False Then
+                                If hasBeenAProblem = False Then
+                                    msg = "ERROR: Invalid leave end date - " & abbreviation
+                                    hasBeenAProblem = True
+                                End If
+                                hasErrors = True
                             Else
                                 dateEnd = CDate(partOfRecord_lv.SelectSingleNode("Leave_Used_DateEnded").InnerText)
                             End If
