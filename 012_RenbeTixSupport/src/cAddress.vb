@@ -88,7 +88,8 @@ Public Class cAddress
             End If
             If ms_Street2.Trim.Length > 0 Then
                 ' "1 Main St" and "Apt 2" give "1 Main St, Apt 2".
-                lasTmp(0) &= ", " & ms_Street2.Trim
+                If lasTmp(0).Length > 0 Then lasTmp(0) &= ", "
+                lasTmp(0) &= ms_Street2.Trim
             End If
             If ms_City.Trim.Length > 0 Or ms_State.Trim.Length > 0 _
             Or ms_PostalCode.Trim.Length > 0 Then
