@@ -114,8 +114,8 @@ Imports System.Windows.Forms
         ''' <summary>
         ''' Fix truncates toward zero, so the half step is added for positive amounts and subtracted
         ''' for negative ones. Halves therefore round away from zero. Zero takes the positive
-        ''' branch. The rounding options pass through Double and back to Decimal, while the
-        ''' truncating ones never leave Decimal.
+        ''' branch. The Dollar option passes through Double and back to Decimal, while the
+        ''' other options never leave Decimal.
         ''' </summary>
         Public Shared Function Round(ByVal ac_Amount As Decimal, Optional ByVal ae_RoundOption As cEnum.Round = cEnum.Round.OneCent) As Decimal
             If ac_Amount < 0@ Then
@@ -124,9 +124,9 @@ Imports System.Windows.Forms
                     Case cEnum.Round.OneCent
                         ' For -2.346, OneCent gives Fix(-2.351 * 100) / 100 = -2.35. Dollar turns
                         ' -2.5 into -3.
-                        Return Fix((CType(ac_Amount, Double) - 0.005) * 100) / 100
+                        Return Fix((ac_Amount - 0.005@) * 100) / 100
                     Case cEnum.Round.Tenth
-                        Return Fix((CType(ac_Amount, Double) - 0.05) * 10) / 10
+                        Return Fix((ac_Amount - 0.05@) * 10) / 10
                     Case cEnum.Round.Dollar
                         Return Fix(CType(ac_Amount, Double) - 0.5)
                     Case cEnum.Round.TruncateToCents
@@ -142,9 +142,9 @@ Imports System.Windows.Forms
                     Case cEnum.Round.OneCent
                         ' 2.346 becomes Fix(235.1) / 100 = 2.35. Tenth turns 2.36 into Fix(24.1) /
                         ' 10 = 2.4.
-                        Return Fix((CType(ac_Amount, Double) + 0.005) * 100) / 100
+                        Return Fix((ac_Amount + 0.005@) * 100) / 100
                     Case cEnum.Round.Tenth
-                        Return Fix((CType(ac_Amount, Double) + 0.05) * 10) / 10
+                        Return Fix((ac_Amount + 0.05@) * 10) / 10
                     Case cEnum.Round.Dollar
                         Return Fix(CType(ac_Amount, Double) + 0.5)
                     ' Truncation drops digits toward zero, so 2.349 and -2.349 become 2.34 and
@@ -345,8 +345,9 @@ Imports System.Windows.Forms
                     If as_Data.Length > 0 Then
                         '  ... if Canadian postal code, reformat to A2A 2A2
                         If as_Data.ToUpper.Substring(0, 1) >= "A" And as_Data.ToUpper.Substring(0, 1) <= "Z" Then
-                            If as_Data.Length >= 6 Then
-                                Return as_Data.ToUpper.Substring(0, 3) + " " + as_Data.ToUpper.Substring(3)
+                            ls_temp = FilterString(as_Data.ToUpper, " ")
+                            If ls_temp.Length >= 6 Then
+                                Return ls_temp.Substring(0, 3) + " " + ls_temp.Substring(3)
                             Else
                                 Return as_Data
                             End If
