@@ -1131,8 +1131,8 @@ Public Class Report
                             ldrDetail( "Type" ) = ppxEnum.ReportingType.NonMonetary_Payroll
                             ldrDetail( "Description" ) = lstrIdent.Title
                             ldrDetail( "Abbreviation" ) = lstrIdent.Abbreviation
-                            ldrDetail( "Debit" ) = lclsPyInc.Amount
-                            ldrDetail( "Credit" ) = 0
+                            ldrDetail( "Debit" ) = 0
+                            ldrDetail( "Credit" ) = lclsPyInc.Amount
                             ldtDetail.Rows.Add( ldrDetail )
 
                         End If
@@ -1622,7 +1622,7 @@ Public Class Report
                 lcolCBX.CommandText = "SELECT Title, '<None>' AS Abbreviation FROM aCoDpo" & _
                                       " WHERE Id = " & ai_Id
 
-            Case ( cEnum.ExFamily.DpoLine )
+            Case cEnum.ExFamily.DpoLine, cEnum.ExFamily.DpoLineRefund
                 lcolCBX.CommandText = "SELECT Title, '<None>' As Abbreviation FROM aCoDpoLine" & _
                                       " WHERE Id = " & ai_Id
         End Select
