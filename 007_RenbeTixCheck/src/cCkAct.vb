@@ -74,6 +74,7 @@ Public Class cCkAct
         lo_CNS = "SELECT * FROM aCkAct WHERE Id =" & ai_Id
         lo_CMD = New OleDb.OleDbCommand(lo_CNS, mo_CoConnection)
         lo_DR = lo_CMD.ExecuteReader
+        Try
 
         lo_DR.Read()
         mi_Id = lo_DR.Item("Id")
@@ -103,8 +104,8 @@ Public Class cCkAct
         If Not IsDBNull(lo_DR.Item("Signature")) Then
             mo_Signature = lo_DR.Item("Signature")
         End If
-        ' If any of the signature position columns fails to read, X and Y fall back to 0 and
-        ' loading goes on.
+        ' If any of the signature position columns fails to read, X and Y fall back to 0, the
+        ' zoom falls back to 100 and loading goes on.
         Try
             mi_SignatureX = lo_DR.Item("SignatureX")
             mi_SignatureY = lo_DR.Item("SignatureY")
@@ -112,6 +113,7 @@ Public Class cCkAct
         Catch
             mi_SignatureX = 0
             mi_SignatureY = 0
+            mi_SignatureZoom = 100
         End Try
 
         ms_MICRBankName = lo_DR.Item("MICRBankName")
@@ -146,7 +148,9 @@ Public Class cCkAct
             ms_PaperSourceName = lo_DR.Item("PaperSourceName")
         End If
 
-        lo_DR.Close()
+        Finally
+            lo_DR.Close()
+        End Try
 
     End Sub
 
@@ -356,12 +360,14 @@ Public Class cCkAct
                 lo_CMD.CommandText = "DELETE FROM aCkAct WHERE Id = " & mi_Id
                 lo_CMD.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
         ElseIf lb_MarkAsInactive Then
             Try
                 lo_CMD.CommandText = "UPDATE aCkAct SET Status = " & cEnum.Status.Inactive & " WHERE Id = " & mi_Id
                 lo_CMD.ExecuteNonQuery()
             Catch ex As Exception
+                Throw
             End Try
         Else
             ' The message lists one line for each kind of reference found, in a fixed order,
@@ -693,11 +699,10 @@ Public Class cCkAct
 
 #Region "Local Data Members"
     ''' <summary>
-    ''' Shared by all instances. Each constructor replaces it, so Save and SaveCheckNumber use
-    ''' whichever connection was passed most recently, not necessarily the one this instance was
+    ''' Held by each instance. Save and SaveCheckNumber use the connection this instance was
     ''' built with.
     ''' </summary>
-    Private Shared mo_CoConnection As OleDb.OleDbConnection
+    Private mo_CoConnection As OleDb.OleDbConnection
     Private mb_IsNew As Boolean
     Private mi_Id As Integer
     Private me_Status As cEnum.Status
