@@ -63,7 +63,8 @@ Friend Class clsCoDpo
 								 "FROM aCoDpo"
 		' The new Anchor is one above the highest stored Anchor, and never less than 1000. With a
 		' highest Anchor of 1203 the new one is 1204; with a highest of 57 it is 1000.
-		Dim li_NewAnchor As Integer = CInt(lo_Command.ExecuteScalar()) + 1
+		Dim lo_MaxAnchor As Object = lo_Command.ExecuteScalar()
+		Dim li_NewAnchor As Integer = If(IsDBNull(lo_MaxAnchor), 0, CInt(lo_MaxAnchor)) + 1
 		If (li_NewAnchor < 1000) Then
 			li_NewAnchor = 1000
 		End If
@@ -276,6 +277,8 @@ Friend Class clsCoDpo
             lo_Line.IdCoDpo = mi_Id
             lo_Line.Title = ms_Title
             lo_Line.Save()
+            lo_Line.Index = 1
+            mo_LineAL.Add(lo_Line)
         Else
             'add/remove other lines
             Dim lo_Line As clsCoDpoLine
