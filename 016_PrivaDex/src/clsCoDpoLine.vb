@@ -30,7 +30,8 @@ Friend Class clsCoDpoLine
         loCommand.Connection = go_Company.Connection
         loCommand.CommandText = "SELECT MAX(Anchor) AS NewAnchor " & _
                                 "FROM aCoDpoLine"
-        liNewAnchor = CInt(loCommand.ExecuteScalar) + 1
+        Dim loMaxAnchor As Object = loCommand.ExecuteScalar
+        If Not IsDBNull(loMaxAnchor) Then liNewAnchor = CInt(loMaxAnchor) + 1
         If liNewAnchor < 1000 Then liNewAnchor = 1000
         mi_IdCoDpo = 0
         me_Status = cEnum.Status.Active
