@@ -50,6 +50,7 @@ Friend Class clsCoJob
         lo_Command.CommandText = "SELECT * FROM " & ls_SQLTable & " " & _
                                  "WHERE Id = " & ai_Id
         lo_Reader = lo_Command.ExecuteReader
+        Try
         lo_Reader.Read()
         ' Id and JobType come from the arguments, not the row, so Save later writes back to the
         ' same table and row.
@@ -61,7 +62,9 @@ Friend Class clsCoJob
         ms_Title = lo_Reader("Title")
         ms_Abbreviation = lo_Reader("Abbreviation")
         mi_ListPosition = lo_Reader("ListPosition")
+        Finally
         lo_Reader.Close()
+        End Try
     End Sub
 
     Sub Save()
