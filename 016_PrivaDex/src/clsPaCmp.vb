@@ -57,6 +57,7 @@ Friend Class clsPaCmp
                              "WHERE aRcCmp.Id = ?"
         lo_Sql.Parameters.Add("@Id", OleDb.OleDbType.Integer).Value = ai_IdRcCmp
         lo_Data = lo_Sql.ExecuteReader
+        Try
         ' The result of Read is not checked, so an Id with no row makes the field reads below
         ' throw.
         lo_Data.Read()
@@ -98,7 +99,9 @@ Friend Class clsPaCmp
 
         Me.mi_Index = 0
 
-        lo_Data.Close()
+        Finally
+            lo_Data.Close()
+        End Try
 
     End Sub
 
