@@ -42,6 +42,7 @@ Friend Class clsPyDD
         lo_cmd.CommandText = "SELECT * FROM aEmDD WHERE Id = " & ai_IdEmDD
 
         lo_dr = lo_cmd.ExecuteReader
+        Try
         ' If no EmDD row matches, every field keeps its default (Id 0, strings Nothing). A null
         ' column raises a cast error on assignment.
         Do While lo_dr.Read
@@ -59,8 +60,9 @@ Friend Class clsPyDD
             Me.Cleared = False
             Me.IsProcessed = False
         Loop
-
-        lo_dr.Close()
+        Finally
+            lo_dr.Close()
+        End Try
 
     End Sub
 
@@ -80,6 +82,7 @@ Friend Class clsPyDD
         lo_cmd.CommandText = "SELECT * FROM aPyDD WHERE Id = " & ai_Id
 
         lo_dr = lo_cmd.ExecuteReader
+        Try
         Do While lo_dr.Read
             Me.Id = lo_dr.Item("Id")
             Me.IdPy = lo_dr.Item("IdPy")
@@ -93,8 +96,9 @@ Friend Class clsPyDD
             Me.Cleared = lo_dr.Item("Cleared")
             Me.IsProcessed = lo_dr.Item("IsProcessed")
         Loop
-
-        lo_dr.Close()
+        Finally
+            lo_dr.Close()
+        End Try
     End Sub
 
     Public Sub Save()
