@@ -361,10 +361,10 @@ Public Class clsRpTax
         loda_Command.Connection = go_Company.Connection
 
         loda_Command.CommandText = "SELECT MAX(Id) FROM aCoCmp"
-        ReDim ltyp_PaAddup.CmpData(CInt(loda_Command.ExecuteScalar))
+        ReDim ltyp_PaAddup.CmpData(MaxIdOrZero(loda_Command.ExecuteScalar))
 
         loda_Command.CommandText = "SELECT MAX(Id) FROM aCoTax"
-        ReDim ltyp_PaAddup.TaxData(CInt(loda_Command.ExecuteScalar))
+        ReDim ltyp_PaAddup.TaxData(MaxIdOrZero(loda_Command.ExecuteScalar))
 
         'add up net pay for 945 column 2
         ReDim ltyp_PaAddup.Daily945(11, 31)
@@ -451,6 +451,11 @@ Public Class clsRpTax
             End If
         Next
         Return ltyp_PaAddup
+    End Function
+
+    Private Shared Function MaxIdOrZero(ByVal ao_Value As Object) As Integer
+        If ao_Value Is Nothing OrElse IsDBNull(ao_Value) Then Return 0
+        Return CInt(ao_Value)
     End Function
 
     Public Structure DedAddupType
