@@ -59,16 +59,16 @@ Public Class frmRxLayoutMod
         Dim li_SrcNo As Integer
         Dim ls_SrcName As String
 
-        '   Default to the current user selected printer and bin:
+        '   Default to the current user selected printer and the layout's bin:
         If gu_Core.Pg.GetSetting("Program", "Printer Option", "User") = "User" Then
             lo_PrinterSettings.PrinterName = gu_Core.User.PrinterName
-            li_SrcNo = gu_Core.User.PaperSource
-            ls_SrcName = gu_Core.User.PaperSourceName
+            li_SrcNo = mo_Layout.PaperSourceKind
+            ls_SrcName = mo_Layout.PaperSourceName
             txtPrinter.Text = gu_Core.User.PrinterName
         Else
             lo_PrinterSettings.PrinterName = gu_Core.Pg.Persisted.PrinterName
-            li_SrcNo = gu_Core.Pg.Persisted.PaperSource
-            ls_SrcName = gu_Core.Pg.Persisted.PaperSourceName
+            li_SrcNo = mo_Layout.PaperSourceKind
+            ls_SrcName = mo_Layout.PaperSourceName
             txtPrinter.Text = gu_Core.Pg.Persisted.PrinterName
         End If
 
@@ -157,7 +157,11 @@ Public Class frmRxLayoutMod
         Dim lo_PaperSrc As Printing.PaperSource
         Dim lo_PrinterSettings As New Printing.PrinterSettings
 
-        lo_PrinterSettings.PrinterName = gu_Core.User.PrinterName
+        If gu_Core.Pg.GetSetting("Program", "Printer Option", "User") = "User" Then
+            lo_PrinterSettings.PrinterName = gu_Core.User.PrinterName
+        Else
+            lo_PrinterSettings.PrinterName = gu_Core.Pg.Persisted.PrinterName
+        End If
 
         '   Paper Size
         For Each lo_Paper In lo_PrinterSettings.PaperSizes
@@ -201,16 +205,6 @@ Public Class frmRxLayoutMod
             mo_Layout.TopMargin = lo_PageSetup.PageSettings.Margins.Top
             mo_Layout.RightMargin = lo_PageSetup.PageSettings.Margins.Right
             mo_Layout.BottomMargin = lo_PageSetup.PageSettings.Margins.Bottom
-            ' Fill reads the paper source from these user or program settings, not from mo_Layout,
-            ' so they are updated first under the same option Fill checks. Otherwise the refresh
-            ' below would still show the old source.
-            If gu_Core.Pg.GetSetting("Program", "Printer Option", "User") = "User" Then
-                gu_Core.User.PaperSource = mo_Layout.PaperSourceKind
-                gu_Core.User.PaperSourceName = mo_Layout.PaperSourceName
-            Else
-                gu_Core.Pg.Persisted.PaperSource = mo_Layout.PaperSourceKind
-                gu_Core.Pg.Persisted.PaperSourceName = mo_Layout.PaperSourceName
-            End If
             ' This redraws every displayed value from the updated layout.
             Fill()
         End If
