@@ -118,8 +118,8 @@ Public Class clsCoInvItm
 #Region " Update clsMasInv Information "
     ''' <summary>
     ''' Opens ao_CNN and reads every master item. Open and Fill sit outside the Try, so their
-    ''' exceptions propagate. With no rows the loop never runs and Title and status stay as they
-    ''' were.
+    ''' exceptions propagate; a failed Fill closes ao_CNN first. With no rows the loop never runs
+    ''' and Title and status stay as they were.
     ''' </summary>
     Private Sub Master_Title(ByVal ao_CNN As OleDb.OleDbConnection)
         Dim loCmd As OleDb.OleDbCommand
@@ -134,7 +134,12 @@ Public Class clsCoInvItm
         loDA.SelectCommand = loCmd
         Dim loCmb As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(loDA)
         Dim ldt_Data As New DataTable
-        loDA.Fill(ldt_Data)
+        Try
+            loDA.Fill(ldt_Data)
+        Catch
+            If ao_CNN.State = ConnectionState.Open Then ao_CNN.Close()
+            Throw
+        End Try
         Try
             Dim loRow As DataRow
             For Each loRow In ldt_Data.Rows
@@ -252,6 +257,7 @@ Public Class clsCoInvItm
                 mi_Id = CInt(lo_Cmd.ExecuteScalar())
             End If
         Catch loEx As Exception
+            Throw
         End Try
     End Sub
 
