@@ -410,6 +410,10 @@ Exit_Notes:
             lo_CkAct.Options = cGen.BitSet(lo_CkAct.Options, CType(CkEnum.Option.Signature, Integer))
 
           Catch ex As Exception
+            If lc_stream IsNot Nothing Then
+              lc_stream.Close()
+              lc_stream = Nothing
+            End If
 
           End Try
 
