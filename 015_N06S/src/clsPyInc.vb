@@ -116,6 +116,7 @@ Public Class clsPyInc
                                 " ORDER BY ListPosition"
 
         lo_Reader = lo_Command.ExecuteReader
+        Try
         lo_Reader.Read()
 
         mi_Id = lo_Reader.Item("Id")
@@ -138,7 +139,9 @@ Public Class clsPyInc
         mi_ListPosition = lo_Reader.Item("ListPosition")
         me_ReportCode = lo_Reader.Item("ReportCode")
 
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
 
     End Sub
 
@@ -158,6 +161,7 @@ Public Class clsPyInc
                                 "WHERE Id = " & ai_IdCoInc
 
         lo_Reader = lo_Command.ExecuteReader
+        Try
         lo_Reader.Read()
 
         ' If new increment, options must be filled with company defaults
@@ -177,6 +181,7 @@ Public Class clsPyInc
         ms_Title = lo_Reader.Item("Title")
         ms_Abbreviation = lo_Reader.Item("Abbreviation")
         me_Anchor = lo_Reader.Item("Anchor")
+        mi_IdCoLv = lo_Reader.Item("IdCoLv")
 
         '   ListPosition = 1000 for auto-added
 
@@ -191,7 +196,9 @@ Public Class clsPyInc
             Case cEnum.IncCalculation.Percent
                 mc_Amount = mc_Basis / ae_Frequency
         End Select
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
 
         lo_Command = Nothing
         lo_Reader = Nothing
