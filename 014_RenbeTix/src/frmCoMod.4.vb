@@ -553,6 +553,7 @@ Partial Public Class frmCoMod
             ms_AddressAdvCountryCode = lh_Advanced.txtCountryCode.Text
             mb_DirtyAddress = True
         End If
+        lh_Advanced.Dispose()
 
     End Sub
 

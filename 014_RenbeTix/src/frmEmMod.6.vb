@@ -1055,6 +1055,7 @@ Partial Public Class frmEmMod
 
     End If
 
+    l_frm_Adv.Dispose()
     l_frm_Adv = Nothing
 
 
