@@ -177,7 +177,11 @@ Partial Public Class frmExFileFormat_Expand
                         drp18.DragEnter, drp19.DragEnter, drp20.DragEnter, drp21.DragEnter, drp22.DragEnter, _
                           drp23.DragEnter, drp24.DragEnter, drp25.DragEnter, drp26.DragEnter, drp27.DragEnter, _
                              drp28.DragEnter, drp29.DragEnter, drp30.DragEnter, drp31.DragEnter, drp32.DragEnter, drp33.DragEnter, drp34.DragEnter, drp35.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub DragBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _

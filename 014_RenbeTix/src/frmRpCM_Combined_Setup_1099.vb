@@ -722,6 +722,8 @@ Public Class frmRpCM_Combined_Setup_1099
 
         ' Delete lo_RpItem chosen by user.
         lo_DropBox = CType(sender, RenbeTix.Controls.DropBox)
+        ' Data dragged in from outside the form carries no report item.
+        If Not e.Data.GetDataPresent(RpItemFormat.Name) Then Exit Sub
         ' Whatever item already fills the target box is marked Deleted first, so a drop replaces
         ' it and two active items never share one box.
         For Each lo_RpItem In modMain.go_RpController.RpItemAL
@@ -775,6 +777,8 @@ Public Class frmRpCM_Combined_Setup_1099
         Dim lo_DragDropItemOld As clsRpItem
 
         lo_DropBox = CType(sender, RenbeTix.Controls.DropBox)
+        ' An empty box holds a blank item that is not in the list; there is nothing to drag.
+        If Not modMain.go_RpController.RpItemAL.Contains(lo_DropBox.RpItem) Then Exit Sub
 
         ' Increment mi_MaxIndex.
         mi_MaxIndex = mi_MaxIndex + 1

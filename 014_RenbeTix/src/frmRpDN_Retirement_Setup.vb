@@ -474,17 +474,23 @@ Public Class frmRpDN_Retirement_Setup
     End Sub
 
     ''' <summary>
-    ''' Boxes outside the limits have AllowDrop False and never get this event, so accepting every
-    ''' drag here is enough.
+    ''' Boxes outside the limits have AllowDrop False and never get this event, so only the data
+    ''' format is checked here.
     ''' </summary>
     Private Sub DragBox_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drp14.DragEnter, drp04.DragEnter, drp02.DragEnter, drp13.DragEnter, drp11.DragEnter, drp01.DragEnter, drp10.DragEnter, drp03.DragEnter, drp00.DragEnter, drp24.DragEnter, drp21.DragEnter, drp20.DragEnter, drp23.DragEnter, drp22.DragEnter, drp12.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(RpItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub DragBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles drp14.MouseDown, drp04.MouseDown, drp02.MouseDown, drp13.MouseDown, drp11.MouseDown, drp01.MouseDown, drp10.MouseDown, drp03.MouseDown, drp00.MouseDown, drp24.MouseDown, drp21.MouseDown, drp20.MouseDown, drp23.MouseDown, drp22.MouseDown, drp12.MouseDown
         Dim drp_This As RenbeTix.Controls.DropBox = CType(sender, DropBox)
         Dim rpItemNew As clsRpItem
         Dim rpItem As clsRpItem
+        ' An empty box holds a blank item that is not in the list; there is nothing to drag.
+        If Not go_RpController.RpItemAL.Contains(drp_This.RpItem) Then Exit Sub
         mi_MaxIndex = mi_MaxIndex + 1
         rpItemNew = New clsRpItem
         rpItemNew.Family = drp_This.RpItem.Family

@@ -1027,11 +1027,15 @@ Public Class frmRpStackMod
     End Sub
 
     ''' <summary>
-    ''' Every drag entering the list is offered Copy, matching the only effect tre.DoDragDrop
-    ''' allows.
+    ''' A stack item dragged from the tree is offered Copy, matching the only effect
+    ''' tre.DoDragDrop allows; data dragged in from outside the form is refused.
     ''' </summary>
     Private Sub lst_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lst.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(StackItemFormat.Name) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub lst_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lst.DragDrop
