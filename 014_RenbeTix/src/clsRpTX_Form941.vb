@@ -925,7 +925,7 @@ Public Class clsRpTX_Form941
       elmRoot.AppendChild(elm)
 
       Dim ld_FinalDate As Date
-      ld_FinalDate = GetSetting(mi_Quarter, "Final Date")
+      ld_FinalDate = Date.ParseExact(GetSetting(mi_Quarter, "Final Date"), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture)
 
       elm = doc.CreateElement("DateFinalWagesPaid")
       elm.InnerText = Format(ld_FinalDate, "yyyy-MM-dd")

@@ -731,8 +731,8 @@ Public Class clsRpTX_Form944
       lxi_Element = doc.CreateElement("FinalReturn")
       lxi_Element.InnerText = "X"
       lxi_IRS943.AppendChild(lxi_Element)
-      ' CDate throws if the stored final date cannot be read as a date.
-      ldt_Work = CDate(GetSetting("Final Date"))
+      ' The setup stores the final date month first (MM/dd/yyyy), so it is read back in that form.
+      ldt_Work = Date.ParseExact(GetSetting("Final Date"), "MM/dd/yyyy", System.Globalization.CultureInfo.CurrentCulture)
       lxi_Element = doc.CreateElement("DateFinalWagesPaid")
       lxi_Element.InnerText = Format(ldt_Work, "yyyy-MM-dd")
       lxi_IRS943.AppendChild(lxi_Element)

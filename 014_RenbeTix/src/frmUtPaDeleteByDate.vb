@@ -110,7 +110,7 @@ Public Class frmUtPaDeleteByDate
                 d_Date = CType(lst.Items(i_Item), cListDate).ListDate
                 o_Commnd.CommandText = "SELECT Id, IdRc, CheckNumber, Switches FROM aPa" & _
                     " WHERE Status = " & cEnum.Status.Saved & _
-                    " AND PayDate = " & DTCHAR & d_Date & DTCHAR
+                    " AND PayDate = " & DTCHAR & d_Date.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR
                 o_Adptor.SelectCommand = o_Commnd
                 o_Table = New DataTable
                 ' Fill reads every matching row into o_Table before the loop, so changing

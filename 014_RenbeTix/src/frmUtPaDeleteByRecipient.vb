@@ -139,7 +139,7 @@ Public Class frmUtPaDeleteByRecipient
             d = CType(lstDates.Items(i), cListDate).ListDate
 
             cmd.CommandText = "SELECT Id, IdRc, CheckNumber, Switches FROM aPa WHERE Status = " & CInt(Status.Active) & " AND IdRc = " & id_R & _
-                " AND PayDate = " & DTCHAR & CStr(d) & DTCHAR
+                " AND PayDate = " & DTCHAR & d.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & DTCHAR
             adapter.SelectCommand = cmd
             dt = New DataTable
             ' All matching rows are loaded before any update, so the same command can be reused
