@@ -1081,9 +1081,12 @@ Partial Public Class frmRpSel1099
 		Dim ls_Sql As String = _
 		"SELECT ButtonText FROM aRpController WHERE Identifier = " & CType(ae_RpIdentifier, Integer)
 		Dim lcmd_txt As New OleDbCommand(ls_Sql, modMain.go_Company.Connection)
-		' ExecuteScalar returns Nothing when no aRpController row has this Identifier. The caller
-		' then gets Nothing, and joining that with "..." shows just "...".
-		Dim ls_Return As String = CType(lcmd_txt.ExecuteScalar, String)
+		' ExecuteScalar returns Nothing when no aRpController row has this Identifier, and DBNull
+		' when the row's ButtonText is null. The caller then gets Nothing, and joining that with
+		' "..." shows just "...".
+		Dim ls_Return As String = Nothing
+		Dim lo_Value As Object = lcmd_txt.ExecuteScalar
+		If Not Convert.IsDBNull(lo_Value) Then ls_Return = CType(lo_Value, String)
 
 		Return ls_Return
 
