@@ -184,7 +184,12 @@ Public Class clsCoInvItm
         '/*--- Attach DataTable
         Dim lo_Row As DataRow
         Dim lo_Tbl As New DataTable
-        lo_Ada.Fill(lo_Tbl)
+        Try
+            lo_Ada.Fill(lo_Tbl)
+        Catch
+            If ao_CNN.State = ConnectionState.Open Then ao_CNN.Close()
+            Throw
+        End Try
 
         Try
 

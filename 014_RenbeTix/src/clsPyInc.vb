@@ -119,6 +119,7 @@ Friend Class clsPyInc
 
         lo_Reader = lo_Command.ExecuteReader
 
+        Try
         lo_Reader.Read()
 
         Me.mi_Id = CInt(lo_Reader.Item("Id"))
@@ -140,7 +141,9 @@ Friend Class clsPyInc
         Me.mi_ListPosition = CInt(lo_Reader.Item("ListPosition"))
         Me.me_ReportCode = CType(lo_Reader.Item("ReportCode"), Support.cEnum.ReportCode)
 
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
 
     End Sub
 
@@ -165,6 +168,7 @@ Friend Class clsPyInc
                                "WHERE Id = " & CStr(ai_IdCoInc)
 
         lo_Reader = lo_CoInc.ExecuteReader
+        Try
         lo_Reader.Read()
 
         Me.mi_Id = 0
@@ -184,8 +188,8 @@ Friend Class clsPyInc
         Me.ms_Title = CStr(lo_Reader.Item("Title"))
         Me.ms_Abbreviation = CStr(lo_Reader.Item("Abbreviation"))
         Me.me_Anchor = CType(lo_Reader.Item("Anchor"), RenbeTix.Support.cEnum.IncAnchor)
-        ' ListPosition is fixed at 1000 instead of being read. IdCoLv and Index are not set, so
-        ' they stay 0.
+        Me.mi_IdCoLv = CInt(lo_Reader.Item("IdCoLv"))
+        ' ListPosition is fixed at 1000 instead of being read. Index is not set, so it stays 0.
         Me.mi_ListPosition = 1000
 
         ' There is no Case Else. Other calculation types keep the zero Amount set above, so that
@@ -203,8 +207,9 @@ Friend Class clsPyInc
                 Me.mc_Amount = Me.mc_Basis / CInt(ae_Frequency)
         End Select
 
-
-        lo_Reader.Close()
+        Finally
+            lo_Reader.Close()
+        End Try
         lo_CoInc = Nothing
         lo_Reader = Nothing
 

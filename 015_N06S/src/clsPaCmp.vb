@@ -45,6 +45,7 @@ Public Class clsPaCmp
 			"aRcCmp.Rate, aRcCmp.Basis FROM aCoCmp LEFT JOIN aRcCmp ON " & _
 			"aCoCmp.Id = aRcCmp.IdCoCmp WHERE aRcCmp.Id = " & ai_IdRcCmp
 		lo_Dr = lo_Cmd.ExecuteReader()
+		Try
 		' The Id is assumed to match a row. With no row, the first field read throws. A DBNull in
 		' any field read below also makes its CInt, CDec or CStr conversion throw.
 		lo_Dr.Read()
@@ -83,7 +84,9 @@ Public Class clsPaCmp
         ' Index is never read from or written to the database.
         mi_Index = 0
 
-        lo_Dr.Close()
+		Finally
+			lo_Dr.Close()
+		End Try
 
 	End Sub
 

@@ -504,6 +504,7 @@ Public Class clsPaTax
 
 
     Catch lo_Ex As Exception
+      Throw
 
     End Try
 
