@@ -482,6 +482,7 @@ Partial Public Class frmWizard
                                     bTransfer = True
                                     iStatus = Status.Inactive
                             End Select
+                            f.Dispose()
                     End Select
                 Case 3
                     Select Case mo_Converter.Archive
@@ -513,6 +514,7 @@ Partial Public Class frmWizard
                                     bTransfer = True
                                     iStatus = Status.Inactive
                             End Select
+                            f.Dispose()
                     End Select
                 Case Else
                     bTransfer = True
