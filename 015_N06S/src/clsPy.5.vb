@@ -536,13 +536,14 @@ Partial Public Class clsPy
   ''' <summary>
   ''' Limits this pay's Pot so that the year-to-date Pot for the same IdCoDed does not pass
   ''' Wagebase. A negative Wagebase means no limit. If the YTD list has entries but none for this
-  ''' IdCoDed, Pot is left unchanged.
+  ''' IdCoDed, Wagebase caps this pay's Pot alone.
   ''' </summary>
   Private Sub CalculateWagebase(ByVal ao_PyDed As clsPyDed)
 
     ' Dim
     Dim lc_Wagebase As Decimal
     Dim lo_PyDedYTD As clsPyDedYTD
+    Dim lb_Found As Boolean
 
     If ao_PyDed.Wagebase < 0 Then Exit Sub
 
@@ -555,6 +556,7 @@ Partial Public Class clsPy
     Else
       For Each lo_PyDedYTD In mo_DedYTDAL
         If lo_PyDedYTD.IdCoDed = ao_PyDed.IdCoDed Then
+          lb_Found = True
 
           ' Existing YTD Amounts must be considered
           lc_Wagebase = lo_PyDedYTD.Pot
@@ -568,6 +570,7 @@ Partial Public Class clsPy
           Exit For
         End If
       Next
+      If Not lb_Found AndAlso ao_PyDed.Pot > ao_PyDed.Wagebase Then ao_PyDed.Pot = ao_PyDed.Wagebase
     End If
 
   End Sub
@@ -580,6 +583,7 @@ Partial Public Class clsPy
     ' Dim
     Dim lc_Wagebase As Decimal
     Dim lo_PyDedYTD As clsPyDedYTD
+    Dim lb_Found As Boolean
 
     ' don't have to check if UseWagebase because wagebase
     If ao_PyDed.Wagebase < 0 Or ao_PyDed.Calculation > 1000 Then Exit Sub
@@ -595,6 +599,7 @@ Partial Public Class clsPy
       ' There is no Exit For, so each matching YTD row trims Amount again.
       For Each lo_PyDedYTD In mo_DedYTDAL
         If lo_PyDedYTD.IdCoDed = ao_PyDed.IdCoDed Then
+          lb_Found = True
 
           ' Existing YTD Amounts must be considered
           lc_Wagebase = lo_PyDedYTD.Amount
@@ -606,6 +611,7 @@ Partial Public Class clsPy
 
         End If
       Next
+      If Not lb_Found AndAlso ao_PyDed.Amount > ao_PyDed.Wagebase Then ao_PyDed.Amount = ao_PyDed.Wagebase
 
     End If
 
