@@ -2765,4 +2765,71 @@ Public Class ActivitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Timesheet mode F: times typed for a day and then a new start date picked ask whether to save
+  ''' the days shown; Yes stores the entry on the day it was typed for before the new days show.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeFSavesTheDaysShownWhenANewDateIsPickedAndYesIsAnswered()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Form As RenbeTix.frmTmModeF = OpenTimesheetMode(Of RenbeTix.frmTmModeF)(TGeneral.ppTmMode.F_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "9:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "12:15")
+      ' The grid's editor raises DataChanged while the user types.
+      Invoke(lo_Form, "grd_DataChanged")
+      lo_Form.dtp.Value = md_PayDate.AddDays(3)
+      Application.DoEvents()
+      Assert.Equal({"Save Current Data: Do you want to save the current data?"}, lo_Watch.Messages.ToArray())
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(md_PayDate.AddDays(-4).AddHours(9), CDate(lo_Row("PunchIn")))
+      Assert.Equal(3.25D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode D: hours typed and the window closed with Close ask whether to save the
+  ''' changes, and Yes stores them.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeDAsksToSaveHoursTypedBeforeItCloses()
+    StartWithCompany("Juniper Landscaping")
+    Dim lo_Em As clsEm = NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Form As RenbeTix.frmTmModeD = OpenTimesheetMode(Of RenbeTix.frmTmModeD)(TGeneral.ppTmMode.DHourly_Mode, True)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "6")
+      lo_Form.btnClose.PerformClick()
+      Application.DoEvents()
+      Assert.Equal({"Timesheet Data: Do you want to save the changes?"}, lo_Watch.Messages.ToArray())
+      Dim lo_Row As DataRow = TimesheetRow()
+      Assert.Equal(lo_Em.Id, CInt(lo_Row("IdEm")))
+      Assert.Equal(RegularWagesId(), CInt(lo_Row("IdCoInc")))
+      Assert.Equal(6D, CDec(lo_Row("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The number calculator takes a fraction below one: 0 . 5 shows 0.5 and Apply returns 0.5
+  ''' (frmSpCalculator.Key_Action cleared the "0." before the 5 and gave 5).
+  ''' </summary>
+  <Fact>
+  Public Sub TheNumberCalculatorTakesAFractionBelowOne()
+    StartWithCompany("Elm Street Deli")
+    Dim lo_Calc As New RenbeTix.frmSpCalculator()
+    lo_Calc.Show()
+    Application.DoEvents()
+    lo_Calc.tbs.SelectedIndex = 1
+    For Each lo_Button As Button In {lo_Calc.btn0, lo_Calc.btnDot, lo_Calc.btn5}
+      lo_Button.PerformClick()
+    Next
+    Assert.Equal("0.5", lo_Calc.txtNumber.Text)
+    lo_Calc.btnApply.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(0.5D, lo_Calc.Value)
+  End Sub
+
 End Class

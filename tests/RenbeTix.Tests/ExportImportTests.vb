@@ -306,7 +306,8 @@ Public Class ExportImportTests
     Dim lo_Records As DataTable = PrivaDex.Report.PayrollRecords(ld_PayDate, ld_PayDate).Tables(0)
     Assert.True(lo_Records.Rows.Count = 1, String.Join("|", ImportLog(GetType(RenbeTix.clsIm_Payroll))))
     Assert.Equal("Okafor", CStr(lo_Records.Rows(0)("LastName")))
-    Assert.Equal(128.63D, CDec(lo_Records.Rows(0)("NetPay")))
+    ' 150.00 less its taxes, Medicare's 2.175 rounded half up to 2.18.
+    Assert.Equal(128.62D, CDec(lo_Records.Rows(0)("NetPay")))
     Assert.Contains("2: Error: No employee found with this social security number: 555-12-3456", ImportLog(GetType(RenbeTix.clsIm_Payroll)))
   End Sub
 

@@ -372,7 +372,10 @@ Public Class N06STests
     ' An earlier attempt left the new company's file behind.
     File.WriteAllText(Path.Combine(ls_NewFolder, "HARBOR.D06"), "")
     Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
-    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf)
+    ' Its invoice options, with an alternate client address.
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf & vbCrLf & _
+        "[Service Bureau]" & vbCrLf & "Include Invoice Memo=True" & vbCrLf & "Invoice Memo=Net 30 days" & vbCrLf & _
+        "Use Alternate Client Address=True" & vbCrLf & "Client Name=Harbor Bakery Ltd" & vbCrLf & "Client City=Portland" & vbCrLf)
     OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), _
         "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status, Notes) VALUES (1, 1, '101', 'Okafor', 'Ada', 0, 'Forklift certified')", _
         "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status) VALUES (2, 2, '102', 'Lindqvist', 'Rune', 1)", _
@@ -459,6 +462,10 @@ Public Class N06STests
     MainProgramTests.ClickMenu(RenbeTix.modMain.fMain.mnuLastFour0)
     Assert.True(RenbeTix.modMain.go_Company.IsOpen)
     Assert.Equal("Harbor Bakery", RenbeTix.modMain.go_Company.Name)
+    Dim lo_Opt As New clsCoInOptions(RenbeTix.modMain.go_Company.Connection)
+    Assert.True(lo_Opt.AlterInfo)
+    Assert.Equal("Harbor Bakery Ltd", lo_Opt.ClientName)
+    Assert.Equal("Net 30 days", lo_Opt.InvMemo)
     Const ls_Em As String = "SELECT {0} FROM aEm WHERE EmNumber = ? AND LastName = ? AND FirstName = ?"
     Assert.Equal(CInt(cEnum.Status.Active), CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Em, "Status"), "101", "Okafor", "Ada")))
     Assert.Equal(CInt(cEnum.Status.Inactive), CInt(ActivitiesMenuTests.Scalar(String.Format(ls_Em, "Status"), "102", "Lindqvist", "Rune")))

@@ -438,4 +438,42 @@ Public Class PayrollTests
     modMain.go_Company.Close()
   End Sub
 
+  ''' <summary>
+  ''' A loaded pay keeps its own pay date when another pay is loaded after it, and saving it again
+  ''' writes that date back. Without the clsPy.vb mend (md_PayDate Shared) PayDate returns 1/13/2006,
+  ''' the second pay's date, and the Save would move the first pay to that date.
+  ''' </summary>
+  <Fact>
+  Public Sub APayKeepsItsOwnPayDateWhenAnotherPayIsLoaded()
+    OpenNewCompany("Maple Row Bakery")
+    Dim lo_Em As clsEm = ActivitiesMenuTests.NewHourlyEmployee("41", "Okafor", 15D)
+    Dim lo_First As New clsPy(RunPay(lo_Em.Id, #1/6/2006#, 40D), True)
+    Dim lo_Second As New clsPy(RunPay(lo_Em.Id, #1/13/2006#, 40D), True)
+    Assert.Equal(#1/13/2006#, lo_Second.PayDate)
+    Assert.Equal(#1/6/2006#, lo_First.PayDate)
+    lo_First.Save()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT PayDate FROM aPy WHERE Id = ?", modMain.go_Company.Connection)
+    lo_Cmd.Parameters.AddWithValue("@Id", lo_First.Id)
+    Assert.Equal(#1/6/2006#, CDate(lo_Cmd.ExecuteScalar()))
+    modMain.go_Company.Close()
+  End Sub
+
+  ''' <summary>
+  ''' Massachusetts deducts the year's social security and Medicare only up to 2,000: with 1,950.00
+  ''' already deducted, this week's 62.00 + 14.50 leaves room for 50.00, so a 1,000.00 week with one
+  ''' exemption withholds (1,000 - 50 - (1,000 + 2,850) / 52) x 5.3 % = 46.43. Without the clsPy.4.vb
+  ''' mend the deduction is the excess over 2,000 (26.50) and the tax comes out 47.67.
+  ''' </summary>
+  <Fact>
+  Public Sub MassachusettsDeductsOnlyTheRoomLeftUnderItsFicaAndMedicareLimit()
+    Dim lo_Ded As New clsPyDed()
+    lo_Ded.TaxState = "MA"
+    lo_Ded.Pot = 1000D
+    lo_Ded.MaritalStatus = 0
+    lo_Ded.ExemptionsA = 1
+    lo_Ded.Round = True
+    clsPy.CalculateDedState(lo_Ded, cEnum.Frequency.Weekly, 0D, 62D, 14.5D, 1950D, #6/30/2006#)
+    Assert.Equal(46.43D, lo_Ded.Amount)
+  End Sub
+
 End Class

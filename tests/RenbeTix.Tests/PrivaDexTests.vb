@@ -298,4 +298,23 @@ Public Class PrivaDexTests
     Assert.Equal(0, Report.PayrollDates().Tables("PayDate").Rows.Count)
   End Sub
 
+  ''' <summary>
+  ''' A leave-used record whose start date cannot be read is reported for that pay, not thrown out
+  ''' of the whole import.
+  ''' </summary>
+  <Fact>
+  Public Sub ReportsALeaveUsedDateThatCannotBeRead()
+    Dim lo_Co As PrivaDex.Company = CompanyWithPeople("Birch Landscaping")
+    Dim lo_Doc As XmlDocument = PayDoc("<Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN><Income_Hourly>" & _
+      "<Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours><Income_Rate>20</Income_Rate></Income_Hourly>" & _
+      "<Leave_Used><Leave_Used_Abbreviation>Vacation</Leave_Used_Abbreviation><Leave_Used_Amount>8</Leave_Used_Amount>" & _
+      "<Leave_Used_DateStarted>next Tuesday</Leave_Used_DateStarted></Leave_Used></Payroll_Record>")
+    Dim lo_Result As DataRow = Payroll.PayEmployees(lo_Doc, PayDate, PeriodStart, PayDate, _
+      ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)
+    Assert.False(CBool(lo_Result("Paid")))
+    Assert.Equal("ERROR: Invalid leave start date - VACATION", lo_Result("Problem"))
+    Assert.Equal(0, Report.PayrollDates().Tables("PayDate").Rows.Count)
+    lo_Co.Close()
+  End Sub
+
 End Class

@@ -2241,4 +2241,59 @@ Public Class ReportsTests
     Assert.Equal("second.txt", New RenbeTix.clsRpFile(cEnumR.RpIdentifier.PD_CheckRegister).FileSpec)
   End Sub
 
+  ''' <summary>
+  ''' Form 1099 Reports window, Summary User 4's Setup, with a compensation paid by the hour whose
+  ''' abbreviation is only two letters: the setup opens and lists the hours row with the whole
+  ''' abbreviation ("Hrs: NE"). Without the mend of frmRpSM_Summary_Setup_1099.4.vb, Substring(0, 3)
+  ''' throws ArgumentOutOfRangeException in Load: the setup never lists the hours row (a failure in
+  ''' lo_Failures, or the exception comes out of the Setup link), and the test fails.
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099SummarySetupListsAnHourlyCompensationWithATwoLetterAbbreviation()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ActivitiesMenuTests.Scalar("UPDATE aCoCmp SET Calculation = ?, Abbreviation = ? WHERE Title = ?",
+                               CInt(cEnumB.enumCmpCalculation.Hours), "NE", "Nonemployee Compensation")
+    Dim ls_Hours As String = Nothing
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.btnTool1099Reports.PerformClick()
+      Application.DoEvents()
+      Dim lo_RpSel As RenbeTix.frmRpSel1099 = Application.OpenForms.OfType(Of RenbeTix.frmRpSel1099)().Single()
+      CheckTests.WhenShown(Of RenbeTix.frmRpSM_Summary_Setup_1099)(Sub(f)
+                                                                    ls_Hours = String.Join("|", f.lstCmp.Items.Cast(Of clsRpItem)().Where(Function(i) i.Family = cEnumB.RpItemFamily.Company_Hours).Select(Function(i) i.Abbreviation))
+                                                                    f.btnCancel.PerformClick()
+                                                                  End Sub, lo_Failures)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("lnkSetup_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_RpSel.rpbSM_User3, {Nothing, Nothing})
+      Application.DoEvents()
+      lo_RpSel.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Contains("Hrs: NE", ls_Hours.Split("|"c))
+  End Sub
+
+  ''' <summary>
+  ''' Reports > Leave Reports > Leave Summary when the company has no active leave type to list: the
+  ''' window opens with an empty list and OK, Layout and Setup disabled. Without the mend of
+  ''' frmRpLV_SummarySel.vb, SelectedIndex = 0 on the empty list throws ArgumentOutOfRangeException
+  ''' in Load (the menu click fails, or the window is left with OK enabled), and the test fails.
+  ''' </summary>
+  <Fact>
+  Public Sub LeaveSummaryWithNoActiveLeaveTypeOpensWithItsButtonsDisabled()
+    NewCompany("Birch Lane Bakery")
+    ActivitiesMenuTests.Scalar("UPDATE aCoLv SET Status = ?", CInt(cEnum.Status.Inactive))
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuRpLV_Summary.PerformClick()
+      Application.DoEvents()
+      Dim lo_Sel As RenbeTix.frmRpLV_SummarySel = Application.OpenForms.OfType(Of RenbeTix.frmRpLV_SummarySel)().Single()
+      Assert.Equal(0, lo_Sel.lst.Items.Count)
+      Assert.False(lo_Sel.btnOK.Enabled)
+      Assert.False(lo_Sel.btnLayout.Enabled)
+      Assert.False(lo_Sel.btnSetup.Enabled)
+      lo_Sel.Close()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class

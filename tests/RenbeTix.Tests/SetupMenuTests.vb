@@ -1754,4 +1754,68 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A 1099-R recipient's Federal Income Tax window with its rate box emptied: OK is refused with a
+  ''' message and the window stays open, instead of the rate's conversion failing.
+  ''' Without the frmRcTaxMod mend: CDec("") throws InvalidCastException in OK, lo_Tax.Error is set
+  ''' and the first Assert fails.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsTaxWindowRefusesAnEmptyRate()
+    StartWithCompany("Tern Island Charters")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(3, "Okonkwo")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabTaxes)
+      Using lo_Pick As New OnForm(Of RenbeTix.frmRcFacSel)(Sub(f) PickAndOK(f.lst, f.btnOK, "Federal Income Tax"))
+        lo_Mod.btnTaxAdd.PerformClick()
+        Assert.True(lo_Pick.Done AndAlso Not lo_Pick.Failed, "Tax: " & String.Join(" | ", lo_Watch.Messages))
+      End Using
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax").Selected = True
+      Dim lb_StillOpen As Boolean
+      Using lo_Tax As New OnForm(Of RenbeTix.frmRcTaxMod)(Sub(f)
+                                                             f.txtRate.Text = ""
+                                                             f.btnOK.PerformClick()
+                                                             lb_StillOpen = f.Visible
+                                                             f.btnCancel.PerformClick()
+                                                           End Sub)
+        lo_Mod.btnTaxModify.PerformClick()
+        Assert.True(lo_Tax.Done AndAlso lo_Tax.Error Is Nothing, "Tax window: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_Tax.Error Is Nothing, "", lo_Tax.Error.ToString()))
+      End Using
+      Assert.True(lb_StillOpen)
+      Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("Please enter a number."))
+      ' The rate the recipient had stays.
+      Assert.Equal("25.00%", lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Federal Income Tax").SubItems(1).Text)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' A new 1099-MISC recipient's Compensations tab with no row selected (the user clicked the list's
+  ''' empty space): Delete does nothing instead of failing.
+  ''' Without the frmRcMod.4 guard: btnCmpDelete_Click reads SelectedItems(0) of an empty selection and
+  ''' PerformClick throws ArgumentOutOfRangeException.
+  ''' </summary>
+  <Fact>
+  Public Sub ARecipientsCompensationDeleteWithNoRowSelectedDoesNothing()
+    StartWithCompany("Heron Bay Consulting")
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuMode.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmRcMod = AddRecipient(0, "Achterberg")
+      ClickTab(lo_Mod.tbs, lo_Mod.tabCompensations)
+      Dim li_Rows As Integer = lo_Mod.lsvCmp.Items.Count
+      Assert.True(li_Rows > 0)
+      Assert.True(lo_Mod.btnCmpDelete.Enabled)
+      For Each lo_Row As ListViewItem In lo_Mod.lsvCmp.Items
+        lo_Row.Selected = False
+      Next
+      lo_Mod.btnCmpDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(Application.OpenForms.OfType(Of RenbeTix.frmRcFacDel)())
+      Assert.Equal(li_Rows, lo_Mod.lsvCmp.Items.Count)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class

@@ -2222,4 +2222,73 @@ Public Class TaxReportsTests
     Assert.False(File.Exists(ls_Folder & "UIWAGE.TXT"))
   End Sub
 
+  ''' <summary>
+  ''' A recipient's 1099-INT setup (OK) keeps the 1099-MISC box 15 data stored on its aRc1099 row and
+  ''' stores the RTN typed. Without the mend: Save copies the never-loaded MISC controls, so MISC_Data
+  ''' comes back "" (Assert.Equal fails: expected "Box 15 note", actual ""). With the mend but without
+  ''' clsRc1099's "" defaults: the first Save writes INT_RTN as NULL and the setup window's
+  ''' New clsRc1099 throws InvalidCastException (DBNull to String).
+  ''' </summary>
+  <Fact>
+  Public Sub Form1099RecipientSetupKeepsTheStoredFieldsOfTheOtherFormTypes()
+    StartWithCompany("Juniper Orchards")
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.INT, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.Save()
+    Dim lo_Stored As New RenbeTix.clsRc1099(lo_Rc.Id)
+    lo_Stored.MISC_Data = "Box 15 note"
+    lo_Stored.Save()
+
+    Using lo_Watch As New DialogWatch
+      Dim lo_Setup As New RenbeTix.frmRpTX_Form1099_SetupRc(cEnum.Form1099Type.INT, lo_Rc.Id)
+      lo_Setup.Show()
+      Application.DoEvents()
+      lo_Setup.txtINT_RTN.Text = "021000021"
+      lo_Setup.btnOK.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    Dim lo_Again As New RenbeTix.clsRc1099(lo_Rc.Id)
+    Assert.Equal("Box 15 note", lo_Again.MISC_Data)
+    Assert.Equal("021000021", lo_Again.INT_RTN)
+  End Sub
+
+  ''' <summary>
+  ''' Form 941 Setup under a day-first culture: a closed business's final date (March 15), saved
+  ''' month first as "03/15/2006", opens again on March 15. Without the mend the second Load reads it
+  ''' with CDate under en-GB, month 15: InvalidCastException on Show (or, for a day of 12 or less,
+  ''' day and month swapped and Assert.Equal fails).
+  ''' </summary>
+  <Fact>
+  Public Sub Form941SetupReadsBackAClosedBusinessFinalDateUnderADayFirstCulture()
+    StartWithCompany("Quarry Hill Stoneworks")
+    Dim lo_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Try
+      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+      Using lo_Watch As New DialogWatch
+        Dim lo_Setup As New RenbeTix.frmRpTX_Form941_Setup(0)
+        lo_Setup.Show()
+        Application.DoEvents()
+        lo_Setup.chkOptionsClosed.Checked = True
+        lo_Setup.dtpOptionsFinalDate.Value = #3/15/2006#
+        lo_Setup.btnOK.PerformClick()
+        Application.DoEvents()
+
+        Dim lo_Again As New RenbeTix.frmRpTX_Form941_Setup(0)
+        lo_Again.Show()
+        Application.DoEvents()
+        Assert.True(lo_Again.chkOptionsClosed.Checked)
+        Assert.Equal(#3/15/2006#, lo_Again.dtpOptionsFinalDate.Value.Date)
+        lo_Again.Close()
+        Assert.Empty(lo_Watch.Messages)
+      End Using
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = lo_Culture
+    End Try
+  End Sub
+
 End Class

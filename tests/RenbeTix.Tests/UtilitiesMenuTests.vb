@@ -569,4 +569,70 @@ Public Class UtilitiesMenuTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' On a day-first machine (en-GB), Delete Payroll by Employee deletes the pay of 3 July, and not
+  ''' the pay of 7 March its date literal used to name.
+  ''' </summary>
+  <Fact>
+  Public Sub DeletesAnEmployeesPayrollOfADateOnADayFirstMachine()
+    PaidCompany("Maple Row Stables")
+    Dim ld_Date As Date = #7/3/2006#
+    Dim lo_Doc As New Xml.XmlDocument
+    lo_Doc.LoadXml("<Pay><MetaData><Version>1.0</Version></MetaData><Payroll_Record><Employee_SSAN>123-45-6789</Employee_SSAN>" & _
+      "<Income_Hourly><Income_Abbreviation>Rg Wages</Income_Abbreviation><Income_Hours>40</Income_Hours>" & _
+      "<Income_Rate>20</Income_Rate></Income_Hourly></Payroll_Record></Pay>")
+    Assert.True(CBool(Payroll.PayEmployees(lo_Doc, ld_Date, ld_Date.AddDays(-13), ld_Date, _
+      ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+
+    Dim lo_Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Try
+      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As New RenbeTix.frmUtDeleteByEmployee
+        lo_Form.Show()
+        Application.DoEvents()
+        lo_Form.lstEmployees.SelectedIndex = 0
+        lo_Form.lstDates.SetSelected(IndexOfDate(lo_Form.lstDates, ld_Date), True)
+        lo_Form.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.Contains("One record was deleted.", String.Join("|", lo_Watch.Messages))
+        lo_Form.Close()
+      End Using
+    Finally
+      Threading.Thread.CurrentThread.CurrentCulture = lo_Culture
+    End Try
+
+    Assert.Equal(New List(Of Date) From {FirstPay, SecondPay}, ActivePayDates())
+  End Sub
+
+  ''' <summary>
+  ''' The tech window's Payroll Record report answers a typed number beyond the Integer range with
+  ''' its invalid-record message instead of failing in CInt.
+  ''' </summary>
+  <Fact>
+  Public Sub TechWindowsPayrollRecordRefusesANumberBeyondTheRecordRange()
+    PaidCompany("Hollow Creek Mill")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Using lo_Watch As New DialogWatch
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      lo_Main.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmCoSel.DefInstance.btnTech.PerformClick()
+      Application.DoEvents()
+      Dim lo_Tech As RenbeTix.frmTechSupport = Application.OpenForms.OfType(Of RenbeTix.frmTechSupport)().Single()
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabPayroll
+      GetType(RenbeTix.frmTechSupport).GetMethod("tbs_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      lo_Tech.txtPy.Text = "99999999999"
+      Assert.True(lo_Tech.rpbPy.Enabled)
+      GetType(RenbeTix.Controls.ReportButton).GetMethod("btnRun_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+        .Invoke(lo_Tech.rpbPy, {Nothing, EventArgs.Empty})
+      Application.DoEvents()
+      Assert.Contains("Invalid Record: 99999999999 is not a valid record number", lo_Watch.Messages)
+      lo_Tech.Close()
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+    End Using
+  End Sub
+
 End Class
