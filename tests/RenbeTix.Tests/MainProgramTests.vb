@@ -39,7 +39,9 @@ Public Class MainProgramTests
   End Sub
 
   Private Shared Sub ShowMain()
-    ' The program starts with no company open (one an earlier test left open is closed).
+    ' The program starts with no company open (one an earlier test left open is closed, after its
+    ' windows, as clsCMain.LogOff and OpenCompany close them before the company).
+    RenbeTix.clsCMain.ClearAllForms()
     RenbeTix.modMain.go_Company.Close(False)
     Assert.True(RenbeTix.modMain.go_Program.SetCmnConnection())
     RenbeTix.modMain.go_User = New cUser(1, RenbeTix.modMain.go_Program.Connection)
