@@ -1,4 +1,0 @@
-Partial Public Class frmRpSel
-    Inherits System.Windows.Forms.Form
-
-End Class
