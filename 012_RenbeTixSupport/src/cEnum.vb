@@ -259,7 +259,7 @@ Public Class cEnum
 		Checking_Account_Debit = CheckingPayment
 		Checking_Account_Debit_Prenote = CheckingPaymentPrenote
 		Checking_Credit = CheckingDeposit
-		Checking_CreditPreNote = SavingsDepositPrenote	' frmDDProcess.9 writes 32/33/37/38 for Checking_*, 22/23/27/28 for Savings_*
+		Checking_CreditPreNote = SavingsDepositPrenote	' frmDDProcess.DeductionPayments writes 32/33/37/38 for Checking_*, 22/23/27/28 for Savings_*
 		Checking_CreditRegular = SavingsDeposit
 		Checking_Debit = SavingsDeposit	' frmCoDpoMod lists Checking_Credit/Debit/Test as 22/32/42, Savings_Credit/Debit/Test as 23/33/43
 		Checking_DebitPreNote = SavingsPaymentPrenote

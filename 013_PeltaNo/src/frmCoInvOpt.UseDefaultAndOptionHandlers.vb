@@ -6,7 +6,7 @@ Imports RenbeTix.Support
 
 ''' <summary>
 ''' The event handlers of the company invoice options form that follow the default invoice options form
-''' (frmDefaultInvOpt.3.vb), and the copy of the service bureau's default options into the company's.
+''' (frmDefaultInvOpt.OptionHandlers.vb), and the copy of the service bureau's default options into the company's.
 ''' </summary>
 Partial Public Class frmCoInvOpt
 

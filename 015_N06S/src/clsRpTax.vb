@@ -536,7 +536,7 @@ Public Class clsRpTax
     End Structure
 
     ''' <summary>
-    ''' The employee data of the state reports (clsRpTX_State_XX.3.vb), which declare it and use no member of it.
+    ''' The employee data of the state reports (clsRpTX_State_XX.AlabamaPrintAndColorado.vb), which declare it and use no member of it.
     ''' </summary>
     Public Class AR_EmDataType
     End Class

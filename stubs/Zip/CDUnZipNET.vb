@@ -1,5 +1,5 @@
 ' Stand-in for the unzipping half (CDUnZipNET, namespace CDZPro) of a third-party .NET zip component that no
-' package registry here serves. It has only the members the restore code calls (014 frmMain.10.vb, frmUtRestore.vb)
+' package registry here serves. It has only the members the restore code calls (014 frmMain.Reports1099UtilitiesHelpMenus.vb, frmUtRestore.vb)
 ' and does the work with System.IO.Compression. Setting ActionDZ carries out the action on ZIPFile (the parts of a
 ' split archive are joined, see ZipVolumes.vb):
 ' - DUZ_READ_NAMES: ReturnCount = number of file items; the item list starts again at the first item.

@@ -1,6 +1,6 @@
 ' Stand-in for the zipping half (CDZipNET, namespace CDZPro) of a third-party .NET zip component that no package
 ' registry here serves. It has only the members the backup and magnetic-media code calls (014 clsUtilities.vb,
-' frmMMProcess.4.vb) and does the work with System.IO.Compression.
+' frmMMProcess.Process.vb) and does the work with System.IO.Compression.
 '
 ' Setting ActionDZ to dzzip (4) runs the zip: every item of ItemList (quoted or plain paths, * and ? allowed in the
 ' file name; a folder stands for the files in it) goes into a new archive ZIPFile, replacing any file of that name.

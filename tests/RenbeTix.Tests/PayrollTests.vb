@@ -461,7 +461,7 @@ Public Class PayrollTests
   ''' <summary>
   ''' Massachusetts deducts the year's social security and Medicare only up to 2,000: with 1,950.00
   ''' already deducted, this week's 62.00 + 14.50 leaves room for 50.00, so a 1,000.00 week with one
-  ''' exemption withholds (1,000 - 50 - (1,000 + 2,850) / 52) x 5.3 % = 46.43. Without the clsPy.4.vb
+  ''' exemption withholds (1,000 - 50 - (1,000 + 2,850) / 52) x 5.3 % = 46.43. Without the clsPy.StateTaxCalculation.vb
   ''' mend the deduction is the excess over 2,000 (26.50) and the tax comes out 47.67.
   ''' </summary>
   <Fact>

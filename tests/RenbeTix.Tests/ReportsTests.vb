@@ -2244,7 +2244,7 @@ Public Class ReportsTests
   ''' <summary>
   ''' Form 1099 Reports window, Summary User 4's Setup, with a compensation paid by the hour whose
   ''' abbreviation is only two letters: the setup opens and lists the hours row with the whole
-  ''' abbreviation ("Hrs: NE"). Without the mend of frmRpSM_Summary_Setup_1099.4.vb, Substring(0, 3)
+  ''' abbreviation ("Hrs: NE"). Without the mend of frmRpSM_Summary_Setup_1099.FormLoad.vb, Substring(0, 3)
   ''' throws ArgumentOutOfRangeException in Load: the setup never lists the hours row (a failure in
   ''' lo_Failures, or the exception comes out of the Setup link), and the test fails.
   ''' </summary>

@@ -1793,7 +1793,7 @@ Public Class SetupMenuTests
   ''' <summary>
   ''' A new 1099-MISC recipient's Compensations tab with no row selected (the user clicked the list's
   ''' empty space): Delete does nothing instead of failing.
-  ''' Without the frmRcMod.4 guard: btnCmpDelete_Click reads SelectedItems(0) of an empty selection and
+  ''' Without the frmRcMod.TabHandlers guard: btnCmpDelete_Click reads SelectedItems(0) of an empty selection and
   ''' PerformClick throws ArgumentOutOfRangeException.
   ''' </summary>
   <Fact>
