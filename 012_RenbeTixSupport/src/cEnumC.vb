@@ -32,7 +32,7 @@ Public Class cEnumC
 
   '--- aCoLv.RecordType, as cEnum.RecordType
   Public Enum LvRecordType As Integer
-    MammoGrant = 1
+    PermanentHidden = 1
   End Enum
 
   '--- aPa.Status, as cEnum.Status: a saved payment is Active (clsPa's Complete)

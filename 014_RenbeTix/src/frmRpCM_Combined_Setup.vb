@@ -196,8 +196,8 @@ Public Class frmRpCM_Combined_Setup
         '----------------------------------------------------------------------------------------------------
         'Create Leave list.
         '----------------------------------------------------------------------------------------------------
-        lo_cmd.CommandText = "SELECT Id, Title, Abbreviation FROM aCoLv WHERE Status = " & cEnum.Status.Active & " AND RecordType <> " & cEnumC.LvRecordType.MammoGrant & " ORDER BY ListPosition"
-        ' Leave records of type MammoGrant are left out of this list.
+        lo_cmd.CommandText = "SELECT Id, Title, Abbreviation FROM aCoLv WHERE Status = " & cEnum.Status.Active & " AND RecordType <> " & cEnumC.LvRecordType.PermanentHidden & " ORDER BY ListPosition"
+        ' Leave records of type PermanentHidden are left out of this list.
         lo_dr = lo_cmd.ExecuteReader
         lstLv.Items.Clear()
         lstLv.DisplayMember = "Title"

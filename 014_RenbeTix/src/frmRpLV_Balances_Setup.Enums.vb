@@ -6,7 +6,7 @@ Partial Public Class frmRpLV_Balances_Setup
     ''' </summary>
     Private Class cEnumO
         Public Enum LvRecordType
-            Supervisors = Support.cEnum.RecordType.PermanentHidden
+            PermanentHidden = Support.cEnum.RecordType.PermanentHidden
         End Enum
         Public Enum Status
             Active = Support.cEnum.Status.Active

@@ -62,7 +62,7 @@ Public Class frmRpLV_Balances_Setup
         ' Read all lv leave types into the listbox
         l_Cmd.CommandText = "SELECT Id, Title, ShortTitle FROM aCoLv" & _
         " WHERE Status = " & CStr(cEnumO.Status.Active) & _
-                                " AND RecordType <> " & CStr(cEnumO.LvRecordType.Supervisors) & _
+                                " AND RecordType <> " & CStr(cEnumO.LvRecordType.PermanentHidden) & _
                                 " ORDER BY ListPosition"
 
         ' Only active leave types other than supervisor records are listed, in ListPosition order;

@@ -6,7 +6,7 @@ Partial Public Class frmRpLV_SummarySel
     ''' </summary>
     Private Class cEnumDb
         Public Enum LvRecordType
-            Program = Support.cEnum.RecordType.PermanentHidden
+            PermanentHidden = Support.cEnum.RecordType.PermanentHidden
         End Enum
         Public Enum StatusValue
             Active = Support.cEnum.Status.Active

@@ -36,7 +36,7 @@ Partial Public Class frmRpLV_SummarySel
     ' Lists active leave types only, leaving out Program records, in list-position order.
     lc_Cmd.CommandText = "SELECT Id, Title FROM aCoLv WHERE Status = " & _
         CStr(cEnumDb.StatusValue.Active) & _
-        " AND RecordType <> " & CStr(cEnumDb.LvRecordType.Program) & _
+        " AND RecordType <> " & CStr(cEnumDb.LvRecordType.PermanentHidden) & _
         " ORDER BY ListPosition"
 
     lrd_Data = lc_Cmd.ExecuteReader

@@ -317,7 +317,7 @@ Public Class frmRpSM_Summary_Setup
         '   list leave types, Status = Active
 
         lcm_CoReader.CommandText = "SELECT Id, Title, Abbreviation FROM aCoLv WHERE Status = " & CInt(clsCoCustom.cv_Active) & _
-                    " AND RecordType <> " & CInt(clsCoLv.LvRecordType.Charges)
+                    " AND RecordType <> " & CInt(clsCoLv.LvRecordType.PermanentHidden)
 
         lrr_CoReader = lcm_CoReader.ExecuteReader
 

@@ -5,7 +5,7 @@ Partial Public Class frmRpStackMod
     ''' </summary>
     Private Class clsLv
         Public Enum RecordTypes
-            Code = Support.cEnum.RecordType.PermanentHidden
+            PermanentHidden = Support.cEnum.RecordType.PermanentHidden
         End Enum
     End Class
 

@@ -617,7 +617,7 @@ Public Class frmRpStackMod
         ' LvSummary node carrying its Id, titled from the row rather than from the item.
         lo_CM.CommandText = "SELECT Id, Title " & _
         "FROM aCoLv " & _
-        "WHERE Status = " & CStr(cEnum.Status.Active) & " AND RecordType <> " & CStr(clsLv.RecordTypes.Code) & " " & _
+        "WHERE Status = " & CStr(cEnum.Status.Active) & " AND RecordType <> " & CStr(clsLv.RecordTypes.PermanentHidden) & " " & _
         "ORDER BY ListPosition"
         lo_DR = lo_CM.ExecuteReader
         Do While lo_DR.Read = True

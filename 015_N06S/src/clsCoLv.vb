@@ -13,7 +13,7 @@ Public Class clsCoLv
   ''' The program's hidden leave type (aCoLv.RecordType), as cEnum.RecordType.
   ''' </summary>
   Public Enum LvRecordType
-    Charges = cEnum.RecordType.PermanentHidden
+    PermanentHidden = cEnum.RecordType.PermanentHidden
   End Enum
   Private mi_Id As Integer
   Private me_Status As cEnum.Status
