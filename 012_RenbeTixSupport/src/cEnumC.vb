@@ -41,7 +41,7 @@ Public Class cEnumC
   End Enum
 
   '--- bits of cEnum.HoursMap
-  Public Enum PativeHourMap As Integer
+  Public Enum HoursMap As Integer
     PaidHours = &H1
     Pieces = &H2
     Sales = &H4

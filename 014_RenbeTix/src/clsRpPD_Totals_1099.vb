@@ -110,13 +110,13 @@ Public Class clsRpPD_Totals_1099
                         lde_Hours += lo_Rd("Hours")
                         ' HourMap collects a bit for each kind of quantity seen so far. The
                         ' Compensations heading uses it to label the quantity column.
-                        li_HourMap = li_HourMap Or cEnumC.PativeHourMap.PaidHours
+                        li_HourMap = li_HourMap Or cEnumC.HoursMap.PaidHours
                     Case cEnumC.FldCalc.Pieces
                         lde_Pieces += lo_Rd("Hours")
-                        li_HourMap = li_HourMap Or cEnumC.PativeHourMap.Pieces
+                        li_HourMap = li_HourMap Or cEnumC.HoursMap.Pieces
                     Case cEnumC.FldCalc.Sales
                         lde_Sales += lo_Rd("Hours")
-                        li_HourMap = li_HourMap Or cEnumC.PativeHourMap.Sales
+                        li_HourMap = li_HourMap Or cEnumC.HoursMap.Sales
                 End Select
                 ' This value is only the partial map at this point. The loop below overwrites it
                 ' with the final map.

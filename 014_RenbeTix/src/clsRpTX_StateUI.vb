@@ -171,8 +171,8 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
     ''' </summary>
     Public Shared Sub Generate(ByVal as_State As String)
 
-        Dim ll_Pynnn As Integer
-        Dim ll_Deone As Integer
+        Dim ll_IdSuiDed As Integer
+        Dim ll_IdEmUiDed As Integer
         Dim lo_Command As OleDbCommand
         Dim lo_Py As RenbeTix.clsRpTax.PyAddupType
 
@@ -203,14 +203,14 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         ' A Nothing state is sent as an empty string, so the parameter always has a value.
         lo_Command.Parameters.AddWithValue("@TaxState", If(as_State, ""))
         ' ExecuteScalar returns Nothing when no row matches, and CInt turns that into 0.
-        ll_Pynnn = CInt(lo_Command.ExecuteScalar)
+        ll_IdSuiDed = CInt(lo_Command.ExecuteScalar)
 
         lo_Py = clsRpTax.PyAddup(modMain.go_RpController.DateStart, modMain.go_RpController.DateEnd, False, True)
 
         udt_RpData = New clsRpTX_StateUI.RpDataType
 
         udt_RpData.Verbiage = "Total wages paid"
-        udt_RpData.Amount = lo_Py.DedData(ll_Pynnn).Subject + lo_Py.DedData(ll_Pynnn).Exempt
+        udt_RpData.Amount = lo_Py.DedData(ll_IdSuiDed).Subject + lo_Py.DedData(ll_IdSuiDed).Exempt
         udt_RpData.Multiplier = 0
         udt_RpData.Action = "None"
         mo_RpDataAL.Add(udt_RpData)
@@ -218,7 +218,7 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         udt_RpData = New clsRpTX_StateUI.RpDataType
 
         udt_RpData.Verbiage = "Exempt amount"
-        udt_RpData.Amount = lo_Py.DedData(ll_Pynnn).Exempt
+        udt_RpData.Amount = lo_Py.DedData(ll_IdSuiDed).Exempt
         udt_RpData.Multiplier = 0
         udt_RpData.Action = "None"
         mo_RpDataAL.Add(udt_RpData)
@@ -226,15 +226,15 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         udt_RpData = New clsRpTX_StateUI.RpDataType
 
         ' A WageBase of -1 means no base is set, so the label shows no dollar figure.
-        If lo_Py.DedData(ll_Pynnn).WageBase = -1 Then
+        If lo_Py.DedData(ll_IdSuiDed).WageBase = -1 Then
             udt_RpData.Verbiage = "No wage base specified"
         Else
-            udt_RpData.Verbiage = "Amount in excess of " & Format(lo_Py.DedData(ll_Pynnn).WageBase, "$#,##0.00")
+            udt_RpData.Verbiage = "Amount in excess of " & Format(lo_Py.DedData(ll_IdSuiDed).WageBase, "$#,##0.00")
         End If
         ' Excess is Subject minus Pot, and total wages are Subject plus Exempt. For example,
         ' Subject 50,000, Exempt 2,000 and Pot 35,000 print as 52,000 total, 2,000 exempt, 15,000
         ' excess and 35,000 taxable.
-        udt_RpData.Amount = lo_Py.DedData(ll_Pynnn).Subject - lo_Py.DedData(ll_Pynnn).Pot
+        udt_RpData.Amount = lo_Py.DedData(ll_IdSuiDed).Subject - lo_Py.DedData(ll_IdSuiDed).Pot
         udt_RpData.Multiplier = 0
         udt_RpData.Action = "None"
         mo_RpDataAL.Add(udt_RpData)
@@ -242,7 +242,7 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
         udt_RpData = New clsRpTX_StateUI.RpDataType
 
         udt_RpData.Verbiage = "Taxable wages"
-        udt_RpData.Amount = lo_Py.DedData(ll_Pynnn).Pot
+        udt_RpData.Amount = lo_Py.DedData(ll_IdSuiDed).Pot
         udt_RpData.Multiplier = 0
         udt_RpData.Action = "None"
         mo_RpDataAL.Add(udt_RpData)
@@ -251,8 +251,8 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
 
         ' The backslash makes the percent sign literal, so Rate is not multiplied by 100. A Rate
         ' of 2.7 prints as "2.70%".
-        udt_RpData.Verbiage = "Company tax at " & Format(lo_Py.DedData(ll_Pynnn).Rate, "#0.00####\%")
-        udt_RpData.Amount = lo_Py.DedData(ll_Pynnn).Amount
+        udt_RpData.Verbiage = "Company tax at " & Format(lo_Py.DedData(ll_IdSuiDed).Rate, "#0.00####\%")
+        udt_RpData.Amount = lo_Py.DedData(ll_IdSuiDed).Amount
         udt_RpData.Multiplier = 1
         udt_RpData.Action = "None"
         mo_RpDataAL.Add(udt_RpData)
@@ -274,12 +274,12 @@ Public Class clsRpTX_StateUI ' AK, IA, KY, LA, NJ, PA, WA
                     lo_Command.CommandText = "SELECT Id FROM aCoDed WHERE Anchor = " & CStr(480)
                 End If
 
-                ll_Deone = CInt(lo_Command.ExecuteScalar)
+                ll_IdEmUiDed = CInt(lo_Command.ExecuteScalar)
 
                 udt_RpData = New clsRpTX_StateUI.RpDataType
 
-                udt_RpData.Verbiage = "Employee tax at " & Format(lo_Py.DedData(ll_Deone).Rate, "#0.00####\%")
-                udt_RpData.Amount = lo_Py.DedData(ll_Deone).Amount
+                udt_RpData.Verbiage = "Employee tax at " & Format(lo_Py.DedData(ll_IdEmUiDed).Rate, "#0.00####\%")
+                udt_RpData.Amount = lo_Py.DedData(ll_IdEmUiDed).Amount
                 udt_RpData.Multiplier = 1
                 udt_RpData.Action = "None"
                 mo_RpDataAL.Add(udt_RpData)
