@@ -48,7 +48,7 @@ Public Class clsRpLV_Details
       Dim lo_UsedData As UsedDataType
 
       mi_IdEm = go_RpController.IdItem
-      md_LastDate = New Date(CInt("1753"), 1, 1)
+      md_LastDate = New Date(1753, 1, 1)
       lo_Em = New clsEm(mi_IdEm, True)
       ' PermissionOK is set before leaving so PrintPage can still print the heading and a
       ' no-permission notice. When permission is denied, the lists are never built, and PrintPage
@@ -214,7 +214,7 @@ Public Class clsRpLV_Details
       '****************************************************************************************************
       '* Heading name and date information.
       '****************************************************************************************************
-      If md_LastDate = New Date(CInt("1753"), 1, 1) Then
+      If md_LastDate = New Date(1753, 1, 1) Then
          s = ""
       Else
          s = " as of: " & Format(md_LastDate, go_Company.DateFormat)
@@ -286,7 +286,7 @@ Public Class clsRpLV_Details
             If go_RpController.MiscIntB And 2 Then
                ' 1/1/1753 is what the calculator stores when the employee has no row for this
                ' leave type, so it prints blank.
-               If lo_SummaryData.AccrueDate = New Date(CInt("1753"), 1, 1) Then
+               If lo_SummaryData.AccrueDate = New Date(1753, 1, 1) Then
                   s = ""
                Else
                   s = Format(CDate(lo_SummaryData.AccrueDate), go_Company.DateFormat)
@@ -397,13 +397,13 @@ Public Class clsRpLV_Details
             lf_xpos = lf_X(17) - PArgs.Graphics.MeasureString(s, lo_Font).Width
             lo_G.DrawString(s, lo_Font, lo_Brush, lf_xpos, lf_PrintY)
             ' As in the summary, 1/1/1753 prints as blank.
-            If lo_UsedData.BeginDate = New Date(CInt("1753"), 1, 1) Then
+            If lo_UsedData.BeginDate = New Date(1753, 1, 1) Then
                s = ""
             Else
                s = Format(lo_UsedData.BeginDate, go_Company.DateFormat)
             End If
             lo_G.DrawString(s, lo_Font, lo_Brush, lf_X(18), lf_PrintY)
-            If lo_UsedData.EndDate = New Date(CInt("1753"), 1, 1) Then
+            If lo_UsedData.EndDate = New Date(1753, 1, 1) Then
                s = ""
             Else
                s = Format(lo_UsedData.EndDate, go_Company.DateFormat)

@@ -64,9 +64,9 @@ Public Class frmExAccountSetupOneJob_CMi
     lblType.Text = mu_GLController.ItemType
     lblTitle.Text = mu_GLController.ItemTitle
 
-    ' Families 500 and 501 share the adjustment keys, and those keys carry no item id. One choice
+    ' The two rounding families share the adjustment keys, and those keys carry no item id. One choice
     ' therefore covers every item of both families within a category.
-    If CInt(mu_GLController.ItemFamily) = 501 OrElse CInt(mu_GLController.ItemFamily) = 500 Then
+    If mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingCredit OrElse mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingDebit Then
       FillAdjJobs()
 
     ElseIf mu_GLController.ItemFamily = Support.cEnum.ExFamily.NetPay Then
@@ -149,8 +149,8 @@ Public Class frmExAccountSetupOneJob_CMi
     ' The keys written here must match the ones the Fill routines read, or the choice will not
     ' reload. "Pa" keys belong to AP_UserDef and "Py" keys to every other category.
     If mu_GLController.Category = ExCategory.AP_UserDef Then
-      ' The per-item keys apply to every family other than 500, 501 and NetPay, as in Load.
-      If CInt(mu_GLController.ItemFamily) <> 501 AndAlso CInt(mu_GLController.ItemFamily) <> 500 AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
+      ' The per-item keys apply to every family other than the two rounding families and NetPay, as in Load.
+      If mu_GLController.ItemFamily <> Support.cEnum.ExFamily.RoundingCredit AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.RoundingDebit AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
 
         Select Case me_Modifier
           Case ExModifier.ByDepartment
@@ -171,7 +171,7 @@ Public Class frmExAccountSetupOneJob_CMi
 
         End Select
 
-      ElseIf CInt(mu_GLController.ItemFamily) = 501 OrElse CInt(mu_GLController.ItemFamily) = 500 Then
+      ElseIf mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingCredit OrElse mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingDebit Then
         Select Case me_Modifier
           Case ExModifier.ByDepartment
             mo_Ex.SaveSetting("Dp Adjust PaAcct", CStr(mi_IdJob))
@@ -216,7 +216,7 @@ Public Class frmExAccountSetupOneJob_CMi
         End Select
       End If
     Else
-      If CInt(mu_GLController.ItemFamily) <> 501 AndAlso CInt(mu_GLController.ItemFamily) <> 500 AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
+      If mu_GLController.ItemFamily <> Support.cEnum.ExFamily.RoundingCredit AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.RoundingDebit AndAlso mu_GLController.ItemFamily <> Support.cEnum.ExFamily.NetPay Then
 
         Select Case me_Modifier
           Case ExModifier.ByDepartment
@@ -237,7 +237,7 @@ Public Class frmExAccountSetupOneJob_CMi
 
         End Select
 
-      ElseIf CInt(mu_GLController.ItemFamily) = 501 OrElse CInt(mu_GLController.ItemFamily) = 500 Then
+      ElseIf mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingCredit OrElse mu_GLController.ItemFamily = Support.cEnum.ExFamily.RoundingDebit Then
 
         Select Case me_Modifier
           Case ExModifier.ByDepartment
