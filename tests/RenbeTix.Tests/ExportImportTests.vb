@@ -1574,7 +1574,7 @@ Public Class ExportImportTests
   ''' only the new record is paid.
   ''' </summary>
   ''' <remarks>
-  ''' Without the mend: the last pass matched records by social security number alone, so the old
+  ''' Without the fix: the last pass matched records by social security number alone, so the old
   ''' "P" record's 8 hours were added again (20 hours, 300.00 instead of 180.00).
   ''' </remarks>
   <Fact>
@@ -1600,7 +1600,7 @@ Public Class ExportImportTests
   ''' that amount.
   ''' </summary>
   ''' <remarks>
-  ''' Without the mend: the amount check accepted only two calculation kinds no compensation is ever
+  ''' Without the fix: the amount check accepted only two calculation kinds no compensation is ever
   ''' set up with, so the record was logged "Compensation cannot accept an amount" and skipped.
   ''' </remarks>
   <Fact>
@@ -1647,7 +1647,7 @@ Public Class ExportImportTests
   ''' </summary>
   <Fact>
   Public Sub ExportsAPayOnAnInactiveBankAccountToGenericGLDetailWithANewCheckNumber()
-    ' Without the mend: the counters were sized to the active accounts only, so laNextCheck(IdCkAct)
+    ' Without the fix: the counters were sized to the active accounts only, so laNextCheck(IdCkAct)
     ' threw IndexOutOfRangeException at the first pay; no row was written and the next check
     ' number was not saved.
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Fern Gate Books")), "gl.csv")
@@ -1673,7 +1673,7 @@ Public Class ExportImportTests
   ''' </summary>
   <Fact>
   Public Sub QuickenByEmployeeDoesNotExportAPayASecondTime()
-    ' Without the mend: only the By Category mode flagged the pays as exported, so the second file
+    ' Without the fix: only the By Category mode flagged the pays as exported, so the second file
     ' held the check again.
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Sorrel Yard Tile")
     Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.Quicken)
@@ -1700,7 +1700,7 @@ Public Class ExportImportTests
   ''' </summary>
   <Fact>
   Public Sub ExportsFindTheRangesPaysUnderADayFirstCulture()
-    ' Without the mend: Custom (and Juris, Business, C-Store Books) put CStr(date) into the SQL, "10/06/2006" and
+    ' Without the fix: Custom (and Juris, Business, C-Store Books) put CStr(date) into the SQL, "10/06/2006" and
     ' "06/07/2006", which the database reads month-first as October 6 to June 7: no pay is selected, no line written.
     Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Elm Tree Joinery")
     Dim lo_Formats As New Dictionary(Of cEnumB.ExIdentifier, String) From {
@@ -1742,7 +1742,7 @@ Public Class ExportImportTests
   ''' </summary>
   <Fact>
   Public Sub CompUFloorExportsThePaysAfterAJobCodeIsDeleted()
-    ' Without the mend: la_Job gets an object only at each job code's Id, the slot at the deleted Id stays Nothing,
+    ' Without the fix: la_Job gets an object only at each job code's Id, the slot at the deleted Id stays Nothing,
     ' the per-pay reset of the job totals throws NullReferenceException and the export ends with its file empty.
     Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Oak Plank Floors")), "compufloor.txt")
     Dim lo_Jobs As New List(Of N06S.clsCoJob)

@@ -440,7 +440,7 @@ Public Class PayrollTests
 
   ''' <summary>
   ''' A loaded pay keeps its own pay date when another pay is loaded after it, and saving it again
-  ''' writes that date back. Without the clsPy.vb mend (md_PayDate Shared) PayDate returns 1/13/2006,
+  ''' writes that date back. Without the clsPy.vb fix (md_PayDate Shared) PayDate returns 1/13/2006,
   ''' the second pay's date, and the Save would move the first pay to that date.
   ''' </summary>
   <Fact>
@@ -462,7 +462,7 @@ Public Class PayrollTests
   ''' Massachusetts deducts the year's social security and Medicare only up to 2,000: with 1,950.00
   ''' already deducted, this week's 62.00 + 14.50 leaves room for 50.00, so a 1,000.00 week with one
   ''' exemption withholds (1,000 - 50 - (1,000 + 2,850) / 52) x 5.3 % = 46.43. Without the clsPy.StateTaxCalculation.vb
-  ''' mend the deduction is the excess over 2,000 (26.50) and the tax comes out 47.67.
+  ''' fix the deduction is the excess over 2,000 (26.50) and the tax comes out 47.67.
   ''' </summary>
   <Fact>
   Public Sub MassachusettsDeductsOnlyTheRoomLeftUnderItsFicaAndMedicareLimit()

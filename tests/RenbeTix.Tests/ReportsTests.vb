@@ -2163,7 +2163,7 @@ Public Class ReportsTests
   ''' <summary>
   ''' Form 1099 Totals over 2006: the recipient's two 1,500.00 payments each withheld 150.00 of
   ''' federal income tax, so the taxes withheld total 300.00.
-  ''' Without the mend: the tax query's SELECT DISTINCT folds the two identical aPaTax rows (same tax,
+  ''' Without the fix: the tax query's SELECT DISTINCT folds the two identical aPaTax rows (same tax,
   ''' title, position, calculation and amount) into one, giving 150.00.
   ''' </summary>
   <Fact>
@@ -2179,7 +2179,7 @@ Public Class ReportsTests
   ''' <summary>
   ''' Form 1099 Deposit Report over 2006: net pay 2,700.00 and the one tax, 300.00 of federal income
   ''' tax, make a deposit requirement of 3,000.00.
-  ''' Without the mend: a tax group with a single item is turned into a SingleItem line but its amount
+  ''' Without the fix: a tax group with a single item is turned into a SingleItem line but its amount
   ''' is never added to the grand total, which then shows 2,700.00.
   ''' </summary>
   <Fact>
@@ -2226,7 +2226,7 @@ Public Class ReportsTests
   ''' <summary>
   ''' A report's Report to File settings saved twice from one window (Create File, then Close, as frmRpToFile
   ''' saves them) keep one row for the report, holding the last values.
-  ''' Without the mend: clsRpFile.Save never learnt the Id of the row it inserted, so the second Save inserted a
+  ''' Without the fix: clsRpFile.Save never learnt the Id of the row it inserted, so the second Save inserted a
   ''' second row (COUNT = 2).
   ''' </summary>
   <Fact>
@@ -2244,7 +2244,7 @@ Public Class ReportsTests
   ''' <summary>
   ''' Form 1099 Reports window, Summary User 4's Setup, with a compensation paid by the hour whose
   ''' abbreviation is only two letters: the setup opens and lists the hours row with the whole
-  ''' abbreviation ("Hrs: NE"). Without the mend of frmRpSM_Summary_Setup_1099.FormLoad.vb, Substring(0, 3)
+  ''' abbreviation ("Hrs: NE"). Without the fix in frmRpSM_Summary_Setup_1099.FormLoad.vb, Substring(0, 3)
   ''' throws ArgumentOutOfRangeException in Load: the setup never lists the hours row (a failure in
   ''' lo_Failures, or the exception comes out of the Setup link), and the test fails.
   ''' </summary>
@@ -2275,7 +2275,7 @@ Public Class ReportsTests
 
   ''' <summary>
   ''' Reports > Leave Reports > Leave Summary when the company has no active leave type to list: the
-  ''' window opens with an empty list and OK, Layout and Setup disabled. Without the mend of
+  ''' window opens with an empty list and OK, Layout and Setup disabled. Without the fix in
   ''' frmRpLV_SummarySel.vb, SelectedIndex = 0 on the empty list throws ArgumentOutOfRangeException
   ''' in Load (the menu click fails, or the window is left with OK enabled), and the test fails.
   ''' </summary>

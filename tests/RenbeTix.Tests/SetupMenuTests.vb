@@ -1757,7 +1757,7 @@ Public Class SetupMenuTests
   ''' <summary>
   ''' A 1099-R recipient's Federal Income Tax window with its rate box emptied: OK is refused with a
   ''' message and the window stays open, instead of the rate's conversion failing.
-  ''' Without the frmRcTaxMod mend: CDec("") throws InvalidCastException in OK, lo_Tax.Error is set
+  ''' Without the frmRcTaxMod fix: CDec("") throws InvalidCastException in OK, lo_Tax.Error is set
   ''' and the first Assert fails.
   ''' </summary>
   <Fact>

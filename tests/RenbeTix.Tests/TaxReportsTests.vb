@@ -1977,7 +1977,7 @@ Public Class TaxReportsTests
 
   ' Excess Tips counts the "Ot Wages" hours (its income carries the Overtime report code) as
   ' overtime and the rest as regular. With RgEarning a number nothing stores, every hourly line
-  ' counted as regular (RgHours 132, OtHours 0); with the listed mend's "=", every line as overtime.
+  ' counted as regular (RgHours 132, OtHours 0); with "=" in place of "<>" in that test, every line as overtime.
   <Fact>
   Public Sub ExcessTipsCountsOvertimeHoursAsOvertime()
     StartWithCompany("Gannet Diner")
@@ -2042,7 +2042,7 @@ Public Class TaxReportsTests
   ''' Maine's Form 941/C1 (cRxTX_ME_941C1, as Reports > Tax Reports > State Tax Reports builds it) for a quarter of
   ''' Maine pays: Part One's income tax withheld is Maine's withholding alone; the unemployment contributions
   ''' belong to Part Two.
-  ''' Without the mend: Generate added the UI contributions (2.7% of 1,000.00 a pay) and the disability tax to the
+  ''' Without the fix: Generate added the UI contributions (2.7% of 1,000.00 a pay) and the disability tax to the
   ''' withholding, so IncomeTaxWithheld (and the tax due) was lc_WH + lc_UI.
   ''' </summary>
   <Fact>
@@ -2085,7 +2085,7 @@ Public Class TaxReportsTests
   ''' <summary>
   ''' Virginia's VEC-MM-001 transmittal of a wage file with four employers: the first page holds
   ''' four, so the form has one page, and every page counted is in the document.
-  ''' Without the mend: the fourth employer closes page 1 and opens an empty page 2 that is never
+  ''' Without the fix: the fourth employer closes page 1 and opens an empty page 2 that is never
   ''' added but is counted, so TotalPages is 2 and printing page 2 finds no //Page2 (the 009 reader
   ''' then throws).
   ''' </summary>
@@ -2118,7 +2118,7 @@ Public Class TaxReportsTests
   ''' <summary>
   ''' Georgia's transmittal of a wage file with 60 employers (one wage line each, names in the AUX
   ''' file): 20 on the first page and the other 40 on the second.
-  ''' Without the mend: the per-page employer count is never reset, so page 2 stops at 31 employers
+  ''' Without the fix: the per-page employer count is never reset, so page 2 stops at 31 employers
   ''' and each of the last 9 gets a page of its own (TotalPages 11).
   ''' </summary>
   <Fact>
@@ -2224,8 +2224,8 @@ Public Class TaxReportsTests
 
   ''' <summary>
   ''' A recipient's 1099-INT setup (OK) keeps the 1099-MISC box 15 data stored on its aRc1099 row and
-  ''' stores the RTN typed. Without the mend: Save copies the never-loaded MISC controls, so MISC_Data
-  ''' comes back "" (Assert.Equal fails: expected "Box 15 note", actual ""). With the mend but without
+  ''' stores the RTN typed. Without the fix: Save copies the never-loaded MISC controls, so MISC_Data
+  ''' comes back "" (Assert.Equal fails: expected "Box 15 note", actual ""). With the fix but without
   ''' clsRc1099's "" defaults: the first Save writes INT_RTN as NULL and the setup window's
   ''' New clsRc1099 throws InvalidCastException (DBNull to String).
   ''' </summary>
@@ -2259,7 +2259,7 @@ Public Class TaxReportsTests
 
   ''' <summary>
   ''' Form 941 Setup under a day-first culture: a closed business's final date (March 15), saved
-  ''' month first as "03/15/2006", opens again on March 15. Without the mend the second Load reads it
+  ''' month first as "03/15/2006", opens again on March 15. Without the fix the second Load reads it
   ''' with CDate under en-GB, month 15: InvalidCastException on Show (or, for a day of 12 or less,
   ''' day and month swapped and Assert.Equal fails).
   ''' </summary>
