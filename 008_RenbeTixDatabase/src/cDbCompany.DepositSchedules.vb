@@ -514,7 +514,7 @@ Partial Public Class cDbCompany
                     ' Disability tax takes offset 102.
                     lo_Row("ListPosition") = (StatePosition(as_TaxState) * 10) + 102
                     lo_Row("Anchor") = DpoAnchor.SDIO
-                    ' SDIO, StChild and MultCoLIT store the literal 0 for SAnchor instead of a
+                    ' SDIO, WA_IIF and MultCoLIT store the literal 0 for SAnchor instead of a
                     ' ppTTAnchor member.
                     lo_Row("SAnchor") = 0
                     lo_Row("TaxDed") = TaxDed.PayTax
@@ -543,7 +543,7 @@ Partial Public Class cDbCompany
                     lo_Row("MsgOption") = 0
                     lo_Row("MsgFile") = String.Empty
 
-                Case DpoAnchor.StChild
+                Case DpoAnchor.WA_IIF
                     lo_Row("IdCkAct") = FindCkAct(ao_CNN)
                     lo_Row("Status") = Status.Normal
                     lo_Row("SId") = 0
@@ -551,7 +551,7 @@ Partial Public Class cDbCompany
                     lo_Row("Title") = as_TaxState & " Labor & Industries"
                     ' Labor and industries takes offset 103, just before the Multnomah entry.
                     lo_Row("ListPosition") = (StatePosition(as_TaxState) * 10) + 103
-                    lo_Row("Anchor") = DpoAnchor.StChild
+                    lo_Row("Anchor") = DpoAnchor.WA_IIF
                     lo_Row("SAnchor") = 0
                     lo_Row("TaxDed") = TaxDed.PayTax
                     lo_Row("ProgramMode") = ProgramMode.PR

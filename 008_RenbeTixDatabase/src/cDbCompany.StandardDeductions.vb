@@ -29,7 +29,7 @@ Partial Public Class cDbCompany
         FillCoDed_FederalTaxes(ao_CNN, DedAnchor.Employer_Medicare)
         FillCoDed_FederalTaxes(ao_CNN, DedAnchor.Fed_Unemp_Tax)
         FillCoDed_FederalTaxes(ao_CNN, DedAnchor.Quarterly_SS)
-        FillCoDed_FederalTaxes(ao_CNN, DedAnchor.Ann_MWP)
+        FillCoDed_FederalTaxes(ao_CNN, DedAnchor.FedFixed)
         FillCoDed_FederalTaxes(ao_CNN, DedAnchor.Annual_Fed_Unemp_Max)
 
         FillCoDed_RetirementPlans(ao_CNN, DedAnchor.SEP)
@@ -39,12 +39,12 @@ Partial Public Class cDbCompany
         FillCoDed_RetirementPlans(ao_CNN, DedAnchor.High_Yield_SIMPLE_IRA)
         FillCoDed_RetirementPlans(ao_CNN, DedAnchor.Disqualified_401K)
         FillCoDed_RetirementPlans(ao_CNN, DedAnchor.Non_SIMPLE_401K)
-        FillCoDed_RetirementPlans(ao_CNN, DedAnchor.Super_HC)
-        FillCoDed_RetirementPlans(ao_CNN, DedAnchor.SCRIC1)
+        FillCoDed_RetirementPlans(ao_CNN, DedAnchor.SARSEP_E)
+        FillCoDed_RetirementPlans(ao_CNN, DedAnchor.SARSEP_C)
 
         ' These go through FillCoDed_OddSetupDeds rather than FillCoDed_RetirementPlans, even
         ' where the name is a retirement plan type such as Disqualified_SIMPLE_IRA.
-        FillCoDed_OddSetupDeds(ao_CNN, DedAnchor.Disabled_Lodgings)
+        FillCoDed_OddSetupDeds(ao_CNN, DedAnchor.Cafe)
         FillCoDed_OddSetupDeds(ao_CNN, DedAnchor.Child_Care_Resource_Plan)
         FillCoDed_OddSetupDeds(ao_CNN, DedAnchor.Education_Savings_Account)
         FillCoDed_OddSetupDeds(ao_CNN, DedAnchor.Employer_Sponsored_Educational_Asst)
@@ -55,7 +55,7 @@ Partial Public Class cDbCompany
 
         FillCoDed_OtherDeds(ao_CNN, DedAnchor.Credit_Union_Payments)
         FillCoDed_OtherDeds(ao_CNN, DedAnchor.PA_OTHER_DEDUCTION_2)
-        FillCoDed_OtherDeds(ao_CNN, DedAnchor.PA_OTHER_DEDUCTION_Dato)
+        FillCoDed_OtherDeds(ao_CNN, DedAnchor.Charity)
     End Sub 'FillCoDed
 
 #End Region

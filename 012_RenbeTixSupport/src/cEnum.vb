@@ -478,7 +478,6 @@ Public Class cEnum
         Anchor91_WithholdingTaxAdd = StateAdd
         Anchor92_WithholdingTaxFix = StateFixed
         Anchor93_UnempInsemp = StateUI
-        Ann_MWP = FedFixed
         Annual_Fed_Unemp_Max = EIC_Dual
         BonusToApply = 1018
         Cafe125 = State
@@ -581,11 +580,8 @@ Public Class cEnum
         DISABILITY_EE_N = 1114
         DISABILITY_ER_N = 1115
         DisabilityEE = CA_SDI
-        Disabled_Lodgings = Cafe
         Disqualified_401K = SIMPLE_E
         Disqualified_SIMPLE_IRA = CafeAlt
-        DoctorExpense1 = Fed
-        DoctorExpense3 = FedFixed
         Early_UI = MT_AF
         EDU_ASSISTANCE_EE_N = 1123
         EDU_ASSISTANCE_ER_N = 1124
@@ -693,7 +689,6 @@ Public Class cEnum
         LcTx = StateAdd
         LocalTax = 1223
         LOTAX = 1224
-        MaritalDeduction = FICA_C
         Med = Medicare_E
         MED_EE = 1227
         Med_Tax = Medicare_C
@@ -760,7 +755,6 @@ Public Class cEnum
         OtherContributions = 1283
         OtherDirectDed = 1284
         PA_OTHER_DEDUCTION_2 = UnionDues
-        PA_OTHER_DEDUCTION_Dato = Charity
         PAID_FAMILY_LEAVE_ER_VT = 1285
         ParentalLeaveDed = 1286
         PenComp = 1287
@@ -776,7 +770,6 @@ Public Class cEnum
         Sarsep_EmplyDfrd = 907
         SCDependents = 1292
         ScEr = SC_CA
-        SCRIC1 = SARSEP_C
         SDI = StateUI
         SDI_EE_N = 1296
         SDI_EE_NV = 1297
@@ -889,7 +882,6 @@ Public Class cEnum
         SUI_ER = 1349
         SUI_ER_M = 1350
         SUI_ER_N = 1351
-        Super_HC = SARSEP_E
         SupplementaryFund = 1353
         SUTA_EE = 1354
         SUTA_ER_NJ = 1355
@@ -959,7 +951,6 @@ Public Class cEnum
         WHold_CA = State
         WI = 1412
         Withheld = 1413
-        Worked_In_NC = StateUI
         WORKFORCE_NJ_N = 1415
         WorkInjuryInsurance = 1416
         Workmen_Compensation = EIC_Single
@@ -1300,7 +1291,6 @@ Public Class cEnum
         StateTax = StateWH
         StateTaxes = 1026
         StateTaxPayable = 1027
-        StChild = WA_IIF
         StCo = IN_County
         StDbt = State
         StEmp = StateUI
@@ -2411,12 +2401,10 @@ Public Class cEnum
         LifeInsOver50000 = 14
         MealsFurnished = 11
         MealsSubjectTo50 = Meals
-        NonTaxauto40 = Tips
         NonTaxDentalInsurance = PieceWork
         NonTaxGroupLifeInsurance = LifeInsurance50000
         NonTaxHealthAccount40 = ThirdPartySickNoTax
         NonTaxMedicare = DoubletimeWages
-        NonTaxSwiss = OvertimeWages
         NonTaxTravLodgingMeals = Reimbursement
         NonTaxTravLodgingOnly = FringeBenefits
         NonTaxTravMealsOnly = ThirdPartySick
@@ -3043,7 +3031,6 @@ Public Class cEnum
         Invalid = 51
         IsActive = 1
         lActiveStatus = 1
-        Layaway = Active
         lDeletedStatus = 5
         Maintained = Active
         Mod_Lock = 54
@@ -3116,7 +3103,6 @@ Public Class cEnum
         EarlyWithdrawal = 300
         InvestmentExpenses
         UserDefined = 1000
-        APayment = FedFixed
         BFT_BackupFederalIncomeTax = 4
         CompensationTotal = 1002
         Deductions = 1003
@@ -3135,7 +3121,6 @@ Public Class cEnum
         IEX_InvestmentExpanse = 301
         NoAnchor = DpoLineAnchor.NoAnchor
         NYC = FedBackup
-        PaPeriodResults = Fed
         PEA_PayrollEarlyWythdrawalPenalty = 300
         ReturnCurrentState = State
         StateIT = FedAdd
@@ -3143,7 +3128,6 @@ Public Class cEnum
         TIB_TaxIncomeBeforeProfitSahring = State
         TIT_TaxStateAdditional = 101
         tx_HI_StateUI = DpoLineAnchor.StateUI
-        UcPaymentResults = FedAdd
     End Enum
 
     ''' <summary>

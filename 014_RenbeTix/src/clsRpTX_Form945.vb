@@ -174,13 +174,13 @@ Public Class clsRpTX_Form945
            Dim li_Index As New Integer
            For li_Index = 0 To lcls_RpTax.TaxData.GetUpperBound(0)
                Select Case lcls_RpTax.TaxData(li_Index).Anchor
-                   Case TaxAnchor.PaPeriodResults
+                   Case TaxAnchor.Fed
                        mc_RpData(1) += lcls_RpTax.TaxData(li_Index).Amount
 
-                   Case TaxAnchor.UcPaymentResults
+                   Case TaxAnchor.FedAdd
                        mc_RpData(1) += lcls_RpTax.TaxData(li_Index).Amount
 
-                   Case TaxAnchor.APayment
+                   Case TaxAnchor.FedFixed
                        mc_RpData(1) += lcls_RpTax.TaxData(li_Index).Amount
 
                    Case TaxAnchor.GamblingWinnings

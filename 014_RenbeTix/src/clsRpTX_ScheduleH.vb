@@ -164,7 +164,7 @@ Public Class clsRpTX_ScheduleH
 
             For II = 0 To oPyAddup.DedData.GetUpperBound(0)
                 Select Case oPyAddup.DedData(II).Anchor
-                    Case DedAnchor.MaritalDeduction
+                    Case DedAnchor.FICA_C
                         mc_RpData(1) += oPyAddup.DedData(II).Pot : cRate0 = oPyAddup.DedData(II).Rate
                     Case DedAnchor.AccidentalDeathBenefit
                         cRate1 = oPyAddup.DedData(II).Rate
@@ -172,10 +172,10 @@ Public Class clsRpTX_ScheduleH
                         mc_RpData(3) += oPyAddup.DedData(II).Pot : cRate2 = oPyAddup.DedData(II).Rate
                     Case DedAnchor.EmployeeAdditionalW4
                         cRate3 = oPyAddup.DedData(II).Rate
-                    ' A range Case matches every anchor whose value lies between DoctorExpense1
-                    ' and DoctorExpense3 inclusive. A value inserted between them would also be
+                    ' A range Case matches every anchor whose value lies between Fed
+                    ' and FedFixed inclusive. A value inserted between them would also be
                     ' counted.
-                    Case DedAnchor.DoctorExpense1 To DedAnchor.DoctorExpense3
+                    Case DedAnchor.Fed To DedAnchor.FedFixed
                         mc_RpData(5) += oPyAddup.DedData(II).Amount
                     Case DedAnchor.Workmen_Compensation, _
                          DedAnchor.EmployerExpenseDeduction, _
@@ -220,7 +220,7 @@ Public Class clsRpTX_ScheduleH
         ' to the overflow page.
         cn.CommandText = "SELECT Id, TaxState, Rate0, Rate1, Rate2, Rate3, IdCoDpoLine" _
         & " FROM aCoDed" _
-        & " WHERE aCoDed.Anchor = " & DedAnchor.Worked_In_NC _
+        & " WHERE aCoDed.Anchor = " & DedAnchor.StateUI _
         & " AND aCoDed.Status = " & cEnumP.StatusCoDef.Active _
         & " ORDER BY Abbreviation"
 
@@ -303,7 +303,7 @@ Public Class clsRpTX_ScheduleH
             & " FROM (aPmt INNER JOIN (aCoDpoLine INNER JOIN aPmtLine ON aCoDpoLine.Id = aPmtLine.IdCoDpoLine) ON aPmt.Id = aPmtLine.IdPmt)" _
             & " INNER JOIN aCoDed ON aCoDpoLine.Id = aCoDed.IdCoDpoLine" _
             & " WHERE aPmt.Status = " & cEnumP.Pmt.Edited _
-            & " AND aCoDed.Anchor = " & DedAnchor.Worked_In_NC _
+            & " AND aCoDed.Anchor = " & DedAnchor.StateUI _
             & " AND aCoDed.TaxState = ?" _
             & " AND aPmtLine.ApplyToLiability <> 0" _
             & " AND (aPmt.QuarterApply BETWEEN " & cGen.Quarter(StateData.dFrom) _
@@ -414,7 +414,7 @@ Public Class clsRpTX_ScheduleH
         & " FROM (aPmt INNER JOIN (aCoDpoLine INNER JOIN aPmtLine ON aCoDpoLine.Id = aPmtLine.IdCoDpoLine) ON aPmt.Id = aPmtLine.IdPmt)" _
         & " INNER JOIN aCoDed ON aCoDpoLine.Id = aCoDed.IdCoDpoLine" _
         & " WHERE aPmt.Status = " & cEnumP.Pmt.Edited _
-        & " AND aCoDed.Anchor = " & DedAnchor.Worked_In_NC _
+        & " AND aCoDed.Anchor = " & DedAnchor.StateUI _
         & " AND aCoDed.TaxState = ?" _
         & " AND aPmtLine.ApplyToLiability <> 0"
         ' Matches TaxState against the state's Abbreviation, where Generate uses the row's

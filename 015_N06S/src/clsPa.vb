@@ -316,7 +316,7 @@ Public Class clsPa
 
     'Intended to create new Pa from the recurring record
     Public Sub New(ByVal ad_PayDate As Date, ByVal ad_BeginDate As Date, ByVal ad_EndDate As Date, ByVal ai_IdRc As Integer)
-        ' This builds an unsaved record (Id 0, Layaway) from a recurring setup. Children come from
+        ' This builds an unsaved record (Id 0, Active) from a recurring setup. Children come from
         ' the setup's lines, and YTD is always loaded so cutoffs count earlier checks.
         Dim lk_Command As OleDb.OleDbCommand
         Dim lk_Adapter As OleDb.OleDbDataAdapter
@@ -335,7 +335,7 @@ Public Class clsPa
 
         'Instantiate
         mi_Id = 0
-        me_Status = Support.cEnum.Status.Layaway
+        me_Status = Support.cEnum.Status.Active
         ' -1 means no check number is assigned; ModifyText treats 0 and above as assigned.
         mi_CheckNumber = -1
         mb_Cleared = False
@@ -553,8 +553,8 @@ Public Class clsPa
     Public Sub New()
         'Instantiate
         mi_Id = 0
-        ' This starts an unsaved Layaway record with empty collections and the current user.
-        me_Status = Support.cEnum.Status.Layaway
+        ' This starts an unsaved Active record with empty collections and the current user.
+        me_Status = Support.cEnum.Status.Active
         mi_CheckNumber = -1
         mb_Cleared = False
         mc_GrossPay = 0
@@ -688,7 +688,7 @@ Public Class clsPa
 
         ' NonSelCheck and ExtensionVoid read Rows(0), so they need a record that is already saved.
         ' The stored row is updated first with the new status and switches. The object then
-        ' becomes a new Layaway record, and the code below inserts it as a copy.
+        ' becomes a new Active record, and the code below inserts it as a copy.
         If me_Status = Support.cEnum.Status.NonSelCheck Or me_Status = Support.cEnum.Status.ExtensionVoid Then
             lk_Row = ll_Table.Rows(0)
 
@@ -726,7 +726,7 @@ Public Class clsPa
                 mi_CheckNumber = -1
                 ms_Switches = "00"
             End If
-            me_Status = Support.cEnum.Status.Layaway
+            me_Status = Support.cEnum.Status.Active
 
             'Treat all children as new
             For Each lk_PaCmp In mo_CmpAL
