@@ -105,22 +105,22 @@ Public Class cCkBlock
                  CkBlock.CentralDecHead, _
                  CkBlock.CentralDecHand, _
                  CkBlock.Desc, _
-                 CkBlock.Pro, _
-                 CkBlock.Req
+                 CkBlock.Data, _
+                 CkBlock.StubHandwritten
                 mi_BaseLeft = 25
                 mi_BaseTop = 25
                 mi_BaseWidth = 800
                 mi_BaseHeight = 325
                 mi_BaseRight = 825
                 mi_BasePerf = 350
-            Case CkBlock.Monet
+            Case CkBlock.ZStub
                 mi_BaseLeft = 50
                 mi_BaseTop = 34
                 mi_BaseWidth = 750
                 mi_BaseHeight = 282
                 mi_BaseRight = 750
                 mi_BasePerf = 366
-            Case CkBlock.Staff
+            Case CkBlock.ZCheck
                 mi_BaseLeft = 50
                 mi_BaseTop = 50
                 mi_BaseWidth = 750

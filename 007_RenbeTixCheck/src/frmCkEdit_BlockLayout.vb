@@ -196,7 +196,7 @@ Public Class frmCkEdit_BlockLayout
                     lo_Block.ElementAL.Add(lo_Element)
                 ' The MULTISSLOT elements form two columns stepping 20 down. The left column is at
                 ' X 16 from Y 50 to 290, and the right at X 420 from Y 50 to 210.
-                Case cEnumB.CkBlock.MultiSBSe
+                Case cEnumB.CkBlock.Data
                     If mo_CkStyle.IsMICR Then
                         lo_Element = New cCkElement(cEnumB.CkElement.LINEMICR)
                         lo_Element.X = 2
@@ -731,7 +731,7 @@ Public Class frmCkEdit_BlockLayout
                     Me.BackColor = Color.White
                     Me.Left = 4
                     Me.Size = New Size(212, 84)
-                Case cEnumB.CkBlock.MultiSBSe
+                Case cEnumB.CkBlock.Data
                     Me.Text = "Setup Data Block"
                     Me.BackColor = Color.White
                     Me.Left = 4

@@ -18,8 +18,8 @@ Partial Public Class cDbCompany
 
         'Purpose:   Places default breakout information per existing CoRp structure.
 
-        Const lc_DeviceBank As Support.cEnumB.Breakout = Support.cEnumB.Breakout.DeviceBank
-        Const lc_DeviceLot As Support.cEnumB.Breakout = Support.cEnumB.Breakout.DeviceLot
+        Const lc_Employee As Support.cEnumB.Breakout = Support.cEnumB.Breakout.Employee
+        Const lc_Recipient As Support.cEnumB.Breakout = Support.cEnumB.Breakout.Recipient
 
         Dim loCmd As New OleDbCommand
         Dim loDa As New OleDbDataAdapter
@@ -42,28 +42,28 @@ Partial Public Class cDbCompany
         loRow = loDt.NewRow
         loRow.Item("Family") = Support.cEnumB.BreakoutFamily.Payable
         loRow.Item("Identifier") = cEnumR.RpIdentifier.EmApPayable
-        loRow.Item("Breakout") = lc_DeviceBank
+        loRow.Item("Breakout") = lc_Employee
         loRow.Item("ListPosition") = 0
         loDt.Rows.Add(loRow)
 
         loRow = loDt.NewRow
         loRow.Item("Family") = Support.cEnumB.BreakoutFamily.Payable
         loRow.Item("Identifier") = cEnumR.RpIdentifier.EmApPayableRemoteStatus
-        loRow.Item("Breakout") = lc_DeviceLot
+        loRow.Item("Breakout") = lc_Recipient
         loRow.Item("ListPosition") = 0
         loDt.Rows.Add(loRow)
 
         loRow = loDt.NewRow
         loRow.Item("Family") = Support.cEnumB.BreakoutFamily.Payable
         loRow.Item("Identifier") = cEnumR.RpIdentifier.EmApPayableFederal941
-        loRow.Item("Breakout") = lc_DeviceBank
+        loRow.Item("Breakout") = lc_Employee
         loRow.Item("ListPosition") = 0
         loDt.Rows.Add(loRow)
 
         loRow = loDt.NewRow
         loRow.Item("Family") = Support.cEnumB.BreakoutFamily.Payable
         loRow.Item("Identifier") = cEnumR.RpIdentifier.EmApPayableRemoteFederal941
-        loRow.Item("Breakout") = lc_DeviceLot
+        loRow.Item("Breakout") = lc_Recipient
         loRow.Item("ListPosition") = 0
         loDt.Rows.Add(loRow)
 

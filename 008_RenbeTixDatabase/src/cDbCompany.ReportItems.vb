@@ -1244,7 +1244,7 @@ Partial Public Class cDbCompany
         lr_RPITM_ROW = lt_RPITM_TMP.NewRow
         lr_RPITM_ROW.Item("RpIdentifier") = cEnumR.RpIdentifier.EmployeeTF_501
         lr_RPITM_ROW.Item("Family") = cEnumB.RpItemFamily.Management
-        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.JDQ
+        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.DateOfBirth
         lr_RPITM_ROW.Item("LinNumber") = 0
         lr_RPITM_ROW.Item("ColNumber") = 1
         lt_RPITM_TMP.Rows.Add(lr_RPITM_ROW)
@@ -1277,7 +1277,7 @@ Partial Public Class cDbCompany
         lr_RPITM_ROW = lt_RPITM_TMP.NewRow
         lr_RPITM_ROW.Item("RpIdentifier") = cEnumR.RpIdentifier.EmployeeTF_502
         lr_RPITM_ROW.Item("Family") = cEnumB.RpItemFamily.Management
-        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.DegreeMeticulousness
+        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.DateRaise
         lr_RPITM_ROW.Item("LinNumber") = 0
         lr_RPITM_ROW.Item("ColNumber") = 1
         lt_RPITM_TMP.Rows.Add(lr_RPITM_ROW)
@@ -2188,7 +2188,7 @@ Partial Public Class cDbCompany
         lr_RPITM_ROW = lt_RPITM_TMP.NewRow
         lr_RPITM_ROW.Item("RpIdentifier") = cEnumR.RpIdentifier.TFAddress_551
         lr_RPITM_ROW.Item("Family") = cEnumB.RpItemFamily.Management
-        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.JDQ
+        lr_RPITM_ROW.Item("IdItem") = cEnumB.RpManagementItem.DateOfBirth
         lr_RPITM_ROW.Item("LinNumber") = 0
         lr_RPITM_ROW.Item("ColNumber") = 1
         lt_RPITM_TMP.Rows.Add(lr_RPITM_ROW)

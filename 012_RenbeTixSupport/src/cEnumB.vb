@@ -45,8 +45,6 @@ Public Class cEnumB
     D = Department
     Departments = 12
     Detail3 = 13
-    DeviceBank = Employee
-    DeviceLot = Recipient
     Dp = Department
     EmployeesOrRecipients = 17
     Entity = Recipient
@@ -103,20 +101,15 @@ Public Class cEnumB
     FederalW_22 = 24
     Journal_Standard = 25
     LeftBlock = Check
-    Monet = ZStub
-    MultiSBSe = Data
     Payroll_Standard = Check
     Personal_Bank_Standard = ZCheck
     Personal_Voucher = 31
     Print_Standard = Stub
-    Pro = Data
     Report_Standard = ZStub
-    Req = StubHandwritten
     SalesOrder_Standard = 36
     SSTLeftBlock = ZCheck
     SSTMiddleBlock = Message
     SSTRightBlock = ZAddress
-    Staff = ZCheck
     StandardStubX = Stub
     Statement_365 = 42
     StatementW_22 = 43
@@ -940,7 +933,6 @@ Public Class cEnumB
     Recipient = 2
     Accounts = Recipient
     cCustom = Recipient
-    cmMan = Recipient
     Custom_Tab_Item = Recipient
     CustomComment = Recipient
     CustomField = Recipient
@@ -952,7 +944,6 @@ Public Class cEnumB
     lCustomIrs = Recipient
     Master = Employee
     Payroll = Employee
-    Pe = Employee
     RC = Recipient
     Reconciliation = Recipient
     TaxForms = Recipient
@@ -2419,7 +2410,7 @@ Public Class cEnumB
     FormOnly = 45
     FormOV = 46
     Forms = 47
-    FreessizeForm = 48
+    FreeSizeForm = 48
     FS = 49
     Full = 50
     FullForm = 51
@@ -2591,7 +2582,6 @@ Public Class cEnumB
     Constants = Predefined
     Contact = Management
     ContributionPlan = Predefined
-    CoSim = Deductions
     CoTax = Tax
     Cumulative = Compensation
     Custom = 347
@@ -2602,7 +2592,6 @@ Public Class cEnumB
     CustomField = 352
     CustomPy = 353
     CustomQuestionnaire = 354
-    Cux = BatchCompensationRate
     DateRange = LeaveType
     Ded = Deduction
     ' The payroll batch window reads the taxes and deductions frmPyBatchSet places as Tax and Ded.
@@ -2699,7 +2688,6 @@ Public Class cEnumB
     MediumIncreasing = Income
     Misc = Label
     MuDedicated = TaxRates
-    MuSim = DedRates
     NewStateTaxes = 451
     NonQual457 = 452
     [Nothing] = 453
@@ -2850,7 +2838,6 @@ Public Class cEnumB
     AcaYear = DateEval
     AccountNumber = ContactName
     ActiveInactive = Status
-    Acturary = DateRehired
     Address_Line_1 = SpouseName
     Address_Line_2 = ContactName
     addressadress1 = Race
@@ -2897,7 +2884,6 @@ Public Class cEnumB
     DateOfHire = DateHired
     DateOfTerm = DateTerminated
     DateTermination = DateTerminated
-    DegreeMeticulousness = DateRaise
     Department = DefaultDepartment
     Disability = Name
     EeDepartment = Name
@@ -3020,7 +3006,6 @@ Public Class cEnumB
     Gender = Sex
     GrossRate = Form1099Type
     HireDate = Name
-    JDQ = DateOfBirth
     JobCode = DefaultJobCode
     Last_Name = SSAN
     Location = JobTitle
@@ -3070,7 +3055,6 @@ Public Class cEnumB
     SSeq = Seniority
     SSoc = SSAN
     TerminationType = TerminationReason
-    ThreeInc = DateRaise
     Tid = Frequency
     TrackNumOne = 332
     TrackNumTwo = 333

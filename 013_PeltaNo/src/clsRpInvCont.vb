@@ -260,7 +260,7 @@ Public Class clsRpInvCont
             mi_BottomMargin = 25
             mb_DateStamp = False
             mb_PrintPageNumber = False
-            me_FormOption = RpFormOption.FreessizeForm
+            me_FormOption = RpFormOption.FreeSizeForm
         End If
 
         ' SetOrientation does nothing, so every page uses DefaultPageSettings as built above.

@@ -201,9 +201,9 @@ Public Class frmPaBatch
             mca_TextBox.Item(h).TabStop = False
 
             Select Case r_Item.Family
-                Case RpItemFamily.Com, RpItemFamily.CoDedicated, RpItemFamily.CoSim
+                Case RpItemFamily.Com, RpItemFamily.CoDedicated, RpItemFamily.Deductions
                     me_ColumnType(h) = ppColumnType.Amount
-                Case RpItemFamily.Cux, RpItemFamily.MuDedicated, RpItemFamily.MuSim
+                Case RpItemFamily.BatchCompensationRate, RpItemFamily.MuDedicated, RpItemFamily.DedRates
                     me_ColumnType(h) = ppColumnType.Rate
                 Case RpItemFamily.CmpHr
                     me_ColumnType(h) = ppColumnType.Hours
@@ -340,7 +340,7 @@ Public Class frmPaBatch
                                 Exit For
                             End If
                         Next
-                    Case RpItemFamily.Cux
+                    Case RpItemFamily.BatchCompensationRate
                         For Each m_PaCmp In m_Pa.CmpAL
                             If m_PaCmp.IdCoCmp = c_Item.IdItem Then
                                 Select Case m_PaCmp.Calculation
@@ -369,7 +369,7 @@ Public Class frmPaBatch
             ' Place the values for the tax items
             For Each c_Item In go_RpController.RpItemAL
                 Select Case c_Item.Family
-                    Case RpItemFamily.CoDedicated, RpItemFamily.CoSim
+                    Case RpItemFamily.CoDedicated, RpItemFamily.Deductions
                         ' Typed tax values are applied only after the Calculate(True) above has
                         ' run on the compensation values.
                         For Each m_PaTax In m_Pa.TaxAL
@@ -381,7 +381,7 @@ Public Class frmPaBatch
                                 Exit For
                             End If
                         Next
-                    Case RpItemFamily.MuDedicated, RpItemFamily.MuSim
+                    Case RpItemFamily.MuDedicated, RpItemFamily.DedRates
                         For Each m_PaTax In m_Pa.TaxAL
                             If m_PaTax.IdCoTax = c_Item.IdItem Then
                                 Try

@@ -207,7 +207,7 @@ Public Class frmRpDN_Retirement_Setup
         rpItem.IdItem = CType(cEnumB.RpManagementItem.BatchId, Integer)
         lstMan.Items.Add(rpItem)
         If go_Program.Feature(cEnumB.ProgramFeature.Custom) Then
-            Dim cco As New clsCoCustom(cEnumB.EmRc.Pe, 0)
+            Dim cco As New clsCoCustom(cEnumB.EmRc.Employee, 0)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
@@ -216,49 +216,49 @@ Public Class frmRpDN_Retirement_Setup
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 0
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 1)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 1)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 1
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 2)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 2)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 2
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 3)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 3)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 3
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 4)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 4)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 4
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 5)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 5)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 5
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 6)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 6)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation
             rpItem.Family = cEnumB.RpItemFamily.Benefit
             rpItem.IdItem = 6
             lstMan.Items.Add(rpItem)
-            cco = New clsCoCustom(cEnumB.EmRc.Pe, 7)
+            cco = New clsCoCustom(cEnumB.EmRc.Employee, 7)
             rpItem = New clsRpItem
             rpItem.Title = cco.Title
             rpItem.Abbreviation = cco.Abbreviation

@@ -75,7 +75,7 @@ Partial Public Class frmRpMN_Management_Setup
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.DateBirth), cEnumB.RpManagementItem.DateBirth, cEnumB.RpItemFamily.RpMngr))
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.DateHire), cEnumB.RpManagementItem.DateHire, cEnumB.RpItemFamily.RpMngr))
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.SSeq), cEnumB.RpManagementItem.SSeq, cEnumB.RpItemFamily.RpMngr))
-        cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.ThreeInc), cEnumB.RpManagementItem.ThreeInc, cEnumB.RpItemFamily.RpMngr))
+        cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.DateRaise), cEnumB.RpManagementItem.DateRaise, cEnumB.RpItemFamily.RpMngr))
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.TwoDed), cEnumB.RpManagementItem.TwoDed, cEnumB.RpItemFamily.RpMngr))
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.TwoDedTax), cEnumB.RpManagementItem.TwoDedTax, cEnumB.RpItemFamily.RpMngr))
         cboSort.Items.Add(New cListItem(ManagementItemAsString(cEnumB.RpManagementItem.CustomField), cEnumB.RpManagementItem.CustomField, cEnumB.RpItemFamily.RpMngr))
@@ -308,10 +308,10 @@ Partial Public Class frmRpMN_Management_Setup
 
         lo_Item = New clsRpItem
         With lo_Item
-            .Title = ManagementItemAsString(cEnumB.RpManagementItem.ThreeInc)
-            .Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.ThreeInc)
+            .Title = ManagementItemAsString(cEnumB.RpManagementItem.DateRaise)
+            .Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.DateRaise)
             .Family = cEnumB.RpItemFamily.RpMngr
-            .IdItem = cEnumB.RpManagementItem.ThreeInc
+            .IdItem = cEnumB.RpManagementItem.DateRaise
         End With
         lstMan.Items.Add(lo_Item)
 
@@ -678,10 +678,10 @@ Partial Public Class frmRpMN_Management_Setup
         ' Acturary sits outside both feature checks, so it is always the last management entry.
         lo_Item = New clsRpItem
         With lo_Item
-            .Title = ManagementItemAsString(cEnumB.RpManagementItem.Acturary)
-            .Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.Acturary)
+            .Title = ManagementItemAsString(cEnumB.RpManagementItem.DateRehired)
+            .Abbreviation = ManagementAbbreviation(cEnumB.RpManagementItem.DateRehired)
             .Family = cEnumB.RpItemFamily.RpMngr
-            .IdItem = cEnumB.RpManagementItem.Acturary
+            .IdItem = cEnumB.RpManagementItem.DateRehired
         End With
         lstMan.Items.Add(lo_Item)
         ' list of companies we are setting up with benefits

@@ -579,7 +579,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 				' They use Family Management_Custom, so their IdItem stays distinct from the
 				' standard management items even where the numbers match.
 				If go_Program.Feature(cEnumB.ProgramFeature.Custom_Fields) = True Then
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_0)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_0)
 
 					lo_RecordItem = New clsRpItem
 
@@ -590,7 +590,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_1)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_1)
 
 					lo_RecordItem = New clsRpItem
 
@@ -601,7 +601,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_2)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_2)
 
 					lo_RecordItem = New clsRpItem
 
@@ -612,7 +612,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_3)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_3)
 
 					lo_RecordItem = New clsRpItem
 
@@ -623,7 +623,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_4)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_4)
 
 					lo_RecordItem = New clsRpItem
 
@@ -634,7 +634,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_5)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_5)
 
 					lo_RecordItem = New clsRpItem
 
@@ -645,7 +645,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_6)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_6)
 
 					lo_RecordItem = New clsRpItem
 
@@ -656,7 +656,7 @@ Partial Public Class frmRpSM_Summary_Setup_1099
 
 					lstMan.Items.Add(lo_RecordItem)
 
-					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.cmMan, cEnumB.CoCustomId.Custom_Field_7)
+					lo_CoCustom = New clsCoCustom(cEnumB.EmRc.Recipient, cEnumB.CoCustomId.Custom_Field_7)
 
 					lo_RecordItem = New clsRpItem
 
