@@ -1002,9 +1002,6 @@ Public Class cEnumR
 		DeptUserSix = DP_User5
 		DeptUserThree = DP_User2
 		DeptUserTwo = DP_User1
-		Desc460 = CM_User0_1099
-		Desc461 = CM_User1_1099
-		Desc462 = CM_User2_1099
 		DI_Status = DN_Status
 		DirectDeposJournal = MC_DDJournal
 		DirectDeposProcLog = MC_DDLog
@@ -1156,7 +1153,6 @@ Public Class cEnumR
 		F1395_Itakukakuteisinsatokkenyuuin = 30375
 		F1397_Genkasyoukyakuitaihogokosoku = 30376
 		FedNachaACH = 2303
-		FF2302RpLvBalances = LV_Balances
 		FicaMed = 30379
 		FileConversion = 2011
 		FinancialDetail = 115
@@ -1303,7 +1299,6 @@ Public Class cEnumR
 		JournalEntries = 112
 		Kentucky = 30494
 		Kentucky_Magnetic_Filing = 30495
-		kMC_ExLog = MC_ExLog
 		KY_UI = 30497
 		KY_UI3 = TX_KY_UI3
 		L_CmpList = 30499
@@ -1316,7 +1311,6 @@ Public Class cEnumR
 		LA_ES4 = TX_LA_ES4
 		LastRaise = MN_LastRaise
 		lCoLabels = CoLabels
-		lCust = EmLabels
 		LedgerAccountFrom1099 = TX_US_Form940_ExemptList
 		LeaveSummary = LV_Balances
 		LedgerAccount = 105
@@ -1351,7 +1345,7 @@ Public Class cEnumR
 		MagnMediaTransRetu = 30540
 		MagnMediaTransRx1096C = 30541
 		MagnMediaTransRx1099 = 30542
-		MagnMeditTransRx1096 = 30543
+		MagnMediaTransRx1096 = 30543
 		Management_Cumulative_2005 = 2005
 		Management_Increasing_2004 = 2004
 		Management_Label_2002 = 2002
@@ -1514,7 +1508,6 @@ Public Class cEnumR
 		NewHire = MN_NewHire
 		NH_DES200 = TX_NH_DES200
 		NH_UI_U65 = 30662
-		NineOneOneX = 1120
 		NJ_NJ927 = TX_NJ_927
 		NJ_UI = 30665
 		NJ_UI_DI_C = 30666
@@ -1929,7 +1922,6 @@ Public Class cEnumR
 		RM_Billing = 31055
 		RM_PyProcess = 31056
 		rp0321_memo_invoice = 31057
-		rp06MC_ExLog = MC_ExLog
 		rp0803a_contract_supplily = 31059
 		rp0803b_contract_personal = 31060
 		rp10101 = 31061
@@ -1945,7 +1937,6 @@ Public Class cEnumR
 		rp1109_personal_stamm_1_3_4 = 31071
 		rp1120 = 1120
 		rp1136 = 1136
-		Rp12 = MC_ExLog
 		rp1215_professional_bewerbung = 31075
 		rp1216 = 1216
 		rp1216_professional_eintritt = 31077
@@ -2584,7 +2575,6 @@ Public Class cEnumR
 		StateUI = 31392
 		StateWH = 31393
 		StatisticsComparison = 116
-		StockLedger = 1806
 		STWVacation = 31396
 		Subject = TX_Aux_SubjectWagesByEmployee
 		Sum1099Arear = 31398

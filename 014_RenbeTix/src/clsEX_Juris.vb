@@ -756,7 +756,7 @@ Public Class clsEX_Juris
 	''' Builds and shows the export log report from the state left by the last DoExport call.
 	''' </summary>
 	Public Shared Sub ShowReport()
-		go_RpController = New clsRpController(cEnumR.RpIdentifier.rp06MC_ExLog, "**", 0, Nothing)
+		go_RpController = New clsRpController(cEnumR.RpIdentifier.MC_ExLog, "**", 0, Nothing)
 		Call go_RpController.Generate(mu_Log)
 		Call go_RpController.Display()
 	End Sub

@@ -1062,7 +1062,7 @@ Public Class clsEx_Charter
    Public Shared Sub ShowReport()
 
       'Create the Report Controller
-      go_RpController = New clsRpController(cEnumR.RpIdentifier.Rp12, "**", 0, Nothing)
+      go_RpController = New clsRpController(cEnumR.RpIdentifier.MC_ExLog, "**", 0, Nothing)
 
       'Send Report Data to the Model and Print Report
       go_RpController.Generate(mu_Log)

@@ -490,7 +490,7 @@ Public Class clsEx_GenericGLS_Summary
   ''' Reports the log left by the last DoExport call.
   ''' </summary>
   Public Shared Sub ShowReport()
-    go_RpController = New clsRpController(cEnumR.RpIdentifier.kMC_ExLog, "**", 0, Nothing)
+    go_RpController = New clsRpController(cEnumR.RpIdentifier.MC_ExLog, "**", 0, Nothing)
     go_RpController.Generate(mu_Log)
     go_RpController.Display()
   End Sub

@@ -259,7 +259,7 @@ Partial Friend Class clsRpController
             Case cEnumR.RpIdentifier.IncomeStmtBY1099 '1109
                 mb_IsForm = True
 
-            Case cEnumR.RpIdentifier.NineOneOneX  '1120
+            Case cEnumR.RpIdentifier.TX_US_FormW2  '1120
                 md_DateStart = CDate("1/1/2006")
                 md_DateEnd = CDate("12/31/2006")
                 ms_DateString = "2006"
@@ -403,7 +403,7 @@ Partial Friend Class clsRpController
                 me_DefaultDates = cEnumB.RpDefaultDates.MonthBeg2PrevEnd
                 mb_ShowFileButton = True
 
-            Case cEnumR.RpIdentifier.StockLedger '1806
+            Case cEnumR.RpIdentifier.DN_Retirement '1806
                 me_AllowableDates = cEnumB.RpAllowableDates.StartEndOnlyEOM
                 me_DefaultDates = cEnumB.RpDefaultDates.MonthBeg2PrevEnd
                 mb_ShowFileButton = True
@@ -457,7 +457,7 @@ Partial Friend Class clsRpController
                 me_DefaultDates = cEnumB.RpDefaultDates.MonthBeg2PrevEnd
                 mb_ShowFileButton = True
 
-            Case cEnumR.RpIdentifier.Desc460, cEnumR.RpIdentifier.Desc461, cEnumR.RpIdentifier.Desc462, 463   '460, 461, 462, 463
+            Case cEnumR.RpIdentifier.CM_User0_1099, cEnumR.RpIdentifier.CM_User1_1099, cEnumR.RpIdentifier.CM_User2_1099, 463   '460, 461, 462, 463
                 me_AllowableDates = cEnumB.RpAllowableDates.StartEndAll
                 me_DefaultDates = cEnumB.RpDefaultDates.MonthBeg2PrevEnd
                 mb_ShowFileButton = True

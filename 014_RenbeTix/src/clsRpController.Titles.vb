@@ -716,7 +716,7 @@ Partial Friend Class clsRpController
          Case Support.cEnumR.RpIdentifier.MagnMediaTransRx1099
             Return "Magnetic Media - Transmittal"
 
-         Case Support.cEnumR.RpIdentifier.MagnMeditTransRx1096
+         Case Support.cEnumR.RpIdentifier.MagnMediaTransRx1096
             Return "Magnetic Media - Transmittal"
 
          Case Support.cEnumR.RpIdentifier.MagnMediaTransRx1096C

@@ -35,7 +35,7 @@ Public Class frmRpLV_Balances_Setup
         l_Cmd.Connection = go_Company.Connection
 
         ' Get a new instance of the report controller
-        go_RpController = New clsRpController(cEnumR.RpIdentifier.FF2302RpLvBalances, "**", 0, Nothing)
+        go_RpController = New clsRpController(cEnumR.RpIdentifier.LV_Balances, "**", 0, Nothing)
         ' The spinner also counts the fixed Employee column, so it shows one more than the stored
         ' ColumnsPerPage. A stored 3 shows as 4 and enables drp01 to drp03; btnOK subtracts the 1
         ' again.

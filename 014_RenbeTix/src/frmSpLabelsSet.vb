@@ -84,7 +84,7 @@ Partial Public Class frmSpLabelsSet
                 lo_Item.Title = cGenB.ManagementItemAsString(6)
                 lstItems.Items.Add(lo_Item)
 
-            Case cEnumR.RpIdentifier.lCust 'Employee Labels
+            Case cEnumR.RpIdentifier.EmLabels 'Employee Labels
                 Me.Text = " Employee Labels Setup"
 
                 '** available management items
