@@ -5,9 +5,9 @@ Partial Public Class frmEmMod
     ''' modifying and reporting on the employees of a group (cEnumB.UserPermission's blocks of 8).
     ''' </summary>
     Private Enum modEnum
-        UPMCepPay_EmGroupAModify = Support.cEnumB.UserPermission.PyViewEmployee
-        UPMCepPay_AccountDirtyGroupA = Support.cEnumB.UserPermission.PyModifyEmployee
-        UPMCepPay_ReportAccountsGroupA = Support.cEnumB.UserPermission.PyEmployeeReports
+        PyViewEmployeeGroupA = Support.cEnumB.UserPermission.PyViewEmployee
+        PyModifyEmployeeGroupA = Support.cEnumB.UserPermission.PyModifyEmployee
+        PyEmployeeReportsGroupA = Support.cEnumB.UserPermission.PyEmployeeReports
     End Enum
 
 End Class

@@ -30,7 +30,7 @@ Partial Public Class frmEmMod
             grpGroups.Visible = True
             ' Group permissions for A through H are read as eight consecutive enum values
             ' after each base, so base + 3 is group D.
-            l_Base = modEnum.UPMCepPay_EmGroupAModify
+            l_Base = modEnum.PyViewEmployeeGroupA
             l_Bit = l_Base + 0
             chkGroupA.Enabled = go_Permissions.Checked(CType(l_Bit, cEnumB.UserPermission))
             l_Bit = l_Base + 1
@@ -50,7 +50,7 @@ Partial Public Class frmEmMod
 
             ' A group checkbox stays enabled only when the user holds both the group-modify
             ' permission and the matching permission from this second block.
-            l_Base = modEnum.UPMCepPay_AccountDirtyGroupA
+            l_Base = modEnum.PyModifyEmployeeGroupA
             l_Bit = l_Base + 0
             chkGroupA.Enabled = chkGroupA.Enabled And go_Permissions.Checked(CType(l_Bit, cEnumB.UserPermission))
             l_Bit = l_Base + 1
@@ -71,7 +71,7 @@ Partial Public Class frmEmMod
             ' If the employee belongs to any group whose modify permission the user lacks, the
             ' whole record is read-only. This loop only ever clears mb_CanModify and never
             ' sets it back to True.
-            l_Base = modEnum.UPMCepPay_AccountDirtyGroupA
+            l_Base = modEnum.PyModifyEmployeeGroupA
             For l_Bit = 0 To 7
                 If mo_Em(l_Bit) And Not go_Permissions.Checked(CType(l_Base + l_Bit, cEnumB.UserPermission)) Then
                     mb_CanModify = False
@@ -79,7 +79,7 @@ Partial Public Class frmEmMod
             Next
             ' Same rule for reporting. Membership in one group the user cannot report on
             ' disables Print.
-            l_Base = modEnum.UPMCepPay_ReportAccountsGroupA
+            l_Base = modEnum.PyEmployeeReportsGroupA
             For l_Bit = 0 To 7
                 If mo_Em(l_Bit) And Not go_Permissions.Checked(CType(l_Base + l_Bit, cEnumB.UserPermission)) Then
                     mb_CanReport = False
@@ -89,13 +89,13 @@ Partial Public Class frmEmMod
         Else
             ' Without employee groups, the user needs the permission for all eight groups to
             ' modify or report.
-            l_Base = modEnum.UPMCepPay_AccountDirtyGroupA
+            l_Base = modEnum.PyModifyEmployeeGroupA
             For l_Bit = 0 To 7
                 If Not go_Permissions.Checked(CType(l_Base + l_Bit, cEnumB.UserPermission)) Then
                     mb_CanModify = False
                 End If
             Next
-            l_Base = modEnum.UPMCepPay_ReportAccountsGroupA
+            l_Base = modEnum.PyEmployeeReportsGroupA
             For l_Bit = 0 To 7
                 If Not go_Permissions.Checked(CType(l_Base + l_Bit, cEnumB.UserPermission)) Then
                     mb_CanReport = False

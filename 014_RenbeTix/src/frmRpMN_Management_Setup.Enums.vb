@@ -4,7 +4,7 @@ Partial Public Class frmRpMN_Management_Setup
     ''' Deductions, not taxes (aCoDed.TaxDed), as cEnum.TaxDed.
     ''' </summary>
     Private Enum ded2TaxDed
-        [True] = Support.cEnum.TaxDed.Deduction
+        Deduction = Support.cEnum.TaxDed.Deduction
     End Enum
 
 End Class

@@ -741,7 +741,7 @@ Partial Public Class frmRpMN_Management_Setup
         lo_Command.CommandText = "SELECT Id, Title, Abbreviation " & _
             "FROM aCoDed " & _
             "WHERE Status = " & cEnumB.RecStatus.Active & _
-            " AND TaxDed = " & ded2TaxDed.True & _
+            " AND TaxDed = " & ded2TaxDed.Deduction & _
             " ORDER BY ListPosition"
 
         ' The command text was just replaced, so this reads aCoDed with the same Status filter

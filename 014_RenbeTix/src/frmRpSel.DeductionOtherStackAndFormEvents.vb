@@ -379,7 +379,7 @@ Partial Public Class frmRpSel : Inherits System.Windows.Forms.Form
                         rpbTX_Form941.CaptionText = "Household Employment Taxes"
                         rpbTX_Form941.ButtonText = "Schedule H"
 
-                    Case CompanyDefType.AgencySummer
+                    Case CompanyDefType.Annual
                         rpbTX_FUTA.Visible = True
                         rpbTX_Form941.CaptionText = "Employer's Quarterly Tax Return."
                         rpbTX_Form941.ButtonText = "Form 944"

@@ -18,6 +18,6 @@ Partial Public Class frmRpSel
         Regular = cEnumB.CoType.Regular
         AgencyFarm = cEnumB.CoType.Type943
         AgencyHouseholdCrew = cEnumB.CoType.ScheduleH
-        AgencySummer = cEnumB.CoType.Type944
+        Annual = cEnumB.CoType.Type944
     End Enum
 End Class
