@@ -32,7 +32,7 @@ Public Class cEnumC
 
   '--- aCoLv.RecordType, as cEnum.RecordType
   Public Enum LvRecordType As Integer
-    MammoGrant = 1
+    PermanentHidden = 1
   End Enum
 
   '--- aPa.Status, as cEnum.Status: a saved payment is Active (clsPa's Complete)
@@ -41,7 +41,7 @@ Public Class cEnumC
   End Enum
 
   '--- bits of cEnum.HoursMap
-  Public Enum PativeHourMap As Integer
+  Public Enum HoursMap As Integer
     PaidHours = &H1
     Pieces = &H2
     Sales = &H4
