@@ -442,8 +442,8 @@ Public Class MD_XmitForm
       '---------------------------------------------------------------------
       'Print the detail lines if any
       '---------------------------------------------------------------------
-      lo_XmlNodeList = ao_Data.SelectNodes("//Page1/Company")
-      ' Companies are read from //Page1/Company.
+      lo_XmlNodeList = ao_Data.SelectNodes("//Page" & ai_Page & "/Company")
+      ' Companies are read from this page's own node: page 3, for example, reads //Page3/Company.
       li_Index = 0
       Dim lo_Size As SizeF
 

@@ -634,4 +634,28 @@ Public Class TaxFormsTests
     Return ln_Ink
   End Function
 
+  ''' <summary>
+  ''' A continuation page of the Maryland transmittal lists the employers of its own page of the
+  ''' data: page 2 of seven employers (six on page 1, as the report class splits them) draws the
+  ''' seventh alone, in its first row.
+  ''' </summary>
+  <Fact>
+  Public Sub MDXmitFormContinuationPageListsItsOwnEmployers()
+    Dim lx_Page1 As New XElement("Page1")
+    For li_Employer As Integer = 1 To 6
+      lx_Page1.Add(<Company><Name>Employer <%= li_Employer %></Name><Account>100000<%= li_Employer %></Account></Company>)
+    Next
+    Dim lo_Data As New XmlDocument()
+    lo_Data.LoadXml(<Form><%= lx_Page1 %><Page2><Company><Name>Employer 7</Name><Account>1000007</Account></Company></Page2></Form>.ToString())
+    Using lo_Page As Bitmap = RenderPage("MD_XmitForm", "Print", 2, FormSupport.PrintOption.DataOnly, lo_Data)
+      ' Rows start 90 down (100 below the data origin raised 10), one line of the body font apart.
+      Dim li_Line As Integer
+      Using lo_G As Graphics = Graphics.FromImage(lo_Page)
+        li_Line = CInt(Math.Ceiling(lo_G.MeasureString("X", New Font("Courier New", 10, FontStyle.Regular)).Height))
+      End Using
+      Assert.True(CountInk(lo_Page, New Rectangle(60, 90, 700, li_Line)) > 0, "first row")
+      Assert.Equal(0, CountInk(lo_Page, New Rectangle(0, 90 + li_Line, 850, 6 * li_Line)))
+    End Using
+  End Sub
+
 End Class
