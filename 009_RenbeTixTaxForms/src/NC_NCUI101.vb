@@ -941,6 +941,12 @@ Public Class NC_NCUI101
                ll_PtLeft = ll_DataLeft + 450
                lo_g.DrawString(ls_CurrentValue, ao_BodyFont, lo_Brush, ll_PtLeft, ll_PtTop)
 
+               ls_CurrentValue = lo_DataNode.SelectSingleNode("Switches").InnerText.ToUpper
+               If BitCheck(ls_CurrentValue, 6) = True Then
+                  ll_PtLeft = ll_DataLeft + 625
+                  lo_g.DrawString("S", ao_BodyFont, lo_Brush, ll_PtLeft, ll_PtTop)
+               End If
+
                ls_CurrentValue = lo_DataNode.SelectSingleNode("UIWages").InnerText
                ll_PtLeft = ll_DataLeft + 780
                lo_TextSize = lo_g.MeasureString(ls_CurrentValue, ao_BodyFont)

@@ -658,4 +658,18 @@ Public Class TaxFormsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A continuation sheet of the North Carolina report prints the S of a seasonal employee (bit 6
+  ''' of the switches) in its seasonal column, as page 1 does.
+  ''' </summary>
+  <Fact>
+  Public Sub NCUI101ContinuationSheetMarksASeasonalEmployee()
+    Dim lo_Data As XmlDocument = StateReport()
+    lo_Data.SelectSingleNode("//Page2/Employee/Switches").InnerText = "0400"
+    Using lo_Page As Bitmap = RenderPage("NC_NCUI101", "Print", 2, FormSupport.PrintOption.DataOnly, lo_Data)
+      ' The first row's seasonal column, between the bars at 616 and 648, 180 down.
+      Assert.True(CountInk(lo_Page, New Rectangle(616, 178, 32, 18)) > 0)
+    End Using
+  End Sub
+
 End Class
