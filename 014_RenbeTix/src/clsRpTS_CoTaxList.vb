@@ -112,7 +112,7 @@ Public Class clsRpTS_CoTaxList
 
             y1 += LineHeight
             si = "Rate:" : PArgs.Graphics.DrawString(si, Font1, Brush, RowsL(3), y1)
-            si = Format(ct.Basis, "0.00####") : PArgs.Graphics.DrawString(si, Font1, Brush, RowsL(4), y1)
+            si = Format(ct.Rate, "0.00####") : PArgs.Graphics.DrawString(si, Font1, Brush, RowsL(4), y1)
 
             y1 += LineHeight
             si = "Basis:" : PArgs.Graphics.DrawString(si, Font1, Brush, RowsL(3), y1)

@@ -2296,4 +2296,27 @@ Public Class ReportsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The company tax list prints each tax's stored rate on its Rate line (its basis has a line of
+  ''' its own): a new rate for the first tax listed changes the first page.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanyTaxListPrintsTheTaxsRate()
+    NewCompany("Birch Lane Bakery")
+    Dim li_Id As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT TOP 1 Id FROM aCoTax ORDER BY ListPosition"))
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TS_CoTaxList, "**", 0, Nothing)
+    RenbeTix.clsRpTS_CoTaxList.Generate()
+    ActivitiesMenuTests.Scalar("UPDATE aCoTax SET Rate = ? WHERE Id = ?", 0.25, li_Id)
+    Dim lo_Before As Bitmap = DrawPages(RenbeTix.modMain.go_RpController)(0)
+    ActivitiesMenuTests.Scalar("UPDATE aCoTax SET Rate = ? WHERE Id = ?", 0.75, li_Id)
+    Dim lo_After As Bitmap = DrawPages(RenbeTix.modMain.go_RpController)(0)
+    Dim li_Changed As Integer = 0
+    For li_Y As Integer = 0 To lo_Before.Height - 1 Step 2
+      For li_X As Integer = 0 To lo_Before.Width - 1 Step 2
+        If lo_Before.GetPixel(li_X, li_Y) <> lo_After.GetPixel(li_X, li_Y) Then li_Changed += 1
+      Next
+    Next
+    Assert.True(li_Changed > 0)
+  End Sub
+
 End Class
