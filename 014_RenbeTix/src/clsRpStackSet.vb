@@ -230,6 +230,7 @@ Friend Class clsRpStackSet
     ms_Name = ""
     mb_SortAlpha = False
     me_Period = Support.cEnumB.RpDefaultDates.CurrentObject
+    mo_ItemAL = New ArrayList()
   End Sub
   Friend Sub New(ByVal ai_Id As Integer)
     Dim lo_Cmd As OleDb.OleDbCommand
@@ -240,7 +241,7 @@ Friend Class clsRpStackSet
     Dim lo_Item As clsRpStackSetItem
     Dim lo_DataTable As DataTable
 
-    ' The parameterless constructor leaves ItemAL as Nothing. This path creates an empty list.
+    ' Like the parameterless constructor, this path starts with an empty ItemAL.
     If ai_Id = 0 Then
       mi_Id = 0
       mi_ListPosition = 0

@@ -2296,4 +2296,20 @@ Public Class ReportsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A report stack set made with the parameterless constructor, named and saved: the save ends
+  ''' and the set opens again by its new Id, with no items. Without the fix in clsRpStackSet.vb, its
+  ''' ItemAL is Nothing and Save throws NullReferenceException after the set row is written.
+  ''' </summary>
+  <Fact>
+  Public Sub AReportStackSetMadeWithoutAnIdSavesWithNoItems()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Set As New RenbeTix.clsRpStackSet
+    lo_Set.Name = "Year End"
+    lo_Set.Save()
+    Dim lo_Saved As New RenbeTix.clsRpStackSet(lo_Set.Id)
+    Assert.Equal("Year End", lo_Saved.Name)
+    Assert.Empty(lo_Saved.ItemAL)
+  End Sub
+
 End Class
