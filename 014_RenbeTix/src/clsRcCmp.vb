@@ -80,10 +80,10 @@ Friend Class clsRcCmp
         loo_Command.CommandText = "SELECT * FROM aCoCmp WHERE Id = " & mi_IdCoCmp
         loo_Reader = loo_Command.ExecuteReader()
         loo_Reader.Read()
-        ' Display fields come from the company component this record points to. Anchor is not read
-        ' here and keeps its default.
+        ' Display fields and the anchor come from the company component this record points to.
         ms_Title = loo_Reader.Item("Title")
         ms_Abbreviation = loo_Reader.Item("Abbreviation")
+        me_Anchor = loo_Reader.Item("Anchor")
         mi_ListPosition = loo_Reader.Item("ListPosition")
         loo_Reader.Close()
 

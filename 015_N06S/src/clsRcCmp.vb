@@ -47,8 +47,7 @@ Public Class clsRcCmp
 	End Sub
 
 	''' <summary>
-	''' Loads a saved entry. A missing Id makes the first field read throw. Anchor is not read here
-	''' and keeps its default value.
+	''' Loads a saved entry. A missing Id makes the first field read throw.
 	''' </summary>
 	Public Sub New(ByVal ai_Id As Integer)
 		Dim lco_Cmd As New OleDbCommand
@@ -74,6 +73,7 @@ Public Class clsRcCmp
 		lco_RS.Read()
 		ms_Title = lco_RS("Title")
 		ms_Abbreviation = lco_RS("Abbreviation")
+		me_Anchor = lco_RS("Anchor")
 		mi_ListPosition = lco_RS("ListPosition")
 		lco_RS.Close()
 	End Sub
