@@ -338,9 +338,10 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
-            ' IdRecAI turns IdEm straight into a row position without checking it. Every IdEm
-            ' returned must belong to a row built above. An IdEm past the array's upper bound
-            ' throws.
+            ' IdRecAI turns IdEm into a row position. Pay of an employee with no row built above (one
+            ' left out of the list, as a terminated employee with MiscIntA 2) is skipped: past the
+            ' array's upper bound, or in a slot that points at another employee's row.
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -569,6 +570,7 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -727,6 +729,7 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -850,6 +853,7 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdEm"))
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -1133,7 +1137,8 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))
-            ' Every IdRc returned must belong to a row built above, as in Generate.
+            ' Pay of a recipient with no row built above is skipped, as in Generate.
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -1285,6 +1290,7 @@ Public Class clsRpCM_Combined
 
             ' Add to employee rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1
@@ -1438,6 +1444,7 @@ Public Class clsRpCM_Combined
 
             ' Add to company rows if IdRec is in IdRecAI
             RecNo = CInt(DR("IdRc"))
+            If RecNo > IdRecAI.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType).IdRec <> RecNo Then Continue Do
             RowData = CType(mo_RowDataAL.Item(IdRecAI(RecNo)), RowDataType)
             ' Loop through all rows
             For LineNo = 0 To RowData.CMItemAL.Count - 1

@@ -227,8 +227,10 @@ Public Class clsRpSM_Summary
     Dim lo_SmTTItem As clsRpSM_Summary.SmItemType
     While loReader.Read
       lr_IdRec = CInt(loReader("IdEm"))
-      ' Every IdEm read here is expected to have a row in mo_RowDataAL. In modes 0 and 1 that
-      ' follows from the first query using the same payroll status and date filter.
+      ' In modes 0 and 1 every IdEm read here has a row in mo_RowDataAL, as the first query uses
+      ' the same payroll status and date filter. Pay of an employee left out of the list (one
+      ' terminated, in mode 2) is skipped, rather than added to the row its empty slot points at.
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -324,6 +326,7 @@ Public Class clsRpSM_Summary
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdEm"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -394,6 +397,7 @@ Public Class clsRpSM_Summary
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdEm"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -446,6 +450,7 @@ Public Class clsRpSM_Summary
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdEm"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -1089,6 +1094,7 @@ ExitSub:
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdRc"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -1167,6 +1173,7 @@ ExitSub:
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdRc"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)
@@ -1234,6 +1241,7 @@ ExitSub:
     loReader = loCommand.ExecuteReader
     While loReader.Read
       lr_IdRec = CInt(loReader("IdRc"))
+      If lr_IdRec > lia_RowIndex.GetUpperBound(0) OrElse CType(mo_RowDataAL.Item(lia_RowIndex(lr_IdRec)), RowDataType).IdRec <> lr_IdRec Then Continue While
       lo_Row = mo_RowDataAL.Item(lia_RowIndex(lr_IdRec))
       For C = 0 To lo_Row.SmItemAL.Count - 1
         lo_SmItem = lo_Row.SmItemAL.Item(C)

@@ -2312,4 +2312,32 @@ Public Class ReportsTests
     Assert.Empty(lo_Saved.ItemAL)
   End Sub
 
+  ''' <summary>
+  ''' A Combined report of All Active and Inactive Employees (MiscIntA 2) when the employee paid in
+  ''' January is terminated (archived) and another, never paid, is active: the active one's row and
+  ''' the totals hold no earnings. Without the fix in clsRpCM_Combined.vb, the terminated employee's
+  ''' pay has no row of its own and is added to the first row, the unpaid employee's (1,400.00).
+  ''' </summary>
+  <Fact>
+  Public Sub CombinedReportOfActiveAndInactiveEmployeesLeavesOutATerminatedEmployeesPay()
+    CompanyWithTwoPayrolls()
+    Dim lo_Em As New N06S.clsEm("102", 0, "OH")
+    lo_Em.Name.Last = "Brandt"
+    lo_Em.Name.First = "Lena"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    ActivitiesMenuTests.Scalar("UPDATE aEm SET Status = ? WHERE Id <> ?", CInt(cEnum.Status.Archived), lo_Em.Id)
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, 1})
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.CM_User0, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.MiscIntA = 2
+    lo_Rp.DateStart = PayDate2
+    lo_Rp.DateEnd = PayDate2
+    lo_Rp.Generate()
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Assert.Equal({lo_Em.Id, 0}, lo_Rows.Cast(Of Object)().Select(Function(r) CInt(r.GetType.GetField("IdRec").GetValue(r))).ToArray())
+    Dim la_Year As Decimal() = lo_Rows.Cast(Of Object)().Select(Function(r) CType(r.GetType.GetField("CMItemAL").GetValue(r), ArrayList)(0)).Select(Function(c) CDec(c.GetType.GetField("YAmount").GetValue(c))).ToArray()
+    Assert.Equal({0D, 0D}, la_Year)
+  End Sub
+
 End Class
