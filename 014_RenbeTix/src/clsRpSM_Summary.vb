@@ -40,7 +40,7 @@ Public Class clsRpSM_Summary
     'Gather the ids of employees with payrolls in the selected period, and other ids of the report items
     Dim lsSQL As String = "SELECT DISTINCT aEm.Id, aEm.Status, Prefix, FirstName, MiddleName, LastName, Suffix, SSAN, EmNumber, DateOfBirth, HomePhone, EmergencyPhone, SpouseName, ContactName, MobilePhone, Sex, Race, Badge, DateHired, DateRehired, DateRaise, DateEval, DateTerminated, aEm.Frequency, RetireAccount, RetireDateEligible, RetireDateEnrollment, ListPosition "
     ' MiscIntA picks the row set. 0 and 1 list only people with active payrolls in the period, and
-    ' 2 lists every active or future record. 1 also drops rows with no nonzero amount at the end.
+    ' 2 lists every active or inactive record. 1 also drops rows with no nonzero amount at the end.
     ' Only these three values are handled, and the SELECT above has no FROM until one of these
     ' cases adds it.
     Select Case go_RpController.MiscIntA
@@ -53,7 +53,7 @@ Public Class clsRpSM_Summary
         lsSQL &= "ORDER BY ListPosition"
       Case 2       'Include all employees in the database
         lsSQL &= "FROM aEm "
-        lsSQL &= "WHERE aEm.Status = " & CStr(cEnum.RecordStatus.Active) & " OR aEm.Status = " & CStr(cEnum.RecordStatus.Future) & " "
+        lsSQL &= "WHERE aEm.Status = " & CStr(cEnum.RecordStatus.Active) & " OR aEm.Status = " & CStr(cEnum.Status.Inactive) & " "
         lsSQL &= "ORDER BY ListPosition"
     End Select
     'Fetch references to employee items
@@ -959,7 +959,7 @@ ExitSub:
       Case 2       'Include all recipients in the database
         loCommand.CommandText &= "FROM aRc " &
           "WHERE aRc.Status = " & CStr(cEnum.RecordStatus.Active) &
-          " OR aRc.Status = " & CStr(cEnum.RecordStatus.Future) &
+          " OR aRc.Status = " & CStr(cEnum.Status.Inactive) &
           " ORDER BY ListPosition"
     End Select
     'Fetch references to recipient items

@@ -2340,4 +2340,24 @@ Public Class ReportsTests
     Assert.Equal({0D, 0D}, la_Year)
   End Sub
 
+  ''' <summary>
+  ''' A Summary report of All Active and Inactive Employees (MiscIntA 2) when the one employee, paid
+  ''' twice in January, is inactive: the employee is listed with the 1,400.00 earned, as are the totals.
+  ''' Without the fix in clsRpSM_Summary.vb, the list takes Active and Future (8) records, not Inactive
+  ''' (2): the employee has no row, and the pay lookup throws IndexOutOfRangeException.
+  ''' </summary>
+  <Fact>
+  Public Sub SummaryReportOfActiveAndInactiveEmployeesListsAnInactiveEmployee()
+    CompanyWithTwoPayrolls()
+    ActivitiesMenuTests.Scalar("UPDATE aEm SET Status = ?", CInt(cEnum.Status.Inactive))
+    Layout(cEnumR.RpIdentifier.SemiMonthlyUser0, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome})
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.SemiMonthlyUser0, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.MiscIntA = 2
+    lo_Rp.DateStart = #1/1/2026#
+    lo_Rp.DateEnd = #1/31/2026#
+    lo_Rp.Generate()
+    Assert.Equal({1400D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
 End Class
