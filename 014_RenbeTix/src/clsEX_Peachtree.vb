@@ -647,6 +647,31 @@ Public Class clsEX_Peachtree
                      End With
                   Next
 
+                  'Non-monetary compensation (debited):
+                  For ll_Inc = 1 To lo_Pa.CmpData.GetUpperBound(0)
+                     With lo_Pa.CmpData(ll_Inc)
+                        If .HasCmpData And .Amount <> 0 Then
+                           If .IsNonMonetary Then
+                              'Print header info once per date:
+                              lsw_Text.Write(ls_Format & ",") 'Transaction Date
+                              lsw_Text.Write(("Form 1099 " & ls_Format) & ",") 'Reference/Description
+                              lsw_Text.Write(",") 'Ignore Control Amount, but must be delimited nonetheless
+                              lsw_Text.Write(ll_Fld & ",") 'Number of posting lines
+                              'Posting info:
+                              ls_AccountNumber = ao_Ex.GetAccount(ao_Ex.Identifier, cEnumB.ExCategory.Pa, cEnum.ExFamily.NonMonetary, ll_Inc)
+                              If IsNothing(ls_AccountNumber) OrElse ls_AccountNumber.Length = 0 Then
+                                 ao_Ex.AddToMissingAccounts(cEnumB.ExCategory.Pa, cEnum.ExFamily.NonMonetary, ll_Inc)
+                              End If
+                              lsw_Text.Write(ls_AccountNumber & ",") 'Account Number
+                              lsw_Text.Write(clsCoCmp.GetTitle(ll_Inc) & ",") 'Description
+                              lsw_Text.Write(Format(-.Amount, "0.00") & ",") 'Amount
+                              'Two empty columns:
+                              lsw_Text.WriteLine(",,,") 'New line
+                           End If
+                        End If
+                     End With
+                  Next
+
                   'Update the log info:
                   mu_Log.PaCount += 1
                Next

@@ -1838,4 +1838,58 @@ Public Class ExportImportTests
     Assert.Equal({"116:0", "117:0"}, {lo_Ex.GetSetting("Header ItemPa0", ""), lo_Ex.GetSetting("Header ItemPa1", "")})
   End Sub
 
+  ''' <summary>
+  ''' Peachtree with Form 1099 data: a recipient's 500.00 compensation and 100.00 non-monetary prize,
+  ''' 10% federal tax, post as one journal entry whose every row declares the rows it has, the prize's
+  ''' -100.00 on its Setup Accounts row among them, balanced.
+  ''' </summary>
+  <Fact>
+  Public Sub PeachtreeExportsAForm1099NonMonetaryPrizeInItsEntry()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Aspen Survey Co")), "peachtree.csv")
+    Dim lo_Prize As New N06S.clsCoCmp(cEnum.Form1099Type.MISC)
+    lo_Prize.Title = "Prize"
+    lo_Prize.Abbreviation = "Prize"
+    lo_Prize.ReportCode = cEnum.ReportCode.NonMonetary
+    lo_Prize.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_Prize.Id))
+    Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC)
+    lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+    lo_Tax.Rate = 10D
+    lo_Rc.TaxAL.Add(lo_Tax)
+    lo_Rc.Save()
+    Dim lo_Pa As New N06S.clsPa(#7/14/2006#, #7/1/2006#, #7/14/2006#, lo_Rc.Id)
+    For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+      lo_Cmp.Amount = If(lo_Cmp.Title = "Prize", 100D, If(lo_Cmp.Title = "Nonemployee Compensation", 500D, 0D))
+    Next
+    lo_Pa.Calculate(True)
+    lo_Pa.Save()
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.PeachTree)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Pa, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PaAL
+      lo_Account.Account = If(lo_Account.Family = cEnum.ExFamily.Liability, "Prize Clearing", "GL " & lo_Account.Title)
+    Next
+    lo_Ex.Save()
+    lo_Ex.SaveSetting("Include Payroll", "0")
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Peachtree Accounting")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #7/1/2006#
+      lo_Form.dtpEnd.Value = #7/31/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c)).Where(Function(a) a(1) = "Form 1099 07/14/06").ToList()
+    Assert.Contains(la_Rows, Function(a) a(4) = "Prize Clearing" AndAlso a(5) = "Prize" AndAlso a(6) = "-100.00")
+    Assert.All(la_Rows, Sub(a) Assert.Equal(CStr(la_Rows.Count), a(3)))
+    Assert.Equal(0, la_Rows.Sum(Function(a) Val(a(6))), 2)
+  End Sub
+
 End Class
