@@ -361,8 +361,8 @@ Public Class clsEx_CompUFloor_Orders
                                     ls_Value = clsCoJob.GetAbbreviation( _
                                      lc_PaJb.IdJ3, RenbeTix.Support.cEnum.JobType.J3).PadLeft(3, " "c)
                                     lsb_Buffer.Insert(24, ls_Value)
-                                    lsb_Buffer.Insert(27, Format(ld_MaxRate, "0.00").PadLeft(6, " "c))
-                                    lsb_Buffer.Insert(33, Format(lc_PaJbCmp.Rate, "0.00").PadLeft(12, " "c))
+                                    lsb_Buffer.Insert(27, Format(ld_SelectedHours, "0.00").PadLeft(6, " "c))
+                                    lsb_Buffer.Insert(33, Format(ld_MaxRate, "0.00").PadLeft(12, " "c))
                                     lsb_Buffer.Insert(45, Format(ld_SelectedAmount, "0.00").PadLeft(12, " "c))
 
                                     ' Compute the portion of the Employee NetPay attributable

@@ -1892,4 +1892,51 @@ Public Class ExportImportTests
     Assert.Equal(0, la_Rows.Sum(Function(a) Val(a(6))), 2)
   End Sub
 
+  ''' <summary>
+  ''' Comp-U-Floor Orders with Form 1099 data: a payee check paid by job, 12.50 hours at 40.00 for
+  ''' 500.00, writes its hours in the hours field and its rate in the rate field.
+  ''' </summary>
+  <Fact>
+  Public Sub CompUFloorOrdersExportsAPayeesJobHoursAndRate()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Elm Row Floors")), "orders.txt")
+    Dim lo_Job As New N06S.clsCoJob(cEnum.JobType.JobCode)
+    lo_Job.Title = "Cutting"
+    lo_Job.Abbreviation = "CUT"
+    lo_Job.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.Save()
+    Dim lo_Pa As New N06S.clsPa(#6/30/2006#, #6/17/2006#, #6/30/2006#, lo_Rc.Id)
+    lo_Pa.PayByJob = True
+    Dim lo_Jb As New N06S.clsPaJb(0, lo_Rc.Id)
+    lo_Jb.IdJ1 = lo_Job.Id
+    Dim lo_Cmp As N06S.clsPaJbCmp = CType(lo_Jb.JbCmpAL(0), N06S.clsPaJbCmp)
+    lo_Cmp.Hours = 12.5D
+    lo_Cmp.Rate = 40D
+    lo_Cmp.Amount = 500D
+    lo_Pa.JbAL.Add(lo_Jb)
+    lo_Pa.Save()
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.CompUFloor_Orders)
+    lo_Ex.SaveSetting("Include Payroll", "0")
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.CompUFloor_Orders)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.rdoItemsAll.Checked = True
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim ls_Line As String = File.ReadAllLines(ls_File).Single()
+    Assert.Equal({" 12.50", "40.00".PadLeft(12), "500.00".PadLeft(12)}, {ls_Line.Substring(27, 6), ls_Line.Substring(33, 12), ls_Line.Substring(45, 12)})
+  End Sub
+
 End Class
