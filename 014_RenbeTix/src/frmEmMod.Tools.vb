@@ -602,11 +602,11 @@ Partial Public Class frmEmMod
                             ' blocks the bulk delete below; this employee's tax is still
                             ' deleted.
                             If l_frm.rdoAll.Checked Then MessageBox.Show("Income taxes must be deleted from other employees individually", "Delete From All Employees", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : lb_CanDeleteThisTax = False
-                        Case cEnum.DedAnchor.FICA_EE, cEnum.DedAnchor.FUTA_ER, cEnum.DedAnchor.Medicare_EE, cEnum.DedAnchor.SUI_ER
+                        Case cEnum.DedAnchor.Fica_Employee, cEnum.DedAnchor.Futa, cEnum.DedAnchor.Medicare_Employee, cEnum.DedAnchor.StateUI
                             'Must Warn User
                             If MessageBox.Show("Deleting " & l_clsEmDed.Title & " will almost certainly cause problems that will be difficult or impossible to correct.  Are you absulutely " & _
                                                 " certain you want to continue?", "Deleting Critical Tax", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.Yes Then _
-                                l_clsEmDed.Status = cEnum.Status.Delete
+                                l_clsEmDed.Status = cEnum.Status.Delete Else lb_CanDeleteThisTax = False
                         Case Else
                             l_clsEmDed.Status = cEnum.Status.Delete
                     End Select

@@ -1818,4 +1818,36 @@ Public Class SetupMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Employee window, Taxes, Delete on Social Security - Employee with "all employees", answered No at
+  ''' the critical-tax warning: both employees keep it.
+  ''' </summary>
+  <Fact>
+  Public Sub ACriticalTaxKeptAtItsWarningIsNotDeletedFromTheOtherEmployees()
+    StartWithCompany("Tamarack Mill")
+    TaxReportsTests.PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {})
+    TaxReportsTests.PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {})
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.No}
+      RenbeTix.modMain.fMain.mnuSetupEmSelection.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmEmSel.DefInstance.lst.SelectedIndex = 0
+      RenbeTix.frmEmSel.DefInstance.btnModify.PerformClick()
+      Application.DoEvents()
+      Dim lo_Mod As RenbeTix.frmEmMod = Application.OpenForms.OfType(Of RenbeTix.frmEmMod)().Single()
+      lo_Mod.tbs.SelectedTab = lo_Mod.tabTaxes
+      Application.DoEvents()
+      lo_Mod.lsvTax.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.Trim() = "Social Security - Employee").Selected = True
+      CheckTests.WhenShown(Of RenbeTix.frmEmFacDel)(Sub(f)
+                                                      f.rdoAll.Checked = True
+                                                      f.btnOK.PerformClick()
+                                                    End Sub, lo_Failures)
+      lo_Mod.btnTaxDelete.PerformClick()
+      Application.DoEvents()
+      Assert.Contains(lo_Watch.Messages, Function(m) m.StartsWith("Deleting Critical Tax"))
+    End Using
+    Assert.Empty(lo_Failures)
+    Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Social Security - Employee'")))
+  End Sub
+
 End Class
