@@ -107,12 +107,12 @@ Public Class clsRpTX_Form940_WageList
       ' whatever is left of the total. Example: total 10000, flagged income 10000, flagged
       ' deductions 500, taxable 7000 gives excess 2500 and exempt 500.
       lEm = lEm - lTx
-      lEx = lTot - lTx - lEm
-      ' The clamp comes after Exempt is computed, so a negative excess is absorbed into Exempt.
-      ' Total = Exempt + Excess + Taxable still holds per row.
+      ' A negative excess is clamped before Exempt is computed, so Total = Exempt + Excess +
+      ' Taxable holds per row.
       If lEm < 0 Then
         lEm = 0
       End If
+      lEx = lTot - lTx - lEm
       With lData
         .Total = lTot
         .Exempt = lEx

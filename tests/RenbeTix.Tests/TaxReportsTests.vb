@@ -2291,4 +2291,32 @@ Public Class TaxReportsTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' FUTA Wage List, for the year: a pay whose cafeteria plan payment (before FUTA) is more than its
+  ''' FUTA wages leaves the employee's exempt, excess and taxable adding up to the total paid.
+  ''' </summary>
+  <Fact>
+  Public Sub FUTAWageListAddsUpWhenThePreTaxPlanPaymentIsMoreThanThePaysWages()
+    StartWithCompany("Copperbeech Dairy")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#}, "Cafe")
+    ' A second pay of 5 hours (100.00) with 150.00 to the cafeteria plan.
+    Dim lo_Py As New N06S.clsPy(#2/10/2006#, #2/4/2006#, #2/10/2006#, lo_Pys(0).IdEm)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then
+        lo_Inc.Hours = 5
+        lo_Inc.Rate = 20D
+      End If
+    Next
+    For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+      If lo_Ded.Abbreviation = "Cafe" Then lo_Ded.Rate = 150D : lo_Ded.Amount = 150D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_WageList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_WageList), "mo_RpDataAL")
+    Assert.Equal({900D, 100D, 0D, 800D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
+  End Sub
+
 End Class
