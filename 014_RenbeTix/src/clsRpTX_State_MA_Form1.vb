@@ -275,8 +275,8 @@ Public Class clsRpTX_State_MA_Form1
                         ' -3 gives y = 72.
                         .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
 
-                    ' Pre mode sets only FormOffset; the saved data offsets are not applied in
-                    ' this branch.
+                    ' Pre mode draws only the data, so DataOffset takes the saved data offsets as
+                    ' in the Data branch.
                     Case Support.cEnumB.RpFormOption.Pre
                         ' Produce a preprinted form, with data and no form boxes.
                         .PrintOption = TaxForms.FormSupport.PrintOption.Pre
@@ -286,6 +286,7 @@ Public Class clsRpTX_State_MA_Form1
                         ' Since this is a replacement for a pre-printed form, there is no need to
                         ' a different allowance for "printer's non-printing margin".
                         .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sOffsetH, CInt(go_RpController.PageTop) - 25 + sOffsetV)
+                        .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
                     ' Only the data is drawn, so only DataOffset is set.
                     Case Support.cEnumB.RpFormOption.Data
                         ' Produce Data, with no form.

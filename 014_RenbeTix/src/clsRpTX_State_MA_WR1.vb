@@ -154,8 +154,8 @@ Public Class clsRpTX_State_MA_WR1
                         .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sOffsetH, CInt(go_RpController.PageTop) - 25 + sOffsetV)
                         .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
 
-                    ' Pre mode sets only FormOffset from the saved form offsets; the data offsets
-                    ' are not used in this branch.
+                    ' Pre mode draws only the data, so DataOffset takes the saved data offsets as
+                    ' in the Data branch.
                     Case Support.cEnumB.RpFormOption.Pre
                         ' Produce a preprinted form, with data and no form boxes.
                         .PrintOption = TaxForms.FormSupport.PrintOption.Pre
@@ -165,6 +165,7 @@ Public Class clsRpTX_State_MA_WR1
                         ' Since this is a replacement for a pre-printed form, there is no need to
                         ' a different allowance for "printer's non-printing margin".
                         .FormOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sOffsetH, CInt(go_RpController.PageTop) - 25 + sOffsetV)
+                        .DataOffset = New Point(CInt(go_RpController.PageLeft) - 25 + sDataH, CInt(go_RpController.PageTop) - 25 + sDataV)
                     ' Only the data is drawn, so only DataOffset is set.
                     Case Support.cEnumB.RpFormOption.Data
                         ' Produce Data, with no form.

@@ -2319,4 +2319,51 @@ Public Class TaxReportsTests
     Assert.Equal({900D, 100D, 0D, 800D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
   End Sub
 
+  ''' <summary>
+  ''' MA WR-1 printed onto the preprinted form (data only, no form boxes): each page's data lands where the
+  ''' data-only output puts it, moved by the saved data offsets.
+  ''' </summary>
+  <Fact>
+  Public Sub MassachusettsWR1OnThePreprintedFormPrintsItsDataWhereTheDataOnlyOutputDoes()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("MA", "Massachusetts")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "MA UI")
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_MA_WR1)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+
+    ' Printed (not the preview), without the page pause, with a data offset of 40 down.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    RenbeTix.modMain.go_Company.SaveSetting("Report:" & lo_Rp.Tag, "Data Up/Down Offset", "40")
+    GetType(RenbeTix.clsRpController).GetField("mb_IsDisplayed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lo_Rp, False)
+    lo_Rp.PagePause = False
+    Dim lo_Page As Func(Of cEnumB.RpFormOption, Byte()) =
+      Function(ae_Option)
+        lo_Rp.FormOption = ae_Option
+        lo_Rp.PageNumber = 0
+        Using lo_Bmp As New Drawing.Bitmap(850, 1100)
+          Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
+            lo_G.Clear(Drawing.Color.White)
+            Dim lo_Args As New System.Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), New System.Drawing.Printing.PageSettings())
+            GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Rp, {Nothing, lo_Args})
+          End Using
+          Assert.True(ReportsTests.Inked(lo_Bmp))
+          Using lo_Png As New MemoryStream
+            lo_Bmp.Save(lo_Png, Drawing.Imaging.ImageFormat.Png)
+            Return lo_Png.ToArray()
+          End Using
+        End Using
+      End Function
+    Assert.Equal(lo_Page(cEnumB.RpFormOption.Data), lo_Page(cEnumB.RpFormOption.Pre))
+  End Sub
+
 End Class
