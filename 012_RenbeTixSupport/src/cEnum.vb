@@ -3752,7 +3752,7 @@ Public Class cEnum
     Public Enum RecordStatus
         Active = 1
         Void = 7
-        Future = 8
+        Future = Status.Inactive
         Update = 9
     End Enum
 

@@ -53,7 +53,7 @@ Public Class clsRpSM_Summary
         lsSQL &= "ORDER BY ListPosition"
       Case 2       'Include all employees in the database
         lsSQL &= "FROM aEm "
-        lsSQL &= "WHERE aEm.Status = " & CStr(cEnum.RecordStatus.Active) & " OR aEm.Status = " & CStr(cEnum.Status.Inactive) & " "
+        lsSQL &= "WHERE aEm.Status = " & CStr(cEnum.RecordStatus.Active) & " OR aEm.Status = " & CStr(cEnum.RecordStatus.Future) & " "
         lsSQL &= "ORDER BY ListPosition"
     End Select
     'Fetch references to employee items
@@ -959,7 +959,7 @@ ExitSub:
       Case 2       'Include all recipients in the database
         loCommand.CommandText &= "FROM aRc " &
           "WHERE aRc.Status = " & CStr(cEnum.RecordStatus.Active) &
-          " OR aRc.Status = " & CStr(cEnum.Status.Inactive) &
+          " OR aRc.Status = " & CStr(cEnum.RecordStatus.Future) &
           " ORDER BY ListPosition"
     End Select
     'Fetch references to recipient items
