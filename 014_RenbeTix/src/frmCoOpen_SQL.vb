@@ -16,10 +16,9 @@ Public Class frmCoOpen_SQL
 	
 		  '   Make sure the name has the N06_ prefix on it
 		  ls_Temp = txtDataBase.Text
-		  ' Only names longer than four characters get the prefix, so "Acme1" becomes "N06_Acme1"
-		  ' while "Acme" or an empty box pass through unchanged. AndAlso keeps Substring from
-		  ' throwing on short input.
-		  If (ls_Temp.Length > 4) AndAlso (Not (ls_Temp.Substring(0, 4) = "N06_")) Then
+		  ' Any name not starting with it gets the prefix, as frmCoNew_SQL names the database it
+		  ' makes: "Acme" becomes "N06_Acme". OrElse keeps Substring from throwing on short input.
+		  If (ls_Temp.Length < 4) OrElse (Not (ls_Temp.Substring(0, 4) = "N06_")) Then
 			  ls_Temp = "N06_" & ls_Temp
 		  End If
 		  ms_DataBase = ls_Temp

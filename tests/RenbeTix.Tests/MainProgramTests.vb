@@ -637,4 +637,23 @@ Public Class MainProgramTests
     Assert.True(CBool(RenbeTix.modMain.go_Program.GetSetting("Program", "System Password", "False")))
   End Sub
 
+  ''' <summary>
+  ''' Open Company on SQL Server takes a database name of four characters or fewer as frmCoNew_SQL
+  ''' makes it: frmCoOpen_SQL gives "Elm" back as N06_Elm.
+  ''' </summary>
+  <Fact>
+  Public Sub OpenCompanyOnSqlServerPrefixesAShortDatabaseName()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmCoOpen_SQL)(
+      Sub(f)
+        f.txtDataBase.Text = "Elm"
+        f.btnOK.PerformClick()
+      End Sub, lo_Failures)
+    Using lo_Open As New RenbeTix.frmCoOpen_SQL
+      Assert.Equal(DialogResult.OK, lo_Open.ShowDialog())
+      Assert.Empty(lo_Failures)
+      Assert.Equal("N06_Elm", lo_Open.DataBaseName)
+    End Using
+  End Sub
+
 End Class
