@@ -218,8 +218,8 @@ Public Class clsEx_CMiSolutions
             'Get the next check numbers.
             For li_Count = 0 To lsa_NextCheckNumber.GetUpperBound(0)
                 ' Each account's counter comes from its own setting "Next Check Number: n",
-                ' defaulting to 0. Counters advanced below are kept only in this array during the
-                ' run; they are not written back to the settings here.
+                ' defaulting to 0. Counters advanced below are written back once every section is
+                ' done.
                 lsa_NextCheckNumber(li_Count) = CInt(ao_Ex.GetSetting("Next Check Number: " & li_Count, "0"))
             Next
 
@@ -1489,6 +1489,11 @@ Public Class clsEx_CMiSolutions
             End If
 
             fMain.ProgressEnd()
+
+            'Save the next check numbers.
+            For li_Count = 0 To lsa_NextCheckNumber.GetUpperBound(0)
+                ao_Ex.SaveSetting("Next Check Number: " & li_Count, CStr(lsa_NextCheckNumber(li_Count)))
+            Next
 
             'Setup the Log object for success or filed.
             If mu_Log.PyCount = 0 And _

@@ -942,6 +942,12 @@ Public Class clsEx_Custom
 
             fMain.ProgressEnd()
 
+            ' The advanced counters are saved back, so the next export with new numbers goes on
+            ' from them.
+            For li_Id As Integer = 0 To lin_NextCheck.GetUpperBound(0)
+                ao_Ex.SaveSetting("Next Check Number: " & CStr(li_Id), CStr(lin_NextCheck(li_Id)))
+            Next li_Id
+
             ' ---- determine end result
             If mu_Log.PyCount = 0 And mu_Log.PmtTaxCount = 0 And mu_Log.PmtDedCount = 0 And mu_Log.PaCount = 0 Then
                 mu_Log.Result = cEnumB.ExResult.Warning

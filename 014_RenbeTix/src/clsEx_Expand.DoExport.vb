@@ -3535,6 +3535,12 @@ Partial Public Class clsEx_Expand
 
             fMain.ProgressEnd()
 
+            ' The advanced counters are saved back, so the next export with new numbers goes on
+            ' from them.
+            For li_Counter = 0 To li_CheckStartArr.GetUpperBound(0)
+                mo_Ex.SaveSetting("Next Check Number: " & li_Counter, CStr(li_CheckStartArr(li_Counter)))
+            Next
+
             '============================================================================
             ' START OF FOOTER EXPORT CODE IS BELOW
             '============================================================================

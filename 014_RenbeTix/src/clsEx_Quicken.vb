@@ -20,9 +20,9 @@ Public Class clsEx_Quicken
 
     Dim li As Integer
     Dim liLine As Integer
-    ' The counter is used only by the sequential check number option. It lives for this call only
-    ' and runs on across all four sections in order, so payroll takes the first numbers and
-    ' contractor payments the last.
+    ' The counter is used only by the sequential check number option. It is saved back once the
+    ' file is written and runs on across all four sections in order, so payroll takes the first
+    ' numbers and contractor payments the last.
     Dim liNextCheckNumber As Integer = CInt(ao_Ex.GetSetting("Next Check Number", "0"))
     Dim ls_ChkNumOption As String = ao_Ex.GetSetting("Check Number Option", "Existing")
     Dim lo_cDB As New OleDb.OleDbCommand
@@ -571,6 +571,9 @@ Public Class clsEx_Quicken
       ' The file is closed before the result is set, so a close failure is reported as a file
       ' error.
       lo_File.Close()
+
+      ' The counter is saved back, so the next export with sequential numbers goes on from it.
+      ao_Ex.SaveSetting("Next Check Number", CStr(liNextCheckNumber))
 
       ' Nothing means no section exported a record, counting only records that were not skipped.
       If mu_Log.PyCount = 0 And mu_Log.PmtTaxCount = 0 And mu_Log.PmtDedCount = 0 And mu_Log.PaCount = 0 Then

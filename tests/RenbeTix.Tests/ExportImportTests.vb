@@ -1838,4 +1838,35 @@ Public Class ExportImportTests
     Assert.Equal({"116:0", "117:0"}, {lo_Ex.GetSetting("Header ItemPa0", ""), lo_Ex.GetSetting("Header ItemPa1", "")})
   End Sub
 
+  ''' <summary>
+  ''' Custom, C-Store Books and Universal Export with new check numbers number the two June pays from
+  ''' the bank account's next check number and keep the number they reached for the next export
+  ''' (Quicken its one next check number), so the next export does not give the same numbers again.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsWithNewCheckNumbersKeepTheNextCheckNumberForTheNextExport()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Quince Hill Mill")
+    Dim li_IdCkAct As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT IdCkAct FROM aPy WHERE PayDate = ?", #6/30/2006#))
+    Dim lo_Kept As New List(Of String)
+    For Each le_Format As cEnumB.ExIdentifier In {cEnumB.ExIdentifier.Custom, cEnumB.ExIdentifier.CMiSolutions, cEnumB.ExIdentifier.Expand, cEnumB.ExIdentifier.Quicken}
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As New RenbeTix.frmExFile(le_Format)
+        lo_Form.Show()
+        Application.DoEvents()
+        lo_Form.txtFile.Text = Path.Combine(Path.GetDirectoryName(ls_Company), le_Format.ToString() & ".txt")
+        lo_Form.rdoItemsAll.Checked = True
+        If le_Format = cEnumB.ExIdentifier.Quicken Then lo_Form.rdoCkNewSingle.Checked = True Else lo_Form.rdoCkNewMulti.Checked = True
+        lo_Form.dtpStart.Value = #6/1/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      SetupMenuTests.CloseWindows()
+      Dim ls_Key As String = If(le_Format = cEnumB.ExIdentifier.Quicken, "Next Check Number", "Next Check Number: " & li_IdCkAct)
+      lo_Kept.Add(New N06S.clsEx(le_Format).GetSetting(ls_Key, "0"))
+    Next
+    ' Custom, C-Store Books, Universal Export, Quicken
+    Assert.Equal({"2", "2", "2", "2"}, lo_Kept)
+  End Sub
+
 End Class
