@@ -52,6 +52,25 @@ Public Module cRm
         Return CurrentUserValid AndAlso CurrentUser IsNot Nothing
     End Function
 
+    ''' <summary>
+    ''' A new remote user's temporary password, its own for each account: ten letters and digits drawn at random,
+    ''' mailed with the enrollment instructions (frmRmUserMod) and changed at the first sign-in.
+    ''' </summary>
+    Public Function TemporaryPassword() As String
+        ' 32 characters (no 0, O, 1 or I), so each random byte picks one of them evenly.
+        Const ls_Chars As String = "ABCDEFGHJKLMNPQRSTUVWXYZ23456789"
+        Dim la_Bytes(9) As Byte
+        Dim ls_Password As String = ""
+
+        Using lo_Random As New System.Security.Cryptography.RNGCryptoServiceProvider
+            lo_Random.GetBytes(la_Bytes)
+        End Using
+        For Each lb_Byte As Byte In la_Bytes
+            ls_Password &= ls_Chars.Chars(lb_Byte Mod ls_Chars.Length)
+        Next
+        Return ls_Password
+    End Function
+
     ''' <summary>The name of an availability as the set lists show it ("Locked By Processor").</summary>
     Public Function AvailabilityAsString(ByVal ao_Availability As Object) As String
         Return SpaceWords(CType(CInt(ao_Availability), VELRIVIK.Availability).ToString())

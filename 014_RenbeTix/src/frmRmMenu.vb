@@ -173,7 +173,7 @@ Public Class frmRmMenu
             ' opens.
             .CoGUID = New Guid(gu_Core.Co.GetSetting("Identification", "Remote GUID", ""))
             .UserName = ""
-            .Password = "PASSWORD"
+            .Password = cRm.TemporaryPassword()
             .Prefix = ""
             .FirstName = ""
             .LastName = ""

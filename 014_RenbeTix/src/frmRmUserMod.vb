@@ -257,7 +257,8 @@ Public Class frmRmUserMod
             ls_Body &= "To use the service you will need to install a small client program on your computer. To install the software, open this web page http://client.renbetix.example and click the Install button." & ControlChars.CrLf & ControlChars.CrLf
             ls_Body &= "To run the program click the Start button, select Programs, then select RenbeTix, and finally select RenbeTix Payroll Remote Data Client. Use the following data to sign-in:" & ControlChars.CrLf & ControlChars.CrLf
             ls_Body &= "  User Name: " & txtUserName.Text & ControlChars.CrLf
-            ls_Body &= "  Password: PASSWORD" & ControlChars.CrLf & ControlChars.CrLf
+            ' A new user's own temporary password; a user enrolled already has the password the service resets to.
+            ls_Body &= "  Password: " & If(mo_User.Id = 0, mo_User.Password, "PASSWORD") & ControlChars.CrLf & ControlChars.CrLf
             ls_Body &= "You will be asked to change your password to something more secure the first time you sign-in." & ControlChars.CrLf & ControlChars.CrLf
             ls_Body &= "If you have any questions please contact " & ls_From & "."
             lo_Message.Body = ls_Body

@@ -115,7 +115,7 @@ Partial Public Class frmRmUserSel
         ' Unlike Fill, nothing here catches a bad GUID.
         lu.CoGUID = New Guid(gu_Core.Co.GetSetting("Identification", "Remote GUID", ""))
         lu.UserName = ""
-        lu.Password = "PASSWORD"
+        lu.Password = cRm.TemporaryPassword()
         lu.Prefix = ""
         lu.FirstName = ""
         lu.LastName = ""

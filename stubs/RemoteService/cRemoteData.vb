@@ -2,9 +2,10 @@
 ' work. Each public method is the operation of the same name (cSoapHost finds it by name) and keeps the users, payroll
 ' sets, employee sets and bills of the service in one SQLite file. Only the operations the program calls are here.
 '
-' Rules kept: a user signs in with user name (any case) and password, and a suspended user is refused; a new or reset
-' password is PASSWORD until the user changes it; user names are unique. Posting a payroll set bills the customer one
-' PayrollRecord line with the number of payroll records in the set (bills are listed by customer number and date).
+' Rules kept: a user signs in with user name (any case) and password, and a suspended user is refused; a new user has
+' the password the program brings and a reset one PASSWORD until the user changes it; user names are unique. Posting a
+' payroll set bills the customer one PayrollRecord line with the number of payroll records in the set (bills are listed
+' by customer number and date).
 
 Imports System.Data.Common
 
@@ -92,7 +93,7 @@ Public Class cRemoteData
     End Function
 
     ''' <summary>
-    ''' Adds a user with the password it brings (PASSWORD from the program), to be changed at the first sign-in. A
+    ''' Adds a user with the password it brings (a temporary one from the program), to be changed at the first sign-in. A
     ''' customer (UserType Customer) without a customer number gets the next free one.
     ''' </summary>
     Public Function User_Add(ByVal ao_User As cUser) As Result

@@ -256,4 +256,30 @@ Public Class RemoteMenuTests
     Assert.Equal("1", lo_Bills(1).SelectSingleNode("*[local-name()='ItemCount']").InnerText)
   End Sub
 
+  ''' <summary>
+  ''' A client added from the menu's Add Client link (frmRmUserMod's OK) is enrolled with a temporary password of
+  ''' its own, so the one fixed password PASSWORD does not sign in as that client.
+  ''' </summary>
+  <Fact>
+  Public Sub AClientAddedFromTheMenuGetsATemporaryPasswordOfItsOwn()
+    AddCustomer("moss6", "opal-7")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Menu As RenbeTix.frmRmMenu = OpenMenu("Elm Bank Nursery", lo_Watch)
+      SignIn(lo_Menu, "moss6", "opal-7")
+      Dim lo_Failures As New List(Of Exception)
+      CheckTests.WhenShown(Of RenbeTix.frmRmUserMod)(
+        Sub(f)
+          f.txtUserName.Text = "client6"
+          f.txtFirstName.Text = "Cal"
+          f.txtLastName.Text = "Reyes"
+          f.chkEmail.Checked = False
+          f.btnOK.PerformClick()
+        End Sub, lo_Failures)
+      ClickLink(lo_Menu.lnkAddClient)
+      Assert.Empty(lo_Failures)
+      Assert.Contains("Client Added: This client has been added to the system. ", lo_Watch.Messages)
+    End Using
+    Assert.Equal(Proxy.Result.BadSignIn, cRmBase.Service.User_SignIn("client6", "PASSWORD").Result)
+  End Sub
+
 End Class
