@@ -45,7 +45,7 @@ Public Class cProgram
         lo_Regkey.SetValue("SQL Server", Persisted.SQLServer)
         lo_Regkey.SetValue("SQL Password Option", Persisted.SQLPasswordOption)
         lo_Regkey.SetValue("SQL UserName", Persisted.SQLUserName)
-        lo_Regkey.SetValue("SQL Password", Persisted.SQLPassword)
+        lo_Regkey.SetValue("SQL Password", cGenB.ProtectString(Persisted.SQLPassword))
         lo_Regkey.Close()
 
     End Sub

@@ -123,8 +123,9 @@ Public Class clsPersisted
   End Property
 
   ''' <summary>
-  ''' Held here as plain text in memory.
+  ''' Held here as plain text in memory; the settings file holds it protected (SQLPasswordStored).
   ''' </summary>
+  <Xml.Serialization.XmlIgnore()> _
   Public Property SQLPassword() As String
     Get
       'Gets or sets last SQL password
@@ -132,6 +133,20 @@ Public Class clsPersisted
     End Get
     Set(ByVal value As String)
       ms_SQLPassword = value
+    End Set
+  End Property
+
+  ''' <summary>
+  ''' The SQL password as the settings file's SQLPassword element holds it: protected for this
+  ''' machine (cGenB.ProtectString). A file that holds it in plain text still reads.
+  ''' </summary>
+  <Xml.Serialization.XmlElement("SQLPassword")> _
+  Public Property SQLPasswordStored() As String
+    Get
+      Return Support.cGenB.ProtectString(ms_SQLPassword)
+    End Get
+    Set(ByVal value As String)
+      ms_SQLPassword = Support.cGenB.UnprotectString(value)
     End Set
   End Property
 

@@ -296,6 +296,31 @@ Public Shared Function EncryptString(ByVal as_String As String) As String
     Return s_Return
 End Function
 
+''' <summary>
+''' Protects a secret that is stored to be read back (the SQL Server password in N06.cfg and the
+''' registry) with the system's data protection for this machine, as Base64 text: any user of this
+''' machine reads it back through UnprotectString, another machine cannot. "" stays "".
+''' </summary>
+Public Shared Function ProtectString(ByVal as_String As String) As String
+    If String.IsNullOrEmpty(as_String) Then Return ""
+    Return Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect( _
+        System.Text.Encoding.UTF8.GetBytes(as_String), Nothing, System.Security.Cryptography.DataProtectionScope.LocalMachine))
+End Function
+
+''' <summary>
+''' The secret that ProtectString stored. A value stored before it was protected (in plain text)
+''' comes back as it is, so settings saved that way still read.
+''' </summary>
+Public Shared Function UnprotectString(ByVal as_String As String) As String
+    If String.IsNullOrEmpty(as_String) Then Return ""
+    Try
+        Return System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect( _
+            Convert.FromBase64String(as_String), Nothing, System.Security.Cryptography.DataProtectionScope.LocalMachine))
+    Catch ex As Exception
+        Return as_String
+    End Try
+End Function
+
 #End Region
 
 #Region "Directory check"

@@ -460,7 +460,7 @@ Partial Public Class frmWizard
 			' that into False. A value that cannot convert to Boolean throws InvalidCastException.
 			mo_Converter.NEW_SQLSetup.PasswordOption = CBool(lo_Key.GetValue("SQL Password Option"))
 			mo_Converter.NEW_SQLSetup.UserName = CStr(lo_Key.GetValue("SQL Username", ""))
-			mo_Converter.NEW_SQLSetup.Password = CStr(lo_Key.GetValue("SQL Password", ""))
+			mo_Converter.NEW_SQLSetup.Password = cGenB.UnprotectString(CStr(lo_Key.GetValue("SQL Password", "")))
 
 			txtOldCommonDatabase_JETFile.Text = mo_Converter.OLD_CommonDataBase
 			txtOldCommonDatabase_SQLServer.Text = mo_Converter.NEW_SQLSetup.ServerName

@@ -526,7 +526,7 @@ Public Class Company
             ' True.
             go_Program.Persisted.SQLPasswordOption = CType(lo_Key.GetValue("SQL Password Option", "True"), Boolean)
             go_Program.Persisted.SQLUserName = CType(lo_Key.GetValue("SQL UserName", ""), String)
-            go_Program.Persisted.SQLPassword = CType(lo_Key.GetValue("SQL Password", ""), String)
+            go_Program.Persisted.SQLPassword = cGenB.UnprotectString(CType(lo_Key.GetValue("SQL Password", ""), String))
             lo_Key.Close()
             If Not go_Program.SetCmnConnection() Then
             End If

@@ -130,4 +130,28 @@ Public Class CommonTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' A SQL Server password saved with the settings is written neither to N06.cfg nor to the
+  ''' registry key PrivaDex and N06S read as it was typed, and both give it back when read.
+  ''' </summary>
+  <Fact>
+  Public Sub SavedSettingsHoldTheSqlServerPasswordProtectedAndGiveItBack()
+    Dim lo_Program As New cProgram
+    lo_Program.Persisted.Provider = cEnumB.Provider.JET
+    lo_Program.Persisted.JETCommonFolder = NewCommonFolder()
+    lo_Program.Persisted.SQLPasswordOption = False
+    lo_Program.Persisted.SQLUserName = "payroll"
+    lo_Program.Persisted.SQLPassword = "Maple-Leaf-42"
+    lo_Program.SavePersistedData()
+    Dim ls_Cfg As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "N06.cfg"))
+    Dim ls_Key As String = CStr(Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\RenbeTix\\2006\\").GetValue("SQL Password", ""))
+
+    Assert.DoesNotContain("Maple-Leaf-42", ls_Cfg)
+    Assert.NotEqual("Maple-Leaf-42", ls_Key)
+    ' read back as GetPersistedData reads the file, and as PrivaDex and N06S read the key
+    Dim lo_Read As clsPersisted = CType(New Xml.Serialization.XmlSerializer(GetType(clsPersisted)).Deserialize(New StringReader(ls_Cfg)), clsPersisted)
+    Assert.Equal("Maple-Leaf-42", lo_Read.SQLPassword)
+    Assert.Equal("Maple-Leaf-42", cGenB.UnprotectString(ls_Key))
+  End Sub
+
 End Class
