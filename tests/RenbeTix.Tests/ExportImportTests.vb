@@ -1838,4 +1838,136 @@ Public Class ExportImportTests
     Assert.Equal({"116:0", "117:0"}, {lo_Ex.GetSetting("Header ItemPa0", ""), lo_Ex.GetSetting("Header ItemPa1", "")})
   End Sub
 
+  ''' <summary>
+  ''' Peachtree with Form 1099 data: a recipient's 500.00 compensation and 100.00 non-monetary prize,
+  ''' 10% federal tax, post as one journal entry whose every row declares the rows it has, the prize's
+  ''' -100.00 on its Setup Accounts row among them, balanced.
+  ''' </summary>
+  <Fact>
+  Public Sub PeachtreeExportsAForm1099NonMonetaryPrizeInItsEntry()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Aspen Survey Co")), "peachtree.csv")
+    Dim lo_Prize As New N06S.clsCoCmp(cEnum.Form1099Type.MISC)
+    lo_Prize.Title = "Prize"
+    lo_Prize.Abbreviation = "Prize"
+    lo_Prize.ReportCode = cEnum.ReportCode.NonMonetary
+    lo_Prize.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.CmpAL.Add(New N06S.clsRcCmp(0, lo_Prize.Id))
+    Dim lo_Tax As New N06S.clsRcTax(0, CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoTax WHERE Anchor = ?", CInt(cEnum.TaxAnchor.Fed))), cEnum.Form1099Type.MISC)
+    lo_Tax.Calculation = cEnum.TaxCalculation.Percent
+    lo_Tax.Rate = 10D
+    lo_Rc.TaxAL.Add(lo_Tax)
+    lo_Rc.Save()
+    Dim lo_Pa As New N06S.clsPa(#7/14/2006#, #7/1/2006#, #7/14/2006#, lo_Rc.Id)
+    For Each lo_Cmp As N06S.clsPaCmp In lo_Pa.CmpAL
+      lo_Cmp.Amount = If(lo_Cmp.Title = "Prize", 100D, If(lo_Cmp.Title = "Nonemployee Compensation", 500D, 0D))
+    Next
+    lo_Pa.Calculate(True)
+    lo_Pa.Save()
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.PeachTree)
+    lo_Ex.FillAccounts(cEnumB.ExCategory.Pa, cEnumB.ExModifier.Line)
+    For Each lo_Account As N06S.clsExAccount In lo_Ex.PaAL
+      lo_Account.Account = If(lo_Account.Family = cEnum.ExFamily.Liability, "Prize Clearing", "GL " & lo_Account.Title)
+    Next
+    lo_Ex.Save()
+    lo_Ex.SaveSetting("Include Payroll", "0")
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmExFile = OpenExport("Peachtree Accounting")
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.dtpStart.Value = #7/1/2006#
+      lo_Form.dtpEnd.Value = #7/31/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim la_Rows = File.ReadAllLines(ls_File).Select(Function(l) l.Split(","c)).Where(Function(a) a(1) = "Form 1099 07/14/06").ToList()
+    Assert.Contains(la_Rows, Function(a) a(4) = "Prize Clearing" AndAlso a(5) = "Prize" AndAlso a(6) = "-100.00")
+    Assert.All(la_Rows, Sub(a) Assert.Equal(CStr(la_Rows.Count), a(3)))
+    Assert.Equal(0, la_Rows.Sum(Function(a) Val(a(6))), 2)
+  End Sub
+
+  ''' <summary>
+  ''' Comp-U-Floor Orders with Form 1099 data: a payee check paid by job, 12.50 hours at 40.00 for
+  ''' 500.00, writes its hours in the hours field and its rate in the rate field.
+  ''' </summary>
+  <Fact>
+  Public Sub CompUFloorOrdersExportsAPayeesJobHoursAndRate()
+    Dim ls_File As String = Path.Combine(Path.GetDirectoryName(UtilitiesMenuTests.PaidCompany("Elm Row Floors")), "orders.txt")
+    Dim lo_Job As New N06S.clsCoJob(cEnum.JobType.JobCode)
+    lo_Job.Title = "Cutting"
+    lo_Job.Abbreviation = "CUT"
+    lo_Job.Save()
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.SSAN = "212-45-6789"
+    lo_Rc.Save()
+    Dim lo_Pa As New N06S.clsPa(#6/30/2006#, #6/17/2006#, #6/30/2006#, lo_Rc.Id)
+    lo_Pa.PayByJob = True
+    Dim lo_Jb As New N06S.clsPaJb(0, lo_Rc.Id)
+    lo_Jb.IdJ1 = lo_Job.Id
+    Dim lo_Cmp As N06S.clsPaJbCmp = CType(lo_Jb.JbCmpAL(0), N06S.clsPaJbCmp)
+    lo_Cmp.Hours = 12.5D
+    lo_Cmp.Rate = 40D
+    lo_Cmp.Amount = 500D
+    lo_Pa.JbAL.Add(lo_Jb)
+    lo_Pa.Save()
+
+    Dim lo_Ex As New N06S.clsEx(cEnumB.ExIdentifier.CompUFloor_Orders)
+    lo_Ex.SaveSetting("Include Payroll", "0")
+    lo_Ex.SaveSetting("Include Form 1099", "1")
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.CompUFloor_Orders)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = ls_File
+      lo_Form.rdoItemsAll.Checked = True
+      lo_Form.dtpStart.Value = #6/1/2006#
+      lo_Form.dtpEnd.Value = #6/30/2006#
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim ls_Line As String = File.ReadAllLines(ls_File).Single()
+    Assert.Equal({" 12.50", "40.00".PadLeft(12), "500.00".PadLeft(12)}, {ls_Line.Substring(27, 6), ls_Line.Substring(33, 12), ls_Line.Substring(45, 12)})
+  End Sub
+
+  ''' <summary>
+  ''' Custom, C-Store Books and Universal Export with new check numbers number the two June pays from
+  ''' the bank account's next check number and keep the number they reached for the next export
+  ''' (Quicken its one next check number), so the next export does not give the same numbers again.
+  ''' </summary>
+  <Fact>
+  Public Sub ExportsWithNewCheckNumbersKeepTheNextCheckNumberForTheNextExport()
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Quince Hill Mill")
+    Dim li_IdCkAct As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT IdCkAct FROM aPy WHERE PayDate = ?", #6/30/2006#))
+    Dim lo_Kept As New List(Of String)
+    For Each le_Format As cEnumB.ExIdentifier In {cEnumB.ExIdentifier.Custom, cEnumB.ExIdentifier.CMiSolutions, cEnumB.ExIdentifier.Expand, cEnumB.ExIdentifier.Quicken}
+      Using lo_Watch As New DialogWatch
+        Dim lo_Form As New RenbeTix.frmExFile(le_Format)
+        lo_Form.Show()
+        Application.DoEvents()
+        lo_Form.txtFile.Text = Path.Combine(Path.GetDirectoryName(ls_Company), le_Format.ToString() & ".txt")
+        lo_Form.rdoItemsAll.Checked = True
+        If le_Format = cEnumB.ExIdentifier.Quicken Then lo_Form.rdoCkNewSingle.Checked = True Else lo_Form.rdoCkNewMulti.Checked = True
+        lo_Form.dtpStart.Value = #6/1/2006#
+        lo_Form.dtpEnd.Value = #6/30/2006#
+        lo_Form.btnCreate.PerformClick()
+        Application.DoEvents()
+      End Using
+      SetupMenuTests.CloseWindows()
+      Dim ls_Key As String = If(le_Format = cEnumB.ExIdentifier.Quicken, "Next Check Number", "Next Check Number: " & li_IdCkAct)
+      lo_Kept.Add(New N06S.clsEx(le_Format).GetSetting(ls_Key, "0"))
+    Next
+    ' Custom, C-Store Books, Universal Export, Quicken
+    Assert.Equal({"2", "2", "2", "2"}, lo_Kept)
+  End Sub
+
 End Class

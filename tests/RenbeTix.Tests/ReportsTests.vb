@@ -2296,4 +2296,91 @@ Public Class ReportsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' The company tax list prints each tax's stored rate on its Rate line (its basis has a line of
+  ''' its own): a new rate for the first tax listed changes the first page.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanyTaxListPrintsTheTaxsRate()
+    NewCompany("Birch Lane Bakery")
+    Dim li_Id As Integer = CInt(ActivitiesMenuTests.Scalar("SELECT TOP 1 Id FROM aCoTax ORDER BY ListPosition"))
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TS_CoTaxList, "**", 0, Nothing)
+    RenbeTix.clsRpTS_CoTaxList.Generate()
+    ActivitiesMenuTests.Scalar("UPDATE aCoTax SET Rate = ? WHERE Id = ?", 0.25, li_Id)
+    Dim lo_Before As Bitmap = DrawPages(RenbeTix.modMain.go_RpController)(0)
+    ActivitiesMenuTests.Scalar("UPDATE aCoTax SET Rate = ? WHERE Id = ?", 0.75, li_Id)
+    Dim lo_After As Bitmap = DrawPages(RenbeTix.modMain.go_RpController)(0)
+    Dim li_Changed As Integer = 0
+    For li_Y As Integer = 0 To lo_Before.Height - 1 Step 2
+      For li_X As Integer = 0 To lo_Before.Width - 1 Step 2
+        If lo_Before.GetPixel(li_X, li_Y) <> lo_After.GetPixel(li_X, li_Y) Then li_Changed += 1
+      Next
+    Next
+    Assert.True(li_Changed > 0)
+  End Sub
+
+  ''' <summary>
+  ''' A report stack set made with the parameterless constructor, named and saved: the save ends
+  ''' and the set opens again by its new Id, with no items. Without the fix in clsRpStackSet.vb, its
+  ''' ItemAL is Nothing and Save throws NullReferenceException after the set row is written.
+  ''' </summary>
+  <Fact>
+  Public Sub AReportStackSetMadeWithoutAnIdSavesWithNoItems()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Set As New RenbeTix.clsRpStackSet
+    lo_Set.Name = "Year End"
+    lo_Set.Save()
+    Dim lo_Saved As New RenbeTix.clsRpStackSet(lo_Set.Id)
+    Assert.Equal("Year End", lo_Saved.Name)
+    Assert.Empty(lo_Saved.ItemAL)
+  End Sub
+
+  ''' <summary>
+  ''' A Combined report of All Active and Inactive Employees (MiscIntA 2) when the employee paid in
+  ''' January is terminated (archived) and another, never paid, is active: the active one's row and
+  ''' the totals hold no earnings. Without the fix in clsRpCM_Combined.vb, the terminated employee's
+  ''' pay has no row of its own and is added to the first row, the unpaid employee's (1,400.00).
+  ''' </summary>
+  <Fact>
+  Public Sub CombinedReportOfActiveAndInactiveEmployeesLeavesOutATerminatedEmployeesPay()
+    CompanyWithTwoPayrolls()
+    Dim lo_Em As New N06S.clsEm("102", 0, "OH")
+    lo_Em.Name.Last = "Brandt"
+    lo_Em.Name.First = "Lena"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    ActivitiesMenuTests.Scalar("UPDATE aEm SET Status = ? WHERE Id <> ?", CInt(cEnum.Status.Archived), lo_Em.Id)
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, 1})
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.CM_User0, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.MiscIntA = 2
+    lo_Rp.DateStart = PayDate2
+    lo_Rp.DateEnd = PayDate2
+    lo_Rp.Generate()
+    Dim lo_Rows As ArrayList = CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)
+    Assert.Equal({lo_Em.Id, 0}, lo_Rows.Cast(Of Object)().Select(Function(r) CInt(r.GetType.GetField("IdRec").GetValue(r))).ToArray())
+    Dim la_Year As Decimal() = lo_Rows.Cast(Of Object)().Select(Function(r) CType(r.GetType.GetField("CMItemAL").GetValue(r), ArrayList)(0)).Select(Function(c) CDec(c.GetType.GetField("YAmount").GetValue(c))).ToArray()
+    Assert.Equal({0D, 0D}, la_Year)
+  End Sub
+
+  ''' <summary>
+  ''' A Summary report of All Active and Inactive Employees (MiscIntA 2) when the one employee, paid
+  ''' twice in January, is inactive: the employee is listed with the 1,400.00 earned, as are the totals.
+  ''' Without the fix in clsRpSM_Summary.vb, the list takes Active and Future (8) records, not Inactive
+  ''' (2): the employee has no row, and the pay lookup throws IndexOutOfRangeException.
+  ''' </summary>
+  <Fact>
+  Public Sub SummaryReportOfActiveAndInactiveEmployeesListsAnInactiveEmployee()
+    CompanyWithTwoPayrolls()
+    ActivitiesMenuTests.Scalar("UPDATE aEm SET Status = ?", CInt(cEnum.Status.Inactive))
+    Layout(cEnumR.RpIdentifier.SemiMonthlyUser0, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome})
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.SemiMonthlyUser0, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.MiscIntA = 2
+    lo_Rp.DateStart = #1/1/2026#
+    lo_Rp.DateEnd = #1/31/2026#
+    lo_Rp.Generate()
+    Assert.Equal({1400D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
 End Class

@@ -2291,4 +2291,79 @@ Public Class TaxReportsTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' FUTA Wage List, for the year: a pay whose cafeteria plan payment (before FUTA) is more than its
+  ''' FUTA wages leaves the employee's exempt, excess and taxable adding up to the total paid.
+  ''' </summary>
+  <Fact>
+  Public Sub FUTAWageListAddsUpWhenThePreTaxPlanPaymentIsMoreThanThePaysWages()
+    StartWithCompany("Copperbeech Dairy")
+    Dim lo_Pys As List(Of N06S.clsPy) = PayEmployee("101", "Okafor", "212-45-6789", 20D, New Date() {#1/13/2006#}, "Cafe")
+    ' A second pay of 5 hours (100.00) with 150.00 to the cafeteria plan.
+    Dim lo_Py As New N06S.clsPy(#2/10/2006#, #2/4/2006#, #2/10/2006#, lo_Pys(0).IdEm)
+    For Each lo_Inc As N06S.clsPyInc In lo_Py.IncAL
+      If lo_Inc.Abbreviation.ToUpper = "RG WAGES" Then
+        lo_Inc.Hours = 5
+        lo_Inc.Rate = 20D
+      End If
+    Next
+    For Each lo_Ded As N06S.clsPyDed In lo_Py.DedAL
+      If lo_Ded.Abbreviation = "Cafe" Then lo_Ded.Rate = 150D : lo_Ded.Amount = 150D
+    Next
+    lo_Py.Calculate(True)
+    lo_Py.Calculate(False)
+    lo_Py.Save()
+
+    Assert.Equal(1, RunYearReport(RenbeTix.modMain.fMain.mnuRpTX_FUTA_WageList, True))
+    Dim lo_Rows As ArrayList = ReportField(Of ArrayList)(GetType(RenbeTix.clsRpTX_Form940_WageList), "mo_RpDataAL")
+    Assert.Equal({900D, 100D, 0D, 800D}, {"Total", "Exempt", "Excess", "Taxable"}.Select(Function(n) FieldOf(Of Decimal)(lo_Rows(0), n)).ToArray())
+  End Sub
+
+  ''' <summary>
+  ''' MA WR-1 printed onto the preprinted form (data only, no form boxes): each page's data lands where the
+  ''' data-only output puts it, moved by the saved data offsets.
+  ''' </summary>
+  <Fact>
+  Public Sub MassachusettsWR1OnThePreprintedFormPrintsItsDataWhereTheDataOnlyOutputDoes()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("MA", "Massachusetts")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, Quarter1, "MA UI")
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_MA_WR1)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo1Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+
+    ' Printed (not the preview), without the page pause, with a data offset of 40 down.
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    RenbeTix.modMain.go_Company.SaveSetting("Report:" & lo_Rp.Tag, "Data Up/Down Offset", "40")
+    GetType(RenbeTix.clsRpController).GetField("mb_IsDisplayed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lo_Rp, False)
+    lo_Rp.PagePause = False
+    Dim lo_Page As Func(Of cEnumB.RpFormOption, Byte()) =
+      Function(ae_Option)
+        lo_Rp.FormOption = ae_Option
+        lo_Rp.PageNumber = 0
+        Using lo_Bmp As New Drawing.Bitmap(850, 1100)
+          Using lo_G As Drawing.Graphics = Drawing.Graphics.FromImage(lo_Bmp)
+            lo_G.Clear(Drawing.Color.White)
+            Dim lo_Args As New System.Drawing.Printing.PrintPageEventArgs(lo_G, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), New System.Drawing.Printing.PageSettings())
+            GetType(RenbeTix.clsRpController).GetMethod("MakePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Rp, {Nothing, lo_Args})
+          End Using
+          Assert.True(ReportsTests.Inked(lo_Bmp))
+          Using lo_Png As New MemoryStream
+            lo_Bmp.Save(lo_Png, Drawing.Imaging.ImageFormat.Png)
+            Return lo_Png.ToArray()
+          End Using
+        End Using
+      End Function
+    Assert.Equal(lo_Page(cEnumB.RpFormOption.Data), lo_Page(cEnumB.RpFormOption.Pre))
+  End Sub
+
 End Class
