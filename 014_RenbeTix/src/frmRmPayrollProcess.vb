@@ -272,9 +272,10 @@ Public Class frmRmPayrollProcess
 				lu_Em.TerminationReason = lk_PrimaryNode.SelectSingleNode("TermReason").InnerText
 				lu_Em.Status = RenbeTix.Support.cEnum.Status.Terminated
 				lu_Em.Save()
-				' Assignment, not append: the notes become the termination line alone, and the
-				' trailing line break puts any client note on the next line.
-				ls_Result = "Terminated: (This employee was terminated by the client)" & vbCrLf
+				' Appended after any earlier messages; the trailing line break puts any client note
+				' on the next line.
+				If ls_Result.Length > 0 Then ls_Result &= vbCrLf
+				ls_Result &= "Terminated: (This employee was terminated by the client)" & vbCrLf
 			End If
 
 			lk_Element = lk_XmlDoc.CreateElement("Notes")

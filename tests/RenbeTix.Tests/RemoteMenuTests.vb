@@ -178,7 +178,8 @@ Public Class RemoteMenuTests
   ''' <summary>
   ''' A payroll set posted, filled in by the client (a bonus of 250.00 for the employee) and handed in
   ''' complete, then processed from frmRmPayrollSel's Process through frmRmPayrollProcess's OK: the saved
-  ''' pay holds the bonus (a variable income takes the amount the client gave).
+  ''' pay holds the bonus (a variable income takes the amount the client gave). The client also terminated
+  ''' the employee and sent an income not in the setup: the report's notes keep both messages.
   ''' </summary>
   <Fact>
   Public Sub AProcessedPayrollSetPaysTheBonusTheClientEntered()
@@ -200,6 +201,13 @@ Public Class RemoteMenuTests
       Dim lo_Guid As New Guid(RenbeTix.modMain.go_Company.GetSetting("Identification", "Remote GUID", ""))
       Dim lo_Posted As Proxy.cPySet = cRmBase.Service.PySet_ProcessById(CInt(cRmBase.Service.PySetList_GetByCoGUID(lo_Guid).Tables(0).Rows(0)("Id")), "Hazel Row Farm")
       lo_Posted.PyDoc.SelectSingleNode("//PayrollRecords/Record/Inc[IdCoInc='" & li_Bonus & "']/Amount").InnerText = "250"
+      Dim lo_Record As Xml.XmlNode = lo_Posted.PyDoc.SelectSingleNode("//PayrollRecords/Record")
+      Dim lo_Ghost As Xml.XmlNode = lo_Record.SelectSingleNode("Inc").CloneNode(True)
+      lo_Ghost.SelectSingleNode("IdCoInc").InnerText = "99999"
+      lo_Ghost.SelectSingleNode("Title").InnerText = "Ghost Pay"
+      lo_Record.AppendChild(lo_Ghost)
+      lo_Record.SelectSingleNode("Terminate").InnerText = "True"
+      lo_Record.SelectSingleNode("TermDate").InnerText = "2006-06-30"
       Dim lo_Filled As New Proxy.cPySet With {.CoGUID = lo_Guid, .CoName = lo_Posted.CoName, .CustomerNo = lo_Posted.CustomerNo,
         .PayDate = lo_Posted.PayDate, .Title = "Week 23 filled", .Availability = Proxy.Availability.Unlocked,
         .Status = Proxy.Status.Complete, .PyDoc = lo_Posted.PyDoc}
@@ -218,6 +226,12 @@ Public Class RemoteMenuTests
       Application.DoEvents()
       Assert.Equal(250D, CDec(ActivitiesMenuTests.Scalar("SELECT Amount FROM aPyInc INNER JOIN aPy ON aPy.Id = aPyInc.IdPy WHERE aPy.IdEm = ? AND aPyInc.IdCoInc = ?", lo_Em.Id, li_Bonus)))
     End Using
+    Dim lo_Display As RenbeTix.frmRxDisplay = Application.OpenForms.OfType(Of RenbeTix.frmRxDisplay)().Single()
+    Dim lo_Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Dim lo_Report As Object = CType(GetType(RenbeTix.frmRxDisplay).GetField("ClickPrintEvent", lo_Flags).GetValue(lo_Display), [Delegate]).Target
+    Dim lo_Data As Xml.XmlElement = CType(lo_Report.GetType().GetField("mx_Data", lo_Flags).GetValue(lo_Report), Xml.XmlElement)
+    Assert.Equal("Income Ignored: Ghost Pay is not in this employee's setup" & vbCrLf & "Terminated: (This employee was terminated by the client)" & vbCrLf,
+                 lo_Data.SelectSingleNode("Employee/Notes").InnerText)
   End Sub
 
   <Fact>
