@@ -47,7 +47,11 @@ Public Class frmInvReportSetup
 		Dim loPaperSource As System.Drawing.Printing.PaperSource
 
 		loPrinterSettings = New System.Drawing.Printing.PrinterSettings()
-		loPrinterSettings.PrinterName = go_User.PrinterName
+		If go_Program.GetSetting("Program", "Printer Option", "User") = "User" Then
+			loPrinterSettings.PrinterName = go_User.PrinterName
+		Else
+			loPrinterSettings.PrinterName = go_Program.Persisted.PrinterName
+		End If
 
 		'Find the paper size
 		For Each loPaperSize In loPrinterSettings.PaperSizes

@@ -28,7 +28,11 @@ Public Class frmRpLayout
 		Dim lo_Src As Printing.PaperSource
 		Dim lo_Prt As New Printing.PrinterSettings()
 
-		lo_Prt.PrinterName = go_User.PrinterName
+		If go_Program.GetSetting("Program", "Printer Option", "User") = "User" Then
+			lo_Prt.PrinterName = go_User.PrinterName
+		Else
+			lo_Prt.PrinterName = go_Program.Persisted.PrinterName
+		End If
 		For Each lo_Sz In lo_Prt.PaperSizes
 			If lo_Sz.Kind = mo_Ctrl.PaperSizeKind Then
 				Exit For

@@ -1967,6 +1967,52 @@ Public Class ReportsTests
     Assert.True(lo_Rp.DateStamp)
   End Sub
 
+  ''' <summary>
+  ''' With the program-wide printer chosen for reports (and none of the user's own), the report layout's
+  ''' Page Setup offers the paper of that printer, the one the layout window shows.
+  ''' </summary>
+  <Fact>
+  Public Sub ReportLayoutPageSetupOffersThePaperOfTheProgramWidePrinter()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Pg As RenbeTix.Common.cProgram = RenbeTix.modMain.go_Program
+    Dim ls_UserPrinter As String = RenbeTix.modMain.go_User.PrinterName
+    Dim ls_ProgramPrinter As String = lo_Pg.Persisted.PrinterName
+    Dim lo_Failures As New List(Of Exception)
+    Dim ls_Offered As String = Nothing
+    Dim ls_Default As String = New PrinterSettings().PrinterName
+    Try
+      RenbeTix.modMain.go_User.PrinterName = ""
+      lo_Pg.Persisted.PrinterName = ls_Default
+      lo_Pg.SaveSetting("Program", "Printer Option", "Program")
+      CheckTests.WhenShown(Of RenbeTix.frmRpLayout)(
+        Sub(f)
+          Assert.Equal(ls_Default, f.txtPrinter.Text)
+          ' the Page Setup dialog (Mono's common dialog form): the printer whose paper it offers, then Cancel
+          Dim lo_Timer As New Timer With {.Interval = 50}
+          AddHandler lo_Timer.Tick,
+            Sub()
+              Dim lo_Dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(d) d.Visible AndAlso d.GetType().Name = "DialogForm")
+              If lo_Dialog Is Nothing Then Return
+              lo_Timer.Dispose()
+              Dim lo_Psd As PageSetupDialog = CType(lo_Dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lo_Dialog), PageSetupDialog)
+              ls_Offered = lo_Psd.PageSettings.PrinterSettings.PrinterName
+              lo_Dialog.DialogResult = DialogResult.Cancel
+            End Sub
+          lo_Timer.Start()
+          f.btnPageSetup.PerformClick()
+          f.btnCancel.PerformClick()
+        End Sub, lo_Failures)
+      RenbeTix.modMain.fMain.mnuUtReportLayout.PerformClick()
+      Application.DoEvents()
+    Finally
+      lo_Pg.SaveSetting("Program", "Printer Option", "User")
+      RenbeTix.modMain.go_User.PrinterName = ls_UserPrinter
+      lo_Pg.Persisted.PrinterName = ls_ProgramPrinter
+    End Try
+    Assert.Empty(lo_Failures)
+    Assert.Equal(ls_Default, ls_Offered)
+  End Sub
+
   <Fact>
   Public Sub LeaveSummaryAndCertifiedPayrollMenuItemsOpenTheirSelectionWindows()
     CompanyWithTwoPayrolls()
