@@ -645,6 +645,7 @@ Public Class frmRpStackMod
             lo_Node = New TreeNode(lo_Item.Title)
             lo_Node.Tag = lo_Item
             lo_ParentNode.Nodes.Add(lo_Node)
+            tre.Nodes.Add(lo_ParentNode)
         End If
 
         'RpJ
