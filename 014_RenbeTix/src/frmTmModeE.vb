@@ -264,6 +264,8 @@ Public Class frmTmModeE
         Dim ld_Date As Date, ld_Hrs As Decimal
         Dim li_ErrCount As Integer = 0, lb_IsOK As Boolean, lo_Tm As clsTm
         For li_Row = 0 To grd.Rows - 1
+            ' A record still being punched is locked in the grid; it is left as it is.
+            If CInt(grd.Row(li_Row).Cell(4).Text) = cEnum.Status.Punching Then Continue For
             ld_Date = md_StartDate.AddDays(li_Row)
             li_IdTm = CInt(grd.Row(li_Row).Cell(3).Text)
             ' Blank hours count as valid zero: with no record nothing is written, and with an
@@ -276,7 +278,7 @@ Public Class frmTmModeE
                     If IsNumeric(grd.Row(li_Row).Cell(5).Text) Then
                         ld_Hrs = CDec(grd.Row(li_Row).Cell(5).Text)
                         ' Only values above 24 are rejected here, the same limit grd_EditComplete
-                        ' uses. Cell 4 status is not consulted; the text is checked again.
+                        ' uses; the text is checked again rather than the status in cell 4.
                         If ld_Hrs > 24 Then
                             lb_IsOK = False
                         Else
@@ -288,7 +290,7 @@ Public Class frmTmModeE
             End Select
             If lb_IsOK Then
                 ' Cell 3 holds the record id, and "0" means no record exists for that date. Every
-                ' row with an id is saved again, even if its hours are unchanged.
+                ' other row with an id is saved again, even if its hours are unchanged.
                 If li_IdTm = 0 Then             ' empty row
                     If ld_Hrs <> 0 Then
                         lo_Tm = New clsTm(mi_IdEm, TGeneral.ppTmMode.E_Mode)

@@ -913,7 +913,8 @@ Public Class ActivitiesMenuTests
 
   ''' <summary>
   ''' Timesheet mode E (by employee, hours over the days shown): hours typed on the first day are
-  ''' stored for that day, and shown editable when the days are opened again.
+  ''' stored for that day, and shown editable when the days are opened again. An entry still being
+  ''' punched (no hours yet) is shown locked and kept by Save and Close.
   ''' </summary>
   <Fact>
   Public Sub TimesheetModeEStoresHoursByEmployee()
@@ -937,6 +938,17 @@ Public Class ActivitiesMenuTests
       lo_Form.dtp.Value = md_PayDate.AddDays(-4)
       Assert.Equal("7.50", lo_Form.grd.Row(0).Cell(5).Text)
       Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.ForceCell, lo_Form.grd.Row(0).Cell(5).EditStatus)
+      lo_Form.btnClose.PerformClick()
+      Application.DoEvents()
+
+      Scalar("UPDATE aTm SET Status = ?, Hours = 0", CInt(cEnum.Status.Punching))
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeE)(TGeneral.ppTmMode.E_Mode)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.DisallowCell, lo_Form.grd.Row(0).Cell(5).EditStatus)
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(CInt(cEnum.Status.Punching), CInt(TimesheetRow()("Status")))
     End Using
   End Sub
 
