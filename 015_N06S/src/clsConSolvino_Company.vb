@@ -211,7 +211,7 @@ Partial Friend Class clsConSolvino_Company
       ' Any value except "0" turns recipient groups on, including a blank value.
       If ls_Value.Trim <> "0" Then
         go_Company.SaveSetting("Rc Groups", "Use Groups", "1")
-        go_Company.SaveGroupsOption(go_Program.Connection, RenbeTix.Support.cEnum.ProgramMode.cProgramModeEm, True)
+        go_Company.SaveGroupsOption(go_Program.Connection, RenbeTix.Support.cEnum.ProgramMode.Rc, True)
         ls_Value = fs_file_coRead("Recipient Groups", "Group A", "Group A", .OLD_CFileName)
         go_Company.SaveSetting("Rc Groups", "Group 0", ls_Value)
         ls_Value = fs_file_coRead("Recipient Groups", "Group B", "Group B", .OLD_CFileName)
@@ -230,7 +230,7 @@ Partial Friend Class clsConSolvino_Company
         go_Company.SaveSetting("Rc Groups", "Group 7", ls_Value)
       Else
         go_Company.SaveSetting("Rc Groups", "Use Groups", "0")
-        go_Company.SaveGroupsOption(go_Program.Connection, RenbeTix.Support.cEnum.ProgramMode.cProgramModeEm, False)
+        go_Company.SaveGroupsOption(go_Program.Connection, RenbeTix.Support.cEnum.ProgramMode.Rc, False)
       End If
 
 

@@ -88,6 +88,77 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The older product's transfer of one company, its settings file holding the given
+  ''' text and its data file the given rows (an Em and a Re table), with the archive page's radio
+  ''' given. Returns the new company's file.
+  ''' </summary>
+  Private Shared Function OlderProductTransfer(ByVal as_Settings As String, ByVal as_Archive As String, ByVal ParamArray aa_Rows() As String) As String
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Dim ls_NewFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Directory.CreateDirectory(ls_NewFolder)
+    Dim ls_CoFile As String = Path.Combine(ls_OldFolder, "HARBOR.05C")
+    File.WriteAllText(ls_CoFile, "[Identification]" & vbCrLf & "Name = Harbor Bakery" & vbCrLf & as_Settings)
+    OlderProductData(Path.ChangeExtension(ls_CoFile, "05D"), New String() { _
+        "CREATE TABLE Re (Id INT, [Order] INT, FormType INT DEFAULT 1, LastName VARCHAR(30), FirstName VARCHAR(30), " & _
+        "MiddleInitial VARCHAR(1) DEFAULT '', Status INT, SSAN VARCHAR(11) DEFAULT '', FedEIN VARCHAR(10) DEFAULT '', " & _
+        "Address1 VARCHAR(30) DEFAULT '', Address2 VARCHAR(30) DEFAULT '', City VARCHAR(30) DEFAULT '', State VARCHAR(2) DEFAULT 'ME', " & _
+        "ZipCode VARCHAR(10) DEFAULT '', Country VARCHAR(30) DEFAULT '', Telephone VARCHAR(20) DEFAULT '', Spouse VARCHAR(30) DEFAULT '', " & _
+        "Emergency VARCHAR(20) DEFAULT '', Contact VARCHAR(30) DEFAULT '', BirthDate DATETIME DEFAULT '1899-12-30', Race VARCHAR(1) DEFAULT '', " & _
+        "Sex VARCHAR(1) DEFAULT 'F', Account VARCHAR(20) DEFAULT '', StartDate DATETIME DEFAULT '1899-12-30', " & _
+        "TermDate DATETIME DEFAULT '1899-12-30', TermReason VARCHAR(30) DEFAULT '', Groups VARCHAR(1) DEFAULT '0', IdDp INT DEFAULT 1, " & _
+        "PayByJob INT DEFAULT 0, IdJ1 INT DEFAULT 1, IdJ2 INT DEFAULT 1, IdJ3 INT DEFAULT 1, Notes TEXT DEFAULT '')", _
+        "CREATE TABLE CoTax (Id INT, Anchor INT)", _
+        "CREATE TABLE ReTax (IdRe INT, IdCoTax INT, Rate DECIMAL, Basis DECIMAL, Method INT, Cutoff DECIMAL)"}.Concat(aa_Rows).ToArray())
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.SYS"), ("00001" & ls_CoFile).PadRight(128))
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), "[Sort Options]" & vbCrLf & "Company List=2" & vbCrLf)
+
+    modMain.go_Program = New cProgram
+    modMain.go_FormStack = New cFormStack
+    modMain.go_User = Nothing
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Next As Button = Ctl(Of Button)(lo_Wizard, "btnNext")
+      lo_Next.PerformClick()                                   ' Welcome
+      Ctl(Of RadioButton)(lo_Wizard, "rdoProgram_Solvino").Checked = True
+      lo_Next.PerformClick()                                   ' Program
+      lo_Next.PerformClick()                                   ' CoNotes
+      lo_Next.PerformClick()                                   ' EmNotes
+      lo_Next.PerformClick()                                   ' Inactive
+      Ctl(Of RadioButton)(lo_Wizard, as_Archive).Checked = True
+      lo_Next.PerformClick()                                   ' Archive
+      Ctl(Of TextBox)(lo_Wizard, "txtOldCommonFolder").Text = ls_OldFolder
+      lo_Next.PerformClick()                                   ' OldCommonFolder
+      Ctl(Of TextBox)(lo_Wizard, "txtJETCommonFolder").Text = ls_NewFolder
+      lo_Next.PerformClick()                                   ' JETCommonFolder: makes the common database
+      lo_Next.PerformClick()                                   ' JETMakeDatabase
+      lo_Next.PerformClick()                                   ' CoList
+      lo_Next.PerformClick()                                   ' JETCoSetup: makes the company and converts it
+      Assert.Contains("Company Data Transfer Complete.", Ctl(Of TextBox)(lo_Wizard, "txtCoConvert").Text)
+    Finally
+      lo_Wizard.Dispose()
+    End Try
+    Return Path.Combine(ls_NewFolder, "HARBOR.D06")
+  End Function
+
+  ''' <summary>
+  ''' The older product's company with recipient groups on and employee groups off comes over the
+  ''' same: the common list's groups options, which the permissions read, are set one each.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferFromTheOlderProductKeepsRecipientGroupsApartFromEmployeeGroups()
+    OlderProductTransfer("[Settings]" & vbCrLf & "Use Employee Groups=0" & vbCrLf & "Use Recipient Groups=1" & vbCrLf, "rdoArchive_Archive")
+    Dim lo_Co As New cCo(modMain.go_Program.Connection, modMain.go_Program.Persisted.Provider)
+    Assert.True(lo_Co.Open("Harbor Bakery", True))
+    lo_Co.Close()
+    Dim lo_Permissions As New cPermissions(modMain.go_Program.Connection, lo_Co.Id, 1)
+    Assert.False(lo_Permissions.UseEmGroups)
+    Assert.True(lo_Permissions.UseRcGroups)
+  End Sub
+
   <Fact>
   Public Sub TransferWizardMovesLastYearToANewJetCommonDatabaseAndConvertsTheCompany()
     Dim ls_OldCoFile As String = Nothing
