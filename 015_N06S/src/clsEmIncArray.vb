@@ -7,9 +7,10 @@ Public Class clsEmIncArray
     Inherits System.Collections.ArrayList
 
     ''' <summary>
-    ''' The chain walk ends only at a zero link or when it returns to the starting earning. The list
-    ''' must hold no other cycle. Only the first cycle found is broken, by clearing the starting
-    ''' earning's link.
+    ''' The chain walk ends at a zero link, when it returns to the starting earning, or after more
+    ''' steps than the list holds earnings (a cycle that leaves the starting earning out, broken when
+    ''' the walk starts from one of its own). Only the first cycle found is broken, by clearing the
+    ''' starting earning's link.
     ''' </summary>
     Public Sub ShiftFix() ' New 3/10/05 5.60.11 Added
 		' Fix Shift stuff
@@ -21,11 +22,13 @@ Public Class clsEmIncArray
 		Dim li_IdCoInc As Integer
 		Dim li_ShiftIdCoInc As Integer
 		Dim li_ShiftIdCoIncOfShift As Integer
+		Dim li_Steps As Integer
 		' Try to fix problems here if any
 		For Each lo_EmInc In Me
 			li_IdCoInc = lo_EmInc.IdCoInc
 			li_ShiftIdCoInc = lo_EmInc.ShiftIdCoInc
 			If li_ShiftIdCoInc <> 0 Then
+				li_Steps = 0
 				Do
 					' A link to an IdCoInc that is not in the list ends the walk as if it were
 					' zero.
@@ -43,6 +46,9 @@ Public Class clsEmIncArray
 						lb_Fixed = True
 						Exit Do
 					End If
+					' More steps than earnings: the chain has run into a cycle without this earning.
+					li_Steps += 1
+					If li_Steps > Me.Count Then Exit Do
 				Loop
 			End If
 			If lb_Fixed Then Exit For

@@ -187,6 +187,35 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Shift earnings: an earning whose link leads into a loop of two other earnings, listed before
+  ''' them, does not stop the repair; the loop is broken at its first earning, the others' links kept.
+  ''' </summary>
+  <Fact>
+  Public Sub ShiftFixBreaksALoopThatAnEarningBeforeItLeadsInto()
+    Dim lo_Program As cProgram = Nothing
+    Dim ls_CoFile As String = CompanyTests.NewCompany(lo_Program, "Harbor Bakery")
+    modMain.go_Program = lo_Program
+    modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
+    Assert.True(modMain.go_Company.Open(ls_CoFile))
+    Try
+      modMain.go_Company.Command.CommandText = "SELECT MIN(Id) FROM aCoInc"
+      Dim li_IdCoInc As Integer = CInt(modMain.go_Company.Command.ExecuteScalar())
+      Dim lo_List As New clsEmIncArray
+      For Each la_Link As Integer() In {New Integer() {10, 20}, New Integer() {20, 30}, New Integer() {30, 20}}
+        Dim lo_Inc As New clsEmInc(0, li_IdCoInc)
+        lo_Inc.IdCoInc = la_Link(0)
+        lo_Inc.ShiftIdCoInc = la_Link(1)
+        lo_List.Add(lo_Inc)
+      Next
+      Assert.True(Threading.Tasks.Task.Run(Sub() lo_List.ShiftFix()).Wait(10000), "ShiftFix did not end")
+      Assert.Equal(New Integer() {20, 0, 20}, lo_List.Cast(Of clsEmInc)().Select(Function(i) i.ShiftIdCoInc).ToArray())
+    Finally
+      modMain.go_Company.Close()
+      modMain.go_Company = Nothing
+    End Try
+  End Sub
+
   <Fact>
   Public Sub TransferWizardMovesLastYearToANewJetCommonDatabaseAndConvertsTheCompany()
     Dim ls_OldCoFile As String = Nothing
