@@ -634,6 +634,10 @@ Partial Public Class frmWizard
               ll_Active = True
               le_Status = cEnum.Status.Archive
 
+            Case SEnums.ppInactive.CopyInactive
+              ll_Active = True
+              le_Status = cEnum.Status.Inactive
+
             Case SEnums.ppInactive.DontCopy
               ll_Active = False
               le_Status = cEnum.Status.Blank

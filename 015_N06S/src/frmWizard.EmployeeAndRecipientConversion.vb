@@ -8,8 +8,6 @@ Partial Public Class frmWizard
 #Region "Program Specific Wizards"
 
     Private Sub Convert_Employees_Solvino()
-        ' bTransfer and iStatus are declared outside the loop, so a row whose converter setting
-        ' matches no Case keeps the previous row's decision.
         Dim bTransfer As Boolean
         Dim iStatus As Status
         Dim dLvBeginningBalance, dLvEarnPerPeriod, dLvMaxBalance, dLvMaxCarryOver As Decimal
@@ -84,9 +82,15 @@ Partial Public Class frmWizard
                     End Select
                 Case 2
                     Select Case mo_Converter.Archive
+                        Case SEnums.ppInactive.CopyActive
+                            bTransfer = True
+                            iStatus = Status.Active
                         Case SEnums.ppInactive.CopyArchive
                             bTransfer = True
                             iStatus = Status.Archive
+                        Case SEnums.ppInactive.CopyInactive
+                            bTransfer = True
+                            iStatus = Status.Inactive
                         Case SEnums.ppInactive.DontCopy
                             bTransfer = False
                         Case SEnums.ppInactive.StopAndAsk
@@ -492,6 +496,9 @@ Partial Public Class frmWizard
                         Case SEnums.ppInactive.CopyArchive
                             bTransfer = True
                             iStatus = Status.Archive
+                        Case SEnums.ppInactive.CopyInactive
+                            bTransfer = True
+                            iStatus = Status.Inactive
                         Case SEnums.ppInactive.DontCopy
                             bTransfer = False
                             iStatus = Status.InActiveDeleted

@@ -151,9 +151,17 @@ Partial Public Class frmWizard
 					Case 2	' historical
 						Select Case Me.mo_Converter.Archive
 
+							Case SEnums.ppInactive.CopyActive
+								lb_CopyIt = True
+								le_Status = cGenEnums.Status.Active
+
 							Case SEnums.ppInactive.CopyArchive
 								lb_CopyIt = True
 								le_Status = cGenEnums.Status.Archive
+
+							Case SEnums.ppInactive.CopyInactive
+								lb_CopyIt = True
+								le_Status = cGenEnums.Status.Inactive
 
 							Case SEnums.ppInactive.DontCopy
 								lb_CopyIt = False

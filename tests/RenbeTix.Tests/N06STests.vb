@@ -160,6 +160,24 @@ Public Class N06STests
   End Sub
 
   ''' <summary>
+  ''' The older product's transfer with "make archived employees inactive": an archived employee
+  ''' and an archived recipient, each the first row, come over inactive.
+  ''' </summary>
+  <Fact>
+  Public Sub TransferFromTheOlderProductMakingArchivedEmployeesInactiveBringsThemOverInactive()
+    Dim ls_CoFile As String = OlderProductTransfer("", "rdoArchive_Inactive", _
+        "INSERT INTO Em (Id, [Order], Number, LastName, FirstName, Status) VALUES (1, 1, '101', 'Okafor', 'Ada', 2)", _
+        "INSERT INTO Re (Id, [Order], LastName, FirstName, Status) VALUES (1, 1, 'Quay Rentals', 'Ole', 2)")
+    Dim lo_Co As New cCo(modMain.go_Program.Connection, modMain.go_Program.Persisted.Provider)
+    Assert.True(lo_Co.Open(ls_CoFile))
+    For Each ls_Row As String In {"aEm WHERE EmNumber = '101' AND LastName = 'Okafor'", "aRc WHERE LastName = 'Quay Rentals'"}
+      lo_Co.Command.CommandText = "SELECT Status FROM " & ls_Row
+      Assert.Equal(CInt(cEnum.Status.Inactive), CInt(lo_Co.Command.ExecuteScalar()))
+    Next
+    lo_Co.Close()
+  End Sub
+
+  ''' <summary>
   ''' The company data update sets a FICA employee deduction (anchor FICA_EE) at the employee
   ''' social security rate, 6.2 percent, in each rate slot.
   ''' </summary>
