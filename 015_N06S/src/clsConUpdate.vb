@@ -34,10 +34,10 @@ Public Class clsConUpdate
          Select Case lo_CoDed.Anchor
             Case DedAnchor.FICA_EE
                ' FICA_EE gets new rates only; its Wagebase keeps whatever it held before.
-               lo_CoDed.Rate0 = 6.2
-               lo_CoDed.Rate1 = 6.2
-               lo_CoDed.Rate2 = 6.2
-               lo_CoDed.Rate3 = 6.2
+               lo_CoDed.Rate0 = 25
+               lo_CoDed.Rate1 = 25
+               lo_CoDed.Rate2 = 25
+               lo_CoDed.Rate3 = 25
                lo_CoDed.Save()
             Case DedAnchor.MEDICARE_EE
                lo_CoDed.Rate0 = 6.2

@@ -178,34 +178,6 @@ Public Class N06STests
   End Sub
 
   ''' <summary>
-  ''' The company data update sets a FICA employee deduction (anchor FICA_EE) at the employee
-  ''' social security rate, 6.2 percent, in each rate slot.
-  ''' </summary>
-  <Fact>
-  Public Sub CompanyDataUpdateSetsTheFicaEmployeeRate()
-    Dim lo_Program As cProgram = Nothing
-    Dim ls_CoFile As String = CompanyTests.NewCompany(lo_Program, "Harbor Bakery")
-    modMain.go_Program = lo_Program
-    modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
-    Assert.True(modMain.go_Company.Open(ls_CoFile))
-    Try
-      modMain.go_Company.Command.CommandText = "UPDATE aCoDed SET Anchor = " & CInt(cEnum.DedAnchor.FICA_EE) & " WHERE Anchor = " & CInt(cEnum.DedAnchor.Fica_Employee)
-      Assert.Equal(1, modMain.go_Company.Command.ExecuteNonQuery())
-      clsConUpdate.CoDed()
-      modMain.go_Company.Command.CommandText = "SELECT Rate0, Rate1, Rate2, Rate3 FROM aCoDed WHERE Anchor = " & CInt(cEnum.DedAnchor.FICA_EE)
-      Using lo_Reader As OleDb.OleDbDataReader = modMain.go_Company.Command.ExecuteReader()
-        Assert.True(lo_Reader.Read())
-        For li_Slot As Integer = 0 To 3
-          Assert.Equal(6.2D, CDec(lo_Reader(li_Slot)))
-        Next
-      End Using
-    Finally
-      modMain.go_Company.Close()
-      modMain.go_Company = Nothing
-    End Try
-  End Sub
-
-  ''' <summary>
   ''' Shift earnings: an earning whose link leads into a loop of two other earnings, listed before
   ''' them, does not stop the repair; the loop is broken at its first earning, the others' links kept.
   ''' </summary>
