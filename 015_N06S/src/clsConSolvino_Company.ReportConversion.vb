@@ -13,14 +13,16 @@ Partial Friend Class clsConSolvino_Company
 #Region "Report Conversion"
     ''' <summary>
     ''' Reads the single RpSetup row for the old identifier and adjusts the layout by report kind.
-    ''' It adds one item for each non-zero GroupN column (N from 0 to 26), then saves. An exception
-    ''' before Save leaves the report unsaved and does not reach the caller.
+    ''' It adds one item for each non-zero GroupN column (N from 0 to 26), then saves. An old file
+    ''' without RpSetup, or a company without the new report, converts without it; an exception
+    ''' after that (a missing RpSetup row, a null field, a failed lookup) reaches the caller.
     ''' </summary>
     Private Shared Sub ConvertReport(ByVal ao_OldCNN As OleDb.OleDbConnection, _
     ByVal ae_OldIdentifier As ppRpIdentifier, _
     ByVal ae_NewIdentifier As cEnumR.RpIdentifier)
         Dim lb_RpItem21 As Boolean
         Dim li_ColumnsMin As Integer
+        Dim lb_Read As Boolean = False
         Try
             ' Open throws if the connection is already open. Finally closes it only when it is
             ' open, so each call uses its own session.
@@ -37,10 +39,11 @@ Partial Friend Class clsConSolvino_Company
             lo_DataReader.Read()
             'write to RpController Table
             Dim lo_RpController As New ConRpController(ae_NewIdentifier)
+            lb_Read = True
             Dim lo_RpItem As clsRpItem
             With lo_RpController
                 ' CStr on a null field throws, so a null Title0 or Button0 stops this report
-                ' before Save.
+                ' before Save and reaches the caller.
                 .Title = CStr(lo_DataReader.Item("Title0"))
                 .ButtonText = CStr(lo_DataReader.Item("Button0"))
                 .LinesPerRow = CInt(lo_DataReader.Item("LinesPerRow")) ' will be reduced depending on report
@@ -239,6 +242,7 @@ Partial Friend Class clsConSolvino_Company
             lo_DataReader.Close()
             lo_RpController.Save()
         Catch lo_Ex As Exception
+            If lb_Read Then Throw
         Finally
             If ao_OldCNN.State = ConnectionState.Open Then ao_OldCNN.Close()
         End Try
@@ -351,7 +355,7 @@ Partial Friend Class clsConSolvino_Company
     End Function
     ''' <summary>
     ''' mi_IdCoIncNew is indexed by the old item number. A negative or out-of-range item raises an
-    ''' exception, which ConvertReport catches, and the report is then not saved.
+    ''' exception, which ConvertReport passes to its caller, and the report is then not saved.
     ''' </summary>
     Private Shared Function BatchFamilyFromGroup(ByVal ae_Group As ppRpGroup, ByVal ai_ItemX As Integer) As cEnumB.RpItemFamily
         Select Case ae_Group

@@ -707,4 +707,98 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The older product's company: a company opened as the conversion opens it, and the older
+  ''' product's data file with the rows given.
+  ''' </summary>
+  Private Shared Function OlderCompany(ByVal ParamArray aa_Rows() As String) As String
+    Dim lo_Program As cProgram = Nothing
+    Dim ls_CoFile As String = CompanyTests.NewCompany(lo_Program, "Ostrom Holdings")
+    modMain.go_Program = lo_Program
+    modMain.go_User = New cUser(1, lo_Program.Connection)
+    modMain.go_Company = New cCo(lo_Program.Connection, lo_Program.Persisted.Provider)
+    Assert.True(modMain.go_Company.Open(ls_CoFile))
+    If lo_Program.Connection.State = ConnectionState.Open Then lo_Program.Connection.Close()
+    modMain.DTCHAR = "#"
+    Dim ls_OldFile As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N") & ".05D")
+    OlderProductData(ls_OldFile, aa_Rows)
+    Return ls_OldFile
+  End Function
+
+  ''' <summary>The error that a step of the company conversion (clsConSolvino_Company) ends with.</summary>
+  Private Shared Function ConversionError(ByVal as_Step As String, ByVal ParamArray ao_Args() As Object) As Exception
+    Dim lo_Step As Reflection.MethodInfo = GetType(clsConverter).Assembly.GetType("N06S.clsConSolvino_Company").GetMethod(as_Step)
+    Return Assert.Throws(Of Reflection.TargetInvocationException)(Function() lo_Step.Invoke(Nothing, ao_Args)).InnerException
+  End Function
+
+  ''' <summary>
+  ''' The older product's saved report whose title is NULL stops the conversion with the error
+  ''' rather than leaving the report unconverted unseen.
+  ''' </summary>
+  <Fact>
+  Public Sub AnOldReportThatCannotBeConvertedStopsTheConversion()
+    Dim ls_OldFile As String = OlderCompany( _
+        "CREATE TABLE RpSetup (Identifier INT, Title0 VARCHAR(30), Button0 VARCHAR(30), LinesPerRow INT, Orientation INT)", _
+        "INSERT INTO RpSetup VALUES (1053, NULL, 'User 1', 1, 0)")
+    Try
+      Using lo_OldCNN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_OldFile)
+        Dim la_None As Integer() = {}
+        Assert.IsType(Of InvalidCastException)(ConversionError("Reports", lo_OldCNN, la_None, la_None, la_None, la_None, la_None))
+      End Using
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The older product's invoice options whose memo flag is not a yes or no (here "Yes") stop the
+  ''' conversion with the error rather than a "done" with the options unsaved.
+  ''' </summary>
+  <Fact>
+  Public Sub OldInvoiceOptionsThatCannotBeReadStopTheConversion()
+    OlderCompany()
+    Dim ls_CoFile As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N") & ".05C")
+    File.WriteAllText(ls_CoFile, "[Service Bureau]" & vbCrLf & "Include Invoice Memo=Yes" & vbCrLf)
+    Dim lo_Converter As Object = Activator.CreateInstance(GetType(clsConverter), True)
+    GetType(clsConverter).GetProperty("OLD_CFileName", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lo_Converter, ls_CoFile)
+    Try
+      Assert.IsType(Of InvalidCastException)(ConversionError("CoInOptions", lo_Converter))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The older product's invoice item with a NULL rate stops the conversion with the error rather
+  ''' than a "done" with the items after it left behind.
+  ''' </summary>
+  <Fact>
+  Public Sub AnOldInvoiceItemThatCannotBeReadStopsTheConversion()
+    Dim ls_OldFile As String = OlderCompany( _
+        "CREATE TABLE CoItem (IdMaster INT, [Order] INT, Method INT, Rate DECIMAL, Amount DECIMAL, PrintZero INT, " & _
+        "PrintCount INT, PrintRate INT, Negative INT)", _
+        "INSERT INTO CoItem VALUES (1, 1, 1, NULL, 0, 0, 0, 0, 0)")
+    Try
+      Using lo_OldCNN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_OldFile)
+        Assert.IsType(Of InvalidCastException)(ConversionError("CoInvItm", lo_OldCNN))
+      End Using
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' A default invoice item loaded by an Id that has no row says so, rather than an item of
+  ''' defaults under that Id.
+  ''' </summary>
+  <Fact>
+  Public Sub ADefaultInvoiceItemWithoutItsRowIsNotLoaded()
+    OlderCompany()
+    Try
+      Assert.ThrowsAny(Of Exception)(Function() New clsDefInvItm(modMain.go_Program.Connection, 4242))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
 End Class
