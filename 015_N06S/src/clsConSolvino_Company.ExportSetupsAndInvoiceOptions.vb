@@ -472,8 +472,8 @@ Partial Class clsConSolvino_Company
             If ls_temp.Trim <> "" Then
                 lo_CoInOptions.CoStatus = RenbeTix.Support.cEnum.Status.Active
                 ls_temp = fs_file_coRead("Service Bureau", "Include Invoice Memo", "", ao_Converter.OLD_CFileName)
-                ' CBool accepts "True", "False" or a number. Other text throws, the empty Catch
-                ' swallows the exception, and Save is skipped.
+                ' CBool accepts "True", "False" or a number. Other text throws to the caller, and
+                ' Save is skipped.
                 lo_CoInOptions.IncludeMemo = CBool(fs_file_coRead("Service Bureau", "Include Invoice Memo", "", ao_Converter.OLD_CFileName))
                 lo_CoInOptions.InvMemo = fs_file_coRead("Service Bureau", "Invoice Memo", "", ao_Converter.OLD_CFileName)
                 ls_temp = fs_file_coRead("Service Bureau", "Include Invoice Terms", "", ao_Converter.OLD_CFileName)
@@ -510,9 +510,10 @@ Partial Class clsConSolvino_Company
             lo_CoInOptions.Save(ldb)
 
         Catch ex As Exception
+            Throw
         End Try
 
-        ' "done" is returned on every path, including when an exception skipped the Save.
+        ' "done" is returned only when the options were saved.
         CoInOptions = "done"
 
     End Function
