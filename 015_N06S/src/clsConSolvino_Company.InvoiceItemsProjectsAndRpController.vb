@@ -10,8 +10,8 @@ Partial Friend Class clsConSolvino_Company
 
     ''' <summary>
     ''' Copies every row of the old CoItem table into the company database as a clsCoInvItm. The
-    ''' result is always "done". If any row throws, the loop stops there, and rows saved before it
-    ''' stay saved.
+    ''' result is "done". An old file without CoItem converts without items; if any row throws, the
+    ''' loop stops there, rows saved before it stay saved, and the exception reaches the caller.
     ''' </summary>
     Public Shared Function CoInvItm(ByVal ao_OldCNN As OleDb.OleDbConnection) As String
 
@@ -21,6 +21,7 @@ Partial Friend Class clsConSolvino_Company
         Dim mo_NewCnn As OleDb.OleDbConnection
         Dim mo_DT As New DataTable
         Dim mo_InvItm As clsCoInvItm
+        Dim mb_Read As Boolean = False
 
         Try
             mo_NewCnn = go_Company.Connection
@@ -32,6 +33,7 @@ Partial Friend Class clsConSolvino_Company
             mo_CB = New OleDb.OleDbCommandBuilder(mo_DA)
             mo_DT = New DataTable
             mo_DA.Fill(mo_DT)
+            mb_Read = True
 
             For Each mo_DR As DataRow In mo_DT.Rows
                 mo_InvItm = New clsCoInvItm
@@ -53,7 +55,8 @@ Partial Friend Class clsConSolvino_Company
 
             Next
         Catch ex As Exception
-
+            ' A company without the old CoItem table converts without invoice items.
+            If mb_Read Then Throw
         End Try
 
         Return "done"
