@@ -71,8 +71,8 @@ Public Class clsCoInvItm
     End Sub
 
     ''' <summary>
-    ''' ao_CNN must already be open, since this reader does not open it. If no row has ai_Id, mi_Id
-    ''' still takes ai_Id, the other fields keep their defaults, and the error is swallowed.
+    ''' ao_CNN must already be open, since this reader does not open it. A missing row or a failed
+    ''' read is raised to the caller.
     ''' </summary>
     Public Sub New(ByVal ao_CNN As OleDb.OleDbConnection, ByVal ai_Id As Integer)
         Dim loCmd As OleDb.OleDbCommand
@@ -104,6 +104,7 @@ Public Class clsCoInvItm
             mb_EditTitle = CBool(loReader("EditTitle"))
             mb_NoEffectTtl = CBool(loReader("NoEffectTtl"))
         Catch loEx As Exception
+            Throw
         Finally
             If loReader IsNot Nothing AndAlso Not loReader.IsClosed Then
                 loReader.Close()

@@ -82,7 +82,7 @@ Public Class clsDefInvItm
 
     ''' <summary>
     ''' Loads one saved item by Id. Every database method expects the connection closed on entry and
-    ''' closes it again before returning.
+    ''' closes it again before returning. A missing row or a failed read is raised to the caller.
     ''' </summary>
     Public Sub New(ByVal ao_CNN As OleDbConnection, ByVal ai_Id As Integer)
 
@@ -105,8 +105,7 @@ Public Class clsDefInvItm
 
             ' - Master Data
             mi_Id = ai_Id
-            ' If no row has this Id, reading a column throws, and the remaining fields keep their
-            ' defaults.
+            ' If no row has this Id, reading a column throws to the caller.
             mi_IdMaster = lo_Dtr.Item("IdMaster")
             ms_KeyWord = lo_Dtr.Item("KeyWord")
             mi_ListPosition = lo_Dtr.Item("ListPosition")
@@ -128,6 +127,8 @@ Public Class clsDefInvItm
             mb_NoEffectTtl = lo_Dtr.Item("NoEffectTtl")
 
         Catch ex As Exception
+
+            Throw
 
         Finally
 
