@@ -98,8 +98,7 @@ Public Class clsCoInvItm
     End Sub
     ''' <summary>
     ''' Loads one stored row by Id, then resolves the title against the master table. ao_CNN must
-    ''' already be open for ExecuteReader. If the read fails, later fields keep their type defaults,
-    ''' and KeyWord may stay Nothing.
+    ''' already be open for ExecuteReader. A failed read is raised to the caller.
     ''' </summary>
     Public Sub New(ByVal ao_CNN As System.Data.OleDb.OleDbConnection, ByVal ai_Id As Integer)
 
@@ -142,7 +141,7 @@ Public Class clsCoInvItm
             lo_Rdr.Close()
 
         Catch ex As Exception
-
+            Throw
         Finally
             If lo_Rdr IsNot Nothing AndAlso Not lo_Rdr.IsClosed Then
                 lo_Rdr.Close()

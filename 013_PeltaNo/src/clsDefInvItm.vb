@@ -85,8 +85,8 @@ Public Class clsDefInvItm
     End Sub
 
     ''' <summary>
-    ''' A missing row or a failed column read is not raised to the caller. If no row matches, Id
-    ''' still becomes ai_Id, but IdMaster stays 0 and later fields keep their type defaults.
+    ''' A missing row or a failed column read is raised to the caller once the connection is
+    ''' closed.
     ''' </summary>
     Public Sub New(ByVal ao_CNN As OleDb.OleDbConnection, ByVal ai_Id As Integer)
         Dim ldr_Reader As OleDb.OleDbDataReader
@@ -127,6 +127,7 @@ Public Class clsDefInvItm
             mb_EditTitle = ldr_Reader("EditTitle")
             mb_NoEffectTtl = ldr_Reader("NoEffectTtl")
         Catch mo_Exception As Exception
+            Throw
         Finally
             If ldr_Reader IsNot Nothing Then
                 ldr_Reader.Close()

@@ -549,4 +549,64 @@ Public Class PeltaNoTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A default invoice item, and a company invoice item, whose stored KeyWord is NULL are not loaded
+  ''' as an item of defaults that a Save would write back over the row: the load says so.
+  ''' </summary>
+  <Fact>
+  Public Sub AnItemWhoseKeyWordIsNullIsNotLoadedAsDefaults()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        Dim lo_CNN As OleDbConnection = N06S.modMain.go_Program.Connection
+        Dim li_IdCo As Integer = AddItem("Basic Service", cEnumB.InvCalc.FixedCount, 25D, 1D)
+        Dim lo_Def As New N06S.clsDefInvItm(New N06S.clsMasInvItm(lo_CNN, CInt(DatabaseTests.Scalar(lo_Co.Connection, "SELECT IdMaster FROM aCoInvItemSetup"))))
+        lo_Def.Save(lo_CNN)
+        lo_CNN.Open()
+        DatabaseTests.Scalar(lo_CNN, "UPDATE aDefInvItmSetup SET KeyWord = NULL")
+        lo_CNN.Close()
+        DatabaseTests.Scalar(lo_Co.Connection, "UPDATE aCoInvItemSetup SET KeyWord = NULL")
+        Assert.Throws(Of InvalidCastException)(Function() New N06S.clsDefInvItm(lo_CNN, lo_Def.Id))
+        Assert.Throws(Of InvalidCastException)(Function() New N06S.clsCoInvItm(lo_Co.Connection, li_IdCo))
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' The new invoice line window with employees offered: an employee whose id has five digits,
+  ''' chosen and OK'd, is the employee, with her id after the 99999 prefix.
+  ''' </summary>
+  <Fact>
+  Public Sub TheNewLineWindowTakesAnEmployeeWithAFiveDigitId()
+    Using New DialogWatch()
+      Dim lo_Co As cCo = OpenCompany()
+      Try
+        DatabaseTests.Scalar(lo_Co.Connection, "UPDATE sqlite_sequence SET seq = 12344 WHERE name = 'aEm'")
+        Dim lo_Em As New N06S.clsEm("102", 0, "OH")
+        lo_Em.Name.Last = "Marsh"
+        lo_Em.Name.First = "Ida"
+        lo_Em.Name.Middle = ""
+        lo_Em.Save()
+        lo_Co.SaveSetting("Invoice Options", "Em On The Fly", "1")
+        N06S.modMain.go_Program.ProgramMode = cEnum.ProgramMode.ePayRoll
+        Dim lo_Form As New PeltaNo.frmInvNewTitle(New ArrayList, md_PayDate, md_PayDate)
+        Try
+          lo_Form.Show()
+          Application.DoEvents()
+          Dim lo_List As ListBox = N06STests.Ctl(Of ListBox)(lo_Form, "lst")
+          lo_List.SelectedItem = lo_List.Items.Cast(Of cListItem)().Single(Function(i) i.Display.Contains("Marsh"))
+          Press(lo_Form, "btnOK")
+          Assert.True(lo_Form.EmployeeSelected)
+          Assert.Equal(9999912345L, lo_Form.IdMast)
+        Finally
+          lo_Form.Dispose()
+        End Try
+      Finally
+        lo_Co.Close()
+      End Try
+    End Using
+  End Sub
+
 End Class
