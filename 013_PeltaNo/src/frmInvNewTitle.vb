@@ -4,7 +4,7 @@ Imports RenbeTix.Support
 Imports RenbeTix.Support.cGen
 
 Public Class frmInvNewTitle
-    Private mi_IdMast As Integer
+    Private mi_IdMast As Long
     Private mo_ItmAL As ArrayList
     Private mb_IncludeEmRc As Boolean
     Private mb_ItemSelectedIsEmRC As Boolean
@@ -128,8 +128,8 @@ Public Class frmInvNewTitle
             Do While lo_Dr.Read()
                 li_Id = CType(lo_Dr.Item("Id"), Integer)
                 ' An employee or recruit entry gets an Id made of "-", the eRC list type value and
-                ' the row id. btnOK_Click recognises this by its first six characters, so "-" plus
-                ' the eRC value must be exactly six characters long.
+                ' the row id. btnOK_Click recognises this by its first characters, "-" plus the eRC
+                ' value.
                 ls_Name = "-" & CStr(CInt(cEnum.ListType.eRC)) & CStr(li_Id)
                 li_Id = CInt(ls_Name)
                 ls_Name = FormatName(go_Company.NameFormat, _
@@ -167,15 +167,16 @@ Public Class frmInvNewTitle
         If lst.SelectedIndex >= 0 Then
             mi_IdMast = CType(lst.SelectedItem, cListItem).Id
             If mb_IncludeEmRc Then
+                Dim ls_EmRc As String = "-" & CStr(CInt(cEnum.ListType.eRC))
                 Select Case CStr(mi_IdMast).Length
-                    ' Requiring more than six characters keeps Substring(0, 6) from throwing on
+                    ' Requiring more characters than the prefix keeps Substring from throwing on
                     ' short billing item ids.
-                    Case Is > 6
-                        Select Case CStr(mi_IdMast).Substring(0, 6)
-                            Case "-" & CStr(CInt(cEnum.ListType.eRC))
+                    Case Is > ls_EmRc.Length
+                        Select Case CStr(mi_IdMast).Substring(0, ls_EmRc.Length)
+                            Case ls_EmRc
                                 Dim ls_Id As String = CStr(mi_IdMast)
                                 mb_ItemSelectedIsEmRC = True
-                                GetHours(ls_Id.Remove(0, 6))
+                                GetHours(ls_Id.Remove(0, ls_EmRc.Length))
                         End Select
                 End Select
                 ' The options are saved whenever the employee feature is on, even if a billing
@@ -238,9 +239,8 @@ Public Class frmInvNewTitle
             Next
         Next
         ' For an employee, the returned id becomes "99999" followed by the employee id; for
-        ' example, id 42 gives 9999942. Employee ids of five or more digits push the result past
-        ' Integer range, and CInt throws.
-        mi_IdMast = CInt(CStr(99999) & as_EmployeeId)
+        ' example, id 42 gives 9999942. It is a Long, so employee ids of five or more digits fit.
+        mi_IdMast = CLng(CStr(99999) & as_EmployeeId)
 
         lo_Em = New clsEm(CType(as_EmployeeId, Integer), False)
         ' The label starts with one space per indent level, then adds the name, SSAN and employee
@@ -273,7 +273,7 @@ Public Class frmInvNewTitle
     ''' This is the billing item id, or the "99999"-prefixed employee id when EmployeeSelected is
     ''' True.
     ''' </summary>
-    Public ReadOnly Property IdMast() As Integer
+    Public ReadOnly Property IdMast() As Long
         Get
             Return mi_IdMast
         End Get
