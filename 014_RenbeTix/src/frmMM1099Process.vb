@@ -1123,9 +1123,9 @@ Public Class frmMM1099Process
                             Case cEnum.Form1099Box.MISCSubPayments
                                 lb_UsedBox(8) = True
                             Case cEnum.Form1099Box.MISCGoldenParachute
-                                lb_UsedBox(10) = True
-                            Case cEnum.Form1099Box.MISCCrop
                                 lb_UsedBox(11) = True
+                            Case cEnum.Form1099Box.MISCCrop
+                                lb_UsedBox(10) = True
                             Case cEnum.Form1099Box.MISCAttorney
                                 lb_UsedBox(12) = True
                         End Select

@@ -1428,6 +1428,23 @@ Public Class TaxReportsTests
     Assert.Equal("000000000000300000" & "000000000000300000", ls_Lines(3).Substring(15, 36))
   End Sub
 
+  ''' <summary>
+  ''' A recipient paid golden parachute payments: the recipient's record (B) holds them in amount
+  ''' B, and the payer (A) lists amount code B for them.
+  ''' </summary>
+  <Fact>
+  Public Sub The1099ElectronicFileCodesGoldenParachutePaymentsAsAmountB()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' The pays' compensation line mapped to the golden parachute box.
+    ActivitiesMenuTests.Scalar("UPDATE aCoCmp SET Box = ? WHERE Title = 'Nonemployee Compensation'", CInt(cEnum.Form1099Box.MISCGoldenParachute))
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    Assert.Equal("000000300000", ls_Lines(2).Substring(174, 12))
+    Assert.EndsWith("B", ls_Lines(1).Substring(27, 14).Trim())
+    Assert.DoesNotContain("A", ls_Lines(1).Substring(27, 14))
+  End Sub
+
   ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
   Private Shared Function SumOfPays(ByVal ao_Pys As IEnumerable(Of N06S.clsPy), ByVal ab_Pot As Boolean, ByVal ParamArray ae_Anchors() As cEnum.DedAnchor) As Decimal
     Dim lc_Sum As Decimal = 0
