@@ -100,8 +100,7 @@ Public Class clsRpMM_GA_XmitForm
       ' employer opened last.
       While io_ET.Peek >= 0
         s_Line = io_ET.ReadLine
-        ' An empty line throws here, and the Catch below ends the read, so the page in progress
-        ' and the Summary are never added.
+        ' An empty line throws here, and the Catch below passes the error on.
         If s_Line.Substring(0, 1) = "N" Then
           ' Closes out the previous employer first, so it stays on the page that may be closed
           ' just below.
@@ -202,7 +201,8 @@ Public Class clsRpMM_GA_XmitForm
       el_Media.AppendChild(el)
       root.AppendChild(el_Media)
     Catch e As Exception
-      'no ET file
+      ' A missing file or a line too short to read stops the form: the caller sees the error.
+      Throw
     Finally
       If io_RS IsNot Nothing Then io_RS.Close()
       If io_ET IsNot Nothing Then io_ET.Close()

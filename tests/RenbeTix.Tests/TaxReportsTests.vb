@@ -2168,6 +2168,23 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>
+  ''' Georgia's transmittal of a wage file with a blank line between its employers: the form is not
+  ''' laid out without its summary; the error reaches the caller.
+  ''' </summary>
+  <Fact>
+  Public Sub GeorgiaTransmittalOfAWageFileWithABlankLineReportsTheError()
+    StartWithCompany("Altamaha Timber")
+    Dim ls_Common As String = RenbeTix.modMain.go_Program.Persisted.JETCommonFolder
+    File.WriteAllLines(ls_Common & "\UIWAGES.TXT", {"N10000001", "", "N10000002"})
+    File.WriteAllLines(ls_Common & "\UIWAGES.AUX", {"10000001" & "Employer 1".PadRight(30) & " 58-0000000"})
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMGeorgiaXmitForm, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    Assert.ThrowsAny(Of Exception)(Sub() lo_Rp.Generate(lo_Rp))
+  End Sub
+
+  ''' <summary>
   ''' South Dakota's UID-21 with 11 employees: the form holds 10 wage rows on page 1, so the
   ''' eleventh employee is on page 2 and the report counts two pages.
   ''' </summary>
