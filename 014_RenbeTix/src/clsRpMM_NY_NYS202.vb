@@ -88,21 +88,20 @@ Public Class clsRpMM_NY_NYS202
          While URead.Peek >= 0
             RawString = URead.ReadLine
 
-            ' A line shorter than the slices read here throws. The Catch below then reports it and
-            ' ends the read at that line, and employers already gathered are still laid out. RE
-            ' lines count employers, RS lines count employees, and other lines are skipped.
-            If RawString.Substring(0, 2) = "RE" Then
+            ' RE lines count employers, RS lines count employees, and other lines, blank or short
+            ' ones too, are skipped. A short RE line gives only the characters it has.
+            If RawString.StartsWith("RE") Then
                EmployerCount += 1
                Employer = New EmployerType
                With Employer
                   ' Name is characters 30 through 86 and FEIN characters 8 through 16 of the RE
                   ' line, counting from 1.
-                  .Name = RawString.Substring(29, 57).Trim
-                  .FEIN = RawString.Substring(7, 9).Trim
+                  .Name = Mid(RawString, 30, 57).Trim
+                  .FEIN = Mid(RawString, 8, 9).Trim
                End With
                EmployerCol.Add(Employer)
 
-            ElseIf RawString.Substring(0, 2) = "RS" Then
+            ElseIf RawString.StartsWith("RS") Then
 
                EmployeeCount += 1
 

@@ -2133,6 +2133,33 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>
+  ''' New York's NYS-202 of a wage file with a blank line between its two employers counts both
+  ''' employers and their employees.
+  ''' </summary>
+  <Fact>
+  Public Sub NewYorkNYS202CountsTheEmployersAfterABlankLine()
+    StartWithCompany("Hudson Cordage")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "NY File Name", "NYWRFED.RPT")
+    ' RE: the FEIN at 8 and the name at 30 (counting from 1).
+    File.WriteAllLines(ls_Folder & "NYWRFED.RPT", {("RE" & Space(5) & "540000001" & Space(13) & "Employer 1").PadRight(512), "RS".PadRight(512), "",
+                                                  ("RE" & Space(5) & "540000002" & Space(13) & "Employer 2").PadRight(512), "RS".PadRight(512)})
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMNYNYS202, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    Using lo_Watch As New DialogWatch
+      lo_Rp.Generate(lo_Rp)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_NY_NYS202), "doc")
+    Assert.Equal({"2", "2"}, {lo_Xml.SelectSingleNode("//Setup/EmployerCount").InnerText, lo_Xml.SelectSingleNode("//Setup/EmployeeCount").InnerText})
+  End Sub
+
+  ''' <summary>
   ''' Georgia's transmittal of a wage file with 60 employers (one wage line each, names in the AUX
   ''' file): 20 on the first page and the other 40 on the second.
   ''' Without the fix: the per-page employer count is never reset, so page 2 stops at 31 employers
