@@ -3,10 +3,16 @@ Imports System.Xml
 Imports N06_Form.FormSupport
 
 ''' <summary>
-''' Prints the transmittal sheet. Only page 1 has content. The blank form and the filled-in data
-''' are drawn in separate passes, so either can be printed alone.
+''' Prints the transmittal sheet, and an additional sheet for each further NumbersPerSheet account
+''' numbers. The blank form and the filled-in data are drawn in separate passes, so either can be
+''' printed alone.
 ''' </summary>
 Public Class NC_XmitForm
+
+    ''' <summary>
+    ''' The account numbers one sheet holds: 26 rows of 16 in each of the 6 columns of box 5.
+    ''' </summary>
+    Public Const NumbersPerSheet As Integer = 156
 
     ''' <summary>
     ''' Fills the implicit return value field by field. Number, Revision and Approval stay
@@ -28,8 +34,9 @@ Public Class NC_XmitForm
 #Region "Print"
 
     ''' <summary>
-    ''' Any page other than 1 leaves the surface untouched. When data is printed, the XML must
-    ''' contain every Setup and Submitter node read below.
+    ''' A page below 1 leaves the surface untouched. Page N lists the Nth NumbersPerSheet account
+    ''' numbers. When data is printed, the XML must contain every Setup and Submitter node read
+    ''' below.
     ''' </summary>
     Public Shared Sub Print(ByVal ao_Control As FormControlType, ByVal ao_Data As XmlDocument, ByVal ai_Page As Integer)
 
@@ -70,7 +77,7 @@ Public Class NC_XmitForm
         ' The surface belongs to the caller; this method only draws on it.
         Surface = ao_Control.Surface
 
-        If ai_Page = 1 Then
+        If ai_Page >= 1 Then
             ' Original Form
             Select Case ao_Control.PrintOption
 
@@ -344,8 +351,8 @@ Public Class NC_XmitForm
                     lf_Y = DataOffset.Y + 456 - lf_ShiftX
                     Surface.DrawString("X", lo_Font, lo_Brush, lf_X, lf_Y)
 
-                    ' An empty list leaves the account area blank. Otherwise, numbers are
-                    ' drawn in document order.
+                    ' An empty list leaves the account area blank. Otherwise, this page's
+                    ' numbers are drawn in document order.
                     ln_Nodes = ao_Data.SelectNodes("//AccountNumbers/Number")
 
                     lf_Top = DataOffset.Y + 550
@@ -355,7 +362,8 @@ Public Class NC_XmitForm
                     ' number of rows per column depends on the surface's units.
                     lf_H = Surface.MeasureString("X", lo_Font).Height
 
-                    For Each ln_Node In ln_Nodes
+                    For li_Number As Integer = (ai_Page - 1) * NumbersPerSheet To Math.Min(ai_Page * NumbersPerSheet, ln_Nodes.Count) - 1
+                        ln_Node = ln_Nodes(li_Number)
                         Surface.DrawString(ln_Node.InnerText, lo_Font, lo_Brush, lf_X, lf_Y)
 
                         lf_Y += lf_H

@@ -6,8 +6,8 @@ Imports System.IO
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' Lays out a single transmittal page listing every account number from the wage file, in file
-''' order.
+''' Lays out the transmittal listing every account number from the wage file, in file order, on
+''' as many sheets as the numbers need.
 ''' </summary>
 Public Class clsRpMM_NC_XmitForm
 
@@ -75,8 +75,8 @@ Public Class clsRpMM_NC_XmitForm
       Root.AppendChild(ElemP)
 
       mo_RpCtrl.PageNumber = 0
-      ' Always one page, however many account numbers were found.
-      mo_RpCtrl.TotalPages = 1
+      ' One sheet for each NumbersPerSheet account numbers, and at least one.
+      mo_RpCtrl.TotalPages = Math.Max(1, CInt(Math.Ceiling(ElemP.ChildNodes.Count / NC_XmitForm.NumbersPerSheet)))
 
    End Sub
 

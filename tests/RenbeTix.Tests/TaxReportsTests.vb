@@ -2133,6 +2133,32 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>
+  ''' North Carolina's transmittal of a wage file with 200 employers: the first sheet lists 156
+  ''' account numbers and a second sheet the other 44, in the account-number box.
+  ''' </summary>
+  <Fact>
+  Public Sub NorthCarolinaTransmittalOf200EmployersListsTheRestOnASecondSheet()
+    StartWithCompany("Piedmont Looms")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "NC UI File Name", "W2REPORT")
+    File.WriteAllLines(ls_Folder & "W2REPORT", Enumerable.Range(1, 200).Select(Function(i) "N" & CStr(1000000 + i)))
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMNorthCarolinaXmitForm, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    lo_Rp.Generate(lo_Rp)
+    Assert.Equal(2, lo_Rp.TotalPages)
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_NC_XmitForm), "doc")
+    Using lo_Page As Drawing.Bitmap = TaxFormsTests.RenderPage("NC_XmitForm", "Print", 2, RenbeTix.TaxForms.FormSupport.PrintOption.DataOnly, lo_Xml)
+      ' Box 5's list, from 60 across and 550 down.
+      Assert.True(TaxFormsTests.CountInk(lo_Page, New Drawing.Rectangle(60, 540, 700, 420)) > 0)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' New York's NYS-202 of a wage file with a blank line between its two employers counts both
   ''' employers and their employees.
   ''' </summary>
