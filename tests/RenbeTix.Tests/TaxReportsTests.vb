@@ -1428,6 +1428,23 @@ Public Class TaxReportsTests
     Assert.Equal("000000000000300000" & "000000000000300000", ls_Lines(3).Substring(15, 36))
   End Sub
 
+  ''' <summary>
+  ''' A recipient paid golden parachute payments: the recipient's record (B) holds them in amount
+  ''' B, and the payer (A) lists amount code B for them.
+  ''' </summary>
+  <Fact>
+  Public Sub The1099ElectronicFileCodesGoldenParachutePaymentsAsAmountB()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ' The pays' compensation line mapped to the golden parachute box.
+    ActivitiesMenuTests.Scalar("UPDATE aCoCmp SET Box = ? WHERE Title = 'Nonemployee Compensation'", CInt(cEnum.Form1099Box.MISCGoldenParachute))
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    Assert.Equal("000000300000", ls_Lines(2).Substring(174, 12))
+    Assert.EndsWith("B", ls_Lines(1).Substring(27, 14).Trim())
+    Assert.DoesNotContain("A", ls_Lines(1).Substring(27, 14))
+  End Sub
+
   ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
   Private Shared Function SumOfPays(ByVal ao_Pys As IEnumerable(Of N06S.clsPy), ByVal ab_Pot As Boolean, ByVal ParamArray ae_Anchors() As cEnum.DedAnchor) As Decimal
     Dim lc_Sum As Decimal = 0
@@ -2116,6 +2133,59 @@ Public Class TaxReportsTests
   End Sub
 
   ''' <summary>
+  ''' North Carolina's transmittal of a wage file with 200 employers: the first sheet lists 156
+  ''' account numbers and a second sheet the other 44, in the account-number box.
+  ''' </summary>
+  <Fact>
+  Public Sub NorthCarolinaTransmittalOf200EmployersListsTheRestOnASecondSheet()
+    StartWithCompany("Piedmont Looms")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "NC UI File Name", "W2REPORT")
+    File.WriteAllLines(ls_Folder & "W2REPORT", Enumerable.Range(1, 200).Select(Function(i) "N" & CStr(1000000 + i)))
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMNorthCarolinaXmitForm, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    lo_Rp.Generate(lo_Rp)
+    Assert.Equal(2, lo_Rp.TotalPages)
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_NC_XmitForm), "doc")
+    Using lo_Page As Drawing.Bitmap = TaxFormsTests.RenderPage("NC_XmitForm", "Print", 2, RenbeTix.TaxForms.FormSupport.PrintOption.DataOnly, lo_Xml)
+      ' Box 5's list, from 60 across and 550 down.
+      Assert.True(TaxFormsTests.CountInk(lo_Page, New Drawing.Rectangle(60, 540, 700, 420)) > 0)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' New York's NYS-202 of a wage file with a blank line between its two employers counts both
+  ''' employers and their employees.
+  ''' </summary>
+  <Fact>
+  Public Sub NewYorkNYS202CountsTheEmployersAfterABlankLine()
+    StartWithCompany("Hudson Cordage")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "NY File Name", "NYWRFED.RPT")
+    ' RE: the FEIN at 8 and the name at 30 (counting from 1).
+    File.WriteAllLines(ls_Folder & "NYWRFED.RPT", {("RE" & Space(5) & "540000001" & Space(13) & "Employer 1").PadRight(512), "RS".PadRight(512), "",
+                                                  ("RE" & Space(5) & "540000002" & Space(13) & "Employer 2").PadRight(512), "RS".PadRight(512)})
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMNYNYS202, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    Using lo_Watch As New DialogWatch
+      lo_Rp.Generate(lo_Rp)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+
+    Dim lo_Xml As Xml.XmlDocument = ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpMM_NY_NYS202), "doc")
+    Assert.Equal({"2", "2"}, {lo_Xml.SelectSingleNode("//Setup/EmployerCount").InnerText, lo_Xml.SelectSingleNode("//Setup/EmployeeCount").InnerText})
+  End Sub
+
+  ''' <summary>
   ''' Georgia's transmittal of a wage file with 60 employers (one wage line each, names in the AUX
   ''' file): 20 on the first page and the other 40 on the second.
   ''' Without the fix: the per-page employer count is never reset, so page 2 stops at 31 employers
@@ -2148,6 +2218,23 @@ Public Class TaxReportsTests
     Assert.Equal(20, lo_Xml.SelectNodes("/Form/Page1/NRecord").Count)
     Assert.Equal(40, lo_Xml.SelectNodes("/Form/Page2/NRecord").Count)
     Assert.Equal(2, lo_Rp.TotalPages)
+  End Sub
+
+  ''' <summary>
+  ''' Georgia's transmittal of a wage file with a blank line between its employers: the form is not
+  ''' laid out without its summary; the error reaches the caller.
+  ''' </summary>
+  <Fact>
+  Public Sub GeorgiaTransmittalOfAWageFileWithABlankLineReportsTheError()
+    StartWithCompany("Altamaha Timber")
+    Dim ls_Common As String = RenbeTix.modMain.go_Program.Persisted.JETCommonFolder
+    File.WriteAllLines(ls_Common & "\UIWAGES.TXT", {"N10000001", "", "N10000002"})
+    File.WriteAllLines(ls_Common & "\UIWAGES.AUX", {"10000001" & "Employer 1".PadRight(30) & " 58-0000000"})
+
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.MMGeorgiaXmitForm, "", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateEnd = #3/31/2006#
+    Assert.ThrowsAny(Of Exception)(Sub() lo_Rp.Generate(lo_Rp))
   End Sub
 
   ''' <summary>
