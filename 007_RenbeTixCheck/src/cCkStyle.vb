@@ -57,7 +57,7 @@ Public Class cCkStyle
                               "WHERE Id = " & CStr(ai_Id)
          lo_DR = lo_CMD.ExecuteReader
          ' The result of Read is not checked: an unknown Id makes the column reads throw, and the
-         ' Catch leaves the default values with Id 0.
+         ' error goes to the caller.
          lo_DR.Read()
          mi_Id = ai_Id
          me_Anchor = lo_DR("Anchor")
@@ -89,19 +89,9 @@ Public Class cCkStyle
             mo_BlockAL.Add(lo_Data)
          Next
 
-      Catch ex As Exception
-         mi_Id = 0
-         ms_Title = ""
-         me_Anchor = 0
-         me_RecordType = cEnum.RecordType.Invoice
-         ms_SStyle = ""
-         mi_Slot0 = 0
-         mi_Slot1 = 350
-         mi_Slot2 = 700
-         mb_IsMICR = False
-         mb_HasMessage = False
+      Finally
+         ao_CNN.Close()
       End Try
-      ao_CNN.Close()
    End Sub
 #End Region
 

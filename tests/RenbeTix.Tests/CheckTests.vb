@@ -388,4 +388,22 @@ Public Class CheckTests
     Assert.Empty(lo_Unknown)
   End Sub
 
+  ''' <summary>
+  ''' A style one of whose blocks cannot be read (a null slot) does not load: the error reaches the
+  ''' caller, not a style with Id 0 that a Save would insert again, and the connection is closed.
+  ''' </summary>
+  <Fact>
+  Public Sub AStyleWithABlockThatCannotBeReadDoesNotLoad()
+    Dim lo_Program As cProgram = NewProgram()
+    Dim li_Id As Integer = cGenB.StyleNames(lo_Program.Connection, True).Cast(Of cListItem)().First().Id
+    lo_Program.Connection.Open()
+    Try
+      DatabaseTests.Scalar(lo_Program.Connection, "UPDATE aCkBlock SET Slot = NULL WHERE IdCkStyle = " & li_Id)
+    Finally
+      lo_Program.Connection.Close()
+    End Try
+    Assert.ThrowsAny(Of Exception)(Function() New cCkStyle(lo_Program.Connection, li_Id))
+    Assert.Equal(ConnectionState.Closed, lo_Program.Connection.State)
+  End Sub
+
 End Class
