@@ -32,8 +32,8 @@ Partial Public Class cDbCompany
         Dim li_IdCoDed_540 As Integer
         Dim li_IdCoDed_93 As Integer
 
-        ' Every exception is swallowed here, so a failure ends the update without notice and
-        ' leaves the remaining tables unchanged.
+        ' A failure resets the cursor and passes the exception on to the caller, leaving the
+        ' remaining tables unchanged.
         Try
 
             ' Execute...
@@ -173,8 +173,8 @@ Partial Public Class cDbCompany
                     lt_RowTo("Basis") = lt_RowFrom("Basis")
                     ' Amount is Pot times the 0.1 rate as a percent, rounded to currency. For
                     ' example, a Pot of 5000 gives 5000 * 0.1 / 100 = 5.00. A null Pot makes CDec
-                    ' throw, which ends the update through the Catch after the employee rows have
-                    ' been saved.
+                    ' throw, which ends the update, and goes to the caller, after the employee rows
+                    ' have been saved.
                     lt_RowTo("Amount") = RenbeTix.Support.cGen.Round(CDec(lt_RowFrom("Pot")) * 0.1D / 100, RenbeTix.Support.cEnum.Round.Currency)
                     lt_RowTo("MaritalStatus") = lt_RowFrom("MaritalStatus")
                     lt_RowTo("ExemptionsA") = lt_RowFrom("ExemptionsA")
@@ -230,10 +230,9 @@ Partial Public Class cDbCompany
             ' Codes exist
 
         Catch ex As Exception
-            ' do nothing
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Throw
         End Try
-        ' Reached after success and after any failure, since the Catch above swallows every
-        ' exception.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
@@ -261,8 +260,8 @@ Partial Public Class cDbCompany
         Dim li_IdCoDed_541 As Integer
         Dim li_IdCoDed_93 As Integer
 
-        ' Every exception is swallowed here, so a failure ends the update without notice and
-        ' leaves the remaining tables unchanged.
+        ' A failure resets the cursor and passes the exception on to the caller, leaving the
+        ' remaining tables unchanged.
         Try
 
             ' Execute...
@@ -392,8 +391,8 @@ Partial Public Class cDbCompany
                     lt_RowTo("Rate") = 0D
                     lt_RowTo("Basis") = lt_RowFrom("Basis")
                     ' With a zero rate, Amount is always 0 whatever the Pot. A null Pot still
-                    ' makes CDec throw, which ends the update after the employee rows have been
-                    ' saved.
+                    ' makes CDec throw, which ends the update, and goes to the caller, after the
+                    ' employee rows have been saved.
                     lt_RowTo("Amount") = RenbeTix.Support.cGen.Round(CDec(lt_RowFrom("Pot")) * 0D / 100, RenbeTix.Support.cEnum.Round.Currency)
                     lt_RowTo("MaritalStatus") = lt_RowFrom("MaritalStatus")
                     lt_RowTo("ExemptionsA") = lt_RowFrom("ExemptionsA")
@@ -446,10 +445,9 @@ Partial Public Class cDbCompany
             ' Codes exist
 
         Catch ex As Exception
-            ' do nothing
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Throw
         End Try
-        ' Reached after success and after any failure, since the Catch above swallows every
-        ' exception.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 

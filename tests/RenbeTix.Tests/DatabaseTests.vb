@@ -314,6 +314,34 @@ Public Class DatabaseTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The 6.01.02 and 6.01.03 update steps on a Texas company: they run through, and a payroll row
+  ''' of the Texas unemployment tax without a Pot, which they cannot convert, fails them for the caller.
+  ''' </summary>
+  <Fact>
+  Public Sub TexasUpdateStepsFailForAPayrollRowTheyCannotConvert()
+    Dim ls_FileSpec As String = NewFolder() & "\Acme"
+    Assert.Equal(cEnumB.NewCoStatus.NoError, New cDbCompany().CreateJet("Acme Shop", "6.0", ls_FileSpec))
+    Using lo_CNN As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_FileSpec), lo_Watch As New DialogWatch
+      lo_CNN.Open()
+      ' Texas's unemployment payee, lines and codes under the anchors the two steps look for.
+      Scalar(lo_CNN, "INSERT INTO aCoDpo (Anchor, TaxState) VALUES (" & CInt(cEnum.DpoAnchor.SuiTx) & ", 'TX')")
+      Scalar(lo_CNN, "INSERT INTO aCoDpoLine (Anchor) VALUES (" & CInt(cEnum.DpoLineAnchor.SuiTxOtherEmployerLiability) & ")")
+      Scalar(lo_CNN, "INSERT INTO aCoDpoLine (Anchor) VALUES (" & CInt(cEnum.DpoLineAnchor.SuiTxOther2EmployerLiability) & ")")
+      For Each le_Anchor As cEnum.DedAnchor In {cEnum.DedAnchor.StateSuiEmlrTxOther2, cEnum.DedAnchor.StateSuiEmlrTxOther, cEnum.DedAnchor.StateSuiEmlrTx}
+        Scalar(lo_CNN, "INSERT INTO aCoDed (Id, Anchor, TaxState) VALUES (" & CInt(Scalar(lo_CNN, "SELECT MAX(Id) + 1 FROM aCoDed")) & ", " & CInt(le_Anchor) & ", 'TX')")
+      Next
+      Dim li_IdCoDed As Integer = CInt(Scalar(lo_CNN, "SELECT MAX(Id) FROM aCoDed"))
+      cDbCompany.Update_06_0102(lo_CNN)
+      cDbCompany.Update_06_0103(lo_CNN)
+      Assert.Empty(lo_Watch.Messages)
+      Scalar(lo_CNN, "INSERT INTO aPy (Status) VALUES (1)")
+      Scalar(lo_CNN, "INSERT INTO aPyDed (IdPy, IdCoDed, Pot) VALUES (" & CInt(Scalar(lo_CNN, "SELECT MAX(Id) FROM aPy")) & ", " & li_IdCoDed & ", NULL)")
+      Assert.ThrowsAny(Of Exception)(Sub() cDbCompany.Update_06_0102(lo_CNN))
+      Assert.ThrowsAny(Of Exception)(Sub() cDbCompany.Update_06_0103(lo_CNN))
+    End Using
+  End Sub
+
 End Class
 
 Friend Module DataAdapterFill
