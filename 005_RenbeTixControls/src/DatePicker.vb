@@ -129,10 +129,10 @@ Public Class DatePicker
         Set(ByVal Value As Date)
             md_Value = Value
             ' A date outside the bounds is still stored and shown, but the picker keeps its old
-            ' date. An empty value opens the drop-down at today.
+            ' date. An empty value opens the drop-down at today when today is within the bounds.
             If md_Value >= dtp.MinDate And md_Value <= dtp.MaxDate And md_Value <> #1/1/1753# Then
                 dtp.Value = md_Value
-            ElseIf md_Value = #1/1/1753# Then
+            ElseIf md_Value = #1/1/1753# And Today() >= dtp.MinDate And Today() <= dtp.MaxDate Then
                 dtp.Value = Today()
             End If
             FormatDate()

@@ -258,4 +258,18 @@ Public Class ControlsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' A date picker whose bounds leave out today is emptied: its value and text are empty.
+  ''' </summary>
+  <Fact>
+  Public Sub DatePickerIsEmptiedWhenItsBoundsLeaveOutToday()
+    Using lo_Picker As New DatePicker()
+      lo_Picker.Value = #3/15/2006#
+      lo_Picker.MaxDate = #12/31/2006#
+      lo_Picker.Value = #1/1/1753#
+      Assert.Equal(#1/1/1753#, lo_Picker.Value)
+      Assert.Equal("", lo_Picker.Text)
+    End Using
+  End Sub
+
 End Class
