@@ -107,6 +107,7 @@ Public Class clsCMain
       Dim li_Auth As Integer
       Dim llo_SQL As Database.cSQLSetup
       Dim lo_Company As clsCo
+      Dim lo_Permissions As cPermissions
       Dim li_Save As Integer
       Dim ls_Version As String
       Dim strMsg As String
@@ -187,16 +188,17 @@ Public Class clsCMain
                      End If
                   End If
                End If
-               go_Permissions = New cPermissions(go_Program.Connection, lo_Company.Id, go_User.Id)
+               lo_Permissions = New cPermissions(go_Program.Connection, lo_Company.Id, go_User.Id)
                ' The current company is closed only after the new one passed every check, so a
-               ' refusal leaves it open.
-               If go_Permissions.Checked(cEnumB.UserPermission.OpenCompany) Then
+               ' refusal leaves it open, with its permissions.
+               If lo_Permissions.Checked(cEnumB.UserPermission.OpenCompany) Then
                   ' Save last company before opening a new company!
                   If go_Company.IsOpen Then
                      go_Company.SaveSetting("Program", "Mode", CStr(CInt(go_Program.ProgramMode)))
                      go_Company.Close(False)
                   End If
                   go_Company = lo_Company
+                  go_Permissions = lo_Permissions
                   ' Recent-company list LastFour0..3. The new id goes to the front and the
                   ' others shift down. Slot 1 gets the old front, which differs from the id, so
                   ' only slots 2 and 3 can hold a duplicate. A duplicate is filled from below,

@@ -656,4 +656,35 @@ Public Class MainProgramTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Pay1 opened, then Pay2, whose permissions the user has without Open Company, refused by
+  ''' OpenCompany; gives Pay2's file.
+  ''' </summary>
+  Private Shared Function RefuseASecondCompany() As String
+    StartMain()
+    Dim lo_Pg As cProgram = RenbeTix.modMain.go_Program
+    Dim ls_Files As String() = {Path.Combine(lo_Pg.Persisted.JETCommonFolder, "Pay1.D06"), Path.Combine(lo_Pg.Persisted.JETCommonFolder, "Pay2.D06")}
+    For Each ls_File As String In ls_Files
+      Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateJet(Path.GetFileNameWithoutExtension(ls_File), lo_Pg.Version, ls_File))
+      RenbeTix.Company.cCo.AddToCmn(Path.GetFileNameWithoutExtension(ls_File), ls_File, 0, lo_Pg.Connection)
+    Next
+    Assert.Equal(cEnumB.OpenCoResults.Success, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_Files(0)))
+    lo_Pg.Connection.Open()
+    Dim li_Id As Integer = CInt(DatabaseTests.Scalar(lo_Pg.Connection, "SELECT Id FROM aCompany WHERE Name = 'Pay2'"))
+    lo_Pg.Connection.Close()
+    Dim lo_Perm As New cPermissions(lo_Pg.Connection, li_Id, RenbeTix.modMain.go_User.Id)
+    lo_Perm(cEnumB.UserPermission.OpenCompany) = False
+    lo_Perm.Save(lo_Pg.Connection)
+    Assert.Equal(cEnumB.OpenCoResults.PermissionLevel, RenbeTix.clsCMain.OpenCompany(cEnumB.OpenCoCaller.FileOpen, 0, ls_Files(1)))
+    Assert.Equal("Pay1", RenbeTix.modMain.go_Company.Name)
+    Return ls_Files(1)
+  End Function
+
+  ''' <summary>The program keeps the permissions of the company still open, not those of the refused one.</summary>
+  <Fact>
+  Public Sub ACompanyTheUserMayNotOpenLeavesThePermissionsOfTheOpenCompany()
+    RefuseASecondCompany()
+    Assert.True(RenbeTix.modMain.go_Permissions.Checked(cEnumB.UserPermission.OpenCompany))
+  End Sub
+
 End Class
