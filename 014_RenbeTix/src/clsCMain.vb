@@ -240,6 +240,7 @@ Public Class clsCMain
                                                              , "No Permission", System.Windows.Forms.MessageBoxButtons.OK _
                                                              , System.Windows.Forms.MessageBoxIcon.Warning)
                   End Select
+                  lo_Company.Close(False)
                   Return cEnumB.OpenCoResults.PermissionLevel
                End If
             End If

@@ -680,6 +680,15 @@ Public Class MainProgramTests
     Return ls_Files(1)
   End Function
 
+  ''' <summary>The refused company's database is closed again (the stand-in keeps count of open files).</summary>
+  <Fact>
+  Public Sub ACompanyTheUserMayNotOpenIsClosedAgain()
+    Dim ls_File As String = RefuseASecondCompany()
+    Dim lo_Store As Type = GetType(System.Data.OleDb.OleDbConnection).Assembly.GetType("System.Data.OleDb.Store")
+    ls_File = CStr(lo_Store.GetMethod("LocalPath").Invoke(Nothing, {ls_File}))
+    Assert.False(CBool(lo_Store.GetMethod("IsInUse").Invoke(Nothing, {ls_File})))
+  End Sub
+
   ''' <summary>The program keeps the permissions of the company still open, not those of the refused one.</summary>
   <Fact>
   Public Sub ACompanyTheUserMayNotOpenLeavesThePermissionsOfTheOpenCompany()
