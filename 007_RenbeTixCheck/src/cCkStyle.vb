@@ -89,6 +89,18 @@ Public Class cCkStyle
             mo_BlockAL.Add(lo_Data)
          Next
 
+      Catch ex As Exception
+         mi_Id = 0
+         ms_Title = ""
+         me_Anchor = 0
+         me_RecordType = cEnum.RecordType.Invoice
+         ms_SStyle = ""
+         mi_Slot0 = 0
+         mi_Slot1 = 350
+         mi_Slot2 = 700
+         mb_IsMICR = False
+         mb_HasMessage = False
+         Throw
       Finally
          ao_CNN.Close()
       End Try
