@@ -105,11 +105,15 @@ Public Class clsEx_CompUFloor_Orders
             lc_Dr = lc_Cmd.ExecuteReader
             Do While lc_Dr.Read
                 li_I = CType(lc_Dr("Id"), Integer)
-                ' Rows arrive in Id order, so the array grows to each new Id. An entry is created
-                ' only when the Id is above the current upper bound.
+                ' Rows arrive in Id order, so the array grows to each new Id. Entries are created
+                ' when the Id is above the current upper bound, for the Id and for any Id skipped
+                ' below it (a deleted job), so the per-check reset loop finds no empty slot.
                 If li_I > lc_Job.GetUpperBound(0) Then
                     ReDim Preserve lc_Job(li_I)
                     lc_Job(li_I) = New clsJob
+                    For li_J As Integer = 1 To li_I - 1
+                        If lc_Job(li_J) Is Nothing Then lc_Job(li_J) = New clsJob
+                    Next li_J
                 End If
                 ' PadLeft only widens. An abbreviation longer than 4 characters is kept whole.
                 lc_Job(li_I).Abbreviation = CType(lc_Dr("Abbreviation"), String).PadLeft(4, " "c)

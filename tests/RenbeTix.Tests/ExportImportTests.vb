@@ -1940,6 +1940,48 @@ Public Class ExportImportTests
   End Sub
 
   ''' <summary>
+  ''' Runs Comp-U-Floor Orders from its window over a range with all items, and returns the log it
+  ''' shows: the export's result and its count of pays.
+  ''' </summary>
+  Private Shared Function ExportCompUFloorOrders(ByVal as_Company As String, ByVal ad_Start As Date, ByVal ad_End As Date) As Object()
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As New RenbeTix.frmExFile(cEnumB.ExIdentifier.CompUFloor_Orders)
+      lo_Form.Show()
+      Application.DoEvents()
+      lo_Form.txtFile.Text = Path.Combine(Path.GetDirectoryName(as_Company), "orders.txt")
+      lo_Form.rdoItemsAll.Checked = True
+      lo_Form.dtpStart.Value = ad_Start
+      lo_Form.dtpEnd.Value = ad_End
+      lo_Form.btnCreate.PerformClick()
+      Application.DoEvents()
+    End Using
+    SetupMenuTests.CloseWindows()
+    Dim lo_Log = GetType(RenbeTix.clsRpMC_ExLog).GetField("mu_ExLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+    Return {lo_Log.GetType().GetField("Result").GetValue(lo_Log), lo_Log.GetType().GetField("PyCount").GetValue(lo_Log)}
+  End Function
+
+  ''' <summary>
+  ''' Comp-U-Floor Orders with a job code deleted (the job code Ids left with a gap) still exports
+  ''' the two June pays, and its log says so.
+  ''' </summary>
+  <Fact>
+  Public Sub CompUFloorOrdersExportsThePaysAfterAJobCodeIsDeleted()
+    ' Without the fix: the slot at the deleted Id stays Nothing, the per-pay reset of the job totals
+    ' throws NullReferenceException and the log shows a critical error.
+    Dim ls_Company As String = UtilitiesMenuTests.PaidCompany("Oak Row Floors")
+    Dim lo_Jobs As New List(Of N06S.clsCoJob)
+    For Each ls_Job As String In {"Cutting", "Sanding"}
+      Dim lo_Job As New N06S.clsCoJob(cEnum.JobType.JobCode)
+      lo_Job.Title = ls_Job
+      lo_Job.Abbreviation = ls_Job.Substring(0, 3).ToUpper()
+      lo_Job.Save()
+      lo_Jobs.Add(lo_Job)
+    Next
+    Assert.True(lo_Jobs(0).Delete(True))
+    Assert.Equal(New Object() {cEnumB.ExResult.Successful, 2}, ExportCompUFloorOrders(ls_Company, #6/1/2006#, #6/30/2006#))
+  End Sub
+
+  ''' <summary>
   ''' Custom, C-Store Books and Universal Export with new check numbers number the two June pays from
   ''' the bank account's next check number and keep the number they reached for the next export
   ''' (Quicken its one next check number), so the next export does not give the same numbers again.
