@@ -3021,7 +3021,7 @@ Partial Public Class clsEx_Expand
                                                         lb_JobMatch = False
                                                         Select Case lv_JbFactor2.Breakout
                                                             Case cEnumB.Breakout.Dp
-                                                                If lv_JbFactor2.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                If lv_JbFactor2.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                             Case cEnumB.Breakout.J2
                                                                 If lv_JbFactor2.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                             Case cEnumB.Breakout.J3
@@ -3075,7 +3075,7 @@ Partial Public Class clsEx_Expand
                                                             lb_JobMatch = False
                                                             Select Case lv_JbFactor2.Breakout
                                                                 Case cEnumB.Breakout.Dp
-                                                                    If lv_JbFactor2.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                    If lv_JbFactor2.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                                 Case cEnumB.Breakout.J2
                                                                     If lv_JbFactor2.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                                 Case cEnumB.Breakout.J3
@@ -3087,7 +3087,7 @@ Partial Public Class clsEx_Expand
                                                                 lb_JobMatch = False
                                                                 Select Case lv_JbFactor3.Breakout
                                                                     Case cEnumB.Breakout.Dp
-                                                                        If lv_JbFactor3.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                        If lv_JbFactor3.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                                     Case cEnumB.Breakout.J2
                                                                         If lv_JbFactor3.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                                     Case cEnumB.Breakout.J3
@@ -3144,7 +3144,7 @@ Partial Public Class clsEx_Expand
                                                                 lb_JobMatch = False
                                                                 Select Case lv_JbFactor2.Breakout
                                                                     Case cEnumB.Breakout.Dp
-                                                                        If lv_JbFactor2.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                        If lv_JbFactor2.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                                     Case cEnumB.Breakout.J2
                                                                         If lv_JbFactor2.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                                     Case cEnumB.Breakout.J3
@@ -3156,7 +3156,7 @@ Partial Public Class clsEx_Expand
                                                                     lb_JobMatch = False
                                                                     Select Case lv_JbFactor3.Breakout
                                                                         Case cEnumB.Breakout.Dp
-                                                                            If lv_JbFactor3.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                            If lv_JbFactor3.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                                         Case cEnumB.Breakout.J2
                                                                             If lv_JbFactor3.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                                         Case cEnumB.Breakout.J3
@@ -3169,7 +3169,7 @@ Partial Public Class clsEx_Expand
                                                                     lb_JobMatch = False
                                                                     Select Case lv_JbFactorX.Breakout
                                                                         Case cEnumB.Breakout.Dp
-                                                                            If lv_JbFactorX.IdJob = lo_RowTemp.Payroll.IdDp Then lb_JobMatch = True
+                                                                            If lv_JbFactorX.IdJob = lo_RowTemp.Form1099Data.IdDp Then lb_JobMatch = True
                                                                         Case cEnumB.Breakout.J2
                                                                             If lv_JbFactorX.IdJob = lo_RowTemp.IdJobCHJ2 Then lb_JobMatch = True
                                                                         Case cEnumB.Breakout.J3
