@@ -243,10 +243,12 @@ Public Class clsRpTS_CoDpoList
 
 				' These margins are fixed units, not multiples of the line height. Stopping here
 				' leaves PrintSubIndex unchanged, so this line prints on the next page. If it is
-				' the first line, the header is drawn again there.
+				' the first line, the header is drawn again there. A deposit can run over several
+				' pages, so the last page asked for is told by its number, not by the deposit index
+				' stored for it.
 				If ln_Y > go_RpController.PageBottom - 50 Then
 					If go_RpController.MeasurePages = False _
-					And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
+					And go_RpController.PageNumber >= go_RpController.ToPage Then
 						PArgs.HasMorePages = False
 						Exit Sub
 					Else
@@ -295,7 +297,7 @@ Public Class clsRpTS_CoDpoList
 
 				If ln_Y > go_RpController.PageBottom - 75 Then
 					If go_RpController.MeasurePages = False _
-					And go_RpController.PrintIndex > go_RpController.FirstIndex(go_RpController.ToPage) Then
+					And go_RpController.PageNumber >= go_RpController.ToPage Then
 						PArgs.HasMorePages = False
 						Exit Sub
 					Else

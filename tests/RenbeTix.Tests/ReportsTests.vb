@@ -2429,4 +2429,41 @@ Public Class ReportsTests
     Assert.Equal({1400D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
   End Sub
 
+  ''' <summary>
+  ''' The company deposit list printed to its first page only (the print dialog's pages 1 to 1) when
+  ''' the first deposit runs on past that page: one page prints. Without the fix in
+  ''' clsRpTS_CoDpoList.vb, that deposit's index is the one stored for the last page asked for, so
+  ''' the print runs on until the deposit ends.
+  ''' </summary>
+  <Fact>
+  Public Sub CompanyDepositListPrintsOnlyThePagesAskedForWhenADepositRunsOnPastThem()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.TS_CoDpoList, "**", 0, Nothing)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    RenbeTix.clsRpTS_CoDpoList.Generate()
+    Dim lo_Dpo As N06S.clsCoDpo = CType(CType(GetType(RenbeTix.clsRpTS_CoDpoList).GetField("mo_DataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)(0), N06S.clsCoDpo)
+    For li_I As Integer = 1 To 40
+      lo_Dpo.LineAL.Add(lo_Dpo.LineAL(0))
+    Next
+    Assert.True(DrawPages(lo_Rp).Count > 2)
+    ' The print: pages 1 to 1 as PrintOnPaper sets them from the dialog.
+    GetType(RenbeTix.clsRpController).GetField("mi_ToPage", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, 1)
+    lo_Rp.MeasurePages = False
+    lo_Rp.PrintIndex = 0
+    lo_Rp.PrintSubIndex = 0
+    lo_Rp.PageNumber = 0
+    Dim lo_MakePage As MethodInfo = GetType(RenbeTix.clsRpController).GetMethod("MakePage", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Dim li_Pages As Integer = 0
+    Dim lb_More As Boolean = True
+    Do While lb_More AndAlso li_Pages < 10
+      Using lo_Bmp As New Bitmap(850, 1100), lo_G As Graphics = Graphics.FromImage(lo_Bmp)
+        Dim lo_Args As New PrintPageEventArgs(lo_G, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), New PageSettings)
+        lo_MakePage.Invoke(lo_Rp, New Object() {lo_Rp.mo_PDoc, lo_Args})
+        lb_More = lo_Args.HasMorePages
+      End Using
+      li_Pages += 1
+    Loop
+    Assert.Equal(1, li_Pages)
+  End Sub
+
 End Class
