@@ -146,10 +146,10 @@ Public Class frmRpStackMod
             ' MaxIndex is raised before it is copied, so each add takes the next value above every
             ' Index handed out so far.
             mo_RpStack.MaxIndex += 1
-            ' The node's Tag object itself goes into ItemAL; its Index, stack Id and status are
-            ' set on that object.
+            ' A new item made from the node's Tag goes into ItemAL, so a report added twice gives
+            ' two items, each with its own Index.
             lo_Item = CType(tre.SelectedNode.Tag, clsRpStackItem)
-            lo_Item.IdRpStack = mo_RpStack.Id
+            lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
             lo_Item.Index = mo_RpStack.MaxIndex
             lo_Item.Status = Support.cEnum.Status.Active
             mo_RpStack.ItemAL.Add(lo_Item)
@@ -983,7 +983,7 @@ Public Class frmRpStackMod
             ' Same steps as btnAdd_Click.
             mo_RpStack.MaxIndex += 1
             lo_Item = CType(tre.SelectedNode.Tag, clsRpStackItem)
-            lo_Item.IdRpStack = mo_RpStack.Id
+            lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
             lo_Item.Index = mo_RpStack.MaxIndex
             lo_Item.Status = Support.cEnum.Status.Active
             mo_RpStack.ItemAL.Add(lo_Item)
@@ -1009,7 +1009,7 @@ Public Class frmRpStackMod
                 ' dropped.
                 mo_RpStack.MaxIndex += 1
                 lo_Item = CType(lo_Node.Tag, clsRpStackItem)
-                lo_Item.IdRpStack = mo_RpStack.Id
+                lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
                 lo_Item.Index = mo_RpStack.MaxIndex
                 lo_Item.Status = Support.cEnum.Status.Active
                 ' The item got its Index, stack Id and Active status above, before the drag

@@ -2466,4 +2466,29 @@ Public Class ReportsTests
     Assert.Equal(1, li_Pages)
   End Sub
 
+  ''' <summary>
+  ''' A report added twice to a new report stack, once by Add and once by a double-click, and one of
+  ''' the two removed: the stack saved keeps the other. Without the fix in frmRpStackMod.vb, both
+  ''' entries are the tree node's one item, so removing one marks both deleted and none is saved.
+  ''' </summary>
+  <Fact>
+  Public Sub AReportAddedTwiceToAStackKeepsOneWhenTheOtherIsRemoved()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Stack As New RenbeTix.clsRpStack
+    Dim lo_Form As New RenbeTix.frmRpStackMod(lo_Stack)
+    RenbeTix.modMain.go_FormStack.Push(RenbeTix.modMain.fMain)
+    lo_Form.Show()
+    Application.DoEvents()
+    lo_Form.tre.SelectedNode = lo_Form.tre.Nodes(0).Nodes(0)
+    lo_Form.btnAdd.PerformClick()
+    GetType(RenbeTix.frmRpStackMod).GetMethod("tre_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lo_Form, New Object() {lo_Form.tre, EventArgs.Empty})
+    Assert.Equal(2, lo_Form.lst.Items.Count)
+    lo_Form.lst.SelectedIndex = 1
+    lo_Form.btnRemove.PerformClick()
+    lo_Form.txtName.Text = "Month End"
+    lo_Form.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(1, New RenbeTix.clsRpStack(lo_Stack.Id).ItemAL.Count)
+  End Sub
+
 End Class
