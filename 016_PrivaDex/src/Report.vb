@@ -1525,6 +1525,7 @@ Public Class Report
                             ldrDetail( "FirstName" ) = lclsRc.Name.First
                             ldrDetail( "MiddleName" ) = lclsRc.Name.Middle
                             ldrDetail( "Id" ) = lclsPaTax.IdCoTax
+                            ldrDetail( "Type" ) = ppxEnum.ReportingType.TaxDeduction_1099
                             ldrDetail( "Description" ) = lstrIdent.Title
                             ldrDetail( "Abbreviation" ) = lstrIdent.Abbreviation
                             ldrDetail( "Debit" ) = 0

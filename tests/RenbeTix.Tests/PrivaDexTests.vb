@@ -317,4 +317,23 @@ Public Class PrivaDexTests
     lo_Co.Close()
   End Sub
 
+  ''' <summary>
+  ''' A 1099 payment with federal backup withholding: the detail report types the withheld tax's row
+  ''' as a Form 1099 tax. Without the fix in Report.vb, the row has no type.
+  ''' </summary>
+  <Fact>
+  Public Sub DetailReportTypesA1099PaymentsWithheldTax()
+    Dim lo_Co As PrivaDex.Company = CompanyWithPeople("Alder Surveying")
+    Dim lo_Rc As New N06S.clsRc(New Recipient("987-65-4321").Id)
+    Dim lo_Cmd As New System.Data.OleDb.OleDbCommand("SELECT Id FROM aCoTax WHERE Abbreviation = 'Fed Back'", N06S.modMain.go_Company.Connection)
+    lo_Rc.TaxAL.Add(New N06S.clsRcTax(lo_Rc.Id, CInt(lo_Cmd.ExecuteScalar()), cEnum.Form1099Type.MISC))
+    lo_Rc.Save()
+    Dim lo_Doc As XmlDocument = RecipientAmount("987-65-4321", "500")
+    lo_Doc.SelectSingleNode("//Form1099_Record").InnerXml &= "<Tax><Tax_Abbreviation>Fed Back</Tax_Abbreviation><Tax_Amount>50</Tax_Amount></Tax>"
+    Assert.True(CBool(Payroll.PayRecipients(lo_Doc, PayDate, PeriodStart, PayDate, ppxEnum.ExistingRecordOption.Skip).Tables("Result").Rows(0)("Paid")))
+    Dim lo_Tax As DataRow = Report.Detail(PayDate, PayDate, False, False, False, True).Tables("Detail").Select("Abbreviation = 'Fed Back'").Single()
+    Assert.Equal(CObj(CInt(ppxEnum.ReportingType.TaxDeduction_1099)), lo_Tax("Type"))
+    lo_Co.Close()
+  End Sub
+
 End Class
