@@ -150,6 +150,7 @@ Public Class frmRpStackMod
             ' two items, each with its own Index.
             lo_Item = CType(tre.SelectedNode.Tag, clsRpStackItem)
             lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
+            lo_Item.IdRpStack = mo_RpStack.Id
             lo_Item.Index = mo_RpStack.MaxIndex
             lo_Item.Status = Support.cEnum.Status.Active
             mo_RpStack.ItemAL.Add(lo_Item)
@@ -984,6 +985,7 @@ Public Class frmRpStackMod
             mo_RpStack.MaxIndex += 1
             lo_Item = CType(tre.SelectedNode.Tag, clsRpStackItem)
             lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
+            lo_Item.IdRpStack = mo_RpStack.Id
             lo_Item.Index = mo_RpStack.MaxIndex
             lo_Item.Status = Support.cEnum.Status.Active
             mo_RpStack.ItemAL.Add(lo_Item)
@@ -1010,6 +1012,7 @@ Public Class frmRpStackMod
                 mo_RpStack.MaxIndex += 1
                 lo_Item = CType(lo_Node.Tag, clsRpStackItem)
                 lo_Item = New clsRpStackItem(mo_RpStack.Id, lo_Item.Identifier, lo_Item.IdRef) With {.State = lo_Item.State}
+                lo_Item.IdRpStack = mo_RpStack.Id
                 lo_Item.Index = mo_RpStack.MaxIndex
                 lo_Item.Status = Support.cEnum.Status.Active
                 ' The item got its Index, stack Id and Active status above, before the drag
