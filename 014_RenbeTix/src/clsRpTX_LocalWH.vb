@@ -170,10 +170,13 @@ Public Class clsRpTX_LocalWH
       ' With no matching row ExecuteScalar returns Nothing, which converts to 0 here.
       iIdCoDpo = cmdData.ExecuteScalar
       cmdData.Parameters.Clear()
-      ' Deposits are grouped by MonthApply, which must be 1 to 12 to index mu_RpMonth.
+      ' Deposits are grouped by MonthApply, which must be 1 to 12 to index mu_RpMonth. Only the
+      ' months of the quarters the report prints are read, so their totals hold no other month.
       cmdData.CommandText = "SELECT MonthApply, SUM(ApplyAmount) as TotalDeposit FROM aPmt WHERE Status = " & CStr(ApplyPmtStatus.Published) & _
-                            " AND IdCoDpo = ? GROUP BY MonthApply ORDER BY MonthApply"
+                            " AND IdCoDpo = ? AND MonthApply BETWEEN ? AND ? GROUP BY MonthApply ORDER BY MonthApply"
       cmdData.Parameters.Add("@IdCoDpo", OleDbType.Integer).Value = iIdCoDpo
+      cmdData.Parameters.Add("@MonthStart", OleDbType.Integer).Value = cGenB.FirstMonthOfQuarter(mi_StartQuarter)
+      cmdData.Parameters.Add("@MonthEnd", OleDbType.Integer).Value = cGenB.LastMonthOfQuarter(mi_EndQuarter)
       drData = cmdData.ExecuteReader
       While drData.Read
          '                                                             Add the deposit amount to the deposits table and year.

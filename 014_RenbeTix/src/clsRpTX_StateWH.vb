@@ -208,10 +208,11 @@ Public Class clsRpTX_StateWH
       li_IdCoDpo = lo_C.ExecuteScalar
       lo_C.Parameters.Clear()
 
-      ' This query has no date filter. Every finalized payment for li_IdCoDpo is totaled by
-      ' MonthApply, and the Total0 slot receives the deposits of all months, including months
-      ' outside the printed quarters.
-      lo_C.CommandText = "SELECT MonthApply, SUM(ApplyAmount) as TotalDeposit FROM aPmt WHERE IdCoDpo = " & li_IdCoDpo & " AND Status = " & enumPmtStatus.Finalized & " GROUP BY MonthApply ORDER BY MonthApply"
+      ' Every finalized payment for li_IdCoDpo in the months of the printed quarters is totaled
+      ' by MonthApply, so the Total0 slot receives the deposits of those months only.
+      lo_C.CommandText = "SELECT MonthApply, SUM(ApplyAmount) as TotalDeposit FROM aPmt WHERE IdCoDpo = " & li_IdCoDpo & " AND Status = " & enumPmtStatus.Finalized & " AND MonthApply BETWEEN ? AND ? GROUP BY MonthApply ORDER BY MonthApply"
+      lo_C.Parameters.AddWithValue("@MonthStart", cGenB.FirstMonthOfQuarter(mi_StartQuarter))
+      lo_C.Parameters.AddWithValue("@MonthEnd", cGenB.LastMonthOfQuarter(mi_EndQuarter))
       lo_R = lo_C.ExecuteReader
 
       Do While lo_R.Read

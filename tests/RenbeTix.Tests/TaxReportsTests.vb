@@ -1182,6 +1182,70 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
+  ''' <summary>
+  ''' A local tax whose deposits go on the Form 941 deposit's federal line, with a deposit applied to the first quarter and
+  ''' one to the third: the withholding report over the first half year totals the first quarter's deposit only.
+  ''' </summary>
+  <Fact>
+  Public Sub TheLocalWithholdingReportTotalsOnlyTheDepositsOfItsQuarters()
+    StartWithCompany("Canton Tile")
+    Dim lo_Tax As New N06S.clsCoDed(cEnum.TaxDed.LocalTax)
+    lo_Tax.Title = "Canton Schools"
+    lo_Tax.Abbreviation = "Canton"
+    lo_Tax.Calculation = cEnum.DedCalculation.OH_School
+    lo_Tax.Rate0 = 1.5D
+    lo_Tax.IdCoDpoLine = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoDpoLine WHERE Title = ?", "Federal Income Tax Deposits"))
+    lo_Tax.Save()
+    EnterDeposit("Form 941 Taxes", "Federal Income Tax Deposits", "100.00")
+    EnterDeposit("Form 941 Taxes", "Federal Income Tax Deposits", "40.00", #9/29/2006#)
+
+    ' Reports > Tax Reports > Local Tax Reports, Canton Schools Withholding Report, January 1 to June 30.
+    RenbeTix.modMain.fMain.mnuRpTX_LocalReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_LocalSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_LocalSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_LocalWH)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #6/30/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Quarters As Array = ReportField(Of Array)(GetType(RenbeTix.clsRpTX_LocalWH), "mu_RpQuarter")
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Quarters.GetValue(4), "Deposit"))
+    lo_Sel.Close()
+  End Sub
+
+  ''' <summary>The same for the state withholding report: California's income tax deposits over the first half year.</summary>
+  <Fact>
+  Public Sub TheStateWithholdingReportTotalsOnlyTheDepositsOfItsQuarters()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CA", "California")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CA")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "100.00")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "40.00", #9/29/2006#)
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWH)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #6/30/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(100D, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Deposit)
+    lo_Sel.Close()
+  End Sub
+
   <Fact>
   Public Sub TheAuxiliaryTaxReportsAreTitledAndEachRunsOverTheQuarterAsked()
     StartWithCompany("Gannet Diner")
