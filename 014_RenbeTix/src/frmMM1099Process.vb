@@ -1596,12 +1596,12 @@ Public Class frmMM1099Process
         lsb_1099.Insert(186, ls_Name4)
 
         'Box 17 - Section 409A Deferrals 
-        mu_ControlTotals.TotalD += au_1099.Section409ADeferrals
+        mu_ControlTotals.TotalD += 0
         ls_Name4 = Format(0, "0.00").Replace(".", "").PadLeft(12, CChar("0"))
         lsb_1099.Insert(198, ls_Name4)
 
         'Blank
-        mu_ControlTotals.TotalE += au_1099.Section409AIncome
+        mu_ControlTotals.TotalE += 0
         ls_Name4 = Format(0, "0.00").Replace(".", "").PadLeft(12, CChar("0"))
         lsb_1099.Insert(210, ls_Name4)
 

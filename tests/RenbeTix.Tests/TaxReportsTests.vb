@@ -1509,6 +1509,20 @@ Public Class TaxReportsTests
     Assert.DoesNotContain("A", ls_Lines(1).Substring(27, 14))
   End Sub
 
+  ''' <summary>
+  ''' A recipient paid section 409A deferrals, which the recipient's record (B) leaves at zero in amount D: the
+  ''' payer's control totals (C) add up the B records, so their amount D is zero too.
+  ''' </summary>
+  <Fact>
+  Public Sub The1099ElectronicFileControlTotalsAgreeWithTheRecipientsSection409AAmounts()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ActivitiesMenuTests.Scalar("UPDATE aCoCmp SET Box = ? WHERE Title = 'Nonemployee Compensation'", CInt(cEnum.Form1099Box.MISC_409ADeferral))
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    Assert.Equal(CDec(ls_Lines(2).Substring(198, 12)), CDec(ls_Lines(3).Substring(231, 18)))
+  End Sub
+
   ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
   Private Shared Function SumOfPays(ByVal ao_Pys As IEnumerable(Of N06S.clsPy), ByVal ab_Pot As Boolean, ByVal ParamArray ae_Anchors() As cEnum.DedAnchor) As Decimal
     Dim lc_Sum As Decimal = 0
