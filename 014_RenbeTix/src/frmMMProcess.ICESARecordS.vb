@@ -390,9 +390,9 @@ Partial Public Class frmMMProcess
                     Case cEnumR.RpIdentifier.SC_CT, cEnumR.RpIdentifier.VA_VL
                         ls_Temp = New String(" ", 6)
                     Case Else
-                        ' The hire date is written as MMyyyy. The shown branch has no blank case,
-                        ' so a 1/1/1753 value is printed as a date.
-                        ls_Temp = Format(au_W2.DateHired, "MMyyyy")
+                        ' The hire date is written as MMyyyy. 1/1/1753 (no hire date) is written
+                        ' as blanks.
+                        If au_W2.DateHired = #1/1/1753# Then ls_Temp = New String(" ", 6) Else ls_Temp = Format(au_W2.DateHired, "MMyyyy")
                 End Select
                 lo_W2.Insert(220, ls_Temp)
                 Select Case go_RpController.Identifier
@@ -406,7 +406,7 @@ Partial Public Class frmMMProcess
                     Case cEnumR.RpIdentifier.SC_CT, cEnumR.RpIdentifier.VA_VL
                         ls_Temp = New String(" ", 6)
                     Case Else
-                        ls_Temp = Format(au_W2.DateTerminated, "MMyyyy")
+                        If au_W2.DateTerminated = #1/1/1753# Then ls_Temp = New String(" ", 6) Else ls_Temp = Format(au_W2.DateTerminated, "MMyyyy")
                 End Select
                 lo_W2.Insert(226, ls_Temp)
                 Select Case go_RpController.Identifier

@@ -2015,6 +2015,8 @@ Public Class TaxReportsTests
     Assert.StartsWith("S212456789OKAFOR", ls_Lines(3))
     Assert.Equal("29", ls_Lines(3).Substring(43, 2))
     Assert.Equal("00000000160000", ls_Lines(3).Substring(49, 14))
+    ' The employee has no hire or termination date (1/1/1753): both are left blank.
+    Assert.Equal(New String(" "c, 12), ls_Lines(3).Substring(220, 12))
     Assert.StartsWith("T0000001", ls_Lines(4))
   End Sub
 
