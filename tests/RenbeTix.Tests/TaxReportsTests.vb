@@ -1182,6 +1182,70 @@ Public Class TaxReportsTests
     lo_Sel.Close()
   End Sub
 
+  ''' <summary>
+  ''' A local tax whose deposits go on the Form 941 deposit's federal line, with a deposit applied to the first quarter and
+  ''' one to the third: the withholding report over the first half year totals the first quarter's deposit only.
+  ''' </summary>
+  <Fact>
+  Public Sub TheLocalWithholdingReportTotalsOnlyTheDepositsOfItsQuarters()
+    StartWithCompany("Canton Tile")
+    Dim lo_Tax As New N06S.clsCoDed(cEnum.TaxDed.LocalTax)
+    lo_Tax.Title = "Canton Schools"
+    lo_Tax.Abbreviation = "Canton"
+    lo_Tax.Calculation = cEnum.DedCalculation.OH_School
+    lo_Tax.Rate0 = 1.5D
+    lo_Tax.IdCoDpoLine = CInt(ActivitiesMenuTests.Scalar("SELECT Id FROM aCoDpoLine WHERE Title = ?", "Federal Income Tax Deposits"))
+    lo_Tax.Save()
+    EnterDeposit("Form 941 Taxes", "Federal Income Tax Deposits", "100.00")
+    EnterDeposit("Form 941 Taxes", "Federal Income Tax Deposits", "40.00", #9/29/2006#)
+
+    ' Reports > Tax Reports > Local Tax Reports, Canton Schools Withholding Report, January 1 to June 30.
+    RenbeTix.modMain.fMain.mnuRpTX_LocalReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_LocalSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_LocalSel)().Single()
+    lo_Sel.lst.SelectedIndex = lo_Sel.lst.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Id = cEnumR.RpIdentifier.TX_LocalWH)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #6/30/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Dim lo_Quarters As Array = ReportField(Of Array)(GetType(RenbeTix.clsRpTX_LocalWH), "mu_RpQuarter")
+    Assert.Equal(100D, FieldOf(Of Decimal)(lo_Quarters.GetValue(4), "Deposit"))
+    lo_Sel.Close()
+  End Sub
+
+  ''' <summary>The same for the state withholding report: California's income tax deposits over the first half year.</summary>
+  <Fact>
+  Public Sub TheStateWithholdingReportTotalsOnlyTheDepositsOfItsQuarters()
+    StartWithCompany("Tollgate Cooperage")
+    AddStateUI("CA", "California")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "CA")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "100.00")
+    EnterDeposit("CA State Taxes", "CA Income Tax Deposits", "40.00", #9/29/2006#)
+
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    lo_Sel.lst.SelectedItem = lo_Sel.lst.Items.Cast(Of cListItem)().Single(Function(i) i.Id = cEnumR.RpIdentifier.TX_StateWH)
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdoRange.Checked = True
+                                                   f.dtpStart.Value = #1/1/2006#
+                                                   f.dtpEnd.Value = #6/30/2006#
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    lo_Sel.btnOK.PerformClick()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Assert.Equal(100D, RenbeTix.clsRpTX_StateWH.mu_RpQuarter(4).Deposit)
+    lo_Sel.Close()
+  End Sub
+
   <Fact>
   Public Sub TheAuxiliaryTaxReportsAreTitledAndEachRunsOverTheQuarterAsked()
     StartWithCompany("Gannet Diner")
@@ -1443,6 +1507,20 @@ Public Class TaxReportsTests
     Assert.Equal("000000300000", ls_Lines(2).Substring(174, 12))
     Assert.EndsWith("B", ls_Lines(1).Substring(27, 14).Trim())
     Assert.DoesNotContain("A", ls_Lines(1).Substring(27, 14))
+  End Sub
+
+  ''' <summary>
+  ''' A recipient paid section 409A deferrals, which the recipient's record (B) leaves at zero in amount D: the
+  ''' payer's control totals (C) add up the B records, so their amount D is zero too.
+  ''' </summary>
+  <Fact>
+  Public Sub The1099ElectronicFileControlTotalsAgreeWithTheRecipientsSection409AAmounts()
+    StartWithCompany("Juniper Orchards")
+    PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ActivitiesMenuTests.Scalar("UPDATE aCoCmp SET Box = ? WHERE Title = 'Nonemployee Compensation'", CInt(cEnum.Form1099Box.MISC_409ADeferral))
+    Dim ls_Lines As String() = Write1099File(RenbeTix.modMain.fMain.mnuRp1099TX_Form1099MISC)
+
+    Assert.Equal(CDec(ls_Lines(2).Substring(198, 12)), CDec(ls_Lines(3).Substring(231, 18)))
   End Sub
 
   ''' <summary>The pays' deduction lines of the given anchors summed: their tax withheld or paid, or with ab_Pot their wages.</summary>
@@ -1937,6 +2015,8 @@ Public Class TaxReportsTests
     Assert.StartsWith("S212456789OKAFOR", ls_Lines(3))
     Assert.Equal("29", ls_Lines(3).Substring(43, 2))
     Assert.Equal("00000000160000", ls_Lines(3).Substring(49, 14))
+    ' The employee has no hire or termination date (1/1/1753): both are left blank.
+    Assert.Equal(New String(" "c, 12), ls_Lines(3).Substring(220, 12))
     Assert.StartsWith("T0000001", ls_Lines(4))
   End Sub
 
