@@ -1876,8 +1876,8 @@ Public Class clsConMdYr_Solvino
 		'*********************************************************************************************************************
 		lb_NoPaRecord = False
 		' This is the second pass over the same rows. It picks up leave that has no authorized
-		' paycheck on its pay date, which also covers leave of paychecks dropped in FillPyItems
-		' for lack of a mapped employee.
+		' paycheck on its pay date. Leave of paychecks dropped in FillPyItems for lack of a mapped
+		' employee is dropped here too.
 		For Each lo_DataRow In lo_DtTableLvOld.Rows       'no payroll record and add to EmLv table
 			For Each lo_PyStrAr In mo_PyPaAL
 				If lo_PyStrAr.po_Py.IdEm = CInt(lo_DataRow("IdEm")) And lo_PyStrAr.po_Py.Status = cEnum.Status.vb_N06_Authorize And CDate(lo_DataRow("PayDate")) = lo_PyStrAr.CurPayDate Then
@@ -1908,12 +1908,14 @@ Public Class clsConMdYr_Solvino
 				'**************************************************here we check the old lv against New EmLv
 				'*******************************************************************************************************
 				li_IdEmOldNew = 0
-				' An old employee missing from the map leaves the new id at 0.
+				' An old employee missing from the map leaves the new id at 0, and his leave is then
+				' dropped, as FillPyItems drops his paychecks.
 				For Each lo_IdEmOldConvtAL In go_IdEmOldConvtAL
 					If CInt(lo_DataRow("IdEm")) = lo_IdEmOldConvtAL.IdOld Then
 						li_IdEmOldNew = lo_IdEmOldConvtAL.IdNew
 					End If
 				Next
+				If li_IdEmOldNew = 0 Then Continue For
 
 				lo_DbCmd = New OleDb.OleDbCommand
 				lo_DbCmd.Connection = go_Company.Connection

@@ -905,6 +905,45 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>The older product's Py and Lv tables, with one leave row of old employee 7.</summary>
+  Private Shared ReadOnly ma_OldLeave As String() = {"CREATE TABLE Py (Id INT, IdEm INT)", _
+      "CREATE TABLE Lv (IdEm INT, PayDate DATETIME, LvType INT, UseEarn INT, StartDate DATETIME, EndDate DATETIME, Amount DECIMAL)", _
+      "INSERT INTO Lv VALUES (7, '2005-06-10', 1, 1, '2005-06-01', '2005-06-10', 8)"}
+
+  ''' <summary>
+  ''' The payroll-by-month conversion run on the older product's data file, without a message; returns
+  ''' the zero paychecks it added for leave.
+  ''' </summary>
+  Private Shared Function OldLeaveConverted(ByVal as_OldFile As String) As Integer
+    modMain.go_Company.Command.CommandText = "SELECT MIN(Id) FROM aCoLv"
+    Dim li_IdCoLv As Integer = CInt(modMain.go_Company.Command.ExecuteScalar())
+    Dim lo_Task As New clsConMdYr_Solvino
+    Using lo_Watch As New DialogWatch()
+      lo_Task.TransferPayrollData(New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & as_OldFile), New Integer(9) {}, New Integer() {0, li_IdCoLv, li_IdCoLv, li_IdCoLv}, "", False)
+      lo_Task.Save_Extras()
+      Assert.True(lo_Watch.Messages.Count = 0, String.Join("|", lo_Watch.Messages))
+    End Using
+    Return lo_Task.NewPyAdded
+  End Function
+
+  ''' <summary>
+  ''' The payroll-by-month conversion of the older product's leave: a leave row of an employee who
+  ''' did not come over (not in the employee map) is left behind, as his paychecks are, rather than
+  ''' ending the conversion on a paycheck for no employee.
+  ''' </summary>
+  <Fact>
+  Public Sub LeaveOfAnEmployeeWhoDidNotComeOverIsLeftBehind()
+    Dim ls_OldFile As String = OlderCompany(ma_OldLeave)
+    Try
+      N06S.modMain.go_IdEmOldConvtAL.Clear()
+      Assert.Equal(0, OldLeaveConverted(ls_OldFile))
+      modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aEmLv WHERE IdEm = 0"
+      Assert.Equal(0, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
   ''' <summary>
   ''' A default invoice item loaded by an Id that has no row says so, rather than an item of
   ''' defaults under that Id.
