@@ -1807,7 +1807,7 @@ Public Class clsConMdYr_Solvino
 							'*******************************************************************************************************
 							lo_DbCmd = New OleDb.OleDbCommand
 							lo_DbCmd.Connection = go_Company.Connection
-							lo_DbCmd.CommandText = "SELECT Id FROM aEmLv WHERE  IdCoLv = " & CStr(li_PyLvCoNewId) & "AND IdEm = " & CStr(lo_PyStrAr.IdEmRcNew) & "AND Status = " & CStr(cEnum.Status.vb_N06_Authorize)
+							lo_DbCmd.CommandText = "SELECT Id FROM aEmLv WHERE  IdCoLv = " & CStr(li_PyLvCoNewId) & " AND IdEm = " & CStr(lo_PyStrAr.IdEmRcNew) & " AND Status = " & CStr(cEnum.Status.vb_N06_Authorize)
 							li_IdPyLvNew = CInt(lo_DbCmd.ExecuteScalar)
 
 							' An aEmLv row is created when the employee has none for this leave
@@ -1919,7 +1919,7 @@ Public Class clsConMdYr_Solvino
 
 				lo_DbCmd = New OleDb.OleDbCommand
 				lo_DbCmd.Connection = go_Company.Connection
-				lo_DbCmd.CommandText = "SELECT Id FROM aEmLv WHERE  IdCoLv = " & CStr(li_PyLvCoNewId) & "AND IdEm = " & CStr(li_IdEmOldNew) & "AND Status = " & CStr(cEnum.Status.vb_N06_Authorize)
+				lo_DbCmd.CommandText = "SELECT Id FROM aEmLv WHERE  IdCoLv = " & CStr(li_PyLvCoNewId) & " AND IdEm = " & CStr(li_IdEmOldNew) & " AND Status = " & CStr(cEnum.Status.vb_N06_Authorize)
 				li_IdPyLvNew = CInt(lo_DbCmd.ExecuteScalar)
 
 				If li_IdPyLvNew = 0 Then

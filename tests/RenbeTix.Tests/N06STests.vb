@@ -905,6 +905,29 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The payroll-by-month conversion of the older product's leave: a converted employee's leave row
+  ''' with no paycheck on its pay date gets a zero paycheck of its own.
+  ''' </summary>
+  <Fact>
+  Public Sub LeaveWithoutAPaycheckGetsAZeroPaycheck()
+    Dim ls_OldFile As String = OlderCompany(ma_OldLeave)
+    Try
+      Dim lo_Em As New clsEm("101", 0, "OH")
+      lo_Em.Name.Last = "Okafor"
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.Save()
+      N06S.modMain.go_IdEmOldConvtAL.Clear()
+      N06S.modMain.go_IdEmOldConvtAL.Add(New clsConMdYr_OldEmRcIdToNewId With {.IdOld = 7, .IdNew = lo_Em.Id})
+      Assert.Equal(1, OldLeaveConverted(ls_OldFile))
+      modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aPy WHERE NetPay = 0 AND IdEm = " & lo_Em.Id
+      Assert.Equal(1, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
   ''' <summary>The older product's Py and Lv tables, with one leave row of old employee 7.</summary>
   Private Shared ReadOnly ma_OldLeave As String() = {"CREATE TABLE Py (Id INT, IdEm INT)", _
       "CREATE TABLE Lv (IdEm INT, PayDate DATETIME, LvType INT, UseEarn INT, StartDate DATETIME, EndDate DATETIME, Amount DECIMAL)", _
