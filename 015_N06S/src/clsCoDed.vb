@@ -171,11 +171,11 @@ Public Class clsCoDed
            If mi_Id = 0 Then
 
                Try
-				' If the next Id cannot be found, Save returns without writing anything and Id
-				' stays 0.
+				' If the next Id cannot be found, nothing is written, Id stays 0 and the exception
+				' goes to the caller.
 				li_NewId = cDbCompany.Find_NextIdCoDed(go_Company.Connection)
 			Catch l_e As Exception
-                   Exit Sub
+                   Throw
                End Try
 
            End If

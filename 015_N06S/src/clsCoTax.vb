@@ -124,7 +124,7 @@ Public Class clsCoTax
 
     ''' <summary>
     ''' New ids come from Find_NextIdCoTax, not from an identity column. If that lookup raises an
-    ''' exception, Save returns without writing anything and Id stays 0.
+    ''' exception, nothing is written, Id stays 0 and the exception goes to the caller.
     ''' </summary>
     Public Sub Save()
 
@@ -142,7 +142,7 @@ Public Class clsCoTax
             Try
                 li_Id = RenbeTix.Database.cDbCompany.Find_NextIdCoTax(go_Company.Connection)
             Catch ex As Exception
-                Exit Sub
+                Throw
             End Try
         End If
 

@@ -968,6 +968,27 @@ Public Class N06STests
   End Sub
 
   ''' <summary>
+  ''' The company conversion's new tax and new deduction saved into a list already holding every
+  ''' Id (1 to 279) say the list is full, rather than returning as if saved.
+  ''' </summary>
+  <Fact>
+  Public Sub ANewTaxOrDeductionThatFindsItsListFullSaysSo()
+    OlderCompany()
+    Try
+      For li_Count As Integer = CInt(DatabaseTests.Scalar(modMain.go_Company.Connection, "SELECT COUNT(*) FROM aCoTax")) To 278
+        Call New clsCoTax(cEnum.TaxDed.DEDUCTION).Save()
+      Next
+      For li_Count As Integer = CInt(DatabaseTests.Scalar(modMain.go_Company.Connection, "SELECT COUNT(*) FROM aCoDed")) To 278
+        Call New clsCoDed(cEnum.TaxDed.Ded).Save()
+      Next
+      Assert.Equal("aCoTax Full", Assert.ThrowsAny(Of Exception)(Sub() Call New clsCoTax(cEnum.TaxDed.DEDUCTION).Save()).Message)
+      Assert.Equal("aCoDed Full", Assert.ThrowsAny(Of Exception)(Sub() Call New clsCoDed(cEnum.TaxDed.Ded).Save()).Message)
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
   ''' A default invoice item loaded by an Id that has no row says so, rather than an item of
   ''' defaults under that Id.
   ''' </summary>
