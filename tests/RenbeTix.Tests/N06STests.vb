@@ -906,6 +906,89 @@ Public Class N06STests
   End Sub
 
   ''' <summary>
+  ''' The payroll-by-month conversion of the older product's leave: a converted employee's leave row
+  ''' with no paycheck on its pay date gets a zero paycheck of its own.
+  ''' </summary>
+  <Fact>
+  Public Sub LeaveWithoutAPaycheckGetsAZeroPaycheck()
+    Dim ls_OldFile As String = OlderCompany(ma_OldLeave)
+    Try
+      Dim lo_Em As New clsEm("101", 0, "OH")
+      lo_Em.Name.Last = "Okafor"
+      lo_Em.Name.First = "Ada"
+      lo_Em.Name.Middle = ""
+      lo_Em.Save()
+      N06S.modMain.go_IdEmOldConvtAL.Clear()
+      N06S.modMain.go_IdEmOldConvtAL.Add(New clsConMdYr_OldEmRcIdToNewId With {.IdOld = 7, .IdNew = lo_Em.Id})
+      Assert.Equal(1, OldLeaveConverted(ls_OldFile))
+      modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aPy WHERE NetPay = 0 AND IdEm = " & lo_Em.Id
+      Assert.Equal(1, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>The older product's Py and Lv tables, with one leave row of old employee 7.</summary>
+  Private Shared ReadOnly ma_OldLeave As String() = {"CREATE TABLE Py (Id INT, IdEm INT)", _
+      "CREATE TABLE Lv (IdEm INT, PayDate DATETIME, LvType INT, UseEarn INT, StartDate DATETIME, EndDate DATETIME, Amount DECIMAL)", _
+      "INSERT INTO Lv VALUES (7, '2005-06-10', 1, 1, '2005-06-01', '2005-06-10', 8)"}
+
+  ''' <summary>
+  ''' The payroll-by-month conversion run on the older product's data file, without a message; returns
+  ''' the zero paychecks it added for leave.
+  ''' </summary>
+  Private Shared Function OldLeaveConverted(ByVal as_OldFile As String) As Integer
+    modMain.go_Company.Command.CommandText = "SELECT MIN(Id) FROM aCoLv"
+    Dim li_IdCoLv As Integer = CInt(modMain.go_Company.Command.ExecuteScalar())
+    Dim lo_Task As New clsConMdYr_Solvino
+    Using lo_Watch As New DialogWatch()
+      lo_Task.TransferPayrollData(New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & as_OldFile), New Integer(9) {}, New Integer() {0, li_IdCoLv, li_IdCoLv, li_IdCoLv}, "", False)
+      lo_Task.Save_Extras()
+      Assert.True(lo_Watch.Messages.Count = 0, String.Join("|", lo_Watch.Messages))
+    End Using
+    Return lo_Task.NewPyAdded
+  End Function
+
+  ''' <summary>
+  ''' The payroll-by-month conversion of the older product's leave: a leave row of an employee who
+  ''' did not come over (not in the employee map) is left behind, as his paychecks are, rather than
+  ''' ending the conversion on a paycheck for no employee.
+  ''' </summary>
+  <Fact>
+  Public Sub LeaveOfAnEmployeeWhoDidNotComeOverIsLeftBehind()
+    Dim ls_OldFile As String = OlderCompany(ma_OldLeave)
+    Try
+      N06S.modMain.go_IdEmOldConvtAL.Clear()
+      Assert.Equal(0, OldLeaveConverted(ls_OldFile))
+      modMain.go_Company.Command.CommandText = "SELECT COUNT(*) FROM aEmLv WHERE IdEm = 0"
+      Assert.Equal(0, CInt(modMain.go_Company.Command.ExecuteScalar()))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The company conversion's new tax and new deduction saved into a list already holding every
+  ''' Id (1 to 279) say the list is full, rather than returning as if saved.
+  ''' </summary>
+  <Fact>
+  Public Sub ANewTaxOrDeductionThatFindsItsListFullSaysSo()
+    OlderCompany()
+    Try
+      For li_Count As Integer = CInt(DatabaseTests.Scalar(modMain.go_Company.Connection, "SELECT COUNT(*) FROM aCoTax")) To 278
+        Call New clsCoTax(cEnum.TaxDed.DEDUCTION).Save()
+      Next
+      For li_Count As Integer = CInt(DatabaseTests.Scalar(modMain.go_Company.Connection, "SELECT COUNT(*) FROM aCoDed")) To 278
+        Call New clsCoDed(cEnum.TaxDed.Ded).Save()
+      Next
+      Assert.Equal("aCoTax Full", Assert.ThrowsAny(Of Exception)(Sub() Call New clsCoTax(cEnum.TaxDed.DEDUCTION).Save()).Message)
+      Assert.Equal("aCoDed Full", Assert.ThrowsAny(Of Exception)(Sub() Call New clsCoDed(cEnum.TaxDed.Ded).Save()).Message)
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
+  ''' <summary>
   ''' A default invoice item loaded by an Id that has no row says so, rather than an item of
   ''' defaults under that Id.
   ''' </summary>
