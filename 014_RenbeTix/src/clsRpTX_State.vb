@@ -637,7 +637,7 @@ Public Class clsRpTX_State
 
     'year
     lo_NewElement = doc.CreateElement("Year")
-    lo_NewElement.InnerText = "2006"
+    lo_NewElement.InnerText = Format(go_RpController.DateEnd, "yyyy")
     lo_Element.AppendChild(lo_NewElement)
 
     'quarter

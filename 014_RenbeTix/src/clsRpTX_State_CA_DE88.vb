@@ -79,7 +79,7 @@ Public Class clsRpTX_State_CA_DE88
 
         '-----------------------------------
         oNode = doc.CreateElement("Year")
-        oNode.InnerText = "2006"
+        oNode.InnerText = Format(dLastDate, "yyyy")
         insBeforeElement.AppendChild(oNode)
 
         oNode = doc.CreateElement("Quarter")

@@ -720,7 +720,7 @@ Public Class clsRpTX_State_OR_FormOQ
                 ls_Text = clsCoState.GetAccountUI("OR")
                 .DrawString(ls_Text, lo_BodyFont, lo_Brush, lln_Left + 580, lln_Top + ln_FormLineHt * 4)
                 ' Quarter/year
-                ls_Text = (cGen.Quarter(go_RpController.DateStart) + 1) & "/" & "06"
+                ls_Text = (cGen.Quarter(go_RpController.DateStart) + 1) & "/" & Format(go_RpController.DateStart, "yy")
                 .DrawString(ls_Text, lo_BodyFont, lo_Brush, lln_Left + 750, lln_Top + ln_FormLineHt * 4)
                 ' Due date
                 ls_Text = Format(md_DateDue, go_Company.DateFormat)

@@ -268,7 +268,7 @@ Public Class clsRpTX_State_OR_ScheduleB
                 ' Quarter is read as zero-based here, so adding 1 gives the printed quarter
                 ' number. It uses DateStart while Generate uses DateEnd, so both dates must lie in
                 ' the same quarter.
-                ls_Str = RenbeTix.Support.cGen.Quarter(modMain.go_RpController.DateStart) + 1 & "/" & "06"
+                ls_Str = RenbeTix.Support.cGen.Quarter(modMain.go_RpController.DateStart) + 1 & "/" & Format(modMain.go_RpController.DateStart, "yy")
                 .DrawString(ls_Str, lo_Font, lo_Brush, ln_Left + 750, ln_Y + (ln_HtLine * 4))
             End If
             For ln_I = 0 To 2

@@ -471,7 +471,7 @@ Partial Public Class clsRpTX_State_XX
 				.DrawString(l_CompanyRecord.AccountUI, l_PrintFont, l_PrintBrush, l_X + 60, l_Y + (l_Step * 11))
 				
 				
-				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & Format(go_RpController.DateEnd, "yyyy")
 				.DrawString(l_Fixed2, l_PrintFont, l_PrintBrush, l_X + 280, l_Y + (l_Step * 11))
 				.DrawString(Format(mu_RpData.DateDue, go_Company.DateFormat), l_PrintFont, l_PrintBrush, l_X + 490, l_Y + (l_Step * 11))
 				l_LineY = l_Y + (l_Step * 14)
@@ -685,7 +685,7 @@ Partial Public Class clsRpTX_State_XX
 			If go_RpController.FormOption = 3 Or (go_RpController.FormOptionCont And Not (go_RpController.PageNumber = 1)) Then
 				l_CompanyRecord = New clsCoState(go_RpController.State)
 				.DrawString(l_CompanyRecord.AccountUI, l_PrintFont, l_PrintBrush, l_X + 60, l_Y + (l_Step * 11))
-				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+				l_Fixed2 = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & Format(go_RpController.DateEnd, "yyyy")
 				.DrawString(l_Fixed2, l_PrintFont, l_PrintBrush, l_X + 280, l_Y + (l_Step * 11))
 				.DrawString(Format(mu_RpData.DateDue, go_Company.DateFormat), l_PrintFont, l_PrintBrush, l_X + 490, l_Y + (l_Step * 11))
 				l_LineY = l_Y + (l_Step * 14)

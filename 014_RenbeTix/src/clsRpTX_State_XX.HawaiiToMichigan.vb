@@ -424,7 +424,7 @@ Private Shared Sub KY_UI3_PrintOnForm(ByVal PArgs As Printing.PrintPageEventArgs
     ''''''''''''''''''''''''''''''''''''''''''''
     ' QUARTER DUE
     ''''''''''''''''''''''''''''''''''''''''''''
-    ls_Value = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+    ls_Value = CStr(cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & Format(go_RpController.DateEnd, "yyyy")
     PArgs.Graphics.DrawString(ls_Value, lf_Body, lo_Brush, lf_Left + 95, lf_Right + 815)
 
     ''''''''''''''''''''''''''''''''''''''''''''

@@ -467,7 +467,7 @@ Partial Public Class clsRpTX_State_XX
                                    li_UpDown + (ld_Line * 10))
 
             '--Year
-            lf_Graphics.DrawString("2006", lf_Font, lb_Brush, li_LeftRight + 373, _
+            lf_Graphics.DrawString(Format(go_RpController.DateEnd, "yyyy"), lf_Font, lb_Brush, li_LeftRight + 373, _
                                    li_UpDown + (ld_Line * 10))
 
             '--Due date

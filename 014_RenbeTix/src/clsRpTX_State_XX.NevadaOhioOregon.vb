@@ -546,7 +546,7 @@ Partial Public Class clsRpTX_State_XX
                 ls_Text = CStr(cGen.Quarter(go_RpController.DateStart) + 1)
                 .DrawString(ls_Text, lf_BodyFont, lb_Brush, lf_XPos + 630, lf_YPos + lf_LineHeight * 4 - 5)
 
-                ls_Text = "06"
+                ls_Text = Format(go_RpController.DateStart, "yy")
                 .DrawString(ls_Text, lf_BodyFont, lb_Brush, lf_XPos + 685, lf_YPos + lf_LineHeight * 4 - 5)
 
                 Dim lf_CoY As Single = lf_YPos + lf_LineHeight * 7

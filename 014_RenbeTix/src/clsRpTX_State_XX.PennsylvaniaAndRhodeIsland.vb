@@ -68,7 +68,7 @@ Partial Public Class clsRpTX_State_XX
         ls_Text = PA_GetCheckDigit(ls_Text)
         .DrawString(ls_Text, lo_Font, lo_Brush, 445 + lx_Left, ly_Line)
         ' The printed quarter is the cGen.Quarter value plus one.
-        ls_Text = CStr(Support.cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+        ls_Text = CStr(Support.cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & Format(go_RpController.DateEnd, "yyyy")
         .DrawString(ls_Text, lo_Font, lo_Brush, 475 + lx_Left, ly_Line)
         ls_Text = Format(go_RpController.DateEnd, "MM/dd/yyyy")
         .DrawString(ls_Text, lo_Font, lo_Brush, 620 + lx_Left, ly_Line)
@@ -290,7 +290,7 @@ Partial Public Class clsRpTX_State_XX
       ls_Text = PA_GetCheckDigit(ls_Text)
       clsRpSupport.PrintOddSpacing(PArgs, lo_Font, lo_Brush, ls_Text, lx_Left + sc_CharWidth * 50, ly_Line + sc_LineHeight * 10, sc_CharWidth)
 
-      ls_Text = CStr(Support.cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & "2006"
+      ls_Text = CStr(Support.cGen.Quarter(go_RpController.DateEnd) + 1) & "/" & Format(go_RpController.DateEnd, "yyyy")
       clsRpSupport.PrintOddSpacing(PArgs, lo_Font, lo_Brush, ls_Text, lx_Left + sc_CharWidth * 59, ly_Line + sc_LineHeight * 10, sc_CharWidth)
 
       ls_Text = Format(go_RpController.DateEnd, "MM/dd/yyyy")

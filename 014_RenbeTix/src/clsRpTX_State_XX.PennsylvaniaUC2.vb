@@ -84,7 +84,7 @@ Partial Public Class clsRpTX_State_XX
             Call .DrawString(clsCoState.GetAccountUI("OR"), lo_Font, lo_Brush,
                              lr_XStart + 580, lr_YStart + lc_Yoffset * 4)
             'quarter
-            las_Temp = cGen.Quarter(go_RpController.DateEnd) + 1 & "/" & "06"
+            las_Temp = cGen.Quarter(go_RpController.DateEnd) + 1 & "/" & Format(go_RpController.DateEnd, "yy")
             Call .DrawString(las_Temp, lo_Font, lo_Brush,
                              lr_XStart + 740, lr_YStart + lc_Yoffset * 4)
 
@@ -548,7 +548,7 @@ Partial Public Class clsRpTX_State_XX
                .DrawString(go_Company.Address.Lines(li_x), lo_Font, lo_Brush, lr_X, lr_Y)
             Next
             'quarter
-            ls_Temp = cGen.Quarter(go_RpController.DateEnd) + 1 & "/" & "2006"
+            ls_Temp = cGen.Quarter(go_RpController.DateEnd) + 1 & "/" & Format(go_RpController.DateEnd, "yyyy")
             lr_X = lr_XStart + 700
             lr_Y = lr_YStart + 703 + 0
             .DrawString(ls_Temp, lo_Font, lo_Brush, lr_X, lr_Y)

@@ -220,7 +220,7 @@ Partial Public Class clsRpTX_State_XX
                .DrawString(ls, lf_Font, lbr_Black, lf_X + 490, lf_YTemp)
 
                ' + binds before &, so quarter 2 prints "3-06".
-               ls = cGen.Quarter(go_RpController.DateEnd) + 1 & "-" & "06"
+               ls = cGen.Quarter(go_RpController.DateEnd) + 1 & "-" & Format(go_RpController.DateEnd, "yy")
                .DrawString(ls, lf_Font, lbr_Black, lf_X + 610, lf_YTemp)
 
                lf_YTemp = lf_Y + li_LineHeight * 13 - 8  'Begin Company
@@ -363,7 +363,7 @@ Partial Public Class clsRpTX_State_XX
                ls = go_Company.GetSetting("Federal", "EIN", "")
                .DrawString(ls, lf_Font, lbr_Black, lf_X + 490, lf_YTemp)
 
-               ls = cGen.Quarter(go_RpController.DateEnd) + 1 & "-" & "06"
+               ls = cGen.Quarter(go_RpController.DateEnd) + 1 & "-" & Format(go_RpController.DateEnd, "yy")
                .DrawString(ls, lf_Font, lbr_Black, lf_X + 610, lf_YTemp)
 
                lf_YTemp = lf_Y + li_LineHeight * 11

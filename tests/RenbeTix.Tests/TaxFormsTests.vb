@@ -672,4 +672,37 @@ Public Class TaxFormsTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Oregon's Form OQ printed on the form for the first quarter of 2007 writes "1/07" in its
+  ''' quarter/year box, and not the year of the program.
+  ''' </summary>
+  <Fact>
+  Public Sub OregonFormOQShowsTheYearOfTheReportPeriod()
+    TaxReportsTests.StartWithCompany("Umpqua Valley Mill")
+    RenbeTix.modMain.go_Company.AddState("OR")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "OR")
+    Dim lo_Rp As RenbeTix.clsRpController = ReportsTests.Generate(cEnumR.RpIdentifier.TX_OR_FormOQ, #1/1/2007#, #3/31/2007#)
+    lo_Rp.FormOption = cEnumB.RpFormOption.Form
+    ' The box: 750 right of the form's left edge, four rows of 16.6667 below its top at 8.
+    Dim lo_Box As New Rectangle(740 + lo_Rp.LeftRight, 8 + lo_Rp.UpDown + 66, 110, 24)
+    Using lo_Page As New Bitmap(850, 1100), lo_Expected As New Bitmap(850, 1100)
+      Using lo_G As Graphics = Graphics.FromImage(lo_Page)
+        lo_G.Clear(Color.White)
+        RenbeTix.clsRpTX_State_OR_FormOQ.PrintForm(New Printing.PrintPageEventArgs(lo_G, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings()))
+      End Using
+      Using lo_G As Graphics = Graphics.FromImage(lo_Expected)
+        lo_G.Clear(Color.White)
+        lo_G.DrawString("1/07", lo_Rp.BodyFont, Brushes.Black, 750 + lo_Rp.LeftRight, 8 + lo_Rp.UpDown + 16.6667F * 4)
+      End Using
+      Assert.True(CountInk(lo_Expected, lo_Box) > 0)
+      Dim li_Differ As Integer = 0
+      For li_Y As Integer = lo_Box.Top To lo_Box.Bottom - 1
+        For li_X As Integer = lo_Box.Left To Math.Min(lo_Box.Right, 850) - 1
+          If lo_Expected.GetPixel(li_X, li_Y) <> lo_Page.GetPixel(li_X, li_Y) Then li_Differ += 1
+        Next
+      Next
+      Assert.Equal(0, li_Differ)
+    End Using
+  End Sub
+
 End Class
