@@ -270,8 +270,10 @@ Public Class frmUtRestore
             lo_Browse.FilterIndex = 0
             lo_Browse.FileName = ls_File
             lo_Browse.DefaultExt = "D06"
-            lo_Browse.ShowDialog()
-            txtCoFile.Text = lo_Browse.FileName
+            ' Cancel leaves the file box as it was.
+            If lo_Browse.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                txtCoFile.Text = lo_Browse.FileName
+            End If
         Catch
         Finally
             lo_Browse = Nothing

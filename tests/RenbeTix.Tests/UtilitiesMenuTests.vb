@@ -635,4 +635,23 @@ Public Class UtilitiesMenuTests
     End Using
   End Sub
 
+  ''' <summary>
+  ''' Restore's Browse for the company file, answered with Cancel, leaves the full path in the file
+  ''' box, so the restore still goes where it named.
+  ''' </summary>
+  <Fact>
+  Public Sub RestoreBrowseCancelledKeepsTheCompanyFile()
+    MainProgramTests.StartMain()
+    Dim ls_File As String = Path.Combine(DatabaseTests.NewFolder(), "Acme.D06")
+    Dim lo_Restore As New RenbeTix.frmUtRestore(Path.Combine(DatabaseTests.NewFolder(), "Acme.B06"))
+    lo_Restore.Show()
+    Application.DoEvents()
+    lo_Restore.txtCoFile.Text = ls_File
+    MainProgramTests.WhenFileDialogShown(Nothing)
+    lo_Restore.btnFileBrowse.PerformClick()
+    Application.DoEvents()
+    Assert.Equal(ls_File, lo_Restore.txtCoFile.Text)
+    lo_Restore.Close()
+  End Sub
+
 End Class
