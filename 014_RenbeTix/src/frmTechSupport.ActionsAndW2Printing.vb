@@ -439,10 +439,13 @@ Partial Public Class frmTechSupport
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.FormW3_Print)
          Case FormType.WH347
             ' WH-347 pages print landscape. QueryPageSettings fires before each page, so the
-            ' orientation is set before PrintPage draws.
+            ' orientation is set before PrintPage draws; Mono lays the document's pages out on
+            ' its default page settings alone, so those are turned to landscape too.
+            lo_DocPrinting.DefaultPageSettings.Landscape = True
             AddHandler lo_DocPrinting.QueryPageSettings, New QueryPageSettingsEventHandler(AddressOf Me.SetLandscape)
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.FormWH347_Print)
          Case FormType.WH347Cert
+            lo_DocPrinting.DefaultPageSettings.Landscape = True
             AddHandler lo_DocPrinting.QueryPageSettings, New QueryPageSettingsEventHandler(AddressOf Me.SetLandscape)
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.FormWH347_CertificationPage_Print)
 
@@ -480,8 +483,11 @@ Partial Public Class frmTechSupport
          Case FormType.F945V
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.Form945_Voucher_Print)
          Case FormType.F945AP1
+            ' The 945-A pages print landscape: the orientation is set before the page is begun.
+            lo_DocPrinting.DefaultPageSettings.Landscape = True
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.Form945A_1_Print)
          Case FormType.F945AP2
+            lo_DocPrinting.DefaultPageSettings.Landscape = True
             AddHandler lo_DocPrinting.PrintPage, New PrintPageEventHandler(AddressOf Me.Form945A_2_Print)
 
          Case FormType.F1099MiscB
@@ -551,8 +557,8 @@ Partial Public Class frmTechSupport
    '------------------------------------------------------------------------------------------------------------------------
 
    Private Sub SetLandscape(ByVal sender As Object, ByVal e As QueryPageSettingsEventArgs)
-      ' Only the WH-347 and its certification page attach this handler, so all other forms keep
-      ' the printer's default orientation.
+      ' Only the WH-347 and its certification page attach this handler; every other form but the
+      ' 945-A pages, which btnForms_Click turns to landscape, keeps the printer's default orientation.
       e.PageSettings.Landscape = True
    End Sub
 #End Region

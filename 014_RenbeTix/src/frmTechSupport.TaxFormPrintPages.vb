@@ -289,8 +289,9 @@ Partial Public Class frmTechSupport
     Private Sub Form945A_1_Print( _
         ByVal sender As Object, ByVal PArgs As PrintPageEventArgs)
 
-        ' The two 945-A pages are the only handlers here that change orientation, and they do it
-        ' before drawing. Every other handler prints with the page settings it is given.
+        ' The two 945-A pages are the only handlers here that change orientation. The page being
+        ' drawn has already been begun by then, so btnForms_Click turns the document to landscape
+        ' before it prints. Every other handler prints with the page settings it is given.
         PArgs.PageSettings.Landscape = True
         Call clsForm945.DrawForm945A_Page1(PArgs.Graphics, New Point(0, 0))
 

@@ -654,4 +654,46 @@ Public Class UtilitiesMenuTests
     lo_Restore.Close()
   End Sub
 
+  ''' <summary>
+  ''' The tech window's Forms tab prints Form 945-A page 1 in landscape: the page the (PDF) printer
+  ''' makes of it is wider than it is tall.
+  ''' </summary>
+  <Fact>
+  Public Sub TechWindowPrintsForm945AInLandscape()
+    PaidCompany("Birch Hollow Forge")
+    Dim lo_Main As RenbeTix.frmMain = RenbeTix.modMain.fMain
+    Dim ls_Folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+    Dim lo_Before As New List(Of String)
+    Using lo_Watch As New DialogWatch
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      lo_Main.btnToolPayCompany.PerformClick()
+      Application.DoEvents()
+      RenbeTix.frmCoSel.DefInstance.btnTech.PerformClick()
+      Application.DoEvents()
+      Dim lo_Tech As RenbeTix.frmTechSupport = Application.OpenForms.OfType(Of RenbeTix.frmTechSupport)().Single()
+      lo_Tech.tbs.SelectedTab = lo_Tech.tabForms
+      GetType(RenbeTix.frmTechSupport).GetMethod("tbs_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Tech, {lo_Tech.tbs, EventArgs.Empty})
+      lo_Tech.lstForms.SelectedIndex = lo_Tech.lstForms.Items.Cast(Of cListItem)().ToList().FindIndex(Function(i) i.Display = "Form 945-A Page 1")
+      If Directory.Exists(ls_Folder) Then lo_Before.AddRange(Directory.GetFiles(ls_Folder, "*.pdf"))
+      lo_Tech.btnForms.PerformClick()
+      lo_Tech.Close()
+      lo_Main.mnuTech.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    ' The printer writes its file a moment after the job is sent.
+    Dim lo_Box As Text.RegularExpressions.Match = Nothing
+    For li_Try As Integer = 1 To 150
+      Threading.Thread.Sleep(200)
+      For Each ls_Pdf As String In If(Directory.Exists(ls_Folder), Directory.GetFiles(ls_Folder, "*.pdf"), New String() {}).Except(lo_Before)
+        Dim ls_Text As String = Text.Encoding.ASCII.GetString(File.ReadAllBytes(ls_Pdf))
+        If ls_Text.Contains("%%EOF") Then lo_Box = Text.RegularExpressions.Regex.Match(ls_Text, "/MediaBox\s*\[\s*0 0 ([0-9.]+) ([0-9.]+)")
+      Next
+      If lo_Box IsNot Nothing Then Exit For
+    Next
+    Assert.True(lo_Box IsNot Nothing AndAlso lo_Box.Success, "no page printed")
+    Assert.True(CDbl(lo_Box.Groups(1).Value) > CDbl(lo_Box.Groups(2).Value), lo_Box.Value)
+  End Sub
+
 End Class
