@@ -250,7 +250,10 @@ Partial Public Class frmCoTaxMod
         End Select
 
         mo_CoTax.Box = CType(cboBox.SelectedItem, cListItem).Id
-        mo_CoTax.IdCoDpoLine = CType(cboDeposit.SelectedItem, cListItem).Id
+        ' With no deposit line chosen (none listed matches the stored one), the stored line is kept.
+        If Not cboDeposit.SelectedItem Is Nothing Then
+            mo_CoTax.IdCoDpoLine = CType(cboDeposit.SelectedItem, cListItem).Id
+        End If
 
         ' This matches only the exact text "None", which txtCutoff_Validating writes.
         If txtCutoff.Text = "None" Then

@@ -1850,4 +1850,33 @@ Public Class SetupMenuTests
     Assert.Equal(2, CInt(ActivitiesMenuTests.Scalar("SELECT COUNT(*) FROM aEmDed INNER JOIN aCoDed ON aEmDed.IdCoDed = aCoDed.Id WHERE aCoDed.Title = 'Social Security - Employee'")))
   End Sub
 
+  ''' <summary>
+  ''' 1099 mode, Setup > Company > Form 1099 Taxes > Add with the deposit line a new tax starts on
+  ''' (line 1) made inactive: no line is chosen in the window, and OK saves the tax on that line.
+  ''' </summary>
+  <Fact>
+  Public Sub ANewCompany1099TaxIsSavedWithNoDepositLineChosen()
+    StartWithCompany("Larch Point Rentals")
+    ActivitiesMenuTests.Scalar("UPDATE aCoDpoLine SET Status = ? WHERE Id = 1", CInt(RenbeTix.Support.cEnum.Status.Inactive))
+    RenbeTix.modMain.fMain.mnuMode.PerformClick()
+    Application.DoEvents()
+    Using lo_Watch As New DialogWatch
+      RenbeTix.modMain.fMain.mnuSetup1099Tax.PerformClick()
+      Application.DoEvents()
+      Dim lb_NoLine As Boolean = False
+      Using lo_On As New OnForm(Of RenbeTix.frmCoTaxMod)(Sub(f)
+                                                           lb_NoLine = f.cboDeposit.SelectedItem Is Nothing
+                                                           f.txtTitle.Text = "County Levy"
+                                                           f.txtRate.Text = "1.5"
+                                                           f.btnOK.PerformClick()
+                                                         End Sub)
+        RenbeTix.frmCoFacSel.DefInstance(RenbeTix.Support.cEnumB.PayrollFactor.CoRp).btnAdd.PerformClick()
+        Assert.True(lo_On.Done AndAlso Not lo_On.Failed AndAlso lo_On.Error Is Nothing, "Add: " & String.Join(" | ", lo_Watch.Messages) & " " & If(lo_On.Error Is Nothing, "", lo_On.Error.ToString()))
+      End Using
+      Assert.True(lb_NoLine)
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+    Assert.Equal(1, CInt(ActivitiesMenuTests.Scalar("SELECT IdCoDpoLine FROM aCoTax WHERE Title = 'County Levy'")))
+  End Sub
+
 End Class
