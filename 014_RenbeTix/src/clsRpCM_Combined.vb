@@ -66,6 +66,7 @@ Public Class clsRpCM_Combined
         If go_Permissions.Checked(cEnumB.UserPermission.CoaReports) = True Then
             go_RpController.PermissionOK = True
         Else
+            go_RpController.EnableFileButton = False
             go_RpController.PermissionOK = False
             Exit Sub
         End If

@@ -2491,4 +2491,28 @@ Public Class ReportsTests
     Assert.Equal(1, New RenbeTix.clsRpStack(lo_Stack.Id).ItemAL.Count)
   End Sub
 
+  ''' <summary>
+  ''' A Combined report run by a user without the Combined report permission opens with its File button
+  ''' disabled, as the Form 1099 Combined report's does. Without the fix in clsRpCM_Combined.vb, the
+  ''' button stays enabled and sends the rows of an earlier report to the file.
+  ''' </summary>
+  <Fact>
+  Public Sub ACombinedReportTheUserMayNotSeeOpensWithItsFileButtonDisabled()
+    CompanyWithTwoPayrolls()
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, 1})
+    RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = False
+    Try
+      Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+      Assert.False(lo_Rp.PermissionOK)
+      lo_Rp.Display()
+      Application.DoEvents()
+      Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+      Dim lb_Enabled As Boolean = lo_Window.btnFile.Enabled
+      lo_Window.Close()
+      Assert.False(lb_Enabled)
+    Finally
+      RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = True
+    End Try
+  End Sub
+
 End Class
