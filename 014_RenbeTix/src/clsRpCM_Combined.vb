@@ -1811,7 +1811,7 @@ Public Class clsRpCM_Combined
         ' before it.
         If RpFile.OptionTotals = True Then
             If mo_RowDataAL.Count = 0 Then
-                RowsEnd = 0
+                RowsEnd = -1
             Else
                 RowsEnd = mo_RowDataAL.Count - 1
             End If

@@ -2515,4 +2515,39 @@ Public Class ReportsTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The program's first Combined report, run by a user without its permission, sent to a file with
+  ''' its totals before any row was built: the file is made, with no rows. Without the fix in
+  ''' clsRpCM_Combined.vb, the export reads row 0 of the empty list and throws.
+  ''' </summary>
+  <Fact>
+  Public Sub ACombinedReportWithNoRowsGoesToAFileWithItsTotals()
+    CompanyWithTwoPayrolls()
+    RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = False
+    Try
+      Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+      ' No Combined report built before this one in the program's run.
+      CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
+      Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "combined.csv")
+      Dim lo_Failures As New List(Of Exception)
+      Using lo_Watch As New DialogWatch
+        CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(
+          Sub(f)
+            f.txtFile.Text = ls_File
+            f.chkHeading.Checked = False
+            f.chkTotals.Checked = True
+            f.btnFile.PerformClick()
+            f.Close()
+          End Sub, lo_Failures)
+        lo_Rp.SendToFile()
+        Application.DoEvents()
+        Assert.Empty(lo_Failures)
+        Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("created successfully"))
+      End Using
+      Assert.Empty(IO.File.ReadAllText(ls_File))
+    Finally
+      RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = True
+    End Try
+  End Sub
+
 End Class
