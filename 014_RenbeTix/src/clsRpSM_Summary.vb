@@ -1847,7 +1847,7 @@ ExitSub:
     Dim li_EndRow As Integer
     If lo_FileInfo.OptionTotals Then
       If mo_RowDataAL.Count = 0 Then
-        li_EndRow = 0
+        li_EndRow = -1
       Else
         li_EndRow = mo_RowDataAL.Count - 1
       End If
