@@ -597,10 +597,10 @@ ExitSub:
     If Not IsNothing(lia_IdPy) Then
       For C = 0 To lia_IdPy.GetUpperBound(0)
         lpy_PayDate = New clsPy(lia_IdPy(C), False)
-        ' Relies on ORDER BY PayDate, so quarter numbers met here never decrease. A new quarter
-        ' row starts only when the number rises, and the previous quarter row is added to the list
-        ' first.
-        If cGen.Quarter(lpy_PayDate.PayDate) > li_Quarter Then
+        ' Relies on ORDER BY PayDate, so a quarter's payrolls come together. A new quarter row
+        ' starts when the number changes (it drops at a year end), and the previous quarter row is
+        ' added to the list first.
+        If cGen.Quarter(lpy_PayDate.PayDate) <> li_Quarter Then
           'if this is a good row, flag it
           li_Quarter = cGen.Quarter(lpy_PayDate.PayDate)
           ' li_HasRows counts quarters seen, not rows. Quarter subtotal rows appear only when two

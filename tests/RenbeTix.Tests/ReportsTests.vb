@@ -2550,4 +2550,30 @@ Public Class ReportsTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The summary by employee over December 2025 and January 2026, with a pay in each: each pay is
+  ''' followed by its own quarter's subtotal. Without the fix in clsRpSM_Summary.vb, the first
+  ''' quarter's number is below the fourth's, no new quarter row starts, and the January pay is
+  ''' added into the fourth quarter's subtotal, which is left out.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSummaryByEmployeeOverAYearEndGivesEachQuarterItsSubtotal()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    Pay(lo_Em.Id, #12/19/2025#, 40D, 20D)
+    Pay(lo_Em.Id, PayDate1, 30D, 20D)
+    Layout(cEnumR.RpIdentifier.SumPayrollByEmployee, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome})
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.SumPayrollByEmployee, "**", 0, Nothing)
+    lo_Rp.GetType.GetField("mi_IdItem", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, lo_Em.Id)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = #12/1/2025#
+    lo_Rp.DateEnd = #1/31/2026#
+    lo_Rp.Generate()
+    Assert.Equal({800D, 800D, 600D, 600D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
 End Class
