@@ -1375,9 +1375,9 @@ ExitSub:
     If Not IsNothing(lia_IdPa) Then
       For C = 0 To lia_IdPa.GetUpperBound(0)
         lpa_PayDate = New clsPa(lia_IdPa(C), False)
-        ' Relies on ORDER BY PayDate, so quarter numbers never decrease. The previous quarter row
-        ' is added when the number rises.
-        If cGen.Quarter(lpa_PayDate.PayDate) > li_Quarter Then
+        ' Relies on ORDER BY PayDate, so a quarter's payments come together. The previous quarter
+        ' row is added when the number changes (it drops at a year end).
+        If cGen.Quarter(lpa_PayDate.PayDate) <> li_Quarter Then
           'if this is a good row, flag it
           li_Quarter = cGen.Quarter(lpa_PayDate.PayDate)
           li_HasRows += 1

@@ -2576,4 +2576,33 @@ Public Class ReportsTests
     Assert.Equal({800D, 800D, 600D, 600D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
   End Sub
 
+  ''' <summary>
+  ''' The Form 1099 summary by recipient over December 2005 and January 2006, with a payment of 10 h
+  ''' and one of 20 h: each is followed by its own quarter's subtotal. Without the fix in
+  ''' clsRpSM_Summary.vb, January's payment is added into the fourth quarter's subtotal, which is left out.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSummaryByRecipientOverAYearEndGivesEachQuarterItsSubtotal()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#12/15/2005#, #1/13/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      lo_Pa.CmpAL.Cast(Of N06S.clsPaCmp)().Single(Function(c) c.Title = "Regular Compensation").Hours = If(ld_Date.Year = 2005, 10D, 20D)
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    Layout(cEnumR.RpIdentifier.SM_ByRecipient0, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalHours})
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.SM_ByRecipient0, "**", 0, Nothing)
+    lo_Rp.GetType.GetField("mi_IdItem", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, lo_Rc.Id)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = #12/1/2005#
+    lo_Rp.DateEnd = #1/31/2006#
+    lo_Rp.Generate()
+    Assert.Equal({10D, 10D, 20D, 20D, 30D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
 End Class
