@@ -1057,7 +1057,7 @@ ExitSub:
       For Each lo_RowData In mo_RowDataAL
         ' loCommand is reused for every query. Its CommandText is replaced only after the previous
         ' reader has been closed.
-        loCommand.CommandText = "SELECT * FROM aRcCustom WHERE IdEm = " & CStr(lo_RowData.IdRec)
+        loCommand.CommandText = "SELECT * FROM aRcCustom WHERE IdRc = " & CStr(lo_RowData.IdRec)
         loReader = loCommand.ExecuteReader
         While loReader.Read
           For C = 0 To lo_RowData.SmItemAL.Count - 1

@@ -2605,4 +2605,21 @@ Public Class ReportsTests
     Assert.Equal({10D, 10D, 20D, 20D, 30D}, SummaryRows().Select(Function(r) r(0)).ToArray())
   End Sub
 
+  ''' <summary>
+  ''' A Form 1099 summary with the recipients' first custom field in its column gives the recipient's
+  ''' field. Without the fix in clsRpSM_Summary.vb, the custom fields are looked up by an IdEm column
+  ''' aRcCustom does not have, and the report throws.
+  ''' </summary>
+  <Fact>
+  Public Sub AForm1099SummaryWithARecipientCustomFieldGivesTheRecipientsField()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ActivitiesMenuTests.Scalar("INSERT INTO aRcCustom (IdRc, Custom0) SELECT Id, 'Orchard crew' FROM aRc")
+    Layout(cEnumR.RpIdentifier.SM_User0_1099, New Integer() {cEnumB.RpItemFamily.CustomRc, 0})
+    Generate(cEnumR.RpIdentifier.SM_User0_1099, #1/1/2006#, #12/31/2006#)
+    Dim lo_Row As Object = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)(0)
+    Dim lo_Cell As Object = CType(lo_Row.GetType.GetField("SmItemAL").GetValue(lo_Row), ArrayList)(0)
+    Assert.Equal("Orchard crew", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
+  End Sub
+
 End Class
