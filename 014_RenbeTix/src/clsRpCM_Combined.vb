@@ -66,6 +66,7 @@ Public Class clsRpCM_Combined
         If go_Permissions.Checked(cEnumB.UserPermission.CoaReports) = True Then
             go_RpController.PermissionOK = True
         Else
+            go_RpController.EnableFileButton = False
             go_RpController.PermissionOK = False
             Exit Sub
         End If
@@ -1810,7 +1811,7 @@ Public Class clsRpCM_Combined
         ' before it.
         If RpFile.OptionTotals = True Then
             If mo_RowDataAL.Count = 0 Then
-                RowsEnd = 0
+                RowsEnd = -1
             Else
                 RowsEnd = mo_RowDataAL.Count - 1
             End If

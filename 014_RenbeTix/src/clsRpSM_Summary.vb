@@ -597,10 +597,10 @@ ExitSub:
     If Not IsNothing(lia_IdPy) Then
       For C = 0 To lia_IdPy.GetUpperBound(0)
         lpy_PayDate = New clsPy(lia_IdPy(C), False)
-        ' Relies on ORDER BY PayDate, so quarter numbers met here never decrease. A new quarter
-        ' row starts only when the number rises, and the previous quarter row is added to the list
-        ' first.
-        If cGen.Quarter(lpy_PayDate.PayDate) > li_Quarter Then
+        ' Relies on ORDER BY PayDate, so a quarter's payrolls come together. A new quarter row
+        ' starts when the number changes (it drops at a year end), and the previous quarter row is
+        ' added to the list first.
+        If cGen.Quarter(lpy_PayDate.PayDate) <> li_Quarter Then
           'if this is a good row, flag it
           li_Quarter = cGen.Quarter(lpy_PayDate.PayDate)
           ' li_HasRows counts quarters seen, not rows. Quarter subtotal rows appear only when two
@@ -1057,7 +1057,7 @@ ExitSub:
       For Each lo_RowData In mo_RowDataAL
         ' loCommand is reused for every query. Its CommandText is replaced only after the previous
         ' reader has been closed.
-        loCommand.CommandText = "SELECT * FROM aRcCustom WHERE IdEm = " & CStr(lo_RowData.IdRec)
+        loCommand.CommandText = "SELECT * FROM aRcCustom WHERE IdRc = " & CStr(lo_RowData.IdRec)
         loReader = loCommand.ExecuteReader
         While loReader.Read
           For C = 0 To lo_RowData.SmItemAL.Count - 1
@@ -1375,9 +1375,9 @@ ExitSub:
     If Not IsNothing(lia_IdPa) Then
       For C = 0 To lia_IdPa.GetUpperBound(0)
         lpa_PayDate = New clsPa(lia_IdPa(C), False)
-        ' Relies on ORDER BY PayDate, so quarter numbers never decrease. The previous quarter row
-        ' is added when the number rises.
-        If cGen.Quarter(lpa_PayDate.PayDate) > li_Quarter Then
+        ' Relies on ORDER BY PayDate, so a quarter's payments come together. The previous quarter
+        ' row is added when the number changes (it drops at a year end).
+        If cGen.Quarter(lpa_PayDate.PayDate) <> li_Quarter Then
           'if this is a good row, flag it
           li_Quarter = cGen.Quarter(lpa_PayDate.PayDate)
           li_HasRows += 1
@@ -1847,7 +1847,7 @@ ExitSub:
     Dim li_EndRow As Integer
     If lo_FileInfo.OptionTotals Then
       If mo_RowDataAL.Count = 0 Then
-        li_EndRow = 0
+        li_EndRow = -1
       Else
         li_EndRow = mo_RowDataAL.Count - 1
       End If

@@ -2491,4 +2491,135 @@ Public Class ReportsTests
     Assert.Equal(1, New RenbeTix.clsRpStack(lo_Stack.Id).ItemAL.Count)
   End Sub
 
+  ''' <summary>
+  ''' A Combined report run by a user without the Combined report permission opens with its File button
+  ''' disabled, as the Form 1099 Combined report's does. Without the fix in clsRpCM_Combined.vb, the
+  ''' button stays enabled and sends the rows of an earlier report to the file.
+  ''' </summary>
+  <Fact>
+  Public Sub ACombinedReportTheUserMayNotSeeOpensWithItsFileButtonDisabled()
+    CompanyWithTwoPayrolls()
+    Layout(cEnumR.RpIdentifier.CM_User0, New Integer() {cEnumB.RpItemFamily.Summary, 1})
+    RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = False
+    Try
+      Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+      Assert.False(lo_Rp.PermissionOK)
+      lo_Rp.Display()
+      Application.DoEvents()
+      Dim lo_Window As RenbeTix.frmReport = Application.OpenForms.OfType(Of RenbeTix.frmReport)().Last()
+      Dim lb_Enabled As Boolean = lo_Window.btnFile.Enabled
+      lo_Window.Close()
+      Assert.False(lb_Enabled)
+    Finally
+      RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = True
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The program's first Combined report, run by a user without its permission, sent to a file with
+  ''' its totals before any row was built: the file is made, with no rows. Without the fix in
+  ''' clsRpCM_Combined.vb, the export reads row 0 of the empty list and throws.
+  ''' </summary>
+  <Fact>
+  Public Sub ACombinedReportWithNoRowsGoesToAFileWithItsTotals()
+    CompanyWithTwoPayrolls()
+    RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = False
+    Try
+      Dim lo_Rp As RenbeTix.clsRpController = Generate(cEnumR.RpIdentifier.CM_User0, PayDate2, PayDate2)
+      ' No Combined report built before this one in the program's run.
+      CType(GetType(RenbeTix.clsRpCM_Combined).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
+      Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "combined.csv")
+      Dim lo_Failures As New List(Of Exception)
+      Using lo_Watch As New DialogWatch
+        CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(
+          Sub(f)
+            f.txtFile.Text = ls_File
+            f.chkHeading.Checked = False
+            f.chkTotals.Checked = True
+            f.btnFile.PerformClick()
+            f.Close()
+          End Sub, lo_Failures)
+        lo_Rp.SendToFile()
+        Application.DoEvents()
+        Assert.Empty(lo_Failures)
+        Assert.Contains(lo_Watch.Messages, Function(m) m.Contains("created successfully"))
+      End Using
+      Assert.Empty(IO.File.ReadAllText(ls_File))
+    Finally
+      RenbeTix.modMain.go_Permissions(cEnumB.UserPermission.CoaReports) = True
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' The summary by employee over December 2025 and January 2026, with a pay in each: each pay is
+  ''' followed by its own quarter's subtotal. Without the fix in clsRpSM_Summary.vb, the first
+  ''' quarter's number is below the fourth's, no new quarter row starts, and the January pay is
+  ''' added into the fourth quarter's subtotal, which is left out.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSummaryByEmployeeOverAYearEndGivesEachQuarterItsSubtotal()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.Save()
+    Pay(lo_Em.Id, #12/19/2025#, 40D, 20D)
+    Pay(lo_Em.Id, PayDate1, 30D, 20D)
+    Layout(cEnumR.RpIdentifier.SumPayrollByEmployee, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalIncome})
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.SumPayrollByEmployee, "**", 0, Nothing)
+    lo_Rp.GetType.GetField("mi_IdItem", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, lo_Em.Id)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = #12/1/2025#
+    lo_Rp.DateEnd = #1/31/2026#
+    lo_Rp.Generate()
+    Assert.Equal({800D, 800D, 600D, 600D, 1400D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
+  ''' <summary>
+  ''' The Form 1099 summary by recipient over December 2005 and January 2006, with a payment of 10 h
+  ''' and one of 20 h: each is followed by its own quarter's subtotal. Without the fix in
+  ''' clsRpSM_Summary.vb, January's payment is added into the fourth quarter's subtotal, which is left out.
+  ''' </summary>
+  <Fact>
+  Public Sub TheSummaryByRecipientOverAYearEndGivesEachQuarterItsSubtotal()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    Dim lo_Rc As New N06S.clsRc(cEnum.Form1099Type.MISC, 0, "OH")
+    lo_Rc.Name.Last = "Castillo"
+    lo_Rc.Name.First = "Rosa"
+    lo_Rc.Name.Middle = ""
+    lo_Rc.Save()
+    For Each ld_Date As Date In New Date() {#12/15/2005#, #1/13/2006#}
+      Dim lo_Pa As New N06S.clsPa(ld_Date, ld_Date.AddDays(-29), ld_Date, lo_Rc.Id)
+      lo_Pa.CmpAL.Cast(Of N06S.clsPaCmp)().Single(Function(c) c.Title = "Regular Compensation").Hours = If(ld_Date.Year = 2005, 10D, 20D)
+      lo_Pa.Calculate(True)
+      lo_Pa.Save()
+    Next
+    Layout(cEnumR.RpIdentifier.SM_ByRecipient0, New Integer() {cEnumB.RpItemFamily.Predefined, cEnumB.RpPredefinedItem.TotalHours})
+    Dim lo_Rp As New RenbeTix.clsRpController(cEnumR.RpIdentifier.SM_ByRecipient0, "**", 0, Nothing)
+    lo_Rp.GetType.GetField("mi_IdItem", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(lo_Rp, lo_Rc.Id)
+    RenbeTix.modMain.go_RpController = lo_Rp
+    lo_Rp.DateStart = #12/1/2005#
+    lo_Rp.DateEnd = #1/31/2006#
+    lo_Rp.Generate()
+    Assert.Equal({10D, 10D, 20D, 20D, 30D}, SummaryRows().Select(Function(r) r(0)).ToArray())
+  End Sub
+
+  ''' <summary>
+  ''' A Form 1099 summary with the recipients' first custom field in its column gives the recipient's
+  ''' field. Without the fix in clsRpSM_Summary.vb, the custom fields are looked up by an IdEm column
+  ''' aRcCustom does not have, and the report throws.
+  ''' </summary>
+  <Fact>
+  Public Sub AForm1099SummaryWithARecipientCustomFieldGivesTheRecipientsField()
+    TaxReportsTests.StartWithCompany("Juniper Orchards")
+    TaxReportsTests.PayRecipientIn1099Mode("Castillo", "212-45-6789")
+    ActivitiesMenuTests.Scalar("INSERT INTO aRcCustom (IdRc, Custom0) SELECT Id, 'Orchard crew' FROM aRc")
+    Layout(cEnumR.RpIdentifier.SM_User0_1099, New Integer() {cEnumB.RpItemFamily.CustomRc, 0})
+    Generate(cEnumR.RpIdentifier.SM_User0_1099, #1/1/2006#, #12/31/2006#)
+    Dim lo_Row As Object = CType(GetType(RenbeTix.clsRpSM_Summary).GetField("mo_RowDataAL", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList)(0)
+    Dim lo_Cell As Object = CType(lo_Row.GetType.GetField("SmItemAL").GetValue(lo_Row), ArrayList)(0)
+    Assert.Equal("Orchard crew", CStr(lo_Cell.GetType.GetField("Text").GetValue(lo_Cell)))
+  End Sub
+
 End Class
