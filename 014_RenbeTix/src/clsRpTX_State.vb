@@ -250,6 +250,9 @@ Public Class clsRpTX_State
       loCommand.Parameters.AddWithValue("DateStart", go_RpController.DateStart)
       loCommand.Parameters.AddWithValue("DateEnd", go_RpController.DateEnd)
     ElseIf go_RpController.Identifier = Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy AndAlso lnQuarter = 3 Then
+      lnIdCoDedOwed = clsCoDed.GetId(Support.cEnum.DedAnchor.IncomeTaxOwed, go_RpController.State)
+      lnIdCoDedJs = clsCoDed.GetId(Support.cEnum.DedAnchor.JsRf, go_RpController.State)
+      lnIdCoDedEsa = clsCoDed.GetId(Support.cEnum.DedAnchor.AlEsa, go_RpController.State)
       loCommand.CommandText = _
       "SELECT DISTINCT aEm.Id, Prefix, LastName, FirstName, MiddleName, Suffix, SSAN, Sex, " & _
         "MonthlyEmployment, aEm.Switches, aEm.ListPosition " & _

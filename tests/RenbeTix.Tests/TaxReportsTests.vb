@@ -2533,4 +2533,33 @@ Public Class TaxReportsTests
     Assert.Equal(lo_Page(cEnumB.RpFormOption.Data), lo_Page(cEnumB.RpFormOption.Pre))
   End Sub
 
+  ''' <summary>New York's taxes as the state's Add writes them and two employees paid in October, then the NYS-45 over the fourth quarter (run as the list's OK runs it): its employees.</summary>
+  Private Shared Function NewYorkNYS45Employees(ByVal as_Withholding As String) As Xml.XmlNodeList
+    StartWithCompany("Mohawk Ropewalk")
+    RenbeTix.modMain.go_Company.AddState("NY")
+    RenbeTix.Database.cDbCompany.AddStateTaxes(RenbeTix.modMain.go_Company.Connection, "NY")
+    PayEmployee("101", "Okafor", "123-45-6789", 20D, New Date() {#10/13/2006#}, "NY UI")
+    PayEmployee("102", "Lindqvist", "234-56-7890", 15D, New Date() {#10/13/2006#}, as_Withholding)
+    RenbeTix.modMain.fMain.mnuRpTX_StateReports.PerformClick()
+    Application.DoEvents()
+    Dim lo_Sel As RenbeTix.frmRpTX_StateSel = Application.OpenForms.OfType(Of RenbeTix.frmRpTX_StateSel)().Single()
+    Dim lo_Failures As New List(Of Exception)
+    CheckTests.WhenShown(Of RenbeTix.frmRpDates)(Sub(f)
+                                                   f.rdo4Q.Checked = True
+                                                   f.btnOK.PerformClick()
+                                                 End Sub, lo_Failures)
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.TX_NY_NYS45, "NY", 0, Nothing)
+    RenbeTix.modMain.go_FormStack.Push(lo_Sel)
+    RenbeTix.modMain.go_RpController.Process()
+    Application.DoEvents()
+    Assert.Empty(lo_Failures)
+    Return ReportField(Of Xml.XmlDocument)(GetType(RenbeTix.clsRpTX_State_NY_NYS45), "doc").SelectNodes("//Employee")
+  End Function
+
+  ''' <summary>In the fourth quarter the NYS-45 lists an employee with New York's fixed withholding but not its unemployment tax.</summary>
+  <Fact>
+  Public Sub NewYorkNYS45InTheFourthQuarterListsTheEmployeeWithFixedWithholding()
+    Assert.Equal(2, NewYorkNYS45Employees("NY TxFix").Count)
+  End Sub
+
 End Class
