@@ -157,6 +157,8 @@ Public Class frmMMLabels
           End While
           vl_StreamReader.Close()
         Catch vl_Exception As Exception
+          MessageBox.Show(vl_Exception.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+          vl_LineCount = 0
         End Try
 
         ' No header is subtracted here, unlike the AZ count.

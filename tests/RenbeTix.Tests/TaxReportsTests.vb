@@ -2562,4 +2562,22 @@ Public Class TaxReportsTests
     Assert.Equal(2, NewYorkNYS45Employees("NY TxFix").Count)
   End Sub
 
+  ''' <summary>The Illinois UI labels window (Mag Media's Label button) with no Illinois wage file on the disk: it says the file cannot be read.</summary>
+  <Fact>
+  Public Sub IllinoisUILabelsSayWhenTheWageFileCannotBeRead()
+    StartWithCompany("Sangamon Cooperage")
+    RenbeTix.modMain.go_Company.AddState("IL")
+    Dim ls_Folder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N")) & "/"
+    Directory.CreateDirectory(ls_Folder)
+    RenbeTix.modMain.go_Program.SaveSetting("Mag Media Submitter", "Disk Drive", ls_Folder)
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.rpUIIL, "IL", 0, Nothing)
+    RenbeTix.modMain.go_RpController.DateEnd = #3/31/2006#
+    Using lo_Watch As New DialogWatch
+      Dim lo_Labels As New RenbeTix.frmMMLabels With {.MdiParent = RenbeTix.modMain.fMain}
+      lo_Labels.Show()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages)
+    End Using
+  End Sub
+
 End Class
