@@ -2652,11 +2652,11 @@ Public Class frmMM1099Process
 
         Do
             ' Each record is a 748-character line plus CR LF, so it takes 750 bytes. For example,
-            ' 1,457,664 free bytes / 750 = 1943.55, which CLng rounds to 1944 records.
-            ll_Available = CLng(PGeneral.GetDiskSpace(as_Disk.Substring(0, 2)) / 750)
+            ' 1,457,664 free bytes \ 750 = 1943 whole records.
+            ll_Available = PGeneral.GetDiskSpace(as_Disk.Substring(0, 2)) \ 750
             If ll_Available = 0 Then
-                ' If the computed room is 0, either no disk is present or there is less than 375
-                ' bytes free, which rounds down to 0 records.
+                ' If the computed room is 0, either no disk is present or there is less than 750
+                ' bytes free, room for no whole record.
                 If MessageBox.Show("There is either no disk in the drive or no space available on the disk.  " & _
                       "If you are using a removable disk then insert a clean disk.", _
                       "Disk Not Available", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> _

@@ -184,7 +184,7 @@ Partial Public Class frmMMProcess
 
 			' Only the first two characters of as_Disk are passed (for example "A:"), so as_Disk
 			' needs at least two characters.
-			AvailableRecordSpace = CLng(PGeneral.GetDiskSpace(as_Disk.Substring(0, 2)) / (ai_RecordLength + 2))
+			AvailableRecordSpace = PGeneral.GetDiskSpace(as_Disk.Substring(0, 2)) \ (ai_RecordLength + 2)
 
 			If AvailableRecordSpace = 0 Then
 				If MessageBox.Show("There is either no disk in the drive or no space available " & _
