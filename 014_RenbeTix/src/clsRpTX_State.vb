@@ -225,7 +225,7 @@ Public Class clsRpTX_State
     End Select
 
     Select Case go_RpController.Identifier
-      Case Support.cEnumR.RpIdentifier.RpTX_StateDeptOfDevelopmentalServices
+      Case Support.cEnumR.RpIdentifier.RpTX_StateDeptOfDevelopmentalServices, Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy
         ' OleDb binds ? parameters by position, not by name. A Nothing state is sent as an empty
         ' string, and CInt turns the Nothing from a missing row into 0.
         loCommand.CommandText = "SELECT IdHook FROM aCoDed WHERE Anchor = " & Support.cEnum.DedAnchor.IncomeTaxWk & " AND TaxState = ?"

@@ -2562,6 +2562,12 @@ Public Class TaxReportsTests
     Assert.Equal(2, NewYorkNYS45Employees("NY TxFix").Count)
   End Sub
 
+  ''' <summary>In the fourth quarter the NYS-45 lists an employee with New York's income tax but not its unemployment tax.</summary>
+  <Fact>
+  Public Sub NewYorkNYS45InTheFourthQuarterListsTheEmployeeWithIncomeTax()
+    Assert.Equal(2, NewYorkNYS45Employees("NY Tax").Count)
+  End Sub
+
   ''' <summary>The Illinois UI labels window (Mag Media's Label button) with no Illinois wage file on the disk: it says the file cannot be read.</summary>
   <Fact>
   Public Sub IllinoisUILabelsSayWhenTheWageFileCannotBeRead()
