@@ -225,7 +225,7 @@ Public Class clsRpTX_State
     End Select
 
     Select Case go_RpController.Identifier
-      Case Support.cEnumR.RpIdentifier.RpTX_StateDeptOfDevelopmentalServices
+      Case Support.cEnumR.RpIdentifier.RpTX_StateDeptOfDevelopmentalServices, Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy
         ' OleDb binds ? parameters by position, not by name. A Nothing state is sent as an empty
         ' string, and CInt turns the Nothing from a missing row into 0.
         loCommand.CommandText = "SELECT IdHook FROM aCoDed WHERE Anchor = " & Support.cEnum.DedAnchor.IncomeTaxWk & " AND TaxState = ?"
@@ -250,6 +250,9 @@ Public Class clsRpTX_State
       loCommand.Parameters.AddWithValue("DateStart", go_RpController.DateStart)
       loCommand.Parameters.AddWithValue("DateEnd", go_RpController.DateEnd)
     ElseIf go_RpController.Identifier = Support.cEnumR.RpIdentifier.RpTX_StateIncomeTaxNy AndAlso lnQuarter = 3 Then
+      lnIdCoDedOwed = clsCoDed.GetId(Support.cEnum.DedAnchor.IncomeTaxOwed, go_RpController.State)
+      lnIdCoDedJs = clsCoDed.GetId(Support.cEnum.DedAnchor.JsRf, go_RpController.State)
+      lnIdCoDedEsa = clsCoDed.GetId(Support.cEnum.DedAnchor.AlEsa, go_RpController.State)
       loCommand.CommandText = _
       "SELECT DISTINCT aEm.Id, Prefix, LastName, FirstName, MiddleName, Suffix, SSAN, Sex, " & _
         "MonthlyEmployment, aEm.Switches, aEm.ListPosition " & _
