@@ -266,6 +266,7 @@ Public Class frmTmModeA
                         lo_Tm.PunchOut = ld_Date
                         lo_Tm.Hours = ln_Hours
                         lo_Tm.Save()
+                        grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                     End If
                 Else
                     lo_Tm = New clsTm(ln_Id)
@@ -277,6 +278,7 @@ Public Class frmTmModeA
                         lo_Tm.Hours = ln_Hours
                     End If
                     lo_Tm.Save()
+                    grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_BadRow += 1

@@ -287,6 +287,7 @@ Public Class frmTmModeB
 
                         lo_Ti.Hours = ld_Min
                         lo_Ti.Save()
+                        grd.Row(li_Row).Cell(3).Text = CStr(lo_Ti.Id)
                     End If
                 Else
                     ' An existing record whose hours are zero is only marked Reviewed; its punch

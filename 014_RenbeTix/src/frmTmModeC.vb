@@ -416,6 +416,7 @@ Public Class frmTmModeC
                         ' shown as "7.33" is saved as 7.33.
                         lo_Tm.Hours = lm_Hours
                         lo_Tm.Save()
+                        Me.grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                     End If
                 Else
                     lo_Tm = New clsTm(li_Id)
@@ -437,6 +438,7 @@ Public Class frmTmModeC
                         lo_Tm.Hours = lm_Hours
                     End If
                     lo_Tm.Save()
+                    Me.grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_Error += 1
@@ -478,6 +480,7 @@ Public Class frmTmModeC
                             CInt(ls_Time.Substring(0, 2)), CInt(ls_Time.Substring(3, 2)), CInt(ls_Time.Substring(6, 2)))
                         lo_Tm.Hours = lm_Hours
                         lo_Tm.Save()
+                        Me.grd.Row(li_Row).Cell(8).Text = CStr(lo_Tm.Id)
                     End If
                 Else
                     lo_Tm = New clsTm(li_Id)
@@ -497,6 +500,7 @@ Public Class frmTmModeC
                         lo_Tm.Hours = lm_Hours
                     End If
                     lo_Tm.Save()
+                    Me.grd.Row(li_Row).Cell(8).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_Error += 1

@@ -288,6 +288,7 @@ Public Class frmTmModeD
                                     End If
                                     tm.Hours = ld_DHours
                                     tm.Save()
+                                    grd.Row(li_Row).Cell(3 + (li_RpItemIndex - 1) * 3).Text = CStr(tm.Id)
                                 End If
                             Case ppTmMode.DPiece_Mode
                                 If ld_DHours <> 0 Then
@@ -297,6 +298,7 @@ Public Class frmTmModeD
                                     tm.IdCoInc = CType(go_RpController.RpItemAL(li_RpItemIndex - 1), clsRpItem).IdItem
                                     tm.Hours = ld_DHours
                                     tm.Save()
+                                    grd.Row(li_Row).Cell(3 + (li_RpItemIndex - 1) * 3).Text = CStr(tm.Id)
                                 End If
                             Case ppTmMode.DSales_Mode
                                 If ld_DHours <> 0 Then
@@ -306,6 +308,7 @@ Public Class frmTmModeD
                                     tm.IdCoInc = CType(go_RpController.RpItemAL(li_RpItemIndex - 1), clsRpItem).IdItem
                                     tm.Hours = ld_DHours
                                     tm.Save()
+                                    grd.Row(li_Row).Cell(3 + (li_RpItemIndex - 1) * 3).Text = CStr(tm.Id)
                                 End If
                             Case ppTmMode.DOther_Mode
                                 If ld_DHours <> 0 Then
@@ -315,6 +318,7 @@ Public Class frmTmModeD
                                     tm.IdCoInc = CType(go_RpController.RpItemAL(li_RpItemIndex - 1), clsRpItem).IdItem
                                     tm.Hours = ld_DHours
                                     tm.Save()
+                                    grd.Row(li_Row).Cell(3 + (li_RpItemIndex - 1) * 3).Text = CStr(tm.Id)
                                 End If
                         End Select
                     Else
@@ -325,6 +329,7 @@ Public Class frmTmModeD
                             tm.Hours = ld_DHours
                         End If
                         tm.Save()
+                        grd.Row(li_Row).Cell(3 + (li_RpItemIndex - 1) * 3).Text = CStr(tm.Id)
                     End If
                 Else
                     ' Counted once per cell, so one employee with two bad cells adds two.

@@ -299,6 +299,7 @@ Public Class frmTmModeE
                             .PunchOut = ld_Date
                             .Hours = ld_Hrs
                             .Save()
+                            grd.Row(li_Row).Cell(3).Text = CStr(.Id)
                         End With
                     End If
                 Else                            ' existing row
@@ -309,6 +310,7 @@ Public Class frmTmModeE
                         lo_Tm.Hours = ld_Hrs
                     End If
                     lo_Tm.Save()
+                    grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_ErrCount += 1

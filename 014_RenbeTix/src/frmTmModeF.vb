@@ -381,6 +381,7 @@ Public Class frmTmModeF
                             CInt(ls_Msg.Substring(6, 2)))
                         lo_Tm.Hours = ld_Hours
                         lo_Tm.Save()
+                        grd.Row(li_Idx).Cell(3).Text = CStr(lo_Tm.Id)
 
                     End If
                 Else
@@ -413,6 +414,7 @@ Public Class frmTmModeF
                         lo_Tm.Hours = ld_Hours
                     End If
                     lo_Tm.Save()
+                    grd.Row(li_Idx).Cell(3).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_ErrCount += 1

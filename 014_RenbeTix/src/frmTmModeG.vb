@@ -501,6 +501,8 @@ Public Class frmTmModeG
                                 End If
 
                         End Select
+                        ' The new record's Id goes in the hidden cell, so a later Save updates it.
+                        If lm_Hours <> 0 Then grd.Row(li_Row).Cell(3 + (li_RpItem - 1) * 3).Text = CStr(lo_Tm.Id)
 
                     Else
 
@@ -514,6 +516,7 @@ Public Class frmTmModeG
                             lo_Tm.Hours = lm_Hours
                         End If
                         lo_Tm.Save()
+                        grd.Row(li_Row).Cell(3 + (li_RpItem - 1) * 3).Text = CStr(lo_Tm.Id)
 
                     End If
 

@@ -390,6 +390,7 @@ Public Class frmTmModeJob
                 If lc_Value = 0 Then
                     lo_Tm.Status = Status.Delete
                     lo_Tm.Save()
+                    lo_Row.Cells(COL_ID).Value = CStr(lo_Tm.Id)
                     Continue For
                 End If
                 li_IdCoInc = CInt(Val(CStr(lo_Row.Cells(COL_INC).Value)))
@@ -415,6 +416,7 @@ Public Class frmTmModeJob
             End If
             lo_Tm.Hours = lc_Value
             lo_Tm.Save()
+            lo_Row.Cells(COL_ID).Value = CStr(lo_Tm.Id)
         Next
         Cursor.Current = Cursors.Default
 

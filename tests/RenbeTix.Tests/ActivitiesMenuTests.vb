@@ -1070,6 +1070,31 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Timesheet mode G: Save and Close with a day over 24 hours, answered "stop and fix", saves the
+  ''' valid day; once the bad day is fixed, saving again stores each day once.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeGSavedAgainAfterAFixStoresEachDayOnce()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Form As RenbeTix.frmTmModeG = OpenTimesheetMode(Of RenbeTix.frmTmModeG)(TGeneral.ppTmMode.GHourly_Mode, True)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "6")
+      TypeCell(lo_Form, lo_Form.grd, 1, 5, "30")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages)
+      TypeCell(lo_Form, lo_Form.grd, 1, 5, "2")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages)
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aTm")))
+      Assert.Equal(8D, CDec(Scalar("SELECT SUM(Hours) FROM aTm")))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Timesheet modes H, I and J share the job-entry window (frmTmModeJob); in mode I a clock-in and
   ''' clock-out typed on the first day's row with the regular wages give the hours, and Save and
   ''' Close stores the entry with both times.
