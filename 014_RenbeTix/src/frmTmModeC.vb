@@ -390,8 +390,8 @@ Public Class frmTmModeC
                 End If
             End If
             ' Stored Id and hours decide the action. Id 0 with zero hours does nothing. Id 0 with
-            ' hours adds a record. An Id with zero hours deletes the record. An Id with hours
-            ' updates it.
+            ' hours adds a record. An Id with zero hours deletes the record, unless the pair is
+            ' Ignore. An Id with hours updates it.
             If lb_Ok Then
                 li_Id = CInt(Me.grd.Row(li_Row).Cell(3).Text)
                 ' Id 0 means Fill found no stored record for this pair.
@@ -418,7 +418,8 @@ Public Class frmTmModeC
                         lo_Tm.Save()
                         Me.grd.Row(li_Row).Cell(3).Text = CStr(lo_Tm.Id)
                     End If
-                Else
+                ElseIf CInt(Me.grd.Row(li_Row).Cell(4).Text) <> ppStatus.Ignore Then
+                    ' A stored pair left with a punch-in alone (Ignore) is left out and kept.
                     lo_Tm = New clsTm(li_Id)
                     If lm_Hours = 0 Then
                         ' Clearing both punches of a stored pair leaves its hours blank, which
@@ -482,7 +483,7 @@ Public Class frmTmModeC
                         lo_Tm.Save()
                         Me.grd.Row(li_Row).Cell(8).Text = CStr(lo_Tm.Id)
                     End If
-                Else
+                ElseIf CInt(Me.grd.Row(li_Row).Cell(9).Text) <> ppStatus.Ignore Then
                     lo_Tm = New clsTm(li_Id)
                     If lm_Hours = 0 Then
                         lo_Tm.Status = cEnum.Status.Delete

@@ -384,7 +384,8 @@ Public Class frmTmModeF
                         grd.Row(li_Idx).Cell(3).Text = CStr(lo_Tm.Id)
 
                     End If
-                Else
+                ElseIf CInt(grd.Row(li_Idx).Cell(4).Text) <> cEnum.Status.ToInsert Then
+                    ' A stored record left with a punch-in alone (ToInsert) is left out and kept.
                     lo_Tm = New clsTm(li_Id)
                     If ld_Hours = 0 Then
                         ' An existing record with no hours is marked for deletion. The Save below

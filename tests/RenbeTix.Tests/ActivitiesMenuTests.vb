@@ -912,6 +912,32 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Timesheet mode C: a stored pair whose punch-out is cleared and whose punch-in is kept (the
+  ''' pair left out as Ignore) is kept by Save and Close, not deleted.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeCKeepsAStoredPairLeftWithItsPunchInAlone()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeC = OpenTimesheetMode(Of RenbeTix.frmTmModeC)(TGeneral.ppTmMode.C_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "8:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "12:00")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeC)(TGeneral.ppTmMode.C_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "")
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "8:00")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(4D, CDec(TimesheetRow()("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Timesheet mode E (by employee, hours over the days shown): hours typed on the first day are
   ''' stored for that day, and shown editable when the days are opened again. An entry still being
   ''' punched (no hours yet) is shown locked and kept by Save and Close.
