@@ -106,7 +106,7 @@ Partial Public Class frmDDProcess
                 lo_SB.Insert(0, "5")
                 ' The header and the control record (377) must carry the same service class code,
                 ' so both use the same balance-option test.
-                If me_DDFileBalanceOption = DDFileBalanceOption.Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit Then
+                If me_DDFileBalanceOption = DDFileBalanceOption.Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit Or me_DDFileBalanceOption = DDFileBalanceOption.Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement Then
                     ls_Str = "200"
                 Else
                     ls_Str = "220"
@@ -388,7 +388,7 @@ Partial Public Class frmDDProcess
                 lo_SB = New StringBuilder(New String(" "c, 94))
 
                 lo_SB.Insert(0, "8")
-                If me_DDFileBalanceOption = DDFileBalanceOption.Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit Then
+                If me_DDFileBalanceOption = DDFileBalanceOption.Net_of_Items_Include_Pre_Notes_As_Zero_Dollar_Credit Or me_DDFileBalanceOption = DDFileBalanceOption.Unbalanced_Items_Include_Zero_Dollar_Credit_Settlement Then
                     ls_Str = "200"
                 Else
                     ls_Str = "220"

@@ -112,7 +112,8 @@ Partial Public Class frmDDProcess
 
                 ' Service class 200 marks a batch with both credits and debits, and 220 one with
                 ' credits only. The batch control record repeats the same choice.
-                If Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.ACH Then
+                If Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.ACH _
+                Or Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.Manual Then
                     ls_Val = "200"
                 Else
                     ls_Val = "220"
@@ -441,7 +442,8 @@ Partial Public Class frmDDProcess
                 ' BATCH CONTROL RECORD
                 lo_SBuilder.Insert(0, "8")                              ' S1 Record Type Code
                 ' S2 Service Class Code
-                If Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.ACH Then
+                If Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.ACH _
+                Or Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.Manual Then
                     ls_Val = "200"
                 Else
                     'changed to 220 7/5/2006

@@ -99,7 +99,7 @@ Partial Public Class frmDDProcess
 				'-- (1-1) Record type code
 				lo_SB.Insert(0, "5")
 				'-- (2-4) Service class code
-				If me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckAct Then ls = "200" Else ls = "220"
+				If (me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckAct) Or (me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckActOffset) Then ls = "200" Else ls = "220"
 				lo_SB.Insert(1, ls)
 				'-- (5-20) Company name
 				lo_SB.Insert(4, go_Company.Name.ToUpper().PadRight(16).Substring(0, 16))
@@ -331,7 +331,7 @@ Partial Public Class frmDDProcess
 				'-- (1-1) Record type code
 				lo_SB.Insert(0, "8")
 				'-- (2-4) Service class code
-				If me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckAct Then ls = "200" Else ls = "220"
+				If (me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckAct) Or (me_DDFileBalanceOption = Support.cEnumB.DDFileBalanceOption.BalancedByCheckActOffset) Then ls = "200" Else ls = "220"
 				lo_SB.Insert(1, ls)
 				'-- (5-10) Entry/Addenda count
 				lo_SB.Insert(4, li_EntryCountByBatch.ToString().PadLeft(6, "0"c))

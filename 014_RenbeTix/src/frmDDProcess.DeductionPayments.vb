@@ -93,9 +93,9 @@ Partial Public Class frmDDProcess
 				lo_Format.Insert(0, "5")
 				
 				Select Case me_DDFileBalanceOption
-					Case cEnumB.DDFileBalanceOption.TriControlColumns
+					Case cEnumB.DDFileBalanceOption.TriControlColumns, cEnumB.DDFileBalanceOption.CreditColumnOnly
 						' 200 is the mixed debits and credits service class, used when offset
-						' debits carry amounts. 220 is credits only.
+						' debits are written, with amounts or zero. 220 is credits only.
 						ls_Temp = "200"
 					Case Else
 						ls_Temp = "220"
@@ -364,7 +364,7 @@ Partial Public Class frmDDProcess
 				lo_Format = New System.Text.StringBuilder(New String(Chr(32), 94))
 				lo_Format.Insert(0, "8")
 				Select Case me_DDFileBalanceOption
-					Case cEnumB.DDFileBalanceOption.TriControlColumns
+					Case cEnumB.DDFileBalanceOption.TriControlColumns, cEnumB.DDFileBalanceOption.CreditColumnOnly
 						ls_Temp = "200"
 					Case Else
 						ls_Temp = "220"

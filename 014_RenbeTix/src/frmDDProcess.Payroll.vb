@@ -97,7 +97,7 @@ Partial Public Class frmDDProcess
 				lo_L3.Insert(0, "5") 'record type code
 				' service class code
 				If Me.me_DDFileBalanceOption = _
-                  RenbeTix.Support.cEnumB.DDFileBalanceOption.DrAndCr Then ls_Tmp = "200" Else ls_Tmp = "220"
+                  RenbeTix.Support.cEnumB.DDFileBalanceOption.DrAndCr Or Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.CrOnly Then ls_Tmp = "200" Else ls_Tmp = "220"
 				lo_L3.Insert(1, ls_Tmp)
 				lo_L3.Insert(4, go_Company.Name.ToUpper.PadRight(16).Substring(0, 16))
 				' Without intercept, positions 20-39 stay blank.
@@ -325,7 +325,7 @@ Partial Public Class frmDDProcess
 
                 ' service class code
                 If Me.me_DDFileBalanceOption = _
-                  RenbeTix.Support.cEnumB.DDFileBalanceOption.DrAndCr Then ls_Tmp = "200" Else ls_Tmp = "220"
+                  RenbeTix.Support.cEnumB.DDFileBalanceOption.DrAndCr Or Me.me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.CrOnly Then ls_Tmp = "200" Else ls_Tmp = "220"
                 lo_L3.Insert(1, ls_Tmp)
                 ' li_Lines counts only entry records (credits plus debits), not the header or
                 ' control.

@@ -79,7 +79,7 @@ Partial Public Class frmDDProcess
 				ls_Record.Insert(0, "5")
 				' Service class 200 marks a batch with both debits and credits, and 220 a
 				' credits-only batch. The batch control record must use the same code.
-				If me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.BalanceFile Then
+				If me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.BalanceFile Or me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.AssignedGL Then
 					ls_Text = "200"
 				Else
 					ls_Text = "220"
@@ -339,7 +339,7 @@ Partial Public Class frmDDProcess
 				'Batch control record
 				ls_Record = New Text.StringBuilder(New String(" "c, 94))
 				ls_Record.Insert(0, "8")
-				If me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.BalanceFile Then
+				If me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.BalanceFile Or me_DDFileBalanceOption = cEnumB.DDFileBalanceOption.AssignedGL Then
 					ls_Text = "200"
 				Else
 					ls_Text = "220"

@@ -1874,6 +1874,30 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' With the company's direct deposit option "Include company records but with zero amounts", a
+  ''' Form 1099 payment's batch holds the zero offset debit (27), so its header and control carry
+  ''' the mixed service class 200, not the credits-only 220.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC)>
+  <InlineData(cEnum.Form1099Type.DIV)>
+  <InlineData(cEnum.Form1099Type.INT)>
+  <InlineData(cEnum.Form1099Type.R)>
+  Public Sub Form1099BatchWithZeroCompanyDebitIsMarkedMixed(ByVal ae_Type As cEnum.Form1099Type)
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      PayForm1099ByDirectDeposit(ae_Type)
+      RenbeTix.modMain.go_Company.SaveSetting("Direct Deposit", "File Balance Option", CStr(CByte(cEnumB.DDFileBalanceOption.CompanyZero)))
+
+      Dim la_Lines As String() = ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS"))
+      Assert.Equal("0000000000", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
+      Assert.Equal("200", la_Lines.Single(Function(l) l.StartsWith("5")).Substring(1, 3))
+      Assert.Equal("200", la_Lines.Single(Function(l) l.StartsWith("8")).Substring(1, 3))
+      Assert.Empty(lo_Watch.Messages)
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Process Direct Deposit under logon passwords for a user whose rights in the company lack the
   ''' direct deposit of 1099 payments (EFT): a 1099-INT or 1099-R payment is left out of the file and
   ''' the log counts it as skipped for lack of permission.
