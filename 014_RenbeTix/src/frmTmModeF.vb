@@ -381,9 +381,11 @@ Public Class frmTmModeF
                             CInt(ls_Msg.Substring(6, 2)))
                         lo_Tm.Hours = ld_Hours
                         lo_Tm.Save()
+                        grd.Row(li_Idx).Cell(3).Text = CStr(lo_Tm.Id)
 
                     End If
-                Else
+                ElseIf CInt(grd.Row(li_Idx).Cell(4).Text) <> cEnum.Status.ToInsert Then
+                    ' A stored record left with a punch-in alone (ToInsert) is left out and kept.
                     lo_Tm = New clsTm(li_Id)
                     If ld_Hours = 0 Then
                         ' An existing record with no hours is marked for deletion. The Save below
@@ -413,6 +415,7 @@ Public Class frmTmModeF
                         lo_Tm.Hours = ld_Hours
                     End If
                     lo_Tm.Save()
+                    grd.Row(li_Idx).Cell(3).Text = CStr(lo_Tm.Id)
                 End If
             Else
                 li_ErrCount += 1

@@ -912,6 +912,32 @@ Public Class ActivitiesMenuTests
   End Sub
 
   ''' <summary>
+  ''' Timesheet mode C: a stored pair whose punch-out is cleared and whose punch-in is kept (the
+  ''' pair left out as Ignore) is kept by Save and Close, not deleted.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeCKeepsAStoredPairLeftWithItsPunchInAlone()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch
+      Dim lo_Form As RenbeTix.frmTmModeC = OpenTimesheetMode(Of RenbeTix.frmTmModeC)(TGeneral.ppTmMode.C_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "8:00")
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "12:00")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      lo_Form = OpenTimesheetMode(Of RenbeTix.frmTmModeC)(TGeneral.ppTmMode.C_Mode)
+      lo_Form.dtp.Value = md_PayDate
+      TypeCell(lo_Form, lo_Form.grd, 0, 6, "")
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "8:00")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Empty(lo_Watch.Messages)
+      Assert.Equal(4D, CDec(TimesheetRow()("Hours")))
+    End Using
+  End Sub
+
+  ''' <summary>
   ''' Timesheet mode E (by employee, hours over the days shown): hours typed on the first day are
   ''' stored for that day, and shown editable when the days are opened again. An entry still being
   ''' punched (no hours yet) is shown locked and kept by Save and Close.
@@ -1066,6 +1092,31 @@ Public Class ActivitiesMenuTests
       lo_Form.dtp.Value = md_PayDate.AddDays(-4)
       Assert.Equal("6.00", lo_Form.grd.Row(0).Cell(5).Text)
       Assert.Equal(RenbeTix.Support.cEnumB.EditStatus.Off, lo_Form.grd.Row(0).Cell(5).EditStatus)
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' Timesheet mode G: Save and Close with a day over 24 hours, answered "stop and fix", saves the
+  ''' valid day; once the bad day is fixed, saving again stores each day once.
+  ''' </summary>
+  <Fact>
+  Public Sub TimesheetModeGSavedAgainAfterAFixStoresEachDayOnce()
+    StartWithCompany("Juniper Landscaping")
+    NewHourlyEmployee("1", "Alvarez", 15D)
+    Using lo_Watch As New DialogWatch With {.Answer = DialogResult.Yes}
+      Dim lo_Form As RenbeTix.frmTmModeG = OpenTimesheetMode(Of RenbeTix.frmTmModeG)(TGeneral.ppTmMode.GHourly_Mode, True)
+      lo_Form.dtp.Value = md_PayDate.AddDays(-4)
+      TypeCell(lo_Form, lo_Form.grd, 0, 5, "6")
+      TypeCell(lo_Form, lo_Form.grd, 1, 5, "30")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages)
+      TypeCell(lo_Form, lo_Form.grd, 1, 5, "2")
+      lo_Form.btnSaveClose.PerformClick()
+      Application.DoEvents()
+      Assert.Single(lo_Watch.Messages)
+      Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM aTm")))
+      Assert.Equal(8D, CDec(Scalar("SELECT SUM(Hours) FROM aTm")))
     End Using
   End Sub
 
@@ -1819,6 +1870,30 @@ Public Class ActivitiesMenuTests
       Assert.Equal("88001", ls_Entry.Substring(12, 17).Trim())
       Assert.Equal("0000050000", ls_Entry.Substring(29, 10))
       Assert.Contains("CASTILLO", ls_Entry.Substring(54, 22))
+    End Using
+  End Sub
+
+  ''' <summary>
+  ''' With the company's direct deposit option "Include company records but with zero amounts", a
+  ''' Form 1099 payment's batch holds the zero offset debit (27), so its header and control carry
+  ''' the mixed service class 200, not the credits-only 220.
+  ''' </summary>
+  <Theory>
+  <InlineData(cEnum.Form1099Type.MISC)>
+  <InlineData(cEnum.Form1099Type.DIV)>
+  <InlineData(cEnum.Form1099Type.INT)>
+  <InlineData(cEnum.Form1099Type.R)>
+  Public Sub Form1099BatchWithZeroCompanyDebitIsMarkedMixed(ByVal ae_Type As cEnum.Form1099Type)
+    StartWithCompany("Juniper Landscaping")
+    Using lo_Watch As New DialogWatch
+      PayForm1099ByDirectDeposit(ae_Type)
+      RenbeTix.modMain.go_Company.SaveSetting("Direct Deposit", "File Balance Option", CStr(CByte(cEnumB.DDFileBalanceOption.CompanyZero)))
+
+      Dim la_Lines As String() = ProcessDirectDeposit(Path.Combine(DatabaseTests.NewFolder(), "ACHTRANS"))
+      Assert.Equal("0000000000", la_Lines.Single(Function(l) l.StartsWith("627")).Substring(29, 10))
+      Assert.Equal("200", la_Lines.Single(Function(l) l.StartsWith("5")).Substring(1, 3))
+      Assert.Equal("200", la_Lines.Single(Function(l) l.StartsWith("8")).Substring(1, 3))
+      Assert.Empty(lo_Watch.Messages)
     End Using
   End Sub
 
