@@ -345,7 +345,7 @@ Public Class clsConSolvino_Common
     End Function
     ''' <summary>
     ''' Imports the old invoice master items, appends the fixed carry-forward items, then imports
-    ''' the default invoice items. Errors after the delete step are swallowed.
+    ''' the default invoice items. Errors after the delete step reach the caller.
     ''' </summary>
     Public Shared Function InvoiceDB(ByVal ao_Converter As clsConverter) As String
 
@@ -417,7 +417,7 @@ Public Class clsConSolvino_Common
 
                 ' For inactive items the first and last characters of the title are removed, so a
                 ' five-character title keeps its middle three. A title shorter than two characters
-                ' throws, and the outer Catch then ends the master item import.
+                ' throws, and the outer Catch then ends the master item import with the error.
                 If lobj_TempMstItm.Status = cEnum.Status.Inactive Then
                     strMstTtl = lobj_TempMstItm.Title
                     strMstTtl = strMstTtl.Remove(0, 1)
@@ -562,7 +562,8 @@ Public Class clsConSolvino_Common
                 End If
             Next
         Catch ex As Exception
-
+            If lconn_Read.State = ConnectionState.Open Then lconn_Read.Close()
+            Throw
         End Try
 
         Try
@@ -597,7 +598,7 @@ Public Class clsConSolvino_Common
             Next
             lconn_Read.Close()
         Catch ex As Exception
-
+            Throw
         Finally
             If lconn_Read.State = ConnectionState.Open Then lconn_Read.Close()
         End Try

@@ -1002,4 +1002,32 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The older product's inactive invoice master item with a one-letter title stops the common
+  ''' conversion with the error rather than a "done" with the import ended there.
+  ''' </summary>
+  <Fact>
+  Public Sub AnOldMasterInvoiceItemThatCannotBeConvertedStopsTheConversion()
+    OlderCompany()
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    Dim ls_InvFile As String = Path.Combine(ls_OldFolder, "S05.inv")
+    RenbeTix.Database.cDbCommon.CreateEmptyDB(ls_InvFile)
+    Using lo_CNN As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ls_InvFile)
+      lo_CNN.Open()
+      For Each ls_Sql As String In {"CREATE TABLE MasterItem (Id INT, Title0 VARCHAR(30), Status INT, Method INT, Rate DECIMAL, " & _
+          "Amount DECIMAL, PrintZero INT, PrintCount INT, PrintRate INT, Negative INT)", "INSERT INTO MasterItem VALUES (1, 'X', 2, 1, 0, 0, 0, 0, 0, 0)"}
+        Call New OleDb.OleDbCommand(ls_Sql, lo_CNN).ExecuteNonQuery()
+      Next
+    End Using
+    Dim lo_Converter As Object = Activator.CreateInstance(GetType(clsConverter), True)
+    GetType(clsConverter).GetProperty("OLD_CommonFolder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lo_Converter, ls_OldFolder)
+    GetType(clsConverter).GetProperty("OLD_Year2", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lo_Converter, "05")
+    Try
+      Assert.Throws(Of ArgumentOutOfRangeException)(Function() clsConSolvino_Common.InvoiceDB(CType(lo_Converter, clsConverter)))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
 End Class
