@@ -257,11 +257,11 @@ Partial Public Class frmWizard
       go_User.Save(go_Program.Connection)
 
       ' When the name was not known, it is taken from the opened company and only then registered
-      ' in the common list with the JET file spec.
+      ' in the common list with the new file spec or database name.
       If mo_Converter.CoName = "Undetermined" Then
-        ' Update The Common Data Bases For The JET Format
+        ' Update The Common Data Bases
         mo_Converter.CoName = go_Company.Name
-        clsCo.AddToCmn(mo_Converter.CoName, mo_Converter.NEW_JETCoFileSpec, mo_Converter.ListPosition, go_Program.Connection)
+        clsCo.AddToCmn(mo_Converter.CoName, If(mo_Converter.NEW_Provider = cEnumB.Provider.SQLOLEDB, mo_Converter.NEW_SQLCoDBName, mo_Converter.NEW_JETCoFileSpec), mo_Converter.ListPosition, go_Program.Connection)
       End If
 
       UpdateLog("Company Data Transfer Complete.")

@@ -1030,4 +1030,52 @@ Public Class N06STests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' A SQL Server transfer of a company typed by its file, its name undetermined until it is opened,
+  ''' lists it in the common list under its new database, found there by its name.
+  ''' </summary>
+  <Fact>
+  Public Sub SqlServerTransferOfACompanyTypedByItsFileListsItUnderItsNewDatabase()
+    Dim lo_Setup As New RenbeTix.Database.cSQLSetup
+    lo_Setup.ServerName = "PAYSRV" & Guid.NewGuid.ToString("N").Substring(0, 8)
+    lo_Setup.PasswordOption = True
+    lo_Setup.UserName = ""
+    lo_Setup.Password = ""
+    Assert.Equal(RenbeTix.Database.cDbCommon.CommonDataReturnCode.OK, New RenbeTix.Database.cDbCommon().CreateSQL(lo_Setup))
+    Assert.Equal(cEnumB.NewCoStatus.OK, New RenbeTix.Database.cDbCompany().CreateSQL("Harbor Bakery", "3.06.0103", lo_Setup, "N05_Harbor"))
+    modMain.go_Program = New cProgram
+    modMain.go_Program.Persisted.Provider = cEnumB.Provider.SQL
+    modMain.go_Program.Persisted.SQLServer = lo_Setup.ServerName
+    modMain.go_Program.Persisted.SQLPasswordOption = True
+    Assert.True(modMain.go_Program.SetCmnConnection())
+    modMain.go_User = New cUser(1, modMain.go_Program.Connection)
+    modMain.go_FormStack = New cFormStack
+
+    ' The company list as the wizard's link for a company file leaves it, and the SQL Server pages.
+    Const le_Any As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+    Dim lo_Wizard As New frmWizard
+    Try
+      lo_Wizard.Show()
+      Application.DoEvents()
+      Dim lo_Converter As clsConverter = CType(GetType(frmWizard).GetField("mo_Converter", le_Any).GetValue(lo_Wizard), clsConverter)
+      Dim lo_Co As Object = Activator.CreateInstance(GetType(frmWizard).GetNestedType("clsOldCompany", Reflection.BindingFlags.NonPublic))
+      For Each lo_Value As String() In {New String() {"FileSpec", "N05_Harbor"}, New String() {"Name", "Undetermined"}, New String() {"Sort", "10000"}}
+        lo_Co.GetType().GetProperty(lo_Value(0)).SetValue(lo_Co, lo_Value(1))
+      Next
+      For Each lo_Value As Object() In {New Object() {"CoAL", New ArrayList From {lo_Co}}, New Object() {"IndexCurrentCompany", 0}, _
+          New Object() {"NEW_SQLSetup", lo_Setup}, New Object() {"NEW_SQLCoDBName", "N06_Harbor"}}
+        GetType(clsConverter).GetProperty(CStr(lo_Value(0)), le_Any).SetValue(lo_Converter, lo_Value(1))
+      Next
+      Assert.True(CBool(GetType(frmWizard).GetMethod("GetOldCoData", le_Any).Invoke(lo_Wizard, Nothing)))
+      Assert.True(CBool(GetType(frmWizard).GetMethod("Convert_Company_Nemesis", le_Any).Invoke(lo_Wizard, Nothing)))
+    Finally
+      lo_Wizard.Dispose()
+      If modMain.go_Company IsNot Nothing Then modMain.go_Company.Close()
+    End Try
+    modMain.go_Program.Connection.Open()
+    Dim lo_Cmd As New OleDb.OleDbCommand("SELECT FileSpec FROM aCompany WHERE Name = 'Harbor Bakery'", modMain.go_Program.Connection)
+    Assert.Equal("N06_Harbor", CStr(lo_Cmd.ExecuteScalar()))
+    modMain.go_Program.Connection.Close()
+  End Sub
+
 End Class
