@@ -334,11 +334,10 @@ Public Class clsConSolvino_Common
                 lobj_THDefault.Postal = fs_file_cmnRead("Service Bureau", "Postal Code", "", ls_File)
             End If
 
-            ' Any failure while reading or saving is swallowed, and the function still returns
-            ' "done".
+            ' A failure while reading or saving reaches the caller, and the defaults are not saved.
             lobj_THDefault.Save(lconn_Open)
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return "done"

@@ -1078,4 +1078,24 @@ Public Class N06STests
     modMain.go_Program.Connection.Close()
   End Sub
 
+  ''' <summary>
+  ''' The older product's service bureau invoice defaults whose memo flag is not a yes or no (here
+  ''' "Yes") stop the common conversion with the error rather than a "done" with the defaults unsaved.
+  ''' </summary>
+  <Fact>
+  Public Sub OldServiceBureauInvoiceDefaultsThatCannotBeReadStopTheConversion()
+    OlderCompany()
+    Dim ls_OldFolder As String = Path.Combine(Path.GetTempPath(), "RenbeTix-" & Guid.NewGuid.ToString("N"))
+    Directory.CreateDirectory(ls_OldFolder)
+    File.WriteAllText(Path.Combine(ls_OldFolder, "S05.cmn"), "[Service Bureau]" & vbCrLf & "Include Invoice Memo=Yes" & vbCrLf)
+    Dim lo_Converter As Object = Activator.CreateInstance(GetType(clsConverter), True)
+    GetType(clsConverter).GetProperty("OLD_CommonFolder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lo_Converter, ls_OldFolder)
+    GetType(clsConverter).GetProperty("OLD_Year2", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lo_Converter, "05")
+    Try
+      Assert.Throws(Of InvalidCastException)(Function() clsConSolvino_Common.DefaultInvoice(CType(lo_Converter, clsConverter)))
+    Finally
+      modMain.go_Company.Close()
+    End Try
+  End Sub
+
 End Class
