@@ -326,12 +326,12 @@ Public Class clsRpMC_EmWorksheet
             Next
 
           Case RpItemFamily.Employee
-            ' DateHired has no case here, so that column is written empty in the file.
             Select Case lr_Item(ln_C).IdItem
               Case RpItemEmployee.SSN : ls_Amount = lr_Employee.SSAN
               Case RpItemEmployee.EMCode : ls_Amount = lr_Employee.EmNumber
               Case RpItemEmployee.Badge : ls_Amount = lr_Employee.Badge
               Case RpItemEmployee.PayFrequency : ls_Amount = FrequencyAsString(lr_Employee.Frequency)
+              Case RpItemEmployee.DateHired : If lr_Employee.DateHired = #1/1/1753# Then ls_Amount = "" Else ls_Amount = Format(lr_Employee.DateHired, go_Company.DateFormat)
               Case RpItemEmployee.JobDepartment
                 Dim lr_Job As New clsCoJob(lr_Employee.IdDp, JobType.Department)
                 ls_Amount = lr_Job.Abbreviation

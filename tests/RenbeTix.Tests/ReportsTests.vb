@@ -1155,6 +1155,44 @@ Public Class ReportsTests
     Assert.Equal(DateSerial(CInt(RenbeTix.modMain.go_Program.Year), ((DateAndTime.Month(DateAndTime.Today) - 1) \ 3) * 3 + 4, 0), lo_Rp.DateEnd)
   End Sub
 
+  ''' <summary>
+  ''' An employee worksheet with the hire date column, sent to a comma delimited file by the report's
+  ''' File button: the employee's line gives the hire date, as the printed worksheet does. Without the
+  ''' fix in clsRpMC_EmWorksheet.vb, SendToFile_Text has no hire date case and the column is empty.
+  ''' </summary>
+  <Fact>
+  Public Sub EmployeeWorksheetSentToAFileGivesTheHireDate()
+    NewCompany("Birch Lane Bakery")
+    Dim lo_Em As New N06S.clsEm("101", 0, "OH")
+    lo_Em.Name.Last = "Okafor"
+    lo_Em.Name.First = "Ada"
+    lo_Em.Name.Middle = ""
+    lo_Em.DateHired = #3/2/2020#
+    lo_Em.Save()
+    Layout(cEnumR.RpIdentifier.MC_EmWorksheet, New Integer() {cEnumB.RpItemFamily.Employee, cEnumB.RpManagementItem.DateHired})
+    RenbeTix.modMain.go_RpController = New RenbeTix.clsRpController(cEnumR.RpIdentifier.MC_EmWorksheet, "**", 0, Nothing)
+    Dim lo_Rp As RenbeTix.clsRpController = RenbeTix.modMain.go_RpController
+    lo_Rp.Items.Add(New cListItem("Okafor", lo_Em.Id))
+    lo_Rp.Generate()
+    Dim ls_File As String = IO.Path.Combine(CommonTests.NewCommonFolder(), "worksheet.csv")
+    Dim lo_Failures As New List(Of Exception)
+    Using lo_Watch As New DialogWatch
+      CheckTests.WhenShown(Of RenbeTix.frmRpToFile)(
+        Sub(f)
+          f.txtFile.Text = ls_File
+          f.cboDelimiter.SelectedIndex = cEnumB.RpDelimiter.Comma
+          f.chkHeading.Checked = False
+          f.chkQuotes.Checked = False
+          f.btnFile.PerformClick()
+          f.Close()
+        End Sub, lo_Failures)
+      lo_Rp.SendToFile()
+      Application.DoEvents()
+      Assert.Empty(lo_Failures)
+    End Using
+    Assert.EndsWith("," & Format(#3/2/2020#, RenbeTix.modMain.go_Company.DateFormat), IO.File.ReadAllLines(ls_File).Single())
+  End Sub
+
 
   ''' <summary>
   ''' The report codes of the Reports menu's items that run through the controller: the Pay Date,
