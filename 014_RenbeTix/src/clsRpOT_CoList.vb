@@ -115,7 +115,7 @@ Public Class clsRpOT_CoList
         If go_RpController.PrintIndex <= mo_RpDataAL.Count - 1 Then
             go_RpController.PageNumber += 1
 
-            ' The measuring pass records the first record index of each page in ToPage.
+            ' The measuring pass records the first record index of each page in FirstIndex.
             If go_RpController.MeasurePages Then
                 go_RpController.TotalPages += 1
                 go_RpController.FirstIndex(go_RpController.TotalPages) = go_RpController.PrintIndex
